@@ -1,0 +1,367 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class AssistantManager
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AssistantManager))
+        Me.rbtCurArea2 = New System.Windows.Forms.RadioButton
+        Me.rbtCurArea1 = New System.Windows.Forms.RadioButton
+        Me.txtCurArea2 = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.txtCurArea1 = New System.Windows.Forms.TextBox
+        Me.CommandButton2 = New System.Windows.Forms.Button
+        Me.CommandButton4 = New System.Windows.Forms.Button
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.txtAngleParall = New System.Windows.Forms.TextBox
+        Me.CommandButton5 = New System.Windows.Forms.Button
+        Me.txtXmlArea = New System.Windows.Forms.TextBox
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.CheckBox1 = New System.Windows.Forms.CheckBox
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.txtDistance = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Button4 = New System.Windows.Forms.Button
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.txtAngle2 = New System.Windows.Forms.TextBox
+        Me.SuspendLayout()
+        '
+        'rbtCurArea2
+        '
+        Me.rbtCurArea2.AutoSize = True
+        Me.rbtCurArea2.Checked = True
+        Me.rbtCurArea2.Location = New System.Drawing.Point(276, 44)
+        Me.rbtCurArea2.Name = "rbtCurArea2"
+        Me.rbtCurArea2.Size = New System.Drawing.Size(83, 24)
+        Me.rbtCurArea2.TabIndex = 118
+        Me.rbtCurArea2.TabStop = True
+        Me.rbtCurArea2.Text = "滨海县面"
+        Me.rbtCurArea2.UseVisualStyleBackColor = True
+        '
+        'rbtCurArea1
+        '
+        Me.rbtCurArea1.AutoSize = True
+        Me.rbtCurArea1.Location = New System.Drawing.Point(173, 44)
+        Me.rbtCurArea1.Name = "rbtCurArea1"
+        Me.rbtCurArea1.Size = New System.Drawing.Size(83, 24)
+        Me.rbtCurArea1.TabIndex = 119
+        Me.rbtCurArea1.TabStop = True
+        Me.rbtCurArea1.Text = "响水县面"
+        Me.rbtCurArea1.UseVisualStyleBackColor = True
+        '
+        'txtCurArea2
+        '
+        Me.txtCurArea2.Location = New System.Drawing.Point(343, 10)
+        Me.txtCurArea2.MaxLength = 10
+        Me.txtCurArea2.Name = "txtCurArea2"
+        Me.txtCurArea2.ReadOnly = True
+        Me.txtCurArea2.Size = New System.Drawing.Size(70, 21)
+        Me.txtCurArea2.TabIndex = 116
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(273, 13)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(66, 18)
+        Me.Label3.TabIndex = 117
+        Me.Label3.Text = "基准面："
+        '
+        'txtCurArea1
+        '
+        Me.txtCurArea1.Location = New System.Drawing.Point(173, 10)
+        Me.txtCurArea1.MaxLength = 10
+        Me.txtCurArea1.Name = "txtCurArea1"
+        Me.txtCurArea1.ReadOnly = True
+        Me.txtCurArea1.Size = New System.Drawing.Size(90, 21)
+        Me.txtCurArea1.TabIndex = 114
+        '
+        'CommandButton2
+        '
+        Me.CommandButton2.Location = New System.Drawing.Point(12, 10)
+        Me.CommandButton2.Name = "CommandButton2"
+        Me.CommandButton2.Size = New System.Drawing.Size(110, 26)
+        Me.CommandButton2.TabIndex = 50
+        Me.CommandButton2.Text = "图面复制"
+        Me.CommandButton2.UseVisualStyleBackColor = True
+        '
+        'CommandButton4
+        '
+        Me.CommandButton4.Location = New System.Drawing.Point(11, 148)
+        Me.CommandButton4.Name = "CommandButton4"
+        Me.CommandButton4.Size = New System.Drawing.Size(111, 25)
+        Me.CommandButton4.TabIndex = 52
+        Me.CommandButton4.Text = "图层切换"
+        Me.CommandButton4.UseVisualStyleBackColor = True
+        '
+        'Button3
+        '
+        Me.Button3.Enabled = False
+        Me.Button3.Location = New System.Drawing.Point(539, 11)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(116, 25)
+        Me.Button3.TabIndex = 54
+        Me.Button3.Text = "崩缩塌落"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label6.Location = New System.Drawing.Point(270, 83)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(67, 17)
+        Me.Label6.TabIndex = 59
+        Me.Label6.Text = "另一边夹角："
+        '
+        'txtAngleParall
+        '
+        Me.txtAngleParall.Location = New System.Drawing.Point(343, 80)
+        Me.txtAngleParall.Name = "txtAngleParall"
+        Me.txtAngleParall.Size = New System.Drawing.Size(70, 21)
+        Me.txtAngleParall.TabIndex = 57
+        Me.txtAngleParall.Text = ""
+        '
+        'CommandButton5
+        '
+        Me.CommandButton5.Enabled = False
+        Me.CommandButton5.Location = New System.Drawing.Point(506, 114)
+        Me.CommandButton5.Name = "CommandButton5"
+        Me.CommandButton5.Size = New System.Drawing.Size(104, 25)
+        Me.CommandButton5.TabIndex = 61
+        Me.CommandButton5.Text = "标记导出"
+        Me.CommandButton5.UseVisualStyleBackColor = True
+        '
+        'txtXmlArea
+        '
+        Me.txtXmlArea.Location = New System.Drawing.Point(349, 119)
+        Me.txtXmlArea.MaxLength = 10
+        Me.txtXmlArea.Name = "txtXmlArea"
+        Me.txtXmlArea.Size = New System.Drawing.Size(150, 21)
+        Me.txtXmlArea.TabIndex = 63
+        Me.txtXmlArea.Text = "R:\图纸编号\1：图面框\2-沟槽土方\宗地(片区)\Xml\"
+        '
+        'Button1
+        '
+        Me.Button1.Enabled = False
+        Me.Button1.Location = New System.Drawing.Point(398, 115)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(102, 25)
+        Me.Button1.TabIndex = 64
+        Me.Button1.Text = "导出路径："
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'Label2
+        '
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label2.Location = New System.Drawing.Point(17, 46)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(71, 18)
+        Me.Label2.TabIndex = 66
+        Me.Label2.Text = "当前面积："
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(267, 116)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(72, 24)
+        Me.Label4.TabIndex = 69
+        Me.Label4.Text = "一边夹角："
+        Me.ToolTip1.SetToolTip(Me.Label4, resources.GetString("Label4.ToolTip"))
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(343, 112)
+        Me.TextBox1.MaxLength = 10
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(70, 21)
+        Me.TextBox1.TabIndex = 71
+        Me.TextBox1.Text = ""
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(16, 123)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(68, 17)
+        Me.Label5.TabIndex = 62
+        Me.Label5.Text = "面积单位："
+        '
+        'CheckBox1
+        '
+        Me.CheckBox1.AutoSize = True
+        Me.CheckBox1.Location = New System.Drawing.Point(90, 121)
+        Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(66, 17)
+        Me.CheckBox1.TabIndex = 67
+        Me.CheckBox1.Text = "平方米"
+        Me.ToolTip1.SetToolTip(Me.CheckBox1, resources.GetString("CheckBox1.ToolTip"))
+        Me.CheckBox1.UseVisualStyleBackColor = True
+        '
+        'ToolTip1
+        '
+        Me.ToolTip1.AutoPopDelay = 10000
+        Me.ToolTip1.InitialDelay = 500
+        Me.ToolTip1.IsBalloon = True
+        Me.ToolTip1.ReshowDelay = 100
+        '
+        'Button2
+        '
+        Me.Button2.Enabled = False
+        Me.Button2.Location = New System.Drawing.Point(539, 44)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(116, 24)
+        Me.Button2.TabIndex = 31
+        Me.Button2.Text = "符号移动|复制"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(130, 80)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(66, 17)
+        Me.Label8.TabIndex = 73
+        Me.Label8.Text = "节点距离："
+        '
+        'txtDistance
+        '
+        Me.txtDistance.Location = New System.Drawing.Point(206, 77)
+        Me.txtDistance.Name = "txtDistance"
+        Me.txtDistance.Size = New System.Drawing.Size(57, 21)
+        Me.txtDistance.TabIndex = 72
+        Me.txtDistance.Text = "1.5"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(20, 82)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(66, 17)
+        Me.Label1.TabIndex = 75
+        Me.Label1.Text = "中心线长："
+        '
+        'Button4
+        '
+        Me.Button4.Enabled = False
+        Me.Button4.Location = New System.Drawing.Point(401, 10)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(114, 25)
+        Me.Button4.TabIndex = 77
+        Me.Button4.Text = "崩缩塌落"
+        Me.Button4.UseVisualStyleBackColor = True
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label7.Location = New System.Drawing.Point(272, 148)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(83, 17)
+        Me.Label7.TabIndex = 79
+        Me.Label7.Text = "另一边夹角："
+        '
+        'txtAngle2
+        '
+        Me.txtAngle2.Location = New System.Drawing.Point(365, 144)
+        Me.txtAngle2.Name = "txtAngle2"
+        Me.txtAngle2.Size = New System.Drawing.Size(70, 21)
+        Me.txtAngle2.TabIndex = 78
+        Me.txtAngle2.Text = ""
+        '
+        'AssistantManager
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(708, 177)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.txtDistance)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.txtAngle2)
+        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.CheckBox1)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.CommandButton5)
+        Me.Controls.Add(Me.txtXmlArea)
+        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.txtAngleParall)
+        Me.Controls.Add(Me.CommandButton4)
+        Me.Controls.Add(Me.rbtCurArea2)
+        Me.Controls.Add(Me.rbtCurArea1)
+        Me.Controls.Add(Me.txtCurArea2)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.txtCurArea1)
+        Me.Controls.Add(Me.CommandButton2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "AssistantManager"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "临时工具"
+        Me.TopMost = True
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents rbtCurArea2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtCurArea1 As System.Windows.Forms.RadioButton
+    Friend WithEvents txtCurArea2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtCurArea1 As System.Windows.Forms.TextBox
+    Friend WithEvents CommandButton2 As System.Windows.Forms.Button
+    Friend WithEvents CommandButton4 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtAngleParall As System.Windows.Forms.TextBox
+    Friend WithEvents CommandButton5 As System.Windows.Forms.Button
+    Friend WithEvents txtXmlArea As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtDistance As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtAngle2 As System.Windows.Forms.TextBox
+End Class

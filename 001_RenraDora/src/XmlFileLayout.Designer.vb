@@ -1,0 +1,73 @@
+Partial Class XmlFileLayout
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ReduceProject As System.Windows.Forms.Label
+    Friend WithEvents UnregisterProject As System.Windows.Forms.ComboBox
+    Friend WithEvents CloneMemory As System.Windows.Forms.ComboBox
+    Friend WithEvents UncheckView As System.Windows.Forms.ComboBox
+    Friend WithEvents FormatGroup As System.Windows.Forms.Label
+    Friend WithEvents LoadMethod As System.Windows.Forms.Label
+    Friend WithEvents ChangeReference As System.Windows.Forms.TextBox
+    Friend WithEvents PrintTextFile As System.Windows.Forms.Label
+    Friend WithEvents EditCommand As System.Windows.Forms.Button
+    Friend WithEvents DisableServer As System.Windows.Forms.Button
+    Friend WithEvents DeployNode As System.Windows.Forms.ComboBox
+    Friend WithEvents FormatActivator As System.Windows.Forms.Label
+    Friend WithEvents DisposeResource As System.Windows.Forms.TextBox
+    Friend WithEvents UncheckControl As System.Windows.Forms.TextBox
+    Friend WithEvents ViewXmlFile As System.Windows.Forms.TextBox
+    Friend WithEvents DetachFunction As System.Windows.Forms.Label
+    Friend WithEvents AttachComponent As System.Windows.Forms.Label
+    Friend WithEvents InsertOutline As System.Windows.Forms.Label
+    Friend WithEvents RebuildGroup As System.Windows.Forms.Label
+    Friend WithEvents BuildSelection As System.Windows.Forms.GroupBox
+    Friend WithEvents ShowStream As System.Windows.Forms.TextBox
+    Friend WithEvents EditPane As System.Windows.Forms.TextBox
+    Friend WithEvents UpdateFunction As System.Windows.Forms.TextBox
+    Friend WithEvents FindImage As System.Windows.Forms.TextBox
+    Friend WithEvents InsertTextFile As System.Windows.Forms.ComboBox
+    Friend WithEvents BuildActivator As System.Windows.Forms.Label
+    Friend WithEvents GenerateDialog As System.Windows.Forms.Label
+    Friend WithEvents OrderSolution As System.Windows.Forms.Label
+    Friend WithEvents OrderStream As System.Windows.Forms.Label
+    Friend WithEvents OrderMethod As System.Windows.Forms.Label
+    Friend WithEvents ExitWindow As System.Windows.Forms.Button
+    Friend WithEvents ResolveConfig As System.Windows.Forms.Button
+    Friend WithEvents CopyMemory As System.Windows.Forms.GroupBox
+    Friend WithEvents NavigateLine As System.Windows.Forms.Label
+    Friend WithEvents ExtractPane As System.Windows.Forms.Label
+    Friend WithEvents IncreaseTextFile As System.Windows.Forms.Label
+    Friend WithEvents FreeStream As System.Windows.Forms.Label
+    Friend WithEvents ExtractPciture As System.Windows.Forms.Button
+    Friend WithEvents GenerateImage As System.Windows.Forms.Button
+    Friend WithEvents AddReference As System.Windows.Forms.RichTextBox
+    Friend WithEvents DeleteMethod As System.Windows.Forms.TextBox
+    Friend WithEvents UnregisterStub As System.Windows.Forms.TextBox
+    Friend WithEvents CloseFunction As System.Windows.Forms.Label
+    Friend WithEvents RebuildTemplate As System.Windows.Forms.Label
+    Friend WithEvents ProcessNode As System.Windows.Forms.CheckBox
+    Friend WithEvents PrintDatabase As System.Windows.Forms.Button
+    Friend WithEvents AddProject As System.Windows.Forms.TabControl
+    Friend WithEvents InsertPane As System.Windows.Forms.TabPage
+    Friend WithEvents UpdateActivity As System.Windows.Forms.TabPage
+    Friend WithEvents OrderPage As System.Windows.Forms.TextBox
+    Friend WithEvents AddNode As System.Windows.Forms.Label
+    Friend WithEvents JoinContext As System.Windows.Forms.Label
+    Friend WithEvents CleanMethod As System.Windows.Forms.TextBox
+    Friend WithEvents OrderStore As System.Windows.Forms.DateTimePicker
+    Friend WithEvents AllocateComponent As System.Windows.Forms.Label
+    Private WithEvents ExitOutline As System.Windows.Forms.DataGridView
+    Friend WithEvents LoadAssembly As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SelectPath As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents FindPane As System.Windows.Forms.Button
+    Private WithEvents PublishCondition As System.Windows.Forms.Button
+    Private WithEvents ViewGroup As System.Windows.Forms.Button
+    Private WithEvents ReplaceTextFile As System.Windows.Forms.Button
+    Private WithEvents HideAction As System.Windows.Forms.DataGridView
+    Private WithEvents ToggleActivator As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents UnregisterProcess As System.Windows.Forms.GroupBox
+    Friend WithEvents Search As System.Windows.Forms.TextBox
+    Friend WithEvents CheckMenu As System.Windows.Forms.Label
+
+
+End Class

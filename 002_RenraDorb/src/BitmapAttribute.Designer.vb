@@ -1,0 +1,283 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class BitmapAttribute
+    Inherits System.Windows.Forms.Form
+
+    'Форма переопределяет dispose для очистки списка компонентов.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing Then
+                If components IsNot Nothing Then
+                    components.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Является обязательной для конструктора форм Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'Примечание: следующая процедура является обязательной для конструктора форм Windows Forms
+    'Для ее изменения используйте конструктор форм Windows Form.  
+    'Не изменяйте ее в редакторе исходного кода.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.dataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.btnSelect = New System.Windows.Forms.Button()
+        Me.btnClose = New System.Windows.Forms.Button()
+        Me.contextMenuStripFiles = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.получитьToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
+        Me.ListSertificates = New System.Windows.Forms.ListBox()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.label1 = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.progressBar1 = New System.Windows.Forms.ProgressBar()
+        Me.lblProgress = New System.Windows.Forms.Label()
+        Me.chkSelect = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.txtNumber = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.txtArea = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column2 = New System.Windows.Forms.DataGridViewButtonColumn()
+        CType(Me.dataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.contextMenuStripFiles.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'dataGridView1
+        '
+        Me.dataGridView1.AllowUserToAddRows = False
+        Me.dataGridView1.AllowUserToDeleteRows = False
+        Me.dataGridView1.AllowUserToResizeColumns = False
+        Me.dataGridView1.AllowUserToResizeRows = False
+        Me.dataGridView1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.dataGridView1.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        Me.dataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.chkSelect, Me.txtNumber, Me.Column1, Me.txtArea, Me.Column2})
+        Me.dataGridView1.Location = New System.Drawing.Point(12, 35)
+        Me.dataGridView1.Name = "dataGridView1"
+        Me.dataGridView1.RowHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        Me.dataGridView1.RowHeadersVisible = False
+        Me.dataGridView1.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
+        Me.dataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dataGridView1.Size = New System.Drawing.Size(613, 190)
+        Me.dataGridView1.TabIndex = 7
+        '
+        'btnSelect
+        '
+        Me.btnSelect.Location = New System.Drawing.Point(12, 6)
+        Me.btnSelect.Name = "btnSelect"
+        Me.btnSelect.Size = New System.Drawing.Size(117, 23)
+        Me.btnSelect.TabIndex = 8
+        Me.btnSelect.Text = "Выбрать/Снять выбор"
+        Me.btnSelect.UseVisualStyleBackColor = True
+        '
+        'btnClose
+        '
+        Me.btnClose.Location = New System.Drawing.Point(557, 6)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(68, 23)
+        Me.btnClose.TabIndex = 9
+        Me.btnClose.Text = "Настройки"
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
+        'contextMenuStripFiles
+        '
+        Me.contextMenuStripFiles.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.получитьToolStripMenuItem})
+        Me.contextMenuStripFiles.Name = "contextMenuStripFiles"
+        Me.contextMenuStripFiles.Size = New System.Drawing.Size(112, 26)
+        '
+        'получитьToolStripMenuItem
+        '
+        Me.получитьToolStripMenuItem.Name = "получитьToolStripMenuItem"
+        Me.получитьToolStripMenuItem.Size = New System.Drawing.Size(111, 22)
+        Me.получитьToolStripMenuItem.Text = "1"
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(134, 6)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(117, 23)
+        Me.Button1.TabIndex = 10
+        Me.Button1.Text = "Инициализированные"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'SaveFileDialog1
+        '
+        Me.SaveFileDialog1.DefaultExt = EditorSerializer.GetString(55932)
+        Me.SaveFileDialog1.RestoreDirectory = True
+        '
+        'ListSertificates
+        '
+        Me.ListSertificates.FormattingEnabled = True
+        Me.ListSertificates.Location = New System.Drawing.Point(6, 19)
+        Me.ListSertificates.Name = "ListSertificates"
+        Me.ListSertificates.Size = New System.Drawing.Size(475, 82)
+        Me.ListSertificates.TabIndex = 11
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(487, 19)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(107, 61)
+        Me.Button2.TabIndex = 12
+        Me.Button2.Text = "Обновить список сертификатов"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'label1
+        '
+        Me.label1.AutoSize = True
+        Me.label1.Location = New System.Drawing.Point(3, 3)
+        Me.label1.Name = "label1"
+        Me.label1.Size = New System.Drawing.Size(244, 13)
+        Me.label1.TabIndex = 13
+        Me.label1.Text = "Список открытых сертификатов в хранилище"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.Panel1)
+        Me.GroupBox1.Controls.Add(Me.CheckBox1)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 262)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(613, 150)
+        Me.GroupBox1.TabIndex = 17
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Оповещать о ошибках при импорте файлов"
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Button2)
+        Me.Panel1.Controls.Add(Me.ListSertificates)
+        Me.Panel1.Controls.Add(Me.label1)
+        Me.Panel1.Location = New System.Drawing.Point(6, 41)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(601, 103)
+        Me.Panel1.TabIndex = 18
+        '
+        'CheckBox1
+        '
+        Me.CheckBox1.AutoSize = True
+        Me.CheckBox1.Checked = True
+        Me.CheckBox1.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckBox1.Location = New System.Drawing.Point(7, 18)
+        Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(250, 17)
+        Me.CheckBox1.TabIndex = 21
+        Me.CheckBox1.Text = "Оповещать о ошибках при импорте файлов"
+        Me.CheckBox1.UseVisualStyleBackColor = True
+        '
+        'progressBar1
+        '
+        Me.progressBar1.Location = New System.Drawing.Point(12, 246)
+        Me.progressBar1.Name = "progressBar1"
+        Me.progressBar1.Size = New System.Drawing.Size(613, 10)
+        Me.progressBar1.TabIndex = 20
+        Me.progressBar1.Visible = False
+        '
+        'lblProgress
+        '
+        Me.lblProgress.Location = New System.Drawing.Point(12, 228)
+        Me.lblProgress.Name = "lblProgress"
+        Me.lblProgress.Size = New System.Drawing.Size(613, 15)
+        Me.lblProgress.TabIndex = 19
+        Me.lblProgress.Text = "Готово."
+        Me.lblProgress.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'chkSelect
+        '
+        Me.chkSelect.Frozen = True
+        Me.chkSelect.HeaderText = ""
+        Me.chkSelect.Name = "chkSelect"
+        Me.chkSelect.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.chkSelect.Width = 20
+        '
+        'txtNumber
+        '
+        Me.txtNumber.Frozen = True
+        Me.txtNumber.HeaderText = "№"
+        Me.txtNumber.Name = "txtNumber"
+        Me.txtNumber.ReadOnly = True
+        Me.txtNumber.Width = 60
+        '
+        'Column1
+        '
+        Me.Column1.Frozen = True
+        Me.Column1.HeaderText = "Файлы для импорта"
+        Me.Column1.Name = "Column1"
+        Me.Column1.ReadOnly = True
+        Me.Column1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Column1.Width = 230
+        '
+        'txtArea
+        '
+        Me.txtArea.Frozen = True
+        Me.txtArea.HeaderText = "Статус"
+        Me.txtArea.Name = "txtArea"
+        Me.txtArea.ReadOnly = True
+        Me.txtArea.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.txtArea.Width = 200
+        '
+        'Column2
+        '
+        Me.Column2.Frozen = True
+        Me.Column2.HeaderText = "Очистить"
+        Me.Column2.Name = "Column2"
+        Me.Column2.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.Column2.Width = 80
+        '
+        'Form1
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(637, 420)
+        Me.Controls.Add(Me.lblProgress)
+        Me.Controls.Add(Me.progressBar1)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.dataGridView1)
+        Me.Controls.Add(Me.btnSelect)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnClose)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "Form1"
+        Me.ShowIcon = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Импорт файлов"
+        CType(Me.dataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.contextMenuStripFiles.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents dataGridView1 As System.Windows.Forms.DataGridView
+    Private WithEvents btnSelect As System.Windows.Forms.Button
+    Private WithEvents btnClose As System.Windows.Forms.Button
+    Private WithEvents contextMenuStripFiles As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents получитьToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Private WithEvents ListSertificates As System.Windows.Forms.ListBox
+    Private WithEvents Button2 As System.Windows.Forms.Button
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Private WithEvents progressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents lblProgress As System.Windows.Forms.Label
+    Friend WithEvents chkSelect As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents txtNumber As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents txtArea As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewButtonColumn
+End Class

@@ -1,0 +1,142 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class DomainQueue
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing Then
+                If Not (pathHeader Is Nothing) Then
+                    pathHeader.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private pathHeader As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.CommandButton1 = New System.Windows.Forms.Button()
+        Me.CommandButton2 = New System.Windows.Forms.Button()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.chkLicvid = New System.Windows.Forms.CheckBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.cboNumbers = New System.Windows.Forms.ComboBox()
+        Me.TypeParcel = New System.Windows.Forms.ComboBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        '
+        'CommandButton1
+        '
+        Me.CommandButton1.Location = New System.Drawing.Point(605, 381)
+        Me.CommandButton1.Name = "CommandButton1"
+        Me.CommandButton1.Size = New System.Drawing.Size(61, 23)
+        Me.CommandButton1.TabIndex = 21
+        Me.CommandButton1.Text = "Suspend"
+        Me.CommandButton1.UseVisualStyleBackColor = True
+        '
+        'CommandButton2
+        '
+        Me.CommandButton2.Location = New System.Drawing.Point(542, 381)
+        Me.CommandButton2.Name = "CommandButton2"
+        Me.CommandButton2.Size = New System.Drawing.Size(61, 23)
+        Me.CommandButton2.TabIndex = 19
+        Me.CommandButton2.Text = "Reset"
+        Me.CommandButton2.UseVisualStyleBackColor = True
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(479, 381)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(61, 23)
+        Me.Button3.TabIndex = 20
+        Me.Button3.Text = "Search"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'chkLicvid
+        '
+        Me.chkLicvid.AutoSize = True
+        Me.chkLicvid.Location = New System.Drawing.Point(479, 2)
+        Me.chkLicvid.Name = "chkLicvid"
+        Me.chkLicvid.Size = New System.Drawing.Size(173, 17)
+        Me.chkLicvid.TabIndex = 16
+        Me.chkLicvid.Text = "Existing in the block reference ?"
+        Me.chkLicvid.UseVisualStyleBackColor = True
+        Me.chkLicvid.Visible = False
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(476, 282)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(65, 13)
+        Me.Label2.TabIndex = 15
+        Me.Label2.Text = "Total Record"
+        '
+        'cboNumbers
+        '
+        Me.cboNumbers.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboNumbers.FormattingEnabled = True
+        Me.cboNumbers.Location = New System.Drawing.Point(542, 280)
+        Me.cboNumbers.Name = "cboNumbers"
+        Me.cboNumbers.Size = New System.Drawing.Size(124, 21)
+        Me.cboNumbers.TabIndex = 14
+        '
+        'TypeParcel
+        '
+        Me.TypeParcel.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.TypeParcel.FormattingEnabled = True
+        Me.TypeParcel.Location = New System.Drawing.Point(542, 238)
+        Me.TypeParcel.Name = "TypeParcel"
+        Me.TypeParcel.Size = New System.Drawing.Size(124, 21)
+        Me.TypeParcel.TabIndex = 13
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(476, 240)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(58, 13)
+        Me.Label1.TabIndex = 12
+        Me.Label1.Text = "Parcellaire"
+        '
+        'DomainQueue
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(678, 420)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.cboNumbers)
+        Me.Controls.Add(Me.TypeParcel)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.chkLicvid)
+        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.CommandButton2)
+        Me.Controls.Add(Me.CommandButton1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "DomainQueue"
+        Me.ShowIcon = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "DomainQueue"
+        Me.TopMost = True
+        Me.ResumeLayout()
+
+    End Sub
+    Friend WithEvents CommandButton1 As System.Windows.Forms.Button
+    Friend WithEvents CommandButton2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents chkLicvid As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cboNumbers As System.Windows.Forms.ComboBox
+    Friend WithEvents TypeParcel As System.Windows.Forms.ComboBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+End Class

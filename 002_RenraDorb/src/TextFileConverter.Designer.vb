@@ -1,0 +1,310 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class TextFileConverter
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+		Try
+			If Disposing Then
+				If Not components Is Nothing Then
+					components.Dispose()
+				End If
+			End If
+		Finally
+			MyBase.Dispose(Disposing)
+		End Try
+	End Sub
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents Frame7 As System.Windows.Forms.GroupBox
+	Friend WithEvents Label78 As System.Windows.Forms.Label
+	Friend WithEvents Label80 As System.Windows.Forms.Label
+	Friend WithEvents txtGridZone42 As System.Windows.Forms.TextBox
+	Friend WithEvents Label21 As System.Windows.Forms.Label
+	Friend WithEvents Label20 As System.Windows.Forms.Label
+	Friend WithEvents Label18 As System.Windows.Forms.Label
+	Friend WithEvents Label19 As System.Windows.Forms.Label
+	Friend WithEvents Label17 As System.Windows.Forms.Label
+	Friend WithEvents Label16 As System.Windows.Forms.Label
+	Friend WithEvents Label15 As System.Windows.Forms.Label
+	Friend WithEvents Label14 As System.Windows.Forms.Label
+	Friend WithEvents txtGridLng3 As System.Windows.Forms.TextBox
+	Friend WithEvents txtGridLat3 As System.Windows.Forms.TextBox
+	Friend WithEvents txtGridLng2 As System.Windows.Forms.TextBox
+	Friend WithEvents txtGridLat2 As System.Windows.Forms.TextBox
+	Friend WithEvents txtGridLng1 As System.Windows.Forms.TextBox
+	Friend WithEvents txtGridLat1 As System.Windows.Forms.TextBox
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents cboGridScaleDrw As System.Windows.Forms.ComboBox
+	Friend WithEvents BtnGridClose As System.Windows.Forms.Button
+	Friend WithEvents btnGridOK As System.Windows.Forms.Button
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.Frame7 = New System.Windows.Forms.GroupBox()
+		Me.txtGridZone42 = New System.Windows.Forms.TextBox()
+		Me.Label80 = New System.Windows.Forms.Label()
+		Me.Label78 = New System.Windows.Forms.Label()
+		Me.Label21 = New System.Windows.Forms.Label()
+		Me.Label20 = New System.Windows.Forms.Label()
+		Me.Label18 = New System.Windows.Forms.Label()
+		Me.Label19 = New System.Windows.Forms.Label()
+		Me.Label17 = New System.Windows.Forms.Label()
+		Me.Label16 = New System.Windows.Forms.Label()
+		Me.Label15 = New System.Windows.Forms.Label()
+		Me.Label14 = New System.Windows.Forms.Label()
+		Me.txtGridLng3 = New System.Windows.Forms.TextBox()
+		Me.txtGridLat3 = New System.Windows.Forms.TextBox()
+		Me.txtGridLng2 = New System.Windows.Forms.TextBox()
+		Me.txtGridLat2 = New System.Windows.Forms.TextBox()
+		Me.txtGridLng1 = New System.Windows.Forms.TextBox()
+		Me.txtGridLat1 = New System.Windows.Forms.TextBox()
+		Me.Label1 = New System.Windows.Forms.Label()
+		Me.cboGridScaleDrw = New System.Windows.Forms.ComboBox()
+		Me.BtnGridClose = New System.Windows.Forms.Button()
+		Me.btnGridOK = New System.Windows.Forms.Button()
+		Me.Frame7.SuspendLayout()
+		Me.SuspendLayout()
+		'
+		'Frame7
+		'
+		Me.Frame7.Controls.Add(Me.txtGridZone42)
+		Me.Frame7.Controls.Add(Me.Label80)
+		Me.Frame7.Controls.Add(Me.Label78)
+		Me.Frame7.Location = New System.Drawing.Point(12, 100)
+		Me.Frame7.Name = "Frame7"
+		Me.Frame7.Size = New System.Drawing.Size(290, 52)
+		Me.Frame7.TabIndex = 16
+		Me.Frame7.TabStop = False
+		Me.Frame7.Text = "Projection"
+		'
+		'txtGridZone42
+		'
+		Me.txtGridZone42.Location = New System.Drawing.Point(118, 19)
+		Me.txtGridZone42.Name = "txtGridZone42"
+		Me.txtGridZone42.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridZone42.TabIndex = 1
+		Me.txtGridZone42.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'Label80
+		'
+		Me.Label80.AutoSize = True
+		Me.Label80.Location = New System.Drawing.Point(10, 22)
+		Me.Label80.Name = "Label80"
+		Me.Label80.Size = New System.Drawing.Size(35, 13)
+		Me.Label80.TabIndex = 0
+		Me.Label80.Text = "Zone:"
+		'
+		'Label78
+		'
+		Me.Label78.AutoSize = True
+		Me.Label78.Location = New System.Drawing.Point(160, 22)
+		Me.Label78.Name = "Label78"
+		Me.Label78.Size = New System.Drawing.Size(49, 13)
+		Me.Label78.TabIndex = 2
+		Me.Label78.Text = "(1 - 60)"
+		'
+		'Label21
+		'
+		Me.Label21.AutoSize = True
+		Me.Label21.Location = New System.Drawing.Point(12, 45)
+		Me.Label21.Name = "Label21"
+		Me.Label21.Size = New System.Drawing.Size(100, 13)
+		Me.Label21.TabIndex = 2
+		Me.Label21.Text = "Longitude interval:"
+		'
+		'Label20
+		'
+		Me.Label20.AutoSize = True
+		Me.Label20.Location = New System.Drawing.Point(12, 73)
+		Me.Label20.Name = "Label20"
+		Me.Label20.Size = New System.Drawing.Size(91, 13)
+		Me.Label20.TabIndex = 9
+		Me.Label20.Text = "Latitude interval:"
+		'
+		'Label18
+		'
+		Me.Label18.AutoSize = True
+		Me.Label18.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label18.Location = New System.Drawing.Point(167, 45)
+		Me.Label18.Name = "Label18"
+		Me.Label18.Size = New System.Drawing.Size(13, 13)
+		Me.Label18.TabIndex = 4
+		Me.Label18.Text = "°"
+		'
+		'Label19
+		'
+		Me.Label19.AutoSize = True
+		Me.Label19.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label19.Location = New System.Drawing.Point(167, 73)
+		Me.Label19.Name = "Label19"
+		Me.Label19.Size = New System.Drawing.Size(13, 13)
+		Me.Label19.TabIndex = 11
+		Me.Label19.Text = "°"
+		'
+		'Label17
+		'
+		Me.Label17.AutoSize = True
+		Me.Label17.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label17.Location = New System.Drawing.Point(219, 45)
+		Me.Label17.Name = "Label17"
+		Me.Label17.Size = New System.Drawing.Size(11, 13)
+		Me.Label17.TabIndex = 6
+		Me.Label17.Text = "'"
+		'
+		'Label16
+		'
+		Me.Label16.AutoSize = True
+		Me.Label16.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label16.Location = New System.Drawing.Point(219, 73)
+		Me.Label16.Name = "Label16"
+		Me.Label16.Size = New System.Drawing.Size(11, 13)
+		Me.Label16.TabIndex = 13
+		Me.Label16.Text = "'"
+		'
+		'Label15
+		'
+		Me.Label15.AutoSize = True
+		Me.Label15.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label15.Location = New System.Drawing.Point(271, 45)
+		Me.Label15.Name = "Label15"
+		Me.Label15.Size = New System.Drawing.Size(13, 13)
+		Me.Label15.TabIndex = 8
+		Me.Label15.Text = """"
+		'
+		'Label14
+		'
+		Me.Label14.AutoSize = True
+		Me.Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label14.Location = New System.Drawing.Point(271, 73)
+		Me.Label14.Name = "Label14"
+		Me.Label14.Size = New System.Drawing.Size(13, 13)
+		Me.Label14.TabIndex = 15
+		Me.Label14.Text = """"
+		'
+		'txtGridLng3
+		'
+		Me.txtGridLng3.Location = New System.Drawing.Point(234, 42)
+		Me.txtGridLng3.Name = "txtGridLng3"
+		Me.txtGridLng3.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridLng3.TabIndex = 7
+		Me.txtGridLng3.Text = "0"
+		Me.txtGridLng3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'txtGridLat3
+		'
+		Me.txtGridLat3.Location = New System.Drawing.Point(234, 70)
+		Me.txtGridLat3.Name = "txtGridLat3"
+		Me.txtGridLat3.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridLat3.TabIndex = 14
+		Me.txtGridLat3.Text = "0"
+		Me.txtGridLat3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'txtGridLng2
+		'
+		Me.txtGridLng2.Location = New System.Drawing.Point(182, 42)
+		Me.txtGridLng2.Name = "txtGridLng2"
+		Me.txtGridLng2.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridLng2.TabIndex = 5
+		Me.txtGridLng2.Text = "0"
+		Me.txtGridLng2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'txtGridLat2
+		'
+		Me.txtGridLat2.Location = New System.Drawing.Point(182, 70)
+		Me.txtGridLat2.Name = "txtGridLat2"
+		Me.txtGridLat2.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridLat2.TabIndex = 12
+		Me.txtGridLat2.Text = "0"
+		Me.txtGridLat2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'txtGridLng1
+		'
+		Me.txtGridLng1.Location = New System.Drawing.Point(130, 42)
+		Me.txtGridLng1.Name = "txtGridLng1"
+		Me.txtGridLng1.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridLng1.TabIndex = 3
+		Me.txtGridLng1.Text = "0"
+		Me.txtGridLng1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'txtGridLat1
+		'
+		Me.txtGridLat1.Location = New System.Drawing.Point(130, 70)
+		Me.txtGridLat1.Name = "txtGridLat1"
+		Me.txtGridLat1.Size = New System.Drawing.Size(35, 20)
+		Me.txtGridLat1.TabIndex = 10
+		Me.txtGridLat1.Text = "0"
+		Me.txtGridLat1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		'
+		'Label1
+		'
+		Me.Label1.AutoSize = True
+		Me.Label1.Location = New System.Drawing.Point(12, 15)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(37, 13)
+		Me.Label1.TabIndex = 0
+		Me.Label1.Text = "Scale:"
+		'
+		'cboGridScaleDrw
+		'
+		Me.cboGridScaleDrw.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+		Me.cboGridScaleDrw.FormattingEnabled = True
+		Me.cboGridScaleDrw.Location = New System.Drawing.Point(130, 12)
+		Me.cboGridScaleDrw.Name = "cboGridScaleDrw"
+		Me.cboGridScaleDrw.Size = New System.Drawing.Size(100, 21)
+		Me.cboGridScaleDrw.TabIndex = 1
+		'
+		'BtnGridClose
+		'
+		Me.BtnGridClose.Location = New System.Drawing.Point(227, 165)
+		Me.BtnGridClose.Name = "BtnGridClose"
+		Me.BtnGridClose.Size = New System.Drawing.Size(75, 25)
+		Me.BtnGridClose.TabIndex = 18
+		Me.BtnGridClose.Text = "Close"
+		Me.BtnGridClose.UseVisualStyleBackColor = True
+		'
+		'btnGridOK
+		'
+		Me.btnGridOK.Location = New System.Drawing.Point(146, 165)
+		Me.btnGridOK.Name = "btnGridOK"
+		Me.btnGridOK.Size = New System.Drawing.Size(75, 25)
+		Me.btnGridOK.TabIndex = 17
+		Me.btnGridOK.Text = "OK"
+		Me.btnGridOK.UseVisualStyleBackColor = True
+		'
+		'TextFileConverter
+		'
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.ClientSize = New System.Drawing.Size(314, 202)
+		Me.Controls.Add(Me.btnGridOK)
+		Me.Controls.Add(Me.BtnGridClose)
+		Me.Controls.Add(Me.cboGridScaleDrw)
+		Me.Controls.Add(Me.Label1)
+		Me.Controls.Add(Me.Label21)
+		Me.Controls.Add(Me.Label20)
+		Me.Controls.Add(Me.Label18)
+		Me.Controls.Add(Me.Label19)
+		Me.Controls.Add(Me.Label17)
+		Me.Controls.Add(Me.Label16)
+		Me.Controls.Add(Me.Label15)
+		Me.Controls.Add(Me.Label14)
+		Me.Controls.Add(Me.txtGridLng3)
+		Me.Controls.Add(Me.txtGridLat3)
+		Me.Controls.Add(Me.txtGridLng2)
+		Me.Controls.Add(Me.txtGridLat2)
+		Me.Controls.Add(Me.txtGridLng1)
+		Me.Controls.Add(Me.txtGridLat1)
+		Me.Controls.Add(Me.Frame7)
+		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+		Me.MaximizeBox = False
+		Me.MinimizeBox = False
+		Me.Name = "TextFileConverter"
+		Me.ShowInTaskbar = False
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Create Grid"
+		Me.Frame7.ResumeLayout(False)
+		Me.Frame7.PerformLayout()
+		Me.ResumeLayout(False)
+		Me.PerformLayout()
+	End Sub
+#End Region 
+End Class

@@ -1,0 +1,190 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class DockingPaneFactory
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing Then
+                If Not (components Is Nothing) Then
+                    components.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.ComboBox1 = New System.Windows.Forms.ComboBox()
+        Me.CommandButton5 = New System.Windows.Forms.Button()
+        Me.CommandButton4 = New System.Windows.Forms.Button()
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox()
+        Me.chkRegionAll = New System.Windows.Forms.CheckBox()
+        Me.btnRegion = New System.Windows.Forms.Button()
+        Me.cmbRegion = New System.Windows.Forms.ComboBox()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.chkRenameBlock = New System.Windows.Forms.CheckBox()
+        Me.chkCraeteBlock = New System.Windows.Forms.CheckBox()
+        Me.GroupBox3.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(12, 15)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(41, 12)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "블럭명"
+        '
+        'ComboBox1
+        '
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox1.FormattingEnabled = True
+        Me.ComboBox1.Location = New System.Drawing.Point(70, 12)
+        Me.ComboBox1.Name = "ComboBox1"
+        Me.ComboBox1.Size = New System.Drawing.Size(202, 20)
+        Me.ComboBox1.TabIndex = 1
+        '
+        'CommandButton5
+        '
+        Me.CommandButton5.Location = New System.Drawing.Point(116, 156)
+        Me.CommandButton5.Name = "CommandButton5"
+        Me.CommandButton5.Size = New System.Drawing.Size(75, 23)
+        Me.CommandButton5.TabIndex = 4
+        Me.CommandButton5.Text = "확인"
+        Me.CommandButton5.UseVisualStyleBackColor = True
+        '
+        'CommandButton4
+        '
+        Me.CommandButton4.Location = New System.Drawing.Point(197, 156)
+        Me.CommandButton4.Name = "CommandButton4"
+        Me.CommandButton4.Size = New System.Drawing.Size(75, 23)
+        Me.CommandButton4.TabIndex = 5
+        Me.CommandButton4.Text = "취소"
+        Me.CommandButton4.UseVisualStyleBackColor = True
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.chkRegionAll)
+        Me.GroupBox3.Controls.Add(Me.btnRegion)
+        Me.GroupBox3.Controls.Add(Me.cmbRegion)
+        Me.GroupBox3.Location = New System.Drawing.Point(12, 78)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(260, 70)
+        Me.GroupBox3.TabIndex = 3
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "영역"
+        '
+        'chkRegionAll
+        '
+        Me.chkRegionAll.AutoSize = True
+        Me.chkRegionAll.Location = New System.Drawing.Point(10, 20)
+        Me.chkRegionAll.Name = "chkRegionAll"
+        Me.chkRegionAll.Size = New System.Drawing.Size(72, 16)
+        Me.chkRegionAll.TabIndex = 0
+        Me.chkRegionAll.Text = "전체영역"
+        Me.chkRegionAll.UseVisualStyleBackColor = True
+        '
+        'btnRegion
+        '
+        Me.btnRegion.Location = New System.Drawing.Point(170, 40)
+        Me.btnRegion.Name = "btnRegion"
+        Me.btnRegion.Size = New System.Drawing.Size(80, 23)
+        Me.btnRegion.TabIndex = 2
+        Me.btnRegion.Text = "선택"
+        Me.btnRegion.UseVisualStyleBackColor = True
+        '
+        'cmbRegion
+        '
+        Me.cmbRegion.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbRegion.FormattingEnabled = True
+        Me.cmbRegion.Location = New System.Drawing.Point(10, 42)
+        Me.cmbRegion.Name = "cmbRegion"
+        Me.cmbRegion.Size = New System.Drawing.Size(150, 20)
+        Me.cmbRegion.TabIndex = 1
+        '
+        'Panel1
+        '
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel1.Controls.Add(Me.chkRenameBlock)
+        Me.Panel1.Controls.Add(Me.chkCraeteBlock)
+        Me.Panel1.Location = New System.Drawing.Point(12, 40)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(260, 30)
+        Me.Panel1.TabIndex = 2
+        '
+        'chkRenameBlock
+        '
+        Me.chkRenameBlock.AutoSize = True
+        Me.chkRenameBlock.Checked = True
+        Me.chkRenameBlock.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkRenameBlock.Location = New System.Drawing.Point(8, 7)
+        Me.chkRenameBlock.Name = "chkRenameBlock"
+        Me.chkRenameBlock.Size = New System.Drawing.Size(100, 16)
+        Me.chkRenameBlock.TabIndex = 0
+        Me.chkRenameBlock.Text = "블럭명 변경"
+        Me.chkRenameBlock.UseVisualStyleBackColor = True
+        '
+        'chkCraeteBlock
+        '
+        Me.chkCraeteBlock.AutoSize = True
+        Me.chkCraeteBlock.Checked = True
+        Me.chkCraeteBlock.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkCraeteBlock.Location = New System.Drawing.Point(130, 7)
+        Me.chkCraeteBlock.Name = "chkCraeteBlock"
+        Me.chkCraeteBlock.Size = New System.Drawing.Size(88, 16)
+        Me.chkCraeteBlock.TabIndex = 1
+        Me.chkCraeteBlock.Text = "블럭 생성"
+        Me.chkCraeteBlock.UseVisualStyleBackColor = True
+        '
+        'DockingPaneFactory
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(284, 191)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.GroupBox3)
+        Me.Controls.Add(Me.CommandButton4)
+        Me.Controls.Add(Me.CommandButton5)
+        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.Label1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "DockingPaneFactory"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "블럭"
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CommandButton5 As System.Windows.Forms.Button
+    Friend WithEvents CommandButton4 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkRegionAll As System.Windows.Forms.CheckBox
+    Friend WithEvents btnRegion As System.Windows.Forms.Button
+    Friend WithEvents cmbRegion As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents chkRenameBlock As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCraeteBlock As System.Windows.Forms.CheckBox
+End Class

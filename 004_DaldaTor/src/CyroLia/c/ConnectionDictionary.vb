@@ -1,0 +1,46 @@
+Namespace CyroLia.c
+Module ConnectionDictionary
+    Private progressWindow As DaldaTor.frmProgress
+    Private userData As Long = 0
+    Public cx As Object = False
+    Public Sub BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As Integer, ByVal syncObjectSet As Long)
+        If progressWindow IsNot Nothing Then
+            progressWindow.Close()
+        End If
+        progressWindow = New DaldaTor.frmProgress
+        progressWindow.Text = userData
+        progressWindow.isClosed = False
+        cx = False
+        progressWindow.UncheckAspect.Value = 0
+        progressWindow.UncheckAspect.Minimum = pathDisposed
+        progressWindow.UncheckAspect.Maximum = CInt(syncObjectSet)
+        HostMgd.ApplicationServices.Application.ShowModelessDialog(progressWindow)
+    End Sub
+
+    Public Sub BatchBuildCommand()
+        ' Errors are ignored, so this also runs when no window was opened or it is already closed.
+        On Error Resume Next
+        progressWindow.Hide()
+        progressWindow.Close()
+        progressWindow = Nothing
+
+    End Sub
+
+    Public Sub BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As Integer, ByVal syncObjectSet As Long, ByVal pathCache As Long)
+        progressWindow.Text = userData
+        progressWindow.UncheckAspect.Maximum = CInt(syncObjectSet)
+        Try
+            ' Values outside Minimum..Maximum throw, and the catch pins them to the maximum, so a
+            ' count of 120 against a maximum of 100 shows 100.
+            progressWindow.UncheckAspect.Value = CInt(pathCache)
+        Catch ex As Exception
+            progressWindow.UncheckAspect.Value = CInt(syncObjectSet)
+        End Try
+        If progressWindow.isClosed Then
+            cx = True
+        End If
+        NetworkToken.yh()
+    End Sub
+
+End Module
+End Namespace
