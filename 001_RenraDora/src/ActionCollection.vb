@@ -92,7 +92,7 @@ Partial Module ActionCollection
         End If
         Dim newValues As List(Of Object), oldValues As List(Of Object)
         Dim newCodes As List(Of Integer), oldCodes As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim tr As Transaction
         Dim slot As Integer
@@ -483,7 +483,7 @@ Partial Module ActionCollection
         Dim fileName As String
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         codes = DeploymentTable.ReduceProject()
         values = MemoryAttribute.ReduceProject()
@@ -555,7 +555,7 @@ Partial Module ActionCollection
         Dim fileName As String
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         codes = DeploymentTable.ReduceProject()
         values = MemoryAttribute.ReduceProject()
@@ -622,7 +622,7 @@ Partial Module ActionCollection
         Dim result As Double, total As Double
         Dim stubArray As StubTable() = New StubTable(DriveQueue.ReduceProject(69880) - 1) {}
         stubArray(DriveQueue.ReduceProject(69884)) = New StubTable
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
 
@@ -657,7 +657,7 @@ Partial Module ActionCollection
         Dim result As Double, total As Double
         Dim stubArray As StubTable() = New StubTable(DriveQueue.ReduceProject(69912) - 1) {}
         stubArray(DriveQueue.ReduceProject(69916)) = New StubTable
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
 
@@ -750,7 +750,7 @@ Partial Module ActionCollection
     ''' calls, and addedCount is reset only when points starts empty.
     ''' </summary>
     Public Sub ReduceProject(ByRef ids As List(Of ObjectId), ByRef points As List(Of AssemblyScope), ByRef addedCount As Long)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim tolerance As Double
         Dim doc As Document
         Dim currentX As Double, prevX As Double, nextX As Double, currentY As Double, prevY As Double, nextY As Double

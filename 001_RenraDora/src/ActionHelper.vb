@@ -52,7 +52,7 @@ Public Class ActionHelper
       Dim bHaveBoundary As Boolean = False
 
       Dim acDoc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-      Dim acDb As Database = acDoc.Database
+      Dim acDb As Autodesk.AutoCAD.DatabaseServices.Database = acDoc.Database
       Using acTrans As Transaction = acDb.TransactionManager.StartTransaction()
         Dim acEntity As Entity
         For Each acObjId As ObjectId In acPerimSearchCache

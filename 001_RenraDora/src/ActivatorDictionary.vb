@@ -104,8 +104,8 @@ Partial Public Class ActivatorDictionary
             End If
 
             Dim doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
-            Dim ed As Editor = doc.Editor
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
+            Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
             Using tr As Transaction = db.TransactionManager.StartTransaction()
                 Dim boundary As Polyline = CType(tr.GetObject(x(0), OpenMode.ForRead), Polyline)
                 Dim area As Double = boundary.Area
@@ -128,8 +128,8 @@ Partial Public Class ActivatorDictionary
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         Using currentEditor As EditorUserInteraction = AcadApplication.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(Me)
             Using tr As Transaction = db.TransactionManager.StartTransaction()
                 Dim pao As New PromptAngleOptions(CStr(ComponentInvoker.uriDisposed & "指定角度: "))
@@ -246,8 +246,8 @@ Partial Public Class ActivatorDictionary
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         If SymbolIDs.Count < 1 Then
             MessageBox.Show("请先选择排列顺序。")
             Return
@@ -326,8 +326,8 @@ Partial Public Class ActivatorDictionary
     ''' </summary>
     Private Sub UnhighlightBoundary()
         Dim s_doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-        Dim s_db As Database = s_doc.Database
-        Dim s_ed As Editor = s_doc.Editor
+        Dim s_db As Autodesk.AutoCAD.DatabaseServices.Database = s_doc.Database
+        Dim s_ed As Autodesk.AutoCAD.EditorInput.Editor = s_doc.Editor
         Using s_tr As Transaction = s_db.TransactionManager.StartTransaction()
             Dim s_br As Entity = CType(s_tr.GetObject(CType(SymbolSet.uriDisposed, ObjectId), OpenMode.ForRead), Entity)
             s_br.Unhighlight()
@@ -337,8 +337,8 @@ Partial Public Class ActivatorDictionary
 
     Private Sub EraseEntity(ByVal id As ObjectId)
         Dim s_doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-        Dim s_db As Database = s_doc.Database
-        Dim s_ed As Editor = s_doc.Editor
+        Dim s_db As Autodesk.AutoCAD.DatabaseServices.Database = s_doc.Database
+        Dim s_ed As Autodesk.AutoCAD.EditorInput.Editor = s_doc.Editor
         Using s_tr As Transaction = s_db.TransactionManager.StartTransaction()
             Dim s_br As Entity = CType(s_tr.GetObject(id, OpenMode.ForWrite), Entity)
             s_br.Erase()
@@ -349,8 +349,8 @@ Partial Public Class ActivatorDictionary
     Private Function SelectOrder() As Integer
         Dim startIndex As Integer
         Dim doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         startIndex = -1
         Using currentEditor As EditorUserInteraction = AcadApplication.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(Me)
             Dim ppr As PromptPointResult
@@ -518,8 +518,8 @@ Partial Public Class ActivatorDictionary
     Private Function PickPoints() As Integer
         Dim pointIndex As Integer
         Dim doc As Document = AcadApplication.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         pointIndex = -1
         Using currentEditor As EditorUserInteraction = AcadApplication.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(Me)
             Dim ppr As PromptPointResult

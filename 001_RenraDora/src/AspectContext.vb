@@ -2,7 +2,7 @@ Module AspectContext
     ''' <summary>
     ''' Builds one SymbolDesigner per id in nec, in the order of nec, and returns them in lov.
     ''' </summary>
-    Friend Function FreeView(ByVal nec As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal lovCut As List(Of ViewQueue)) As List(Of SymbolDesigner)
+    Friend Function FreeView(ByVal nec As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal lovCut As List(Of AssemblyScope)) As List(Of SymbolDesigner)
 
         Dim lov As List(Of SymbolDesigner) = DialogEventArgs.FreeView()
         Dim schdoTesns As Long
@@ -12,8 +12,8 @@ Module AspectContext
             ' previous object.
             Dim a1sDispose As New List(Of Object)
             Dim xas As New SymbolDesigner
-            Dim blanko As New List(Of ViewQueue)
-            Dim unre As New List(Of ViewQueue)
+            Dim blanko As New List(Of AssemblyScope)
+            Dim unre As New List(Of AssemblyScope)
             Dim wurschtList As New List(Of Integer)
 
             Dim newVal As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), nec(CInt(gbglov)), wurschtList, a1sDispose)
@@ -22,7 +22,7 @@ Module AspectContext
             Dim urieinTesns As Long = CommandFactory.FreeView(unre) - PackageScope.FreeView(150076)
             XmlFileConverter.FreeView(blanko)
             For h As Long = PackageScope.FreeView(150080) To urieinTesns Step PackageScope.FreeView(150100)
-                Dim ch As New ViewQueue
+                Dim ch As New AssemblyScope
                 schdoTesns = schdoTesns + PackageScope.FreeView(150084)
                 Dim eineZuDoa As Long
                 ch.uriDisposed = ToolbarConverter.FreeView(unre, CInt(h)).uriDisposed

@@ -40,9 +40,9 @@ Public Class AssistantManager
     Private Sub CommandButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommandButton2.Click
         Dim settingName As String
         Dim xdataValues As List(Of Object)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim nodeIndex As Integer
         Dim nodes As List(Of AssemblyScope)
         Dim i As Integer
@@ -112,10 +112,10 @@ Public Class AssistantManager
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim result As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         result = 0
         Using ui As EditorUserInteraction = StartInteraction(Me)
             Using tr As Transaction = db.TransactionManager.StartTransaction()
@@ -145,10 +145,10 @@ Public Class AssistantManager
     End Sub
 
     Private Sub UnhighlightBoundary()
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         Using tr As Transaction = db.TransactionManager.StartTransaction()
             Dim boundary As Entity
             boundary = CType(tr.GetObject(CType(nodeTable.BoundaryId, ObjectId), OpenMode.ForRead), Entity)
@@ -158,10 +158,10 @@ Public Class AssistantManager
     End Sub
 
     Private Sub EraseEntity(ByVal id As ObjectId)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         Using tr As Transaction = db.TransactionManager.StartTransaction()
             Dim ent As Entity = CType(tr.GetObject(id, OpenMode.ForWrite), Entity)
             ent.Erase()
@@ -171,10 +171,10 @@ Public Class AssistantManager
 
     Private Function PickNodes() As Integer
         Dim result As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         result = 0
         Using ui As EditorUserInteraction = StartInteraction(Me)
             Dim pointResult As PromptPointResult
@@ -319,10 +319,10 @@ Public Class AssistantManager
     Private Function PickNodesWithCheck() As Integer
         Dim vertex As Point2d
         Dim result As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         result = 0
         Using ui As EditorUserInteraction = StartInteraction(Me)
             Dim pointResult As PromptPointResult
@@ -544,10 +544,10 @@ Public Class AssistantManager
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         If debugOptions.Count < 1 Then
             MessageBox.Show("")
             Return
@@ -609,10 +609,10 @@ Public Class AssistantManager
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim result As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
-        Dim ed As Editor = doc.Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = doc.Editor
         result = 0
         Using ui As EditorUserInteraction = StartInteraction(Me)
             Using tr As Transaction = db.TransactionManager.StartTransaction()

@@ -7,7 +7,7 @@ Module CasoList
     Public Function GetLineData(ByVal pointArray() As Double, ByVal lineList As List(Of AssemblyScope), ByRef blockId As ObjectId, ByRef lineLabel As String, Optional ByRef lineSize As Integer = 0) As Boolean
         Dim item As Object
         Dim tolerance(DriveQueue.ReduceProject(79896) - 1) As Double
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim dwg As Document
         Dim isMatch As Boolean = DriveQueue.ReduceProject(79900) <> 0
         isMatch = DriveQueue.ReduceProject(79904) <> 0
@@ -64,7 +64,7 @@ Module CasoList
 
         Dim removeList As List(Of AssemblyScope)
         Dim tolerance(DriveQueue.ReduceProject(79992) - 1) As Double
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim dwg As Document
         Dim isLabelMatch As Boolean = CByte(DriveQueue.ReduceProject(79996)) <> 0
         dwg = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())

@@ -12,11 +12,11 @@ Module ComponentInvoker
     ''' Builds a polyline from the points in o, adds it to model space and returns its id. x, y and
     ''' [as] are applied to it before it is added.
     ''' </summary>
-    Function DetachTreeNode(ByVal o As List(Of ViewQueue), Optional ByVal x As String = "", Optional ByVal y As Integer = 1, Optional ByVal [as] As Boolean = True) As ObjectId
+    Function DetachTreeNode(ByVal o As List(Of AssemblyScope), Optional ByVal x As String = "", Optional ByVal y As Integer = 1, Optional ByVal [as] As Boolean = True) As ObjectId
         Dim by As ObjectId = Nothing
 
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim dbCur As Database = ImageInvoker.FreeView(docCur)
+        Dim dbCur As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(docCur)
 
         Using acTrans As Transaction = ImageType.FreeView(NetworkResolver.FreeView(dbCur))
 
@@ -38,11 +38,11 @@ Module ComponentInvoker
             ' so the indexes stay in list order.
             For i = PackageScope.FreeView(96028) To CommandFactory.FreeView(o) - PackageScope.FreeView(96032) Step PackageScope.FreeView(96060)
 
-                Dim c As ViewQueue = ToolbarConverter.FreeView(o, i)
+                Dim c As AssemblyScope = ToolbarConverter.FreeView(o, i)
                 ' c and c1 are the same element i. The point takes uriDisposed and uriLength from
                 ' it, so an element holding 3.5 and 2.0 gives the vertex (3.5, 2.0).
                 Dim d As Double = c.uriDisposed
-                Dim c1 As ViewQueue = ToolbarConverter.FreeView(o, i)
+                Dim c1 As AssemblyScope = ToolbarConverter.FreeView(o, i)
 
                 DirectoryProvider.FreeView(pt, d, c1.uriLength)
                 MenuTable.FreeView(newPline, i, pt, PackageScope.aaa(96036), PackageScope.aaa(96044), PackageScope.aaa(96052))
@@ -51,9 +51,9 @@ Module ComponentInvoker
             ' Добавление конечной точки в полилинию
             If CommandFactory.FreeView(o) = PackageScope.FreeView(96064) Then
                 Dim vertexIndex As Integer = PackageScope.FreeView(96068)
-                Dim c As ViewQueue = ToolbarConverter.FreeView(o, PackageScope.FreeView(96072))
+                Dim c As AssemblyScope = ToolbarConverter.FreeView(o, PackageScope.FreeView(96072))
                 Dim d As Double = c.uriDisposed
-                Dim c1 As ViewQueue = ToolbarConverter.FreeView(o, PackageScope.FreeView(96076))
+                Dim c1 As AssemblyScope = ToolbarConverter.FreeView(o, PackageScope.FreeView(96076))
                 DirectoryProvider.FreeView(pt, d, c1.uriLength)
                 MenuTable.FreeView(newPline, vertexIndex, pt, PackageScope.aaa(96080), PackageScope.aaa(96088), PackageScope.aaa(96096))
             End If
@@ -122,15 +122,15 @@ Module ComponentInvoker
 
         ids = SolutionSettings.acv(userKey)
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim dbCur As Database = ImageInvoker.FreeView(docCur)
+        Dim dbCur As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(docCur)
         Using acTrans As Transaction = ImageType.FreeView(NetworkResolver.FreeView(dbCur))
 
             Dim i As Integer
             For i = PackageScope.FreeView(96148) To ResourceInfo.FreeView(ids) - PackageScope.FreeView(96152) Step PackageScope.FreeView(96188)
                 Dim acEnt As Entity = ControlQueue.FreeView(acTrans, PartitionAttribute.FreeView(ids, i), CType(PackageScope.FreeView(96156), OpenMode))
-                If TypeOf acEnt Is Line Then
+                If TypeOf acEnt Is Autodesk.AutoCAD.DatabaseServices.Line Then
                     Dim polyline1 As New BookmarkList
-                    Dim acLn As Line = DirectCast(acEnt, Line)
+                    Dim acLn As Autodesk.AutoCAD.DatabaseServices.Line = DirectCast(acEnt, Autodesk.AutoCAD.DatabaseServices.Line)
                     Dim by1 As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), TextFileToken.FreeView(acLn), as1, by)
                     ' When x is True, bb comes from the by list filled on the line above.
                     ' Otherwise it comes from the line's own id.
@@ -162,7 +162,7 @@ Module ComponentInvoker
         Dim bx As Boolean = PackageScope.FreeView(96192) <> 0
 
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim dbCur As Database = ImageInvoker.FreeView(docCur)
+        Dim dbCur As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(docCur)
         Using acTrans As Transaction = ImageType.FreeView(NetworkResolver.FreeView(dbCur))
             Dim acEnt As Entity = ControlQueue.FreeView(acTrans, o, CType(PackageScope.FreeView(96196), OpenMode))
             If TypeOf acEnt Is Polyline Then

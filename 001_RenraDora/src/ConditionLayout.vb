@@ -238,7 +238,7 @@ Module ConditionLayout
         Dim tolerance As Double
         Dim found As Boolean
         Dim i, count, j, stride, k, upper As Integer
-        Dim points As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim points As List(Of AssemblyScope) = DiskToken.FreeView()
         points = ComponentInvoker.FreeView(o, "", PackageScope.FreeView(87984) <> 0, PackageScope.FreeView(87988))
         stride = PackageScope.FreeView(87992)
         count = CommandFactory.FreeView(points)
@@ -315,9 +315,9 @@ Module ConditionLayout
         Dim i, n As Integer
         Dim upper As Long
         Dim owner As ObjectId
-        Dim items, source As List(Of ViewQueue)
+        Dim items, source As List(Of AssemblyScope)
         Dim layout As ServerLayout
-        Dim item As ViewQueue
+        Dim item As AssemblyScope
         Dim texts As String()
         Dim k As Long
         If [as] Then
@@ -382,7 +382,7 @@ Module ConditionLayout
                 upper = CommandFactory.FreeView(source) - PackageScope.FreeView(90132)
                 XmlFileConverter.FreeView(items)
                 For k = PackageScope.FreeView(90136) To upper Step PackageScope.FreeView(90152)
-                    item = New ViewQueue
+                    item = New AssemblyScope
                     item.uriDisposed = ToolbarConverter.FreeView(source, CInt(k)).uriDisposed
                     item.uriLength = ToolbarConverter.FreeView(source, CInt(k)).uriLength
                     item.userDataCache = PackageScope.aaa(90140)
@@ -430,17 +430,17 @@ Module ConditionLayout
     ''' Builds one ServerLayout per id in o. Each point's entry is taken from x, not from the
     ''' freshly built item.
     ''' </summary>
-    Public Function FreeView(ByVal o As List(Of ObjectId), ByVal x As List(Of ViewQueue)) As List(Of ServerLayout)
+    Public Function FreeView(ByVal o As List(Of ObjectId), ByVal x As List(Of AssemblyScope)) As List(Of ServerLayout)
         Dim y As Long
         Dim upper, pos, k, total As Long
         Dim layouts As List(Of ServerLayout) = DriveList.FreeView()
         Dim owner As ObjectId
-        Dim items As List(Of ViewQueue)
+        Dim items As List(Of AssemblyScope)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim source As List(Of ViewQueue)
+        Dim source As List(Of AssemblyScope)
         Dim layout As ServerLayout
-        Dim item As ViewQueue
+        Dim item As AssemblyScope
         Dim texts As String()
         For y = PackageScope.FreeView(90236) To ResourceInfo.FreeView(o) - PackageScope.FreeView(90240) Step PackageScope.FreeView(90332)
             values = DiskType.FreeView()
@@ -463,7 +463,7 @@ Module ConditionLayout
             upper = CommandFactory.FreeView(source) - PackageScope.FreeView(90264)
             XmlFileConverter.FreeView(items)
             For k = PackageScope.FreeView(90268) To upper Step PackageScope.FreeView(90288)
-                item = New ViewQueue
+                item = New AssemblyScope
                 total += PackageScope.FreeView(90272)
                 item.uriDisposed = ToolbarConverter.FreeView(source, CInt(k)).uriDisposed
                 item.uriLength = ToolbarConverter.FreeView(source, CInt(k)).uriLength
@@ -534,12 +534,12 @@ Module ConditionLayout
         End If
 
         Dim owner As ObjectId
-        Dim items As List(Of ViewQueue)
+        Dim items As List(Of AssemblyScope)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim source As List(Of ViewQueue)
+        Dim source As List(Of AssemblyScope)
         Dim layout As ServerLayout
-        Dim item As ViewQueue
+        Dim item As AssemblyScope
         Dim texts As String()
         For k = PackageScope.FreeView(90360) To ResourceInfo.FreeView(ids) - PackageScope.FreeView(90364) Step PackageScope.FreeView(90524)
             If ResourceInfo.FreeView(ids) > PackageScope.FreeView(90368) Then
@@ -576,7 +576,7 @@ Module ConditionLayout
                 upper = CommandFactory.FreeView(source) - PackageScope.FreeView(90420)
                 XmlFileConverter.FreeView(items)
                 For j = PackageScope.FreeView(90424) To upper Step PackageScope.FreeView(90444)
-                    item = New ViewQueue
+                    item = New AssemblyScope
                     total += PackageScope.FreeView(90428)
                     item.uriDisposed = ToolbarConverter.FreeView(source, CInt(j)).uriDisposed
                     item.uriLength = ToolbarConverter.FreeView(source, CInt(j)).uriLength

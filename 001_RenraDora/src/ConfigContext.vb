@@ -4,7 +4,7 @@ Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.Geometry
 
 Partial Public Class ConfigContext
-    Inherits Form
+    Inherits System.Windows.Forms.Form
 
     Public Sub New()
         InitializeComponent()
@@ -47,9 +47,9 @@ Partial Public Class ConfigContext
     Private Sub CommandButton2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CommandButton2.Click
         Dim handleText As String
         Dim lengths As List(Of Object)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim index As Integer
         Dim points As List(Of AssemblyScope)
         Dim i As Integer
@@ -147,10 +147,10 @@ Partial Public Class ConfigContext
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         Dim status As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         status = DriveQueue.ReduceProject(106160)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -191,10 +191,10 @@ Partial Public Class ConfigContext
     ''' is meant to follow the ProcessManager step at the start of the region pickers.
     ''' </summary>
     Private Sub UnhighlightBoundary()
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(106192), OpenMode)), Entity)
             GroupResolver.ReduceProject(boundary)
@@ -207,10 +207,10 @@ Partial Public Class ConfigContext
     ''' afterwards.
     ''' </summary>
     Private Sub EraseEntity(ByVal id As ObjectId)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             Dim ent As Entity = CType(LineInfo.ReduceProject(tr, id, CType(DriveQueue.ReduceProject(106196), OpenMode)), Entity)
             SelectionOptions.ReduceProject(ent)
@@ -220,10 +220,10 @@ Partial Public Class ConfigContext
 
     Private Function SelectRegions() As Integer
         Dim regionIndex As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         regionIndex = DriveQueue.ReduceProject(106200)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             Dim pointResult As PromptPointResult
@@ -400,10 +400,10 @@ Partial Public Class ConfigContext
 
     Private Function SelectRegionsByPath() As Integer
         Dim regionIndex As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         regionIndex = DriveQueue.ReduceProject(106632)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             Dim pointResult As PromptPointResult
@@ -643,10 +643,10 @@ Partial Public Class ConfigContext
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         ' At least the threshold number of regions must have been chosen through
         ' Button1_Click; otherwise the handler only shows a message.
         If PcitureLoader.ReduceProject(selectedIndexes) < DriveQueue.ReduceProject(107200) Then

@@ -164,7 +164,7 @@ Module ContextDictionary
     ''' name that is not in the group dictionary leaves the drawing unchanged.
     ''' </summary>
     Private Sub SelectGroupLayer(ByVal groupName As String, ByVal layerName As String)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Dim groupDict As DBDictionary
@@ -268,10 +268,10 @@ Module ContextDictionary
         ImageAttribute.ReduceProject(groupName)
         Dim result As List(Of MethodProvider)
         Dim item As MethodProvider
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
-        Dim lineEnt As Line
+        Dim lineEnt As Autodesk.AutoCAD.DatabaseServices.Line
         Dim ids As List(Of ObjectId) = ActivatorList.ReduceProject(ImageAttribute.acv(groupName))
         doc = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
@@ -281,8 +281,8 @@ Module ContextDictionary
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             For Each id As ObjectId In ids
                 ent = DirectCast(LineInfo.ReduceProject(tr, id, CType(DriveQueue.ReduceProject(63912), OpenMode)), Entity)
-                If TypeOf ent Is Line Then
-                    lineEnt = DirectCast(ent, Line)
+                If TypeOf ent Is Autodesk.AutoCAD.DatabaseServices.Line Then
+                    lineEnt = DirectCast(ent, Autodesk.AutoCAD.DatabaseServices.Line)
                     ' A new item is created for every line, so no value from the previous line
                     ' can remain in the entry that is added.
                     item = New MethodProvider
@@ -330,7 +330,7 @@ Module ContextDictionary
         Dim values As List(Of Object)
         Dim codes As List(Of Integer) = DeploymentTable.ReduceProject()
         values = MemoryAttribute.ReduceProject()
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim i As Integer
         Dim ent As Entity
@@ -871,7 +871,7 @@ Module ContextDictionary
     ''' (14113).
     ''' </summary>
     Private Sub UpdateGroupAttributes(ByVal groupName As String, ByVal layerName As String)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Dim filter As SelectionFilter
@@ -950,7 +950,7 @@ Module ContextDictionary
         vertices = SelectionDictionary.ReduceProject()
         tableIds = FileSite.ReduceProject()
         Dim endPoint As AssemblyScope
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim pline As Polyline
@@ -1034,7 +1034,7 @@ Module ContextDictionary
         Dim groupName As String
         Dim data As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim i As Long
         Dim startPoint As AssemblyScope
@@ -1214,7 +1214,7 @@ Module ContextDictionary
     ''' </summary>
     Private Sub RemoveUnusedEntities(ByVal points As List(Of AssemblyScope))
         Dim vertices As List(Of AssemblyScope)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim id As ObjectId
         Dim index As Integer
@@ -1289,7 +1289,7 @@ Module ContextDictionary
     ''' affected. When the count test fails, the draw-order table is opened but left as it is.
     ''' </summary>
     Public Sub ReduceProject(Optional ByVal ids As List(Of ObjectId) = Nothing, Optional ByVal id As ObjectId = Nothing)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim allIds As List(Of ObjectId) = FileSite.ReduceProject()
         If ids IsNot Nothing Then
@@ -1339,9 +1339,9 @@ Module ContextDictionary
         lastTable = AssemblyCollection.ReduceProject(sorted) - DriveQueue.ReduceProject(66344)
         Dim data As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim ent As Entity
         Dim pline As Polyline
         Dim area As Double

@@ -86,7 +86,7 @@ Partial Public Class ControlTable
         If folderBrowserDialog1.ShowDialog() = DialogResult.OK Then
             Dim folderPath As String = folderBrowserDialog1.SelectedPath
             If folderPath <> "" Then
-                Dim files As String() = Directory.GetFiles(folderPath & "\", "*.*", SearchOption.AllDirectories)
+                Dim files As String() = System.IO.Directory.GetFiles(folderPath & "\", "*.*", SearchOption.AllDirectories)
                 For Each fileName As String In files
                     If Not ListFiles.Items.Contains(fileName) Then
                         ListFiles.Items.Add(fileName)
@@ -160,7 +160,7 @@ Partial Public Class ControlTable
         For i As Integer = 0 To ListFiles.Items.Count - 1
             Try
                 System.Windows.Forms.Application.DoEvents()
-                fileData = File.ReadAllBytes(ConfigTable.OrderBookmark(ListFiles.Items(i)))
+                fileData = System.IO.File.ReadAllBytes(ConfigTable.OrderBookmark(ListFiles.Items(i)))
                 store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 store.Open(OpenFlags.ReadOnly)
                 thumbprint = certs(ListSertificates.SelectedIndex).Thumbprint
@@ -172,7 +172,7 @@ Partial Public Class ControlTable
                 signer.SignedAttributes.Add(New Pkcs9SigningTime())
                 signedMessage.ComputeSignature(signer, False)
                 encodedMessage = signedMessage.Encode()
-                File.WriteAllBytes(ConfigTable.OrderBookmark(ListFiles.Items(i)) & ".p7s", encodedMessage)
+                System.IO.File.WriteAllBytes(ConfigTable.OrderBookmark(ListFiles.Items(i)) & ".p7s", encodedMessage)
                 signedCount = signedCount + 1
             Catch ex As Exception
                 result = MessageBox.Show(ex.ToString, "QuaberiaCAD", MessageBoxButtons.OKCancel, MessageBoxIcon.Error)

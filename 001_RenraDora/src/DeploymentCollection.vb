@@ -21,7 +21,7 @@ Module DeploymentCollection
     Public Function ReduceProject(o As String) As Boolean
         Dim eps As Boolean = DriveQueue.ReduceProject(95260) <> 0
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
         Dim layerID As ObjectId = WindowEditor.ReduceProject()
         Dim Tran As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Try
@@ -65,7 +65,7 @@ Module DeploymentCollection
     ''' </summary>
     Public Function acx(ByVal o As String) As Autodesk.AutoCAD.DatabaseServices.ObjectId
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
         Dim layerId As Autodesk.AutoCAD.DatabaseServices.ObjectId = Nothing
         Dim Tran As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Try
@@ -89,7 +89,7 @@ Module DeploymentCollection
     ''' </summary>
     Public Sub acy(ByVal o As String)
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
         Dim Tran As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Try
             Dim lyrTbl As LayerTable

@@ -13,15 +13,15 @@ Module DeploymentLoader
     Friend Sub FreeView(ByVal helper As DatabaseHelper)
         Dim bookmarkLists As List(Of BookmarkList)
         Dim designers As List(Of SymbolDesigner)
-        Dim queueItems As List(Of ViewQueue)
+        Dim queueItems As List(Of AssemblyScope)
         Dim lastValue As Double
         Dim settingText As String
         Dim modeName As String
         Dim counter As Long
-        Dim emptyItem As ViewQueue
+        Dim emptyItem As AssemblyScope
         Dim attrValues As List(Of Object)
         Dim attrKeys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim pane As DockingPaneList
@@ -43,18 +43,18 @@ Module DeploymentLoader
         Dim tr As Transaction
         Dim rowValues As List(Of Object)
         Dim rowKeys As List(Of Integer)
-        Dim vertices As List(Of ViewQueue)
+        Dim vertices As List(Of AssemblyScope)
         Dim outline As Point3dCollection
         Dim blockIds As List(Of ObjectId)
-        Dim builtItems As List(Of ViewQueue)
-        Dim item As ViewQueue
+        Dim builtItems As List(Of AssemblyScope)
+        Dim item As AssemblyScope
         Dim otherIndex As Integer
         Dim attrTable As Dictionary(Of String, Object)
-        Dim otherItem As ViewQueue
+        Dim otherItem As AssemblyScope
         Dim groupList As List(Of SymbolDesigner)
         Dim fields As String()
         Dim separators As String()
-        Dim firstVertex As ViewQueue
+        Dim firstVertex As AssemblyScope
         Dim lengthValue As Double
         Dim numberText As String
         Dim flagValue As Object
@@ -442,7 +442,7 @@ Module DeploymentLoader
     ''' </summary>
     Friend Sub FreeView(ByVal designers As List(Of SymbolDesigner), _
                         ByRef bookmarkLists As List(Of BookmarkList), _
-                        ByVal queueItems As List(Of ViewQueue), _
+                        ByVal queueItems As List(Of AssemblyScope), _
                         ByVal message As String, _
                         ByRef counter As Long, _
                         ByVal totalCount As Long, _
@@ -453,14 +453,14 @@ Module DeploymentLoader
         Dim layerIds As List(Of ObjectId)
         Dim templateIds As List(Of ObjectId)
         Dim layerName As String
-        Dim current As ViewQueue
+        Dim current As AssemblyScope
         Dim vertexCount As Long
-        Dim vertices As List(Of ViewQueue)
+        Dim vertices As List(Of AssemblyScope)
         Dim designer As SymbolDesigner = New SymbolDesigner()
         vertices = DiskToken.FreeView()
         layerIds = ReferenceManager.FreeView()
-        Dim nextPoint As ViewQueue
-        Dim db As Database
+        Dim nextPoint As AssemblyScope
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim pline As Polyline
@@ -546,7 +546,7 @@ Module DeploymentLoader
     Friend Sub FreeView(ByVal ids As List(Of ObjectId), _
                         ByVal mode As Integer, _
                         ByRef bookmarkLists As List(Of BookmarkList), _
-                        ByVal queueItems As List(Of ViewQueue), _
+                        ByVal queueItems As List(Of AssemblyScope), _
                         ByVal message As String, _
                         ByRef totalCount As Long, _
                         ByVal position As Long, _
@@ -555,18 +555,18 @@ Module DeploymentLoader
         Dim layerName As String
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim current As ViewQueue
+        Dim current As AssemblyScope
         Dim vertexCount As Long
         Dim createdIds As List(Of ObjectId)
-        Dim vertices As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim vertices As List(Of AssemblyScope) = DiskToken.FreeView()
         keys = EmulatorInfo.FreeView()
         values = DiskType.FreeView()
         doc = DriveStream.FreeView(AssistantEventArgs.FreeView())
         db = ImageInvoker.FreeView(doc)
         createdIds = ReferenceManager.FreeView()
-        Dim nextPoint As ViewQueue
+        Dim nextPoint As AssemblyScope
         Dim markMode As Integer
         Dim tr As Transaction
         Dim ent As Entity
@@ -668,15 +668,15 @@ Module DeploymentLoader
         Dim bestIndex As Integer, vertexIndex As Integer, lastVertex As Integer
         Dim designer As SymbolDesigner = New SymbolDesigner()
         distances = New Double(ProjectTable.FreeView(designers) - PackageScope.FreeView(124520) + PackageScope.FreeView(124524) - 1) {}
-        Dim bestPoint As ViewQueue
+        Dim bestPoint As AssemblyScope
         bestPoint = Nothing
-        Dim point As ViewQueue
+        Dim point As AssemblyScope
         point = Nothing
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim tr As Transaction
         Dim ent As Entity
         Dim pline As Polyline
@@ -684,15 +684,15 @@ Module DeploymentLoader
         Dim separators As String()
         Dim area As Double
         Dim pointResult As PromptPointResult
-        Dim vertices As List(Of ViewQueue)
+        Dim vertices As List(Of AssemblyScope)
         Dim lastIndex As Integer, pickedIndex As Integer
         Dim coordX As Double, coordY As Double, marginX As Double, marginY As Double
         Dim minPoint As Double(), maxPoint As Double()
         Dim picked As Point3d
-        Dim pickedPoint As ViewQueue
+        Dim pickedPoint As AssemblyScope
         Dim answer As System.Windows.Forms.DialogResult
-        Dim vertexList As List(Of ViewQueue)
-        Dim reordered As List(Of ViewQueue)
+        Dim vertexList As List(Of AssemblyScope)
+        Dim reordered As List(Of AssemblyScope)
         Dim promptArgs As Object()
 
         For designerIndex As Integer = PackageScope.FreeView(124528) To ProjectTable.FreeView(designers) - PackageScope.FreeView(124532) Step PackageScope.FreeView(124968)
@@ -906,7 +906,7 @@ Module DeploymentLoader
         Dim result As List(Of ServerLayout)
         Dim layouts As List(Of ServerLayout) = DriveList.FreeView()
         Dim ids As List(Of ObjectId)
-        Dim vertices As List(Of ViewQueue)
+        Dim vertices As List(Of AssemblyScope)
         Dim layout As ServerLayout
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(124972) - 1) {}
         indexArgs(PackageScope.FreeView(124976)) = PackageScope.FreeView(124980)
@@ -935,7 +935,7 @@ Module DeploymentLoader
                          ByVal message As String, _
                          ByVal total As Long, _
                          ByRef counter As Long, _
-                         ByRef queueItems As List(Of ViewQueue), _
+                         ByRef queueItems As List(Of AssemblyScope), _
                          ByVal fixedNumbers As Boolean, _
                          ByVal byLayout As Boolean, _
                          Optional ByRef nextNumber As Long = 0, _
@@ -959,16 +959,16 @@ Module DeploymentLoader
         Dim separators As String()
         Dim groupTag As String
         Dim startNumber As Integer, startLetter As Integer, foundIndex As Integer
-        Dim vertex As ViewQueue
+        Dim vertex As AssemblyScope
         Dim isNew As Boolean
-        Dim existing As ViewQueue
+        Dim existing As AssemblyScope
         Dim region As List(Of ServerLayout)
         Dim regionLayout As ServerLayout
-        Dim regionVertex As ViewQueue
+        Dim regionVertex As AssemblyScope
         Dim matchIndex As Integer
-        Dim matchItem As ViewQueue
+        Dim matchItem As AssemblyScope
         Dim attrTable As Dictionary(Of String, Object), vertexTable As Dictionary(Of String, Object)
-        Dim found As ViewQueue
+        Dim found As AssemblyScope
         Dim children As List(Of SymbolDesigner)
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(125316) - 1) {}
         indexArgs(PackageScope.FreeView(125320)) = PackageScope.FreeView(125324)
@@ -1204,8 +1204,8 @@ Module DeploymentLoader
     ''' groupType as limit. Only entries that are not final, whose aq equals letterValue and whose
     ''' aaq value passes the limit test are changed.
     ''' </summary>
-    Friend Sub FreeView(ByRef items As List(Of ViewQueue), ByVal letterValue As Integer, ByVal limit As Long)
-        Dim item As ViewQueue = Nothing
+    Friend Sub FreeView(ByRef items As List(Of AssemblyScope), ByVal letterValue As Integer, ByVal limit As Long)
+        Dim item As AssemblyScope = Nothing
         If CommandFactory.FreeView(items) <> PackageScope.FreeView(126112) Then
             For index As Integer = PackageScope.FreeView(126116) To CommandFactory.FreeView(items) - PackageScope.FreeView(126120) Step PackageScope.FreeView(126144)
                 item = ToolbarConverter.FreeView(items, index)
@@ -1228,9 +1228,9 @@ Module DeploymentLoader
     ''' This shifts number entries in a group up by one so that a taken number can be reused. Final
     ''' entries (az) and entries that fail the abh check are left alone.
     ''' </summary>
-    Friend Sub DetachTreeNode(ByRef items As List(Of ViewQueue), ByVal limit As Long, ByVal groupType As Integer)
+    Friend Sub DetachTreeNode(ByRef items As List(Of AssemblyScope), ByVal limit As Long, ByVal groupType As Integer)
         If CommandFactory.FreeView(items) <> PackageScope.FreeView(126148) Then
-            Dim item As ViewQueue
+            Dim item As AssemblyScope
             For index As Integer = PackageScope.FreeView(126152) To CommandFactory.FreeView(items) - PackageScope.FreeView(126156) Step PackageScope.FreeView(126200)
                 item = ToolbarConverter.FreeView(items, index)
                 If item.az Then
@@ -1255,8 +1255,8 @@ Module DeploymentLoader
     ''' This writes item.au into the matching attribute of the block referenced by item.ar. item is
     ''' ByRef, so the flag change at the end reaches the caller's copy.
     ''' </summary>
-    Friend Sub FreeView(ByRef item As ViewQueue)
-        Dim db As Database
+    Friend Sub FreeView(ByRef item As AssemblyScope)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
         db = ImageInvoker.FreeView(doc)
         Using tr As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
@@ -1302,7 +1302,7 @@ Module DeploymentLoader
         Dim length As Double
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim designer As SymbolDesigner
         Dim tr As Transaction

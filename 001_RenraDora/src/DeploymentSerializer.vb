@@ -69,7 +69,7 @@ Friend Module DeploymentSerializer
             srotje = (DriveQueue.ReduceProject(78436) <> 0)
         End If
         Dim adoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(adoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(adoc)
         indexArgs = New Object(DriveQueue.ReduceProject(78440) - 1) {}
         indexArgs(DriveQueue.ReduceProject(78444)) = DriveQueue.ReduceProject(78448)
         Dim ptSampleName As String = ConfigTable.OrderBookmark(BuilderToken.ReduceProject(ContextDictionary.fp, indexArgs, Nothing))
@@ -243,7 +243,7 @@ Friend Module DeploymentSerializer
         Dim pt0 As New AssemblyScope
 
         Dim acadDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acadDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acadDoc)
         Dim acT As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Dim p1 As Point3d
         Dim p2 As Point3d
@@ -273,7 +273,7 @@ Friend Module DeploymentSerializer
     Private Function ReduceProject(ByVal VBAline1List As List(Of MethodProvider), ByVal VBAline1ID As ObjectId, ByVal pt0 As AssemblyScope, ByVal hasCollision As Boolean) As AssemblyScope
 
         Dim acadDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acadDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acadDoc)
 
         Dim dic As List(Of AssemblyScope)
         Dim tempList As List(Of AssemblyScope)
@@ -416,7 +416,7 @@ Friend Module DeploymentSerializer
         Dim pt1 As Point3d
         Dim pt2 As Point3d
         Dim acadDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acadDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acadDoc)
         Dim acadT As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Dim acadEnt As Entity
         Try

@@ -80,7 +80,7 @@ Public Class DirectoryProvider
         Try
             Dim dataOut As ResultBuffer = LineOptions.ReduceProject(OutlineProvider.ReduceProject(14569), OutlineProvider.ReduceProject(14594))
             If dataOut Is Nothing Then Return Nothing
-            Dim db As Database = SelectionEditor.ReduceProject(DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject()))
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject()))
             Dim qq As ObjectId = CType(Activity.ReduceProject(dataOut(DriveQueue.ReduceProject(70448)), Nothing, OutlineProvider.ReduceProject(14619), New Object(DriveQueue.ReduceProject(70452) - 1) {}, Nothing, Nothing, Nothing), ObjectId)
             Dim _acadTrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             Using _acadTrans
@@ -183,7 +183,7 @@ Public Class DirectoryProvider
     End Function
 
     Public Sub ReduceProject(ByVal entityId As ObjectId, ByVal values As List(Of Object))
-        Dim dwg As Database = SelectionEditor.ReduceProject(DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject()))
+        Dim dwg As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject()))
         ' If enough values are given, one of them is used as the application name and registered
         ' before the data that uses it is written.
         If SymbolResolver.ReduceProject(values) > DriveQueue.ReduceProject(70492) Then
@@ -222,7 +222,7 @@ Public Class DirectoryProvider
     ''' does nothing.
     ''' </summary>
     Private Sub UncheckView(ByVal quaberia_mode As String)
-        Dim myDb As Database = SelectionEditor.ReduceProject(DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject()))
+        Dim myDb As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject()))
         Dim acadTrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(myDb))
         Using acadTrans
             Dim Prop_table As RegAppTable = CType(ToolbarCollection.ReduceProject(acadTrans, DiskSite.ReduceProject(myDb), CType(DriveQueue.ReduceProject(70536), OpenMode), DriveQueue.ReduceProject(70540) <> 0), RegAppTable)

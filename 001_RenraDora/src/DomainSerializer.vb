@@ -24,7 +24,7 @@ Module DomainSerializer
         Dim acIntList As List(Of Integer) = DeploymentTable.ReduceProject()
 
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
 
         Dim Tran As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Try
@@ -59,7 +59,7 @@ Module DomainSerializer
         Dim acStrList As List(Of String) = GroupInfo.ReduceProject()
         Dim acIntList As List(Of Integer) = DeploymentTable.ReduceProject()
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
 
         Dim Tran As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Try
@@ -134,7 +134,7 @@ Module DomainSerializer
     ''' </summary>
     Public Sub ReduceProject(ByVal o As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByVal x As List(Of Integer), ByVal y As List(Of Object))
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
         Dim Tran As Transaction
         Dim values As TypedValue
         Dim xobj As Entity
@@ -213,7 +213,7 @@ Module DomainSerializer
     ''' </summary>
     Public Sub ReduceProject(ByVal o As String)
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(acDoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
         Dim Tran As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Try
             Dim lockInit As Boolean = DiskCollection.EnableBookmark(TextFileSet.lockInitialized)

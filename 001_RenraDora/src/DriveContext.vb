@@ -23,7 +23,7 @@ Friend Module DriveContext
                              ByVal frameFilePath As String, _
                              ByVal minVertextDist As Double)
         Dim aveCh As CellRange
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ColumnCou As Integer
 
@@ -224,7 +224,7 @@ Friend Module DriveContext
     ''' a failed prompt the list is left unchanged.
     ''' </summary>
     Friend Sub ReduceProject(ByRef selectObjectArr As List(Of ObjectId))
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
 
@@ -257,7 +257,7 @@ Friend Module DriveContext
     ''' bookmarkObjectArr and the method leaves through Exit Sub on success.
     ''' </summary>
     Friend Sub OrderBookmark(ByRef bookmarkObjectArr As List(Of ObjectId))
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using acLyrTrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -302,7 +302,7 @@ Friend Module DriveContext
     ''' Same retry flow as OrderBookmark, with a single filter entry and its own prompt text.
     ''' </summary>
     Friend Sub UnregisterProject(ByRef objectListOptions As List(Of ObjectId))
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using acLyrTrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -428,10 +428,10 @@ Friend Class BitmapSite
     ''' chosen index is left in j.
     ''' </summary>
     Public Function UnregisterProject() As PromptStatus
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Return ProcessResolver.ReduceProject(NetworkSet.ReduceProject(ed, Me))
     End Function
 

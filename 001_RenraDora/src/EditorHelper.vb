@@ -293,7 +293,7 @@ Partial Module EditorHelper
                     ' The output name ignores the entry's own name and folder. It is gc, then
                     ' the current count, then the extension, so names stay distinct only
                     ' because count keeps rising across every call, nested ones included.
-                    Using output As FileStream = StoreOptions.ReduceProject(QueueFactory.ReduceProject(folder, NetworkContext.ReduceProject(gc, PluginSerializer.ReduceProject(count), OutlineProvider.ReduceProject(22125))))
+                    Using output As System.IO.FileStream = StoreOptions.ReduceProject(QueueFactory.ReduceProject(folder, NetworkContext.ReduceProject(gc, PluginSerializer.ReduceProject(count), OutlineProvider.ReduceProject(22125))))
                         Dim read As Integer = DriveQueue.ReduceProject(97428)
                         Dim buffer(read + DriveQueue.ReduceProject(97432) - 1) As Byte
                         Do
@@ -1252,7 +1252,7 @@ Partial Module EditorHelper
         If StreamAttribute.ReduceProject(ids) <> DriveQueue.ReduceProject(102656) Then
             If DockingPaneLayout.ReduceProject(kind, BuilderToken.ReduceProject(ContextDictionary.fp, New Object() {DriveQueue.ReduceProject(102668)}, Nothing), DriveQueue.ReduceProject(102672) <> 0) Then
                 Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-                Dim db As Database = SelectionEditor.ReduceProject(doc)
+                Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
                 Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                     For i As Integer = DriveQueue.ReduceProject(102676) To StreamAttribute.ReduceProject(ids) - DriveQueue.ReduceProject(102680) Step DriveQueue.ReduceProject(102700)
                         ' Ids that fail this check are skipped without being opened.
@@ -1324,7 +1324,7 @@ Partial Module EditorHelper
         ids = ImageAttribute.acv(layerName)
         Dim found As Boolean = DriveQueue.ReduceProject(102968) <> 0
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(doc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             For Each id As ObjectId In ids
                 Dim entity As Entity = LineInfo.ReduceProject(tr, id, DriveQueue.ReduceProject(102972))

@@ -127,8 +127,8 @@ Public Class Form
             End If
 
             Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-            Dim db As Database = SelectionEditor.ReduceProject(doc)
-            Dim ed As Editor = BitmapService.ReduceProject(doc)
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
+            Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
 
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 Dim pLine As Polyline = LineInfo.ReduceProject(t, BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108228)), DriveQueue.ReduceProject(108232))
@@ -227,10 +227,10 @@ Public Class Form
 
     Private Function PickFirstRow() As Integer
         Dim idx As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         idx = DriveQueue.ReduceProject(108368)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             Dim ptRes As PromptPointResult
@@ -413,10 +413,10 @@ Public Class Form
     ''' </summary>
     Private Function PickStubIndex(ByVal message As String, Optional ByVal checkNeighbours As Boolean = False, Optional ByVal askFirst As Boolean = False) As Integer
         Dim idx As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         idx = DriveQueue.ReduceProject(108804)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             ' This transaction stays open across all prompts in this method, whereas PickFirstRow
@@ -696,10 +696,10 @@ Public Class Form
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim res As Integer
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim dwg As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(dwg)
-        Dim ed As Editor = BitmapService.ReduceProject(dwg)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(dwg)
         res = DriveQueue.ReduceProject(109348)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -749,7 +749,7 @@ Public Class Form
         existingstring.ReduceProject(ProcessAttribute.ReduceProject(rowprties))
         lyrId = Line.ReduceProject(Me, DriveQueue.ReduceProject(109416) <> 0)
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             Dim pPointRes As PromptPointResult
             Dim pPointOpts As PromptPointOptions = TreeNodeInvoker.ReduceProject(ResourceOptions.ReduceProject(DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(28597))))

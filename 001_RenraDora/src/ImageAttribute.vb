@@ -18,7 +18,7 @@ Public Module ImageAttribute
         ' tell a new group from one that already existed.
         Dim result As Boolean = False
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Dim groupId As ObjectId = ObjectId.Null
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
@@ -67,7 +67,7 @@ Public Module ImageAttribute
                 ids.AddRange(o)
             End If
             Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
             Dim groupId As ObjectId = ObjectId.Null
 
             Using trAction As Transaction = db.TransactionManager.StartTransaction
@@ -117,7 +117,7 @@ Public Module ImageAttribute
             ids.AddRange(o)
         End If
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Dim groupId As ObjectId = ObjectId.Null
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
@@ -168,7 +168,7 @@ Public Module ImageAttribute
     Public Sub ReduceProject(ByVal o As String, ByVal x As Boolean)
         Dim result As Boolean = True
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Dim groupId As ObjectId = ObjectId.Null
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
@@ -218,7 +218,7 @@ Public Module ImageAttribute
         Try
             Dim oids As ObjectIdCollection = New ObjectIdCollection
             Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
             Using trAction As Transaction = db.TransactionManager.StartTransaction
                 Dim groupdict As DBDictionary = CType(trAction.GetObject(db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
@@ -279,7 +279,7 @@ Public Module ImageAttribute
             End If
 
             Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
             ' This first makes sure the group exists, in its own committed transaction, so the
             ' lookup below can see it. A call with no ids still leaves an empty group with that
             ' name.
@@ -325,7 +325,7 @@ Public Module ImageAttribute
         ' Stays 0 when no group has this name.
         Dim tot As Long = 0
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
 
@@ -351,7 +351,7 @@ Public Module ImageAttribute
     Public Function ReduceProject() As List(Of String)
         Dim project As New List(Of String)
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
 
@@ -390,7 +390,7 @@ Public Module ImageAttribute
         Dim result As New List(Of String)
         Dim frm As New List(Of String)
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         If isEmpty Then
 
@@ -449,7 +449,7 @@ Public Module ImageAttribute
     Public Function acv(ByVal o As String) As List(Of ObjectId)
         Dim ids As New List(Of ObjectId)
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
 
@@ -484,7 +484,7 @@ Public Module ImageAttribute
         ' opening it.
         Dim ids As ObjectId = Nothing
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         Using trAction As Transaction = db.TransactionManager.StartTransaction
 

@@ -357,11 +357,11 @@ Module Line
         Dim vertexPoint As Point2d
 
         If inputForm.jc Then
-            Dim db As Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database
             Dim segments As Dictionary(Of Integer, Object())
             Dim totalArea As Decimal
             Dim doc As Document
-            Dim ed As Editor
+            Dim ed As Autodesk.AutoCAD.EditorInput.Editor
             Dim totalLength As Decimal
             Dim points As List(Of AssemblyScope)
             Dim orientation As Double
@@ -498,11 +498,11 @@ Module Line
             Return emptyId
         End If
 
-        Dim cornerDb As Database
+        Dim cornerDb As Autodesk.AutoCAD.DatabaseServices.Database
         Dim cornerSegments As Dictionary(Of Integer, Object())
         Dim cornerArea As Decimal
         Dim cornerDoc As Document
-        Dim cornerEd As Editor
+        Dim cornerEd As Autodesk.AutoCAD.EditorInput.Editor
         Dim cornerLength As Decimal
         Dim cornerPoints As List(Of AssemblyScope)
         Dim cornerOrientation As Double
@@ -597,9 +597,9 @@ Module Line
     End Function
 
     Private Sub MoveBlockToPoint(ByVal blockId As ObjectId, ByVal target As AssemblyScope)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim attributes As AttributeCollection
         Dim newPosition As Point3d
         Dim block As BlockReference

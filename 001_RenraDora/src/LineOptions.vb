@@ -9,7 +9,7 @@ Module LineOptions
     Public Function ReduceProject(ByVal o As String) As DBDictionary
         Dim rd As DBDictionary
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
-        Dim h As Database = doc.Database
+        Dim h As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Dim b As ObjectId = ObjectId.Null
         Dim tr As Transaction = h.TransactionManager.StartTransaction()
         Using (tr)
@@ -39,7 +39,7 @@ Module LineOptions
     ''' </summary>
     Public Sub acs(ByVal o As String)
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
-        Dim h As Database = doc.Database
+        Dim h As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         Dim b As ObjectId = ObjectId.Null
 
@@ -61,7 +61,7 @@ Module LineOptions
     ''' </summary>
     Public Function act(ByVal o As String) As ObjectId
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
-        Dim h As Database = doc.Database
+        Dim h As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
         Dim b As ObjectId = ObjectId.Null
 
@@ -94,7 +94,7 @@ Module LineOptions
     ''' </summary>
     Public Function ReduceProject(ByVal o As String, ByVal x As String) As ResultBuffer
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
-        Dim h As Database = doc.Database
+        Dim h As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Dim res As ResultBuffer
         Dim rd As DBDictionary
 
@@ -133,7 +133,7 @@ Module LineOptions
     ''' </summary>
     Public Sub ReduceProject(ByVal o As String, ByVal x As String, ByVal y As ResultBuffer)
         Dim doc As Document = Application.DocumentManager.MdiActiveDocument
-        Dim h As Database = doc.Database
+        Dim h As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
 
 
         Dim tr As Transaction = h.TransactionManager.StartTransaction()

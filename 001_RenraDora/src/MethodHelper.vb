@@ -7,10 +7,10 @@ Friend Module MethodHelper
     ''' label and number are only assigned when an attribute with the matching tag is found, so
     ''' otherwise they keep the caller's values.
     ''' </summary>
-    Public Function FreeView(ByVal point() As Double, ByVal entries As List(Of ViewQueue), ByRef blockId As ObjectId, ByRef label As String, Optional ByRef number As Integer = 0) As Boolean
+    Public Function FreeView(ByVal point() As Double, ByVal entries As List(Of AssemblyScope), ByRef blockId As ObjectId, ByRef label As String, Optional ByRef number As Integer = 0) As Boolean
         Dim item As Object
         Dim buffer(PackageScope.FreeView(79920) - 1) As Double
-        Dim db As Database, doc As Document, found As Boolean = PackageScope.FreeView(79924) <> 0
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database, doc As Document, found As Boolean = PackageScope.FreeView(79924) <> 0
         found = PackageScope.FreeView(79928) <> 0
         doc = DriveStream.FreeView(AssistantEventArgs.FreeView())
         db = ImageInvoker.FreeView(doc)
@@ -18,7 +18,7 @@ Friend Module MethodHelper
         Dim attEnum As IEnumerator = Nothing
         Try
             For i As Long = PackageScope.FreeView(79932) To CommandFactory.FreeView(entries) - PackageScope.FreeView(79936) Step PackageScope.FreeView(80012)
-                Dim entry As ViewQueue = ToolbarConverter.FreeView(entries, CInt(i))
+                Dim entry As AssemblyScope = ToolbarConverter.FreeView(entries, CInt(i))
                 If If(Not (TextFileType.FreeView(entry.uriDisposed - point(PackageScope.FreeView(79940))) <= PackageScope.aaa(79944)), 1, 0) = PackageScope.FreeView(79952) And If(Not (TextFileType.FreeView(entry.uriLength - point(PackageScope.FreeView(79956))) <= PackageScope.aaa(79960)), 1, 0) = PackageScope.FreeView(79968) Then
                     blockId = CType(entry.ar, ObjectId)
                     Dim blockRef As BlockReference = CType(ControlQueue.FreeView(tr, blockId, CType(PackageScope.FreeView(79972), OpenMode)), BlockReference)
@@ -61,15 +61,15 @@ Friend Module MethodHelper
     ''' The attributes written belong to blockId, not to the matched entry's block. The entry only
     ''' supplies the coordinates written into them.
     ''' </summary>
-    Public Function FreeView(ByVal point() As Double, ByVal entries As List(Of ViewQueue), ByVal blockId As ObjectId, ByVal label As String, ByVal number As Integer) As Integer
-        Dim matches As List(Of ViewQueue)
+    Public Function FreeView(ByVal point() As Double, ByVal entries As List(Of AssemblyScope), ByVal blockId As ObjectId, ByVal label As String, ByVal number As Integer) As Integer
+        Dim matches As List(Of AssemblyScope)
         Dim buffer(PackageScope.FreeView(80016) - 1) As Double
-        Dim db As Database, doc As Document, proceed As Boolean = CBool(PackageScope.FreeView(80020))
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database, doc As Document, proceed As Boolean = CBool(PackageScope.FreeView(80020))
         doc = DriveStream.FreeView(AssistantEventArgs.FreeView())
         db = ImageInvoker.FreeView(doc)
         Dim tr As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
         ' The predicate captures label and number, so the filter uses this call's values.
-        matches = DeviceSet.FreeView(entries, New Predicate(Of ViewQueue)(Function(item As ViewQueue) As Boolean
+        matches = DeviceSet.FreeView(entries, New Predicate(Of AssemblyScope)(Function(item As AssemblyScope) As Boolean
                                                                               Return BitmapResolver.FreeView(item.au, label, PackageScope.FreeView(157912) <> 0) = PackageScope.FreeView(157916) And (item.aq = number Or item.aq = PackageScope.FreeView(157920))
                                                                           End Function))
         ' If no entry reaches either branch, the initial value is returned. Otherwise the last
@@ -82,7 +82,7 @@ Friend Module MethodHelper
                 ' proceed is reset for each entry, so one entry's outcome does not carry over to
                 ' the next.
                 proceed = CBool(PackageScope.FreeView(80036))
-                Dim entry As ViewQueue = ToolbarConverter.FreeView(matches, CInt(i))
+                Dim entry As AssemblyScope = ToolbarConverter.FreeView(matches, CInt(i))
                 If BitmapResolver.FreeView(label, entry.au, PackageScope.FreeView(80040) <> 0) = PackageScope.FreeView(80044) Then
                     proceed = CBool(PackageScope.FreeView(80048))
                 End If
@@ -133,7 +133,7 @@ Friend Module MethodHelper
         Return result
     End Function
 
-    Private Function IsNear(ByVal first As ViewQueue, ByVal second As ViewQueue) As Boolean
+    Private Function IsNear(ByVal first As AssemblyScope, ByVal second As AssemblyScope) As Boolean
         Dim tolerance As Double = PackageScope.aaa(83288)
         ' Both differences must be strictly below the tolerance. A difference exactly equal to it
         ' counts as not near.

@@ -52,6 +52,6 @@ End Class
 Friend NotInheritable Class MethodStack
     Protected Friend Shared ReadOnly lockInitialized As MethodStack
 End Class
-Friend NotInheritable Class MethodType
+Public NotInheritable Class MethodType
     Protected Friend Shared ReadOnly lockInitialized As MethodType
 End Class

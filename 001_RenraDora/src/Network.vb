@@ -95,7 +95,7 @@ Partial Public Class Network
             Dim blnImported As Boolean = ImportBlock(strBlock, False)
 
             Dim curDoc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-            Dim db As Database = curDoc.Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = curDoc.Database
 
             Dim resP As PromptPointResult
             Dim ptSetStartRs As PromptPointResult

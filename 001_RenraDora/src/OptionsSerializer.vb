@@ -27,8 +27,8 @@ Module OptionsSerializer
         Dim vr(DriveQueue.ReduceProject(71484) - 1) As Integer
         Dim oj(DriveQueue.ReduceProject(71488) - 1) As Object
         Dim adokum As ACSM.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(adokum)
-        Dim ed As Editor = BitmapService.ReduceProject(adokum)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(adokum)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(adokum)
         Dim rev As Integer
         Using doctrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             ' id is read in its own short transaction before anything changes, and it is passed to
@@ -86,8 +86,8 @@ Module OptionsSerializer
         Dim vr(DriveQueue.ReduceProject(71508) - 1) As Integer
         Dim oj(DriveQueue.ReduceProject(71512) - 1) As Object
         Dim adokum As ACSM.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(adokum)
-        Dim ed As Editor = BitmapService.ReduceProject(adokum)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(adokum)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(adokum)
         Using doctrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             id = ResourceEventArgs.ReduceProject(db)
             RegistryAttribute.ReduceProject(doctrans)
@@ -145,7 +145,7 @@ Module OptionsSerializer
                                         ByVal unit As List(Of MethodProvider))
         Dim fz As List(Of Integer) = DeploymentTable.ReduceProject()
         Dim labz As List(Of Object) = MemoryAttribute.ReduceProject()
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As ACSM.Document
         Dim j1 As Long
         Dim line_ As AssemblyScope
@@ -234,7 +234,7 @@ Module OptionsSerializer
                         ' Only a connecting line that was found is moved. Its start goes to the
                         ' scaled spj point and its end to the scaled next point.
                         If MethodResolver.ReduceProject(line2.bb, Nothing, DriveQueue.ReduceProject(72936) <> 0) Then
-                            Dim ln As Line = LineInfo.ReduceProject(tx, line2.bb, DriveQueue.ReduceProject(72940))
+                            Dim ln As Autodesk.AutoCAD.DatabaseServices.Line = LineInfo.ReduceProject(tx, line2.bb, DriveQueue.ReduceProject(72940))
                             ' mls is reused for the end point after the start point is built, so
                             ' any slot that is not reassigned carries the same value into both
                             ' points.
@@ -310,7 +310,7 @@ Module OptionsSerializer
                                         ByVal unit As List(Of MethodProvider), ByVal exre As String)
         Dim fz As List(Of Integer) = DeploymentTable.ReduceProject()
         Dim labz As List(Of Object) = MemoryAttribute.ReduceProject()
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As ACSM.Document
         Dim j1 As Long
         Dim iEn As Integer
@@ -395,7 +395,7 @@ Module OptionsSerializer
                         ResourceStream.ReduceProject(mscl, i1, New AssemblyScope With {.lockInitialized = DirectoryFactory.ReduceProject(ImageService.ReduceProject(mscl, i1).lockInitialized, noip), .windowCollection = DirectoryFactory.ReduceProject(ImageService.ReduceProject(mscl, i1).windowCollection, noip)})
 
                         If MethodResolver.ReduceProject(line2.bb, Nothing, DriveQueue.ReduceProject(73108) <> 0) Then
-                            Dim ln As Line = LineInfo.ReduceProject(tx, line2.bb, DriveQueue.ReduceProject(73112))
+                            Dim ln As Autodesk.AutoCAD.DatabaseServices.Line = LineInfo.ReduceProject(tx, line2.bb, DriveQueue.ReduceProject(73112))
                             Dim mls As Double() = New Double(DriveQueue.ReduceProject(73116) - 1) {}
                             mls(DriveQueue.ReduceProject(73120)) = DirectoryFactory.ReduceProject(spj.lockInitialized, noip)
                             mls(DriveQueue.ReduceProject(73124)) = DirectoryFactory.ReduceProject(spj.windowCollection, noip)
@@ -530,7 +530,7 @@ Module OptionsSerializer
         ' processed.
         listbul = ImageAttribute.acv(exre)
         Dim adokum As ACSM.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(adokum)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(adokum)
 
         Using tx As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
 
@@ -648,8 +648,8 @@ Module OptionsSerializer
         Dim vr(DriveQueue.ReduceProject(74224) - 1) As Integer
         Dim oj(DriveQueue.ReduceProject(74228) - 1) As Object
         Dim adokum As ACSM.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(adokum)
-        Dim ed As Editor = BitmapService.ReduceProject(adokum)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(adokum)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(adokum)
         Dim azw As Integer
         Using doctrans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             id = ResourceEventArgs.ReduceProject(db)

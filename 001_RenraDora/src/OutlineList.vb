@@ -144,7 +144,7 @@ Public Class FormContext
                 Return emptyId
             End If
 
-            Dim db As Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database
             Dim doc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
             db = ImageInvoker.FreeView(doc)
 
@@ -270,7 +270,7 @@ Public Class FormContext
     Public Sub FreeView(ByVal entityId As ObjectId, ByVal values As List(Of Object))
 
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
         db = ImageInvoker.FreeView(doc)
 
@@ -316,7 +316,7 @@ Public Class FormContext
 
     Private Sub EnsureRegApp(ByVal appName As String)
 
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
         db = ImageInvoker.FreeView(doc)
 

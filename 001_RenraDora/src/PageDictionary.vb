@@ -7,7 +7,7 @@ Module PageDictionary
     ''' Builds one ServerLayout per selected id, holding that block's view points and the selected
     ''' id, and returns them in View.
     ''' </summary>
-    Public Function FreeView(ByVal SelView As List(Of ObjectId), ByVal ViewPool As List(Of ViewQueue)) As List(Of ServerLayout)
+    Public Function FreeView(ByVal SelView As List(Of ObjectId), ByVal ViewPool As List(Of AssemblyScope)) As List(Of ServerLayout)
         Dim LastIndex, Index, i As Long
         Dim Counter As Long = 0
         Dim View As List(Of ServerLayout) = DriveList.FreeView()
@@ -15,8 +15,8 @@ Module PageDictionary
         For x As Long = PackageScope.FreeView(91112) To ResourceInfo.FreeView(SelView) - PackageScope.FreeView(91116) Step PackageScope.FreeView(91168)
             Dim Source As List(Of Object) = DiskType.FreeView()
             Dim Block As New ServerLayout
-            Dim ProjectPath As List(Of ViewQueue) = DiskToken.FreeView()
-            Dim ViewList As List(Of ViewQueue) = DiskToken.FreeView()
+            Dim ProjectPath As List(Of AssemblyScope) = DiskToken.FreeView()
+            Dim ViewList As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim DkList As List(Of Integer) = EmulatorInfo.FreeView()
 
             ' Source is passed in here and read by the checks below, so this call has to stay
@@ -38,7 +38,7 @@ Module PageDictionary
             LastIndex = CommandFactory.FreeView(ViewList) - PackageScope.FreeView(91136)
             XmlFileConverter.FreeView(ProjectPath)
             For i = PackageScope.FreeView(91140) To LastIndex Step PackageScope.FreeView(91160)
-                Dim N As New ViewQueue
+                Dim N As New AssemblyScope
                 Counter = Counter + PackageScope.FreeView(91144)
                 N.uriDisposed = ToolbarConverter.FreeView(ViewList, CInt(i)).uriDisposed
                 N.uriLength = ToolbarConverter.FreeView(ViewList, CInt(i)).uriLength
@@ -93,14 +93,14 @@ Module PageDictionary
         Return PackageScope.FreeView(91776) <> 0
     End Function
 
-    Friend Function FreeView(ByVal Layout As List(Of ServerLayout)) As List(Of ViewQueue)
+    Friend Function FreeView(ByVal Layout As List(Of ServerLayout)) As List(Of AssemblyScope)
         'Creates All Windows's LIFO Stack
-        Dim Page As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim Page As List(Of AssemblyScope) = DiskToken.FreeView()
         For x As Integer = PackageScope.FreeView(91780) To View.FreeView(Layout) - PackageScope.FreeView(91784) Step PackageScope.FreeView(91800)
 
             Dim WinCollect As ServerLayout = BitmapType.FreeView(Layout, x)
             For j As Integer = PackageScope.FreeView(91788) To CommandFactory.FreeView(WinCollect.uriDisposed) - PackageScope.FreeView(91792) Step PackageScope.FreeView(91796)
-                Dim LiFoView As ViewQueue = ToolbarConverter.FreeView(WinCollect.uriDisposed, j)
+                Dim LiFoView As AssemblyScope = ToolbarConverter.FreeView(WinCollect.uriDisposed, j)
                 ' Points whose au matches this value are left out of the result.
                 If Not GroupHelper.FreeView(LiFoView.au, NodeEventArgs.FreeView(7827)) Then
                     PaneCollection.FreeView(Page, LiFoView)

@@ -10,7 +10,7 @@ Friend Module PartitionDesigner
     ''' end in ordered, which decides where the outline is split.
     ''' </summary>
     Friend Class PluginLoader
-        Public uriDisposed As ViewQueue
+        Public uriDisposed As AssemblyScope
         Public priority As Double
         Public idList As Integer
     End Class
@@ -70,8 +70,8 @@ Friend Module PartitionDesigner
         ' are set. primdsk is filled from viewGEOM further down.
         Dim fPart As SymbolDesigner = fmSettings.hy
         Dim intNumEntity As Integer = GroupProvider.FreeView(fmSettings.Quote())
-        Dim viewGEOM As List(Of ViewQueue) = ActivatorInvoker.FreeView(fPart.FreeView())
-        Dim primdsk As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim viewGEOM As List(Of AssemblyScope) = ActivatorInvoker.FreeView(fPart.FreeView())
+        Dim primdsk As List(Of AssemblyScope) = DiskToken.FreeView()
         ' intBufferEdge starts at a fixed default. The PrintNetwork value replaces it only when
         ' BuildPlugin is set, the value passes the IconSet check and it exceeds the fixed
         ' threshold. It is the cutLimit handed to every cut pass.
@@ -122,15 +122,15 @@ Friend Module PartitionDesigner
             Next
             ' origin sits a fixed offset below and to the left of the outline's lowest x and y.
             ' Every cut line is therefore ranked against a point outside the shape.
-            Dim origin As New ViewQueue
+            Dim origin As New AssemblyScope
             origin.uriDisposed = minX - PackageScope.aaa(112232)
             origin.uriLength = minY - PackageScope.aaa(112240)
 
             'Sort cut vertexes by distance
             Dim cutOrder As List(Of PartitionDesigner.PluginLoader) = StreamDesigner.FreeView()
             For Each cutIndex As Integer In dbltolp
-                Dim cutVertex As ViewQueue = ToolbarConverter.FreeView(viewGEOM, cutIndex)
-                Dim cutDirection As New ViewQueue
+                Dim cutVertex As AssemblyScope = ToolbarConverter.FreeView(viewGEOM, cutIndex)
+                Dim cutDirection As New AssemblyScope
                 ' cutDirection is a second point on the cut line through cutVertex, offset by
                 ' fixed multiples of MAXX and MAXYLG.
                 cutDirection.uriDisposed = cutVertex.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112248)), MAXX))
@@ -172,7 +172,7 @@ Friend Module PartitionDesigner
             ' loops below keep any vertex whose at flag matches, whatever keepVertex holds, so cut
             ' vertexes survive the trim.
             For Each cutIndex As Integer In dbltolp
-                Dim cutVertex As ViewQueue = ToolbarConverter.FreeView(viewGEOM, cutIndex)
+                Dim cutVertex As AssemblyScope = ToolbarConverter.FreeView(viewGEOM, cutIndex)
                 cutVertex.at = PackageScope.FreeView(112284)
                 ' The changed vertex is stored back into viewGEOM through FormSet. The flag
                 ' therefore does not depend on cutVertex sharing storage with the list element.
@@ -205,30 +205,30 @@ Friend Module PartitionDesigner
             ' A vertex of primdsk is appended again so the segment loop below, which pairs each
             ' point with the one before it, also tests the closing edge.
             PaneCollection.FreeView(primdsk, ToolbarConverter.FreeView(primdsk, PackageScope.FreeView(112344)))
-            Dim firstCut As ViewQueue = ToolbarConverter.FreeView(viewGEOM, ComponentStack.FreeView(dbltolp, PackageScope.FreeView(112348)))
-            Dim lastCut As ViewQueue = ToolbarConverter.FreeView(viewGEOM, ComponentStack.FreeView(dbltolp, EmulatorSite.FreeView(dbltolp) - PackageScope.FreeView(112352)))
-            Dim firstDirection As New ViewQueue
+            Dim firstCut As AssemblyScope = ToolbarConverter.FreeView(viewGEOM, ComponentStack.FreeView(dbltolp, PackageScope.FreeView(112348)))
+            Dim lastCut As AssemblyScope = ToolbarConverter.FreeView(viewGEOM, ComponentStack.FreeView(dbltolp, EmulatorSite.FreeView(dbltolp) - PackageScope.FreeView(112352)))
+            Dim firstDirection As New AssemblyScope
             firstDirection.uriDisposed = firstCut.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112356)), MAXX))
             firstDirection.uriLength = firstCut.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112360)), MAXYLG))
-            Dim lastDirection As New ViewQueue
+            Dim lastDirection As New AssemblyScope
             lastDirection.uriDisposed = lastCut.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112364)), MAXX))
             lastDirection.uriLength = lastCut.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112368)), MAXYLG))
             ' tolerance decides when a crossing counts as the cut vertex itself. Such crossings
             ' are not added, because otherwise every cut line would split at its own starting
             ' point.
             Dim tolerance As Double = PackageScope.aaa(112372)
-            Dim trimmed As List(Of ViewQueue) = DiskToken.FreeView()
+            Dim trimmed As List(Of AssemblyScope) = DiskToken.FreeView()
             firstCut.aq = PackageScope.FreeView(112380)
             Dim keepVertex As Boolean = CBool(PackageScope.FreeView(112384))
             For vertexIndex As Integer = PackageScope.FreeView(112388) To CommandFactory.FreeView(primdsk) - PackageScope.FreeView(112392) Step PackageScope.FreeView(112412)
-                Dim crossing As New ViewQueue
-                Dim previousVertex As ViewQueue = ToolbarConverter.FreeView(primdsk, vertexIndex - PackageScope.FreeView(112396))
+                Dim crossing As New AssemblyScope
+                Dim previousVertex As AssemblyScope = ToolbarConverter.FreeView(primdsk, vertexIndex - PackageScope.FreeView(112396))
                 ' previousVertex is copied while keepVertex holds, or when it carries the at flag
                 ' set on cut vertexes.
                 If keepVertex Or previousVertex.at = PackageScope.FreeView(112400) Then
                     PaneCollection.FreeView(trimmed, previousVertex)
                 End If
-                Dim currentVertex As ViewQueue = ToolbarConverter.FreeView(primdsk, vertexIndex)
+                Dim currentVertex As AssemblyScope = ToolbarConverter.FreeView(primdsk, vertexIndex)
                 If WindowHelper.DetachTreeNode(previousVertex, currentVertex, firstCut, firstDirection, crossing) Then
                     ' A crossing counts only if it lies farther than tolerance from firstCut in x
                     ' or in y.
@@ -254,12 +254,12 @@ Friend Module PartitionDesigner
             trimmed = DiskToken.FreeView()
             keepVertex = CBool(PackageScope.FreeView(112420))
             For vertexIndex As Integer = PackageScope.FreeView(112424) To CommandFactory.FreeView(primdsk) - PackageScope.FreeView(112428) Step PackageScope.FreeView(112448)
-                Dim crossing As New ViewQueue
-                Dim previousVertex As ViewQueue = ToolbarConverter.FreeView(primdsk, vertexIndex - PackageScope.FreeView(112432))
+                Dim crossing As New AssemblyScope
+                Dim previousVertex As AssemblyScope = ToolbarConverter.FreeView(primdsk, vertexIndex - PackageScope.FreeView(112432))
                 If keepVertex Or previousVertex.at = PackageScope.FreeView(112436) Then
                     PaneCollection.FreeView(trimmed, previousVertex)
                 End If
-                Dim currentVertex As ViewQueue = ToolbarConverter.FreeView(primdsk, vertexIndex)
+                Dim currentVertex As AssemblyScope = ToolbarConverter.FreeView(primdsk, vertexIndex)
                 If WindowHelper.DetachTreeNode(previousVertex, currentVertex, lastCut, lastDirection, crossing) Then
                     If TextFileType.FreeView(lastCut.uriDisposed - crossing.uriDisposed) > tolerance Or TextFileType.FreeView(lastCut.uriLength - crossing.uriLength) > tolerance Then
                         crossing.aq = PackageScope.FreeView(112440)
@@ -340,14 +340,14 @@ Friend Module PartitionDesigner
     ''' cut points along backwardList and tests segments of forwardList. The other sweep swaps the
     ''' two lists. The piece closer to maxArea is kept.
     ''' </summary>
-    Private Sub SplitOutline(ByVal outline As List(Of ViewQueue), ByVal maxArea As Double, ByVal scanLength As Decimal)
+    Private Sub SplitOutline(ByVal outline As List(Of AssemblyScope), ByVal maxArea As Double, ByVal scanLength As Decimal)
         Dim firstArea, secondArea, orientation As Double
         Dim reversed As Boolean
         Dim cosLength As Decimal = CDec(MemoryScope.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim tolerance As Double
         Dim found As Boolean
         Dim secondStart As Integer
-        Dim corners, forwardList, backwardList As List(Of ViewQueue)
+        Dim corners, forwardList, backwardList As List(Of AssemblyScope)
         Dim firstStart As Integer
         Dim sinLength As Decimal = CDec(TemplateTable.FreeView(ProjectSerializer.FreeView(scanLength)))
         forwardList = ActivatorInvoker.FreeView(outline)
@@ -359,7 +359,7 @@ Friend Module PartitionDesigner
         tolerance = PackageScope.aaa(112624)
         firstStart = PackageScope.FreeView(112632)
         secondStart = PackageScope.FreeView(112636)
-        Dim piece As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim piece As List(Of AssemblyScope) = DiskToken.FreeView()
         firstArea = PackageScope.aaa(112640)
         secondArea = PackageScope.aaa(112648)
         found = CBool(PackageScope.FreeView(112656))
@@ -368,14 +368,14 @@ Friend Module PartitionDesigner
         reversed = (PackageScope.FreeView(112660) And &HFF) <> 0
 
         Do While firstStart < CommandFactory.FreeView(backwardList) - PackageScope.FreeView(112736)
-            Dim cutPoint As ViewQueue = ToolbarConverter.FreeView(backwardList, firstStart)
-            Dim cutDirection As New ViewQueue
+            Dim cutPoint As AssemblyScope = ToolbarConverter.FreeView(backwardList, firstStart)
+            Dim cutDirection As New AssemblyScope
             cutDirection.uriDisposed = cutPoint.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112664)), cosLength))
             cutDirection.uriLength = cutPoint.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112668)), sinLength))
-            Dim crossing As New ViewQueue
+            Dim crossing As New AssemblyScope
             For forwardIndex As Integer = PackageScope.FreeView(112672) To CommandFactory.FreeView(forwardList) - PackageScope.FreeView(112676) Step PackageScope.FreeView(112728)
-                Dim segmentStart As ViewQueue = ToolbarConverter.FreeView(forwardList, forwardIndex - PackageScope.FreeView(112680))
-                Dim segmentEnd As ViewQueue = ToolbarConverter.FreeView(forwardList, forwardIndex)
+                Dim segmentStart As AssemblyScope = ToolbarConverter.FreeView(forwardList, forwardIndex - PackageScope.FreeView(112680))
+                Dim segmentEnd As AssemblyScope = ToolbarConverter.FreeView(forwardList, forwardIndex)
                 If WindowHelper.DetachTreeNode(segmentStart, segmentEnd, cutPoint, cutDirection, crossing) Then
                     ' The crossing must lie farther than tolerance from cutPoint in x or y, so a
                     ' hit at cutPoint itself is ignored.
@@ -412,16 +412,16 @@ Friend Module PartitionDesigner
             firstStart += PackageScope.FreeView(112732)
         Loop
 
-        Dim secondPiece As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim secondPiece As List(Of AssemblyScope) = DiskToken.FreeView()
         Do While secondStart < CommandFactory.FreeView(forwardList) - PackageScope.FreeView(112812)
-            Dim crossing As New ViewQueue
-            Dim cutPoint As ViewQueue = ToolbarConverter.FreeView(forwardList, secondStart)
-            Dim cutDirection As New ViewQueue
+            Dim crossing As New AssemblyScope
+            Dim cutPoint As AssemblyScope = ToolbarConverter.FreeView(forwardList, secondStart)
+            Dim cutDirection As New AssemblyScope
             cutDirection.uriDisposed = cutPoint.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112740)), cosLength))
             cutDirection.uriLength = cutPoint.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(112744)), sinLength))
             For backwardIndex As Integer = PackageScope.FreeView(112748) To CommandFactory.FreeView(backwardList) - PackageScope.FreeView(112752) Step PackageScope.FreeView(112804)
-                Dim segmentStart As ViewQueue = ToolbarConverter.FreeView(backwardList, backwardIndex - PackageScope.FreeView(112756))
-                Dim segmentEnd As ViewQueue = ToolbarConverter.FreeView(backwardList, backwardIndex)
+                Dim segmentStart As AssemblyScope = ToolbarConverter.FreeView(backwardList, backwardIndex - PackageScope.FreeView(112756))
+                Dim segmentEnd As AssemblyScope = ToolbarConverter.FreeView(backwardList, backwardIndex)
                 If WindowHelper.DetachTreeNode(segmentStart, segmentEnd, cutPoint, cutDirection, crossing) Then
                     If TextFileType.FreeView(cutPoint.uriDisposed - crossing.uriDisposed) > tolerance Or TextFileType.FreeView(cutPoint.uriLength - crossing.uriLength) > tolerance Then
                         XmlFileConverter.FreeView(secondPiece)
@@ -474,9 +474,9 @@ Friend Module PartitionDesigner
         ' both x and y and handed to DomainOptions. Exit For stops at the first match, so a point
         ' repeated in outline is matched only once per piece vertex.
         For pieceIndex As Integer = PackageScope.FreeView(112844) To CommandFactory.FreeView(piece) - PackageScope.FreeView(112848) Step PackageScope.FreeView(112864)
-            Dim pieceVertex As ViewQueue = ToolbarConverter.FreeView(piece, pieceIndex)
+            Dim pieceVertex As AssemblyScope = ToolbarConverter.FreeView(piece, pieceIndex)
             For outlineIndex As Integer = PackageScope.FreeView(112852) To CommandFactory.FreeView(outline) - PackageScope.FreeView(112856) Step PackageScope.FreeView(112860)
-                Dim outlineVertex As ViewQueue = ToolbarConverter.FreeView(outline, outlineIndex)
+                Dim outlineVertex As AssemblyScope = ToolbarConverter.FreeView(outline, outlineIndex)
                 If TextFileType.FreeView(outlineVertex.uriDisposed - pieceVertex.uriDisposed) < tolerance And TextFileType.FreeView(ToolbarConverter.FreeView(outline, outlineIndex).uriLength - pieceVertex.uriLength) < tolerance Then
                     DomainOptions.FreeView(outline, outlineIndex)
                     Exit For
@@ -513,10 +513,10 @@ Friend Module PartitionDesigner
     ''' by vertex numbers. It keeps no cut count or mode and returns nothing. If the search gives
     ''' up, the remainder stays in outline and is not drawn.
     ''' </summary>
-    Private Sub SliceByX(ByRef outline As List(Of ViewQueue), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean)
+    Private Sub SliceByX(ByRef outline As List(Of AssemblyScope), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean)
         Dim lowerPiece As PartitionDesigner.PluginLoader = Nothing
         Dim upperPiece As PartitionDesigner.PluginLoader = Nothing
-        Dim hitPoint As New ViewQueue
+        Dim hitPoint As New AssemblyScope
         Dim cosLength As Decimal = CDec(MemoryScope.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim sinLength As Decimal = CDec(TemplateTable.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim tolerance As Double = PackageScope.aaa(112940)
@@ -554,7 +554,7 @@ Friend Module PartitionDesigner
                     minY = ToolbarConverter.FreeView(outline, vertexIndex).uriLength
                 End If
             Next
-            Dim ordered As List(Of ViewQueue) = DiskToken.FreeView()
+            Dim ordered As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim previousIndex, nextIndex As Integer
             If startIndex = PackageScope.FreeView(112984) Then
                 previousIndex = CommandFactory.FreeView(outline) - PackageScope.FreeView(112988)
@@ -599,26 +599,26 @@ Friend Module PartitionDesigner
                 direction = PackageScope.FreeView(113088)
             End If
             Dim attempts As Integer = PackageScope.FreeView(113092)
-            Dim bottomStart As New ViewQueue
+            Dim bottomStart As New AssemblyScope
             bottomStart.uriDisposed = PackageScope.aaa(113096)
             bottomStart.uriLength = minY
-            Dim bottomEnd As New ViewQueue
+            Dim bottomEnd As New AssemblyScope
             bottomEnd.uriDisposed = minX
             bottomEnd.uriLength = minY
-            Dim sideStart As New ViewQueue
+            Dim sideStart As New AssemblyScope
             sideStart.uriDisposed = minX
             sideStart.uriLength = PackageScope.aaa(113104)
-            Dim sideEnd As New ViewQueue
+            Dim sideEnd As New AssemblyScope
             sideEnd.uriDisposed = minX
             sideEnd.uriLength = minY
             Dim lastDirection As Integer = PackageScope.FreeView(113112)
             While True
                 attempts += PackageScope.FreeView(113116)
-                Dim scanPoint As New ViewQueue
+                Dim scanPoint As New AssemblyScope
                 scanPoint.uriDisposed = ProjectSerializer.FreeView(ServerList.FreeView(scanX, Decimal.One))
                 scanPoint.uriLength = ProjectSerializer.FreeView(ServerList.FreeView(scanY, Decimal.One))
                 Dim crossings As List(Of PartitionDesigner.PluginLoader) = StreamDesigner.FreeView()
-                Dim scanEnd As New ViewQueue
+                Dim scanEnd As New AssemblyScope
                 scanEnd.uriDisposed = scanPoint.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(113128)), cosLength))
                 scanEnd.uriLength = scanPoint.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(113132)), sinLength))
                 ' As in CutByX, hitPoint comes from the bottom edge, or from the side edge only
@@ -626,11 +626,11 @@ Friend Module PartitionDesigner
                 If Not WindowHelper.HideDatabase(scanPoint, scanEnd, bottomStart, bottomEnd, hitPoint) Then
                     Dim sideHit As Boolean = WindowHelper.HideDatabase(scanPoint, scanEnd, sideStart, sideEnd, hitPoint)
                 End If
-                Dim firstPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim firstPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 For segmentIndex As Integer = PackageScope.FreeView(113136) To CommandFactory.FreeView(ordered) - PackageScope.FreeView(113140) Step PackageScope.FreeView(113168)
-                    Dim crossing As New ViewQueue
-                    Dim segmentStart As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(113144))
-                    Dim segmentEnd As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex)
+                    Dim crossing As New AssemblyScope
+                    Dim segmentStart As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(113144))
+                    Dim segmentEnd As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex)
                     If WindowHelper.DetachTreeNode(segmentStart, segmentEnd, scanPoint, scanEnd, crossing) Then
                         If TextFileType.FreeView(scanPoint.uriDisposed - crossing.uriDisposed) > tolerance Or TextFileType.FreeView(scanPoint.uriLength - crossing.uriLength) > tolerance Then
                             Dim candidate As New PartitionDesigner.PluginLoader
@@ -642,14 +642,14 @@ Friend Module PartitionDesigner
                         End If
                     End If
                 Next
-                Dim secondPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114684)), 1, 0)))
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(113172) Then
                     Dim pairCount As Integer = ProcessInfo.FreeView(crossings) \ PackageScope.FreeView(113176)
                     For pairIndex As Integer = PackageScope.FreeView(113184) To pairCount - PackageScope.FreeView(113188) Step PackageScope.FreeView(113216)
-                        Dim lowerList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim upperList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim combined As List(Of ViewQueue) = DiskToken.FreeView()
+                        Dim lowerList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim upperList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim combined As List(Of AssemblyScope) = DiskToken.FreeView()
                         lowerPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(113192) * pairIndex)
                         upperPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(113196) * pairIndex + PackageScope.FreeView(113200))
                         If lowerPiece.idList > upperPiece.idList Then
@@ -672,7 +672,7 @@ Friend Module PartitionDesigner
                         End If
                     Next
                 End If
-                Dim piece As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim piece As List(Of AssemblyScope) = DiskToken.FreeView()
                 DiskScope.FreeView(piece, firstPart)
                 DiskScope.FreeView(piece, secondPart)
                 Dim area As Double = TextFileType.FreeView(WindowHelper.DetachTreeNode(piece))
@@ -718,10 +718,10 @@ Friend Module PartitionDesigner
     ''' <summary>
     ''' Y counterpart of SliceByX: the start vertex is chosen by y and scanY is moved.
     ''' </summary>
-    Private Sub SliceByY(ByRef outline As List(Of ViewQueue), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean)
+    Private Sub SliceByY(ByRef outline As List(Of AssemblyScope), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean)
         Dim lowerPiece As PartitionDesigner.PluginLoader = Nothing
         Dim upperPiece As PartitionDesigner.PluginLoader = Nothing
-        Dim hitPoint As New ViewQueue
+        Dim hitPoint As New AssemblyScope
         Dim cosLength As Decimal = CDec(MemoryScope.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim sinLength As Decimal = CDec(TemplateTable.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim tolerance As Double = PackageScope.aaa(113304)
@@ -759,7 +759,7 @@ Friend Module PartitionDesigner
                     minX = ToolbarConverter.FreeView(outline, vertexIndex).uriDisposed
                 End If
             Next
-            Dim ordered As List(Of ViewQueue) = DiskToken.FreeView()
+            Dim ordered As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim previousIndex, nextIndex As Integer
             If startIndex = PackageScope.FreeView(113352) Then
                 previousIndex = CommandFactory.FreeView(outline) - PackageScope.FreeView(113356)
@@ -802,36 +802,36 @@ Friend Module PartitionDesigner
                 direction = PackageScope.FreeView(113460)
             End If
             Dim attempts As Integer = PackageScope.FreeView(113464)
-            Dim bottomStart As New ViewQueue
+            Dim bottomStart As New AssemblyScope
             bottomStart.uriDisposed = PackageScope.aaa(113468)
             bottomStart.uriLength = minY
-            Dim bottomEnd As New ViewQueue
+            Dim bottomEnd As New AssemblyScope
             bottomEnd.uriDisposed = minX
             bottomEnd.uriLength = minY
-            Dim sideStart As New ViewQueue
+            Dim sideStart As New AssemblyScope
             sideStart.uriDisposed = minX
             sideStart.uriLength = PackageScope.aaa(113476)
-            Dim sideEnd As New ViewQueue
+            Dim sideEnd As New AssemblyScope
             sideEnd.uriDisposed = minX
             sideEnd.uriLength = minY
             Dim lastDirection As Integer = PackageScope.FreeView(113484)
             While True
                 attempts += PackageScope.FreeView(113488)
-                Dim scanPoint As New ViewQueue
+                Dim scanPoint As New AssemblyScope
                 scanPoint.uriDisposed = ProjectSerializer.FreeView(ServerList.FreeView(scanX, Decimal.One))
                 scanPoint.uriLength = ProjectSerializer.FreeView(ServerList.FreeView(scanY, Decimal.One))
                 Dim crossings As List(Of PartitionDesigner.PluginLoader) = StreamDesigner.FreeView()
-                Dim scanEnd As New ViewQueue
+                Dim scanEnd As New AssemblyScope
                 scanEnd.uriDisposed = scanPoint.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(113500)), cosLength))
                 scanEnd.uriLength = scanPoint.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(113504)), sinLength))
                 If Not WindowHelper.HideDatabase(scanPoint, scanEnd, bottomStart, bottomEnd, hitPoint) Then
                     Dim sideHit As Boolean = WindowHelper.HideDatabase(scanPoint, scanEnd, sideStart, sideEnd, hitPoint)
                 End If
-                Dim firstPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim firstPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 For segmentIndex As Integer = PackageScope.FreeView(113508) To CommandFactory.FreeView(ordered) - PackageScope.FreeView(113512) Step PackageScope.FreeView(113536)
-                    Dim crossing As New ViewQueue
-                    Dim segmentStart As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(113516))
-                    Dim segmentEnd As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex)
+                    Dim crossing As New AssemblyScope
+                    Dim segmentStart As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(113516))
+                    Dim segmentEnd As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex)
                     If WindowHelper.DetachTreeNode(segmentStart, segmentEnd, scanPoint, scanEnd, crossing) Then
                         If TextFileType.FreeView(scanPoint.uriDisposed - crossing.uriDisposed) > tolerance Or TextFileType.FreeView(scanPoint.uriLength - crossing.uriLength) > tolerance Then
                             Dim candidate As New PartitionDesigner.PluginLoader
@@ -842,14 +842,14 @@ Friend Module PartitionDesigner
                         End If
                     End If
                 Next
-                Dim secondPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114688)), 1, 0)))
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(113540) Then
                     Dim pairCount As Integer = ProcessInfo.FreeView(crossings) \ PackageScope.FreeView(113544)
                     For pairIndex As Integer = PackageScope.FreeView(113552) To pairCount - PackageScope.FreeView(113556) Step PackageScope.FreeView(113592)
-                        Dim lowerList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim upperList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim combined As List(Of ViewQueue) = DiskToken.FreeView()
+                        Dim lowerList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim upperList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim combined As List(Of AssemblyScope) = DiskToken.FreeView()
                         lowerPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(113560) * pairIndex)
                         upperPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(113564) * pairIndex + PackageScope.FreeView(113568))
                         If lowerPiece.idList > upperPiece.idList Then
@@ -873,7 +873,7 @@ Friend Module PartitionDesigner
                         End If
                     Next
                 End If
-                Dim piece As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim piece As List(Of AssemblyScope) = DiskToken.FreeView()
                 DiskScope.FreeView(piece, firstPart)
                 DiskScope.FreeView(piece, secondPart)
                 Dim area As Double = TextFileType.FreeView(WindowHelper.DetachTreeNode(piece))
@@ -922,10 +922,10 @@ Friend Module PartitionDesigner
     ''' the remainder. On return outline holds the uncut remainder and cutCount includes every piece
     ''' drawn here. Pieces drawn before the search gives up stay in the drawing and are returned.
     ''' </summary>
-    Private Function CutByX(ByRef outline As List(Of ViewQueue), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean, ByVal mode As Integer, ByRef cutCount As Integer, ByVal cutLimit As Integer) As List(Of ObjectId)
+    Private Function CutByX(ByRef outline As List(Of AssemblyScope), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean, ByVal mode As Integer, ByRef cutCount As Integer, ByVal cutLimit As Integer) As List(Of ObjectId)
         Dim lowerPiece As PartitionDesigner.PluginLoader = Nothing
         Dim upperPiece As PartitionDesigner.PluginLoader = Nothing
-        Dim hitPoint As New ViewQueue
+        Dim hitPoint As New AssemblyScope
         Dim pieceIds As List(Of ObjectId) = ReferenceManager.FreeView()
         Dim cosLength As Decimal = CDec(MemoryScope.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim sinLength As Decimal = CDec(TemplateTable.FreeView(ProjectSerializer.FreeView(scanLength)))
@@ -969,7 +969,7 @@ Friend Module PartitionDesigner
                     minY = ToolbarConverter.FreeView(outline, vertexIndex).uriLength
                 End If
             Next
-            Dim ordered As List(Of ViewQueue) = DiskToken.FreeView()
+            Dim ordered As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim previousIndex, nextIndex As Integer
             If startIndex = PackageScope.FreeView(113740) Then
                 previousIndex = CommandFactory.FreeView(outline) - PackageScope.FreeView(113744)
@@ -1012,7 +1012,7 @@ Friend Module PartitionDesigner
                 ' ordered only after this numbering, so its vertexes carry the same numbers. That
                 ' is what lets piece vertexes be matched to outline vertexes by number further
                 ' down, rather than by coordinates.
-                Dim numbered As ViewQueue = ToolbarConverter.FreeView(ordered, vertexIndex)
+                Dim numbered As AssemblyScope = ToolbarConverter.FreeView(ordered, vertexIndex)
                 numbered.aq = vertexIndex
                 FormSet.FreeView(ordered, vertexIndex, numbered)
             Next
@@ -1032,16 +1032,16 @@ Friend Module PartitionDesigner
             ' bottomStart to bottomEnd runs along minY and ends at minX. sideStart to sideEnd runs
             ' along minX and ends at minY. Where the scan line meets one of them becomes hitPoint,
             ' the reference for ranking crossings.
-            Dim bottomStart As New ViewQueue
+            Dim bottomStart As New AssemblyScope
             bottomStart.uriDisposed = PackageScope.aaa(113860)
             bottomStart.uriLength = minY
-            Dim bottomEnd As New ViewQueue
+            Dim bottomEnd As New AssemblyScope
             bottomEnd.uriDisposed = minX
             bottomEnd.uriLength = minY
-            Dim sideStart As New ViewQueue
+            Dim sideStart As New AssemblyScope
             sideStart.uriDisposed = minX
             sideStart.uriLength = PackageScope.aaa(113868)
-            Dim sideEnd As New ViewQueue
+            Dim sideEnd As New AssemblyScope
             sideEnd.uriDisposed = minX
             sideEnd.uriLength = minY
             Dim lastDirection As Integer = PackageScope.FreeView(113876)
@@ -1053,10 +1053,10 @@ Friend Module PartitionDesigner
                     PaneCollection.FreeView(ordered, ToolbarConverter.FreeView(ordered, PackageScope.FreeView(113904)))
                 End If
                 attempts += PackageScope.FreeView(113908)
-                Dim scanPoint As New ViewQueue
+                Dim scanPoint As New AssemblyScope
                 scanPoint.uriDisposed = ProjectSerializer.FreeView(ServerList.FreeView(scanX, Decimal.One))
                 scanPoint.uriLength = ProjectSerializer.FreeView(ServerList.FreeView(scanY, Decimal.One))
-                Dim scanEnd As New ViewQueue
+                Dim scanEnd As New AssemblyScope
                 scanEnd.uriDisposed = scanPoint.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(113920)), cosLength))
                 scanEnd.uriLength = scanPoint.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(113924)), sinLength))
                 Dim crossings As List(Of PartitionDesigner.PluginLoader) = StreamDesigner.FreeView()
@@ -1066,11 +1066,11 @@ Friend Module PartitionDesigner
                 If Not WindowHelper.HideDatabase(scanPoint, scanEnd, bottomStart, bottomEnd, hitPoint) Then
                     Dim sideHit As Boolean = WindowHelper.HideDatabase(scanPoint, scanEnd, sideStart, sideEnd, hitPoint)
                 End If
-                Dim firstPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim firstPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 For segmentIndex As Integer = PackageScope.FreeView(113928) To CommandFactory.FreeView(ordered) - PackageScope.FreeView(113932) Step PackageScope.FreeView(113960)
-                    Dim crossing As New ViewQueue
-                    Dim segmentStart As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(113936))
-                    Dim segmentEnd As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex)
+                    Dim crossing As New AssemblyScope
+                    Dim segmentStart As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(113936))
+                    Dim segmentEnd As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex)
                     If WindowHelper.DetachTreeNode(segmentStart, segmentEnd, scanPoint, scanEnd, crossing) Then
                         ' A crossing must lie farther than tolerance from scanPoint in x or y.
                         If TextFileType.FreeView(scanPoint.uriDisposed - crossing.uriDisposed) > tolerance Or TextFileType.FreeView(scanPoint.uriLength - crossing.uriLength) > tolerance Then
@@ -1088,8 +1088,8 @@ Friend Module PartitionDesigner
                     End If
                 Next
                 SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114692)), 1, 0)))
-                Dim secondPart As List(Of ViewQueue) = DiskToken.FreeView()
-                Dim piece As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
+                Dim piece As List(Of AssemblyScope) = DiskToken.FreeView()
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(113964) Then
                     ' pairCount is the crossing count divided by a fixed value with integer
                     ' division.
@@ -1101,9 +1101,9 @@ Friend Module PartitionDesigner
                     ' against maxArea, or at the last pair. firstPart and secondPart are set only
                     ' there, so with no crossings both stay empty.
                     For pairIndex As Integer = PackageScope.FreeView(113976) To pairCount - PackageScope.FreeView(113980) Step PackageScope.FreeView(114008)
-                        Dim lowerList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim upperList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim combined As List(Of ViewQueue) = DiskToken.FreeView()
+                        Dim lowerList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim upperList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim combined As List(Of AssemblyScope) = DiskToken.FreeView()
                         lowerPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(113984) * pairIndex)
                         upperPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(113988) * pairIndex + PackageScope.FreeView(113992))
                         ' When the lower crossing's segment index is larger, the piece is the
@@ -1137,14 +1137,14 @@ Friend Module PartitionDesigner
                 ' keeps moving.
                 If TextFileType.FreeView(area - maxArea) < PackageScope.aaa(114012) Then
                     ResourceManager.FreeView(pieceIds, ComponentInvoker.DetachTreeNode(piece, "", PackageScope.FreeView(114020), CBool(PackageScope.FreeView(114024))))
-                    Dim leftovers As List(Of ViewQueue) = DiskToken.FreeView()
+                    Dim leftovers As List(Of AssemblyScope) = DiskToken.FreeView()
                     Dim upperStart As Integer = PackageScope.FreeView(114028)
                     Dim lowerStart As Integer = PackageScope.FreeView(114032)
                     ' Piece vertexes carrying the crossing aq go to leftovers. Numbered ones are
                     ' matched to outline by aq and handed to DomainOptions. The numbers met first
                     ' set upperStart and lowerStart, which mark where the crossing points go back.
                     For pieceIndex As Integer = PackageScope.FreeView(114036) To CommandFactory.FreeView(piece) - PackageScope.FreeView(114040) Step PackageScope.FreeView(114080)
-                        Dim pieceVertex As ViewQueue = ToolbarConverter.FreeView(piece, pieceIndex)
+                        Dim pieceVertex As AssemblyScope = ToolbarConverter.FreeView(piece, pieceIndex)
                         If pieceVertex.aq = PackageScope.FreeView(114044) Then
                             PaneCollection.FreeView(leftovers, pieceVertex)
                         Else
@@ -1229,10 +1229,10 @@ Friend Module PartitionDesigner
     ''' Same search as CutByX with x and y swapped: the start vertex is picked by y, stepSize starts
     ''' at the height and scanY is moved. outline and cutCount are ByRef in the same way.
     ''' </summary>
-    Private Function CutByY(ByRef outline As List(Of ViewQueue), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean, ByVal mode As Integer, ByRef cutCount As Integer, ByVal cutLimit As Integer) As List(Of ObjectId)
+    Private Function CutByY(ByRef outline As List(Of AssemblyScope), ByVal maxArea As Double, ByVal scanLength As Decimal, ByVal horizontal As Boolean, ByVal mode As Integer, ByRef cutCount As Integer, ByVal cutLimit As Integer) As List(Of ObjectId)
         Dim lowerPiece As PartitionDesigner.PluginLoader = Nothing
         Dim upperPiece As PartitionDesigner.PluginLoader = Nothing
-        Dim hitPoint As New ViewQueue
+        Dim hitPoint As New AssemblyScope
         Dim pieceIds As List(Of ObjectId) = ReferenceManager.FreeView()
         Dim cosLength As Decimal = CDec(MemoryScope.FreeView(ProjectSerializer.FreeView(scanLength)))
         Dim sinLength As Decimal = CDec(TemplateTable.FreeView(ProjectSerializer.FreeView(scanLength)))
@@ -1274,7 +1274,7 @@ Friend Module PartitionDesigner
                     minX = ToolbarConverter.FreeView(outline, vertexIndex).uriDisposed
                 End If
             Next
-            Dim ordered As List(Of ViewQueue) = DiskToken.FreeView()
+            Dim ordered As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim previousIndex, nextIndex As Integer
             If startIndex = PackageScope.FreeView(114236) Then
                 previousIndex = CommandFactory.FreeView(outline) - PackageScope.FreeView(114240)
@@ -1311,7 +1311,7 @@ Friend Module PartitionDesigner
             End If
             'Number the vertexes
             For vertexIndex As Integer = PackageScope.FreeView(114320) To CommandFactory.FreeView(ordered) - PackageScope.FreeView(114324) Step PackageScope.FreeView(114328)
-                Dim numbered As ViewQueue = ToolbarConverter.FreeView(ordered, vertexIndex)
+                Dim numbered As AssemblyScope = ToolbarConverter.FreeView(ordered, vertexIndex)
                 ' As in CutByX, this number is what lets piece vertexes be matched to outline
                 ' after outline is set from ordered below.
                 numbered.aq = vertexIndex
@@ -1327,16 +1327,16 @@ Friend Module PartitionDesigner
                 direction = PackageScope.FreeView(114352)
             End If
             Dim attempts As Integer = PackageScope.FreeView(114356)
-            Dim bottomStart As New ViewQueue
+            Dim bottomStart As New AssemblyScope
             bottomStart.uriDisposed = PackageScope.aaa(114360)
             bottomStart.uriLength = minY
-            Dim bottomEnd As New ViewQueue
+            Dim bottomEnd As New AssemblyScope
             bottomEnd.uriDisposed = minX
             bottomEnd.uriLength = minY
-            Dim sideStart As New ViewQueue
+            Dim sideStart As New AssemblyScope
             sideStart.uriDisposed = minX
             sideStart.uriLength = PackageScope.aaa(114368)
-            Dim sideEnd As New ViewQueue
+            Dim sideEnd As New AssemblyScope
             sideEnd.uriDisposed = minX
             sideEnd.uriLength = minY
             Dim lastDirection As Integer = PackageScope.FreeView(114376)
@@ -1347,21 +1347,21 @@ Friend Module PartitionDesigner
                     PaneCollection.FreeView(ordered, ToolbarConverter.FreeView(ordered, PackageScope.FreeView(114404)))
                 End If
                 attempts += PackageScope.FreeView(114408)
-                Dim scanPoint As New ViewQueue
+                Dim scanPoint As New AssemblyScope
                 scanPoint.uriDisposed = ProjectSerializer.FreeView(ServerList.FreeView(scanX, Decimal.One))
                 scanPoint.uriLength = ProjectSerializer.FreeView(ServerList.FreeView(scanY, Decimal.One))
                 Dim crossings As List(Of PartitionDesigner.PluginLoader) = StreamDesigner.FreeView()
-                Dim scanEnd As New ViewQueue
+                Dim scanEnd As New AssemblyScope
                 scanEnd.uriDisposed = scanPoint.uriDisposed + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(114420)), cosLength))
                 scanEnd.uriLength = scanPoint.uriLength + ProjectSerializer.FreeView(SymbolFactory.FreeView(CDec(PackageScope.FreeView(114424)), sinLength))
                 If Not WindowHelper.HideDatabase(scanPoint, scanEnd, bottomStart, bottomEnd, hitPoint) Then
                     Dim sideHit As Boolean = WindowHelper.HideDatabase(scanPoint, scanEnd, sideStart, sideEnd, hitPoint)
                 End If
-                Dim firstPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim firstPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 For segmentIndex As Integer = PackageScope.FreeView(114428) To CommandFactory.FreeView(ordered) - PackageScope.FreeView(114432) Step PackageScope.FreeView(114460)
-                    Dim crossing As New ViewQueue
-                    Dim segmentStart As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(114436))
-                    Dim segmentEnd As ViewQueue = ToolbarConverter.FreeView(ordered, segmentIndex)
+                    Dim crossing As New AssemblyScope
+                    Dim segmentStart As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex - PackageScope.FreeView(114436))
+                    Dim segmentEnd As AssemblyScope = ToolbarConverter.FreeView(ordered, segmentIndex)
                     If WindowHelper.DetachTreeNode(segmentStart, segmentEnd, scanPoint, scanEnd, crossing) Then
                         If TextFileType.FreeView(scanPoint.uriDisposed - crossing.uriDisposed) > tolerance Or TextFileType.FreeView(scanPoint.uriLength - crossing.uriLength) > tolerance Then
                             Dim candidate As New PartitionDesigner.PluginLoader
@@ -1373,7 +1373,7 @@ Friend Module PartitionDesigner
                         End If
                     End If
                 Next
-                Dim secondPart As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114696)), 1, 0)))
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(114464) Then
                     Dim pairCount As Integer = ProcessInfo.FreeView(crossings) \ PackageScope.FreeView(114468)
@@ -1381,9 +1381,9 @@ Friend Module PartitionDesigner
                         maxPairs = pairCount
                     End If
                     For pairIndex As Integer = PackageScope.FreeView(114476) To pairCount - PackageScope.FreeView(114480) Step PackageScope.FreeView(114508)
-                        Dim lowerList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim upperList As List(Of ViewQueue) = DiskToken.FreeView()
-                        Dim combined As List(Of ViewQueue) = DiskToken.FreeView()
+                        Dim lowerList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim upperList As List(Of AssemblyScope) = DiskToken.FreeView()
+                        Dim combined As List(Of AssemblyScope) = DiskToken.FreeView()
                         lowerPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(114484) * pairIndex)
                         upperPiece = BookmarkDictionary.FreeView(crossings, PackageScope.FreeView(114488) * pairIndex + PackageScope.FreeView(114492))
                         If lowerPiece.idList > upperPiece.idList Then
@@ -1406,17 +1406,17 @@ Friend Module PartitionDesigner
                         End If
                     Next
                 End If
-                Dim piece As List(Of ViewQueue) = DiskToken.FreeView()
+                Dim piece As List(Of AssemblyScope) = DiskToken.FreeView()
                 DiskScope.FreeView(piece, firstPart)
                 DiskScope.FreeView(piece, secondPart)
                 Dim area As Double = TextFileType.FreeView(WindowHelper.DetachTreeNode(piece))
                 If TextFileType.FreeView(area - maxArea) < PackageScope.aaa(114512) Then
                     ResourceManager.FreeView(pieceIds, ComponentInvoker.DetachTreeNode(piece, "", PackageScope.FreeView(114520), CBool(PackageScope.FreeView(114524))))
-                    Dim leftovers As List(Of ViewQueue) = DiskToken.FreeView()
+                    Dim leftovers As List(Of AssemblyScope) = DiskToken.FreeView()
                     Dim upperStart As Integer = PackageScope.FreeView(114528)
                     Dim lowerStart As Integer = PackageScope.FreeView(114532)
                     For pieceIndex As Integer = PackageScope.FreeView(114536) To CommandFactory.FreeView(piece) - PackageScope.FreeView(114540) Step PackageScope.FreeView(114580)
-                        Dim pieceVertex As ViewQueue = ToolbarConverter.FreeView(piece, pieceIndex)
+                        Dim pieceVertex As AssemblyScope = ToolbarConverter.FreeView(piece, pieceIndex)
                         If pieceVertex.aq = PackageScope.FreeView(114544) Then
                             PaneCollection.FreeView(leftovers, pieceVertex)
                         Else

@@ -21,12 +21,12 @@ Module PcitureCollection
         Dim savedLayerId As ObjectId
         Dim centerPoint As Point3d
         Dim insertPoint As Point3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         ' db and ed both come from this one document, and all work below happens in that
         ' document's database.
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
-        Dim ed As Editor = BitmapService.ReduceProject(doc)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
             Dim blockTable As BlockTable
             Dim marker As Circle
@@ -338,7 +338,7 @@ Module PcitureCollection
 
         Dim insertPoint As Point3d
         Dim blockScale As Scale3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim blockRefId As ObjectId
         doc = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
@@ -449,7 +449,7 @@ Module PcitureCollection
 
         Dim insertPoint As Point3d
         Dim blockScale As Scale3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim blockRefId As ObjectId
         doc = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
@@ -543,10 +543,10 @@ Module PcitureCollection
         Dim lineStart As Point3d
         Dim basePoint As Point3d
         Dim insertPoint As Point3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim rotation As Double
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim textHeight As Double
         Dim answer As Integer
         Dim result As Boolean = DriveQueue.ReduceProject(93664) <> 0
@@ -584,8 +584,8 @@ Module PcitureCollection
                 Dim currentSpace As BlockTableRecord
                 Dim blockRef As BlockReference
                 Dim blockDef As BlockTableRecord
-                Dim crossLine1 As Line
-                Dim crossLine2 As Line
+                Dim crossLine1 As Autodesk.AutoCAD.DatabaseServices.Line
+                Dim crossLine2 As Autodesk.AutoCAD.DatabaseServices.Line
                 Dim entityId As ObjectId
 
                 blockTable = CType(LineInfo.ReduceProject(tr, PageFactory.ReduceProject(db), CType(DriveQueue.ReduceProject(93692), OpenMode)), BlockTable)
@@ -719,7 +719,7 @@ Module PcitureCollection
     Public Function ReduceProject(ByVal groupKey As Object, Optional ByVal useAlternateTag As Boolean = False) As List(Of AssemblyScope)
         Dim items As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
         Dim isValidKey As Boolean = ImageAttribute.ReduceProject(ConfigTable.OrderBookmark(groupKey))
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -801,7 +801,7 @@ Module PcitureCollection
     Public Function OrderBookmark(ByVal groupKey As Object, Optional ByVal useAlternateTag As Boolean = False) As List(Of AssemblyScope)
         Dim items As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
         Dim isValidKey As Boolean = ImageAttribute.ReduceProject(ConfigTable.OrderBookmark(groupKey))
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -886,7 +886,7 @@ Module PcitureCollection
 
         Dim insertPoint As Point3d
         Dim blockScale As Scale3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim blockRefId As ObjectId
         doc = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
@@ -1027,7 +1027,7 @@ Module PcitureCollection
                                         Optional ByVal value4 As String = "", _
                                         Optional ByVal value5 As String = "")
 
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -1073,7 +1073,7 @@ Module PcitureCollection
     ''' </summary>
     Public Sub OrderBookmark(ByVal blockId As ObjectId, Optional ByVal value1 As String = "", Optional ByVal value2 As String = "")
 
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -1108,7 +1108,7 @@ Module PcitureCollection
     ''' to be below limit.
     ''' </summary>
     Public Sub ReduceProject(ByRef items As List(Of AssemblyScope), ByVal limit As Long)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Dim index As Long
@@ -1161,7 +1161,7 @@ Module PcitureCollection
     ''' Other attributes, and later attributes with the same tag, stay as they are.
     ''' </summary>
     Public Sub ReduceProject(ByVal blockId As ObjectId, ByVal number As Long)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -1191,7 +1191,7 @@ Module PcitureCollection
     ''' </summary>
     Public Function ReduceProject(ByVal entityId As ObjectId) As String
         Dim BlName As String = ""
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim text As String = ""
         Dim text2 As String = ""

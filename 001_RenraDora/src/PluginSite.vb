@@ -236,7 +236,7 @@ Friend Module PluginSite
                         args5(DriveQueue.ReduceProject(71368)) = DriveQueue.ReduceProject(71372)
                         If DockingPaneLayout.ReduceProject(name, BuilderToken.ReduceProject(ContextDictionary.fp, args5, Nothing), DriveQueue.ReduceProject(71376) <> 0) Then
                             Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-                            Dim db As Database = SelectionEditor.ReduceProject(doc)
+                            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
                             ' Using disposes the transaction even if opening a block or an
                             ' attribute throws.
                             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))

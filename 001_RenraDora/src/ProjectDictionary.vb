@@ -50,7 +50,7 @@ Partial Public Class ProjectDictionary
         Dim bloblist As New List(Of ObjectId)
         bloblist = SolutionSettings.acv(project)
         Dim maindoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(maindoc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(maindoc)
         Dim thousandlayer As String
         Dim bl As Double
         Dim br As Double

@@ -19,8 +19,8 @@ Module ReferenceSerializer
         Dim StartRim As Point3d
         Dim ObjStart As Point3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
-        Dim ed As Editor = ConditionContext.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = ConditionContext.FreeView(ThisDrawing)
 
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             ' This exit comes before any table is opened, so the drawing is unchanged on this
@@ -356,12 +356,12 @@ Module ReferenceSerializer
     ''' (19397) get text1, text2 and text3. layerName is applied only when it passes the comparison
     ''' with an empty string. colorIndex goes on the reference and on the matched attributes.
     ''' </summary>
-    Public Function FreeView(blockName As String, view As ViewQueue, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional scale As Integer = 1) As ObjectId
+    Public Function FreeView(blockName As String, view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional scale As Integer = 1) As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim blkScale As Scale3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkTbl As BlockTable = ControlQueue.FreeView(t, StoreCollection.FreeView(db), CType(PackageScope.FreeView(93504), OpenMode))
             Dim acBlkTblRecOrigin As BlockTableRecord = ControlQueue.FreeView(t, BookmarkResolver.FreeView(db), CType(PackageScope.FreeView(93508), OpenMode))
@@ -455,12 +455,12 @@ Module ReferenceSerializer
     ''' text4, the order in which that method creates them. The branches are tested in a different
     ''' order from the parameter list, but each tag still gets its own text.
     ''' </summary>
-    Public Function FreeView(blockName As String, view As ViewQueue, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional scale As Integer = 1) As ObjectId
+    Public Function FreeView(blockName As String, view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional scale As Integer = 1) As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim blkScale As Scale3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkTbl As BlockTable = ControlQueue.FreeView(t, StoreCollection.FreeView(db), CType(PackageScope.FreeView(93588), OpenMode))
             Dim acBlkTblRecOrigin As BlockTableRecord = ControlQueue.FreeView(t, BookmarkResolver.FreeView(db), CType(PackageScope.FreeView(93592), OpenMode))
@@ -553,10 +553,10 @@ Module ReferenceSerializer
         Dim FirPos As Point3d
         Dim sPos As Point3d
         Dim ObjStart As Point3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim ThisDrawing As Document
         Dim WFac As Double
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim FunNumTxtHei As Double
         Dim answer As Integer
         Dim result As Boolean = PackageScope.FreeView(93688) <> 0
@@ -651,14 +651,14 @@ Module ReferenceSerializer
                     FunctionDesigner.FreeView(FirPos, GroupStream.FreeView(sPos) - PackageScope.aaa(93776), PartitionType.FreeView(sPos), FunctionManager.FreeView(sPos))
                     FunctionDesigner.FreeView(SecPos, GroupStream.FreeView(sPos) + PackageScope.aaa(93784), PartitionType.FreeView(sPos), FunctionManager.FreeView(sPos))
 
-                    Dim OriLine1 As Line = PluginStream.FreeView(FirPos, SecPos)
+                    Dim OriLine1 As Autodesk.AutoCAD.DatabaseServices.Line = PluginStream.FreeView(FirPos, SecPos)
                     Dim OriL1Id As ObjectId = SymbolStream.FreeView(acBlkTblRec, OriLine1)
                     DialogHelper.FreeView(t, OriLine1, PackageScope.FreeView(93792) <> 0)
                     ConditionDesigner.FreeView(OriLine1, ksname)
 
                     FunctionDesigner.FreeView(FirPos, GroupStream.FreeView(sPos), PartitionType.FreeView(sPos) - PackageScope.aaa(93796), FunctionManager.FreeView(sPos))
                     FunctionDesigner.FreeView(SecPos, GroupStream.FreeView(sPos), PartitionType.FreeView(sPos) + PackageScope.aaa(93804), FunctionManager.FreeView(sPos))
-                    Dim OriLine2 As Line = PluginStream.FreeView(FirPos, SecPos)
+                    Dim OriLine2 As Autodesk.AutoCAD.DatabaseServices.Line = PluginStream.FreeView(FirPos, SecPos)
                     Dim OriL2Id As ObjectId = SymbolStream.FreeView(acBlkTblRec, OriLine2)
                     DialogHelper.FreeView(t, OriLine2, PackageScope.FreeView(93812) <> 0)
                     ConditionDesigner.FreeView(OriLine2, ksname)
@@ -761,15 +761,15 @@ Module ReferenceSerializer
     ''' NodeEventArgs.FreeView(18586) when False, NodeEventArgs.FreeView(19030) when True. The other
     ''' of the two is ignored.
     ''' </summary>
-    Public Function FreeView(groupKey As Object, Optional altNumber As Boolean = False) As List(Of ViewQueue)
+    Public Function FreeView(groupKey As Object, Optional altNumber As Boolean = False) As List(Of AssemblyScope)
 
-        Dim acViews As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim acViews As List(Of AssemblyScope) = DiskToken.FreeView()
         Dim GroupViewError As Boolean = SolutionSettings.FreeView(PathLoader.DetachTreeNode(groupKey))
-        Dim LineAO As ViewQueue
+        Dim LineAO As AssemblyScope
 
         'SW
         Dim acDoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim acdb As Database = ImageInvoker.FreeView(acDoc)
+        Dim acdb As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(acDoc)
 
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(acdb))
             Dim acFun As Group
@@ -783,7 +783,7 @@ Module ReferenceSerializer
                 Dim Fun As Entity = ControlQueue.FreeView(t, fid, CType(PackageScope.FreeView(94028), OpenMode))
                 If TypeOf Fun Is BlockReference Then
                     Dim bld As BlockReference = Fun
-                    LineAO = New ViewQueue
+                    LineAO = New AssemblyScope
                     Dim Atts As AttributeCollection = SelectionScope.FreeView(bld)
                     Dim ArId As ObjectId
                     For Each ArId In Atts
@@ -850,15 +850,15 @@ Module ReferenceSerializer
     ''' Identical to the reader above, except that ar receives MethodDictionary.FreeView(fid)
     ''' instead of fid. Keep the two readers in step when changing either.
     ''' </summary>
-    Public Function DetachTreeNode(groupKey As Object, Optional altNumber As Boolean = False) As List(Of ViewQueue)
+    Public Function DetachTreeNode(groupKey As Object, Optional altNumber As Boolean = False) As List(Of AssemblyScope)
 
-        Dim acViews As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim acViews As List(Of AssemblyScope) = DiskToken.FreeView()
         Dim GroupViewError As Boolean = SolutionSettings.FreeView(PathLoader.DetachTreeNode(groupKey))
-        Dim LineAO As ViewQueue
+        Dim LineAO As AssemblyScope
 
         'SW
         Dim acDoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim acdb As Database = ImageInvoker.FreeView(acDoc)
+        Dim acdb As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(acDoc)
 
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(acdb))
             Dim acFun As Group
@@ -872,7 +872,7 @@ Module ReferenceSerializer
                 Dim Fun As Entity = ControlQueue.FreeView(t, fid, CType(PackageScope.FreeView(94104), OpenMode))
                 If TypeOf Fun Is BlockReference Then
                     Dim bld As BlockReference = Fun
-                    LineAO = New ViewQueue
+                    LineAO = New AssemblyScope
                     Dim Atts As AttributeCollection = SelectionScope.FreeView(bld)
                     Dim ArId As ObjectId
                     For Each ArId In Atts
@@ -927,12 +927,12 @@ Module ReferenceSerializer
     ''' attributes in the order that method creates them. The scale comes from fixed values rather
     ''' than a parameter. Returns the new reference's id.
     ''' </summary>
-    Public Function FreeView(view As ViewQueue, layerName As String, Optional colorIndex As Integer = 1, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "", Optional text7 As String = "", Optional text8 As String = "", Optional text9 As String = "", Optional ByVal text10 As String = "", Optional ByVal text11 As String = "", Optional ByVal text12 As String = "", Optional ByVal text13 As String = "", Optional ByVal text14 As String = "") As ObjectId
+    Public Function FreeView(view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 1, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "", Optional text7 As String = "", Optional text8 As String = "", Optional text9 As String = "", Optional ByVal text10 As String = "", Optional ByVal text11 As String = "", Optional ByVal text12 As String = "", Optional ByVal text13 As String = "", Optional ByVal text14 As String = "") As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim arotationing As Scale3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkTbl As BlockTable
             Dim acBlkTblRecOrigin As BlockTableRecord
@@ -1075,7 +1075,7 @@ Module ReferenceSerializer
     Public Sub FreeView(blockId As ObjectId, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "")
 
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
 
             Dim acBlkRef As BlockReference
@@ -1122,7 +1122,7 @@ Module ReferenceSerializer
     Public Sub DetachTreeNode(blockId As ObjectId, Optional text1 As String = "", Optional text2 As String = "")
 
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
 
             Dim acBlkRef As BlockReference
@@ -1156,10 +1156,10 @@ Module ReferenceSerializer
     ''' the NodeEventArgs.FreeView(18583) attribute of the block in ar. Entries at or above
     ''' maxNumber are left alone.
     ''' </summary>
-    Public Sub FreeView(ByRef views As List(Of ViewQueue), maxNumber As Long)
-        Dim LineAO As ViewQueue
+    Public Sub FreeView(ByRef views As List(Of AssemblyScope), maxNumber As Long)
+        Dim LineAO As AssemblyScope
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
 
             ' An empty list skips the loop, but the transaction is still committed.
@@ -1211,7 +1211,7 @@ Module ReferenceSerializer
     ''' </summary>
     Public Sub FreeView(blockId As ObjectId, number As Long)
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkRef As BlockReference
             acBlkRef = OutlineSite.FreeView(t, blockId, CType(PackageScope.FreeView(94764), OpenMode), PackageScope.FreeView(94768) <> 0)
@@ -1250,7 +1250,7 @@ Module ReferenceSerializer
         Dim Fundwgtitle1 As String = ""
         'SW
         Dim acDoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim acdb As Database = ImageInvoker.FreeView(acDoc)
+        Dim acdb As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(acDoc)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(acdb))
             Dim ent As Entity = ControlQueue.FreeView(t, blockId, CType(PackageScope.FreeView(94784), OpenMode))
             ' The transaction is committed even when the entity is not a block reference.

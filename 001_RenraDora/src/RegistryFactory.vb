@@ -15,7 +15,7 @@ Partial Module RegistryFactory
         Dim firstSegment As AssemblyScope
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim RightNum As RegistryType
@@ -471,7 +471,7 @@ Partial Module RegistryFactory
         lineSegs = SelectionDictionary.ReduceProject()
         ids = FileSite.ReduceProject()
         Dim nextSegment As AssemblyScope
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim polyView1 As Polyline
@@ -553,7 +553,7 @@ Partial Module RegistryFactory
         Dim layerName As String
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim index As Long
         Dim segment As AssemblyScope
@@ -669,9 +669,9 @@ Partial Module RegistryFactory
         current = Nothing
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim ent As Entity
         Dim polyView1 As Polyline
         Dim parts() As String
@@ -1234,7 +1234,7 @@ Partial Module RegistryFactory
     End Sub
 
     Friend Sub ReduceProject(ByRef seg As AssemblyScope)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)
         Dim blockRef As BlockReference
@@ -1279,7 +1279,7 @@ Partial Module RegistryFactory
         Dim lengthValue As Double
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim roomIndex As Integer
         Dim room As StubTable

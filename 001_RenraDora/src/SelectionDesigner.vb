@@ -31,7 +31,7 @@ Public Class SelectionDesigner
     Public Function OrderStore(ByVal filterName As String) As String
 
         Dim ids As List(Of ObjectId)
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
         Dim maxNumber As Long
         Dim result As String
@@ -253,7 +253,7 @@ Public Class SelectionDesigner
 
             Dim layerName As String
             Dim answer As DialogResult
-            Dim db As Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database
             Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
 
             db = doc.Database
@@ -310,7 +310,7 @@ Public Class SelectionDesigner
 
     Public Sub OrderStore(ByVal koor1 As Point3d, ByVal koor2 As Point3d, ByVal koor3 As Point3d, ByVal faktor As Double)
 
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
 
         db = doc.Database
@@ -324,7 +324,7 @@ Public Class SelectionDesigner
         Dim ext As Extents3d
         Dim wcsToDcs As Matrix3d
         Dim newCenter As Point2d
-        Dim boundLine As Line
+        Dim boundLine As Autodesk.AutoCAD.DatabaseServices.Line
 
         If db.TileMode Then
 
@@ -383,7 +383,7 @@ Public Class SelectionDesigner
 
                 ' The temporary line turns two corners given in any order into a proper min/max
                 ' box. It is never added to the drawing, so it is disposed here.
-                boundLine = New Line(koor1, koor2)
+                boundLine = New Autodesk.AutoCAD.DatabaseServices.Line(koor1, koor2)
                 Try
                     ext = New Extents3d(boundLine.GeometricExtents.MinPoint, boundLine.GeometricExtents.MaxPoint)
                 Finally

@@ -21,7 +21,7 @@ Module SelectionToken
         Dim bx As Boolean = PackageScope.FreeView(95284) <> 0
 
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim dbCur As Database = ImageInvoker.FreeView(docCur)
+        Dim dbCur As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(docCur)
         Dim idLay0 As ObjectId = BookmarkService.FreeView()
         Dim aa As ObjectId
 
@@ -75,7 +75,7 @@ Module SelectionToken
     ''' </summary>
     Function acx(ByVal o As String) As ObjectId
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim dbCur As Database = ImageInvoker.FreeView(docCur)
+        Dim dbCur As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(docCur)
         Dim by As ObjectId
         Dim aa As ObjectId
         Using acTrans As Transaction = ImageType.FreeView(NetworkResolver.FreeView(dbCur))
@@ -99,7 +99,7 @@ Module SelectionToken
     ''' </summary>
     Sub acy(ByVal o As String)
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim dbCur As Database = ImageInvoker.FreeView(docCur)
+        Dim dbCur As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(docCur)
         Dim aa As LayerTable
         Using acTrans As Transaction = ImageType.FreeView(NetworkResolver.FreeView(dbCur))
 

@@ -94,7 +94,7 @@ Public Class SolutionOptions
         Dim ui As EditorUserInteraction = AcMgdApplication.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(Me)
         Try
             Dim doc As Document
-            Dim db As Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database
             Dim result As DialogResult
             If Not RegisterModule.CheckLicense() Then
                 result = MessageBox.Show("您好，" & RegisterModule.UserName & "：软件尚未注册，是否现在注册？", "提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question)

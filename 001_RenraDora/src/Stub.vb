@@ -64,7 +64,7 @@ Partial Public Class Stub
         ListselectedEntityIds = ImageAttribute.acv(pCalcStorey)
 
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(doc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
         Using ed As EditorUserInteraction = VectorSettings.ReduceProject(Me)
 
             ' This check can leave before the transaction opens, so nothing in the drawing has

@@ -1279,7 +1279,7 @@ Module SymbolType
     ''' </summary>
     Friend Sub OrderBookmark()
         Dim sd As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim sdp As Database = SelectionEditor.ReduceProject(sd)
+        Dim sdp As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(sd)
 
         Dim filter As TypedValue() = New TypedValue(DriveQueue.ReduceProject(116588) - 1) {}
         Dim a1 As TypedValue = Nothing

@@ -90,7 +90,7 @@ Partial Public Class TemplateDictionary
             Dim BlockLoaded As Boolean = BlockUtility.LoadBlock(BlockName, True)
 
             Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
+            Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
             Dim FirstCorner As PromptPointResult = doc.Editor.GetPoint("Pick a corner of the grid area: ")
             InsertPosition = FirstCorner.Value
             Dim SecondCorner As PromptPointResult = doc.Editor.GetCorner("Pick a corner of the grid area: ", InsertPosition)

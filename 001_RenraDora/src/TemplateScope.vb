@@ -21,7 +21,7 @@ Module TemplateScope
         ' Stays Nothing unless the block reaches the assignment after the polyline is appended.
         Dim result As ObjectId = Nothing
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(doc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
         Dim tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Dim point As Point2d = Nothing
 
@@ -107,7 +107,7 @@ Module TemplateScope
         ids = ImageAttribute.acv(query)
 
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(doc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
         Dim tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
 
 
@@ -117,9 +117,9 @@ Module TemplateScope
 
                 Dim ent As Entity = LineInfo.ReduceProject(tr, BitmapLoader.ReduceProject(ids, index), DriveQueue.ReduceProject(96132))
                 ' Entities that are not lines are skipped and add no record to the list.
-                If TypeOf ent Is Line Then
+                If TypeOf ent Is Autodesk.AutoCAD.DatabaseServices.Line Then
 
-                    Dim tx As New MethodProvider, acLine As Line = ent
+                    Dim tx As New MethodProvider, acLine As Autodesk.AutoCAD.DatabaseServices.Line = ent
                     DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), StubQueue.ReduceProject(acLine), intValues, dataValues)
                     ' With linked data the value comes from the linked data read above; without
                     ' it, it comes from the line's own ObjectId.
@@ -150,7 +150,7 @@ Module TemplateScope
     Function ReduceProject(ByVal polylineId As ObjectId) As Boolean
         Dim result As Boolean = DriveQueue.ReduceProject(96168) <> 0
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
-        Dim db As Database = SelectionEditor.ReduceProject(doc)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
         Dim tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
 
         Try

@@ -37,7 +37,7 @@ Partial Module ViewQueue
         ' Выбираем объекты
 
 
-        Dim At18 As Database
+        Dim At18 As Autodesk.AutoCAD.DatabaseServices.Database
         Dim At19 As Document
 
         ' The TemplateScope check runs again after acm, so a check that still fails stops here,

@@ -61,7 +61,7 @@ Partial Public Class XmlFileLayout
         ' The first element of ContextDictionary.fp, trimmed, is what gets started, with
         ' ChangeReference().Text as its argument; fp is late-bound, so its shape is checked only
         ' at run time.
-        Dim fLo As Process = Process.Start(Trim(CStr(pagePiece(0))), ChangeReference().Text)
+        Dim fLo As System.Diagnostics.Process = System.Diagnostics.Process.Start(Trim(CStr(pagePiece(0))), ChangeReference().Text)
     End Sub
 
     Private Sub UncheckBookmark(ByVal sender As Object, ByVal e As EventArgs)

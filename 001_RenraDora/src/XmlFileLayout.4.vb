@@ -51,7 +51,7 @@ Partial Public Class XmlFileLayout
 
     Dim AllBrushes As List(Of AssemblyScope)
     Dim br As Long
-    Dim db As Database
+    Dim db As Autodesk.AutoCAD.DatabaseServices.Database
     Dim acadDoc As Document
     Dim minBx, minBy As Double
     Dim i As Long
@@ -202,7 +202,7 @@ Partial Public Class XmlFileLayout
 
   Private Sub ListToolbox(ByVal o As Object, ByVal x As System.EventArgs)
 
-    Dim db As Database
+    Dim db As Autodesk.AutoCAD.DatabaseServices.Database
     Dim acadDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
     db = SelectionEditor.ReduceProject(acadDoc)
 

@@ -1,0 +1,100 @@
+' Own types that the files use and no file declares; only the members called.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+''' <summary>A point or segment record: coordinates, tag and number texts, the entity it came from.</summary>
+Public Structure AssemblyScope
+    Public lockInitialized As Double
+    Public windowCollection As Double
+    Public urlInstance As Double
+    Public aq As Integer
+    Public ar As Object
+    Public at As Integer
+    Public au As String
+    Public av As String
+    Public aw As Object
+    Public ax As Object
+    Public ay As Boolean
+    Public az As Boolean
+End Structure
+
+''' <summary>The licence and numbering helpers behind ContextDictionary.fe.</summary>
+Public Class ClientEventArgs
+End Class
+
+''' <summary>The text helpers behind ContextDictionary.ff.</summary>
+Public Class ResourceQueue
+End Class
+
+''' <summary>The vertex-order helpers behind ContextDictionary.fh.</summary>
+Public Class CommandLayout
+End Class
+
+''' <summary>An element of the arrays BookmarkContext hands on.</summary>
+Public Class BuilderStack
+End Class
+
+''' <summary>An element of the arrays BookmarkContext hands on.</summary>
+Public Class ClientSettings
+End Class
+
+''' <summary>An entry of the block lists EditorHelper groups.</summary>
+Public Class ControlAttribute
+End Class
+
+''' <summary>An entry that FormInvoker sorts by lockInitialized.</summary>
+Public Class ContextList
+    Public lockInitialized As Object
+End Class
+
+''' <summary>Grid insertion point.</summary>
+Public Class GridPoint
+    Public X As Double
+    Public Y As Double
+End Class
+
+''' <summary>Scale and angle of a block to insert.</summary>
+Public Class BlockInsertData
+    Public Scale As Double
+    Public Angle As Double
+End Class
+
+''' <summary>Report window: the report body and the summary line.</summary>
+Public Class RegistryType
+    Inherits System.Windows.Forms.Form
+    Private ReadOnly body As New System.Windows.Forms.TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = System.Windows.Forms.ScrollBars.Both, .Dock = System.Windows.Forms.DockStyle.Fill}
+    Private ReadOnly summary As New System.Windows.Forms.Label With {.Dock = System.Windows.Forms.DockStyle.Bottom, .AutoSize = False, .Height = 24}
+    Public Sub New()
+        Controls.Add(body)
+        Controls.Add(summary)
+    End Sub
+    Public Function UncheckView() As System.Windows.Forms.TextBox
+        Return body
+    End Function
+    Public Function ReduceProject() As System.Windows.Forms.Label
+        Return summary
+    End Function
+End Class
+
+''' <summary>Login window of the online activation: login and password.</summary>
+Public Class PageList
+    Inherits System.Windows.Forms.Form
+    Private ReadOnly login As New System.Windows.Forms.TextBox With {.Top = 12, .Left = 12, .Width = 240}
+    Private ReadOnly password As New System.Windows.Forms.TextBox With {.Top = 40, .Left = 12, .Width = 240, .UseSystemPasswordChar = True}
+    Private ReadOnly ok As New System.Windows.Forms.Button With {.Top = 70, .Left = 96, .Text = "OK", .DialogResult = System.Windows.Forms.DialogResult.OK}
+    Private ReadOnly cancel As New System.Windows.Forms.Button With {.Top = 70, .Left = 177, .Text = "Cancel", .DialogResult = System.Windows.Forms.DialogResult.Cancel}
+    Public Sub New()
+        Controls.AddRange(New System.Windows.Forms.Control() {login, password, ok, cancel})
+        AcceptButton = ok
+        CancelButton = cancel
+    End Sub
+    Public Function CloneMemory() As System.Windows.Forms.TextBox
+        Return login
+    End Function
+    Public Function UncheckView() As System.Windows.Forms.TextBox
+        Return password
+    End Function
+End Class
+
+''' <summary>The line file held by CasoMain.</summary>
+Public Class ContextLayout
+End Class
