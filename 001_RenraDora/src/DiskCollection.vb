@@ -244,7 +244,7 @@ Module DiskCollection
     ''' number and flag are passed by reference through to GMST. Any value GMST writes back is
     ''' visible to the caller after the return.
     ''' </summary>
-    Friend Function GetGmst(ByRef number As Integer, ByRef flag As Boolean) As String
+    Friend Function zr(ByRef number As Integer, ByRef flag As Boolean) As String
         If ContextDictionary.fk Then
             If ControlLoader.ReduceProject() = DriveQueue.ReduceProject(1168) Then
                 Return CommandHelper.ReduceProject(Gmst32(number, flag))
@@ -258,9 +258,9 @@ Module DiskCollection
     End Function
 
     ''' <summary>
-    ''' Same contract as GetGmst, but the call goes to the GMTS entry point.
+    ''' Same contract as zr, but the call goes to the GMTS entry point.
     ''' </summary>
-    Friend Function GetGmts(ByRef number As Integer, ByRef flag As Boolean) As String
+    Friend Function zs(ByRef number As Integer, ByRef flag As Boolean) As String
         If ContextDictionary.fk Then
             If ControlLoader.ReduceProject() = DriveQueue.ReduceProject(1176) Then
                 Return CommandHelper.ReduceProject(Gmts32(number, flag))
@@ -328,7 +328,7 @@ Module DiskCollection
     ''' This reaches grvnN. It has the same signature as grvnNN, so only the method name
     ''' separates the two calls.
     ''' </summary>
-    Friend Function CheckGrvnN(ByVal number As Integer, ByVal flag As Boolean) As Boolean
+    Friend Function zx(ByVal number As Integer, ByVal flag As Boolean) As Boolean
         If ContextDictionary.fk Then
             If ControlLoader.ReduceProject() = DriveQueue.ReduceProject(1208) Then
                 Return GrvnN32(number, flag)

@@ -7,8 +7,8 @@ Imports System.IO.Compression
 Friend Class PcitureProvider
 
   ' Buffers for decrypt and decompress data
-  Private Shared ReadOnly gBufForDecrypt As MemoryStream = Nothing
-  Private Shared ReadOnly gBufForDecompress As MemoryStream = Nothing
+  Private Shared ReadOnly gBufForDecrypt As System.IO.MemoryStream = Nothing
+  Private Shared ReadOnly gBufForDecompress As System.IO.MemoryStream = Nothing
   Private Shared ReadOnly gDefaultBufferSize As Integer = Integer.MaxValue      ' default buffer size in bytes
   Private Shared ReadOnly logSet As Integer = Integer.MinValue      ' default buffer size in bytes
   Private Shared ReadOnly lockInitialized As Object
@@ -71,7 +71,7 @@ Friend Class PcitureProvider
     SyncLock lockInitialized ' Buffers synchronization
 
       Dim si As Stream = source
-      Dim Result As MemoryStream = Nothing
+      Dim Result As System.IO.MemoryStream = Nothing
 
       ' Read file flags
       Dim ag As UInt16 = CUShort(ToolboxSerializer.ReduceProject(source))

@@ -2214,7 +2214,7 @@ Partial Class StreamLayout
         ' SizeF holds Single values, and this is the only place the method calls ReduceSingle
         ' rather than ReduceProject. Both arguments still follow the step of 4 used by every other
         ' DriveQueue call.
-        ActivatorLoader.ReduceProject(scaleDimensions, DriveQueue.ReduceSingle(143944), DriveQueue.ReduceSingle(143948))
+        ActivatorLoader.ReduceProject(scaleDimensions, DriveQueue.zz(143944), DriveQueue.zz(143948))
         AssemblyFactory.ReduceProject(layoutTarget, scaleDimensions)
         ' The AutoScaleMode cast is unchecked; the defined modes are 0 None, 1 Font, 2 Dpi and 3
         ' Inherit.
