@@ -70,9 +70,9 @@ Partial Public Class ActivatorDictionary
             CommandButton5.Enabled = True
             Button2.Enabled = True
 
-            Dim settingPath As String = CStr(DockingPaneLoader.fp(0))
+            Dim settingPath As String = CStr(ContextDictionary.fp(0))
             Dim isEmpty As Boolean = String.IsNullOrEmpty(settingPath)
-            DockingPaneLoader.acm()
+            ContextDictionary.acm()
 
             ' Each vertex gets its list position in aq. SelectOrder rotates and reverses copies of
             ' this list and uses aq to recover the original index.
@@ -199,10 +199,10 @@ Partial Public Class ActivatorDictionary
             Dim total As Double = 0
             If rbtCurArea1.Checked Then
                 If IsNumeric(txtCurArea1.Text) Then
-                    total = CDbl(DockingPaneLoader.HideDatabase(txtCurArea1.Text))
+                    total = CDbl(ContextDictionary.HideDatabase(txtCurArea1.Text))
                 End If
             ElseIf IsNumeric(txtCurArea2.Text) Then
-                total = CDbl(DockingPaneLoader.HideDatabase(txtCurArea2.Text))
+                total = CDbl(ContextDictionary.HideDatabase(txtCurArea2.Text))
             End If
             ' With no usable area (non-numeric or not above zero), neither field is updated.
             If total > 0 Then
@@ -210,12 +210,12 @@ Partial Public Class ActivatorDictionary
                     If IsNumeric(txtXmlArea.Text) Then
                         ' An edited spacing gives the count by integer division after both values
                         ' become Long. An area of 1000 with spacing 300 gives 3.
-                        Dim count As Integer = CInt(CLng(total) \ CLng(DockingPaneLoader.ConnectAssembly(txtXmlArea.Text)))
+                        Dim count As Integer = CInt(CLng(total) \ CLng(ContextDictionary.ConnectAssembly(txtXmlArea.Text)))
                         TextBox1.Text = count.ToString()
                     End If
                 ElseIf Not CheckBox1.Checked Then
                     If IsNumeric(TextBox1.Text) Then
-                        Dim spacing As Double = total / CDbl(DockingPaneLoader.ConnectAssembly(TextBox1.Text))
+                        Dim spacing As Double = total / CDbl(ContextDictionary.ConnectAssembly(TextBox1.Text))
                         txtXmlArea.Text = spacing.ToString()
                     End If
                 End If
@@ -231,7 +231,7 @@ Partial Public Class ActivatorDictionary
         If IsNumeric(box.Text) Then
             If IsNumeric(TextBox1.Text) Then
                 isUpdating = True
-                Dim spacing As Double = CDbl(DockingPaneLoader.ConnectAssembly(box.Text)) / CDbl(DockingPaneLoader.ConnectAssembly(TextBox1.Text))
+                Dim spacing As Double = CDbl(ContextDictionary.ConnectAssembly(box.Text)) / CDbl(ContextDictionary.ConnectAssembly(TextBox1.Text))
                 txtXmlArea.Text = spacing.ToString()
                 isUpdating = False
             End If
@@ -440,7 +440,7 @@ Partial Public Class ActivatorDictionary
                 target = New ViewQueue
                 target.uriDisposed = pickPt.X
                 target.uriLength = pickPt.Y
-                startIndex = CInt(DockingPaneLoader.fe.FreeView(SymbolSet.FreeView(), target))
+                startIndex = CInt(ContextDictionary.fe.FreeView(SymbolSet.FreeView(), target))
                 isValid = True
                 ' -1 means the point is not on the boundary. Answering No ends selection and
                 ' leaves SymbolIDs as it was.
@@ -606,7 +606,7 @@ Partial Public Class ActivatorDictionary
                 target = New ViewQueue
                 target.uriDisposed = pickPt.X
                 target.uriLength = pickPt.Y
-                pointIndex = CInt(DockingPaneLoader.fe.FreeView(SymbolSet.FreeView(), target))
+                pointIndex = CInt(ContextDictionary.fe.FreeView(SymbolSet.FreeView(), target))
                 canAdd = True
                 If pointIndex = -1 Then
                     answer = MessageBox.Show(CStr("所选点不在边界上。" & (ComponentInvoker.uriDisposed & "是否重新选择？")), "警告", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)

@@ -30,7 +30,7 @@ Module AspectContext
                 ch.userDataCache = PackageScope.aaa(150088)
                 ch.aw = nec(CInt(gbglov))
 
-                eineZuDoa = DockingPaneLoader.fe.DetachTreeNode(blanko, ch)
+                eineZuDoa = ContextDictionary.fe.DetachTreeNode(blanko, ch)
 
                 ' When the lookup in blanko returns this value, the entry is looked up in lovCut,
                 ' and the lovCut entry at the index found is added to blanko.
@@ -39,7 +39,7 @@ Module AspectContext
                     ' Any exception here is swallowed, so that entry is left out and the loop goes
                     ' on.
                     Try
-                        eineZuDoa = DockingPaneLoader.fe.DetachTreeNode(lovCut, ch)
+                        eineZuDoa = ContextDictionary.fe.DetachTreeNode(lovCut, ch)
                         PaneCollection.FreeView(blanko, ToolbarConverter.FreeView(lovCut, CInt(eineZuDoa)))
                     Catch ex As Exception
                     End Try

@@ -90,7 +90,7 @@ Module ComponentInvoker
     Function DetachTreeNode() As Boolean
         Dim result As Boolean = PackageScope.FreeView(96116) <> 0
 
-        FormDesigner.DeleteLine(FormDesigner.zx(PackageScope.FreeView(96120), DockingPaneLoader.fo))
+        FormDesigner.DeleteLine(FormDesigner.zx(PackageScope.FreeView(96120), ContextDictionary.fo))
         ' varValue is read from the same key that the branch below writes back.
         Dim varValue As Integer = ReferenceInvoker.FreeView(IconConverter.FreeView(PcitureStream.FreeView(NodeEventArgs.FreeView(21486))))
 
@@ -114,7 +114,7 @@ Module ComponentInvoker
         Dim as1 As List(Of Integer) = EmulatorInfo.FreeView()
         by = DiskType.FreeView()
         ids = ReferenceManager.FreeView()
-        Dim source As Object = DockingPaneLoader.fp
+        Dim source As Object = ContextDictionary.fp
         Dim args As Object() = New Object(PackageScope.FreeView(96136) - 1) {}
         args(PackageScope.FreeView(96140)) = PackageScope.FreeView(96144)
         userKey = DomainSettings.FreeView(PaneStack.FreeView(source, args, Nothing))

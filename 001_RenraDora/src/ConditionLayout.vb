@@ -170,7 +170,7 @@ Module ConditionLayout
                 pos = DialogScope.FreeView(text)
             End If
             head = CommandDictionary.FreeView(text, PackageScope.FreeView(87712), pos)
-            letter = OutlineSet.FreeView(DockingPaneLoader.fe.FreeView(head, prefix) - PackageScope.FreeView(87716))
+            letter = OutlineSet.FreeView(ContextDictionary.fe.FreeView(head, prefix) - PackageScope.FreeView(87716))
             nextLetter = NodeEventArgs.FreeView(226)
             If GroupHelper.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(87720))), NodeEventArgs.FreeView(10602)) Then
                 prefix = MenuItemSettings.FreeView(prefix, letter, NodeEventArgs.FreeView(10602))
@@ -181,7 +181,7 @@ Module ConditionLayout
                     pos = DialogScope.FreeView(text)
                 End If
                 head = CommandDictionary.FreeView(text, PackageScope.FreeView(87728), pos)
-                nextLetter = OutlineSet.FreeView(DockingPaneLoader.fe.FreeView(head, prefix) - PackageScope.FreeView(87732))
+                nextLetter = OutlineSet.FreeView(ContextDictionary.fe.FreeView(head, prefix) - PackageScope.FreeView(87732))
             End If
             If GroupHelper.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(87736))), NodeEventArgs.FreeView(10602)) Then
                 key = MenuItemSettings.FreeView(prefix, nextLetter, NodeEventArgs.FreeView(13496))
@@ -189,7 +189,7 @@ Module ConditionLayout
                 key = MenuItemSettings.FreeView(prefix, letter, NodeEventArgs.FreeView(7824))
             End If
             If GroupHelper.FreeView(text, key) Then
-                tail = DialogTable.FreeView(OutlineSet.FreeView(DockingPaneLoader.fe.FreeView(text, key) - PackageScope.FreeView(87740)))
+                tail = DialogTable.FreeView(OutlineSet.FreeView(ContextDictionary.fe.FreeView(text, key) - PackageScope.FreeView(87740)))
             Else
                 tail = PackageScope.aaa(87744)
             End If
@@ -389,7 +389,7 @@ Module ConditionLayout
                     item.aw = owner
                     ' item is added only when its lookup in items returns the constant, so
                     ' points already held are not added a second time.
-                    If DockingPaneLoader.fe.FreeView(items, item) = PackageScope.FreeView(90148) Then
+                    If ContextDictionary.fe.FreeView(items, item) = PackageScope.FreeView(90148) Then
                         PaneCollection.FreeView(items, item)
                     End If
                 Next
@@ -471,12 +471,12 @@ Module ConditionLayout
                 item.aw = owner
                 ' Only points not yet in items are looked up in x, so one entry from x is
                 ' added at most once per object.
-                pos = DockingPaneLoader.fe.DetachTreeNode(items, item)
+                pos = ContextDictionary.fe.DetachTreeNode(items, item)
                 If pos = PackageScope.FreeView(90284) Then
                     ' Any exception from the lookup in x or from the add is caught and
                     ' ignored. That point is then left out of items.
                     Try
-                        pos = DockingPaneLoader.fe.DetachTreeNode(x, item)
+                        pos = ContextDictionary.fe.DetachTreeNode(x, item)
                         PaneCollection.FreeView(items, ToolbarConverter.FreeView(x, CInt(pos)))
                     Catch ex As Exception
                     End Try
@@ -582,7 +582,7 @@ Module ConditionLayout
                     item.uriLength = ToolbarConverter.FreeView(source, CInt(j)).uriLength
                     item.userDataCache = PackageScope.aaa(90432)
                     item.aw = owner
-                    If DockingPaneLoader.fe.FreeView(items, item) = PackageScope.FreeView(90440) Then
+                    If ContextDictionary.fe.FreeView(items, item) = PackageScope.FreeView(90440) Then
                         PaneCollection.FreeView(items, item)
                     End If
                 Next

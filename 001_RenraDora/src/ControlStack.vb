@@ -129,13 +129,13 @@ Public Class ControlStack
             Dim numRow As Int64 = CLng((dblY1 - dblY2) / gxCelDrw + 1)
             Dim numCelCnt As Int64 = numCol * numRow
             Dim numCnt As Int64 = 0
-            Dim cadFile As String = CStr(DockingPaneLoader.fp(9))
+            Dim cadFile As String = CStr(ContextDictionary.fp(9))
             Dim fileCheck As Boolean = ReferenceSerializer.FreeView(cadFile, False)
             Dim rc As DialogResult = MessageBox.Show(NodeEventArgs.FreeView(38631) & ComponentInvoker.uriDisposed & NodeEventArgs.FreeView(38196) & numCelCnt & NodeEventArgs.FreeView(38229), "Grid Scale Factor", _
                                             MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             If rc = Windows.Forms.DialogResult.OK Then
-                Dim dataFolder As String = CStr(DockingPaneLoader.fp(56))
+                Dim dataFolder As String = CStr(ContextDictionary.fp(56))
                 Dim folderCheck As Boolean = SelectionToken.FreeView(dataFolder)
                 ' The cancel flag is read before any cell is placed and again after each cell.
                 ' Leaving early keeps the cells already placed and skips the final progress call
@@ -246,7 +246,7 @@ Public Class ControlStack
         ptIns(0) = dblX
         ptIns(1) = dblY
         ptIns(2) = 0
-        Dim ptlayer As String = CStr(DockingPaneLoader.fp(34))
+        Dim ptlayer As String = CStr(ContextDictionary.fp(34))
         Dim fileName As String = strFile
 
         Dim vports As ViewQueue

@@ -37,7 +37,7 @@ Module DeploymentLoader
         attrValues = DiskType.FreeView()
         designers = DialogEventArgs.FreeView()
         modeName = helper.kr
-        DockingPaneLoader.ResolveComponent()
+        ContextDictionary.ResolveComponent()
         ids = helper.kq
         ids = ConditionLayout.FreeView(ids)
         Dim tr As Transaction
@@ -62,12 +62,12 @@ Module DeploymentLoader
         indexArgs(PackageScope.FreeView(122584)) = PackageScope.FreeView(122588)
         ' colorValue is one of three fixed values, chosen by which setting modeName matches. The
         ' loop below applies it to every selected outline.
-        If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(122592) <> 0) Then
+        If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(122592) <> 0) Then
             colorValue = PackageScope.FreeView(122596)
         Else
             indexArgs = New Object(PackageScope.FreeView(122600) - 1) {}
             indexArgs(PackageScope.FreeView(122604)) = PackageScope.FreeView(122608)
-            If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(122612) <> 0) Then
+            If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(122612) <> 0) Then
                 colorValue = PackageScope.FreeView(122616)
             Else
                 colorValue = PackageScope.FreeView(122620)
@@ -83,7 +83,7 @@ Module DeploymentLoader
             SolutionSettings.FreeView(modeName, ids, Nothing)
             indexArgs = New Object(PackageScope.FreeView(122632) - 1) {}
             indexArgs(PackageScope.FreeView(122636)) = PackageScope.FreeView(122640)
-            selectionMode = ReferenceInvoker.FreeView(IconConverter.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)))
+            selectionMode = ReferenceInvoker.FreeView(IconConverter.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
             doc = DriveStream.FreeView(AssistantEventArgs.FreeView())
             db = ImageInvoker.FreeView(doc)
             totalCount = PackageScope.FreeView(122644)
@@ -91,13 +91,13 @@ Module DeploymentLoader
             emptyItem = Nothing
             indexArgs = New Object(PackageScope.FreeView(122648) - 1) {}
             indexArgs(PackageScope.FreeView(122652)) = PackageScope.FreeView(122656)
-            settingText = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
-            bookmarkLists = ConnectionInvoker.FreeView(DockingPaneLoader.FreeView(settingText))
+            settingText = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
+            bookmarkLists = ConnectionInvoker.FreeView(ContextDictionary.FreeView(settingText))
             message = NodeEventArgs.FreeView(13711)
             CommandResolver.FreeView(message, PackageScope.FreeView(122660), ResourceInfo.FreeView(ids) - PackageScope.FreeView(122664))
             indexArgs = New Object(PackageScope.FreeView(122668) - 1) {}
             indexArgs(PackageScope.FreeView(122672)) = PackageScope.FreeView(122676)
-            settingText = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+            settingText = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
             SolutionSettings.FreeView(settingText)
             queueItems = ReferenceSerializer.FreeView(settingText, PackageScope.FreeView(122680) <> 0)
             ConnectionDesigner.FreeView(ids, selectionMode, queueItems, bookmarkLists, message)
@@ -143,12 +143,12 @@ Module DeploymentLoader
             ' ConnectionDesigner used above.
             indexArgs = New Object(PackageScope.FreeView(122736) - 1) {}
             indexArgs(PackageScope.FreeView(122740)) = PackageScope.FreeView(122744)
-            settingText = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+            settingText = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
             queueItems = ReferenceSerializer.FreeView(settingText, PackageScope.FreeView(122748) <> 0)
             indexArgs = New Object(PackageScope.FreeView(122752) - 1) {}
             indexArgs(PackageScope.FreeView(122756)) = PackageScope.FreeView(122760)
-            settingText = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
-            bookmarkLists = DockingPaneLoader.FreeView(settingText)
+            settingText = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
+            bookmarkLists = ContextDictionary.FreeView(settingText)
 
             Try
                 ' The start rules are applied to every designer before any number is given. A
@@ -162,11 +162,11 @@ Module DeploymentLoader
 
             indexArgs = New Object(PackageScope.FreeView(122772) - 1) {}
             indexArgs(PackageScope.FreeView(122776)) = PackageScope.FreeView(122780)
-            folderText = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+            folderText = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
             SelectionToken.FreeView(folderText)
             indexArgs = New Object(PackageScope.FreeView(122784) - 1) {}
             indexArgs(PackageScope.FreeView(122788)) = PackageScope.FreeView(122792)
-            prefixText = PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+            prefixText = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
             SelectionToken.FreeView(prefixText)
             SelectionToken.acy(prefixText)
             numberCount = PackageScope.FreeView(122796)
@@ -188,7 +188,7 @@ Module DeploymentLoader
                 CommandResolver.FreeView(message, PackageScope.FreeView(122828), CommandFactory.FreeView(queueItems))
                 blockIds = ReferenceManager.FreeView()
                 For itemIndex As Integer = PackageScope.FreeView(122832) To CommandFactory.FreeView(queueItems) - PackageScope.FreeView(122836) Step PackageScope.FreeView(122868)
-                    DockingPaneLoader.acm()
+                    ContextDictionary.acm()
                     item = ToolbarConverter.FreeView(queueItems, itemIndex)
                     CommandResolver.FreeView(message, PackageScope.FreeView(122840), CommandFactory.FreeView(queueItems), itemIndex)
                     If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122844) <> 0, PackageScope.FreeView(122848) <> 0) Then
@@ -230,7 +230,7 @@ Module DeploymentLoader
                 Next
                 indexArgs = New Object(PackageScope.FreeView(122872) - 1) {}
                 indexArgs(PackageScope.FreeView(122876)) = PackageScope.FreeView(122880)
-                SolutionSettings.FreeView(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)), blockIds, Nothing)
+                SolutionSettings.FreeView(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)), blockIds, Nothing)
             Catch ex As System.Exception
             End Try
 
@@ -241,7 +241,7 @@ Module DeploymentLoader
             ' In this mode outlines are numbered level by level, and a field from each designer's
             ' data picks which of three answers drives the recursive pass. Otherwise all ids are
             ' numbered in one flat pass.
-            If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(122900) <> 0) Then
+            If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(122900) <> 0) Then
                 CommandResolver.FreeView(message, PackageScope.FreeView(122904), totalCount)
                 For Each designer As SymbolDesigner In designers
                     groupList = DialogEventArgs.FreeView()
@@ -280,7 +280,7 @@ Module DeploymentLoader
             indexArgs = New Object(PackageScope.FreeView(122996) - 1) {}
             indexArgs(PackageScope.FreeView(123000)) = PackageScope.FreeView(123004)
             ' Areas and lengths are worked out only when this check on modeName passes.
-            If PaneEditor.FreeView(Control.FreeView(TreeNodeContext.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(123008) <> 0))) Then
+            If PaneEditor.FreeView(Control.FreeView(TreeNodeContext.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(123008) <> 0))) Then
                 FreeView(designers, modeName)
             End If
             rowValues = DiskType.FreeView()
@@ -349,7 +349,7 @@ Module DeploymentLoader
             message = DomainSettings.FreeView(DatabaseSite.FreeView(DatabaseSite.FreeView(DatabaseSite.FreeView(message, ComponentInvoker.uriDisposed), NodeEventArgs.FreeView(14110)), numberCount))
             SelectionManager.FreeView(pane.FreeView(), message)
             DatabaseSerializer.FreeView(pane)
-            DockingPaneLoader.DeleteLine()
+            ContextDictionary.DeleteLine()
         End If
     End Sub
 
@@ -366,43 +366,43 @@ Module DeploymentLoader
         useText = (PackageScope.FreeView(123212) And &HFF) <> 0
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(123216) - 1) {}
         indexArgs(PackageScope.FreeView(123220)) = PackageScope.FreeView(123224)
-        If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(123228) <> 0) Then
+        If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(123228) <> 0) Then
             fieldName = NodeEventArgs.FreeView(13466)
             indexArgs = New Object(PackageScope.FreeView(123232) - 1) {}
             indexArgs(PackageScope.FreeView(123236)) = PackageScope.FreeView(123240)
-            values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)))
+            values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
             ' If the first value list comes back with the count given by this constant, a second
             ' list is read and useText changes. Matching then uses the other form of the value.
             If MenuType.FreeView(values) = PackageScope.FreeView(123244) Then
                 indexArgs = New Object(PackageScope.FreeView(123248) - 1) {}
                 indexArgs(PackageScope.FreeView(123252)) = PackageScope.FreeView(123256)
-                values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)), PackageScope.FreeView(123260) <> 0)
+                values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)), PackageScope.FreeView(123260) <> 0)
                 useText = (PackageScope.FreeView(123264) And &HFF) <> 0
             End If
         Else
             indexArgs = New Object(PackageScope.FreeView(123268) - 1) {}
             indexArgs(PackageScope.FreeView(123272)) = PackageScope.FreeView(123276)
-            If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(123280) <> 0) Then
+            If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(123280) <> 0) Then
                 fieldName = NodeEventArgs.FreeView(13457)
                 indexArgs = New Object(PackageScope.FreeView(123284) - 1) {}
                 indexArgs(PackageScope.FreeView(123288)) = PackageScope.FreeView(123292)
-                values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)))
+                values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
             Else
                 indexArgs = New Object(PackageScope.FreeView(123296) - 1) {}
                 indexArgs(PackageScope.FreeView(123300)) = PackageScope.FreeView(123304)
-                If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(123308) <> 0) Then
+                If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(123308) <> 0) Then
                     fieldName = NodeEventArgs.FreeView(13482)
                     indexArgs = New Object(PackageScope.FreeView(123312) - 1) {}
                     indexArgs(PackageScope.FreeView(123316)) = PackageScope.FreeView(123320)
-                    values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)))
+                    values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
                 Else
                     indexArgs = New Object(PackageScope.FreeView(123324) - 1) {}
                     indexArgs(PackageScope.FreeView(123328)) = PackageScope.FreeView(123332)
-                    If FormHelper.FreeView(modeName, PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing), PackageScope.FreeView(123336) <> 0) Then
+                    If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(123336) <> 0) Then
                         fieldName = NodeEventArgs.FreeView(13473)
                         indexArgs = New Object(PackageScope.FreeView(123340) - 1) {}
                         indexArgs(PackageScope.FreeView(123344)) = PackageScope.FreeView(123348)
-                        values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)))
+                        values = FreeView(fieldName, PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
                     End If
                 End If
             End If
@@ -424,7 +424,7 @@ Module DeploymentLoader
                     For Each designer As SymbolDesigner In found
                         DockingPaneType.FreeView(designers, designer)
                     Next
-                    found = DockingPaneLoader.fe.FreeView(found, PackageScope.FreeView(123368))
+                    found = ContextDictionary.fe.FreeView(found, PackageScope.FreeView(123368))
                     CommandInvoker.FreeView(designers, found)
                     FreeView(found, PackageScope.FreeView(123372), If(ProjectTable.FreeView(found) = PackageScope.FreeView(123376), 1, 0) = PackageScope.FreeView(123380))
                 Else
@@ -466,12 +466,12 @@ Module DeploymentLoader
         Dim pline As Polyline
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(123396) - 1) {}
         indexArgs(PackageScope.FreeView(123400)) = PackageScope.FreeView(123404)
-        layerName = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+        layerName = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
         SolutionSettings.FreeView(layerName)
         templateIds = SolutionSettings.acv(layerName)
         indexArgs = New Object(PackageScope.FreeView(123408) - 1) {}
         indexArgs(PackageScope.FreeView(123412)) = PackageScope.FreeView(123416)
-        ContextStack.FreeView(templateIds, SolutionSettings.acv(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))))
+        ContextStack.FreeView(templateIds, SolutionSettings.acv(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))))
 
         For designerIndex As Long = PackageScope.FreeView(123420) To ProjectTable.FreeView(designers) - PackageScope.FreeView(123424) Step PackageScope.FreeView(123524)
             designer = ContextEditor.FreeView(designers, CInt(designerIndex))
@@ -519,7 +519,7 @@ Module DeploymentLoader
                             ' A template outline is added at the first of its vertices found in
                             ' the designer's list. Exit For then ends its walk, so the same
                             ' outline is not added twice.
-                            If DockingPaneLoader.fe.FreeView(designer.FreeView(), current) <> PackageScope.FreeView(123500) Then
+                            If ContextDictionary.fe.FreeView(designer.FreeView(), current) <> PackageScope.FreeView(123500) Then
                                 ResourceManager.FreeView(layerIds, TextFileToken.FreeView(pline))
                                 Exit For
                             End If
@@ -574,7 +574,7 @@ Module DeploymentLoader
         Dim markId As ObjectId
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(123528) - 1) {}
         indexArgs(PackageScope.FreeView(123532)) = PackageScope.FreeView(123536)
-        layerName = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+        layerName = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
         SolutionSettings.FreeView(layerName)
         tr = ImageType.FreeView(NetworkResolver.FreeView(db))
         Using tr
@@ -622,7 +622,7 @@ Module DeploymentLoader
                         ' Outside the fixed mode, the mark type is chosen per segment by the fe
                         ' test on the two points against the items already numbered.
                         If markMode <> PackageScope.FreeView(123616) Then
-                            If DockingPaneLoader.fe.FreeView(current, nextPoint, queueItems, modeName) Then
+                            If ContextDictionary.fe.FreeView(current, nextPoint, queueItems, modeName) Then
                                 markMode = PackageScope.FreeView(123620)
                             Else
                                 markMode = PackageScope.FreeView(123624)
@@ -653,7 +653,7 @@ Module DeploymentLoader
             Next
             DiskInfo.FreeView(tr)
         End Using
-        DockingPaneLoader.FreeView(createdIds, Nothing)
+        ContextDictionary.FreeView(createdIds, Nothing)
         SolutionSettings.FreeView(layerName, createdIds, Nothing)
     End Sub
 
@@ -708,7 +708,7 @@ Module DeploymentLoader
                 If TypeOf ent Is Polyline Then
                     pline = CType(ent, Polyline)
                     If NodeOptions.FreeView(pline) Then
-                        area = DockingPaneLoader.fe.aap(designer.FreeView())
+                        area = ContextDictionary.fe.aap(designer.FreeView())
                         ' Outlines whose area from fe.aap is below the threshold have their vertex
                         ' list passed to ControlList.FreeView first. Every start index chosen
                         ' below refers to the list after that step.
@@ -721,9 +721,9 @@ Module DeploymentLoader
                         separators(PackageScope.FreeView(124560)) = NodeEventArgs.FreeView(5874)
                         fields = DockingPaneSet.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(124552))), separators, PackageScope.FreeView(124564))
                         ' The start rule comes from a fixed field of the split data string and is
-                        ' kept in DockingPaneLoader.uriAvailable.
-                        DockingPaneLoader.uriAvailable = ConditionLoader.FreeView(fields(PackageScope.FreeView(124568)))
-                        If DockingPaneLoader.uriAvailable = PackageScope.FreeView(124572) Then
+                        ' kept in ContextDictionary.uriAvailable.
+                        ContextDictionary.uriAvailable = ConditionLoader.FreeView(fields(PackageScope.FreeView(124568)))
+                        If ContextDictionary.uriAvailable = PackageScope.FreeView(124572) Then
                             For vertexIndex = PackageScope.FreeView(124576) To lastVertex Step PackageScope.FreeView(124588)
                                 point = designer.FreeView(vertexIndex)
                                 If vertexIndex = PackageScope.FreeView(124580) Then
@@ -743,12 +743,12 @@ Module DeploymentLoader
                             ' the start moved.
                             DeploymentAttribute.FreeView(TextFileToken.FreeView(pline), keys, values)
                             vertexList = designer.FreeView()
-                            reordered = DockingPaneLoader.fe.FreeView(vertexList, bestIndex)
+                            reordered = ContextDictionary.fe.FreeView(vertexList, bestIndex)
                             designer.FreeView(vertexList)
                             ' The old list is set first and the reordered one second, so the
                             ' designer keeps the reordered list.
                             designer.FreeView(reordered)
-                        ElseIf DockingPaneLoader.uriAvailable = PackageScope.FreeView(124600) Then
+                        ElseIf ContextDictionary.uriAvailable = PackageScope.FreeView(124600) Then
                             For vertexIndex = PackageScope.FreeView(124604) To lastVertex Step PackageScope.FreeView(124616)
                                 point = designer.FreeView(vertexIndex)
                                 If vertexIndex = PackageScope.FreeView(124608) Then
@@ -765,10 +765,10 @@ Module DeploymentLoader
                             DatabaseList.FreeView(values, bestIndex)
                             DeploymentAttribute.FreeView(TextFileToken.FreeView(pline), keys, values)
                             vertexList = designer.FreeView()
-                            reordered = DockingPaneLoader.fe.FreeView(vertexList, bestIndex)
+                            reordered = ContextDictionary.fe.FreeView(vertexList, bestIndex)
                             designer.FreeView(vertexList)
                             designer.FreeView(reordered)
-                        ElseIf DockingPaneLoader.uriAvailable = PackageScope.FreeView(124628) Then
+                        ElseIf ContextDictionary.uriAvailable = PackageScope.FreeView(124628) Then
                             ' The start here is the vertex that fe.FreeView matches to a point
                             ' built from two corners of the outline's extents. One corner supplies
                             ' uriDisposed and the other supplies uriLength.
@@ -778,17 +778,17 @@ Module DeploymentLoader
                             extents = XmlFileStream.FreeView(pline)
                             corner = ImageDictionary.FreeView(extents)
                             bestPoint.uriLength = PartitionType.FreeView(corner)
-                            bestIndex = DockingPaneLoader.fe.FreeView(bestPoint, designer.FreeView())
+                            bestIndex = ContextDictionary.fe.FreeView(bestPoint, designer.FreeView())
                             PaneOptions.FreeView(keys, PackageScope.FreeView(124632))
                             DatabaseList.FreeView(values, NodeEventArgs.FreeView(14256))
                             PaneOptions.FreeView(keys, PackageScope.FreeView(124636))
                             DatabaseList.FreeView(values, bestIndex)
                             DeploymentAttribute.FreeView(TextFileToken.FreeView(pline), keys, values)
                             vertexList = designer.FreeView()
-                            reordered = DockingPaneLoader.fe.FreeView(vertexList, bestIndex)
+                            reordered = ContextDictionary.fe.FreeView(vertexList, bestIndex)
                             designer.FreeView(vertexList)
                             designer.FreeView(reordered)
-                        ElseIf DockingPaneLoader.uriAvailable = PackageScope.FreeView(124640) Then
+                        ElseIf ContextDictionary.uriAvailable = PackageScope.FreeView(124640) Then
                             ' The loop ends only when a picked point matches a vertex or the
                             ' answer to the retry message stops it. A pick that returns any other
                             ' status simply prompts again.
@@ -853,7 +853,7 @@ Module DeploymentLoader
                                     pickedPoint = Nothing
                                     pickedPoint.uriDisposed = GroupStream.FreeView(picked)
                                     pickedPoint.uriLength = PartitionType.FreeView(picked)
-                                    pickedIndex = CInt(DockingPaneLoader.fe.FreeView(designer.FreeView(), pickedPoint))
+                                    pickedIndex = CInt(ContextDictionary.fe.FreeView(designer.FreeView(), pickedPoint))
                                     If pickedIndex <> PackageScope.FreeView(124928) Then
                                         Exit Do
                                     End If
@@ -869,7 +869,7 @@ Module DeploymentLoader
                             DatabaseList.FreeView(values, pickedIndex)
                             DeploymentAttribute.FreeView(TextFileToken.FreeView(pline), keys, values)
                             vertexList = designer.FreeView()
-                            reordered = DockingPaneLoader.fe.FreeView(vertexList, pickedIndex)
+                            reordered = ContextDictionary.fe.FreeView(vertexList, pickedIndex)
                             designer.FreeView(vertexList)
                             designer.FreeView(reordered)
                             ' PaneList.FreeView(pline) runs once, after the prompt loop. The
@@ -910,7 +910,7 @@ Module DeploymentLoader
         Dim layout As ServerLayout
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(124972) - 1) {}
         indexArgs(PackageScope.FreeView(124976)) = PackageScope.FreeView(124980)
-        ids = SolutionSettings.acv(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing)))
+        ids = SolutionSettings.acv(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
         For index As Long = PackageScope.FreeView(124984) To ResourceInfo.FreeView(ids) - PackageScope.FreeView(124988) Step PackageScope.FreeView(125000)
             layout = Nothing
             vertices = DiskToken.FreeView()
@@ -972,7 +972,7 @@ Module DeploymentLoader
         Dim children As List(Of SymbolDesigner)
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(125316) - 1) {}
         indexArgs(PackageScope.FreeView(125320)) = PackageScope.FreeView(125324)
-        layerName = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, indexArgs, Nothing))
+        layerName = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
         SolutionSettings.FreeView(layerName)
         ReferenceSerializer.FreeView(PackageScope.FreeView(125328) <> 0)
 
@@ -1032,7 +1032,7 @@ Module DeploymentLoader
             End If
 
             For vertexIndex As Integer = PackageScope.FreeView(125460) To CommandFactory.FreeView(designer.FreeView()) - PackageScope.FreeView(125464) Step PackageScope.FreeView(125672)
-                DockingPaneLoader.acm()
+                ContextDictionary.acm()
                 vertex = designer.FreeView(vertexIndex)
                 CommandResolver.FreeView(message, PackageScope.FreeView(125468), total, counter)
                 If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(125472) <> 0, PackageScope.FreeView(125476) <> 0) Then
@@ -1041,7 +1041,7 @@ Module DeploymentLoader
                 ' counter advances once for every vertex visited, including vertices skipped later
                 ' because their entry is final.
                 counter = counter + PackageScope.FreeView(125480)
-                foundIndex = CInt(DockingPaneLoader.fe.DetachTreeNode(queueItems, vertex))
+                foundIndex = CInt(ContextDictionary.fe.DetachTreeNode(queueItems, vertex))
                 If numbered And If(byLayout, 1, 0) = PackageScope.FreeView(125484) Then
                     ' A vertex already in queueItems whose az is set does not trigger the region
                     ' pass.
@@ -1064,7 +1064,7 @@ Module DeploymentLoader
                             ' variable is numberCount, which the summary report prints later.
                             For position = PackageScope.FreeView(125508) To CommandFactory.FreeView(regionLayout.uriDisposed) - PackageScope.FreeView(125512) Step PackageScope.FreeView(125564)
                                 regionVertex = ToolbarConverter.FreeView(regionLayout.uriDisposed, position)
-                                matchIndex = CInt(DockingPaneLoader.fe.DetachTreeNode(queueItems, regionVertex))
+                                matchIndex = CInt(ContextDictionary.fe.DetachTreeNode(queueItems, regionVertex))
                                 If matchIndex <> PackageScope.FreeView(125516) Then
                                     matchItem = ToolbarConverter.FreeView(queueItems, matchIndex)
                                     If matchItem.az Then
@@ -1073,7 +1073,7 @@ Module DeploymentLoader
                                     ' An entry whose au passes fe.FreeView's check gets the next
                                     ' letter with its prefix. Every other entry gets the next
                                     ' number.
-                                    If DockingPaneLoader.fe.FreeView(matchItem.au) = PackageScope.aaa(125520) Then
+                                    If ContextDictionary.fe.FreeView(matchItem.au) = PackageScope.aaa(125520) Then
                                         matchItem.au = OutlineProvider.FreeView(NodeEventArgs.FreeView(7827), OutlineSet.FreeView(nextLetter))
                                         nextLetter = nextLetter + PackageScope.FreeView(125528)
                                     Else
@@ -1109,7 +1109,7 @@ Module DeploymentLoader
                 ' The region pass above may have appended this very vertex to queueItems, so its
                 ' index is looked up again. Reusing the earlier foundIndex would add the vertex a
                 ' second time.
-                foundIndex = CInt(DockingPaneLoader.fe.DetachTreeNode(queueItems, vertex))
+                foundIndex = CInt(ContextDictionary.fe.DetachTreeNode(queueItems, vertex))
                 If foundIndex = PackageScope.FreeView(125572) Then
                     vertexTable = QueueCollection.FreeView()
                     If numbered Then
@@ -1212,10 +1212,10 @@ Module DeploymentLoader
                 If item.az Then
                     Continue For
                 End If
-                If DockingPaneLoader.fe.FreeView(item.au) = PackageScope.aaa(126124) And item.aq = letterValue And If(DockingPaneLoader.fe.aaq(item.au) < limit, 1, 0) = PackageScope.FreeView(126132) Then
+                If ContextDictionary.fe.FreeView(item.au) = PackageScope.aaa(126124) And item.aq = letterValue And If(ContextDictionary.fe.aaq(item.au) < limit, 1, 0) = PackageScope.FreeView(126132) Then
                     ' The new value keeps the prefix from NodeEventArgs.FreeView(7827) and changes
                     ' only the numeric part.
-                    Dim nextValue As Integer = DockingPaneLoader.fe.aaq(item.au) + PackageScope.FreeView(126136)
+                    Dim nextValue As Integer = ContextDictionary.fe.aaq(item.au) + PackageScope.FreeView(126136)
                     item.au = OutlineProvider.FreeView(NodeEventArgs.FreeView(7827), ServerToken.FreeView(nextValue))
                     item.ay = PackageScope.FreeView(126140) <> 0
                     FormSet.FreeView(items, index, item)
@@ -1240,8 +1240,8 @@ Module DeploymentLoader
                 ' groupType, or one of the two fixed groupType/aq pairings", and that whole test
                 ' must hold together with the aaq limit check and the abh check. Entries outside
                 ' the group are never shifted.
-                If (item.aq = groupType Or groupType = PackageScope.FreeView(126160) And item.aq = PackageScope.FreeView(126164) Or groupType = PackageScope.FreeView(126168) And item.aq = PackageScope.FreeView(126172)) And If(DockingPaneLoader.fe.aaq(item.au) < limit, 1, 0) = PackageScope.FreeView(126176) And If(IconSet.abh(item.au) = PackageScope.aaa(126180), 1, 0) = PackageScope.FreeView(126188) Then
-                    Dim nextValue As Integer = DockingPaneLoader.fe.aaq(item.au) + PackageScope.FreeView(126192)
+                If (item.aq = groupType Or groupType = PackageScope.FreeView(126160) And item.aq = PackageScope.FreeView(126164) Or groupType = PackageScope.FreeView(126168) And item.aq = PackageScope.FreeView(126172)) And If(ContextDictionary.fe.aaq(item.au) < limit, 1, 0) = PackageScope.FreeView(126176) And If(IconSet.abh(item.au) = PackageScope.aaa(126180), 1, 0) = PackageScope.FreeView(126188) Then
+                    Dim nextValue As Integer = ContextDictionary.fe.aaq(item.au) + PackageScope.FreeView(126192)
                     ' Numeric entries are rewritten without a prefix.
                     item.au = ServerToken.FreeView(nextValue)
                     item.ay = PackageScope.FreeView(126196) <> 0
@@ -1366,7 +1366,7 @@ Module DeploymentLoader
                         ' A polyline gets an area only when NodeOptions.FreeView(pline) holds;
                         ' otherwise area stays at its default.
                         If NodeOptions.FreeView(pline) Then
-                            area = DockingPaneLoader.fe.FreeView(current)
+                            area = ContextDictionary.fe.FreeView(current)
                         End If
                         length = DiskDictionary.DetachTreeNode(current.ToList())
                     End If

@@ -44,12 +44,12 @@ Module PageDictionary
                 N.uriLength = ToolbarConverter.FreeView(ViewList, CInt(i)).uriLength
                 N.userDataCache = PackageScope.aaa(91148)
                 N.aw = BlckID
-                Index = DockingPaneLoader.fe.DetachTreeNode(ProjectPath, N)
+                Index = ContextDictionary.fe.DetachTreeNode(ProjectPath, N)
                 If Index = PackageScope.FreeView(91156) Then 'New View Points Must be saved for Division
                     Try
                         ' When the lookup or add fails, the catch still adds N, with au set, so no
                         ' view point of the block is dropped.
-                        Index = DockingPaneLoader.fe.DetachTreeNode(ViewPool, N)
+                        Index = ContextDictionary.fe.DetachTreeNode(ViewPool, N)
                         ' The entry taken from ViewPool is recorded, not N.
                         PaneCollection.FreeView(ProjectPath, ToolbarConverter.FreeView(ViewPool, CInt(Index)))
 

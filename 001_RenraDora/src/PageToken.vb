@@ -31,33 +31,33 @@ Partial Public Class PageToken
 
         ctrl = ""
         ' Each pair of lookups adds one layer name, and only when the first lookup is not empty.
-        If DockingPaneLoader.fp(PackageScope.FreeView(154296)) <> "" Then
-            Dim x As String = CStr(DockingPaneLoader.fp(PackageScope.FreeView(154312)))
+        If ContextDictionary.fp(PackageScope.FreeView(154296)) <> "" Then
+            Dim x As String = CStr(ContextDictionary.fp(PackageScope.FreeView(154312)))
             Dim d As Boolean = SolutionSettings.FreeView(x)
             Dim rb2 As Integer = ComboBox1.Items.Add(x)
         End If
-        If DockingPaneLoader.fp(PackageScope.FreeView(154324)) <> "" Then
-            Dim x As String = CStr(DockingPaneLoader.fp(PackageScope.FreeView(154340)))
+        If ContextDictionary.fp(PackageScope.FreeView(154324)) <> "" Then
+            Dim x As String = CStr(ContextDictionary.fp(PackageScope.FreeView(154340)))
             Dim d As Boolean = SolutionSettings.FreeView(x)
             Dim rb2 As Integer = ComboBox1.Items.Add(x)
         End If
-        If DockingPaneLoader.fp(PackageScope.FreeView(154352)) <> "" Then
-            Dim x As String = CStr(DockingPaneLoader.fp(PackageScope.FreeView(154368)))
+        If ContextDictionary.fp(PackageScope.FreeView(154352)) <> "" Then
+            Dim x As String = CStr(ContextDictionary.fp(PackageScope.FreeView(154368)))
             Dim d As Boolean = SolutionSettings.FreeView(x)
             Dim rb2 As Integer = ComboBox1.Items.Add(x)
         End If
-        If DockingPaneLoader.fp(PackageScope.FreeView(154380)) <> "" Then
-            Dim x As String = CStr(DockingPaneLoader.fp(PackageScope.FreeView(154396)))
+        If ContextDictionary.fp(PackageScope.FreeView(154380)) <> "" Then
+            Dim x As String = CStr(ContextDictionary.fp(PackageScope.FreeView(154396)))
             Dim d As Boolean = SolutionSettings.FreeView(x)
             Dim rb2 As Integer = ComboBox1.Items.Add(x)
         End If
-        If DockingPaneLoader.fp(PackageScope.FreeView(154408)) <> "" Then
-            Dim x As String = CStr(DockingPaneLoader.fp(PackageScope.FreeView(154424)))
+        If ContextDictionary.fp(PackageScope.FreeView(154408)) <> "" Then
+            Dim x As String = CStr(ContextDictionary.fp(PackageScope.FreeView(154424)))
             Dim d As Boolean = SolutionSettings.FreeView(x)
             Dim rb2 As Integer = ComboBox1.Items.Add(x)
         End If
-        If DockingPaneLoader.fp(PackageScope.FreeView(154436)) <> "" Then
-            Dim x As String = CStr(DockingPaneLoader.fp(PackageScope.FreeView(154452)))
+        If ContextDictionary.fp(PackageScope.FreeView(154436)) <> "" Then
+            Dim x As String = CStr(ContextDictionary.fp(PackageScope.FreeView(154452)))
             Dim d As Boolean = SolutionSettings.FreeView(x)
             Dim rb2 As Integer = ComboBox1.Items.Add(x)
         End If
@@ -76,15 +76,15 @@ Partial Public Class PageToken
 
         ' These lists must be filled before the default type is chosen below, because that choice
         ' reads their counts. CommandButton5 also indexes into them later.
-        Me.zlay = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154472))))
-        Me.InventorNamePartno = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154484))), PackageScope.FreeView(154488) <> 0)
-        Me.zlin = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13457), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154500))))
-        Me.zpol = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13482), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154512))))
-        Me.zpt = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154524))))
-        Me.logmodel = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154536))), PackageScope.FreeView(154540) <> 0)
-        Me.zother = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154552))), PackageScope.FreeView(154556) <> 0)
-        Me.carBrandVehicle = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154568))), PackageScope.FreeView(154572) <> 0)
-        Me.engineBrandType = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(DockingPaneLoader.fp(PackageScope.FreeView(154584))), PackageScope.FreeView(154588) <> 0)
+        Me.zlay = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(154472))))
+        Me.InventorNamePartno = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(154484))), PackageScope.FreeView(154488) <> 0)
+        Me.zlin = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13457), CStr(ContextDictionary.fp(PackageScope.FreeView(154500))))
+        Me.zpol = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13482), CStr(ContextDictionary.fp(PackageScope.FreeView(154512))))
+        Me.zpt = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(ContextDictionary.fp(PackageScope.FreeView(154524))))
+        Me.logmodel = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(ContextDictionary.fp(PackageScope.FreeView(154536))), PackageScope.FreeView(154540) <> 0)
+        Me.zother = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(ContextDictionary.fp(PackageScope.FreeView(154552))), PackageScope.FreeView(154556) <> 0)
+        Me.carBrandVehicle = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(154568))), PackageScope.FreeView(154572) <> 0)
+        Me.engineBrandType = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(154584))), PackageScope.FreeView(154588) <> 0)
 
         ' The branch order is a priority. The first list whose count passes its threshold picks
         ' the default parcel type, so a drawing holding both kinds of objects gets the earlier
@@ -148,66 +148,66 @@ Partial Public Class PageToken
         ' later match would overwrite an earlier one.
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153432) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153436) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153448))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153448))))
             ElseIf zlay.Count >= cboNumbers.SelectedIndex Then
                 ' cboNumbers is laid out as zlay entries followed by InventorNamePartno entries.
                 ' While the index stays within zlay.Count it reads zlay. Otherwise it subtracts
                 ' zlay.Count as well. For example, with three zlay entries, a later index reads
                 ' InventorNamePartno at the index minus 3 minus the fixed offset.
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153460))), OutlineHelper.FreeView(zlay(cboNumbers.SelectedIndex - PackageScope.FreeView(153464))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(153460))), OutlineHelper.FreeView(zlay(cboNumbers.SelectedIndex - PackageScope.FreeView(153464))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153476))), PackageScope.FreeView(153480) <> 0, DomainSettings.FreeView(InventorNamePartno(cboNumbers.SelectedIndex - PackageScope.FreeView(153484) - zlay.Count)))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(153476))), PackageScope.FreeView(153480) <> 0, DomainSettings.FreeView(InventorNamePartno(cboNumbers.SelectedIndex - PackageScope.FreeView(153484) - zlay.Count)))
             End If
         End If
 
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153488) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153492) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153504))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153504))))
             ElseIf zpt.Count >= cboNumbers.SelectedIndex Then
                 ' This uses the same two-part layout as the layer branch, with zpt first and
                 ' logmodel after it.
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153516))), OutlineHelper.FreeView(zpt(cboNumbers.SelectedIndex - PackageScope.FreeView(153520))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(ContextDictionary.fp(PackageScope.FreeView(153516))), OutlineHelper.FreeView(zpt(cboNumbers.SelectedIndex - PackageScope.FreeView(153520))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153532))), PackageScope.FreeView(153536) <> 0, DomainSettings.FreeView(logmodel(cboNumbers.SelectedIndex - PackageScope.FreeView(153540) - zpt.Count)))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13473), CStr(ContextDictionary.fp(PackageScope.FreeView(153532))), PackageScope.FreeView(153536) <> 0, DomainSettings.FreeView(logmodel(cboNumbers.SelectedIndex - PackageScope.FreeView(153540) - zpt.Count)))
             End If
         End If
 
         ' Only the first number is handled for this type. Any other choice leaves id unchanged.
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153544) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153548) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153560))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153560))))
             End If
         End If
 
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153564) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153568) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153580))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153580))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13482), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153592))), OutlineHelper.FreeView(zpol(cboNumbers.SelectedIndex - PackageScope.FreeView(153596))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13482), CStr(ContextDictionary.fp(PackageScope.FreeView(153592))), OutlineHelper.FreeView(zpol(cboNumbers.SelectedIndex - PackageScope.FreeView(153596))))
             End If
         End If
 
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153600) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153604) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153616))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153616))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153628))), PackageScope.FreeView(153632) <> 0, DomainSettings.FreeView(zother(cboNumbers.SelectedIndex - PackageScope.FreeView(153636))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(ContextDictionary.fp(PackageScope.FreeView(153628))), PackageScope.FreeView(153632) <> 0, DomainSettings.FreeView(zother(cboNumbers.SelectedIndex - PackageScope.FreeView(153636))))
             End If
         End If
 
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153640) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153644) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153656))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153656))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153668))), PackageScope.FreeView(153672) <> 0, DomainSettings.FreeView(carBrandVehicle(cboNumbers.SelectedIndex - PackageScope.FreeView(153676))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(ContextDictionary.fp(PackageScope.FreeView(153668))), PackageScope.FreeView(153672) <> 0, DomainSettings.FreeView(carBrandVehicle(cboNumbers.SelectedIndex - PackageScope.FreeView(153676))))
             End If
         End If
 
         If TypeParcel.SelectedIndex = PackageScope.FreeView(153680) Then
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153684) Then
-                Me.id = SolutionSettings.acv(CStr(DockingPaneLoader.fp(PackageScope.FreeView(153696))))
+                Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153696))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(DockingPaneLoader.fp(PackageScope.FreeView(153708))), PackageScope.FreeView(153712) <> 0, DomainSettings.FreeView(engineBrandType(cboNumbers.SelectedIndex - PackageScope.FreeView(153716))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(ContextDictionary.fp(PackageScope.FreeView(153708))), PackageScope.FreeView(153712) <> 0, DomainSettings.FreeView(engineBrandType(cboNumbers.SelectedIndex - PackageScope.FreeView(153716))))
             End If
         End If
 

@@ -24,8 +24,8 @@ Friend Module PartitionDesigner
 
         ' When this check fails, a dialog is shown and the command ends. The dialog result is not
         ' used.
-        If Not DockingPaneLoader.fe.FreeView() Then
-            Dim xpLongJobs As DialogResult = WindowInfo.FreeView(DockingPaneLoader.fe.aan())
+        If Not ContextDictionary.fe.FreeView() Then
+            Dim xpLongJobs As DialogResult = WindowInfo.FreeView(ContextDictionary.fe.aan())
             Return
         ElseIf Not ComponentInvoker.FreeView() Then
             Try
@@ -40,7 +40,7 @@ Friend Module PartitionDesigner
 
             End Try
         End If
-        DockingPaneLoader.acm()
+        ContextDictionary.acm()
 
         ' This is tested again after the dialogs above. An exception there falls through the empty
         ' Catch to this point, so this second check is what stops the command when
@@ -78,7 +78,7 @@ Friend Module PartitionDesigner
         Dim intBufferEdge As Integer = PackageScope.FreeView(112144)
         If DirectoryOptions.FreeView(fmSettings.BuildPlugin()) Then
             If IconSet.FreeView(CObj(EditorType.FreeView(fmSettings.PrintNetwork()))) Then
-                Dim XLENGTH As Integer = SelectionCollection.FreeView(DockingPaneLoader.ConnectAssembly(EditorType.FreeView(fmSettings.PrintNetwork())))
+                Dim XLENGTH As Integer = SelectionCollection.FreeView(ContextDictionary.ConnectAssembly(EditorType.FreeView(fmSettings.PrintNetwork())))
                 If XLENGTH > PackageScope.FreeView(112148) Then
                     intBufferEdge = XLENGTH
                 End If
@@ -87,7 +87,7 @@ Friend Module PartitionDesigner
         ' MAXXLG is the ExitConnection value scaled by a fixed ratio and is the scanLength
         ' argument of every cut pass. MAXX and MAXYLG come from it through the same two helpers
         ' the cut routines use for cosLength and sinLength.
-        Dim MAXXLG As Decimal = CDec(PackageScope.aaa(112152) * ServerEditor.FreeView(DockingPaneLoader.HideDatabase(EditorType.FreeView(fmSettings.ExitConnection()))) / PackageScope.aaa(112160))
+        Dim MAXXLG As Decimal = CDec(PackageScope.aaa(112152) * ServerEditor.FreeView(ContextDictionary.HideDatabase(EditorType.FreeView(fmSettings.ExitConnection()))) / PackageScope.aaa(112160))
         Dim MAXX As Decimal = CDec(MemoryScope.FreeView(ProjectSerializer.FreeView(MAXXLG)))
         Dim MAXYLG As Decimal = CDec(TemplateTable.FreeView(ProjectSerializer.FreeView(MAXXLG)))
         Dim XCONTROL As Boolean = CBool(PackageScope.FreeView(112168))
@@ -180,7 +180,7 @@ Friend Module PartitionDesigner
             Next
         End If
 
-        Dim maxArea As Double = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(EditorType.FreeView(fmSettings.CopyDisk())))
+        Dim maxArea As Double = ServerEditor.FreeView(ContextDictionary.HideDatabase(EditorType.FreeView(fmSettings.CopyDisk())))
         If Not XCONTROL Then
             ' primdsk is rebuilt from viewGEOM starting at the cut vertex taken from dbltolp and
             ' continuing round past the end of viewGEOM, so the ring starts on a cut vertex.
@@ -457,7 +457,7 @@ Friend Module PartitionDesigner
             firstArea = secondArea
             reversed = (PackageScope.FreeView(112816) And &HFF) <> 0
         End If
-        orientation = DockingPaneLoader.fe.aap(piece)
+        orientation = ContextDictionary.fe.aap(piece)
         corners = DiskToken.FreeView()
         ' corners holds a vertex from the start of piece and three counted back from its end. Two
         ' of them are written back onto the end of piece below, in an order set by orientation.
@@ -594,7 +594,7 @@ Friend Module PartitionDesigner
             Dim scanX As Decimal = CDec((maxX - minX) / PackageScope.aaa(113072) + minX)
             Dim scanY As Decimal = CDec((maxY - minY) / PackageScope.aaa(113080) + minY)
             Dim stepSize As Decimal = CDec(maxX - minX)
-            Dim orientation As Double = DockingPaneLoader.fe.aap(ordered)
+            Dim orientation As Double = ContextDictionary.fe.aap(ordered)
             If Not horizontal Then
                 direction = PackageScope.FreeView(113088)
             End If
@@ -797,7 +797,7 @@ Friend Module PartitionDesigner
             Dim scanX As Decimal = CDec((maxX - minX) / PackageScope.aaa(113444) + minX)
             Dim scanY As Decimal = CDec((maxY - minY) / PackageScope.aaa(113452) + minY)
             Dim stepSize As Decimal = CDec(maxY - minY)
-            Dim orientation As Double = DockingPaneLoader.fe.aap(ordered)
+            Dim orientation As Double = ContextDictionary.fe.aap(ordered)
             If Not horizontal Then
                 direction = PackageScope.FreeView(113460)
             End If
@@ -1024,7 +1024,7 @@ Friend Module PartitionDesigner
             Dim scanX As Decimal = CDec((maxX - minX) / PackageScope.aaa(113836) + minX)
             Dim scanY As Decimal = CDec((maxY - minY) / PackageScope.aaa(113844) + minY)
             Dim stepSize As Decimal = CDec(maxX - minX)
-            Dim orientation As Double = DockingPaneLoader.fe.aap(ordered)
+            Dim orientation As Double = ContextDictionary.fe.aap(ordered)
             If Not horizontal Then
                 direction = PackageScope.FreeView(113852)
             End If
@@ -1322,7 +1322,7 @@ Friend Module PartitionDesigner
             Dim scanX As Decimal = CDec((maxX - minX) / PackageScope.aaa(114336) + minX)
             Dim scanY As Decimal = CDec((maxY - minY) / PackageScope.aaa(114344) + minY)
             Dim stepSize As Decimal = CDec(maxY - minY)
-            Dim orientation As Double = DockingPaneLoader.fe.aap(ordered)
+            Dim orientation As Double = ContextDictionary.fe.aap(ordered)
             If Not horizontal Then
                 direction = PackageScope.FreeView(114352)
             End If

@@ -201,7 +201,7 @@ Public Module ProcessService
   <CommandMethod("Quaberia_Modify_Parcel")> _
   Public Sub EnableOutline()
     If TextFileSet.ReduceProject() Then
-      Line.ReduceProject()
+      Line.getWayNewFromLine()
     End If
   End Sub
 

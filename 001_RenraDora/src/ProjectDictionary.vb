@@ -124,8 +124,8 @@ Partial Public Class ProjectDictionary
                             ltype = EditorType.FreeView(txtZone42)
                             ' projlengs and projlenf use the same br, bl and parsed ltype and
                             ' differ only in the calculation called.
-                            projlengs = DockingPaneLoader.fg.HideDatabase(br, bl, SelectionCollection.FreeView(ltype))
-                            projlenf = DockingPaneLoader.fg.ConnectAssembly(br, bl, SelectionCollection.FreeView(ltype))
+                            projlengs = ContextDictionary.fg.HideDatabase(br, bl, SelectionCollection.FreeView(ltype))
+                            projlenf = ContextDictionary.fg.ConnectAssembly(br, bl, SelectionCollection.FreeView(ltype))
                             thousandlayer = OutlineProvider.FreeView(NodeEventArgs.FreeView(33355), ltype)
                             attcoll = CType(ClientStream.FreeView(bref, Nothing, NodeEventArgs.FreeView(33376), New Object(PackageScope.FreeView(119228) - 1) {}, Nothing, Nothing, Nothing), AttributeCollection)
                             'looping attribute

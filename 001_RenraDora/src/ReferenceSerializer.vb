@@ -44,13 +44,13 @@ Module ReferenceSerializer
                 ' FunNum is used twice: it is passed to the circle, and it scales the offset of
                 ' the attribute column in Pos. TxtHei is both the attribute height and the step
                 ' between attributes.
-                Dim FunNum As Double = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))))
+                Dim FunNum As Double = ServerEditor.FreeView(ContextDictionary.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))))
                 Args = New Object(PackageScope.FreeView(92392) - 1) {}
                 Args(PackageScope.FreeView(92396)) = PackageScope.FreeView(92400)
-                Dim TxtHei As Double = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))))
+                Dim TxtHei As Double = ServerEditor.FreeView(ContextDictionary.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))))
                 Args = New Object(PackageScope.FreeView(92404) - 1) {}
                 Args(PackageScope.FreeView(92408)) = PackageScope.FreeView(92412)
-                Dim LayerName As String = PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))
+                Dim LayerName As String = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                 ' SelectionToken.FreeView is given every layer name before that name is looked up
                 ' in the layer table below. Keep the call ahead of the lookup.
                 SelectionToken.FreeView(LayerName)
@@ -96,7 +96,7 @@ Module ReferenceSerializer
                 FunctionDesigner.FreeView(StartRim, PackageScope.aaa(92444), PackageScope.aaa(92452), PackageScope.aaa(92460))
                 Args = New Object(PackageScope.FreeView(92468) - 1) {}
                 Args(PackageScope.FreeView(92472)) = PackageScope.FreeView(92476)
-                SelectionToken.FreeView(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing)))
+                SelectionToken.FreeView(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing)))
 
                 'Circle
                 Dim acCirc As Circle
@@ -111,7 +111,7 @@ Module ReferenceSerializer
                 ServerOptions.FreeView(acCirc, FunNum)
                 Args = New Object(PackageScope.FreeView(92480) - 1) {}
                 Args(PackageScope.FreeView(92484)) = PackageScope.FreeView(92488)
-                ConditionDesigner.FreeView(acCirc, DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing)))
+                ConditionDesigner.FreeView(acCirc, DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing)))
                 ToolbarProvider.FreeView(acCirc, PackageScope.FreeView(92492))
 
                 ' Each entity is passed to SymbolStream with acBlkTblRec first, then to
@@ -124,10 +124,10 @@ Module ReferenceSerializer
                 Args(PackageScope.FreeView(92504)) = PackageScope.FreeView(92508)
                 ' CShort throws OverflowException for a value outside -32768 to 32767, and nothing
                 ' here catches it.
-                Dim ColorIdx As Short = CShort(ReferenceInvoker.FreeView(IconConverter.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))))
+                Dim ColorIdx As Short = CShort(ReferenceInvoker.FreeView(IconConverter.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))))
                 Args = New Object(PackageScope.FreeView(92512) - 1) {}
                 Args(PackageScope.FreeView(92516)) = PackageScope.FreeView(92520)
-                Dim AttLayerName As String = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))
+                Dim AttLayerName As String = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                 ' AttLayerName goes through the same SelectionToken-then-lookup order as
                 ' LayerName.
                 SelectionToken.FreeView(AttLayerName)
@@ -561,10 +561,10 @@ Module ReferenceSerializer
         Dim answer As Integer
         Dim result As Boolean = PackageScope.FreeView(93688) <> 0
 
-        ' When DockingPaneLoader.fe.FreeView() fails, only WindowInfo is shown. result keeps its
+        ' When ContextDictionary.fe.FreeView() fails, only WindowInfo is shown. result keeps its
         ' first value, and no drawing is touched.
-        If Not DockingPaneLoader.fe.FreeView() Then
-            WindowInfo.FreeView(DockingPaneLoader.fe.aan())
+        If Not ContextDictionary.fe.FreeView() Then
+            WindowInfo.FreeView(ContextDictionary.fe.aan())
         Else
             result = PackageScope.FreeView(93692) <> 0
             ' The prompt and the ConnectionType form are offered only when doCreate is set. Any
@@ -606,7 +606,7 @@ Module ReferenceSerializer
                 If doCreate Then
                     Dim Args As Object() = New Object(PackageScope.FreeView(93724) - 1) {}
                     Args(PackageScope.FreeView(93728)) = PackageScope.FreeView(93732)
-                    Dim ksname As String = PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))
+                    Dim ksname As String = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                     SelectionToken.FreeView(ksname)
 
                     RimFunI = ActivityDesigner.FreeView(db)
@@ -806,11 +806,11 @@ Module ReferenceSerializer
                             ' A value that fails IconSet.FreeView is not parsed and leaves idList
                             ' unchanged. The same guard protects logHeader below.
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.idList = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.idList = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18616), PackageScope.FreeView(94076) <> 0) = PackageScope.FreeView(94080) Then
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.logHeader = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.logHeader = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         End If
 
@@ -891,11 +891,11 @@ Module ReferenceSerializer
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18611), PackageScope.FreeView(94144) <> 0) = PackageScope.FreeView(94148) Then
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.idList = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.idList = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18616), PackageScope.FreeView(94152) <> 0) = PackageScope.FreeView(94156) Then
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.logHeader = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.logHeader = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         End If
 
@@ -1151,7 +1151,7 @@ Module ReferenceSerializer
     End Sub
 
     ''' <summary>
-    ''' Renumbers entries of views whose au passes DockingPaneLoader.fe.FreeView and whose fe.aaq
+    ''' Renumbers entries of views whose au passes ContextDictionary.fe.FreeView and whose fe.aaq
     ''' value is below maxNumber. For each such entry, fe.aaq(au) plus a fixed step is written into
     ''' the NodeEventArgs.FreeView(18583) attribute of the block in ar. Entries at or above
     ''' maxNumber are left alone.
@@ -1166,7 +1166,7 @@ Module ReferenceSerializer
             If CommandFactory.FreeView(views) <> PackageScope.FreeView(94712) Then
                 For index As Long = PackageScope.FreeView(94716) To CommandFactory.FreeView(views) - PackageScope.FreeView(94720) Step PackageScope.FreeView(94760)
                     LineAO = ToolbarConverter.FreeView(views, CInt(index))
-                    If DockingPaneLoader.fe.FreeView(LineAO.au) = PackageScope.aaa(94724) And If(DockingPaneLoader.fe.aaq(LineAO.au) < maxNumber, 1, 0) = PackageScope.FreeView(94732) Then
+                    If ContextDictionary.fe.FreeView(LineAO.au) = PackageScope.aaa(94724) And If(ContextDictionary.fe.aaq(LineAO.au) < maxNumber, 1, 0) = PackageScope.FreeView(94732) Then
                         Dim acBlkRef As BlockReference
                         ' ar is converted with CType, so the list must come from a reader whose ar
                         ' converts to ObjectId. FreeView(groupKey) stores fid itself.
@@ -1181,7 +1181,7 @@ Module ReferenceSerializer
                                 For Each attrid In attrs
                                     Dim attef As AttributeReference = ControlQueue.FreeView(t, attrid, CType(PackageScope.FreeView(94744), OpenMode))
                                     If BitmapResolver.FreeView(ComponentEventArgs.FreeView(attef), NodeEventArgs.FreeView(18583), PackageScope.FreeView(94748) <> 0) = PackageScope.FreeView(94752) Then
-                                        Dim nextNum As Integer = DockingPaneLoader.fe.aaq(LineAO.au) + PackageScope.FreeView(94756)
+                                        Dim nextNum As Integer = ContextDictionary.fe.aaq(LineAO.au) + PackageScope.FreeView(94756)
                                         DialogType.FreeView(attef, OutlineProvider.FreeView(NodeEventArgs.FreeView(7827), ServerToken.FreeView(nextNum)))
                                         ' au is re-read from the attribute rather than formatted
                                         ' again, so it holds exactly the text that was written. av

@@ -57,8 +57,8 @@ Partial Public Class RegistryCollection
     ''' that every other handler relies on.
     ''' </summary>
     Private Sub BuildTextFile(ByVal o As Object, ByVal x As EventArgs) Handles MyBase.Load
-        If Not DockingPaneLoader.fe.FreeView() Then
-            Dim folderBrowserDialog1 As DialogResult = WindowInfo.FreeView(DockingPaneLoader.fe.aan())
+        If Not ContextDictionary.fe.FreeView() Then
+            Dim folderBrowserDialog1 As DialogResult = WindowInfo.FreeView(ContextDictionary.fe.aan())
             ImageScope.FreeView(Me)
         End If
         SelectionManager.FreeView(lblProgress, "")
@@ -75,7 +75,7 @@ Partial Public Class RegistryCollection
             Catch ex As Exception
             End Try
         End If
-        DockingPaneLoader.acm()
+        ContextDictionary.acm()
 
         If Not ComponentInvoker.FreeView() Then
             ImageScope.FreeView(Me)
@@ -113,10 +113,10 @@ Partial Public Class RegistryCollection
         If Not ComponentInvoker.FreeView() Then Exit Sub
 
         SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(56297))
-        DockingPaneLoader.acm()
+        ContextDictionary.acm()
         Dim args As Object() = New Object(PackageScope.FreeView(148892) - 1) {}
         args(PackageScope.FreeView(148896)) = PackageScope.FreeView(148900)
-        _selectedFiles = Me.CloseReference(NodeEventArgs.FreeView(13466), PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, args, Nothing)))
+        _selectedFiles = Me.CloseReference(NodeEventArgs.FreeView(13466), PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, args, Nothing)))
         StubContext.FreeView(progressBar1, PackageScope.FreeView(148904) <> 0)
         BitmapQueue.FreeView(progressBar1, PackageScope.FreeView(148908))
         DriveDesigner.FreeView(progressBar1, ViewAttribute.FreeView(_selectedFiles))
@@ -125,7 +125,7 @@ Partial Public Class RegistryCollection
         Dim objCount As Integer
         For Each cond As ConditionConverter In _selectedFiles
             PcitureProvider.FreeView(progressBar1, WindowDesigner.FreeView(progressBar1) + PackageScope.FreeView(148916))
-            DockingPaneLoader.acm()
+            ContextDictionary.acm()
             Dim j As Integer = FunctionInfo.FreeView(AssemblyOptions.FreeView(dataGridView1))
             ' ObjectIds is replaced before its count is shown, so the count column reflects the
             ' processed list.
@@ -151,17 +151,17 @@ Partial Public Class RegistryCollection
             OutlineService.FreeView(ActionInfo.FreeView(ToolboxDictionary.FreeView(row), PackageScope.FreeView(148948)), NodeEventArgs.FreeView(39903))
         Next
         SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(56401))
-        DockingPaneLoader.acm()
+        ContextDictionary.acm()
         args = New Object(PackageScope.FreeView(148952) - 1) {}
         args(PackageScope.FreeView(148956)) = PackageScope.FreeView(148960)
-        _foundCert = Me.JoinPciture(NodeEventArgs.FreeView(13466), PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, args, Nothing)))
+        _foundCert = Me.JoinPciture(NodeEventArgs.FreeView(13466), PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, args, Nothing)))
         BitmapQueue.FreeView(progressBar1, PackageScope.FreeView(148964))
         DriveDesigner.FreeView(progressBar1, ViewAttribute.FreeView(_foundCert))
         PcitureProvider.FreeView(progressBar1, PackageScope.FreeView(148968))
         For Each cond As ConditionConverter In _foundCert
             Dim j As Integer = FunctionInfo.FreeView(AssemblyOptions.FreeView(dataGridView1))
             PcitureProvider.FreeView(progressBar1, WindowDesigner.FreeView(progressBar1) + PackageScope.FreeView(148972))
-            DockingPaneLoader.acm()
+            ContextDictionary.acm()
 
             cond.ObjectIds = ConditionLayout.FreeView(cond.ObjectIds)
             Dim row As DataGridViewRow = MethodInfo.FreeView(AssemblyOptions.FreeView(dataGridView1), ConnectionResolver.FreeView(AssemblyOptions.FreeView(dataGridView1)) - PackageScope.FreeView(148976))
@@ -351,7 +351,7 @@ Partial Public Class RegistryCollection
             DirectoryEditor.FreeView(SaveFileDialog1, OutlineProvider.FreeView(NodeEventArgs.FreeView(56971), timeStr))
             If CInt(GroupManager.FreeView(SaveFileDialog1)) = PackageScope.FreeView(149624) Then
                 SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(57000))
-                DockingPaneLoader.acm()
+                ContextDictionary.acm()
                 Dim dwgName As String = WindowResolver.FreeView(OutlineList.uriDisposed.uriDisposed, NodeEventArgs.FreeView(14805))
                 'info_xml
                 Dim driveTable As XDocument = ActivitySite.FreeView(SolutionTable.FreeView())
@@ -399,10 +399,10 @@ Partial Public Class RegistryCollection
                 Dim dstoutBodySpez As XElement = ToolbarSerializer.FreeView(dstout, NodeEventArgs.FreeView(57395))
                 Dim args As Object() = New Object(PackageScope.FreeView(149640) - 1) {}
                 args(PackageScope.FreeView(149644)) = PackageScope.FreeView(149648)
-                Dim str As String = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, args, Nothing))
+                Dim str As String = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, args, Nothing))
                 Dim saveTime As Boolean = SolutionSettings.FreeView(str)
                 SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(55920))
-                DockingPaneLoader.acm()
+                ContextDictionary.acm()
                 ' cdt is built once from str and reused for every checked file below.
                 Dim cdt As List(Of ViewQueue) = ReferenceSerializer.FreeView(CType(str, Object), PackageScope.FreeView(149652) <> 0)
                 SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(57418))
@@ -412,7 +412,7 @@ Partial Public Class RegistryCollection
                 PcitureProvider.FreeView(progressBar1, PackageScope.FreeView(149664))
                 For Each cond As ConditionConverter In checkedFiles
                     PcitureProvider.FreeView(progressBar1, WindowDesigner.FreeView(progressBar1) + PackageScope.FreeView(149668))
-                    DockingPaneLoader.acm()
+                    ContextDictionary.acm()
 
                     ' Stops at the first object whose data passes CloseReference. If none passes,
                     ' data keeps whatever the last call returned and is used as is below.
@@ -473,7 +473,7 @@ Partial Public Class RegistryCollection
                     Dim attByValue As XElement = ToolbarSerializer.FreeView(query, NodeEventArgs.FreeView(57719))
                     Dim data2 As List(Of SymbolDesigner) = AspectContext.FreeView(cond.ObjectIds, cdt)
                     Dim sizeLimit As Long = PackageScope.FreeView(149724)
-                    data2 = DockingPaneLoader.fe.FreeView(data2, sizeLimit)
+                    data2 = ContextDictionary.fe.FreeView(data2, sizeLimit)
 
                     ' With more entries than the tested count, each entry gets its own numbered
                     ' element under attByValue, and attByApplied is removed. Otherwise attByValue
@@ -485,7 +485,7 @@ Partial Public Class RegistryCollection
 
                         For ik As Integer = PackageScope.FreeView(149732) To ProjectTable.FreeView(data2) - PackageScope.FreeView(149736) Step PackageScope.FreeView(149744)
 
-                            DockingPaneLoader.acm()
+                            ContextDictionary.acm()
                             Dim sp_cond As SymbolDesigner = ContextEditor.FreeView(data2, ik)
 
                             Dim spData As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), CType(sp_cond.uriDisposed, ObjectId), Nothing, Nothing)
@@ -493,7 +493,7 @@ Partial Public Class RegistryCollection
                             Dim numerator As XElement = TemplateStack.FreeView(attByValueEls)
 
                             ' The entry number is ik plus a fixed offset, so numbering follows the
-                            ' order of data2 after DockingPaneLoader.fe has processed it.
+                            ' order of data2 after ContextDictionary.fe has processed it.
                             SelectionStream.FreeView(RegistryAttribute.FreeView(numerator, EmulatorInvoker.FreeView(NodeEventArgs.FreeView(26436))), PartitionToken.FreeView(strM, NodeEventArgs.FreeView(10602), ServerToken.FreeView(ik + PackageScope.FreeView(149740)), NodeEventArgs.FreeView(13961)))
 
                             ' attByApplied now points into the new numerator, so each entry fills
@@ -531,7 +531,7 @@ Partial Public Class RegistryCollection
                 Dim object_copy_fu As String = StoreLayout.FreeView(StreamConverter.FreeView(SaveFileDialog1))
 
                 SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(57759))
-                DockingPaneLoader.acm()
+                ContextDictionary.acm()
                 ' The save call is the last step in this block. An exception before it is caught
                 ' below and shown, and the archive is not saved.
                 Using zUninstal As ZipFile = DeviceTable.FreeView(FormResolver.FreeView(PackageScope.FreeView(149752)))
@@ -560,21 +560,21 @@ Partial Public Class RegistryCollection
                         ' added from its path and only renamed to fName.
                         If verificationCertificate Then
                             SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(57815))
-                            DockingPaneLoader.acm()
+                            ContextDictionary.acm()
                             Dim files As Byte() = CommandSite.FreeView(AssistantToken.FreeView(OutlineList.uriDisposed.idList, i))
                             Dim write As ZipEntry = StreamFactory.FreeView(zUninstal, fName, files)
                             ' One signature entry per file, named fName plus a suffix.
                             Dim writeSign As ZipEntry = StreamFactory.FreeView(zUninstal, OutlineProvider.FreeView(fName, NodeEventArgs.FreeView(37472)), Me.CloseReference(files, cert))
                         Else
                             SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(57910))
-                            DockingPaneLoader.acm()
+                            ContextDictionary.acm()
                             Dim files As ZipEntry = StreamStream.FreeView(zUninstal, AssistantToken.FreeView(OutlineList.uriDisposed.idList, i))
                             ServerSerializer.FreeView(files, fName)
                         End If
                     Next
                     driveTable = Nothing
                     SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(58003))
-                    DockingPaneLoader.acm()
+                    ContextDictionary.acm()
                     VectorScope.FreeView(zUninstal, StreamConverter.FreeView(SaveFileDialog1))
                 End Using
                 SelectionManager.FreeView(lblProgress, "")
@@ -714,7 +714,7 @@ Partial Public Class RegistryCollection
     ''' <summary>
     ''' Maps o to a code by comparing it with a fixed list of keys. The first match wins, and an
     ''' unmatched value gets the same code as the last key. A Nothing argument returns
-    ''' Registry.FreeView's value without any lookup. If DockingPaneLoader.fo is still not set after
+    ''' Registry.FreeView's value without any lookup. If ContextDictionary.fo is still not set after
     ''' EditorLoader.FreeView, a dialog is shown and the result is an empty string.
     ''' </summary>
     Private Function CloseReference(ByVal o As String) As String
@@ -722,7 +722,7 @@ Partial Public Class RegistryCollection
             Return Registry.FreeView(PackageScope.FreeView(149836))
         End If
 
-        If Not DockingPaneLoader.fo Then
+        If Not ContextDictionary.fo Then
             Dim loaded As Boolean = EditorLoader.FreeView()
         End If
 
@@ -730,7 +730,7 @@ Partial Public Class RegistryCollection
 
         ' Read again after the load attempt above, so a load made during this call is used at
         ' once.
-        If DockingPaneLoader.fo Then
+        If ContextDictionary.fo Then
             Dim temp As String = NodeEventArgs.FreeView(226)
             Dim value As String = o
 

@@ -48,67 +48,67 @@ Partial Public Class ToolboxAttribute
 
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(0)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(0)))
             ElseIf firstTypeIds.Count >= cboNumbers.SelectedIndex Then
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(0)), CInt(firstTypeIds(cboNumbers.SelectedIndex - 1)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(0)), CInt(firstTypeIds(cboNumbers.SelectedIndex - 1)))
             Else
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(0)), True, CStr(firstTypeNames(cboNumbers.SelectedIndex - 1 - firstTypeIds.Count)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(0)), True, CStr(firstTypeNames(cboNumbers.SelectedIndex - 1 - firstTypeIds.Count)))
             End If
             pullReleaser = 0
         End If
 
         If TypeParcel.SelectedIndex = 1 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(1)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(1)))
             ElseIf secondTypeIds.Count >= cboNumbers.SelectedIndex Then
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(1)), CInt(secondTypeIds(cboNumbers.SelectedIndex - 1)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(1)), CInt(secondTypeIds(cboNumbers.SelectedIndex - 1)))
             Else
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(1)), True, CStr(secondTypeNames(cboNumbers.SelectedIndex - 1 - secondTypeIds.Count)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(1)), True, CStr(secondTypeNames(cboNumbers.SelectedIndex - 1 - secondTypeIds.Count)))
             End If
             pullReleaser = 1
         End If
 
         If TypeParcel.SelectedIndex = 2 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(2)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(2)))
             End If
             pullReleaser = 2
         End If
 
         If TypeParcel.SelectedIndex = 3 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(3)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(3)))
             Else
                 ' Type 3 picks by id only, so the offset is SelectedIndex - 1.
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(3)), CInt(fourthTypeIds(cboNumbers.SelectedIndex - 1)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(3)), CInt(fourthTypeIds(cboNumbers.SelectedIndex - 1)))
             End If
             pullReleaser = 3
         End If
 
         If TypeParcel.SelectedIndex = 4 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(4)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(4)))
             Else
                 ' Types 4 to 6 pick by name only, so the offset is SelectedIndex - 1.
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(4)), True, CStr(fifthTypeNames(cboNumbers.SelectedIndex - 1)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(4)), True, CStr(fifthTypeNames(cboNumbers.SelectedIndex - 1)))
             End If
             pullReleaser = 4
         End If
 
         If TypeParcel.SelectedIndex = 5 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(5)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(5)))
             Else
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(5)), True, CStr(sixthTypeNames(cboNumbers.SelectedIndex - 1)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(5)), True, CStr(sixthTypeNames(cboNumbers.SelectedIndex - 1)))
             End If
             pullReleaser = 5
         End If
 
         If TypeParcel.SelectedIndex = 6 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(DockingPaneLoader.fp(6)))
+                Me.UpdateCobra = SolutionSettings.acv(PathLoader.DetachTreeNode(ContextDictionary.fp(6)))
             Else
-                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(6)), True, CStr(seventhTypeNames(cboNumbers.SelectedIndex - 1)))
+                Me.UpdateCobra = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(6)), True, CStr(seventhTypeNames(cboNumbers.SelectedIndex - 1)))
             End If
             pullReleaser = 6
         End If
@@ -141,8 +141,8 @@ Partial Public Class ToolboxAttribute
                 Exit Sub
             End If
         End If
-        DockingPaneLoader.acm()
-        ' The check runs again after DockingPaneLoader.acm and the optional ConnectionType dialog.
+        ContextDictionary.acm()
+        ' The check runs again after ContextDictionary.acm and the optional ConnectionType dialog.
         ' If it still fails, TypeParcel stays empty.
         If Not ComponentInvoker.FreeView() Then Exit Sub
 
@@ -157,15 +157,15 @@ Partial Public Class ToolboxAttribute
 
         ' These lists are read by the click handlers with the offsets shown there, so they must
         ' stay in step with the entries shown in cboNumbers.
-        Me.firstTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(0)))
-        Me.firstTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(0)), True)
-        Me.thirdTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(2)))
-        Me.fourthTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(3)))
-        Me.secondTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(1)))
-        Me.secondTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(1)), True)
-        Me.fifthTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(4)), True)
-        Me.sixthTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(5)), True)
-        Me.seventhTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(DockingPaneLoader.fp(6)), True)
+        Me.firstTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(0)))
+        Me.firstTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(0)), True)
+        Me.thirdTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(2)))
+        Me.fourthTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(3)))
+        Me.secondTypeIds = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(1)))
+        Me.secondTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(1)), True)
+        Me.fifthTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(4)), True)
+        Me.sixthTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(5)), True)
+        Me.seventhTypeNames = DeploymentLoader.FreeView("", PathLoader.DetachTreeNode(ContextDictionary.fp(6)), True)
 
         ' The first type that has any ids or names is preselected, in index order. If all are
         ' empty, index 0 is used. Setting SelectedIndex raises SelectedIndexChanged, so the lists
