@@ -241,3 +241,237 @@ Partial Class MenuDesigner
         Return s.ToArray()
     End Function
 End Class
+
+Partial Class ImageService
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapLoader
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class ReferenceDesigner
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class MenuItemResolver
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Class PcitureLoader
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class StreamAttribute
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblyCollection
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseManager
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class FormOptions
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderQueue
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Class EditorList
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer, count As Integer) As List(Of T)
+        Return list.GetRange(index, count)
+    End Function
+End Class
+
+Partial Class SelectionDictionary
+    Friend Shared Function ReduceProject() As List(Of AssemblyScope)
+        Return New List(Of AssemblyScope)()
+    End Function
+End Class
+
+Partial Class DeploymentTable
+    Friend Shared Function ReduceProject() As List(Of Integer)
+        Return New List(Of Integer)()
+    End Function
+End Class
+
+Partial Class MemoryAttribute
+    Friend Shared Function ReduceProject() As List(Of Object)
+        Return New List(Of Object)()
+    End Function
+End Class
+
+Partial Class DeviceLoader
+    Friend Shared Function ReduceProject(a As String, b As String, ignoreCase As Boolean) As Integer
+        Return String.Compare(a, b, ignoreCase)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileLoader
+    Friend Shared Function ReduceProject(text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Class PcitureStream
+    Friend Shared Function ReduceProject(text As String, start As Integer, length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileSite
+    Friend Shared Function ReduceProject(text As String, length As Integer) As String
+        Return Strings.Left(text, length)
+    End Function
+End Class
+
+Friend NotInheritable Class TextFileContext
+    Friend Shared Function ReduceProject(text As String, length As Integer) As String
+        Return Strings.Right(text, length)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeList
+    Friend Shared Function ReduceProject(a As String, b As String) As String
+        Return String.Concat(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class AddinLayout
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConcatenateObject(a, b)
+    End Function
+End Class
+
+Partial Class ResourceOptions
+    Friend Shared Function ReduceProject(value As Object) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigTable
+    Friend Shared Function OrderBookmark(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderToken
+    Friend Shared Function ReduceProject(instance As Object, arguments As Object(), argumentNames As String()) As Object
+        Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateIndexGet(instance, arguments, argumentNames)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapInfo
+    Friend Shared Sub ReduceProject(instance As Object, arguments As Object(), argumentNames As String())
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateIndexSet(instance, arguments, argumentNames)
+    End Sub
+End Class
+
+Friend NotInheritable Class Activity
+    Friend Shared Function ReduceProject(instance As Object, type As Type, memberName As String, arguments As Object(), argumentNames As String(), typeArguments As Type(), copyBack As Boolean()) As Object
+        Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateGet(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientDesigner
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityAttribute
+    Friend Shared Function ReduceProject(value As Decimal) As Double
+        Return Convert.ToDouble(value)
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantQueue
+    Friend Shared Function ReduceProject(angle As Double) As Double
+        Return Math.Cos(angle)
+    End Function
+End Class
+
+Partial Class ResourceResolver
+    Friend Shared Function ReduceProject(angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+End Class
+
+Friend NotInheritable Class ConditionScope
+    Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Decimal
+        Return Decimal.Multiply(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorLoader
+    Friend Shared Function ReduceProject(x As Double, y As Double) As Double
+        Return Math.Pow(x, y)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderContext
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Sqrt(value)
+    End Function
+End Class
+
+Partial Class ReferenceHelper
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Class MenuStack
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class ConditionDesigner
+    Friend Shared Function ReduceProject() As DocumentCollection
+        Return Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager
+    End Function
+End Class
+
+Friend NotInheritable Class DeploymentStack
+    Friend Shared Function ReduceProject(documents As DocumentCollection) As Document
+        Return documents.MdiActiveDocument
+    End Function
+End Class
+
+Partial Class SelectionEditor
+    Friend Shared Function ReduceProject(doc As Document) As Autodesk.AutoCAD.DatabaseServices.Database
+        Return doc.Database
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapService
+    Friend Shared Function ReduceProject(doc As Document) As Autodesk.AutoCAD.EditorInput.Editor
+        Return doc.Editor
+    End Function
+End Class
