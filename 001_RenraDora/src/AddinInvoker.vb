@@ -39,7 +39,7 @@ Class AddinInvoker
         Dim assemblyName As String = GetResourceName(MyAssembly)
 
         If (args.Name.Equals(assemblyName)) Then
-            Dim inputstream As Stream = _
+            Dim inputstream As System.IO.Stream = _
                    MyAssembly.GetManifestResourceStream(assemblyName)
             Dim rawBytes(CInt(inputstream.Length - 1L)) As Byte
             inputstream.Read(rawBytes, 0, CInt(inputstream.Length))

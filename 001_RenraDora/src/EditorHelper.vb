@@ -280,7 +280,7 @@ Partial Module EditorHelper
         Return data
     End Function
 
-    Friend Sub ReduceProject(ByVal stream As Stream, ByVal folder As String, ByRef count As Integer)
+    Friend Sub ReduceProject(ByVal stream As System.IO.Stream, ByVal folder As String, ByRef count As Integer)
         ' The stream is rewound first because a nested archive reaches this method as the
         ' buffer it was just written into, with its position at the end. Without the reset,
         ' the nested archive would read as empty.
@@ -311,7 +311,7 @@ Partial Module EditorHelper
                     ' A nested archive is copied whole into memory and unpacked by this same
                     ' method. Each level of nesting holds one more buffer and one more stack
                     ' frame.
-                    Using inner As Stream = DialogInfo.ReduceProject()
+                    Using inner As System.IO.Stream = DialogInfo.ReduceProject()
                         Dim read As Integer = DriveQueue.ReduceProject(97460)
                         Dim buffer(read + DriveQueue.ReduceProject(97464) - 1) As Byte
                         Do

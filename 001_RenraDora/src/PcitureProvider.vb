@@ -70,7 +70,7 @@ Friend Class PcitureProvider
     ' After this, data are returned as result.
     SyncLock lockInitialized ' Buffers synchronization
 
-      Dim si As Stream = source
+      Dim si As System.IO.Stream = source
       Dim Result As System.IO.MemoryStream = Nothing
 
       ' Read file flags

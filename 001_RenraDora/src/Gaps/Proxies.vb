@@ -39,7 +39,7 @@ Partial Class DirectoryResolver
 End Class
 
 Partial Class PackageStream
-    Friend Shared Function ReduceProject(asm As [Assembly], name As String) As Stream
+    Friend Shared Function ReduceProject(asm As [Assembly], name As String) As System.IO.Stream
         Return asm.GetManifestResourceStream(name)
     End Function
 End Class
@@ -141,7 +141,7 @@ Friend NotInheritable Class StubScope
 End Class
 
 Friend NotInheritable Class ToolboxSerializer
-    Friend Shared Function ReduceProject(s As Stream) As Integer
+    Friend Shared Function ReduceProject(s As System.IO.Stream) As Integer
         Return s.ReadByte()
     End Function
 End Class
@@ -153,7 +153,7 @@ Friend NotInheritable Class AssistantList
 End Class
 
 Friend NotInheritable Class ActivityQueue
-    Friend Shared Function ReduceProject(s As Stream, buffer As Byte(), offset As Integer, count As Integer) As Integer
+    Friend Shared Function ReduceProject(s As System.IO.Stream, buffer As Byte(), offset As Integer, count As Integer) As Integer
         Return s.Read(buffer, offset, count)
     End Function
 End Class
@@ -177,19 +177,19 @@ Partial Class DiskDesigner
 End Class
 
 Partial Class DirectoryHelper
-    Friend Shared Function ReduceProject(s As Stream) As Long
+    Friend Shared Function ReduceProject(s As System.IO.Stream) As Long
         Return s.Length
     End Function
 End Class
 
 Partial Class DialogProvider
-    Friend Shared Function ReduceProject(s As Stream) As Long
+    Friend Shared Function ReduceProject(s As System.IO.Stream) As Long
         Return s.Position
     End Function
 End Class
 
 Friend NotInheritable Class ViewSet
-    Friend Shared Sub ReduceProject(s As Stream, position As Long)
+    Friend Shared Sub ReduceProject(s As System.IO.Stream, position As Long)
         s.Position = position
     End Sub
 End Class
@@ -225,13 +225,13 @@ Partial Class MemoryTable
 End Class
 
 Partial Class FunctionToken
-    Friend Shared Sub ReduceProject(s As Stream, buffer As Byte(), offset As Integer, count As Integer)
+    Friend Shared Sub ReduceProject(s As System.IO.Stream, buffer As Byte(), offset As Integer, count As Integer)
         s.Write(buffer, offset, count)
     End Sub
 End Class
 
 Partial Class GroupDictionary
-    Friend Shared Function ReduceProject(s As Stream, mode As CompressionMode) As DeflateStream
+    Friend Shared Function ReduceProject(s As System.IO.Stream, mode As CompressionMode) As DeflateStream
         Return New DeflateStream(s, mode)
     End Function
 End Class
@@ -474,4 +474,166 @@ Friend NotInheritable Class BitmapService
     Friend Shared Function ReduceProject(doc As Document) As Autodesk.AutoCAD.EditorInput.Editor
         Return doc.Editor
     End Function
+End Class
+
+Friend NotInheritable Class ToolboxContext
+    Friend Shared Function ReduceProject() As System.Windows.Forms.ComboBox
+        Return New System.Windows.Forms.ComboBox()
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapSerializer
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Label
+        Return New System.Windows.Forms.Label()
+    End Function
+End Class
+
+Partial Class PartitionTable
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Button
+        Return New System.Windows.Forms.Button()
+    End Function
+End Class
+
+Partial Class FileTable
+    Friend Shared Function ReduceProject() As System.Windows.Forms.CheckBox
+        Return New System.Windows.Forms.CheckBox()
+    End Function
+End Class
+
+Partial Class PathProvider
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivatorCollection
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.ComboBox, style As System.Windows.Forms.ComboBoxStyle)
+        box.DropDownStyle = style
+    End Sub
+End Class
+
+Partial Class ResourceSettings
+    Friend Shared Sub ReduceProject(list As System.Windows.Forms.ListControl, value As Boolean)
+        list.FormattingEnabled = value
+    End Sub
+End Class
+
+Partial Class DriveEventArgs
+    Friend Shared Sub ReduceProject(ByRef location As System.Drawing.Point, x As Integer, y As Integer)
+        location = New System.Drawing.Point(x, y)
+    End Sub
+End Class
+
+Friend NotInheritable Class AssistantTable
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, location As System.Drawing.Point)
+        control.Location = location
+    End Sub
+End Class
+
+Partial Class NodeSettings
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, name As String)
+        control.Name = name
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarLoader
+    Friend Shared Sub ReduceProject(ByRef size As System.Drawing.Size, width As Integer, height As Integer)
+        size = New System.Drawing.Size(width, height)
+    End Sub
+End Class
+
+Friend NotInheritable Class Stream
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, size As System.Drawing.Size)
+        control.Size = size
+    End Sub
+End Class
+
+Partial Class MenuHelper
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, index As Integer)
+        control.TabIndex = index
+    End Sub
+End Class
+
+Partial Class MenuItemOptions
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Friend NotInheritable Class SymbolProvider
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionService
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Class DomainContext
+    Friend Shared Sub ReduceProject(button As System.Windows.Forms.ButtonBase, value As Boolean)
+        button.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivatorLoader
+    Friend Shared Sub ReduceProject(ByRef size As System.Drawing.SizeF, width As Single, height As Single)
+        size = New System.Drawing.SizeF(width, height)
+    End Sub
+End Class
+
+Friend NotInheritable Class AssemblyFactory
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.ContainerControl, size As System.Drawing.SizeF)
+        control.AutoScaleDimensions = size
+    End Sub
+End Class
+
+Friend NotInheritable Class DatabaseStack
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.ContainerControl, mode As System.Windows.Forms.AutoScaleMode)
+        control.AutoScaleMode = mode
+    End Sub
+End Class
+
+Partial Class QueueConverter
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, size As System.Drawing.Size)
+        control.ClientSize = size
+    End Sub
+End Class
+
+Partial Class Resource
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As System.Windows.Forms.Control.ControlCollection
+        Return control.Controls
+    End Function
+End Class
+
+Partial Class DomainSet
+    Friend Shared Sub ReduceProject(controls As System.Windows.Forms.Control.ControlCollection, control As System.Windows.Forms.Control)
+        controls.Add(control)
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionAttribute
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, style As System.Windows.Forms.FormBorderStyle)
+        form.FormBorderStyle = style
+    End Sub
+End Class
+
+Partial Class FileEditor
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, value As Boolean)
+        form.MaximizeBox = value
+    End Sub
+End Class
+
+Friend NotInheritable Class CommandScope
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, value As Boolean)
+        form.MinimizeBox = value
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderType
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, position As System.Windows.Forms.FormStartPosition)
+        form.StartPosition = position
+    End Sub
 End Class
