@@ -6,7 +6,7 @@ Imports System.IO.Compression
 ''' String table loaded from a second embedded resource, by the same decode and ReadResource path as
 ''' DirectorySet.
 ''' </summary>
-Friend Class DeviceSite
+Public Class DeviceSite
 
     Friend Shared ReadOnly data As Byte()
 
@@ -24,7 +24,7 @@ Friend Class DeviceSite
     ''' The index is the byte offset of a length prefix, encoded as in DirectorySet.AddItem. The
     ''' length counts bytes, not characters.
     ''' </summary>
-    Friend Shared Function ConnectResourceString(ByVal index As Integer) As String
+    Public Shared Function ConnectResourceString(ByVal index As Integer) As String
 
         Dim len As Integer = 0
 
