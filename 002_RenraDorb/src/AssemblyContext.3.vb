@@ -3,7 +3,7 @@ Imports RenraDor.c
 Imports RenraDor
 
 Partial Public Class AssemblyContext
-    Inherits Form
+    Inherits System.Windows.Forms.Form
 
     Private pathHeader As System.ComponentModel.IContainer
 

@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Runtime.InteropServices
 
 Partial Public Class AssemblyContext
-    Inherits Form
+    Inherits System.Windows.Forms.Form
 
     Private Sub QuoteOptions(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         e.Handled = False

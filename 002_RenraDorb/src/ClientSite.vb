@@ -70,7 +70,7 @@ Public Class ClientSite
             If folderPath <> "" Then
                 ' Only the top folder is scanned. Files already in the list are skipped on an
                 ' exact string match.
-                Dim files As String() = Directory.GetFiles(folderPath & "\", "*.*", SearchOption.TopDirectoryOnly)
+                Dim files As String() = System.IO.Directory.GetFiles(folderPath & "\", "*.*", SearchOption.TopDirectoryOnly)
                 For Each fileName As String In files
                     If Not Me.ListFiles.Items.Contains(fileName) Then
                         Me.ListFiles.Items.Add(fileName)

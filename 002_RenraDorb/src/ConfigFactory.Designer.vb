@@ -12,7 +12,7 @@ Partial Class ConfigFactory
                 End If
             End If
         Finally
-            MenuItemManager.DeleteStub(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

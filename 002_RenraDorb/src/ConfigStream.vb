@@ -1,11 +1,11 @@
 ''' <summary>
-''' Only X and Y take part in =, &lt;&gt;, Equals and GetHashCode; the other fields are ignored
+''' Only pathPosition and uriCache take part in =, &lt;&gt;, Equals and GetHashCode; the other fields are ignored
 ''' there.
 ''' </summary>
 Public Structure ConfigStream
-    Public X As Double
+    Public pathPosition As Double
     Public X2 As Double
-    Public Y As Double
+    Public uriCache As Double
     Public Y2 As Double
     Public Z As Double
     Public Code As Integer
@@ -19,23 +19,23 @@ Public Structure ConfigStream
     Public Flag2 As Boolean
 
     Public Sub New(ByVal x As Integer, ByVal y As Integer)
-        Me.X = x
-        Me.Y = y
+        Me.pathPosition = x
+        Me.uriCache = y
     End Sub
 
     Public Sub New(ByVal x As Double, ByVal y As Double)
         ' Floor truncates toward negative infinity: 2.7 gives 2 and -2.3 gives -3. Round after
         ' Floor leaves the value unchanged.
-        Me.X = CInt(Fix(ActionInfo.Round(ControlProvider.Floor(x))))
-        Me.Y = CInt(Fix(ActionInfo.Round(ControlProvider.Floor(y))))
+        Me.pathPosition = CInt(Fix(ActionInfo.Round(ControlProvider.Floor(x))))
+        Me.uriCache = CInt(Fix(ActionInfo.Round(ControlProvider.Floor(y))))
     End Sub
 
     ''' <summary>
-    ''' Copies only X and Y; Z, Name and the remaining fields keep their defaults.
+    ''' Copies only pathPosition and uriCache; Z, Name and the remaining fields keep their defaults.
     ''' </summary>
     Public Sub New(ByVal other As ConfigStream)
-        Me.X = other.X
-        Me.Y = other.Y
+        Me.pathPosition = other.pathPosition
+        Me.uriCache = other.uriCache
     End Sub
 
     ''' <summary>
@@ -43,7 +43,7 @@ Public Structure ConfigStream
     ''' table, not from literals.
     ''' </summary>
     Public Shared Operator =(ByVal a As ConfigStream, ByVal b As ConfigStream) As Boolean
-        If a.X <> b.X OrElse a.Y <> b.Y Then
+        If a.pathPosition <> b.pathPosition OrElse a.uriCache <> b.uriCache Then
             Return DirectorySet.getIntItem(340) <> 0
         End If
         Return DirectorySet.getIntItem(344) <> 0
@@ -53,8 +53,8 @@ Public Structure ConfigStream
     ''' Offset 348 is returned when both coordinates match and offset 352 otherwise.
     ''' </summary>
     Public Shared Operator <>(ByVal a As ConfigStream, ByVal b As ConfigStream) As Boolean
-        If a.X = b.X Then
-            If a.Y = b.Y Then
+        If a.pathPosition = b.pathPosition Then
+            If a.uriCache = b.uriCache Then
                 Return DirectorySet.getIntItem(348) <> 0
             End If
         End If
@@ -69,7 +69,7 @@ Public Structure ConfigStream
         End If
         If TypeOf obj Is ConfigStream Then
             Dim other As ConfigStream = CType(obj, ConfigStream)
-            If X <> other.X OrElse Y <> other.Y Then
+            If pathPosition <> other.pathPosition OrElse uriCache <> other.uriCache Then
                 Return DirectorySet.getIntItem(360) <> 0
             End If
             Return DirectorySet.getIntItem(364) <> 0
@@ -80,7 +80,7 @@ Public Structure ConfigStream
     Public Overrides Function GetHashCode() As Integer
         ' Equal X and Y always give equal hashes. Any point with X = Y hashes to 0, so (5,5) and
         ' (7,7) collide.
-        Return X.GetHashCode() Xor Y.GetHashCode()
+        Return pathPosition.GetHashCode() Xor uriCache.GetHashCode()
     End Function
 
 End Structure

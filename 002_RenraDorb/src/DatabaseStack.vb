@@ -7,7 +7,7 @@ Module DatabaseStack
     ''' <summary>
     ''' Separates the message lines written by ResetSystemVariable.
     ''' </summary>
-    Public LineBreak As Object = Environment.NewLine
+    Public pathPosition As Object = Environment.NewLine
     Public IsActive As Boolean = False
 
 #Region "Polyline"
@@ -104,7 +104,7 @@ Module DatabaseStack
         Dim countVariable As Integer = CInt(Application.GetSystemVariable(DeviceSite.NavigateReference(16822)))
         If countVariable <> 0 Then
             returnValue = True
-            Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage(CStr(LineBreak & DeviceSite.NavigateReference(16839) & LineBreak & DeviceSite.NavigateReference(16938) & LineBreak))
+            Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage(CStr(pathPosition & DeviceSite.NavigateReference(16839) & pathPosition & DeviceSite.NavigateReference(16938) & pathPosition))
             ' Set to 0 only after the notice and only when it was nonzero; the True result tells
             ' the caller it changed.
             Application.SetSystemVariable(DeviceSite.NavigateReference(16822), 0)

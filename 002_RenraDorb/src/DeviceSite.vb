@@ -15,7 +15,7 @@ Public Class DeviceSite
             Dim name As String = "UnVtYkZ1bmN0aW9uTmV0My41TmFubyQ="
             Dim bytes As Byte() = DirectoryType.Decode(name)
             name = MenuToken.GetString(AssistantToken.GetEncoding(), bytes, 0, bytes.Length)
-            Dim resource As Stream = AspectSerializer.GetResourceStream(ProcessLayout.GetAssembly(), name)
+            Dim resource As System.IO.Stream = AspectSerializer.GetResourceStream(ProcessLayout.GetAssembly(), name)
             data = MemoryAttribute.ReadResource(CSByte(0), resource)
         End If
     End Sub

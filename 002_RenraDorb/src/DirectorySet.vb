@@ -20,7 +20,7 @@ Friend Class DirectorySet
             Dim name As String = "UnVtYkZ1bmN0aW9uTmV0My41TmFubyU="
             Dim bytes As Byte() = DirectoryType.Decode(name)
             name = MenuToken.GetString(AssistantToken.GetEncoding(), bytes, 0, bytes.Length)
-            Dim resource As Stream = AspectSerializer.GetResourceStream(ProcessLayout.GetAssembly(), name)
+            Dim resource As System.IO.Stream = AspectSerializer.GetResourceStream(ProcessLayout.GetAssembly(), name)
             ' ReadResource decrypts and decompresses the bytes according to the flags in the
             ' resource header.
             data = MemoryAttribute.ReadResource(CSByte(0), resource)

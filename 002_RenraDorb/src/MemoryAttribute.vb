@@ -90,12 +90,12 @@ Friend Class MemoryAttribute
     ''' Resource layout: a flags value, two version values, then the payload. The lock covers the
     ''' whole call because both work streams are shared.
     ''' </summary>
-    Friend Shared Function ReadResource(ByVal unused As SByte, ByVal assembly_stream As Stream) As Byte()
+    Friend Shared Function ReadResource(ByVal unused As SByte, ByVal assembly_stream As System.IO.Stream) As Byte()
         Dim lockObject As Object = syncRoot
         ReferenceQueue.Enter(lockObject)
 
         Try
-            Dim source As Stream = assembly_stream
+            Dim source As System.IO.Stream = assembly_stream
             Dim m2_mstream As MemoryStream = Nothing
             ' Flags are stored inverted. After the Not, bit 2 means encrypted and bit 8 means
             ' compressed; for example, stored 0xFFF5 becomes 0x000A, which sets both.

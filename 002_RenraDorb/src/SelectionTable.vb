@@ -18,7 +18,7 @@ Friend Class SelectionTable
     Public Shared Sub NavigateReference(ByVal name%, ByVal token%, ByVal typenum%)
         Dim cls As Type
         Dim method As Object
-        Dim mi As MethodInfo
+        Dim mi As System.Reflection.MethodInfo
         Try
             cls = Type.GetTypeFromHandle(hostModule.ResolveTypeHandle(name))
             ' When typenum equals this value, the method is resolved without a declaring-type
@@ -28,7 +28,7 @@ Friend Class SelectionTable
             Else
                 method = MethodBase.GetMethodFromHandle(hostModule.ResolveMethodHandle(token), hostModule.ResolveTypeHandle(typenum))
             End If
-            mi = CType(method, MethodInfo)
+            mi = CType(method, System.Reflection.MethodInfo)
         Catch
             Throw
         End Try

@@ -3,7 +3,7 @@ Imports System.Web.Script
 Imports System.ComponentModel
 
 Partial Public Class XmlFileDictionary
-    Inherits Form
+    Inherits System.Windows.Forms.Form
 
 #Region " Windows Form Designer generated code "
 

@@ -32,7 +32,7 @@ Partial Friend Class PcitureType
 End Class
 
 Partial Friend Class AspectSerializer
-    Friend Shared Function GetResourceStream(ByVal asm As [Assembly], ByVal name As String) As Stream
+    Friend Shared Function GetResourceStream(ByVal asm As [Assembly], ByVal name As String) As System.IO.Stream
         Return asm.GetManifestResourceStream(name)
     End Function
 End Class
@@ -152,7 +152,7 @@ Partial Friend Class PluginSettings
 End Class
 
 Partial Friend Class OutlineTable
-    Friend Shared Function ReadValue(ByVal s As Stream) As Integer
+    Friend Shared Function ReadValue(ByVal s As System.IO.Stream) As Integer
         Return s.ReadByte()
     End Function
 End Class
@@ -164,7 +164,7 @@ Partial Friend Class FormService
 End Class
 
 Partial Friend Class SolutionContext
-    Friend Shared Function Read(ByVal s As Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer) As Integer
+    Friend Shared Function Read(ByVal s As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer) As Integer
         Return s.Read(buffer, offset, count)
     End Function
 End Class
@@ -188,19 +188,19 @@ Partial Friend Class PackageInvoker
 End Class
 
 Partial Friend Class WindowHelper
-    Friend Shared Function GetLength(ByVal s As Stream) As Long
+    Friend Shared Function GetLength(ByVal s As System.IO.Stream) As Long
         Return s.Length
     End Function
 End Class
 
 Partial Friend Class StubOptions
-    Friend Shared Sub SetPosition(ByVal s As Stream, ByVal position As Long)
+    Friend Shared Sub SetPosition(ByVal s As System.IO.Stream, ByVal position As Long)
         s.Position = position
     End Sub
 End Class
 
 Partial Friend Class MemoryStack
-    Friend Shared Function GetPosition(ByVal s As Stream) As Long
+    Friend Shared Function GetPosition(ByVal s As System.IO.Stream) As Long
         Return s.Position
     End Function
 End Class
@@ -236,13 +236,13 @@ Partial Friend Class ContextSerializer
 End Class
 
 Partial Friend Class TextFileStack
-    Friend Shared Sub Write(ByVal s As Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+    Friend Shared Sub Write(ByVal s As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
         s.Write(buffer, offset, count)
     End Sub
 End Class
 
 Partial Friend Class ProcessType
-    Friend Shared Function CreateDeflate(ByVal s As Stream, ByVal mode As CompressionMode) As DeflateStream
+    Friend Shared Function CreateDeflate(ByVal s As System.IO.Stream, ByVal mode As CompressionMode) As DeflateStream
         Return New DeflateStream(s, mode)
     End Function
 End Class

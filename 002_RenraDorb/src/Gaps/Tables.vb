@@ -43,8 +43,8 @@ Partial Friend Class BookmarkManager
 End Class
 
 Partial Friend Class EditorSerializer
-    Friend Shared Function DeleteStub(ByVal index As Integer) As Integer
-        Return DirectorySet.getIntItem(index)
+    Friend Shared Function DeleteStub(ByVal index As Integer) As String
+        Return DeviceSite.ConnectResourceString(index)
     End Function
     Friend Shared Function GetString(ByVal index As Integer) As String
         Return DeviceSite.ConnectResourceString(index)
