@@ -46,7 +46,7 @@ Public Module AspectConverter
         ' then returns early.
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
-        PluginQueue.NavigateEditor()
+        PluginQueue.CloseToolbox()
 
     End Sub
 
@@ -86,7 +86,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        PluginQueue.ChangeEditor()
+        PluginQueue.NavigateReference()
 
     End Sub
 
@@ -156,7 +156,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        OptionsResolver.OpenForm()
+        OptionsResolver.CloseToolbox()
 
     End Sub
 
@@ -207,7 +207,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        PluginQueue.ControlEngine()
+        PluginQueue.ReduceSelection()
 
     End Sub
 
@@ -251,7 +251,7 @@ Public Module AspectConverter
     Public Sub RumbModifyParcel()
         If Not RegistryQueue.IsValid() Then Return
 
-        PathSerializer.ControlEngine()
+        PathSerializer.NavigateReference()
 
     End Sub
 
@@ -260,7 +260,7 @@ Public Module AspectConverter
 
         If Not RegistryQueue.IsValid() Then Return
 
-        AssistantManager.ControlEngine()
+        AssistantManager.NavigateReference()
 
     End Sub
 
@@ -272,7 +272,7 @@ Public Module AspectConverter
 
         If Not RegistryQueue.IsValid() Then Return
 
-        AssistantManager.ControlEngine()
+        AssistantManager.NavigateReference()
 
     End Sub
 
@@ -300,7 +300,7 @@ Public Module AspectConverter
 
         If Not RegistryQueue.IsValid() Then Return
 
-        OptionsTable.ControlEngine()
+        OptionsTable.NavigateReference()
 
     End Sub
 
@@ -312,7 +312,7 @@ Public Module AspectConverter
 
         If Not RegistryQueue.IsValid() Then Return
 
-        OptionsTable.ControlEngine()
+        OptionsTable.NavigateReference()
 
     End Sub
 
@@ -321,7 +321,7 @@ Public Module AspectConverter
     ''' </summary>
     Public Sub RumbSocTableWork()
 
-        OptionsTable.NavigateEditor()
+        OptionsTable.CloseToolbox()
 
     End Sub
 

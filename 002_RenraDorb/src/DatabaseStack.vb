@@ -5,7 +5,7 @@ Imports HostMgd.ApplicationServices
 Module DatabaseStack
 
     ''' <summary>
-    ''' Separates the message lines written by ResetSystemVariable.
+    ''' Separates the message lines written by RegisterDocument.
     ''' </summary>
     Public pathPosition As Object = Environment.NewLine
     Public IsActive As Boolean = False
@@ -96,7 +96,7 @@ Module DatabaseStack
     ''' Turns a system variable off and tells the user when it was on.
     ''' </summary>
     ''' <returns>True if the variable was on.</returns>
-    Public Function ResetSystemVariable() As Boolean
+    Public Function RegisterDocument() As Boolean
         Dim returnValue As Boolean = False
         ImageResolver.ReduceSelection(ImageResolver.acz(0, AddinManager.eo))
 

@@ -1,0 +1,107 @@
+' What the 29 commands call and the part lacks: the licence gate, two flags, the dialog call, and targets that exist in no part (they throw NotSupportedException naming the command).
+
+Partial Friend Class RegistryQueue
+    Friend Shared Function IsValid() As Boolean
+        Return Directory.NavigateReference()
+    End Function
+End Class
+
+Partial Module DiskFactory
+    Friend is3d As Boolean
+End Module
+
+Partial Module DatabaseStack
+    Friend oldDrawing As Boolean
+End Module
+
+Partial Friend Class DomainResolver
+    Friend Shared Function ShowForm(ByVal form As System.Windows.Forms.Form) As DialogResult
+        Return HostMgd.ApplicationServices.Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Partial Module PluginQueue
+    Friend Sub BuildStream()
+        Throw New NotSupportedException("Rumb_Reverse")
+    End Sub
+    Friend Sub ActivateDocument()
+        Throw New NotSupportedException("RumbPointToBitmap")
+    End Sub
+End Module
+
+Partial Module OptionsResolver
+    Friend Sub CreateMenu()
+        Throw New NotSupportedException("Rumb_RumbDrwLotData")
+    End Sub
+    Friend Sub ChangeEditor()
+        Throw New NotSupportedException("Rumb_RumbOrderMap")
+    End Sub
+    Friend Sub BuildStream()
+        Throw New NotSupportedException("Rumb_RumbGridRect")
+    End Sub
+End Module
+
+Partial Module ControlSettings
+    Friend Sub ControlEngine()
+        Throw New NotSupportedException("Rumb_TextToBlockRefAtrr")
+    End Sub
+    Friend Sub ClosePendingAlerts()
+        Throw New NotSupportedException("Rumb_DeclarRefAtrr")
+    End Sub
+    Friend Sub ChangeEditor()
+        Throw New NotSupportedException("Rumb_DesistRefAtrr")
+    End Sub
+    Friend Sub BuildStream()
+        Throw New NotSupportedException("Rumb_RumbAbutOwn")
+    End Sub
+    Friend Sub ActivateDocument()
+        Throw New NotSupportedException("Rumb_RumbLotData")
+    End Sub
+End Module
+
+Partial Module ConfigList
+    Friend Sub ControlEngine()
+        Throw New NotSupportedException("Rumb_Xml_open")
+    End Sub
+End Module
+
+Partial Module AssemblySet
+    Friend Sub ClosePendingAlerts()
+        Throw New NotSupportedException("Rumb_Xml_open")
+    End Sub
+End Module
+
+Partial Module ClientOptions
+    Friend Sub ControlEngine()
+        Throw New NotSupportedException("Rumb_Csv_open")
+    End Sub
+End Module
+
+Partial Module ActionSite
+    Friend Sub ControlBox(ByVal tableKind As Integer, ByVal flag As Boolean)
+        Throw New NotSupportedException("Rumb_Create_Dwg_Table")
+    End Sub
+End Module
+
+Partial Friend Class WindowStream
+    Friend Shared Sub NavigateEditor()
+        Throw New NotSupportedException("Rumb_tmp")
+    End Sub
+    Friend Shared Sub ControlEngine()
+        Throw New NotSupportedException("Rumb_tmp_2")
+    End Sub
+End Class
+
+Partial Friend Class RegisterForm
+    Inherits System.Windows.Forms.Form
+    Public Sub New()
+        Throw New NotSupportedException("Rumb_reg")
+    End Sub
+End Class
+
+Partial Friend Class MainForm
+    Inherits System.Windows.Forms.Form
+    Public Sub New()
+        Throw New NotSupportedException("Rumb_param")
+    End Sub
+End Class
