@@ -1,29 +1,29 @@
 ' Own types the code declares nowhere, with the members its call sites read.
 
 Partial Public Class BookmarkProvider
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
 
 Partial Public Class ReferenceSet
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
 
 Partial Public Class ReferenceDictionary
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
 
 Partial Public Class ClientToken
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
 
 Partial Public Class DiskService
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
 
 Partial Public Class ResourceSite
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
 
 Partial Public Class OutlineSettings
-    ' placeholder
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
 End Class
