@@ -6,7 +6,7 @@ Imports System.IO.Compression
 ''' String table loaded from a second embedded resource, by the same decode and ReadResource path as
 ''' DirectorySet.
 ''' </summary>
-Friend Class DeviceSite
+Public Class DeviceSite
 
     Friend Shared ReadOnly data As Byte()
 
@@ -15,7 +15,7 @@ Friend Class DeviceSite
             Dim name As String = "UnVtYkZ1bmN0aW9uTmV0My41TmFubyQ="
             Dim bytes As Byte() = DirectoryType.Decode(name)
             name = MenuToken.GetString(AssistantToken.GetEncoding(), bytes, 0, bytes.Length)
-            Dim resource As Stream = AspectSerializer.GetResourceStream(ProcessLayout.GetAssembly(), name)
+            Dim resource As System.IO.Stream = AspectSerializer.GetResourceStream(ProcessLayout.GetAssembly(), name)
             data = MemoryAttribute.ReadResource(CSByte(0), resource)
         End If
     End Sub
@@ -24,7 +24,7 @@ Friend Class DeviceSite
     ''' The index is the byte offset of a length prefix, encoded as in DirectorySet.AddItem. The
     ''' length counts bytes, not characters.
     ''' </summary>
-    Friend Shared Function ConnectResourceString(ByVal index As Integer) As String
+    Public Shared Function ConnectResourceString(ByVal index As Integer) As String
 
         Dim len As Integer = 0
 
