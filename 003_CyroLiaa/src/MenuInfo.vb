@@ -4,18 +4,18 @@ Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.Geometry
 
-Module MenuInfo
+Partial Module MenuInfo
     ''' <summary>
     ''' Used as the joining piece between parts of the message text built in ValidateOption.
     ''' </summary>
-    Public Separator As Object = MethodEventArgs.ReduceProject()
-    Public StateFlag As Boolean = SolutionSite.ReduceProject(96184) <> 0
+    Public lockInitialized As Object = MethodEventArgs.ReduceProject()
+    Public ga As Boolean = SolutionSite.ReduceProject(96184) <> 0
 
     ''' <summary>
     ''' Builds a polyline in model space, one vertex per point in list order, and returns its id.
     ''' Defaults: no layer change (""), color index 1, closed.
     ''' </summary>
-    Public Function CreatePolyline(ByVal points As List(Of FormSerializer), Optional ByVal layerName As String = "", Optional ByVal colorIndex As Integer = 1, Optional ByVal closed As Boolean = True) As ObjectId
+    Public Function OrderBookmark(ByVal points As List(Of FormSerializer), Optional ByVal layerName As String = "", Optional ByVal colorIndex As Integer = 1, Optional ByVal closed As Boolean = True) As ObjectId
         Dim capa As Database
         Dim doc As Document
         Dim index As Integer
@@ -76,13 +76,13 @@ Module MenuInfo
     ''' is passed to the active document and the same setting is written back with a constant. The
     ''' result changes only in that case.
     ''' </summary>
-    Public Function ValidateOption() As Boolean
+    Public Function OrderBookmark() As Boolean
         Dim result As Boolean = SolutionSite.ReduceProject(96100) <> 0
         OptionsInfo.CloneMemory(OptionsInfo.zx(SolutionSite.ReduceProject(96104), Builder.fo))
         Dim currentValue As Integer = FormType.ReduceProject(CommandTable.ReduceProject(BuilderLayout.ReduceProject(VectorDesigner.ReduceProject(21415))))
         If currentValue <> SolutionSite.ReduceProject(96108) Then
             result = SolutionSite.ReduceProject(96112) <> 0
-            SymbolLayout.ReduceProject(ReferenceResolver.ReduceProject(EmulatorAttribute.ReduceProject(AspectType.ReduceProject())), SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(Separator, VectorDesigner.ReduceProject(21432)), Separator), VectorDesigner.ReduceProject(21531)), Separator)))
+            SymbolLayout.ReduceProject(ReferenceResolver.ReduceProject(EmulatorAttribute.ReduceProject(AspectType.ReduceProject())), SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(lockInitialized, VectorDesigner.ReduceProject(21432)), lockInitialized), VectorDesigner.ReduceProject(21531)), lockInitialized)))
             Symbol.ReduceProject(VectorDesigner.ReduceProject(21415), CType(SolutionSite.ReduceProject(96116), Object))
         End If
         Return result
@@ -93,7 +93,7 @@ Module MenuInfo
     ''' Selects entities with a filter built from a fixed source. For every Line it appends one
     ''' ServerSettings to the caller's list, which is the same list returned.
     ''' </summary>
-    Public Function CollectLines(ByVal lineSettings As List(Of ServerSettings), ByVal useXDataValue As Boolean) As List(Of ServerSettings)
+    Public Function ReduceProject(ByVal lineSettings As List(Of ServerSettings), ByVal useXDataValue As Boolean) As List(Of ServerSettings)
         Dim lineIds As List(Of ObjectId)
         Dim filter As String
         Dim values As List(Of Object)
@@ -149,7 +149,7 @@ Module MenuInfo
     ''' Returns the starting constant for any entity that is not a Polyline. Only a Polyline is
     ''' checked further.
     ''' </summary>
-    Public Function CheckPolyline(ByVal entityId As ObjectId) As Boolean
+    Public Function ReduceProject(ByVal entityId As ObjectId) As Boolean
         Dim capa As Database
         Dim doc As Document
         Dim result As Boolean = SolutionSite.ReduceProject(96176) <> 0

@@ -1,0 +1,44 @@
+' Own types that the files use and no file declares, with the members their callers read.
+
+''' <summary>A point of an outline with its number, color, linked object and flags.</summary>
+Public Structure FormSerializer
+    Public lockInitialized As Double
+    Public windowCollection As Double
+    Public urlInstance As Double
+    Public aq As Integer
+    Public ar As Object
+    Public at As Integer
+    Public au As String
+    Public av As String
+    Public aw As Object
+    Public ax As Object
+    Public ay As Boolean
+    Public az As Boolean
+End Structure
+
+Public Class FileProvider
+End Class
+
+Public Structure FileEventArgs
+End Structure
+
+Public Structure ContextResolver
+End Structure
+
+Public Class BitmapStack
+End Class
+
+Public Structure Memory
+End Structure
+
+Public Structure AssistantSettings
+End Structure
+
+Friend Class SymbolContext
+End Class
+
+Public Class EditorEditor
+End Class
+
+Partial Public Class ControlConverter
+End Class
