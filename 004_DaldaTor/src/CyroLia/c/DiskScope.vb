@@ -113,7 +113,7 @@ Module DiskScope
                     ' Example: three parcels of 4 points each give 9.
                     idVertex += listMyPnt2.Count - 1
 
-                    StreamSet.BatchBuildCommand(listIdsForGrp(nParcel), listIndice, tmpList)
+                    StreamSet.UncheckAspect(listIdsForGrp(nParcel), listIndice, tmpList)
                     StreamSet.BatchBuildCommand(listIdsForGrp(nParcel), listIndice, tmpList)
                     myObjtr.Commit()
                 End Using
@@ -212,7 +212,7 @@ Module DiskScope
                 For Each k As Parcel In listParcels
                     Dim listPcl As New List(Of Parcel)
                     listPcl.Add(k)
-                    StreamSet.BatchBuildCommand(CType(k.Objec, ObjectId), listIndice, tmpList)
+                    StreamSet.UncheckAspect(CType(k.Objec, ObjectId), listIndice, tmpList)
                     Dim distSplit() As String = tmpList(24).ToString.Split(New String() {SolutionStream.BatchBuildCommand(1142)}, StringSplitOptions.None)
                     If Convert.ToBoolean(distSplit(1)) Then
                         If ConnectionDictionary.cx = True Then
@@ -254,7 +254,7 @@ Module DiskScope
             ' Builds the summary text. Each parcel, and each of its introduced parcels, adds its
             ' name from field 21 and, when field 12 is not 0, that area followed by "²".
             For nparcelfg As Integer = 0 To listParcels.Count - 1
-                StreamSet.BatchBuildCommand(CType(listParcels(nparcelfg).Objec, ObjectId), listInnerRenumerate, tmpListInner)
+                StreamSet.UncheckAspect(CType(listParcels(nparcelfg).Objec, ObjectId), listInnerRenumerate, tmpListInner)
                 If tmpListInner(21) <> "" Then
                     If tmpListInner(12) <> 0 Then
                         postionParcel = postionParcel + tmpListInner(21) + SolutionStream.BatchBuildCommand(5897) + tmpListInner(12).ToString + SolutionStream.BatchBuildCommand(9251) + "²"c + SolutionStream.BatchBuildCommand(9256) + SolutionStream.BatchBuildCommand(9259)
@@ -276,7 +276,7 @@ Module DiskScope
 
                 'Stampo gli introdotti
                 For n1parcelin As Integer = 0 To listParcels(nparcelfg).IntroParcels.Count - 1
-                    StreamSet.BatchBuildCommand(CType(listParcels(nparcelfg).IntroParcels(n1parcelin).Objec, ObjectId), listInnerRenumerate, tmpListInner)
+                    StreamSet.UncheckAspect(CType(listParcels(nparcelfg).IntroParcels(n1parcelin).Objec, ObjectId), listInnerRenumerate, tmpListInner)
                     If tmpListInner(21) <> "" Then
                         If tmpListInner(12) <> 0 Then
                             postionParcel = postionParcel + tmpListInner(21) + SolutionStream.BatchBuildCommand(5897) + CStr(tmpListInner(12)) + SolutionStream.BatchBuildCommand(9251) + "²"c + SolutionStream.BatchBuildCommand(9256) + SolutionStream.BatchBuildCommand(9259)
@@ -518,7 +518,7 @@ Module DiskScope
                     If Not poly.Closed Then
                         countPnt = listPnt.Count - 1
                     End If
-                    StreamSet.BatchBuildCommand(poly.ObjectId, listCodes, listData)
+                    StreamSet.UncheckAspect(poly.ObjectId, listCodes, listData)
                     ' Line type 1 blanks field 7 of the copied extended data when more than two
                     ' fields were read, so these lines are written without it.
                     If lineType = 1 Then
@@ -857,7 +857,7 @@ Module DiskScope
                             parcelItem.AllPoints.Reverse()
                         End If
                         lastIndex = parcelItem.AllPoints.Count - 1
-                        StreamSet.BatchBuildCommand(CType(parcelItem.Objec, ObjectId), xCodes, xData)
+                        StreamSet.UncheckAspect(CType(parcelItem.Objec, ObjectId), xCodes, xData)
                         infoSplit = xData(24).ToString.Split(New String() {SolutionStream.BatchBuildCommand(1142)}, StringSplitOptions.None)
                         ' reasonSet is shared and keeps the value of the last parcel read.
                         NetworkToken.reasonSet = Convert.ToInt32(infoSplit(0))
@@ -1177,7 +1177,7 @@ Module DiskScope
             parcelItem = parcels(nParcel)
             xData = New List(Of Object)
             xCodes = New List(Of Integer)
-            StreamSet.BatchBuildCommand(CType(parcelItem.Objec, ObjectId), xCodes, xData)
+            StreamSet.UncheckAspect(CType(parcelItem.Objec, ObjectId), xCodes, xData)
 
             ' The 1142-separated field 25 is read by position: 0 variant name, 1 parcel type, 2
             ' plus, 3 flag, 4 sheet id, 5 highest number, 6 highest introduced number, 7 optional
@@ -1849,7 +1849,7 @@ Module DiskScope
             listXD = New List(Of Object)
             parcelItem = parcels(i)
 
-            StreamSet.BatchBuildCommand(CType(parcelItem.Objec, ObjectId), xData, listXD)
+            StreamSet.UncheckAspect(CType(parcelItem.Objec, ObjectId), xData, listXD)
             TmpSurf = 0.0
             notDistr = 0.0
             doc = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument

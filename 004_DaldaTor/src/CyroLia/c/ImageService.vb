@@ -104,7 +104,7 @@ Module ImageService
 			Aparcel = userData.Item(CInt(j))
 			' list6/list7 receive the shape's existing extended data. More than two entries means
 			' the shape already carries this data.
-			Call StreamSet.BatchBuildCommand(Aparcel.Objec, list6, list7)
+			Call StreamSet.UncheckAspect(Aparcel.Objec, list6, list7)
 			index = 0.0
 			zMeasure = 0.0
 			' The 26 group codes line up slot by slot with the 26 values in list2. 1001 is the
@@ -318,7 +318,7 @@ Module ImageService
 		Dim list2 As New List(Of Object)
 		Dim new4 As New List(Of Integer)
 		For n As Integer = 0 To userData.Count - 1
-			Call StreamSet.BatchBuildCommand(userData.Item(CInt(n)).Objec, new4, list2)
+			Call StreamSet.UncheckAspect(userData.Item(CInt(n)).Objec, new4, list2)
 			list2.Item(CInt(24)) = NetworkToken.reasonSet.ToString & SolutionStream.BatchBuildCommand(1142) & pathDisposed.DisableAspect.Checked.ToString & SolutionStream.BatchBuildCommand(1142) & pathDisposed.ToggleEmulator.Checked.ToString
 			list2.Item(CInt(25)) = userData.Item(n).XdataParcelPointString
 			Call StreamSet.BatchBuildCommand(userData.Item(CInt(n)).Objec, new4, list2)
@@ -351,7 +351,7 @@ Module ImageService
 			boolean4 = False
 
 			Aparcel = userData.Item(CInt(i))
-			StreamSet.BatchBuildCommand(Aparcel.Objec, new4, list2)
+			StreamSet.UncheckAspect(Aparcel.Objec, new4, list2)
 			For index = list2.Item(7).ToString.Length - 1 To 1 Step -1
 				Zitem = Mid(CStr(list2.Item(7)), index, 1)
 				If Zitem = SolutionStream.BatchBuildCommand(5897) Then
@@ -415,7 +415,7 @@ Module ImageService
 				Yolo1 = userData.Item(CInt(index))
 				new4 = New List(Of Integer)
 				list7 = New List(Of Object)
-				Call StreamSet.BatchBuildCommand(Yolo1.Objec, new4, list7)
+				Call StreamSet.UncheckAspect(Yolo1.Objec, new4, list7)
 				If list7.Count > 2 Then
 					list7.Item(CInt(7)) = ""
 					list7.Item(CInt(12)) = 0
@@ -465,7 +465,7 @@ Module ImageService
 		Using zTrans
 			For k = 0 To zGroupObjectId.Count - 1
 				zEntidad = CType(zTrans.GetObject(zGroupObjectId(CInt(k)), OpenMode.ForRead), Entity)
-				StreamSet.BatchBuildCommand(zGroupObjectId.Item(CInt(k)), Zlist, Zlist1)
+				StreamSet.UncheckAspect(zGroupObjectId.Item(CInt(k)), Zlist, Zlist1)
 				If Zlist.Count > 2 Then
 					zlayer = Zlist1.Item(7)
 					If zlayer.Contains(userData) Then
@@ -517,7 +517,7 @@ Module ImageService
 		Using zTrans
 			For k = 0 To zGroupObjectId.Count - 1
 				zEntidad = CType(zTrans.GetObject(zGroupObjectId(CInt(k)), OpenMode.ForRead), Entity)
-				StreamSet.BatchBuildCommand(zGroupObjectId.Item(CInt(k)), Zlist, Zlist1)
+				StreamSet.UncheckAspect(zGroupObjectId.Item(CInt(k)), Zlist, Zlist1)
 				If Zlist.Count > 2 Then
 					zlayer = Zlist1.Item(7)
 					If zlayer.Contains(userData) Then
@@ -563,7 +563,7 @@ Module ImageService
 
 		For k = 0 To Zlist2.Count - 1
 
-			StreamSet.BatchBuildCommand(Zlist2.Item(CInt(k)), Zlist, Zlist1)
+			StreamSet.UncheckAspect(Zlist2.Item(CInt(k)), Zlist, Zlist1)
 			On Error Resume Next
 			If Zlist.Count > 2 Then
 				zlayer = Zlist1.Item(7)
@@ -580,7 +580,7 @@ Module ImageService
 		If template Then
 			For k = 0 To Zlist2.Count - 1
 				template = True
-				StreamSet.BatchBuildCommand(Zlist2.Item(CInt(k)), Zlist, Zlist1)
+				StreamSet.UncheckAspect(Zlist2.Item(CInt(k)), Zlist, Zlist1)
 				On Error Resume Next
 				If Zlist.Count > 2 Then
 					zlayer = Zlist1.Item(7)

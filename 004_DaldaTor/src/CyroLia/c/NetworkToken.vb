@@ -18,12 +18,12 @@ Namespace CyroLia.c
         Public Const idPosition As Integer = 6
         Public Const categoryCount As Integer = 0
         Public Const variableSet As Integer = 5
-        Public cf As ClassMyFunc
-        Public cg As ClassFuncOpen
-        Public ch As ClassConvSK42
-        Public ci As ClassOtherRumbFunc
-        Public cj As ClassFuncExcel
-        Public ck As ClassFuncExcel1
+        Public cf As New ClassMyFunc
+        Public cg As New ClassFuncOpen
+        Public ch As New ClassConvSK42
+        Public ci As New ClassOtherRumbFunc
+        Public cj As New ClassFuncExcel
+        Public ck As New ClassFuncExcel1
         Public Const managerHandle As Integer = 0
         Public cl As Boolean
         Public cm As String
@@ -31,7 +31,7 @@ Namespace CyroLia.c
         Public co As DateTime
         Public idAvailable As Integer
         Public cp As Boolean
-        Public cq As Object
+        Public cq As Object = New Object(100) {}
         Public reasonSet As Integer
         Public cr As String
         Public fontCount As Integer
@@ -367,7 +367,7 @@ Namespace CyroLia.c
                         ' 5 and 7 points give 10. The sum is used as the progress total for the
                         ' numbering and line passes.
                         countCur = countCur + (parcelPoints.Count - 1)
-                        StreamSet.BatchBuildCommand(objectIds(k), xdataCodes, xdataValues)
+                        StreamSet.UncheckAspect(objectIds(k), xdataCodes, xdataValues)
                         StreamSet.BatchBuildCommand(objectIds(k), xdataCodes, xdataValues)
                         trans.Commit()
                     End Using
@@ -578,7 +578,7 @@ Namespace CyroLia.c
                 ' parcels. After each read, values must hold at least 22 entries.
                 For k = 0 To parcels.Count - 1
 
-                    StreamSet.BatchBuildCommand(parcels(k).Objec, codes, values)
+                    StreamSet.UncheckAspect(parcels(k).Objec, codes, values)
 
                     ' Parcels with an empty field 21 are left out of the summary. The area in
                     ' field 12 is added only when it is non-zero, and ChrW(178) is the superscript
@@ -601,7 +601,7 @@ Namespace CyroLia.c
                     End If
 
                     For j = 0 To (parcels(k).IntroParcels.Count - 1)
-                        StreamSet.BatchBuildCommand(parcels(k).IntroParcels(j).Objec, codes, values)
+                        StreamSet.UncheckAspect(parcels(k).IntroParcels(j).Objec, codes, values)
 
                         If values(21) <> "" Then
                             If values(12) <> 0 Then
@@ -686,7 +686,7 @@ Namespace CyroLia.c
             tableName = SolutionStream.BatchBuildCommand(8752)
 
             For Each id As ObjectId In ids
-                StreamSet.BatchBuildCommand(id, codes, values)
+                StreamSet.UncheckAspect(id, codes, values)
                 If InStr(CStr(values(7)), tableName) <> 0 Then
 
                     prefix = ""
@@ -948,7 +948,7 @@ Namespace CyroLia.c
                             lastIndex = contourPoints.Count - 1
                         End If
 
-                        StreamSet.BatchBuildCommand(pline.ObjectId, codes, values)
+                        StreamSet.UncheckAspect(pline.ObjectId, codes, values)
 
                         ' Mode 1 clears field 7, so lines created in this call carry an empty
                         ' field there.

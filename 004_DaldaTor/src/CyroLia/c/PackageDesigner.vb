@@ -1392,7 +1392,7 @@ FindEnd:
                     ' whose data has fewer than 24 items is not listed as unmatched. The search
                     ' still goes on to later parcels.
                     If ViewStack.BatchBuildCommand(Parel9.AllPoints.ToArray(), mPt18.x, mPt18.y) = True Then
-                        StreamSet.BatchBuildCommand(Parel9.Objec, aliC2, anoi1)
+                        StreamSet.UncheckAspect(Parel9.Objec, aliC2, anoi1)
                         b15 = True
                         If anoi1 IsNot Nothing Then
                             If anoi1.Count >= 24 Then

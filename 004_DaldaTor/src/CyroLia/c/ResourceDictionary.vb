@@ -43,7 +43,7 @@ Module ResourceDictionary
                     Dim inpolydat As New List(Of Integer)
                     Dim syncObjectList As New List(Of Object)
 
-                    StreamSet.BatchBuildCommand(CType(obj, ObjectId), inpolydat, syncObjectList)
+                    StreamSet.UncheckAspect(CType(obj, ObjectId), inpolydat, syncObjectList)
 
                     ' Only objects with at least 22 entries reach indexes 20 and 21. The first
                     ' object with a non-zero entry 20 supplies both the point-number name and the

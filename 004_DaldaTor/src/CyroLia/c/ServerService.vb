@@ -267,7 +267,7 @@ Module ServerService
         Using trans As Transaction = curDb.TransactionManager.StartTransaction
             For Each curId In checkList
                 ent1 = trans.GetObject(curId, OpenMode.ForWrite)
-                Call StreamSet.BatchBuildCommand(curId, intdsc, listDbRes)
+                Call StreamSet.UncheckAspect(curId, intdsc, listDbRes)
                 mlVals = New List(Of Object)
                 mlsw = New List(Of Integer)
                 Call StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(9551), curId, mlsw, mlVals)

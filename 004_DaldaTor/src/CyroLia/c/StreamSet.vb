@@ -30,7 +30,7 @@ Module StreamSet
     ''' <summary>
     ''' 用oid取得XData值
     ''' </summary>
-    Public Sub BatchBuildCommand(ByVal userData As Teigha.DatabaseServices.ObjectId, ByRef pathDisposed As List(Of Integer), ByRef syncObjectSet As List(Of Object))
+    Public Sub UncheckAspect(ByVal userData As Teigha.DatabaseServices.ObjectId, ByRef pathDisposed As List(Of Integer), ByRef syncObjectSet As List(Of Object))
         Dim dataStream As New List(Of String)
         Dim accessPath As New List(Of Integer)
         Dim du As HostMgd.ApplicationServices.Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument

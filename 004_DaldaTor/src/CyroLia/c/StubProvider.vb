@@ -330,7 +330,7 @@ E100:
                         FuncForGroup.AddObjsToGrp(variableSet, Nothing, groupId)
                     End If
 
-                    StreamSet.BatchBuildCommand(groupId, hasGroup, SegmentDictionary)
+                    StreamSet.UncheckAspect(groupId, hasGroup, SegmentDictionary)
                     StreamSet.BatchBuildCommand(groupId, hasGroup, SegmentDictionary)
 
                     If idArray.Count <> 0 Then
