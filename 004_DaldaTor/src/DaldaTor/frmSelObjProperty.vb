@@ -39,9 +39,9 @@ Public Class frmSelObjProperty
                 ' numbered and 2 named entries, index 3 maps to handleCounterList(2) and index 4
                 ' maps to pntHandleAdd(4-1-3 = 0).
                 If Me.handleCounterList.Count >= Me.cboNumbers.SelectedIndex Then
-                    sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString, CInt(Me.handleCounterList(Me.cboNumbers.SelectedIndex - 1)))
+                    sset = DiskScope.GetParcelIdsByTable(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString, CInt(Me.handleCounterList(Me.cboNumbers.SelectedIndex - 1)))
                 Else
-                    sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString, True, CStr(Me.pntHandleAdd(Me.cboNumbers.SelectedIndex - 1 - Me.handleCounterList.Count)))
+                    sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString, True, CStr(Me.pntHandleAdd(Me.cboNumbers.SelectedIndex - 1 - Me.handleCounterList.Count)))
                 End If
             End If
 			Me.isNewOrOldOrManual = 1
@@ -54,9 +54,9 @@ Public Class frmSelObjProperty
                 ' Same layout as the first category: lineAddHandle entries come first, then
                 ' pathCache entries.
                 If Me.lineAddHandle.Count >= Me.cboNumbers.SelectedIndex Then
-                    sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString, CInt(Me.lineAddHandle(Me.cboNumbers.SelectedIndex - 1)))
+                    sset = DiskScope.GetParcelIdsByTable(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString, CInt(Me.lineAddHandle(Me.cboNumbers.SelectedIndex - 1)))
                 Else
-                    sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString, True, CStr(Me.pathCache(Me.cboNumbers.SelectedIndex - 1 - Me.lineAddHandle.Count)))
+                    sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString, True, CStr(Me.pathCache(Me.cboNumbers.SelectedIndex - 1 - Me.lineAddHandle.Count)))
                 End If
             End If
 			Me.isNewOrOldOrManual = 2
@@ -77,7 +77,7 @@ Public Class frmSelObjProperty
 			Else
 				' Only numbered entries exist here, so the offset is just the leading whole-group
 				' entry.
-				sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8777), NetworkToken.cq(57).ToString, CInt(Me.managerHandle(Me.cboNumbers.SelectedIndex - 1)))
+				sset = DiskScope.GetParcelIdsByTable(SolutionStream.BatchBuildCommand(8777), NetworkToken.cq(57).ToString, CInt(Me.managerHandle(Me.cboNumbers.SelectedIndex - 1)))
 			End If
 			Me.isNewOrOldOrManual = 2
 		End If
@@ -88,7 +88,7 @@ Public Class frmSelObjProperty
             Else
                 ' Only named entries exist here, so the offset is just the leading whole-group
                 ' entry.
-                sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(52).ToString, True, CStr(Me.idAvailable(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(52).ToString, True, CStr(Me.idAvailable(Me.cboNumbers.SelectedIndex - 1)))
             End If
             Me.isNewOrOldOrManual = 2
         End If
@@ -97,7 +97,7 @@ Public Class frmSelObjProperty
 			If Me.cboNumbers.SelectedIndex = 0 Then
 				sset = FuncForGroup.GetGroupSSet(NetworkToken.cq(76).ToString)
 			Else
-				sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(76).ToString, True, CStr(Me.idPosition(Me.cboNumbers.SelectedIndex - 1)))
+				sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(76).ToString, True, CStr(Me.idPosition(Me.cboNumbers.SelectedIndex - 1)))
 			End If
 			Me.isNewOrOldOrManual = 2
 		End If
@@ -106,7 +106,7 @@ Public Class frmSelObjProperty
 			If Me.cboNumbers.SelectedIndex = 0 Then
 				sset = FuncForGroup.GetGroupSSet(NetworkToken.cq(77).ToString)
 			Else
-                sset = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(77).ToString, True, CStr(Me.categoryCount(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(77).ToString, True, CStr(Me.categoryCount(Me.cboNumbers.SelectedIndex - 1)))
             End If
             Me.isNewOrOldOrManual = 2
 		End If
@@ -152,15 +152,15 @@ Public Class frmSelObjProperty
         Dim addTaskK = Me.TypeParcel.Items.Add(SolutionStream.BatchBuildCommand(36281))
         ' All lists must be loaded before SelectedIndex is set below, because setting it fires the
         ' handler that reads them.
-        Me.handleCounterList = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString)
-        Me.pntHandleAdd = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString, True)
-        Me.variableSet = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8752), NetworkToken.cq(58).ToString)
-        Me.managerHandle = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8777), NetworkToken.cq(57).ToString)
-        Me.lineAddHandle = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString)
-        Me.pathCache = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString, True)
-        Me.idAvailable = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(52).ToString, True)
-        Me.idPosition = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(76).ToString, True)
-        Me.categoryCount = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(77).ToString, True)
+        Me.handleCounterList = DiskScope.GetTableNumbers(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString)
+        Me.pntHandleAdd = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(25).ToString, True)
+        Me.variableSet = DiskScope.GetTableNumbers(SolutionStream.BatchBuildCommand(8752), NetworkToken.cq(58).ToString)
+        Me.managerHandle = DiskScope.GetTableNumbers(SolutionStream.BatchBuildCommand(8777), NetworkToken.cq(57).ToString)
+        Me.lineAddHandle = DiskScope.GetTableNumbers(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString)
+        Me.pathCache = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(8768), NetworkToken.cq(71).ToString, True)
+        Me.idAvailable = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(52).ToString, True)
+        Me.idPosition = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(76).ToString, True)
+        Me.categoryCount = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(77).ToString, True)
 
         ' The first non-empty category is selected by default. Category 1 can be chosen by either
         ' of its two lists.

@@ -51,18 +51,18 @@ Public Class frmSelPredObr
             ElseIf xobjectsSet.Count >= SelectPackage.SelectedIndex Then
                 ' Numeric entries are looked up by number. Name entries use the True overload with
                 ' a string.
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString, CInt(xobjectsSet.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByTable(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString, CInt(xobjectsSet.Item(SelectPackage.SelectedIndex - 1)))
             Else
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString, True, CStr(nauthorUserNameObject.Item(SelectPackage.SelectedIndex - 1 - xobjectsSet.Count)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString, True, CStr(nauthorUserNameObject.Item(SelectPackage.SelectedIndex - 1 - xobjectsSet.Count)))
             End If
         End If
         If OrderFunction.SelectedIndex = 1 Then
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(71).ToString)
             ElseIf nallowClosePopupObject.Count >= SelectPackage.SelectedIndex Then
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString, CInt(nallowClosePopupObject.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByTable(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString, CInt(nallowClosePopupObject.Item(SelectPackage.SelectedIndex - 1)))
             Else
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString, True, CStr(MyField.Item(SelectPackage.SelectedIndex - 1 - nallowClosePopupObject.Count)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString, True, CStr(MyField.Item(SelectPackage.SelectedIndex - 1 - nallowClosePopupObject.Count)))
             End If
         End If
         ' This category offers only the whole group.
@@ -75,28 +75,28 @@ Public Class frmSelPredObr
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(57).ToString)
             Else
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8777), iMainForm.NetworkToken.nUserFunction(57).ToString, CInt(myZipFileName.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByTable(iMainForm.SolutionStream.BatchBuildCommand(8777), iMainForm.NetworkToken.nUserFunction(57).ToString, CInt(myZipFileName.Item(SelectPackage.SelectedIndex - 1)))
             End If
         End If
         If OrderFunction.SelectedIndex = 4 Then
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(52).ToString)
             Else
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(52).ToString, True, CStr(AutoRevert.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(52).ToString, True, CStr(AutoRevert.Item(SelectPackage.SelectedIndex - 1)))
             End If
         End If
         If OrderFunction.SelectedIndex = 5 Then
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(76).ToString)
             Else
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(76).ToString, True, CStr(MyPoints.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(76).ToString, True, CStr(MyPoints.Item(SelectPackage.SelectedIndex - 1)))
             End If
         End If
         If OrderFunction.SelectedIndex = 6 Then
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(77).ToString)
             Else
-                sset = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(77).ToString, True, CStr(ListAspectRatio.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(77).ToString, True, CStr(ListAspectRatio.Item(SelectPackage.SelectedIndex - 1)))
             End If
         End If
         ' Closes even when the lookup found nothing, so the caller has to check sset.Count.
@@ -287,15 +287,15 @@ Public Class frmSelPredObr
         Me.OrderFunction.Items.Add(iMainForm.SolutionStream.BatchBuildCommand(36281))
         ' These lists must be loaded before SelectedIndex is set below. Setting it raises
         ' SelectedIndexChanged, and BatchBuildStub reads these lists.
-        xobjectsSet = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString)
-        nauthorUserNameObject = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString, True)
-        classNameSuperClassObject = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8752), iMainForm.NetworkToken.nUserFunction(58).ToString)
-        myZipFileName = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8777), iMainForm.NetworkToken.nUserFunction(57).ToString)
-        nallowClosePopupObject = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString)
-        MyField = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString, True)
-        AutoRevert = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(52).ToString, True)
-        MyPoints = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(76).ToString, True)
-        ListAspectRatio = iMainForm.DiskScope.BatchBuildCommand(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(77).ToString, True)
+        xobjectsSet = iMainForm.DiskScope.GetTableNumbers(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString)
+        nauthorUserNameObject = iMainForm.DiskScope.GetParcelNames(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(25).ToString, True)
+        classNameSuperClassObject = iMainForm.DiskScope.GetTableNumbers(iMainForm.SolutionStream.BatchBuildCommand(8752), iMainForm.NetworkToken.nUserFunction(58).ToString)
+        myZipFileName = iMainForm.DiskScope.GetTableNumbers(iMainForm.SolutionStream.BatchBuildCommand(8777), iMainForm.NetworkToken.nUserFunction(57).ToString)
+        nallowClosePopupObject = iMainForm.DiskScope.GetTableNumbers(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString)
+        MyField = iMainForm.DiskScope.GetParcelNames(iMainForm.SolutionStream.BatchBuildCommand(8768), iMainForm.NetworkToken.nUserFunction(71).ToString, True)
+        AutoRevert = iMainForm.DiskScope.GetParcelNames(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(52).ToString, True)
+        MyPoints = iMainForm.DiskScope.GetParcelNames(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(76).ToString, True)
+        ListAspectRatio = iMainForm.DiskScope.GetParcelNames(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(77).ToString, True)
         ' Starts on the first category that has entries, or on 0 if none do. SelectedIndex starts
         ' at -1, so even the fallback to 0 fires the change event and fills SelectPackage.
         If xobjectsSet.Count > 0 Or nauthorUserNameObject.Count > 0 Then

@@ -719,7 +719,7 @@ ending:
             ' The shared value goes in first so that SelectedIndex 0 below preselects it, even
             ' when it is "". Names from DiskScope follow without duplicates.
             abutForm.BatchBuildActivity.Items.Add(commonValues(7))
-            groupNames = DiskScope.BatchBuildCommand(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(77).ToString, True)
+            groupNames = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(77).ToString, True)
             Dim nameIndex As Integer
             For nameIndex = 0 To groupNames.Count - 1
                 If Not abutForm.BatchBuildActivity.Items.Contains(groupNames(nameIndex)) Then

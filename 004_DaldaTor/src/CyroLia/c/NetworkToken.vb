@@ -439,7 +439,7 @@ Namespace CyroLia.c
                                     vertex.Objec = DatabaseQueue.BatchBuildCommand(vertex, CStr(pointData(SolutionStream.BatchBuildCommand(9100))), CInt(pointData(SolutionStream.BatchBuildCommand(9119))), vertex.number, vertex.x.ToString(), vertex.y.ToString(), "", "", CStr(pointData(SolutionStream.BatchBuildCommand(9138))), "", "", CStr(pointData(SolutionStream.BatchBuildCommand(9161))), CStr(pointData(SolutionStream.BatchBuildCommand(9170))), pointData(SolutionStream.BatchBuildCommand(9119)).ToString(), "", "", "")
                                     newPointIds.Add(CType(vertex.Objec, ObjectId))
                                 Else
-                                    DiskScope.BatchBuildCommand(vertex)
+                                    DiskScope.WritePointNumber(vertex)
                                 End If
 
                                 ' -1 means the point has no paired point. Otherwise the pair takes
@@ -449,7 +449,7 @@ Namespace CyroLia.c
                                 If pairIndex <> -1 Then
                                     pairPoint = points(pairIndex)
                                     pairPoint.number = vertex.number
-                                    DiskScope.BatchBuildCommand(pairPoint)
+                                    DiskScope.WritePointNumber(pairPoint)
                                     points(pairIndex) = pairPoint
                                 End If
                             End If
@@ -1068,7 +1068,7 @@ Namespace CyroLia.c
             Next
             For m = 0 To parcels.Count - 1
                 curParcel = parcels(m)
-                touching = DiskScope.BatchBuildCommand(neighbours, curParcel)
+                touching = DiskScope.GetAdjacentParcels(neighbours, curParcel)
                 For n = 0 To curParcel.AllPoints.Count - 1
                     vertex = curParcel.Point(n)
                     index = CInt(cf.IndexPointWithParent(points, vertex))
@@ -1933,7 +1933,7 @@ Namespace CyroLia.c
             End Try
 
             If ct = True Then
-                allParcels = DiskScope.BatchBuildCommand()
+                allParcels = DiskScope.GetGroupParcels()
                 numberType = 0
             Else
                 numberType = pointType
@@ -1964,7 +1964,7 @@ Namespace CyroLia.c
                 curParcel = parcels(parcelIndex)
 
                 If ct = True Then
-                    parcelNeighbours = DiskScope.BatchBuildCommand(allParcels, curParcel)
+                    parcelNeighbours = DiskScope.GetAdjacentParcels(allParcels, curParcel)
                 End If
 
                 firstPoint = True
@@ -1994,7 +1994,7 @@ Namespace CyroLia.c
                         End If
 
                         If renumber = True Then
-                            touching = DiskScope.BatchBuildCommand(parcelNeighbours, vertex)
+                            touching = DiskScope.GetParcelsAtPoint(parcelNeighbours, vertex)
                             For neighbourNo = 0 To touching.Count - 1
                                 neighbour = touching(neighbourNo)
 
@@ -2014,7 +2014,7 @@ Namespace CyroLia.c
                                         ' old number.
                                         If cf.Val(existingPoint.number) = 0 Then
                                             If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                                DiskScope.BatchBuildCommand(points, nextNewNumber, pointType)
+                                                DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
                                             End If
 
                                             existingPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2094,7 +2094,7 @@ Namespace CyroLia.c
 
                             If ViewStack.xk(renamedPoint.number) = 0 Then
                                 If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                    DiskScope.BatchBuildCommand(points, nextNewNumber, pointType)
+                                    DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
                                 End If
 
                                 renamedPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2121,7 +2121,7 @@ Namespace CyroLia.c
 
                         If ct = True Then
                             If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                DiskScope.BatchBuildCommand(points, nextNewNumber, pointType)
+                                DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
                             End If
                             vertex.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
                             data.Add(SolutionStream.BatchBuildCommand(9119), pointType)
@@ -2148,7 +2148,7 @@ Namespace CyroLia.c
                             ElseIf numberType = 0 Or numberType = 1 Then
                                 ' For types 0 and 1, the old number is taken again from points for
                                 ' every new vertex.
-                                nextOldNumber = DiskScope.BatchBuildCommand(points)
+                                nextOldNumber = DiskScope.GetFirstFreeNumber(points)
                             End If
 
                             vertex.number = nextOldNumber.ToString

@@ -48,7 +48,7 @@ Module ServerService
         mainLn = New DaldaTor.frmDeclareDigitLn
         Dim dresult As DialogResult = AcAp.ShowModalDialog(mainLn)
         If mainLn.Continue1 Then
-            Call DiskScope.BatchBuildCommand(mainLn)
+            Call DiskScope.NumberParcels(mainLn)
         Else
             mainLn.Close() : Exit Sub
         End If
