@@ -1,0 +1,201 @@
+' Names of another version of the program, joined to the members that hold the same state or do the same job in this one.
+Imports DaldaTor
+
+Namespace CyroLia.c
+
+    Partial Module NetworkToken
+        Friend ReadOnly Property CommonFunc As ClassMyFunc
+            Get
+                Return cf
+            End Get
+        End Property
+        Friend ReadOnly Property folderHandle As ClassMyFunc
+            Get
+                Return cf
+            End Get
+        End Property
+        Friend ReadOnly Property coordTransform As ClassConvSK42
+            Get
+                Return ch
+            End Get
+        End Property
+        Friend ReadOnly Property latitude As ClassOtherRumbFunc
+            Get
+                Return ci
+            End Get
+        End Property
+        Friend ReadOnly Property LineSearch As ClassFuncExcel1
+            Get
+                Return ck
+            End Get
+        End Property
+
+        ' The 101 settings slots (cq) under the other version's names.
+        Friend Property Partition(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+            Set(ByVal value As Object)
+                cq(i) = value
+            End Set
+        End Property
+        Friend ReadOnly Property nUserFunction(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+        Friend ReadOnly Property c4(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+        Friend ReadOnly Property m_NameList(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+        Friend ReadOnly Property settingsValues(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+        Friend ReadOnly Property ssetCache(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+        Friend ReadOnly Property wCmd(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+        Friend ReadOnly Property GetComponentData(ByVal i As Integer) As Object
+            Get
+                Return cq(i)
+            End Get
+        End Property
+
+        Friend Property SelectedSet As List(Of Teigha.DatabaseServices.ObjectId)
+            Get
+                Return cu
+            End Get
+            Set(ByVal value As List(Of Teigha.DatabaseServices.ObjectId))
+                cu = value
+            End Set
+        End Property
+        Friend ReadOnly Property acadObjectIdArray As List(Of Teigha.DatabaseServices.ObjectId)
+            Get
+                Return cu
+            End Get
+        End Property
+        Friend Property CurrentGroupName As String
+            Get
+                Return cr
+            End Get
+            Set(ByVal value As String)
+                cr = value
+            End Set
+        End Property
+        Friend ReadOnly Property reasonObj As String
+            Get
+                Return cr
+            End Get
+        End Property
+        Friend WriteOnly Property anchorAreaInitialized As Boolean
+            Set(ByVal value As Boolean)
+                ct = value
+            End Set
+        End Property
+
+        Friend Sub ApplySettings()
+            MenuSettings.yo()
+        End Sub
+        Friend Sub ClearUserCmd()
+            yf()
+        End Sub
+        Friend Sub ProcessPending()
+            yh()
+        End Sub
+    End Module
+
+    Partial Public Class ClassFuncExcel1
+        Function SearchLine(ByVal lines As List(Of MyLine), ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As MyLine
+            Return DeploymentAttribute.BatchBuildCommand(lines, x1, y1, x2, y2)
+        End Function
+    End Class
+
+End Namespace
+
+Namespace CyroLia.Common
+
+    Friend Module StringTables
+        Function StringTable(ByVal index As Integer) As String
+            Return CyroLia.c.SolutionStream.BatchBuildCommand(index)
+        End Function
+        Function AcMapEbrWR(ByVal index As Integer) As String
+            Return CyroLia.c.SolutionStream.BatchBuildCommand(index)
+        End Function
+        Function AcMapN4Drv(ByVal i As Integer) As Object
+            Return CyroLia.c.NetworkToken.cq(i)
+        End Function
+        Function AcMapScript(ByVal tableName As String, ByVal groupName As String) As List(Of Object)
+            Return CyroLia.c.DiskScope.GetTableNumbers(tableName, groupName)
+        End Function
+        Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
+            Return CyroLia.c.DiskScope.GetParcelNames(tableName, groupName, includeAll)
+        End Function
+        Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
+            Return CyroLia.c.DiskScope.GetParcelIdsByTable(tableName, groupName, tableNumber)
+        End Function
+    End Module
+
+    Friend Module GroupSettings
+        ReadOnly Property GroupNames(ByVal i As Integer) As Object
+            Get
+                Return CyroLia.c.NetworkToken.cq(i)
+            End Get
+        End Property
+        Sub LoadSettings()
+            CyroLia.c.MenuSettings.BatchBuildCommand()
+        End Sub
+    End Module
+
+    Friend Module ParameterCheck
+        Function IsValid() As Boolean
+            Return CyroLia.c.MenuSettings.BatchBuildCommand()
+        End Function
+        ReadOnly Property ParameterFile As Object
+            Get
+                Return CyroLia.c.MenuSettings.userData
+            End Get
+        End Property
+    End Module
+
+    Friend Module GroupQuery
+        Function GetGroupList(ByVal tableName As String, ByVal groupName As String) As List(Of Object)
+            Return CyroLia.c.DiskScope.GetTableNumbers(tableName, groupName)
+        End Function
+        Function GetGroupList(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
+            Return CyroLia.c.DiskScope.GetParcelNames(tableName, groupName, includeAll)
+        End Function
+        Function GetGroupIds(ByVal tableName As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
+            Return CyroLia.c.DiskScope.GetParcelIdsByTable(tableName, groupName, tableNumber)
+        End Function
+        Function GetGroupIds(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of Teigha.DatabaseServices.ObjectId)
+            Return CyroLia.c.DiskScope.GetParcelIdsByName(tableName, groupName, includeAll, parcelName)
+        End Function
+    End Module
+
+    Friend Module SelectionHelper
+        Sub PickObjects(ByVal form As System.Windows.Forms.Form, ByRef ids As List(Of Teigha.DatabaseServices.ObjectId))
+            CyroLia.c.FileHelper.BatchBuildCommand(form, ids)
+        End Sub
+    End Module
+
+    Friend Module HProfileIniHelper
+        Sub SortOneArray(ByRef keys As Object(), ByVal first As Long, ByVal last As Long)
+            CyroLia.c.NetworkToken.cf.SortOneArray(keys, first, last)
+        End Sub
+    End Module
+
+End Namespace
