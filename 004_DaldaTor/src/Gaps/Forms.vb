@@ -57,7 +57,7 @@ Namespace DaldaTor
 
     ''' <summary>
     ''' Options for reading point files: vt is the name typed (empty when cancelled), SelectPackage
-    ''' the mode, vu the window the points must lie in (empty: no window).
+    ''' the mode, vu the view the points must lie in (mode 2; otherwise empty: no window).
     ''' </summary>
     Public Class SolutionList
         Inherits System.Windows.Forms.Form
@@ -83,6 +83,8 @@ Namespace DaldaTor
 
         Private Sub OK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK.Click
             vt = txtName.Text
+            ' Mode 2 keeps only the points inside the current view.
+            If SelectPackage.SelectedIndex = 2 Then vu = CyroLia.c.FileHelper.BatchBuildCommand()
             Me.Close()
         End Sub
     End Class

@@ -104,7 +104,7 @@ Namespace CyroLia.c
 
         Private Function ReadLicenseData() As String
 On Error GoTo idAvailable_Error
-            Dim path As String, check$, databaseName As String
+            Dim path As String, check As String, databaseName As String
             path = Environ(ConfigStream.yr(48, False)) + SolutionStream.BatchBuildCommand(25682)
 
             Dim reader As System.IO.StreamReader = New System.IO.StreamReader(path, System.Text.Encoding.UTF8)
@@ -121,7 +121,7 @@ On Error GoTo idAvailable_Error
 
             check$ = simple2Des.DecryptData(check$)
 
-            Dim connectionText$, doc As New XmlDocument, node As XmlNode
+            Dim connectionText As String, doc As New XmlDocument, node As XmlNode
             doc.LoadXml(check$)
 
             connectionText$ = ""
@@ -253,7 +253,7 @@ idAvailable_Error:
 
 
         Private Function BatchBuildCommand(ByVal userData As String) As String
-            Dim userName As String = "", notSupportedException As String, path%, leftOverData As String, timeSpan As Long
+            Dim userName As String = "", notSupportedException As String, path As Integer, leftOverData As String, timeSpan As Long
 
             timeSpan = Len(userData)
 

@@ -516,7 +516,7 @@ FindEnd:
             Win_H_Obl = maxl_X - minl_X + maxl_Y - minl_Y
             Dim mPt8 As List(Of MyPoint3d)
             mPt8 = New List(Of MyPoint3d)
-            For CP = 0 To Imax
+            For CP As Integer = 0 To Imax
                 Dim mPt9 As New MyPoint3d
                 mPt9.x = mpt3.x + CP * maxl * i7xcaxO
                 mPt9.y = mpt3.y + CP * maxl * i7xcaxO5
