@@ -18,12 +18,12 @@ Namespace CyroLia.c
         Public Const idPosition As Integer = 6
         Public Const categoryCount As Integer = 0
         Public Const variableSet As Integer = 5
-        Public cf As ClassMyFunc
-        Public cg As ClassFuncOpen
-        Public ch As ClassConvSK42
-        Public ci As ClassOtherRumbFunc
-        Public cj As ClassFuncExcel
-        Public ck As ClassFuncExcel1
+        Public cf As New ClassMyFunc
+        Public cg As New ClassFuncOpen
+        Public ch As New ClassConvSK42
+        Public ci As New ClassOtherRumbFunc
+        Public cj As New ClassFuncExcel
+        Public ck As New ClassFuncExcel1
         Public Const managerHandle As Integer = 0
         Public cl As Boolean
         Public cm As String
@@ -31,7 +31,7 @@ Namespace CyroLia.c
         Public co As DateTime
         Public idAvailable As Integer
         Public cp As Boolean
-        Public cq As Object
+        Public cq As Object = New Object(100) {}
         Public reasonSet As Integer
         Public cr As String
         Public fontCount As Integer
@@ -367,7 +367,7 @@ Namespace CyroLia.c
                         ' 5 and 7 points give 10. The sum is used as the progress total for the
                         ' numbering and line passes.
                         countCur = countCur + (parcelPoints.Count - 1)
-                        StreamSet.BatchBuildCommand(objectIds(k), xdataCodes, xdataValues)
+                        StreamSet.UncheckAspect(objectIds(k), xdataCodes, xdataValues)
                         StreamSet.BatchBuildCommand(objectIds(k), xdataCodes, xdataValues)
                         trans.Commit()
                     End Using
@@ -439,7 +439,7 @@ Namespace CyroLia.c
                                     vertex.Objec = DatabaseQueue.BatchBuildCommand(vertex, CStr(pointData(SolutionStream.BatchBuildCommand(9100))), CInt(pointData(SolutionStream.BatchBuildCommand(9119))), vertex.number, vertex.x.ToString(), vertex.y.ToString(), "", "", CStr(pointData(SolutionStream.BatchBuildCommand(9138))), "", "", CStr(pointData(SolutionStream.BatchBuildCommand(9161))), CStr(pointData(SolutionStream.BatchBuildCommand(9170))), pointData(SolutionStream.BatchBuildCommand(9119)).ToString(), "", "", "")
                                     newPointIds.Add(CType(vertex.Objec, ObjectId))
                                 Else
-                                    DiskScope.BatchBuildCommand(vertex)
+                                    DiskScope.WritePointNumber(vertex)
                                 End If
 
                                 ' -1 means the point has no paired point. Otherwise the pair takes
@@ -449,7 +449,7 @@ Namespace CyroLia.c
                                 If pairIndex <> -1 Then
                                     pairPoint = points(pairIndex)
                                     pairPoint.number = vertex.number
-                                    DiskScope.BatchBuildCommand(pairPoint)
+                                    DiskScope.WritePointNumber(pairPoint)
                                     points(pairIndex) = pairPoint
                                 End If
                             End If
@@ -578,7 +578,7 @@ Namespace CyroLia.c
                 ' parcels. After each read, values must hold at least 22 entries.
                 For k = 0 To parcels.Count - 1
 
-                    StreamSet.BatchBuildCommand(parcels(k).Objec, codes, values)
+                    StreamSet.UncheckAspect(parcels(k).Objec, codes, values)
 
                     ' Parcels with an empty field 21 are left out of the summary. The area in
                     ' field 12 is added only when it is non-zero, and ChrW(178) is the superscript
@@ -601,7 +601,7 @@ Namespace CyroLia.c
                     End If
 
                     For j = 0 To (parcels(k).IntroParcels.Count - 1)
-                        StreamSet.BatchBuildCommand(parcels(k).IntroParcels(j).Objec, codes, values)
+                        StreamSet.UncheckAspect(parcels(k).IntroParcels(j).Objec, codes, values)
 
                         If values(21) <> "" Then
                             If values(12) <> 0 Then
@@ -686,7 +686,7 @@ Namespace CyroLia.c
             tableName = SolutionStream.BatchBuildCommand(8752)
 
             For Each id As ObjectId In ids
-                StreamSet.BatchBuildCommand(id, codes, values)
+                StreamSet.UncheckAspect(id, codes, values)
                 If InStr(CStr(values(7)), tableName) <> 0 Then
 
                     prefix = ""
@@ -948,7 +948,7 @@ Namespace CyroLia.c
                             lastIndex = contourPoints.Count - 1
                         End If
 
-                        StreamSet.BatchBuildCommand(pline.ObjectId, codes, values)
+                        StreamSet.UncheckAspect(pline.ObjectId, codes, values)
 
                         ' Mode 1 clears field 7, so lines created in this call carry an empty
                         ' field there.
@@ -1068,7 +1068,7 @@ Namespace CyroLia.c
             Next
             For m = 0 To parcels.Count - 1
                 curParcel = parcels(m)
-                touching = DiskScope.BatchBuildCommand(neighbours, curParcel)
+                touching = DiskScope.GetAdjacentParcels(neighbours, curParcel)
                 For n = 0 To curParcel.AllPoints.Count - 1
                     vertex = curParcel.Point(n)
                     index = CInt(cf.IndexPointWithParent(points, vertex))
@@ -1933,7 +1933,7 @@ Namespace CyroLia.c
             End Try
 
             If ct = True Then
-                allParcels = DiskScope.BatchBuildCommand()
+                allParcels = DiskScope.GetGroupParcels()
                 numberType = 0
             Else
                 numberType = pointType
@@ -1964,7 +1964,7 @@ Namespace CyroLia.c
                 curParcel = parcels(parcelIndex)
 
                 If ct = True Then
-                    parcelNeighbours = DiskScope.BatchBuildCommand(allParcels, curParcel)
+                    parcelNeighbours = DiskScope.GetAdjacentParcels(allParcels, curParcel)
                 End If
 
                 firstPoint = True
@@ -1994,7 +1994,7 @@ Namespace CyroLia.c
                         End If
 
                         If renumber = True Then
-                            touching = DiskScope.BatchBuildCommand(parcelNeighbours, vertex)
+                            touching = DiskScope.GetParcelsAtPoint(parcelNeighbours, vertex)
                             For neighbourNo = 0 To touching.Count - 1
                                 neighbour = touching(neighbourNo)
 
@@ -2014,7 +2014,7 @@ Namespace CyroLia.c
                                         ' old number.
                                         If cf.Val(existingPoint.number) = 0 Then
                                             If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                                DiskScope.BatchBuildCommand(points, nextNewNumber, pointType)
+                                                DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
                                             End If
 
                                             existingPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2094,7 +2094,7 @@ Namespace CyroLia.c
 
                             If ViewStack.xk(renamedPoint.number) = 0 Then
                                 If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                    DiskScope.BatchBuildCommand(points, nextNewNumber, pointType)
+                                    DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
                                 End If
 
                                 renamedPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2121,7 +2121,7 @@ Namespace CyroLia.c
 
                         If ct = True Then
                             If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                DiskScope.BatchBuildCommand(points, nextNewNumber, pointType)
+                                DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
                             End If
                             vertex.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
                             data.Add(SolutionStream.BatchBuildCommand(9119), pointType)
@@ -2148,7 +2148,7 @@ Namespace CyroLia.c
                             ElseIf numberType = 0 Or numberType = 1 Then
                                 ' For types 0 and 1, the old number is taken again from points for
                                 ' every new vertex.
-                                nextOldNumber = DiskScope.BatchBuildCommand(points)
+                                nextOldNumber = DiskScope.GetFirstFreeNumber(points)
                             End If
 
                             vertex.number = nextOldNumber.ToString
