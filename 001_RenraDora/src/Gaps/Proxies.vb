@@ -476,6 +476,12 @@ Friend NotInheritable Class BitmapService
     End Function
 End Class
 
+Partial Class PageSerializer
+    Friend Shared Function FreeView() As Global.RenraDor.a.My.MySettings
+        Return Global.RenraDor.a.My.MySettings.Default
+    End Function
+End Class
+
 Friend NotInheritable Class ToolboxContext
     Friend Shared Function ReduceProject() As System.Windows.Forms.ComboBox
         Return New System.Windows.Forms.ComboBox()
