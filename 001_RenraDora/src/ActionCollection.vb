@@ -310,7 +310,7 @@ Partial Module ActionCollection
                         Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68684), totalArea)
                         Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68688), totalLength)
                     End If
-                    Call DomainSerializer.ReduceProject(currentStub.lockInitialized, oldCodes, oldValues)
+                    Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, oldCodes, oldValues)
                 Else
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68692), TreeNodeList.ReduceProject(baseText, currentText))
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68696), TreeNodeList.ReduceProject(baseText, currentText))
@@ -321,7 +321,7 @@ Partial Module ActionCollection
                         Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68716), totalArea)
                         Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68720), totalLength)
                     End If
-                    Call DomainSerializer.ReduceProject(currentStub.lockInitialized, newCodes, newValues)
+                    Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, newCodes, newValues)
                 End If
             ElseIf SymbolResolver.ReduceProject(oldValues) > DriveQueue.ReduceProject(68724) Then
                 If DockingPaneLayout.ReduceProject(ReferenceDesigner.ReduceProject(oldValues, DriveQueue.ReduceProject(68728)), "", CBool(DriveQueue.ReduceProject(68732))) Then
@@ -336,7 +336,7 @@ Partial Module ActionCollection
                     Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68792), totalArea)
                     Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68796), totalLength)
                 End If
-                Call DomainSerializer.ReduceProject(currentStub.lockInitialized, oldCodes, oldValues)
+                Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, oldCodes, oldValues)
             Else
                 Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68800), TreeNodeList.ReduceProject(baseText, currentText))
                 Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68804), TreeNodeList.ReduceProject(baseText, currentText))
@@ -347,7 +347,7 @@ Partial Module ActionCollection
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68824), totalArea)
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68828), totalLength)
                 End If
-                Call DomainSerializer.ReduceProject(currentStub.lockInitialized, newCodes, newValues)
+                Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, newCodes, newValues)
             End If
             ' Recursion depth follows tree depth. Children get the next level and this
             ' object's label as their prefix, so their labels build on it.
@@ -386,7 +386,7 @@ Partial Module ActionCollection
             parts(DriveQueue.ReduceProject(68888)) = DriveManager.ReduceProject(selectionFlag)
             Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(68864), ComponentScope.ReduceProject(parts))
             Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(68892), ConfigScope.ReduceProject(stubs, index).cg)
-            Call DomainSerializer.ReduceProject(ConfigScope.ReduceProject(stubs, index).lockInitialized, codes, values)
+            Call DomainSerializer.OrderBookmark(ConfigScope.ReduceProject(stubs, index).lockInitialized, codes, values)
             ' Children are handled only after this stub's record has been stored.
             If AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(stubs, index).ReduceProject()) > DriveQueue.ReduceProject(68896) Then
                 Call ReduceProject(ConfigScope.ReduceProject(stubs, index).ReduceProject(), token)
@@ -462,7 +462,7 @@ Partial Module ActionCollection
             Else
                 Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(69080), firstPart)
             End If
-            Call DomainSerializer.ReduceProject(current.lockInitialized, codes, values)
+            Call DomainSerializer.OrderBookmark(current.lockInitialized, codes, values)
             If AssemblyCollection.ReduceProject(current.ReduceProject()) > DriveQueue.ReduceProject(69084) Then
                 counter += DriveQueue.ReduceProject(69088)
                 Dim children As List(Of StubTable) = current.ReduceProject()

@@ -509,8 +509,8 @@ Module ContextDictionary
                     ' total grows by each outline's vertex count less the DriveQueue value. It
                     ' is later the progress total passed to LineLoader.
                     total = total + (MenuItemResolver.ReduceProject(vertices) - DriveQueue.ReduceProject(64280))
-                    DomainSerializer.ReduceProject(BitmapLoader.ReduceProject(ids, i), codes, values)
-                    DomainSerializer.ReduceProject(BitmapLoader.ReduceProject(ids, i), codes, values)
+                    DomainSerializer.OrderBookmark(BitmapLoader.ReduceProject(ids, i), codes, values)
+                    DomainSerializer.OrderBookmark(BitmapLoader.ReduceProject(ids, i), codes, values)
                     RegistryAttribute.ReduceProject(tr)
                 End Using
             Next
@@ -846,7 +846,7 @@ Module ContextDictionary
                 ' The same group count goes into every member's text, so the result depends on
                 ' how many members the group has when this runs.
                 DirectoryConverter.ReduceProject(data, DriveQueue.ReduceProject(64964), AssemblySet.ReduceProject(suffix, DatabaseOptions.ReduceProject(number), OutlineProvider.ReduceProject(8405), FormTable.ReduceProject(StreamAttribute.ReduceProject(ids))))
-                DomainSerializer.ReduceProject(id, codes, data)
+                DomainSerializer.OrderBookmark(id, codes, data)
             End If
         Next
     End Sub
@@ -1407,7 +1407,7 @@ Module ContextDictionary
                             ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66392))
                             ToolbarProvider.ReduceProject(data, CObj(minIndex))
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(pline), codes, data)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(pline), codes, data)
                             child = table
                             childPoints = child.ReduceProject()
                             ' The vertex list is reordered from minIndex. The table gets the
@@ -1432,7 +1432,7 @@ Module ContextDictionary
                             ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66420))
                             ToolbarProvider.ReduceProject(data, CObj(minIndex))
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(pline), codes, data)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(pline), codes, data)
                             child = table
                             childPoints = child.ReduceProject()
                             reordered = fe.ReduceProject(childPoints, minIndex)
@@ -1452,7 +1452,7 @@ Module ContextDictionary
                             ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66432))
                             ToolbarProvider.ReduceProject(data, CObj(minIndex))
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(pline), codes, data)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(pline), codes, data)
                             child = table
                             childPoints = child.ReduceProject()
                             reordered = fe.ReduceProject(childPoints, minIndex)
@@ -1543,7 +1543,7 @@ Module ContextDictionary
                             ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66744))
                             ToolbarProvider.ReduceProject(data, CObj(startIndex))
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(pline), codes, data)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(pline), codes, data)
                             child = table
                             childPoints = child.ReduceProject()
                             reordered = fe.ReduceProject(childPoints, startIndex)
@@ -1592,7 +1592,7 @@ Module ContextDictionary
                     ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
                     FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66776))
                     ToolbarProvider.ReduceProject(data, CObj(DriveQueue.ReduceProject(66780)))
-                    DomainSerializer.ReduceProject(StubQueue.ReduceProject(ent), codes, data)
+                    DomainSerializer.OrderBookmark(StubQueue.ReduceProject(ent), codes, data)
                 End If
                 RegistryAttribute.ReduceProject(tr)
             End Using

@@ -11,10 +11,10 @@ Module ContextHelper
         Dim LayoutGenerator As Double = DriveQueue.aaa(47976)
         ' ClientFactory.ReduceProject can change the registration state, so the flag is tested
         ' again in a separate If rather than an Else.
-        If ContextDictionary.IsRegistered = False Then
+        If ContextDictionary.fo = False Then
             ClientFactory.ReduceProject()
         End If
-        If ContextDictionary.IsRegistered = True Then
+        If ContextDictionary.fo = True Then
             Dim UndisplayProjection As Double, Z2 As Double, Y2 As Double, Y1 As Double, Z1 As Double, EngineFactory As Double, air As Double
             Dim VideoResolver As Double, DOMFactory As Double, Y3 As Double, Viewer As Double, EngineHelper As Double, AudioConfig As Double, RomanceQueue As Double, File As Double
             Dim ImageResolver As Double = DriveQueue.aaa(47984)
@@ -76,10 +76,10 @@ Module ContextHelper
         ' DriveQueue index used below must stay inside this range, or an IndexOutOfRangeException
         ' is thrown.
         Dim LayoutGenerator(DriveQueue.ReduceProject(48528) - 1) As Double
-        If ContextDictionary.IsRegistered = False Then
+        If ContextDictionary.fo = False Then
             ClientFactory.ReduceProject()
         End If
-        If ContextDictionary.IsRegistered = True Then
+        If ContextDictionary.fo = True Then
             Dim Z1 As Double, RomanceQueue As Double, InvokeQueue As Double
             Dim HelpQueue As Double = DriveQueue.aaa(48532)
             EngineFactory = DriveQueue.aaa(48540)
@@ -129,10 +129,10 @@ Module ContextHelper
     ''' variant.
     ''' </summary>
     Public Function ReduceProject(ByVal O As Double, ByVal X As Double, ByVal Y As Integer) As Double
-        If ContextDictionary.IsRegistered = False Then
+        If ContextDictionary.fo = False Then
             ClientFactory.ReduceProject()
         End If
-        If ContextDictionary.IsRegistered = True Then
+        If ContextDictionary.fo = True Then
             ' The mapped index converts to Double when passed on. The unmapped Y is used only
             ' where a function adds or subtracts it directly.
             Dim [As] As Integer = ReduceProject(Y)
@@ -143,10 +143,10 @@ Module ContextHelper
         End If
     End Function
     Public Function OrderBookmark(ByVal O As Double, ByVal X As Double, ByVal Y As Integer) As Double
-        If ContextDictionary.IsRegistered = False Then
+        If ContextDictionary.fo = False Then
             ClientFactory.ReduceProject()
         End If
-        If ContextDictionary.IsRegistered = True Then
+        If ContextDictionary.fo = True Then
             Dim [As] As Integer = ReduceProject(Y)
             ' Y times the factor is computed in Integer before it is widened, so overflow can
             ' throw here.
@@ -157,10 +157,10 @@ Module ContextHelper
         End If
     End Function
     Public Function UnregisterProject(ByVal O As Double, ByVal X As Double, ByVal Y As Integer) As Double
-        If ContextDictionary.IsRegistered = False Then
+        If ContextDictionary.fo = False Then
             ClientFactory.ReduceProject()
         End If
-        If ContextDictionary.IsRegistered = True Then
+        If ContextDictionary.fo = True Then
             Dim [As] As Integer = ReduceProject(Y)
             ' X is ByVal, so this shift by the unmapped Y does not reach the caller.
             X = X - Y * DriveQueue.ReduceProject(49136)
@@ -174,10 +174,10 @@ Module ContextHelper
     ''' Same steps as UnregisterProject. Only the shift factor and the variant selector differ.
     ''' </summary>
     Public Function DisposeAspect(ByVal O As Double, ByVal X As Double, ByVal Y As Integer) As Double
-        If ContextDictionary.IsRegistered = False Then
+        If ContextDictionary.fo = False Then
             ClientFactory.ReduceProject()
         End If
-        If ContextDictionary.IsRegistered = True Then
+        If ContextDictionary.fo = True Then
             Dim [As] As Integer = ReduceProject(Y)
             X = X - Y * DriveQueue.ReduceProject(49152)
             Return ReduceProject(O, X, [As], DriveQueue.ReduceProject(49156))

@@ -132,7 +132,7 @@ Module DomainSerializer
     ''' Writes y to entity o, using x(i) as the type code for y(i). The length of x sets the number
     ''' of entries, so y needs at least as many items.
     ''' </summary>
-    Public Sub ReduceProject(ByVal o As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByVal x As List(Of Integer), ByVal y As List(Of Object))
+    Public Sub OrderBookmark(ByVal o As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByVal x As List(Of Integer), ByVal y As List(Of Object))
         Dim acDoc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(acDoc)
         Dim Tran As Transaction

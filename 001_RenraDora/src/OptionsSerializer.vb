@@ -719,7 +719,7 @@ Module OptionsSerializer
                 Next
                 ' All of this object's entries are written in one call, after all of its points
                 ' are done.
-                DomainSerializer.ReduceProject(BitmapLoader.ReduceProject(lopoin, j1), akt, opls)
+                DomainSerializer.OrderBookmark(BitmapLoader.ReduceProject(lopoin, j1), akt, opls)
             Next
 
 

@@ -226,8 +226,8 @@ Friend Module PluginSite
                     Else
                         ImageAttribute.ReduceProject(name, Nothing, resultId)
                     End If
-                    DomainSerializer.ReduceProject(resultId, intValues, objValues)
-                    DomainSerializer.ReduceProject(resultId, intValues, objValues)
+                    DomainSerializer.OrderBookmark(resultId, intValues, objValues)
+                    DomainSerializer.OrderBookmark(resultId, intValues, objValues)
                     ' Each outline's id is written into one matching attribute of every block
                     ' listed in insertedIds. This happens only when something was inserted and the
                     ' setting matches name.
@@ -265,7 +265,7 @@ Friend Module PluginSite
                     ToolbarProvider.ReduceProject(objValues, OutlineProvider.ReduceProject(14176))
                     FormOptions.ReduceProject(intValues, DriveQueue.ReduceProject(71412))
                     ToolbarProvider.ReduceProject(objValues, DriveQueue.ReduceProject(71416))
-                    DomainSerializer.ReduceProject(resultId, intValues, objValues)
+                    DomainSerializer.OrderBookmark(resultId, intValues, objValues)
                     ToolbarSerializer.ReduceProject(createdIds, resultId)
                 End If
                 ' The group state is reset so the next record starts a fresh outline.

@@ -131,8 +131,8 @@ Partial Module RegistryFactory
                     ' passes.
                     progressMax = progressMax + (MenuItemResolver.ReduceProject(lineSegs) - DriveQueue.ReduceProject(122704))
                     '记录实体值
-                    DomainSerializer.ReduceProject(BitmapLoader.ReduceProject(list_Obj, j), keys, values)
-                    DomainSerializer.ReduceProject(BitmapLoader.ReduceProject(list_Obj, j), keys, values)
+                    DomainSerializer.OrderBookmark(BitmapLoader.ReduceProject(list_Obj, j), keys, values)
+                    DomainSerializer.OrderBookmark(BitmapLoader.ReduceProject(list_Obj, j), keys, values)
                     RegistryAttribute.ReduceProject(trans)
                 End Using
             Next
@@ -736,7 +736,7 @@ Partial Module RegistryFactory
                             ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124572))
                             ToolbarProvider.ReduceProject(values, bestIndex)
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(polyView1), keys, values)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(polyView1), keys, values)
                             segList = room.ReduceProject()
                             ' The room's entries are replaced by the list that
                             ' fe.ReduceProject builds from bestIndex, so later passes start
@@ -759,7 +759,7 @@ Partial Module RegistryFactory
                             ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124600))
                             ToolbarProvider.ReduceProject(values, bestIndex)
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(polyView1), keys, values)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(polyView1), keys, values)
                             segList = room.ReduceProject()
                             newList = ContextDictionary.fe.ReduceProject(segList, bestIndex)
                             room.ReduceProject(segList)
@@ -779,7 +779,7 @@ Partial Module RegistryFactory
                             ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124612))
                             ToolbarProvider.ReduceProject(values, bestIndex)
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(polyView1), keys, values)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(polyView1), keys, values)
                             segList = room.ReduceProject()
                             newList = ContextDictionary.fe.ReduceProject(segList, bestIndex)
                             room.ReduceProject(segList)
@@ -871,7 +871,7 @@ Partial Module RegistryFactory
                             ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
                             FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124924))
                             ToolbarProvider.ReduceProject(values, pickIndex)
-                            DomainSerializer.ReduceProject(StubQueue.ReduceProject(polyView1), keys, values)
+                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(polyView1), keys, values)
                             segList = room.ReduceProject()
                             newList = ContextDictionary.fe.ReduceProject(segList, pickIndex)
                             room.ReduceProject(segList)
@@ -891,7 +891,7 @@ Partial Module RegistryFactory
                     ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
                     FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124936))
                     ToolbarProvider.ReduceProject(values, DriveQueue.ReduceProject(124940))
-                    DomainSerializer.ReduceProject(StubQueue.ReduceProject(ent), keys, values)
+                    DomainSerializer.OrderBookmark(StubQueue.ReduceProject(ent), keys, values)
                 End If
                 RegistryAttribute.ReduceProject(trans)
             End Using
@@ -1382,7 +1382,7 @@ Partial Module RegistryFactory
             End If
             ' values is written back in every mode. When neither mode branch changed it, the
             ' stored data is rewritten as it was read.
-            DomainSerializer.ReduceProject(CType(room.lockInitialized, ObjectId), keys, values)
+            DomainSerializer.OrderBookmark(CType(room.lockInitialized, ObjectId), keys, values)
         Next
     End Sub
 

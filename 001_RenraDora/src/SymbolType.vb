@@ -1404,7 +1404,7 @@ Module SymbolType
                             DirectoryConverter.ReduceProject(values, valueIndex, DialogQueue.ReduceProject(ReferenceDesigner.ReduceProject(values, valueIndex), TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(20478), incID)))
                         End If
                         tab.cg = OutlineProvider.ReduceProject(223)
-                        DomainSerializer.ReduceProject(CType(tab.lockInitialized, ObjectId), parts, values)
+                        DomainSerializer.OrderBookmark(CType(tab.lockInitialized, ObjectId), parts, values)
                         ' A text is written into at most one outline.
                         Exit For
                     End If

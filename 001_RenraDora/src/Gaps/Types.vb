@@ -17,18 +17,6 @@ Public Structure AssemblyScope
     Public az As Boolean
 End Structure
 
-''' <summary>The licence and numbering helpers behind ContextDictionary.fe.</summary>
-Public Class ClientEventArgs
-End Class
-
-''' <summary>The text helpers behind ContextDictionary.ff.</summary>
-Public Class ResourceQueue
-End Class
-
-''' <summary>The vertex-order helpers behind ContextDictionary.fh.</summary>
-Public Class CommandLayout
-End Class
-
 ''' <summary>An element of the arrays BookmarkContext hands on.</summary>
 Public Class BuilderStack
 End Class

@@ -1,0 +1,951 @@
+' Proxies: one-line members standing for the framework or host member their call sites imply.
+Imports System.IO
+Imports System.Reflection
+Imports System.Security.Cryptography
+Imports System.IO.Compression
+Imports Autodesk.AutoCAD.ApplicationServices
+Imports Autodesk.AutoCAD.DatabaseServices
+Imports Autodesk.AutoCAD.EditorInput
+Imports Autodesk.AutoCAD.Geometry
+
+Partial Class DialogQueue
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConcatenateObject(a, b)
+    End Function
+End Class
+
+Partial Class DockingPaneLayout
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class MemorySet
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode, xpath As String) As System.Xml.XmlNode
+        Return node.SelectSingleNode(xpath)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigScope
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileCollection
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class RegistryDictionary
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Class LineEventArgs
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.ComboBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Class NetworkContext
+    Friend Shared Function ReduceProject(a As String, b As String, c As String) As String
+        Return String.Concat(a, b, c)
+    End Function
+End Class
+
+Partial Class PluginSerializer
+    Friend Shared Function ReduceProject(value As Integer) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class DirectoryConverter
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Friend NotInheritable Class StubSet
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
+End Class
+
+Partial Class ResourceStream
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, items As IEnumerable(Of T))
+        list.InsertRange(index, items)
+    End Sub
+End Class
+
+Partial Class PackageAttribute
+    Friend Shared Function ReduceProject(text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblyInvoker
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarSerializer
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextScope
+    Friend Shared Function ReduceProject() As System.Windows.Forms.TextBox
+        Return New System.Windows.Forms.TextBox()
+    End Function
+End Class
+
+Partial Class PartitionSettings
+    Friend Shared Function ReduceProject(text As String, caption As String, buttons As System.Windows.Forms.MessageBoxButtons, icon As System.Windows.Forms.MessageBoxIcon) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text, caption, buttons, icon)
+    End Function
+End Class
+
+Partial Class MenuLayout
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapResolver
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.ComboBox) As System.Windows.Forms.ComboBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolResolver
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkHelper
+    Friend Shared Function ReduceProject(cells As System.Windows.Forms.DataGridViewCellCollection, index As Integer) As System.Windows.Forms.DataGridViewCell
+        Return cells(index)
+    End Function
+End Class
+
+Partial Class MenuSerializer
+    Friend Shared Function ReduceProject(row As System.Windows.Forms.DataGridViewRow) As System.Windows.Forms.DataGridViewCellCollection
+        Return row.Cells
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapProvider
+    Friend Shared Function ReduceProject(value As Double) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileConverter
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Class PathAttribute
+    Friend Shared Function ReduceProject(text As String) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text)
+    End Function
+End Class
+
+Partial Class OptionsStream
+    Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Decimal
+        Return Decimal.Add(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarProvider
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Friend NotInheritable Class ActionQueue
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class ViewInfo
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityInvoker
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Class DeviceAttribute
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form)
+        form.Close()
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinService
+    Friend Shared Function ReduceProject(items As System.Windows.Forms.ComboBox.ObjectCollection, value As Object) As Integer
+        Return items.IndexOf(value)
+    End Function
+End Class
+
+Partial Class FormManager
+    Friend Shared Function ReduceProject(value As String) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreProvider
+    Friend Shared Function ReduceProject(grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewRowCollection
+        Return grid.Rows
+    End Function
+End Class
+
+Partial Class ReferenceTable
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control)
+        control.PerformLayout()
+    End Sub
+End Class
+
+Partial Class DirectoryFactory
+    Friend Shared Function ReduceProject(value As Double, digits As Integer) As Double
+        Return Math.Round(value, digits)
+    End Function
+End Class
+
+Partial Class PartitionSet
+    Friend Shared Sub ReduceProject(cell As System.Windows.Forms.DataGridViewCell, value As Object)
+        cell.Value = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ConfigLoader
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToBoolean(value)
+    End Function
+End Class
+
+Partial Class FormTable
+    Friend Shared Function ReduceProject(value As Integer) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class ProcessAttribute
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class FunctionFactory
+    Friend Shared Function ReduceProject(value As Long) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ViewTable
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Friend NotInheritable Class DeploymentEditor
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorLayout
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.AndObject(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class TextFileCollection
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return node.ParentNode
+    End Function
+End Class
+
+Friend NotInheritable Class StreamManager
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As String) As System.Xml.Linq.XElement
+        Return element.Element(name)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreStream
+    Friend Shared Function ReduceProject(text As String, value As String) As Boolean
+        Return text.Contains(value)
+    End Function
+End Class
+
+Friend NotInheritable Class StubOptions
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Round(value)
+    End Function
+End Class
+
+Partial Class LineType
+    Friend Shared Sub ReduceProject(dictionary As Dictionary(Of String, Object), key As String, value As Object)
+        dictionary.Add(key, value)
+    End Sub
+End Class
+
+Partial Class IconCollection
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBox, alignment As System.Windows.Forms.HorizontalAlignment)
+        box.TextAlign = alignment
+    End Sub
+End Class
+
+Friend NotInheritable Class ControlOptions
+    Friend Shared Function ReduceProject(text As String, totalWidth As Integer, paddingChar As Char) As String
+        Return text.PadLeft(totalWidth, paddingChar)
+    End Function
+End Class
+
+Partial Class DirectoryScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Friend NotInheritable Class StubToken
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class DockingPaneInvoker
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Class QueueProvider
+    Friend Shared Function ReduceProject() As System.Windows.Forms.GroupBox
+        Return New System.Windows.Forms.GroupBox()
+    End Function
+End Class
+
+Partial Class ReferenceInfo
+    Friend Shared Function ReduceProject() As System.Windows.Forms.TabControl
+        Return New System.Windows.Forms.TabControl()
+    End Function
+End Class
+
+Partial Class ReferenceLoader
+    Friend Shared Function ReduceProject() As System.Windows.Forms.TabPage
+        Return New System.Windows.Forms.TabPage()
+    End Function
+End Class
+
+Partial Class ResourceType
+    Friend Shared Function ReduceProject() As System.Windows.Forms.RadioButton
+        Return New System.Windows.Forms.RadioButton()
+    End Function
+End Class
+
+Partial Class PathContext
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Panel
+        Return New System.Windows.Forms.Panel()
+    End Function
+End Class
+
+Partial Class EditorResolver
+    Friend Shared Function ReduceProject() As System.Windows.Forms.DataGridViewTextBoxColumn
+        Return New System.Windows.Forms.DataGridViewTextBoxColumn()
+    End Function
+End Class
+
+Partial Class DialogContext
+    Friend Shared Function ReduceProject() As System.Windows.Forms.DataGridView
+        Return New System.Windows.Forms.DataGridView()
+    End Function
+End Class
+
+Partial Class ProcessSet
+    Friend Shared Function ReduceProject() As System.Windows.Forms.RichTextBox
+        Return New System.Windows.Forms.RichTextBox()
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeDesigner
+    Friend Shared Function ReduceProject() As System.Windows.Forms.DateTimePicker
+        Return New System.Windows.Forms.DateTimePicker()
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantLayout
+    Friend Shared Function ReduceProject() As System.Windows.Forms.DataGridViewButtonColumn
+        Return New System.Windows.Forms.DataGridViewButtonColumn()
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblyLoader
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Class OptionsCollection
+    Friend Shared Function ReduceProject(rows As System.Windows.Forms.DataGridViewRowCollection) As Integer
+        Return rows.Count
+    End Function
+End Class
+
+Partial Class EditorConverter
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As Boolean
+        Return control.Enabled
+    End Function
+End Class
+
+Partial Class DirectoryDesigner
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Atan(value)
+    End Function
+End Class
+
+Partial Class EmulatorInfo
+    Friend Shared Function ReduceProject() As String
+        Return Environment.NewLine
+    End Function
+End Class
+
+Partial Class DialogScope
+    Friend Shared Function ReduceProject(list As System.Xml.XmlNodeList) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateService
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Class DriveConverter
+    Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Integer
+        Return Decimal.Compare(a, b)
+    End Function
+End Class
+
+Partial Class MenuSettings
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class AddinStack
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class ProcessConverter
+    Friend Shared Sub ReduceProject(e As System.Windows.Forms.KeyPressEventArgs, value As Boolean)
+        e.Handled = value
+    End Sub
+End Class
+
+Friend NotInheritable Class BookmarkType
+    Friend Shared Sub ReduceProject(ByRef padding As System.Windows.Forms.Padding, all As Integer)
+        padding = New System.Windows.Forms.Padding(all)
+    End Sub
+End Class
+
+Partial Class PackageQueue
+    Friend Shared Function ReduceProject(family As String, size As Single, style As System.Drawing.FontStyle, unit As System.Drawing.GraphicsUnit, charset As Byte) As System.Drawing.Font
+        Return New System.Drawing.Font(family, size, style, unit, charset)
+    End Function
+End Class
+
+Friend NotInheritable Class StreamSerializer
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Class
+
+Friend NotInheritable Class AspectSerializer
+    Friend Shared Function ReduceProject(value As Boolean) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class NodeProvider
+    Friend Shared Function ReduceProject(rows As System.Windows.Forms.DataGridViewRowCollection, index As Integer) As System.Windows.Forms.DataGridViewRow
+        Return rows(index)
+    End Function
+End Class
+
+Partial Class NodeDesigner
+    Friend Shared Function ReduceProject(value As String) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class MenuLoader
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.OrObject(a, b)
+    End Function
+End Class
+
+Partial Class GroupInfo
+    Friend Shared Function ReduceProject() As List(Of String)
+        Return New List(Of String)()
+    End Function
+End Class
+
+Partial Class LineManager
+    Friend Shared Function ReduceProject(code As Integer) As Char
+        Return Strings.ChrW(code)
+    End Function
+End Class
+
+Partial Class NetworkStack
+    Friend Shared Function ReduceProject(c As Char) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(c)
+    End Function
+End Class
+
+Partial Class NetworkFactory
+    Friend Shared Function ReduceProject() As System.Windows.Forms.DataGridViewCellStyle
+        Return New System.Windows.Forms.DataGridViewCellStyle()
+    End Function
+End Class
+
+Partial Class MethodScope
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, alignment As System.Windows.Forms.DataGridViewContentAlignment)
+        style.Alignment = alignment
+    End Sub
+End Class
+
+Partial Class DomainToken
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, color As System.Drawing.Color)
+        style.BackColor = color
+    End Sub
+End Class
+
+Partial Class LineAttribute
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, font As System.Drawing.Font)
+        style.Font = font
+    End Sub
+End Class
+
+Partial Class DriveAttribute
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, color As System.Drawing.Color)
+        style.ForeColor = color
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextSerializer
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, color As System.Drawing.Color)
+        style.SelectionBackColor = color
+    End Sub
+End Class
+
+Partial Class PcitureLayout
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, color As System.Drawing.Color)
+        style.SelectionForeColor = color
+    End Sub
+End Class
+
+Partial Class DockingPaneConverter
+    Friend Shared Function ReduceProject() As System.Drawing.Color
+        Return System.Drawing.SystemColors.Highlight
+    End Function
+End Class
+
+Partial Class PageSettings
+    Friend Shared Function ReduceProject() As System.Drawing.Color
+        Return System.Drawing.SystemColors.HighlightText
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigManager
+    Friend Shared Function ReduceProject() As System.Drawing.Color
+        Return System.Drawing.SystemColors.Window
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigDictionary
+    Friend Shared Function ReduceProject() As System.Drawing.Color
+        Return System.Drawing.SystemColors.WindowText
+    End Function
+End Class
+
+Friend NotInheritable Class TextFileDictionary
+    Friend Shared Function ReduceProject() As System.Drawing.Color
+        Return System.Drawing.SystemColors.ControlText
+    End Function
+End Class
+
+Partial Class PluginHelper
+    Friend Shared Function ReduceProject(ex As Exception) As String
+        Return ex.Message
+    End Function
+End Class
+
+Friend NotInheritable Class StoreStack
+    Friend Shared Function ReduceProject() As DateTime
+        Return DateTime.Now
+    End Function
+End Class
+
+Partial Class MethodAttribute
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement) As System.Xml.Linq.XElement
+        Return New System.Xml.Linq.XElement(element)
+    End Function
+End Class
+
+Partial Class ImageCollection
+    Friend Shared Sub ReduceProject(parent As System.Xml.Linq.XElement, content As Object)
+        parent.Add(content)
+    End Sub
+End Class
+
+Partial Class PageInvoker
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class SelectionConverter
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Friend NotInheritable Class BitmapQueue
+    Friend Shared Function ReduceProject(value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ControlToken
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinFactory
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Class MenuCollection
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class ControlLoader
+    Friend Shared Function ReduceProject() As Integer
+        Return IntPtr.Size
+    End Function
+End Class
+
+Partial Class MenuItemCollection
+    Friend Shared Function ReduceProject(name As String) As System.Xml.Linq.XName
+        Return System.Xml.Linq.XName.Get(name)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileDictionary
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
+        Return element.Element(name)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientHelper
+    Friend Shared Sub ReduceProject(element As System.Xml.Linq.XElement, value As Object)
+        element.SetValue(value)
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowSerializer
+    Friend Shared Function ReduceProject(value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class PartitionInfo
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblySet
+    Friend Shared Function ReduceProject(a As String, b As String, c As String, d As String) As String
+        Return String.Concat(a, b, c, d)
+    End Function
+End Class
+
+Partial Class SymbolDesigner
+    Friend Shared Function ReduceProject(dictionary As Dictionary(Of String, Object), key As String) As Object
+        Return dictionary(key)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorEventArgs
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.KeyPressEventArgs) As Char
+        Return e.KeyChar
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseOptions
+    Friend Shared Function ReduceProject(value As Double) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class NetworkSite
+    Friend Shared Function ReduceProject(dictionary As Dictionary(Of String, String), key As String) As String
+        Return dictionary(key)
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseInfo
+    Friend Shared Function ReduceProject(pair As KeyValuePair(Of String, String)) As String
+        Return pair.Key
+    End Function
+End Class
+
+Partial Class ProjectManager
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class EditorSet
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkToken
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class ComponentScope
+    Friend Shared Function ReduceProject(values As String()) As String
+        Return String.Concat(values)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientSite
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class DriveTable
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode, xpath As String) As System.Xml.XmlNodeList
+        Return node.SelectNodes(xpath)
+    End Function
+End Class
+
+Partial Class NetworkEditor
+    Friend Shared Sub ReduceProject(value As IDisposable)
+        value.Dispose()
+    End Sub
+End Class
+
+Partial Class PluginStack
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Class MethodResolver
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectNotEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class ConditionService
+    Friend Shared Sub ReduceProject(ex As Exception)
+        Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex)
+    End Sub
+End Class
+
+Partial Class PartitionOptions
+    Friend Shared Sub ReduceProject()
+        Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
+    End Sub
+End Class
+
+Partial Class MenuScope
+    Friend Shared Function ReduceProject(value As String) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class PaneSite
+    Friend Shared Function ReduceProject() As List(Of StubTable)
+        Return New List(Of StubTable)()
+    End Function
+End Class
+
+Partial Class MenuItemProvider
+    Friend Shared Sub ReduceProject(dictionary As Dictionary(Of String, String), key As String, value As String)
+        dictionary(key) = value
+    End Sub
+End Class
+
+Partial Class DomainStack
+    Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Decimal
+        Return Decimal.Subtract(a, b)
+    End Function
+End Class
+
+Partial Class MenuItemSettings
+    Friend Shared Function ReduceProject(value As String) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigEventArgs
+    Friend Shared Function ReduceProject(text As String, find As String, replacement As String) As String
+        Return Strings.Replace(text, find, replacement)
+    End Function
+End Class
+
+Partial Class ProjectType
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionManager
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Minimum = value
+    End Sub
+End Class
+
+Friend NotInheritable Class TemplateSettings
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeToken
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Value = value
+    End Sub
+End Class
+
+Partial Class ProcessQueue
+    Friend Shared Function ReduceProject(bar As System.Windows.Forms.ProgressBar) As Integer
+        Return bar.Value
+    End Function
+End Class
+
+Partial Class PartitionSite
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, text As String)
+        form.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarService
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class RegistryService
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Class EmulatorInvoker
+    Friend Shared Sub ReduceProject(element As System.Xml.XmlElement, name As String, value As String)
+        element.SetAttribute(name, value)
+    End Sub
+End Class
+
+Partial Class ReferenceToken
+    Friend Shared Function ReduceProject() As List(Of RegistryOptions.QueueOptions)
+        Return New List(Of RegistryOptions.QueueOptions)()
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapEventArgs
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), comparison As Comparison(Of T))
+        list.Sort(comparison)
+    End Sub
+End Class
+
+Partial Class FormDesigner
+    Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Decimal
+        Return Decimal.Multiply(a, b)
+    End Function
+End Class
+
+Partial Class DeviceService
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorFactory
+    Friend Shared Sub ReduceProject(style As System.Windows.Forms.DataGridViewCellStyle, alignment As System.Windows.Forms.DataGridViewContentAlignment)
+        style.Alignment = alignment
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinSettings
+    Friend Shared Function ReduceProject(cell As System.Windows.Forms.DataGridViewCell) As System.Windows.Forms.DataGridViewCellStyle
+        Return cell.Style
+    End Function
+End Class
+
+Friend NotInheritable Class SelectionResolver
+    Friend Shared Function ReduceProject() As System.Drawing.Color
+        Return System.Drawing.SystemColors.Control
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantContext
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, color As System.Drawing.Color)
+        control.BackColor = color
+    End Sub
+End Class
+
+Partial Class RegistryContext
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, state As System.Windows.Forms.CheckState)
+        box.CheckState = state
+    End Sub
+End Class
+
+Friend NotInheritable Class StubInvoker
+    Friend Shared Sub ReduceProject(element As System.Xml.Linq.XElement)
+        element.RemoveAll()
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarHelper
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.ComboBox, index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Class FileSerializer
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form)
+        form.Close()
+    End Sub
+End Class

@@ -1,0 +1,141 @@
+' The helper objects ContextDictionary.fe, .ff and .fh: like Directory, ConfigQueue and BookmarkContext (NodeManager.vb), each member hands the call on to the module that holds it.
+Imports System.Collections.Generic
+
+''' <summary>ContextDictionary.fe: the licence check (ClientFactory), the registration window, the outline and text helpers of FormInvoker.</summary>
+Public Class ClientEventArgs
+
+    Public Function ReduceProject() As Boolean
+        Return ClientFactory.ReduceProject()
+    End Function
+
+    Public Function aan() As System.Windows.Forms.Form
+        Return New ViewCollection()
+    End Function
+
+    Public Function aao() As Integer
+        Throw New NotSupportedException("ClientEventArgs.aao: its body is in no file of this part")
+    End Function
+
+    Public Function aap(ByVal points As List(Of AssemblyScope)) As Double
+        Return FormInvoker.abf(points)
+    End Function
+
+    Public Function aaq(ByVal text As String) As Double
+        Return FormInvoker.abh(text)
+    End Function
+
+    Public Function ReduceProject(ByVal text As String) As Integer
+        Return FormInvoker.ReduceProject(text)
+    End Function
+
+    Public Function ReduceProject(ByVal text As String, ByVal part As String) As Integer
+        Return Strings.InStr(text, part)
+    End Function
+
+    Public Function OrderBookmark(ByVal text As String, ByVal part As String) As Integer
+        Return Strings.InStrRev(text, part)
+    End Function
+
+    Public Function OrderBookmark(ByVal points As List(Of AssemblyScope), ByVal point As AssemblyScope) As Integer
+        Return points.IndexOf(point)
+    End Function
+
+    Public Function ReduceProject(ByVal polygon() As AssemblyScope, ByVal x As Double, ByVal y As Double) As Boolean
+        Return FormInvoker.ReduceProject(polygon, x, y)
+    End Function
+
+    Public Function ReduceProject(ByVal outline As List(Of AssemblyScope), ByVal point As AssemblyScope) As Boolean
+        Return FormInvoker.ReduceProject(outline, point)
+    End Function
+
+    Public Function ReduceProject(ByVal target As AssemblyScope, ByVal points As List(Of AssemblyScope)) As Integer
+        Return FormInvoker.ReduceProject(target, points)
+    End Function
+
+    Public Function ReduceProject(ByRef points As List(Of AssemblyScope), ByVal startIndex As Integer) As List(Of AssemblyScope)
+        Return FormInvoker.ReduceProject(points, startIndex)
+    End Function
+
+    Public Function ReduceProject(ByRef outlines As List(Of StubTable), ByVal mode As Integer) As List(Of StubTable)
+        Return FormInvoker.ReduceProject(outlines, mode)
+    End Function
+
+    Public Function ReduceProject(ByRef outlines As List(Of StubTable), ByRef depth As Long) As List(Of StubTable)
+        Return FormInvoker.ReduceProject(outlines, depth)
+    End Function
+
+    Public Function ReduceProject(ByVal outlines As List(Of StubTable)) As Double
+        Return FormInvoker.ReduceProject(outlines)
+    End Function
+
+    Public Function ReduceProject(ByVal outlines() As StubTable) As Double
+        Return FormInvoker.ReduceProject(outlines.ToList())
+    End Function
+
+    Public Sub ReduceProject(ByRef values() As Double, ByRef points() As AssemblyScope, ByVal low As Long, ByVal high As Long)
+        FormInvoker.ReduceProject(values, points, low, high)
+    End Sub
+
+    Public Function ReduceProject(ByVal points As List(Of AssemblyScope)) As Integer
+        Throw New NotSupportedException("ClientEventArgs.ReduceProject(points): its body is in no file of this part")
+    End Function
+
+    Public Function ReduceProject(ByVal points As List(Of AssemblyScope), ByVal number As Long) As Boolean
+        Throw New NotSupportedException("ClientEventArgs.ReduceProject(points, number): its body is in no file of this part")
+    End Function
+
+    Public Function ReduceProject(ByVal points As List(Of AssemblyScope), ByVal level As Integer, ByVal flag As Boolean, ByVal start As Integer, ByVal byText As Boolean) As Integer
+        Throw New NotSupportedException("ClientEventArgs.ReduceProject(points, level, ...): its body is in no file of this part")
+    End Function
+
+    Public Function ReduceProject(ByVal first As AssemblyScope, ByVal second As AssemblyScope, ByVal points As List(Of AssemblyScope), ByVal name As String) As Boolean
+        Throw New NotSupportedException("ClientEventArgs.ReduceProject(first, second, points, name): its body is in no file of this part")
+    End Function
+
+    Public Sub ReduceProject(ByVal lengths As List(Of Double), ByRef points() As AssemblyScope, ByRef values() As Double, ByVal stepSize As Double, ByVal point As AssemblyScope, ByVal line As AssemblyScope)
+        Throw New NotSupportedException("ClientEventArgs.ReduceProject(lengths, points, ...): its body is in no file of this part")
+    End Sub
+
+End Class
+
+''' <summary>ContextDictionary.ff: text helpers; their module is in no file of this part.</summary>
+Public Class ResourceQueue
+
+    Public Function ReduceProject(ByVal text As String) As String
+        Throw New NotSupportedException("ResourceQueue.ReduceProject(text): its body is in no file of this part")
+    End Function
+
+    Public Function ReduceProject(ByVal text As String, ByVal index As Integer) As String
+        Throw New NotSupportedException("ResourceQueue.ReduceProject(text, index): its body is in no file of this part")
+    End Function
+
+End Class
+
+''' <summary>ContextDictionary.fh: the search, rotation and angle helpers of DeploymentType.</summary>
+Public Class CommandLayout
+
+    Public Function ReduceProject(ByRef arr As Double(), ByVal n As Integer, ByVal item As Double) As Integer
+        Return DeploymentType.ReduceProject(arr, n, item)
+    End Function
+
+    Public Function ReduceProject(ByRef arr As List(Of AssemblyScope), ByVal n As Integer, ByVal item As Double) As Integer
+        Return DeploymentType.ReduceProject(arr, n, item)
+    End Function
+
+    Public Sub ReduceProject(ByRef VarArray As List(Of AssemblyScope), ByVal i As Integer, ByVal ij As Integer)
+        DeploymentType.ReduceProject(VarArray, i, ij)
+    End Sub
+
+    Public Sub OrderBookmark(ByRef VarArray As List(Of AssemblyScope), ByVal i As Integer, ByVal ij As Integer)
+        DeploymentType.OrderBookmark(VarArray, i, ij)
+    End Sub
+
+    Public Function ReduceProject(ByVal dx1 As Double, ByVal dy1 As Double, ByVal dx2 As Double, ByVal dy2 As Double) As Decimal
+        Return DeploymentType.ReduceProject(dx1, dy1, dx2, dy2)
+    End Function
+
+    Public Function aar(ByVal dx1 As Double, ByVal dy1 As Double, ByVal dx2 As Double, ByVal dy2 As Double) As Double
+        Return DeploymentType.abb(dx1, dy1, dx2, dy2)
+    End Function
+
+End Class
