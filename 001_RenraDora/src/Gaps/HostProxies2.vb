@@ -217,3 +217,129 @@ Partial Class QueueInfo
         Return entity.GeometricExtents
     End Function
 End Class
+
+Partial Class ProcessScope
+    Friend Shared Function ReduceProject(buffer As ResultBuffer) As TypedValue()
+        Return buffer.AsArray()
+    End Function
+End Class
+
+Partial Class ResourceEventArgs
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.Clayer
+    End Function
+End Class
+
+Partial Class ImageSerializer
+    Friend Shared Sub ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database, layerId As ObjectId)
+        db.Clayer = layerId
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarDictionary
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.CurrentSpaceId
+    End Function
+End Class
+
+Partial Class PageFactory
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.BlockTableId
+    End Function
+End Class
+
+Friend NotInheritable Class Template
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, options As PromptPointOptions) As PromptPointResult
+        Return editor.GetPoint(options)
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionSerializer
+    Friend Shared Function ReduceProject(a As ObjectId, b As ObjectId) As Boolean
+        Return a = b
+    End Function
+End Class
+
+Partial Class FormEventArgs
+    Friend Shared Function ReduceProject(obj As DBObject) As Boolean
+        Return obj.IsErased
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblyOptions
+    Friend Shared Function ReduceProject(values As TypedValue()) As SelectionFilter
+        Return New SelectionFilter(values)
+    End Function
+End Class
+
+Partial Class PcitureAttribute
+    Friend Shared Function ReduceProject(result As PromptResult) As PromptStatus
+        Return result.Status
+    End Function
+End Class
+
+Partial Class MemoryStack
+    Friend Shared Function ReduceProject(result As PromptSelectionResult) As SelectionSet
+        Return result.Value
+    End Function
+End Class
+
+Friend NotInheritable Class StreamScope
+    Friend Shared Sub ReduceProject(buffer As ResultBuffer, value As TypedValue)
+        buffer.Add(value)
+    End Sub
+End Class
+
+Partial Class FunctionLayout
+    Friend Shared Sub ReduceProject(pline As Polyline, index As Integer, point As Point2d, bulge As Double, startWidth As Double, endWidth As Double)
+        pline.AddVertexAt(index, point, bulge, startWidth, endWidth)
+    End Sub
+End Class
+
+Partial Class DomainInvoker
+    Friend Shared Function ReduceProject() As ResultBuffer
+        Return New ResultBuffer()
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseScope
+    Friend Shared Sub ReduceProject(record As SymbolTableRecord, name As String)
+        record.Name = name
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionDictionary
+    Friend Shared Function ReduceProject(table As SymbolTable, record As SymbolTableRecord) As ObjectId
+        Return table.Add(record)
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateHelper
+    Friend Shared Sub ReduceProject(obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
+End Class
+
+Partial Class PluginDesigner
+    Friend Shared Function ReduceProject(table As SymbolTable, name As String) As Boolean
+        Return table.Has(name)
+    End Function
+End Class
+
+Partial Class Icon
+    Friend Shared Function ReduceProject(line As Autodesk.AutoCAD.DatabaseServices.Line) As Point3d
+        Return line.StartPoint
+    End Function
+End Class
+
+Friend NotInheritable Class StoreAttribute
+    Friend Shared Function ReduceProject(line As Autodesk.AutoCAD.DatabaseServices.Line) As Point3d
+        Return line.EndPoint
+    End Function
+End Class
+
+Partial Class DeploymentToken
+    Friend Shared Function ReduceProject(id As ObjectId, mode As OpenMode) As DBObject
+        Return id.GetObject(mode)
+    End Function
+End Class

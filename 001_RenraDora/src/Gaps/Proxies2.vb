@@ -949,3 +949,213 @@ Partial Class FileSerializer
         form.Close()
     End Sub
 End Class
+
+Partial Class FunctionProvider
+    Friend Shared Function ReduceProject(value As Double) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class PaneConverter
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Integer
+        Return list.IndexOf(item)
+    End Function
+End Class
+
+Friend NotInheritable Class ViewDesigner
+    Friend Shared Sub ReduceProject(Of T)(array As T(), value As T, index As Integer)
+        array(index) = value
+    End Sub
+End Class
+
+Partial Class GroupService
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class DriveManager
+    Friend Shared Function ReduceProject(value As Boolean) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class AddinProvider
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
+        Return element.Element(name)
+    End Function
+End Class
+
+Partial Class PackageSite
+    Friend Shared Sub ReduceProject(element As System.Xml.Linq.XElement, value As String)
+        element.Value = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextEventArgs
+    Friend Shared Function ReduceProject(text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapToken
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class ImageInvoker
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As System.Xml.XmlAttributeCollection
+        Return node.Attributes
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileEditor
+    Friend Shared Function ReduceProject(attributes As System.Xml.XmlAttributeCollection, name As String) As System.Xml.XmlAttribute
+        Return attributes(name)
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseEditor
+    Friend Shared Function ReduceProject(attribute As System.Xml.XmlAttribute) As String
+        Return attribute.Value
+    End Function
+End Class
+
+Friend NotInheritable Class AddinCollection
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, text As String)
+        box.AppendText(text)
+    End Sub
+End Class
+
+Partial Class DomainLoader
+    Friend Shared Function ReduceProject(cell As System.Windows.Forms.DataGridViewCell) As Object
+        Return cell.Value
+    End Function
+End Class
+
+Partial Class BitmapManager
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreFactory
+    Friend Shared Function ReduceProject(value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class PaneDictionary
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowCollection
+    Friend Shared Function ReduceProject(array As Array, dimension As Integer) As Integer
+        Return array.GetUpperBound(dimension)
+    End Function
+End Class
+
+Partial Class ReferenceList
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarList
+    Friend Shared Sub ReduceProject(button As System.Windows.Forms.RadioButton, value As Boolean)
+        button.Checked = value
+    End Sub
+End Class
+
+Friend NotInheritable Class StreamConverter
+    Friend Shared Sub ReduceProject(page As System.Windows.Forms.TabPage, location As System.Drawing.Point)
+        page.Location = location
+    End Sub
+End Class
+
+Friend NotInheritable Class AssemblyManager
+    Friend Shared Sub ReduceProject(page As System.Windows.Forms.TabPage, index As Integer)
+        page.TabIndex = index
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarResolver
+    Friend Shared Sub ReduceProject(page As System.Windows.Forms.TabPage, text As String)
+        page.Text = text
+    End Sub
+End Class
+
+Partial Class EditorQueue
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, state As System.Windows.Forms.CheckState)
+        box.CheckState = state
+    End Sub
+End Class
+
+Partial Class DockingPaneManager
+    Friend Shared Sub ReduceProject(items As System.Windows.Forms.ComboBox.ObjectCollection, values As Object())
+        items.AddRange(values)
+    End Sub
+End Class
+
+Friend NotInheritable Class VectorQueue
+    Friend Shared Function ReduceProject(rows As System.Windows.Forms.DataGridViewRowCollection) As Integer
+        Return rows.Count
+    End Function
+End Class
+
+Partial Class IconSerializer
+    Friend Shared Function ReduceProject(document As System.Xml.Linq.XDocument) As System.Xml.Linq.XElement
+        Return document.Root
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarOptions
+    Friend Shared Function ReduceProject(text As String, separators As Char(), options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Friend NotInheritable Class TextFileSettings
+    Friend Shared Function ReduceProject(text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
+Partial Class OptionsHelper
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class DiskInfo
+    Friend Shared Function ReduceProject(value As Object) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolEditor
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Class FunctionList
+    Friend Shared Sub ReduceProject(document As System.Xml.XmlDocument, node As System.Xml.XmlNode)
+        document.AppendChild(node)
+    End Sub
+End Class
+
+Partial Class PaneEditor
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectLess(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class ResourceContext
+    Friend Shared Sub ReduceProject(instance As Object, type As Type, memberName As String, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSet(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+End Class
