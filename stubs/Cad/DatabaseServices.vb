@@ -543,9 +543,12 @@ Namespace Teigha.DatabaseServices
             End Get
         End Property
         Private Function ModelExtents() As Extents3d
+            Return SpaceExtents(BlockTableRecord.ModelSpace)
+        End Function
+        Private Function SpaceExtents(space As String) As Extents3d
             Dim e As New Extents3d()
             Dim any = False
-            For Each id As ObjectId In ModelSpace
+            For Each id As ObjectId In CType(BlockTable(space).Obj, BlockTableRecord)
                 Try
                     e.AddExtents(CType(id.Obj, Entity).GeometricExtents) : any = True
                 Catch ex As Exception
@@ -554,6 +557,17 @@ Namespace Teigha.DatabaseServices
             If Not any Then Return New Extents3d(New Point3d(1.0E+20, 1.0E+20, 1.0E+20), New Point3d(-1.0E+20, -1.0E+20, -1.0E+20))
             Return e
         End Function
+        ''' <summary>Extents of paper space's entities.</summary>
+        Public ReadOnly Property Pextmin As Point3d
+            Get
+                Return SpaceExtents(BlockTableRecord.PaperSpace).MinPoint
+            End Get
+        End Property
+        Public ReadOnly Property Pextmax As Point3d
+            Get
+                Return SpaceExtents(BlockTableRecord.PaperSpace).MaxPoint
+            End Get
+        End Property
         Public Sub UpdateExt(doBestFit As Boolean)
         End Sub
 

@@ -1062,7 +1062,6 @@ Namespace HostMgd.EditorInput
                         Output.WriteLine("No object with handle " & t & ".") : bad = True
                     End If
                 Next
-                If bad AndAlso ents.Count = 0 Then Continue Do
                 If options.SingleOnly AndAlso ents.Count > 1 Then ents = ents.Take(1).ToList()
                 Dim r = Result(ents, filter)
                 Output.WriteLine(If(r.Value Is Nothing, 0, r.Value.Count) & " found")

@@ -319,6 +319,20 @@ Namespace Teigha.DatabaseServices
         Friend Overridable Function Segs() As List(Of Seg)
             Return New List(Of Seg)
         End Function
+        ''' <summary>The grip points a stretch moves: the ends of the pieces (the points of point-like entities).</summary>
+        Public Overridable Sub GetStretchPoints(stretchPoints As Point3dCollection)
+            Dim s = Segs()
+            If s.Count = 0 Then
+                For Each p In BoundPoints().Take(1)
+                    stretchPoints.Add(p)
+                Next
+                Return
+            End If
+            For Each x In s
+                stretchPoints.Add(x.Pa)
+            Next
+            If Not s(s.Count - 1).Pb.IsEqualTo(s(0).Pa) Then stretchPoints.Add(s(s.Count - 1).Pb)
+        End Sub
 
         ''' <summary>Intersections of the two entities' straight and circular pieces (in the XY plane).</summary>
         Public Sub IntersectWith(entityPointer As Entity, intersectType As Intersect, points As Point3dCollection, thisGraphicSystemMarker As IntPtr, otherGraphicSystemMarker As IntPtr)

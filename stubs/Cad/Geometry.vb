@@ -32,6 +32,11 @@ Namespace Teigha.Geometry
                 Return If(i = 0, X, If(i = 1, Y, Z))
             End Get
         End Property
+        Public ReadOnly Property Coordinate(i As Integer) As Double
+            Get
+                Return Item(i)
+            End Get
+        End Property
         Public Function DistanceTo(p As Point3d) As Double
             Return Math.Sqrt((p.X - X) ^ 2 + (p.Y - Y) ^ 2 + (p.Z - Z) ^ 2)
         End Function

@@ -246,6 +246,12 @@ Namespace Teigha.Runtime
         End Sub
         Protected Overridable Sub OnDispose()
         End Sub
+        Public Shared Operator =(a As DisposableWrapper, b As DisposableWrapper) As Boolean
+            Return Object.ReferenceEquals(a, b)
+        End Operator
+        Public Shared Operator <>(a As DisposableWrapper, b As DisposableWrapper) As Boolean
+            Return Not Object.ReferenceEquals(a, b)
+        End Operator
     End Class
 
     Partial Public MustInherit Class RXObject
