@@ -2,11 +2,13 @@
 ' application, its documents and system variables; dialogs open as real Windows Forms windows.
 Imports System.IO
 #If ACAD Then
+Imports Autodesk.AutoCAD.Windows
 Imports Autodesk.AutoCAD.Runtime
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput
 Namespace Autodesk.AutoCAD.ApplicationServices
 #Else
+Imports HostMgd.Windows
 Imports Teigha.Runtime
 Imports Teigha.DatabaseServices
 Imports HostMgd.EditorInput
@@ -80,30 +82,22 @@ Namespace HostMgd.ApplicationServices
         End Sub
 
         ''' <summary>Host start: opens the drawing (a text file, one entity a line) with the console the prompts use.</summary>
-        Friend Shared Sub Open(drawing As String, input As TextReader, output As TextWriter)
+        Friend Shared Function Open(drawing As String, input As TextReader, output As TextWriter) As TextReader
             Dim db As New Database(True, False)
             HostApplicationServices.WorkingDatabase = db
             If drawing IsNot Nothing Then db.Load(drawing)
-            Dim ed As New Editor(input, output)
+            Dim queued As New CommandLineReader(input)
+            Dim ed As New Editor(queued, output)
             Dim doc As New Document(db, If(drawing, "Drawing1.dwg"), ed)
             ed.Doc = doc
             DocumentManager.Add(doc)
             variables("DWGNAME") = Path.GetFileName(doc.Name)
             Dim dir = Path.GetDirectoryName(Path.GetFullPath(doc.Name))
             variables("DWGPREFIX") = dir & Path.DirectorySeparatorChar
-        End Sub
+            Return queued
+        End Function
     End Class
 
-    ''' <summary>The host's main window; its Handle is the process's main window handle where there is one.</summary>
-    Partial Public Class Window
-        Implements System.Windows.Forms.IWin32Window
-        Public ReadOnly Property Handle As IntPtr Implements System.Windows.Forms.IWin32Window.Handle
-            Get
-                Return Diagnostics.Process.GetCurrentProcess().MainWindowHandle
-            End Get
-        End Property
-        Public Property Text As String = "host"
-    End Class
 
     Public Enum DocumentLockMode
         NotLocked = 0
@@ -182,6 +176,35 @@ Namespace HostMgd.ApplicationServices
         End Function
     End Class
 
+    ''' <summary>The command line's input: strings sent by SendStringToExecute first, then the host's input.</summary>
+    Friend Class CommandLineReader
+        Inherits TextReader
+        Private ReadOnly inner As TextReader
+        Private ReadOnly pending As New Queue(Of String)
+        Friend Sub New(inner As TextReader)
+            Me.inner = inner
+        End Sub
+        Friend Sub Queue(keys As String)
+            Dim parts = keys.Replace(vbCr, "").Split(New Char() {" "c, ControlChars.Lf})
+            ' the text after the last Enter is still being typed: it stays on the line
+            For i = 0 To parts.Length - 2
+                pending.Enqueue(parts(i))
+            Next
+            If parts(parts.Length - 1) <> "" Then pending.Enqueue(parts(parts.Length - 1))
+        End Sub
+        Public Overrides Function ReadLine() As String
+            If pending.Count > 0 Then Return pending.Dequeue()
+            Return inner.ReadLine()
+        End Function
+        Public Overrides Function Peek() As Integer
+            If pending.Count > 0 Then Return AscW(If(pending.Peek() & vbLf, vbLf)(0))
+            Return inner.Peek()
+        End Function
+        Public Overrides Function Read() As Integer
+            Return inner.Read()
+        End Function
+    End Class
+
     Partial Public Class Document
         Public ReadOnly Property Database As Database
         Public ReadOnly Property Name As String
@@ -209,9 +232,12 @@ Namespace HostMgd.ApplicationServices
         Public Function LockDocument(lockMode As DocumentLockMode, globalCommandName As String, localCommandName As String, promptIfFails As Boolean) As DocumentLock
             Return New DocumentLock()
         End Function
-        ''' <summary>Queues a command line: here it is echoed (the host runs typed commands only).</summary>
+        ''' <summary>Queues keystrokes for the command line: each space or line end is an Enter, so the
+        ''' host reads them as the next command and answers before its own input.</summary>
         Public Sub SendStringToExecute(command As String, activate As Boolean, wrapUpInactiveDoc As Boolean, echoCommand As Boolean)
-            Editor.Output.WriteLine("(queued) " & command.TrimEnd())
+            Dim q = TryCast(Editor.Input, CommandLineReader)
+            If q Is Nothing Then Throw New InvalidOperationException("the document has no command line")
+            q.Queue(command)
         End Sub
         Public Sub CloseAndDiscard()
             Application.DocumentManager.Remove(Me)
@@ -220,5 +246,22 @@ Namespace HostMgd.ApplicationServices
             Database.SaveAs(fileName, DwgVersion.Current)
             Application.DocumentManager.Remove(Me)
         End Sub
+    End Class
+End Namespace
+
+#If ACAD Then
+Namespace Autodesk.AutoCAD.Windows
+#Else
+Namespace HostMgd.Windows
+#End If
+    ''' <summary>The host's main window; its Handle is the process's main window handle where there is one.</summary>
+    Partial Public Class Window
+        Implements System.Windows.Forms.IWin32Window
+        Public ReadOnly Property Handle As IntPtr Implements System.Windows.Forms.IWin32Window.Handle
+            Get
+                Return Diagnostics.Process.GetCurrentProcess().MainWindowHandle
+            End Get
+        End Property
+        Public Property Text As String = "host"
     End Class
 End Namespace

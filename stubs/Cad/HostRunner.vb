@@ -14,7 +14,7 @@ Namespace HostMgd.StandIn
     Public Module HostRunner
         ''' <summary>Runs the host: returns 0 when standard input ends or QUIT is typed.</summary>
         Public Function Run(plugin As Assembly, drawing As String, input As TextReader, output As TextWriter) As Integer
-            Application.Open(drawing, input, output)
+            input = Application.Open(drawing, input, output)
             Dim commands = Register(plugin, output)
             Do
                 output.Write("Command: ")
