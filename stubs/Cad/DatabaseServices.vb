@@ -395,6 +395,7 @@ Namespace Teigha.DatabaseServices
         Public Property OriginalFileName As String = ""
         Public Property Clayer As ObjectId
         Public Property Textstyle As ObjectId
+        Public Property Tablestyle As ObjectId
         Public Property Celtype As ObjectId
         Public Property Cecolor As Color = Color.FromColorIndex(ColorMethod.ByLayer, 256)
         Public Property Celweight As LineWeight = LineWeight.ByLayer

@@ -209,6 +209,8 @@ Namespace Teigha.DatabaseServices
                 Case TypeOf e Is MText
                     Dim t = CType(e, MText)
                     Return "MTEXT " & opts & " " & P(t.Location) & " " & F(t.TextHeight) & " " & t.Contents
+                Case TypeOf e Is Table
+                    Return "TABLE " & opts & " " & e.ToString()
                 Case TypeOf e Is BlockReference
                     Dim b = CType(e, BlockReference)
                     Dim s = "INSERT " & opts & " " & P(b.Position) & " " & b.Name & " " & F(b.Rotation * 180 / Math.PI) & " " & F(b.ScaleFactors.X)
