@@ -59,6 +59,7 @@ Namespace Teigha.DatabaseServices
                         tokens.RemoveAt(0)
                     End While
                     Dim ent = Parse(kind, tokens, line)
+                    target.AppendEntity(ent)
                     Dim layer As String = Nothing
                     If opts.TryGetValue("layer", layer) Then
                         If Not LayerTable.Has(layer) Then LayerTable.Add(New LayerTableRecord() With {.Name = layer})
@@ -66,7 +67,6 @@ Namespace Teigha.DatabaseServices
                     End If
                     Dim color As String = Nothing
                     If opts.TryGetValue("color", color) Then ent.ColorIndex = Integer.Parse(color, Inv)
-                    target.AppendEntity(ent)
                     Dim br = TryCast(ent, BlockReference)
                     If br IsNot Nothing Then AddAttributes(br, tokens)
                 Catch ex As System.Exception When Not TypeOf ex Is IOException

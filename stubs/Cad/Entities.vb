@@ -222,7 +222,8 @@ Namespace Teigha.DatabaseServices
                 Return layerName
             End Get
             Set(value As String)
-                If Db IsNot Nothing AndAlso Not Db.LayerTable.Has(value) Then Throw New Exception(ErrorStatus.KeyNotFound)
+                Dim d = If(Db, HostApplicationServices.WorkingDatabase)
+                If d IsNot Nothing AndAlso Not d.LayerTable.Has(value) Then Throw New Exception(ErrorStatus.KeyNotFound)
                 layerName = value
             End Set
         End Property
@@ -353,12 +354,6 @@ Namespace Teigha.DatabaseServices
             IntersectWith(entityPointer, intersectType, points, thisGraphicSystemMarker, otherGraphicSystemMarker)
         End Sub
 
-        Protected Friend Overrides Sub OnAdded()
-            If Not Db.LayerTable.Has(layerName) Then layerName = "0"
-        End Sub
-        Public Overrides Sub [Erase](erasing As Boolean)
-            MyBase.Erase(erasing)
-        End Sub
     End Class
 
     ''' <summary>Base of the curves: parameters, lengths, closest points, areas.</summary>

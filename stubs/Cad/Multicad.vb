@@ -160,12 +160,12 @@ Namespace Multicad.DatabaseServices
             If Host IsNot Nothing AndAlso Not Host.IsErased Then Return False
             Dim db = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
             Host = New McProxyEntity(Me)
-            If Layer <> "" AndAlso CType(db.LayerTableId.Obj, LayerTable).Has(Layer) Then Host.Layer = Layer
             db.ModelSpace.AppendEntity(Host)
+            If Layer <> "" Then Host.Layer = Layer
             Return True
         End Function
         Public Function Update() As Boolean
-            If Host IsNot Nothing AndAlso Layer <> "" AndAlso Host.Database IsNot Nothing AndAlso CType(Host.Database.LayerTableId.Obj, LayerTable).Has(Layer) Then Host.Layer = Layer
+            If Host IsNot Nothing AndAlso Layer <> "" Then Host.Layer = Layer
             Return Host IsNot Nothing
         End Function
         Public Function [Erase]() As Boolean
