@@ -1051,8 +1051,9 @@ Namespace HostMgd.EditorInput
                     options.RaiseKeyword(k.GlobalName)
                     Return New PromptSelectionResult(PromptStatus.Keyword, Nothing)
                 End If
-                If a.Equals("ALL", StringComparison.OrdinalIgnoreCase) Then Return Result(SpaceEntities(), filter)
                 Dim ents As New List(Of Entity)
+                If a.Equals("ALL", StringComparison.OrdinalIgnoreCase) Then a = ""
+                If a = "" Then ents.AddRange(SpaceEntities())
                 Dim bad = False
                 For Each t In a.Split(New Char() {" "c, ","c, ";"c}, StringSplitOptions.RemoveEmptyEntries)
                     Dim id As ObjectId
