@@ -140,7 +140,7 @@ Public Class ImageQueue
             End If
 
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim db As Database = ToolboxQueue.NavigateReference(doc)
+            Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
             ' The stored id is read from a fixed position in the record.
             Dim layoutId As ObjectId = CType(ImageSet.NavigateReference(resultBuffer(DirectorySet.NavigateReference(66136)), Nothing, DeviceSite.NavigateReference(10007), New Object(DirectorySet.NavigateReference(66140) - 1) {}, Nothing, Nothing, Nothing), ObjectId)
@@ -264,7 +264,7 @@ Public Class ImageQueue
     Public Sub NavigateReference(ByVal Layout As ObjectId, ByVal data As List(Of Object))
         Dim limits As List(Of Integer)
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-        Dim db As Database = ToolboxQueue.NavigateReference(doc)
+        Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
         ' The application name has to be registered before data under it can be attached. It is
         ' done only when data has more items than the threshold.
@@ -306,7 +306,7 @@ Public Class ImageQueue
     ''' </summary>
     Private Sub OrderFile(ByVal key As String)
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-        Dim db As Database = ToolboxQueue.NavigateReference(doc)
+        Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
         Using trans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
 

@@ -20,7 +20,7 @@ Module ActionTable
         ' this call.
         Dim returnValue As Boolean = False
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using tr As Transaction = database.TransactionManager.StartTransaction()
 
             ' Returning here disposes the transaction without a commit, so no layer is switched on
@@ -70,7 +70,7 @@ Module ActionTable
     ''' <remarks></remarks>
     Public Function FindTableId(ByVal tableName As String) As ObjectId
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Dim myLayerID As ObjectId
         Using tr As Transaction = database.TransactionManager.StartTransaction()
 
@@ -97,7 +97,7 @@ Module ActionTable
     ''' <remarks></remarks>
     Public Sub SetCurrentTable(ByVal tableName As String)
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         ' The layer must already exist: the name lookup below does not create it.
         Using tr As Transaction = database.TransactionManager.StartTransaction()
 

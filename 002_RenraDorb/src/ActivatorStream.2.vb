@@ -62,7 +62,7 @@ Partial Public Class ActivatorStream
         Dim list As List(Of ConfigStream)
         Dim i As Long
         Dim doc As Document
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim x, y As Double
         Dim k As Long
         Dim writer(Messaging.USER_LEADSTATUS), extent(Messaging.USER_LEADSTATUS) As Double
@@ -263,7 +263,7 @@ Partial Public Class ActivatorStream
     Private Sub SelectEmulator(ByVal a As Object, ByVal o As EventArgs)
 
         Dim doc As Document
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         doc = DefineType()
         db = WaitForStream(doc)

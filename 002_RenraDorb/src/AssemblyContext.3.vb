@@ -274,7 +274,7 @@ Partial Public Class AssemblyContext
 
         Dim gzlxs As List(Of AspectContext)
         Dim pointNumCount As Long
-        Dim tdb As Database
+        Dim tdb As Teigha.DatabaseServices.Database
         Dim acDoc As HostMgd.ApplicationServices.Document
         Dim pointX As Double
         Dim pointY As Double
@@ -430,7 +430,7 @@ Partial Public Class AssemblyContext
     ''' the same way the save path does.
     ''' </summary>
     Private Sub DisposeXmlFile(ByVal sender As Object, ByVal e As EventArgs)
-        Dim tdb As Database
+        Dim tdb As Teigha.DatabaseServices.Database
         Dim acDoc As HostMgd.ApplicationServices.Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         tdb = PartitionScope.NavigateCondition(acDoc)
 

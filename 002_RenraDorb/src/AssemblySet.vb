@@ -216,13 +216,13 @@ Partial Module AssemblySet
     ''' </summary>
     Private Sub SearchServer(ByVal groupName As String, ByVal layerName As String)
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         db = PartitionScope.NavigateCondition(doc)
         Dim tr As Transaction = PluginEventArgs.NavigateCondition(ProcessAttribute.NavigateCondition(db))
         Dim groupDict As DBDictionary
         Dim ids As ObjectId()
-        Dim grp As Group
+        Dim grp As Teigha.DatabaseServices.Group
         Dim id As ObjectId
         Dim ent As Entity
 
@@ -231,7 +231,7 @@ Partial Module AssemblySet
 
             If OutlineLayout.NavigateCondition(groupDict, groupName) Then
 
-                grp = CType(TextFileQueue.NavigateCondition(tr, CType(BookmarkSerializer.NavigateCondition(groupDict, groupName), ObjectId), CType(ConditionFactory.NavigateCondition(59500), OpenMode)), Group)
+                grp = CType(TextFileQueue.NavigateCondition(tr, CType(BookmarkSerializer.NavigateCondition(groupDict, groupName), ObjectId), CType(ConditionFactory.NavigateCondition(59500), OpenMode)), Teigha.DatabaseServices.Group)
 
                 ids = RegistryFactory.NavigateCondition(grp)
 
@@ -331,7 +331,7 @@ Partial Module AssemblySet
         Dim created As Boolean = BitmapTable.NavigateCondition(layerName)
         Dim result As List(Of ReferenceDictionary)
         Dim item As ReferenceDictionary
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim ln As Teigha.DatabaseServices.Line
@@ -405,7 +405,7 @@ Partial Module AssemblySet
         Dim values As List(Of Object)
         Dim codes As List(Of Integer) = TreeNodeStream.NavigateCondition()
         values = EmulatorConverter.NavigateCondition()
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim i As Integer
         Dim ent As Entity
@@ -991,14 +991,14 @@ Partial Module AssemblySet
     ''' </summary>
     Private Sub OpenPackage(ByVal groupName As String, ByVal blockName As String)
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         db = PartitionScope.NavigateCondition(doc)
         Dim tr As Transaction = PluginEventArgs.NavigateCondition(ProcessAttribute.NavigateCondition(db))
         Dim filter As HostMgd.EditorInput.SelectionFilter
         Dim res As HostMgd.EditorInput.PromptSelectionResult
         Dim filterValues As TypedValue()
-        Dim grp As Group
+        Dim grp As Teigha.DatabaseServices.Group
         Dim selSet As HostMgd.EditorInput.SelectionSet
         Dim selObj As HostMgd.EditorInput.SelectedObject
         Dim attrs As AttributeCollection
@@ -1010,7 +1010,7 @@ Partial Module AssemblySet
         Dim coord As Double
 
         Try
-            grp = CType(TextFileQueue.NavigateCondition(tr, BitmapTable.aco(groupName), CType(ConditionFactory.NavigateCondition(60680), OpenMode)), Group)
+            grp = CType(TextFileQueue.NavigateCondition(tr, BitmapTable.aco(groupName), CType(ConditionFactory.NavigateCondition(60680), OpenMode)), Teigha.DatabaseServices.Group)
             filterValues = New TypedValue(ConditionFactory.NavigateCondition(60684) - 1) {}
             PathType.NavigateCondition(tv, ConditionFactory.NavigateCondition(60688), TreeNodeSerializer.NavigateCondition(9472))
             DatabaseFactory.NavigateCondition(filterValues, CObj(tv), ConditionFactory.NavigateCondition(60692))
@@ -1079,7 +1079,7 @@ Partial Module AssemblySet
         verts = ClientList.NavigateCondition()
         ids = MenuItemOptions.NavigateCondition()
         Dim nxt As AspectContext
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim tr As Transaction
         Dim ent As Entity
@@ -1176,7 +1176,7 @@ Partial Module AssemblySet
         Dim layerName As String
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim n As Long
         Dim cur As AspectContext
@@ -1377,7 +1377,7 @@ Partial Module AssemblySet
     Private Sub NavigateCondition(ByVal points As List(Of AspectContext))
 
         Dim pts As List(Of AspectContext)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim id As ObjectId
         Dim idx As Integer
@@ -1468,7 +1468,7 @@ Partial Module AssemblySet
     ''' </summary>
     Public Sub NavigateCondition(Optional ByVal extraIds As List(Of ObjectId) = Nothing, Optional ByVal topId As ObjectId = Nothing)
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim ids As List(Of ObjectId) = MenuItemOptions.NavigateCondition()
         If extraIds IsNot Nothing Then
@@ -1528,7 +1528,7 @@ Partial Module AssemblySet
         lastIdx = MemoryOptions.NavigateCondition(ordered) - ConditionFactory.NavigateCondition(62032)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim ed As HostMgd.EditorInput.Editor
         Dim tr As Transaction

@@ -32,7 +32,7 @@ Public Module BitmapTable
 
         Dim res As Boolean = False
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
         Dim emptyId As ObjectId = ObjectId.Null
 
         'Запуск транзакции
@@ -98,7 +98,7 @@ Public Module BitmapTable
             If a IsNot Nothing Then lines.AddRange(a)
 
             Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
+            Dim db As Teigha.DatabaseServices.Database = doc.Database
             Dim emptyId As ObjectId = ObjectId.Null
 
             'Запуск транзакции
@@ -160,7 +160,7 @@ Public Module BitmapTable
         If a IsNot Nothing Then lines.AddRange(a)
 
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
         Dim emptyId As ObjectId = ObjectId.Null
 
         'Запуск транзакции
@@ -227,7 +227,7 @@ Public Module BitmapTable
 
         Dim res As Boolean = False
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
         Dim emptyId As ObjectId = ObjectId.Null
 
         'Запуск транзакции
@@ -286,7 +286,7 @@ Public Module BitmapTable
     '******************************************************************************************************
     Public Sub NavigateCondition(ByVal a As String, ByVal o As System.Collections.Generic.List(Of ObjectId))
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
 
@@ -361,7 +361,7 @@ Public Module BitmapTable
     '******************************************************************************************************
     Public Sub NavigateCondition(ByVal a As String, Optional ByVal o As System.Collections.Generic.List(Of ObjectId) = Nothing, Optional ByVal s As ObjectId = Nothing)
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim ent As Entity
         Dim lines As List(Of ObjectId)
@@ -440,7 +440,7 @@ Public Module BitmapTable
         Dim res As Long = 0
 
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
 
         'Запуск транзакции
         Using tr1 As Transaction = db.TransactionManager.StartTransaction()
@@ -469,7 +469,7 @@ Public Module BitmapTable
         Dim g_name As New List(Of String)
 
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
 
         'Запуск транзакции
         Using tr1 As Transaction = db.TransactionManager.StartTransaction()
@@ -515,7 +515,7 @@ Public Module BitmapTable
         Dim lineCommand As New List(Of String)
 
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
 
         If Compatibility_lensor Then
             'Запуск транзакции
@@ -582,7 +582,7 @@ Public Module BitmapTable
     Public Function acn(ByVal a As String) As List(Of ObjectId)
         Dim res As New List(Of ObjectId)
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
 
         'Запуск транзакции
         Using tr1 As Transaction = db.TransactionManager.StartTransaction()
@@ -613,7 +613,7 @@ Public Module BitmapTable
         Dim res As New ObjectId
 
         Dim doc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
 
         'Запуск транзакции
         Using tr1 As Transaction = db.TransactionManager.StartTransaction()

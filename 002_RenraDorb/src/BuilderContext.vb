@@ -12,7 +12,7 @@ Module BuilderContext
     ''' </summary>
     Public Function NavigateReference(ByVal dictName As String) As DBDictionary
         Dim acadApp As HostMgd.ApplicationServices.Document = FileService.NavigateReference(MenuInfo.NavigateReference)
-        Dim acCurDb As Database = ToolboxQueue.NavigateReference(acadApp)
+        Dim acCurDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(acadApp)
         Dim subDict As DBDictionary
         Dim entryId As ObjectId = EmulatorEditor.NavigateReference
         Dim acTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(acCurDb))
@@ -58,7 +58,7 @@ Module BuilderContext
     ''' </summary>
     Public Sub acj(ByVal dictName As String)
         Dim acadApp As HostMgd.ApplicationServices.Document = FileService.NavigateReference(MenuInfo.NavigateReference)
-        Dim acCurDb As Database = ToolboxQueue.NavigateReference(acadApp)
+        Dim acCurDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(acadApp)
         Dim entryId As ObjectId = EmulatorEditor.NavigateReference
         Dim acTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(acCurDb))
         Dim acT As Transaction = acTrans
@@ -86,7 +86,7 @@ Module BuilderContext
     ''' </summary>
     Public Function ack(ByVal dictName As String) As ObjectId
         Dim acadApp As HostMgd.ApplicationServices.Document = FileService.NavigateReference(MenuInfo.NavigateReference)
-        Dim acCurDb As Database = ToolboxQueue.NavigateReference(acadApp)
+        Dim acCurDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(acadApp)
         Dim entryId As ObjectId = EmulatorEditor.NavigateReference
         Dim acTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(acCurDb))
         Dim acT As Transaction = acTrans
@@ -131,7 +131,7 @@ Module BuilderContext
     ''' </summary>
     Public Function NavigateReference(ByVal dictName As String, ByVal entryName As String) As ResultBuffer
         Dim acadApp As HostMgd.ApplicationServices.Document = FileService.NavigateReference(MenuInfo.NavigateReference)
-        Dim acCurDb As Database = ToolboxQueue.NavigateReference(acadApp)
+        Dim acCurDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(acadApp)
         Dim result As ResultBuffer
         Dim acTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(acCurDb))
         Dim acT As Transaction = acTrans
@@ -179,7 +179,7 @@ Module BuilderContext
     ''' </summary>
     Public Sub NavigateReference(ByVal dictName As String, ByVal entryName As String, ByVal values As ResultBuffer)
         Dim acadApp As HostMgd.ApplicationServices.Document = FileService.NavigateReference(MenuInfo.NavigateReference)
-        Dim acCurDb As Database = ToolboxQueue.NavigateReference(acadApp)
+        Dim acCurDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(acadApp)
         Dim acTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(acCurDb))
         ' Starts the transaction
         Dim acT As Transaction = acTrans

@@ -116,7 +116,7 @@ Partial Public Class BuilderTable
                 txtSearchedArea.Text = ""
             End If
             Dim doc As Document = acApp.DocumentManager.MdiActiveDocument
-            Dim db As Database = doc.Database
+            Dim db As Teigha.DatabaseServices.Database = doc.Database
             Dim ed As Editor = doc.Editor
             Using trans As Transaction = db.TransactionManager.StartTransaction()
                 Dim DrawingContainer As Polyline = CType(trans.GetObject(selectedIds(0), OpenMode.ForRead), Polyline)
@@ -201,7 +201,7 @@ Partial Public Class BuilderTable
     Private Function PickSegment() As Integer
         Dim result As Integer
         Dim doc As Document = acApp.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
         Dim ed As Editor = doc.Editor
         result = -1
         Using dui As EditorUserInteraction = CadUtils.RegisterEventHandler(Me)
@@ -384,7 +384,7 @@ Partial Public Class BuilderTable
     Private Function PickCirclePoint(ByVal prompt As String, Optional ByVal checkAdjacent As Boolean = False, Optional ByVal askFirst As Boolean = False) As Integer
         Dim pointIndex As Integer
         Dim doc As Document = acApp.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
         Dim ed As Editor = doc.Editor
         pointIndex = -1
         Using dui As EditorUserInteraction = CadUtils.RegisterEventHandler(Me)
@@ -656,7 +656,7 @@ Partial Public Class BuilderTable
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim doc As Document = acApp.DocumentManager.MdiActiveDocument
-        Dim db As Database = doc.Database
+        Dim db As Teigha.DatabaseServices.Database = doc.Database
         Dim ed As Editor = doc.Editor
         Dim ResultSide As Integer = 0
         Using dui As EditorUserInteraction = CadUtils.RegisterEventHandler(Me)

@@ -101,7 +101,7 @@ Module ClientOptions
         Dim item As ConfigStream
         Dim closeShape As Boolean
         Dim outlineId As ObjectId
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim trans As Transaction
         Dim attributes As AttributeCollection

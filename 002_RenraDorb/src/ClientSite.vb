@@ -139,7 +139,7 @@ Public Class ClientSite
         For index As Integer = 0 To Me.ListFiles.Items.Count - 1
             Try
                 Application.DoEvents()
-                Dim data As Byte() = File.ReadAllBytes(CStr(Me.ListFiles.Items(index)))
+                Dim data As Byte() = System.IO.File.ReadAllBytes(CStr(Me.ListFiles.Items(index)))
                 Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 store.Open(OpenFlags.ReadOnly)
                 ' ListSertificates is always filled in the same order as certificates, so the
@@ -161,7 +161,7 @@ Public Class ClientSite
                 Dim signature As Byte() = cms.Encode()
                 ' The output is the source path plus ".sgn", for example "a.pdf" gives
                 ' "a.pdf.sgn". An existing file with that name is overwritten.
-                File.WriteAllBytes(CStr(Me.ListFiles.Items(index)) & ".sgn", signature)
+                System.IO.File.WriteAllBytes(CStr(Me.ListFiles.Items(index)) & ".sgn", signature)
                 signedCount += 1
             Catch ex As Exception
                 ' OK moves on to the next file and Cancel stops the loop. After Cancel the

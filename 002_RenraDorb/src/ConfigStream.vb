@@ -4,19 +4,19 @@
 ''' </summary>
 Public Structure ConfigStream
     Public pathPosition As Double
-    Public X2 As Double
+    Public variableToken As Double
     Public uriCache As Double
-    Public Y2 As Double
-    Public Z As Double
-    Public Code As Integer
-    Public Tag As Object
-    Public Number As Long
-    Public Name As String
-    Public Description As String
-    Public Value1 As Object
-    Public Value2 As Object
-    Public Flag1 As Boolean
-    Public Flag2 As Boolean
+    Public containerSet As Double
+    Public syncObjectHeader As Double
+    Public g As Integer
+    Public h As Object
+    Public i As Long
+    Public j As String
+    Public k As String
+    Public l As Object
+    Public m As Object
+    Public n As Boolean
+    Public p As Boolean
 
     Public Sub New(ByVal x As Integer, ByVal y As Integer)
         Me.pathPosition = x
@@ -31,7 +31,7 @@ Public Structure ConfigStream
     End Sub
 
     ''' <summary>
-    ''' Copies only pathPosition and uriCache; Z, Name and the remaining fields keep their defaults.
+    ''' Copies only pathPosition and uriCache; syncObjectHeader, j and the remaining fields keep their defaults.
     ''' </summary>
     Public Sub New(ByVal other As ConfigStream)
         Me.pathPosition = other.pathPosition

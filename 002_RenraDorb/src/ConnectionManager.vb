@@ -45,7 +45,7 @@ Public Class ConnectionManager
         Dim EditTex As Boolean = False
 
         Dim acDoc As HostMgd.ApplicationServices.Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim acCurDb As Database = acDoc.Database
+        Dim acCurDb As Teigha.DatabaseServices.Database = acDoc.Database
 
         Using TR As Transaction = acCurDb.TransactionManager.StartTransaction()
             For Each ScanId As ObjectId In scanGraph

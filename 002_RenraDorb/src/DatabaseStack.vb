@@ -28,7 +28,7 @@ Module DatabaseStack
 
         'Add the polyline to objectSpace.
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using tr As Transaction = database.TransactionManager.StartTransaction()
             'Find the model space.
             Dim bt As BlockTable = CType(tr.GetObject(database.BlockTableId, OpenMode.ForRead), BlockTable)
@@ -130,7 +130,7 @@ Module DatabaseStack
         objectIDs = WindowFactory.acm(layerName)
 
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using transact As Transaction = database.TransactionManager.StartTransaction()
             ' Only Line entities are collected; every other entity on the layer is skipped.
             For i As Integer = 0 To objectIDs.Count - 1
@@ -173,7 +173,7 @@ Module DatabaseStack
         Dim returnValue As Boolean = False
 
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using tr As Transaction = database.TransactionManager.StartTransaction()
 
             Dim item = CType(tr.GetObject(objectId, OpenMode.ForRead), Entity)

@@ -19,7 +19,7 @@ Module DirectoryInvoker
         Dim previousLayerId As ObjectId
         Dim centerPt As Point3d
         Dim attPt As Point3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -352,7 +352,7 @@ Module DirectoryInvoker
                                       Optional ByVal scale As Integer = 1) As ObjectId
         Dim insertPt As Point3d
         Dim blkScale As Scale3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim resultId As ObjectId
         resultId = Nothing
@@ -459,7 +459,7 @@ Module DirectoryInvoker
                                       Optional ByVal scale As Integer = 1) As ObjectId
         Dim insertPt As Point3d
         Dim blkScale As Scale3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim resultId As ObjectId
         resultId = Nothing
@@ -562,7 +562,7 @@ Module DirectoryInvoker
         Dim lineStart As Point3d
         Dim center As Point3d
         Dim blkRefPt As Point3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim textRotation As Double
         Dim ed As Editor
@@ -757,7 +757,7 @@ Module DirectoryInvoker
     Public Function NavigateReference(ByVal groupName As Object, Optional ByVal altCode As Boolean = False) As List(Of ConfigStream)
         Dim items As List(Of ConfigStream) = DeviceLoader.NavigateReference()
         Dim groupExists As Boolean = WindowFactory.NavigateReference(SolutionScope.CloseToolbox(groupName))
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -766,7 +766,7 @@ Module DirectoryInvoker
         ' Start a transaction
         Dim tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
         Dim ids As ObjectId()
-        Dim grp As Group
+        Dim grp As Teigha.DatabaseServices.Group
         Dim entId As ObjectId
         Dim ent As Entity
         Dim attColl As AttributeCollection
@@ -775,7 +775,7 @@ Module DirectoryInvoker
         Dim attRef As AttributeReference
         Dim attId As ObjectId
         Using tr
-            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.acn(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89684), Teigha.DatabaseServices.OpenMode)), Group)
+            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.acn(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89684), Teigha.DatabaseServices.OpenMode)), Teigha.DatabaseServices.Group)
             ids = DirectoryToken.NavigateReference(grp)
             ' Only block references in the group produce an entry, one per reference, in the
             ' order the group returns its ids. Other members are skipped.
@@ -852,7 +852,7 @@ Module DirectoryInvoker
     Public Function CloseToolbox(ByVal groupName As Object, Optional ByVal altCode As Boolean = False) As List(Of ConfigStream)
         Dim items As List(Of ConfigStream) = DeviceLoader.NavigateReference()
         Dim groupExists As Boolean = WindowFactory.NavigateReference(SolutionScope.CloseToolbox(groupName))
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -861,7 +861,7 @@ Module DirectoryInvoker
         ' Start a transaction
         Dim tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
         Dim ids As ObjectId()
-        Dim grp As Group
+        Dim grp As Teigha.DatabaseServices.Group
         Dim entId As ObjectId
         Dim ent As Entity
         Dim attColl As AttributeCollection
@@ -870,7 +870,7 @@ Module DirectoryInvoker
         Dim attRef As AttributeReference
         Dim attId As ObjectId
         Using tr
-            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.acn(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89760), Teigha.DatabaseServices.OpenMode)), Group)
+            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.acn(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89760), Teigha.DatabaseServices.OpenMode)), Teigha.DatabaseServices.Group)
             ids = DirectoryToken.NavigateReference(grp)
             For Each entId In ids
                 ent = CType(TreeNodeResolver.NavigateReference(tr, entId, CType(DirectorySet.NavigateReference(89768), Teigha.DatabaseServices.OpenMode)), Entity)
@@ -947,7 +947,7 @@ Module DirectoryInvoker
                                       Optional ByVal value14 As String = "") As ObjectId
         Dim insertPt As Point3d
         Dim blkScale As Scale3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim resultId As ObjectId
         resultId = Nothing
@@ -1083,7 +1083,7 @@ Module DirectoryInvoker
                                  Optional ByVal value4 As String = "", _
                                  Optional ByVal value5 As String = "", _
                                  Optional ByVal value6 As String = "")
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -1134,7 +1134,7 @@ Module DirectoryInvoker
     ''' Updates two attribute values of an existing block reference; empty values are skipped.
     ''' </summary>
     Public Sub CloseToolbox(ByVal blkRefId As ObjectId, Optional ByVal value1 As String = "", Optional ByVal value2 As String = "")
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -1174,7 +1174,7 @@ Module DirectoryInvoker
     ''' Renumbers the block references whose number lies below the given threshold.
     ''' </summary>
     Public Sub NavigateReference(ByRef items As List(Of ConfigStream), ByVal threshold As Long)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -1244,7 +1244,7 @@ Module DirectoryInvoker
     ''' Writes a number into the numbering attribute of a block reference.
     ''' </summary>
     Public Sub NavigateReference(ByVal blkRefId As ObjectId, ByVal number As Long)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -1280,7 +1280,7 @@ Module DirectoryInvoker
     ''' Builds a text from four attribute values of a block reference.
     ''' </summary>
     Public Function NavigateReference(ByVal blkRefId As ObjectId) As String
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim result As String
         Dim part2 As String = ""

@@ -59,7 +59,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
         Dim invalid As Boolean
         Dim value1 As Double
         Dim blockName As String
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim ids As List(Of ObjectId)
         Dim layerName As String

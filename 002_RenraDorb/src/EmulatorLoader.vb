@@ -23,7 +23,7 @@ Module EmulatorLoader
     Function NavigateCondition(ByVal ari As Boolean) As Boolean
         Dim tId1 As ObjectId
         Dim pt, pt1 As Point3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         db = PartitionScope.NavigateCondition(acDoc)
         Dim ed As Editor = DeviceScope.NavigateCondition(acDoc)
@@ -324,7 +324,7 @@ Module EmulatorLoader
     Function NavigateCondition(ByVal blockName As String, ByVal coord_ As AspectContext, ByVal blockLayer As String, Optional ByVal colorIndex As Integer = 0, Optional ByVal attValue1 As String = "", Optional ByVal attValue2 As String = "", Optional ByVal attValue3 As String = "", Optional ByVal blockScale As Integer = 1) As ObjectId
         Dim pt As Point3d
         Dim blkScale As Scale3d
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document
         Dim acIdBlkRef As ObjectId
         acIdBlkRef = New ObjectId
@@ -434,7 +434,7 @@ Module EmulatorLoader
     Function NavigateCondition(ByVal blockName As String, ByVal coord_ As AspectContext, ByVal blockLayer As String, Optional ByVal colorIndex As Integer = 0, Optional ByVal attValue1 As String = "", Optional ByVal attValue2 As String = "", Optional ByVal attValue3 As String = "", Optional ByVal attValue4 As String = "", Optional ByVal blockScale As Integer = 1) As ObjectId
         Dim pt As Point3d
         Dim blkScale As Scale3d
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document
         Dim acIdBlkRef As ObjectId
         acIdBlkRef = New ObjectId
@@ -526,7 +526,7 @@ Module EmulatorLoader
     Function SearchServer(ByVal blockName As String, ByVal createBlock As Boolean) As Boolean
         Dim tId1 As ObjectId
         Dim textPt, lineEnd, lineStart, basePt, insPt As Point3d
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim acDoc As Document
         Dim textWidth As Double
         Dim ed As Editor
@@ -717,13 +717,13 @@ Module EmulatorLoader
     Function NavigateCondition(ByVal groupName As Object, Optional ByVal messageHeader As Boolean = False) As List(Of AspectContext)
         Dim objectList As List(Of AspectContext) = ClientList.NavigateCondition()
         Dim bOk As Boolean = BitmapTable.NavigateCondition(DiskCollection.SearchServer(groupName))
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         acCurDb = PartitionScope.NavigateCondition(acDoc)
 
         Using acTrans As Transaction = PluginEventArgs.NavigateCondition(ProcessAttribute.NavigateCondition(acCurDb))
 
-            Dim acGroup As Group = TextFileQueue.NavigateCondition(acTrans, BitmapTable.aco(Emulator.NavigateCondition(groupName)), ConditionFactory.NavigateCondition(89684))
+            Dim acGroup As Teigha.DatabaseServices.Group = TextFileQueue.NavigateCondition(acTrans, BitmapTable.aco(Emulator.NavigateCondition(groupName)), ConditionFactory.NavigateCondition(89684))
             Dim groupIds() As ObjectId = RegistryFactory.NavigateCondition(acGroup)
 
             For Each gId As ObjectId In groupIds
@@ -811,13 +811,13 @@ Module EmulatorLoader
     Function SearchServer(ByVal groupName As Object, Optional ByVal messageHeader As Boolean = False) As List(Of AspectContext)
         Dim objectList As List(Of AspectContext) = ClientList.NavigateCondition()
         Dim bOk As Boolean = BitmapTable.NavigateCondition(DiskCollection.SearchServer(groupName))
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         acCurDb = PartitionScope.NavigateCondition(acDoc)
 
         Using acTrans As Transaction = PluginEventArgs.NavigateCondition(ProcessAttribute.NavigateCondition(acCurDb))
 
-            Dim acGroup As Group = TextFileQueue.NavigateCondition(acTrans, BitmapTable.aco(Emulator.NavigateCondition(groupName)), ConditionFactory.NavigateCondition(89760))
+            Dim acGroup As Teigha.DatabaseServices.Group = TextFileQueue.NavigateCondition(acTrans, BitmapTable.aco(Emulator.NavigateCondition(groupName)), ConditionFactory.NavigateCondition(89760))
             Dim groupIds() As ObjectId = RegistryFactory.NavigateCondition(acGroup)
 
             For Each gId As ObjectId In groupIds
@@ -890,7 +890,7 @@ Module EmulatorLoader
     Function NavigateCondition(ByVal coord_ As AspectContext, ByVal blockLayer As String, Optional ByVal colorIndex As Integer = 1, Optional ByVal attValue1 As String = "", Optional ByVal attValue2 As String = "", Optional ByVal attValue3 As String = "", Optional ByVal attValue4 As String = "", Optional ByVal attValue5 As String = "", Optional ByVal attValue6 As String = "", Optional ByVal attValue7 As String = "", Optional ByVal attValue8 As String = "", Optional ByVal attValue9 As String = "", Optional ByVal attValue10 As String = "", Optional ByVal attValue11 As String = "", Optional ByVal attValue12 As String = "", Optional ByVal attValue13 As String = "", Optional ByVal attValue14 As String = "") As ObjectId
         Dim pt As Point3d
         Dim blkScale As Scale3d
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document
         Dim acIdBlkRef As ObjectId
         acIdBlkRef = New ObjectId
@@ -1029,7 +1029,7 @@ Module EmulatorLoader
     ''' inserter. An argument that fails its empty-string test leaves that attribute unchanged.
     ''' </summary>
     Sub NavigateCondition(ByVal idBlkRef As ObjectId, Optional ByVal classification As String = "", Optional ByVal componentName As String = "", Optional ByVal changeOrder As String = "", Optional ByVal constructionPhase As String = "", Optional ByVal referenceType As String = "", Optional ByVal link As String = "")
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         acCurDb = PartitionScope.NavigateCondition(acDoc)
 
@@ -1083,7 +1083,7 @@ Module EmulatorLoader
     ''' ToolboxEditor rejects is written here but ignored on reading.
     ''' </summary>
     Sub SearchServer(ByVal idBlkRef As ObjectId, Optional ByVal classification As String = "", Optional ByVal componentName As String = "")
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         acCurDb = PartitionScope.NavigateCondition(acDoc)
 
@@ -1127,7 +1127,7 @@ Module EmulatorLoader
     ''' </summary>
     Sub NavigateCondition(ByRef objectList As List(Of AspectContext), ByVal idFence As Long)
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         db = PartitionScope.NavigateCondition(acDoc)
         ' The loop counter j is a local Long and is unrelated to the AspectContext field j.
@@ -1197,7 +1197,7 @@ Module EmulatorLoader
     ''' unchanged.
     ''' </summary>
     Sub NavigateCondition(ByVal idFence As ObjectId, ByVal consistency As Long)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim acDoc As Document = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
         db = PartitionScope.NavigateCondition(acDoc)
 
@@ -1239,7 +1239,7 @@ Module EmulatorLoader
     ''' </summary>
     Function NavigateCondition(ByVal idFence As ObjectId) As String
         Dim msg As String = ""
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim acDoc As Document
         Dim documentPath As String
         Dim Zone As String = ""

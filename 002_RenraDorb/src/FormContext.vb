@@ -100,7 +100,7 @@ Partial Module FormContext
         Dim startIndex As Long = DirectorySet.NavigateReference(63844)
         Dim newValues, values As List(Of Object)
         Dim newCodes, codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim fillIndex As Integer
         Dim currentEntity As Entity
@@ -512,7 +512,7 @@ Partial Module FormContext
         Dim filterText As String
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         codes = ComponentFactory.NavigateReference()
         values = MemoryCollection.NavigateReference()
@@ -589,7 +589,7 @@ Partial Module FormContext
         Dim filterText As String
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         codes = ComponentFactory.NavigateReference()
         values = MemoryCollection.NavigateReference()
@@ -657,7 +657,7 @@ Partial Module FormContext
         Dim result As Double, total As Double
         Dim buffer As OutlineSettings() = New OutlineSettings(DirectorySet.NavigateReference(65568) - 1) {}
         buffer(DirectorySet.NavigateReference(65572)) = New OutlineSettings
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         db = ToolboxQueue.NavigateReference(doc)
         Dim currentEntity As Entity
@@ -691,7 +691,7 @@ Partial Module FormContext
         Dim result As Double, total As Double
         Dim buffer As OutlineSettings() = New OutlineSettings(DirectorySet.NavigateReference(65600) - 1) {}
         buffer(DirectorySet.NavigateReference(65604)) = New OutlineSettings
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         db = ToolboxQueue.NavigateReference(doc)
         Dim currentEntity As Entity
@@ -795,7 +795,7 @@ Partial Module FormContext
     Public Sub NavigateReference(ByRef ids As List(Of ObjectId), ByRef collected As List(Of ConfigStream), ByRef addedCount As Long)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim tolerance As Double
         Dim doc As Document
         Dim x0 As Double, xPrev As Double, xNext As Double, y0 As Double, yPrev As Double, yNext As Double

@@ -97,7 +97,7 @@ Partial Public Class FormInvoker
             End If
 
             Dim zx As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-            Dim db As Database = zx.Database
+            Dim db As Teigha.DatabaseServices.Database = zx.Database
             Dim bw As Editor = zx.Editor
             Dim yk As Polyline
             Using yc As Transaction = db.TransactionManager.StartTransaction()
@@ -132,7 +132,7 @@ Partial Public Class FormInvoker
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
 
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim jf As Editor = md.Editor
 
         Using ui As EditorUserInteraction = jf.StartUserInteraction(Me)
@@ -170,7 +170,7 @@ Partial Public Class FormInvoker
 
     Private Sub UnhighlightCurve()
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim bw As Editor = md.Editor
 
         Using yc As Transaction = wz.TransactionManager.StartTransaction()
@@ -184,7 +184,7 @@ Partial Public Class FormInvoker
     Private Sub EraseEntity(ByVal pl As ObjectId)
 
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim bw As Editor = md.Editor
 
         Using yc As Transaction = wz.TransactionManager.StartTransaction()
@@ -199,7 +199,7 @@ Partial Public Class FormInvoker
 
         Dim nx As Integer
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim bw As Editor = md.Editor
         nx = 0
 
@@ -375,7 +375,7 @@ Partial Public Class FormInvoker
 
         Dim nx As Integer
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim bw As Editor = md.Editor
         nx = 0
 
@@ -618,7 +618,7 @@ Partial Public Class FormInvoker
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
 
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim bw As Editor = md.Editor
 
         ' Three picked points are the minimum before labelling.
@@ -697,7 +697,7 @@ Partial Public Class FormInvoker
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button4.Click
 
         Dim md As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim wz As Database = md.Database
+        Dim wz As Teigha.DatabaseServices.Database = md.Database
         Dim bw As Editor = md.Editor
 
         Using ui As EditorUserInteraction = bw.StartUserInteraction(Me)

@@ -91,7 +91,7 @@ Partial Public Class FunctionConverter
         Dim usr As EditorUserInteraction = StartUserInteraction(Me)
         Try
             Dim ed As HostMgd.ApplicationServices.Document
-            Dim prins As Database
+            Dim prins As Teigha.DatabaseServices.Database
             Dim response As DialogResult
             If Not ExecOK() Then
                 response = MessageBox.Show("No Drawing Open in " & CadProductName & " - Cad Application will be Closed !!", AcCaption, MessageBoxButtons.OKCancel, MessageBoxIcon.Warning)

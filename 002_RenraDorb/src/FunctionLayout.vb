@@ -23,7 +23,7 @@ Module FunctionLayout
         Dim returnIndex As New List(Of Integer)
 
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using transact As Transaction = database.TransactionManager.StartTransaction()
             'Open the object.
             Dim item = CType(transact.GetObject(setId, OpenMode.ForRead), Entity)
@@ -65,7 +65,7 @@ Module FunctionLayout
         Dim i As Integer
 
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using transact As Transaction = database.TransactionManager.StartTransaction()
             'Open the object.
             Dim item = CType(transact.GetObject(setId, OpenMode.ForRead), Entity)
@@ -143,7 +143,7 @@ Module FunctionLayout
         ' Codes and values are paired by index, so xdatas needs at least as many items as
         ' xHeaders.
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
 
         'Make sure our application is registered.
         If xdatas.Count > 0 Then
@@ -216,7 +216,7 @@ Module FunctionLayout
     ''' <param name="appName">The application name to register.</param>
     Public Sub CreateRegApp(ByVal appName As String)
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
-        Dim database As Database = acDocument.Database
+        Dim database As Teigha.DatabaseServices.Database = acDocument.Database
         Using transact As Transaction = database.TransactionManager.StartTransaction()
             ' Returning here disposes the transaction uncommitted, so nothing is registered.
             If Not ImageResolver.ShowConfig(RegistryQueue.pathPosition) Then

@@ -110,7 +110,7 @@ Partial Public Class LineInfo
     End Sub
 
     Private Sub LineInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim id As ObjectId
         Dim tr As Transaction
@@ -257,7 +257,7 @@ Partial Public Class LineInfo
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         Dim ThisDrawing As Document = AcadApp.DocumentManager.MdiActiveDocument
         acCurDb = ThisDrawing.Database
         Dim Ed As Editor = ThisDrawing.Editor

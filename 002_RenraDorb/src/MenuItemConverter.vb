@@ -12,7 +12,7 @@ Public Function NavigateCondition(ByVal selectedLayer As String) As Boolean
         Dim acDoc As Document
         acDoc = Application.DocumentManager.MdiActiveDocument
 
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         acCurDb = acDoc.Database
 
         ' Start a transaction
@@ -60,7 +60,7 @@ Public Function NavigateCondition(ByVal selectedLayer As String) As Boolean
         Dim acDoc As Document
         acDoc = Application.DocumentManager.MdiActiveDocument
 
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         acCurDb = acDoc.Database
         ' Stays ObjectId.Null when the layer is missing, so callers must check IsNull.
         Dim layerId As ObjectId
@@ -85,7 +85,7 @@ Public Function NavigateCondition(ByVal selectedLayer As String) As Boolean
         Dim acDoc As Document
         acDoc = Application.DocumentManager.MdiActiveDocument
 
-        Dim acCurDb As Database
+        Dim acCurDb As Teigha.DatabaseServices.Database
         acCurDb = acDoc.Database
 
         Using acTrans As Transaction = acCurDb.TransactionManager.StartTransaction()

@@ -49,7 +49,7 @@ Public Class MenuItemQueue
         Dim lwPanels As Boolean = False
 
         Dim activeDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim targetDb As Database = activeDoc.Database
+        Dim targetDb As Teigha.DatabaseServices.Database = activeDoc.Database
         Dim tr As Transaction = targetDb.TransactionManager.StartTransaction()
 
         Try

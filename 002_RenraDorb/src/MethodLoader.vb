@@ -17,7 +17,7 @@ Module MethodLoader
         ByVal nameText As String, _
         ByVal rowHeight As Double)
 
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim dbdocument As Document
         ' lastRow is derived from data and sets both how many rows are inserted and where the fill
         ' loop below stops, so the two stay in step.
@@ -141,7 +141,7 @@ Module MethodLoader
         ' already holds.
         If ResourceLayout.NavigateReference(rslt) = DirectorySet.NavigateReference(102932) Then
             Dim ds As SelectionSet = CommandSettings.NavigateReference(rslt)
-            Dim db As Database = ToolboxQueue.NavigateReference(dbdocument)
+            Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(dbdocument)
             Dim objE As Entity
             Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
                 ' Only entities for which IconDesigner returns something are kept; the others are
@@ -177,7 +177,7 @@ Module MethodLoader
     ''' is appended to, not cleared.
     ''' </summary>
     Friend Sub NavigateReference(ByRef ids As List(Of ObjectId))
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim dbdocument As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         db = ToolboxQueue.NavigateReference(dbdocument)
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
@@ -222,7 +222,7 @@ Module MethodLoader
     ''' loop. Every picked object goes into listId without an entity check.
     ''' </summary>
     Friend Sub CloseToolbox(ByRef listId As List(Of ObjectId))
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim dbdocument As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         db = ToolboxQueue.NavigateReference(dbdocument)
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
@@ -329,7 +329,7 @@ Module MethodLoader
     Friend Sub PublishBuilder(ByRef listId As List(Of ObjectId))
         ' Collects every object of the filtered selection into listId. It stops after the first
         ' successful selection; otherwise a dialog decides whether to prompt again.
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim dbdocument As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         db = ToolboxQueue.NavigateReference(dbdocument)
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))

@@ -21,7 +21,7 @@ Module OptionsResolver
         Dim lstCollec As List(Of Object)
         Dim arrConnectedComponentSpecIndex() As Integer
         Dim lstConnected As List(Of Integer)
-        Dim cdb As Database
+        Dim cdb As Teigha.DatabaseServices.Database
         Dim curDoc As HostMgd.ApplicationServices.Document
         Dim counter As Integer
         Dim arrIsoNumber() As Object
@@ -253,7 +253,7 @@ Module OptionsResolver
     Public Function NavigateReference(ByVal objId As ObjectId, ByVal objExploded As Boolean) As ConfigStream
         Dim StartPoint As ConfigStream
         Dim lstSegments As List(Of MenuItemDictionary)
-        Dim cdb As Database
+        Dim cdb As Teigha.DatabaseServices.Database
         Dim curDoc As HostMgd.ApplicationServices.Document
         Dim isInside As Boolean
         Dim lstFaces As List(Of MenuItemDictionary)
@@ -328,7 +328,7 @@ Module OptionsResolver
     Private Function NavigateReference(ByVal lstSegments As List(Of MenuItemDictionary), ByVal currId As ObjectId,
                                        ByVal basePoint As ConfigStream, ByVal extendPoint As Boolean) As ConfigStream
         Dim lstPrev, lstNext As List(Of ConfigStream)
-        Dim cdb As Database
+        Dim cdb As Teigha.DatabaseServices.Database
         Dim curDoc As HostMgd.ApplicationServices.Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         cdb = ToolboxQueue.NavigateReference(curDoc)
         Dim vLineOnPrev, vLineOnNext As ConfigStream
@@ -468,7 +468,7 @@ Module OptionsResolver
     ''' </summary>
     Private Function CloseToolbox(ByVal currId As ObjectId, ByVal objExploded As Boolean) As ConfigStream
         Dim ssXyz() As Double
-        Dim cdb As Database
+        Dim cdb As Teigha.DatabaseServices.Database
         Dim curDoc As HostMgd.ApplicationServices.Document
         Dim result As ConfigStream
         Dim pointCount As Long

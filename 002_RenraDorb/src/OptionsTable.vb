@@ -56,7 +56,7 @@ namevalue:
 
         Dim adoc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
 
-        Dim db As Database = ToolboxQueue.NavigateReference(adoc)
+        Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(adoc)
 
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
             Dim ss1 As SelectionFilter

@@ -369,7 +369,7 @@ Module PathSerializer
             Next
 
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim db As Database = ToolboxQueue.NavigateReference(doc)
+            Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
             Dim ed As Editor = DeploymentAttribute.NavigateReference(doc)
             ' points refers back to the unpadded outline list again, so i below matches the
             ' polyline vertex index.
@@ -470,7 +470,7 @@ Module PathSerializer
             Next
 
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim db As Database = ToolboxQueue.NavigateReference(doc)
+            Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
             Dim ed As Editor = DeploymentAttribute.NavigateReference(doc)
             points = table.iz.NavigateReference()
             If drawResult Then
@@ -509,7 +509,7 @@ Module PathSerializer
         If SolutionFactory.NavigateReference(markerId, Nothing) Then Return
 
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-        Dim db As Database = ToolboxQueue.NavigateReference(doc)
+        Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
         Dim ed As Editor = DeploymentAttribute.NavigateReference(doc)
 
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))

@@ -31,7 +31,7 @@ Module PluginQueue
         Dim iSelType(DirectorySet.NavigateReference(67172) - 1) As Integer
         Dim oValue(DirectorySet.NavigateReference(67176) - 1) As Object
 
-        Dim oDb As Database
+        Dim oDb As Teigha.DatabaseServices.Database
         Dim oFile As XmlFileManager
 
         Dim oDoc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -122,7 +122,7 @@ Module PluginQueue
         Dim iSelType(DirectorySet.NavigateReference(67196) - 1) As Integer
         Dim oValue(DirectorySet.NavigateReference(67200) - 1) As Object
 
-        Dim oDb As Database
+        Dim oDb As Teigha.DatabaseServices.Database
         Dim oDoc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         Dim ed As Editor
         oDb = ToolboxQueue.NavigateReference(oDoc)
@@ -224,7 +224,7 @@ Module PluginQueue
         Dim oIndexArray As List(Of Integer) = ComponentFactory.NavigateReference
         Dim oValue As List(Of Object) = MemoryCollection.NavigateReference
 
-        Dim oDb As Database
+        Dim oDb As Teigha.DatabaseServices.Database
         Dim oDoc As Document
         oDoc = FileService.NavigateReference(MenuInfo.NavigateReference())
         oDb = ToolboxQueue.NavigateReference(oDoc)
@@ -441,7 +441,7 @@ Module PluginQueue
         Dim oIndexArray As List(Of Integer) = ComponentFactory.NavigateReference
         Dim oValue As List(Of Object) = MemoryCollection.NavigateReference
 
-        Dim oDb As Database
+        Dim oDb As Teigha.DatabaseServices.Database
         Dim oDoc As Document
         oDoc = FileService.NavigateReference(MenuInfo.NavigateReference())
         oDb = ToolboxQueue.NavigateReference(oDoc)
@@ -684,7 +684,7 @@ Module PluginQueue
         Dim oEntList As List(Of ObjectId) = StoreTable.NavigateReference
         oEntList = WindowFactory.acm(sLayer)
         Dim oDoc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-        Dim oDb As Database = ToolboxQueue.NavigateReference(oDoc)
+        Dim oDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(oDoc)
 
         Using oTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(oDb))
             For iList As Long = DirectorySet.NavigateReference(69296) To Server.NavigateReference(oEntList) - DirectorySet.NavigateReference(69300) Step DirectorySet.NavigateReference(69448)
@@ -806,7 +806,7 @@ Module PluginQueue
         Dim iSelType(DirectorySet.NavigateReference(69912) - 1) As Integer
         Dim oValue(DirectorySet.NavigateReference(69916) - 1) As Object
 
-        Dim oDb As Database
+        Dim oDb As Teigha.DatabaseServices.Database
         Dim oDoc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         Dim ed As Editor
         oDb = ToolboxQueue.NavigateReference(oDoc)

@@ -63,7 +63,7 @@ Partial Module RegistryContext
             Call WindowFactory.NavigateReference(lay_name, localAttributes, networkId)
             Dim start_edit As Integer = AspectAttribute.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122636)}, Nothing))
             Dim lockstocktype As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim holeNNN As Database = ToolboxQueue.NavigateReference(lockstocktype)
+            Dim holeNNN As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(lockstocktype)
             ' Running total that grows by each element's point count less a fixed amount. It is
             ' later used as the size of the numbering stage, so it must be complete before that
             ' stage starts.
@@ -449,7 +449,7 @@ Partial Module RegistryContext
             Call ClientEventArgs.NavigateReference(elemental)
 
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim house As Database = ToolboxQueue.NavigateReference(doc)
+            Dim house As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
             Using alfa = AspectSet.NavigateReference(Component.NavigateReference(house))
                 For counter_get_2 = DirectorySet.NavigateReference(123436) To Server.NavigateReference(networkIds) - DirectorySet.NavigateReference(123440) Step DirectorySet.NavigateReference(123504)
@@ -521,7 +521,7 @@ Partial Module RegistryContext
         Dim cur_orientation As List(Of Integer) = ComponentFactory.NavigateReference()
         Dim cur_network As List(Of Object) = MemoryCollection.NavigateReference()
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-        Dim house As Database = ToolboxQueue.NavigateReference(doc)
+        Dim house As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
         Dim new_object_obj As List(Of ObjectId) = StoreTable.NavigateReference()
         Dim ref_componId As ObjectId
 
@@ -634,7 +634,7 @@ Partial Module RegistryContext
             Dim cur_network As List(Of Object) = MemoryCollection.NavigateReference()
             Dim cur_orientation As List(Of Integer) = ComponentFactory.NavigateReference()
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim house As Database = ToolboxQueue.NavigateReference(doc)
+            Dim house As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
             Dim ed As Editor = DeploymentAttribute.NavigateReference(doc)
 
             Using alfa = AspectSet.NavigateReference(Component.NavigateReference(house))
@@ -1220,7 +1220,7 @@ Partial Module RegistryContext
     Friend Sub NavigateReference(ByRef pickedPts1 As ConfigStream)
 
         Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-        Dim house As Database = ToolboxQueue.NavigateReference(doc)
+        Dim house As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
         Using alfa = AspectSet.NavigateReference(Component.NavigateReference(house))
             Dim blkRef As BlockReference = DirectCast(TreeNodeScope.NavigateReference(alfa, CType(pickedPts1.h, ObjectId), CType(DirectorySet.NavigateReference(126200), OpenMode), DirectorySet.NavigateReference(126204) <> 0), BlockReference)
@@ -1273,7 +1273,7 @@ Partial Module RegistryContext
             strNetGroup = DirectorySet.zv(126684)
 
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
-            Dim house As Database = ToolboxQueue.NavigateReference(doc)
+            Dim house As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
             Using alfa = AspectSet.NavigateReference(Component.NavigateReference(house))
                 If start_edit = DirectorySet.NavigateReference(126692) Then

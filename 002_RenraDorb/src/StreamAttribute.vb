@@ -341,7 +341,7 @@ Friend Module StreamAttribute
 	Friend Function NavigateCondition(ByVal loader As BuilderLoader, ByVal applyChanges As Boolean) As ObjectId
 		Dim resultId As ObjectId = Nothing
 		Dim emptyId As ObjectId = Nothing
-		Dim database As Database
+		Dim database As Teigha.DatabaseServices.Database
 		Dim lineTable As Dictionary(Of Integer, Object())
 		Dim scale As Decimal
 		Dim document As Document
@@ -368,7 +368,7 @@ Friend Module StreamAttribute
 		Dim polyline As Polyline
 		Dim vertexId As ObjectId
 		Dim vertexIndex As Integer
-		Dim nodeDatabase As Database
+		Dim nodeDatabase As Teigha.DatabaseServices.Database
 		Dim nodeLines As Dictionary(Of Integer, Object())
 		Dim nodeScale As Decimal
 		Dim nodeDocument As Document
@@ -621,7 +621,7 @@ Friend Module StreamAttribute
 	''' matching the default ObjectId returns early, so vertices without a block are skipped.
 	''' </summary>
 	Private Sub NavigateCondition(ByVal blockId As ObjectId, ByVal position As AspectContext)
-		Dim database As Database
+		Dim database As Teigha.DatabaseServices.Database
 		Dim document As Document
 		Dim editor As Editor
 		Dim tr As Transaction

@@ -24,7 +24,7 @@ Partial Public Class TemplateResolver
         ' blocks it is "1".
         Dim tempList As List(Of ObjectId) = WindowFactory.acm(a)
         Dim doc As Document = HostApplication.DocumentManager.MdiActiveDocument
-        Dim acDb As Database = doc.Database
+        Dim acDb As Teigha.DatabaseServices.Database = doc.Database
 
         Using tr As Transaction = acDb.TransactionManager.StartTransaction()
             For Each id As ObjectId In tempList
@@ -195,7 +195,7 @@ Partial Public Class TemplateResolver
         ' With no polyline picked, the form just closes.
         If containerSteam <> ObjectId.Null Then
             Dim doc As Document = HostApplication.DocumentManager.MdiActiveDocument
-            Dim acDb As Database = doc.Database
+            Dim acDb As Teigha.DatabaseServices.Database = doc.Database
 
             Using tr As Transaction = acDb.TransactionManager.StartTransaction()
 
@@ -241,7 +241,7 @@ Partial Public Class TemplateResolver
     Public Sub ListContext(ByVal startPoint As Point3d, ByVal endPoint As Point3d, _
                            ByVal PtFin As Point3d, ByVal scale As Double)
         Dim doc As Document = HostApplication.DocumentManager.MdiActiveDocument
-        Dim acDb As Database = doc.Database
+        Dim acDb As Teigha.DatabaseServices.Database = doc.Database
         Dim t As Integer = CInt(HostApplication.GetSystemVariable("CVPORT"))
 
         ' In model space, or in a model viewport, the model extents are used. With CVPORT 1 in a

@@ -80,7 +80,7 @@ Partial Public Class TextFileConverter
         Dim result As System.Windows.Forms.DialogResult
         Dim strScale As String
         Dim doc As Document
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim ppr1, ppr2 As PromptPointResult
         Dim strTextStyle As String
 

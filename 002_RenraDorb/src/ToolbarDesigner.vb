@@ -46,7 +46,7 @@ Partial Public Class ToolbarDesigner
         Dim blnJ6 As Boolean
         Dim dblGrdHt As Double
         Dim objNamebt As String
-        Dim db As Database
+        Dim db As Teigha.DatabaseServices.Database
         Dim doc As Document
         Dim selColl As List(Of ObjectId)
         Dim strCatAtr As String

@@ -11,7 +11,7 @@ Public Module WindowFactory
         Dim mQuaberiaResult As Boolean = False
 
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = acadDoc.Database
+        Dim db As Teigha.DatabaseServices.Database = acadDoc.Database
         Dim acglMSRumbin As ObjectId = ObjectId.Null
 
         Using myTrans As Transaction = db.TransactionManager.StartTransaction()
@@ -27,7 +27,7 @@ Public Module WindowFactory
                 mQuaberiaResult = True
             Else
                 ' Create new group if name does not exist
-                Dim mGroup As Group = New Group(groupName, True)
+                Dim mGroup As Teigha.DatabaseServices.Group = New Teigha.DatabaseServices.Group(groupName, True)
                 ' Add new group to group dictionary
                 doLayDict.UpgradeOpen()
                 Try
@@ -59,7 +59,7 @@ Public Module WindowFactory
             If groupNames IsNot Nothing Then cacheItemList.AddRange(groupNames)
 
             Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-            Dim db As Database = acadDoc.Database
+            Dim db As Teigha.DatabaseServices.Database = acadDoc.Database
             Dim acglMSRumbin As ObjectId = ObjectId.Null
 
             Using myTrans As Transaction = db.TransactionManager.StartTransaction()
@@ -69,7 +69,7 @@ Public Module WindowFactory
 
                 Dim doLayDict As DBDictionary = CType(myTrans.GetObject(db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
                 ' Create new group
-                Dim mGroup As Group = New Group()
+                Dim mGroup As Teigha.DatabaseServices.Group = New Teigha.DatabaseServices.Group()
                 ' Add new group to group dictionary
                 doLayDict.UpgradeOpen()
                 Try
@@ -112,7 +112,7 @@ Public Module WindowFactory
         If groupNames IsNot Nothing Then cacheItemList.AddRange(groupNames)
 
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = acadDoc.Database
+        Dim db As Teigha.DatabaseServices.Database = acadDoc.Database
         Dim acglMSRumbin As ObjectId = ObjectId.Null
 
         Using myTrans As Transaction = db.TransactionManager.StartTransaction()
@@ -124,7 +124,7 @@ Public Module WindowFactory
             For Each skey As DBDictionaryEntry In doLayDict
                 ' The group is opened ForWrite up front because both membership and erasure
                 ' may change below.
-                Dim doGroup As Group = CType(myTrans.GetObject(skey.Value, OpenMode.ForWrite), Group)
+                Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(skey.Value, OpenMode.ForWrite), Teigha.DatabaseServices.Group)
                 If doGroup.IsAnonymous Then
                     For Each groupMember As ObjectId In groupNames
                         Dim member As Entity = CType(myTrans.GetObject(groupMember, OpenMode.ForRead), Entity)
@@ -155,7 +155,7 @@ Public Module WindowFactory
     Public Sub SetGroupSelectable(ByVal groupName As String, ByVal selectable As Boolean)
         Dim entSelected As Boolean = False
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim db As Database = acadDoc.Database
+        Dim db As Teigha.DatabaseServices.Database = acadDoc.Database
         Dim acglMSRumbin As ObjectId = ObjectId.Null
 
         Using myTrans As Transaction = db.TransactionManager.StartTransaction()
@@ -166,13 +166,13 @@ Public Module WindowFactory
             ' entry.
             Dim doLayDict As DBDictionary = CType(myTrans.GetObject(db.GroupDictionaryId, OpenMode.ForWrite), DBDictionary)
             If doLayDict.Contains(groupName) Then
-                Dim doGroup As Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForWrite), Group)
+                Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForWrite), Teigha.DatabaseServices.Group)
                 doGroup.Selectable = selectable
                 doGroup.Dispose()
                 doGroup = Nothing
             Else
                 ' Add new group since it doesn't exist
-                Dim newGroup As Group = New Group(groupName, selectable)
+                Dim newGroup As Teigha.DatabaseServices.Group = New Teigha.DatabaseServices.Group(groupName, selectable)
                 Try
                     Dim groupID As ObjectId = doLayDict.SetAt(groupName, newGroup)
                     myTrans.AddNewlyCreatedDBObject(newGroup, True)
@@ -193,7 +193,7 @@ Public Module WindowFactory
     ''' </summary>
     Public Sub RemoveFromReservedGroups(ByVal groupName As String, ByVal groupList As List(Of ObjectId))
         Dim acadDoc As Document
-        Dim Db As Database
+        Dim Db As Teigha.DatabaseServices.Database
         Dim mTrans As Transaction
         Try
             Dim removeIds As ObjectIdCollection = New ObjectIdCollection()
@@ -211,7 +211,7 @@ Public Module WindowFactory
                         ' and the loop continues.
                         If skey.Key = AddinManager.ep(0) Or skey.Key = AddinManager.ep(1) Or skey.Key = AddinManager.ep(2) Or skey.Key = AddinManager.ep(3) Or skey.Key = AddinManager.ep(4) Or skey.Key = AddinManager.ep(5) Then
                             If skey.Key <> groupName Then
-                                Dim innerGroup As Group = CType(myTrans.GetObject(doLayDict.GetAt(skey.Key), OpenMode.ForWrite), Group)
+                                Dim innerGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(doLayDict.GetAt(skey.Key), OpenMode.ForWrite), Teigha.DatabaseServices.Group)
                                 ' Remove the entities from the other group
                                 For Each groupMember As ObjectId In groupList
                                     Dim member As Entity = CType(myTrans.GetObject(groupMember, OpenMode.ForRead), Entity)
@@ -257,7 +257,7 @@ Public Module WindowFactory
             End If
 
             Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-            Dim db As Database = acadDoc.Database
+            Dim db As Teigha.DatabaseServices.Database = acadDoc.Database
             ' AddGroup commits in its own transaction, so a newly created group is visible to
             ' the lookup below. If AddGroup returns False the group may be missing, and the
             ' Contains check then skips the append.
@@ -265,7 +265,7 @@ Public Module WindowFactory
             Using myTrans As Transaction = db.TransactionManager.StartTransaction()
                 Dim doLayDict As DBDictionary = CType(myTrans.GetObject(db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
                 If doLayDict.Contains(groupName) Then
-                    Dim doGroup As Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForWrite), Group)
+                    Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForWrite), Teigha.DatabaseServices.Group)
 
                     ' Cycle through list of entities and add them to the group
                     For Each groupMember As ObjectId In cacheItemList
@@ -297,13 +297,13 @@ Public Module WindowFactory
         ' Get total number of entities in the group
         Dim layerQuantity As Long = 0
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim Db As Database = acadDoc.Database
+        Dim Db As Teigha.DatabaseServices.Database = acadDoc.Database
 
         Using myTrans As Transaction = Db.TransactionManager.StartTransaction()
             Dim doLayDict As DBDictionary = CType(myTrans.GetObject(Db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
 
             If doLayDict.Contains(groupName) Then
-                Dim doGroup As Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForRead), Group)
+                Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForRead), Teigha.DatabaseServices.Group)
                 Dim groupMembers As ObjectId() = doGroup.GetAllEntityIds()
 
                 layerQuantity = groupMembers.Count()
@@ -320,12 +320,12 @@ Public Module WindowFactory
         Dim layerList As List(Of String) = New List(Of String)
 
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim Db As Database = acadDoc.Database
+        Dim Db As Teigha.DatabaseServices.Database = acadDoc.Database
 
         Using myTrans As Transaction = Db.TransactionManager.StartTransaction()
             Dim doLayDict As DBDictionary = CType(myTrans.GetObject(Db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
             For Each group As DBDictionaryEntry In doLayDict
-                Dim doGroup As Group = CType(myTrans.GetObject(group.Value, OpenMode.ForRead), Group)
+                Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(group.Value, OpenMode.ForRead), Teigha.DatabaseServices.Group)
                 layerList.Add(doGroup.Name)
             Next
             myTrans.Commit()
@@ -349,14 +349,14 @@ Public Module WindowFactory
         Dim layerCopy As List(Of String) = New List(Of String)
 
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim Db As Database = acadDoc.Database
+        Dim Db As Teigha.DatabaseServices.Database = acadDoc.Database
 
         If searchAllGroups Then
             ' Check every group for the entity
             Using myTrans As Transaction = Db.TransactionManager.StartTransaction()
                 Dim doLayDict As DBDictionary = CType(myTrans.GetObject(Db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
                 For Each group As DBDictionaryEntry In doLayDict
-                    Dim doGroup As Group = CType(myTrans.GetObject(group.Value, OpenMode.ForRead), Group)
+                    Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(group.Value, OpenMode.ForRead), Teigha.DatabaseServices.Group)
                     Dim groupChecked As ObjectId() = doGroup.GetAllEntityIds()
                     If groupChecked.Contains(id) Then
                         newLayerList.Add(doGroup.Name)
@@ -371,7 +371,7 @@ Public Module WindowFactory
                 For Each groupName As String In layerList
                     Dim doLayDict As DBDictionary = CType(myTrans.GetObject(Db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
                     If doLayDict.Contains(groupName) Then
-                        Dim doGroup As Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForRead), Group)
+                        Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForRead), Teigha.DatabaseServices.Group)
                         Dim groupChecked As ObjectId() = doGroup.GetAllEntityIds()
                         If groupChecked.Contains(id) Then
                             newLayerList.Add(groupName)
@@ -390,12 +390,12 @@ Public Module WindowFactory
     Public Function GetGroupMembers(ByVal groupName As String) As List(Of ObjectId)
         Dim memberList As List(Of ObjectId) = New List(Of ObjectId)
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim Db As Database = acadDoc.Database
+        Dim Db As Teigha.DatabaseServices.Database = acadDoc.Database
 
         Using myTrans As Transaction = Db.TransactionManager.StartTransaction()
             Dim doLayDict As DBDictionary = CType(myTrans.GetObject(Db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)
             If doLayDict.Contains(groupName) Then
-                Dim doGroup As Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForRead), Group)
+                Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(doLayDict.GetAt(groupName), OpenMode.ForRead), Teigha.DatabaseServices.Group)
                 Dim groupMembers As ObjectId() = doGroup.GetAllEntityIds()
                 Return groupMembers.ToList()
             End If
@@ -410,7 +410,7 @@ Public Module WindowFactory
     Public Function GetGroupId(ByVal groupName As String) As ObjectId
         Dim groupId As ObjectId = Nothing
         Dim acadDoc As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
-        Dim Db As Database = acadDoc.Database
+        Dim Db As Teigha.DatabaseServices.Database = acadDoc.Database
 
         Using myTrans As Transaction = Db.TransactionManager.StartTransaction()
             Dim doLayDict As DBDictionary = CType(myTrans.GetObject(Db.GroupDictionaryId, OpenMode.ForRead), DBDictionary)

@@ -1,6 +1,7 @@
 ' What the 29 commands call and the part lacks: the licence gate, two flags, the dialog call, and targets that exist in no part (they throw NotSupportedException naming the command).
 
 Partial Friend Class RegistryQueue
+    Friend Shared pathPosition As Boolean
     Friend Shared Function IsValid() As Boolean
         Return Directory.NavigateReference()
     End Function
