@@ -35,11 +35,11 @@ Public Class DialogSite
         ' Hunting values and 2 Keys, index 2 gives Hunting(1) and index 5 gives Keys(1).
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(0))
+                selSet = ConditionFactory.SelectAll(Builder.fp(0))
             ElseIf Hunting.Count >= cboNumbers.SelectedIndex Then
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(0), Hunting(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(0), Hunting(cboNumbers.SelectedIndex - 1))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(0), True, Keys(cboNumbers.SelectedIndex - 1 - Hunting.Count))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(0), True, Keys(cboNumbers.SelectedIndex - 1 - Hunting.Count))
             End If
             ' Store2 = 1 tells the caller that a gathering ran. It is set only when the category
             ' index is 0 to 6.
@@ -48,54 +48,54 @@ Public Class DialogSite
 
         If TypeParcel.SelectedIndex = 1 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(1))
+                selSet = ConditionFactory.SelectAll(Builder.fp(1))
             ElseIf Monument.Count >= cboNumbers.SelectedIndex Then
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(1), Monument(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(1), Monument(cboNumbers.SelectedIndex - 1))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(1), True, Editionname(cboNumbers.SelectedIndex - 1 - Monument.Count))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(1), True, Editionname(cboNumbers.SelectedIndex - 1 - Monument.Count))
             End If
             Store2 = 1
         End If
 
         If TypeParcel.SelectedIndex = 2 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(2))
+                selSet = ConditionFactory.SelectAll(Builder.fp(2))
             End If
             Store2 = 1
         End If
 
         If TypeParcel.SelectedIndex = 3 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(3))
+                selSet = ConditionFactory.SelectAll(Builder.fp(3))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(3), sellerID(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(3), sellerID(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
 
         If TypeParcel.SelectedIndex = 4 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(4))
+                selSet = ConditionFactory.SelectAll(Builder.fp(4))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(4), True, windowHeader(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(4), True, windowHeader(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
 
         If TypeParcel.SelectedIndex = 5 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(5))
+                selSet = ConditionFactory.SelectAll(Builder.fp(5))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(5), True, logo(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(5), True, logo(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
 
         If TypeParcel.SelectedIndex = 6 Then
             If cboNumbers.SelectedIndex = 0 Then
-                selSet = ConditionFactory.SelectAll(Builder.Settings(6))
+                selSet = ConditionFactory.SelectAll(Builder.fp(6))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.Settings(6), True, profileObject(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.SelectByValue("", Builder.fp(6), True, profileObject(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
@@ -129,12 +129,12 @@ Public Class DialogSite
             End If
         End If
 
-        ' Registration is checked again after Initialize, so a registration made in the dialog
+        ' Registration is checked again after Builder.acm, so a registration made in the dialog
         ' above lets loading continue.
-        Builder.Initialize()
+        Builder.acm()
         If Not MenuInfo.IsRegistered() Then Exit Sub
 
-        ' There are seven entries. Their positions 0 to 6 must match the Builder.Settings indices
+        ' There are seven entries. Their positions 0 to 6 must match the Builder.fp indices
         ' used in the Click branches.
         TypeParcel.Items.Add("")
         TypeParcel.Items.Add("")
@@ -144,15 +144,15 @@ Public Class DialogSite
         TypeParcel.Items.Add("")
         TypeParcel.Items.Add("")
 
-        Hunting = TemplateProvider.GetValues("", Builder.Settings(0))
-        Keys = TemplateProvider.GetValues("", Builder.Settings(0), True)
-        reasonSet = TemplateProvider.GetValues("", Builder.Settings(2))
-        sellerID = TemplateProvider.GetValues("", Builder.Settings(3))
-        Monument = TemplateProvider.GetValues("", Builder.Settings(1))
-        Editionname = TemplateProvider.GetValues("", Builder.Settings(1), True)
-        windowHeader = TemplateProvider.GetValues("", Builder.Settings(4), True)
-        logo = TemplateProvider.GetValues("", Builder.Settings(5), True)
-        profileObject = TemplateProvider.GetValues("", Builder.Settings(6), True)
+        Hunting = TemplateProvider.GetValues("", Builder.fp(0))
+        Keys = TemplateProvider.GetValues("", Builder.fp(0), True)
+        reasonSet = TemplateProvider.GetValues("", Builder.fp(2))
+        sellerID = TemplateProvider.GetValues("", Builder.fp(3))
+        Monument = TemplateProvider.GetValues("", Builder.fp(1))
+        Editionname = TemplateProvider.GetValues("", Builder.fp(1), True)
+        windowHeader = TemplateProvider.GetValues("", Builder.fp(4), True)
+        logo = TemplateProvider.GetValues("", Builder.fp(5), True)
+        profileObject = TemplateProvider.GetValues("", Builder.fp(6), True)
 
         ' The first category with values is preselected, and category 0 is the fallback. Setting
         ' SelectedIndex raises the handler added in New.

@@ -12,7 +12,7 @@ Module FormQueue
     ''' argument are the same list. typeCodes receives a parallel list, so the code at position i
     ''' belongs to the value at position i.
     ''' </summary>
-    Public Function ReadXData(ByVal appName As String, ByVal entityId As ObjectId,
+    Public Function ReduceProject(ByVal appName As String, ByVal entityId As ObjectId,
                               Optional ByRef typeCodes As List(Of Integer) = Nothing,
                               Optional ByRef values As List(Of Object) = Nothing) As List(Of Object)
         Dim capa As Database
@@ -53,7 +53,7 @@ Module FormQueue
     ''' returns a fixed list of type codes and a value list, either from the stored names or from
     ''' defaults.
     ''' </summary>
-    Public Sub ReadLayerConfig(ByVal entityId As ObjectId, ByRef typeCodes As List(Of Integer), ByRef values As List(Of Object))
+    Public Sub ReduceProject(ByVal entityId As ObjectId, ByRef typeCodes As List(Of Integer), ByRef values As List(Of Object))
         Dim capa As Database
         Dim doc As Document
         Dim index As Integer

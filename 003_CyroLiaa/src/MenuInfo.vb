@@ -122,9 +122,9 @@ Partial Module MenuInfo
                         Dim acLine As Autodesk.AutoCAD.DatabaseServices.Line
 
                         acLine = DirectCast(acEnt, Autodesk.AutoCAD.DatabaseServices.Line)
-                        ' ReadXData replaces typeCodes and values with new lists on every call, so
+                        ' FormQueue.ReduceProject replaces typeCodes and values with new lists on every call, so
                         ' values holds only the current line's data.
-                        Dim xdataValues As List(Of Object) = FormQueue.ReadXData(VectorDesigner.ReduceProject(10248), DatabaseProvider.ReduceProject(acLine), typeCodes, values)
+                        Dim xdataValues As List(Of Object) = FormQueue.ReduceProject(VectorDesigner.ReduceProject(10248), DatabaseProvider.ReduceProject(acLine), typeCodes, values)
                         ' With useXDataValue set, .bb takes a fixed entry from this line's
                         ' extended data. Otherwise it takes the line's own ObjectId.
                         .bb = CommandTable.ReduceProject(If(useXDataValue, NodeHelper.ReduceProject(values, SolutionSite.ReduceProject(96144)), CObj(DatabaseProvider.ReduceProject(acLine))))

@@ -145,7 +145,7 @@ Public Class MethodLayout
 
             ' Two or more XData values give the current and searched areas. Anything fewer shows 0
             ' for both.
-            Dim RecV_List As List(Of Object) = ReadXData(AreaAppName, Me.subWindowList(0), Nothing, Nothing)
+            Dim RecV_List As List(Of Object) = FormQueue.ReduceProject(AreaAppName, Me.subWindowList(0), Nothing, Nothing)
 
             If RecV_List.Count > 1 Then
 

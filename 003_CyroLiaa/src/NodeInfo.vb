@@ -702,9 +702,9 @@ Partial Module NodeInfo
                     curPoint.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject())
                     curPoint.lockInitialized = CommandTable.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).lockInitialized)
 
-                    If PluginInvoker.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject()) > SolutionSite.ReduceProject(56032) Then
-                        curPoint.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject())
-                        curPoint.ReduceProject(ReduceProject(curPoint.ReduceProject(), filteredVertices, i + SolutionSite.ReduceProject(56036)))
+                    If PluginInvoker.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ChildList) > SolutionSite.ReduceProject(56032) Then
+                        curPoint.ChildList = LineStream.ReduceProject(vertices, CInt(index)).ChildList
+                        curPoint.ChildList = ReduceProject(curPoint.ChildList, filteredVertices, i + SolutionSite.ReduceProject(56036))
                     End If
 
                     ' filteredVertices is ByRef and shared by every recursive call, so entries
@@ -720,11 +720,11 @@ Partial Module NodeInfo
                     tmpPoint.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject())
                     tmpPoint.lockInitialized = CommandTable.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).lockInitialized)
 
-                    If PluginInvoker.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject()) > SolutionSite.ReduceProject(56052) Then
-                        tmpPoint.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject())
+                    If PluginInvoker.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ChildList) > SolutionSite.ReduceProject(56052) Then
+                        tmpPoint.ChildList = LineStream.ReduceProject(vertices, CInt(index)).ChildList
                         ' The returned list is not kept; the call matters for what it adds to
                         ' filteredVertices.
-                        Dim children As List(Of WindowSite) = ReduceProject(tmpPoint.ReduceProject(), filteredVertices, i + SolutionSite.ReduceProject(56056))
+                        Dim children As List(Of WindowSite) = ReduceProject(tmpPoint.ChildList, filteredVertices, i + SolutionSite.ReduceProject(56056))
                     End If
 
                     PartitionManager.ReduceProject(fV, tmpPoint.aax())

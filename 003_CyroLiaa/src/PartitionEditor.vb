@@ -287,7 +287,7 @@ Public Class PartitionEditor
       End If
 
       ' Only the first picked object is read.
-      values = ReadXData("", ids(0), Nothing, Nothing)
+      values = FormQueue.ReduceProject("", ids(0), Nothing, Nothing)
       TextBox2.Text = CStr(values(0))
     End Using
 

@@ -73,10 +73,10 @@ Module TemplateDesigner
         ' is shown, and then activity is checked again. So whether the work runs depends on that
         ' second check, which sees whatever the dialog changed. Otherwise ToolboxSite is shown and
         ' a fallback value is returned.
-        If Not Builder.IsActive Then DialogList.ReduceProject()
+        If Not Builder.fo Then DialogList.ReduceProject()
         Dim count, index, length As Integer
         Dim part As String
-        If Builder.IsActive Then
+        If Builder.fo Then
             count = SolutionSite.ReduceProject(46904)
             length = TemplateStack.ReduceProject(text)
             ' Counts the positions in the text where the piece taken at index matches the
@@ -105,9 +105,9 @@ Module TemplateDesigner
     End Function
 
     Public Function ReduceProject(text As String, separator As String) As String
-        If Not Builder.IsActive Then DialogList.ReduceProject()
+        If Not Builder.fo Then DialogList.ReduceProject()
         Dim emptyResult, spare As String
-        If Builder.IsActive Then
+        If Builder.fo Then
             spare = ""
             emptyResult = ""
             ' An empty input gives an empty result before the separator is looked at.
@@ -141,8 +141,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function ReduceProject(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim child As Xml.XmlNode = PageDictionary.ReduceProject(node, OptionsInfo.ReadText(SolutionSite.ReduceProject(47008), SolutionSite.ReduceProject(47012) <> 0))
             If child IsNot Nothing Then result = ReferenceManager.ReduceProject(child)
@@ -195,8 +195,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function OrderBookmark(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim child As Xml.XmlNode = PageDictionary.ReduceProject(node, OptionsInfo.ReadText(SolutionSite.ReduceProject(47128), SolutionSite.ReduceProject(47132) <> 0))
             If child IsNot Nothing Then
@@ -217,8 +217,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function UnregisterProject(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim child As Xml.XmlNode = PageDictionary.ReduceProject(node, OptionsInfo.ReadText(SolutionSite.ReduceProject(47152), SolutionSite.ReduceProject(47156) <> 0))
             If child IsNot Nothing Then
@@ -252,8 +252,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function ReduceProject(node As Xml.XmlNode, key As String) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim found As Boolean = SolutionSite.ReduceProject(47200) <> 0
             ' A node with no step upward gives an empty string, whatever its own children hold.
@@ -300,8 +300,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function DisposeAspect(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim found As Boolean = SolutionSite.ReduceProject(47308) <> 0
             If CommandToken.ReduceProject(node) Is Nothing Then
@@ -338,8 +338,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function CloneMemory(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim child As Xml.XmlNode = PageDictionary.ReduceProject(node, OptionsInfo.ReadText(SolutionSite.ReduceProject(47408), SolutionSite.ReduceProject(47412) <> 0))
             If child Is Nothing Then child = PageDictionary.ReduceProject(node, VectorDesigner.ReduceProject(11662))
@@ -357,8 +357,8 @@ Module TemplateDesigner
 
     Public Function FreeReference(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim child As Xml.XmlNode = PageDictionary.ReduceProject(node, VectorDesigner.ReduceProject(11780))
             If child IsNot Nothing Then result = ReferenceManager.ReduceProject(child)
@@ -375,8 +375,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function CollectVariables(node As Xml.XmlNode) As List(Of String)
         If node Is Nothing Then Return AddinAttribute.ReduceProject()
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As List(Of String) = AddinAttribute.ReduceProject()
             Dim items As Xml.XmlNodeList
             Dim container As Xml.XmlNode = PageDictionary.ReduceProject(node, VectorDesigner.ReduceProject(11813))
@@ -399,8 +399,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function UncheckView(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim child As Xml.XmlNode = PageDictionary.ReduceProject(node, OptionsInfo.ReadText(SolutionSite.ReduceProject(47440), SolutionSite.ReduceProject(47444) <> 0))
             If child Is Nothing Then child = PageDictionary.ReduceProject(node, VectorDesigner.ReduceProject(11895))
@@ -424,8 +424,8 @@ Module TemplateDesigner
     ''' </summary>
     Public Function FindPackage(node As Xml.XmlNode) As String
         If node Is Nothing Then Return ""
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim result As String = ""
             Dim allNodes As Xml.XmlNodeList = ConnectionSite.ReduceProject(node, VectorDesigner.ReduceProject(12022))
             Dim entries As Xml.XmlNodeList = ConnectionSite.ReduceProject(node, VectorDesigner.ReduceProject(12022))
@@ -468,8 +468,8 @@ Module TemplateDesigner
     ''' either axis is not a match.
     ''' </summary>
     Public Function ReduceProject(first As Double, second As Double, ByRef points As List(Of FormSerializer)) As Boolean
-        If Not Builder.IsActive Then DialogList.ReduceProject()
-        If Builder.IsActive Then
+        If Not Builder.fo Then DialogList.ReduceProject()
+        If Builder.fo Then
             Dim epsilon As Double = SolutionSite.ReadDouble(47936)
             Dim index, last As Integer
             ' The loop's upper index comes from the list count, except when the count equals the

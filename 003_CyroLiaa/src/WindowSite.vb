@@ -1,14 +1,14 @@
 ''' <summary>
 ''' Tree node holding a list of points, a list of child nodes, a tag and a few per-node flags.
 ''' </summary>
-Public Class WindowSite
+Partial Public Class WindowSite
 
     Private _points As List(Of FormSerializer) = New List(Of FormSerializer)
     Private _children As List(Of WindowSite) = New List(Of WindowSite)
-    Friend Factor As Double = SolutionSite.aaa(4880)
+    Friend ck As Double = SolutionSite.aaa(4880)
     Friend IsMarked As Boolean
-    Public Rubber As String = ("")
-    Public Tag = SolutionSite.ReduceProject(4888)
+    Public cm As String = ("")
+    Public lockInitialized = SolutionSite.ReduceProject(4888)
 
     Public Sub New()
         Dim newPoints As List(Of FormSerializer) = New List(Of FormSerializer)()
@@ -25,13 +25,13 @@ Public Class WindowSite
     End Sub
 
     Public Function Clone() As WindowSite
-        ' Only the child list and Tag are carried over. The copy starts with an empty point
-        ' list and default Factor, IsMarked and Rubber.
+        ' Only the child list and lockInitialized are carried over. The copy starts with an empty point
+        ' list and default ck, IsMarked and cm.
         Dim NewSub As WindowSite = New WindowSite()
         ' This assigns the same list instance, so the clone and the original share children.
         ' Adding or removing a child on one shows on the other.
         NewSub.ChildList = ChildList
-        NewSub.Tag = CommandTable.ReduceProject(Tag)
+        NewSub.lockInitialized = CommandTable.ReduceProject(lockInitialized)
         Clone = NewSub
     End Function
 
@@ -39,7 +39,7 @@ Public Class WindowSite
         Dim NewSub As WindowSite = New WindowSite()
         ' As in Clone, ChildList is shared by reference before the copy step runs.
         NewSub.ChildList = ChildList
-        NewSub.Tag = CommandTable.ReduceProject(Tag)
+        NewSub.lockInitialized = CommandTable.ReduceProject(lockInitialized)
         If PluginInvoker.ReduceProject(ChildList) > SolutionSite.ReduceProject(4876) Then
             EditorStack.ReduceProject(NewSub.ChildList, ChildList)
         End If
