@@ -170,7 +170,7 @@ Module ConditionLayout
                 pos = DialogScope.FreeView(text)
             End If
             head = CommandDictionary.FreeView(text, PackageScope.FreeView(87712), pos)
-            letter = OutlineSet.FreeView(DockingPaneLoader.fe.FreeView(head, prefix) - PackageScope.FreeView(87716))
+            letter = OutlineSet.FreeView(ContextDictionary.fe.FreeView(head, prefix) - PackageScope.FreeView(87716))
             nextLetter = NodeEventArgs.FreeView(226)
             If GroupHelper.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(87720))), NodeEventArgs.FreeView(10602)) Then
                 prefix = MenuItemSettings.FreeView(prefix, letter, NodeEventArgs.FreeView(10602))
@@ -181,7 +181,7 @@ Module ConditionLayout
                     pos = DialogScope.FreeView(text)
                 End If
                 head = CommandDictionary.FreeView(text, PackageScope.FreeView(87728), pos)
-                nextLetter = OutlineSet.FreeView(DockingPaneLoader.fe.FreeView(head, prefix) - PackageScope.FreeView(87732))
+                nextLetter = OutlineSet.FreeView(ContextDictionary.fe.FreeView(head, prefix) - PackageScope.FreeView(87732))
             End If
             If GroupHelper.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(87736))), NodeEventArgs.FreeView(10602)) Then
                 key = MenuItemSettings.FreeView(prefix, nextLetter, NodeEventArgs.FreeView(13496))
@@ -189,7 +189,7 @@ Module ConditionLayout
                 key = MenuItemSettings.FreeView(prefix, letter, NodeEventArgs.FreeView(7824))
             End If
             If GroupHelper.FreeView(text, key) Then
-                tail = DialogTable.FreeView(OutlineSet.FreeView(DockingPaneLoader.fe.FreeView(text, key) - PackageScope.FreeView(87740)))
+                tail = DialogTable.FreeView(OutlineSet.FreeView(ContextDictionary.fe.FreeView(text, key) - PackageScope.FreeView(87740)))
             Else
                 tail = PackageScope.aaa(87744)
             End If
@@ -238,7 +238,7 @@ Module ConditionLayout
         Dim tolerance As Double
         Dim found As Boolean
         Dim i, count, j, stride, k, upper As Integer
-        Dim points As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim points As List(Of AssemblyScope) = DiskToken.FreeView()
         points = ComponentInvoker.FreeView(o, "", PackageScope.FreeView(87984) <> 0, PackageScope.FreeView(87988))
         stride = PackageScope.FreeView(87992)
         count = CommandFactory.FreeView(points)
@@ -315,9 +315,9 @@ Module ConditionLayout
         Dim i, n As Integer
         Dim upper As Long
         Dim owner As ObjectId
-        Dim items, source As List(Of ViewQueue)
+        Dim items, source As List(Of AssemblyScope)
         Dim layout As ServerLayout
-        Dim item As ViewQueue
+        Dim item As AssemblyScope
         Dim texts As String()
         Dim k As Long
         If [as] Then
@@ -382,14 +382,14 @@ Module ConditionLayout
                 upper = CommandFactory.FreeView(source) - PackageScope.FreeView(90132)
                 XmlFileConverter.FreeView(items)
                 For k = PackageScope.FreeView(90136) To upper Step PackageScope.FreeView(90152)
-                    item = New ViewQueue
+                    item = New AssemblyScope
                     item.uriDisposed = ToolbarConverter.FreeView(source, CInt(k)).uriDisposed
                     item.uriLength = ToolbarConverter.FreeView(source, CInt(k)).uriLength
                     item.userDataCache = PackageScope.aaa(90140)
                     item.aw = owner
                     ' item is added only when its lookup in items returns the constant, so
                     ' points already held are not added a second time.
-                    If DockingPaneLoader.fe.FreeView(items, item) = PackageScope.FreeView(90148) Then
+                    If ContextDictionary.fe.FreeView(items, item) = PackageScope.FreeView(90148) Then
                         PaneCollection.FreeView(items, item)
                     End If
                 Next
@@ -430,17 +430,17 @@ Module ConditionLayout
     ''' Builds one ServerLayout per id in o. Each point's entry is taken from x, not from the
     ''' freshly built item.
     ''' </summary>
-    Public Function FreeView(ByVal o As List(Of ObjectId), ByVal x As List(Of ViewQueue)) As List(Of ServerLayout)
+    Public Function FreeView(ByVal o As List(Of ObjectId), ByVal x As List(Of AssemblyScope)) As List(Of ServerLayout)
         Dim y As Long
         Dim upper, pos, k, total As Long
         Dim layouts As List(Of ServerLayout) = DriveList.FreeView()
         Dim owner As ObjectId
-        Dim items As List(Of ViewQueue)
+        Dim items As List(Of AssemblyScope)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim source As List(Of ViewQueue)
+        Dim source As List(Of AssemblyScope)
         Dim layout As ServerLayout
-        Dim item As ViewQueue
+        Dim item As AssemblyScope
         Dim texts As String()
         For y = PackageScope.FreeView(90236) To ResourceInfo.FreeView(o) - PackageScope.FreeView(90240) Step PackageScope.FreeView(90332)
             values = DiskType.FreeView()
@@ -463,7 +463,7 @@ Module ConditionLayout
             upper = CommandFactory.FreeView(source) - PackageScope.FreeView(90264)
             XmlFileConverter.FreeView(items)
             For k = PackageScope.FreeView(90268) To upper Step PackageScope.FreeView(90288)
-                item = New ViewQueue
+                item = New AssemblyScope
                 total += PackageScope.FreeView(90272)
                 item.uriDisposed = ToolbarConverter.FreeView(source, CInt(k)).uriDisposed
                 item.uriLength = ToolbarConverter.FreeView(source, CInt(k)).uriLength
@@ -471,12 +471,12 @@ Module ConditionLayout
                 item.aw = owner
                 ' Only points not yet in items are looked up in x, so one entry from x is
                 ' added at most once per object.
-                pos = DockingPaneLoader.fe.DetachTreeNode(items, item)
+                pos = ContextDictionary.fe.DetachTreeNode(items, item)
                 If pos = PackageScope.FreeView(90284) Then
                     ' Any exception from the lookup in x or from the add is caught and
                     ' ignored. That point is then left out of items.
                     Try
-                        pos = DockingPaneLoader.fe.DetachTreeNode(x, item)
+                        pos = ContextDictionary.fe.DetachTreeNode(x, item)
                         PaneCollection.FreeView(items, ToolbarConverter.FreeView(x, CInt(pos)))
                     Catch ex As Exception
                     End Try
@@ -534,12 +534,12 @@ Module ConditionLayout
         End If
 
         Dim owner As ObjectId
-        Dim items As List(Of ViewQueue)
+        Dim items As List(Of AssemblyScope)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        Dim source As List(Of ViewQueue)
+        Dim source As List(Of AssemblyScope)
         Dim layout As ServerLayout
-        Dim item As ViewQueue
+        Dim item As AssemblyScope
         Dim texts As String()
         For k = PackageScope.FreeView(90360) To ResourceInfo.FreeView(ids) - PackageScope.FreeView(90364) Step PackageScope.FreeView(90524)
             If ResourceInfo.FreeView(ids) > PackageScope.FreeView(90368) Then
@@ -576,13 +576,13 @@ Module ConditionLayout
                 upper = CommandFactory.FreeView(source) - PackageScope.FreeView(90420)
                 XmlFileConverter.FreeView(items)
                 For j = PackageScope.FreeView(90424) To upper Step PackageScope.FreeView(90444)
-                    item = New ViewQueue
+                    item = New AssemblyScope
                     total += PackageScope.FreeView(90428)
                     item.uriDisposed = ToolbarConverter.FreeView(source, CInt(j)).uriDisposed
                     item.uriLength = ToolbarConverter.FreeView(source, CInt(j)).uriLength
                     item.userDataCache = PackageScope.aaa(90432)
                     item.aw = owner
-                    If DockingPaneLoader.fe.FreeView(items, item) = PackageScope.FreeView(90440) Then
+                    If ContextDictionary.fe.FreeView(items, item) = PackageScope.FreeView(90440) Then
                         PaneCollection.FreeView(items, item)
                     End If
                 Next

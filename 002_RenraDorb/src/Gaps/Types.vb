@@ -1,0 +1,29 @@
+' Own types the code declares nowhere, with the members its call sites read.
+
+Partial Public Class BookmarkProvider
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
+
+Partial Public Class ReferenceSet
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
+
+Partial Public Class ReferenceDictionary
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
+
+Partial Public Class ClientToken
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
+
+Partial Public Class DiskService
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
+
+Partial Public Class ResourceSite
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
+
+Partial Public Class OutlineSettings
+    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+End Class
