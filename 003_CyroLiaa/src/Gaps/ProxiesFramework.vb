@@ -27,6 +27,12 @@ Friend Class ActivatorEventArgs
     End Function
 End Class
 
+Friend Class ActivatorResolver
+    Friend Shared Function ReduceProject(ByVal encoding As System.Text.Encoding, ByVal text As String) As Byte()
+        Return encoding.GetBytes(text)
+    End Function
+End Class
+
 Friend Class ActivatorStream
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal location As System.Drawing.Point)
         control.Location = location
@@ -105,6 +111,12 @@ Friend Class AssistantEventArgs
     End Function
 End Class
 
+Friend Class BitmapEditor
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Left(text, length)
+    End Function
+End Class
+
 Friend Class BookmarkConverter
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
         Return Operators.ConditionalCompareObjectNotEqual(left, right, textCompare)
@@ -114,6 +126,12 @@ End Class
 Friend Class BookmarkLoader
     Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Char
         Return text.Chars(index)
+    End Function
+End Class
+
+Friend Class BookmarkTable
+    Friend Shared Function ReduceProject() As Date
+        Return DateAndTime.Now
     End Function
 End Class
 
@@ -132,6 +150,12 @@ End Class
 Friend Class ClientInvoker
     Friend Shared Function ReduceProject(ByVal text As String) As System.Windows.Forms.DialogResult
         Return System.Windows.Forms.MessageBox.Show(text)
+    End Function
+End Class
+
+Friend Class ClientLayout
+    Friend Shared Function ReduceProject(ByVal values As String()) As String
+        Return String.Concat(values)
     End Function
 End Class
 
@@ -165,6 +189,12 @@ Friend Class ComponentFactory
     End Function
 End Class
 
+Friend Class ComponentLayoutDatabaseLayout
+    Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
+End Class
+
 Friend Class ComponentSet
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -180,6 +210,18 @@ End Class
 Friend Class ConditionDictionaryDatabaseLayout
     Friend Shared Function ReduceProject(ByVal value As Decimal) As Double
         Return Convert.ToDouble(value)
+    End Function
+End Class
+
+Friend Class ConditionLayout
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend Class ConditionResolver
+    Friend Shared Function ReduceProject(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
     End Function
 End Class
 
@@ -207,10 +249,22 @@ Friend Class ConfigStack
     End Function
 End Class
 
+Friend Class ConnectionDictionary
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal value As Char) As Integer
+        Return text.IndexOf(value)
+    End Function
+End Class
+
 Friend Class ConnectionEditor
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
     End Function
+End Class
+
+Friend Class ConnectionQueue
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
 End Class
 
 Friend Class ConnectionSite
@@ -237,9 +291,45 @@ Friend Class ControlInvoker
     End Function
 End Class
 
+Friend Class ControlSet
+    Friend Shared Function ReduceProject(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
 Friend Class ControlStack
     Friend Shared Function ReduceProject(ByVal value As String) As Integer
         Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Friend Class DatabaseDesigner
+    Friend Shared Function ReduceProject(ByVal value As Boolean) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class DatabaseLayoutDatabaseLayout
+    Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal position As Long)
+        stream.Position = position
+    End Sub
+End Class
+
+Friend Class DatabaseService
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Friend Class DeploymentConverter
+    Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Divide(left, right)
+    End Function
+End Class
+
+Friend Class DeploymentManagerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As String) As Decimal
+        Return Conversions.ToDecimal(value)
     End Function
 End Class
 
@@ -255,6 +345,12 @@ Friend Class DeviceInvokerDatabaseLayout
     End Function
 End Class
 
+Friend Class DialogEditor
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
 Friend Class DialogFactory
     Friend Shared Function ReduceProject(ByVal value As Object) As Integer
         Return Conversions.ToInteger(value)
@@ -265,6 +361,12 @@ Friend Class DialogService
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
         Return Operators.OrObject(left, right)
     End Function
+End Class
+
+Friend Class DirectoryOptions
+    Friend Shared Sub ReduceProject(ByVal obj As IDisposable)
+        obj.Dispose()
+    End Sub
 End Class
 
 Friend Class DiskList
@@ -291,6 +393,12 @@ Friend Class DockingPaneInfo
     End Sub
 End Class
 
+Friend Class DomainDesigner
+    Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Multiply(left, right)
+    End Function
+End Class
+
 Friend Class DomainEventArgsDatabaseLayout
     Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As Long
         Return stream.Length
@@ -309,6 +417,12 @@ Friend Class Drive
     End Sub
 End Class
 
+Friend Class DriveContextDatabaseLayout
+    Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
+        Return dictionary(key)
+    End Function
+End Class
+
 Friend Class DriveDesigner
     Friend Shared Function ReduceProject(ByVal text As String, ByVal value As String) As Boolean
         Return text.Contains(value)
@@ -319,6 +433,24 @@ Friend Class DriveDictionary
     Friend Shared Function ReduceProject() As List(Of WindowSite)
         Return New List(Of WindowSite)()
     End Function
+End Class
+
+Friend Class DriveQueueDatabaseLayout
+    Friend Shared Function ReduceProject() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Friend Class EditorInvoker
+    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Friend Class EditorProvider
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
 End Class
 
 Friend Class EditorSerializer
@@ -351,6 +483,18 @@ Friend Class EmulatorQueueDatabaseLayout
     End Function
 End Class
 
+Friend Class EmulatorSet
+    Friend Shared Sub ReduceProject(ByVal values As Array, ByVal value As Object, ByVal index As Integer)
+        values.SetValue(value, index)
+    End Sub
+End Class
+
+Friend Class FileSettings
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
 Friend Class FileType
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
@@ -363,10 +507,28 @@ Friend Class FormType
     End Function
 End Class
 
+Friend Class FunctionInfo
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
 Friend Class FunctionLoader
     Friend Shared Sub ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
         dictionary.Add(key, value)
     End Sub
+End Class
+
+Friend Class FunctionSettings
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal separators As Char(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Friend Class GroupConverter
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal find As String, ByVal compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
+    End Function
 End Class
 
 Friend Class GroupFactory
@@ -381,6 +543,12 @@ Friend Class GroupLayoutDatabaseLayout
     End Function
 End Class
 
+Friend Class GroupTable
+    Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte())
+        algorithm.Key = key
+    End Sub
+End Class
+
 Friend Class GroupToken
     Friend Shared Function ReduceProject(ByVal text As String) As Double
         Return Conversion.Val(text)
@@ -393,6 +561,12 @@ Friend Class IconSite
     End Function
 End Class
 
+Friend Class ImageContext
+    Friend Shared Function ReduceProject(ByVal handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
 Friend Class ImageLayout
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
         Return Operators.OrObject(left, right)
@@ -402,6 +576,12 @@ End Class
 Friend Class ImageManager
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form)
         form.Close()
+    End Sub
+End Class
+
+Friend Class ImageSettings
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
     End Sub
 End Class
 
@@ -423,6 +603,12 @@ Friend Class LineStream
     End Function
 End Class
 
+Friend Class MenuEventArgs
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
 Friend Class MenuItemDictionary
     Friend Shared Function ReduceProject(ByVal node As XmlNode) As String
         Return node.Name
@@ -439,6 +625,12 @@ Friend Class MenuItemTable
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
     End Function
+End Class
+
+Friend Class MenuResolver
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
 End Class
 
 Friend Class MethodOptions
@@ -459,10 +651,22 @@ Friend Class NetworkLoader
     End Function
 End Class
 
+Friend Class NetworkServiceDatabaseLayout
+    Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
+    End Function
+End Class
+
 Friend Class NodeAttribute
     Friend Shared Sub ReduceProject(ByVal box As System.Windows.Forms.ComboBox, ByVal index As Integer)
         box.SelectedIndex = index
     End Sub
+End Class
+
+Friend Class NodeCollectionDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal index As Integer) As Object
+        Return values.GetValue(index)
+    End Function
 End Class
 
 Friend Class NodeEventArgs
@@ -501,9 +705,27 @@ Friend Class NodeSerializer
     End Function
 End Class
 
+Friend Class OptionsSite
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As Object
+        Return values.GetValue(first, second)
+    End Function
+End Class
+
+Friend Class OutlineEditorDatabaseLayout
+    Friend Shared Sub ReduceProject(ByRef buffer As IO.MemoryStream, ByVal capacity As Integer)
+        buffer = New IO.MemoryStream(capacity)
+    End Sub
+End Class
+
 Friend Class PackageConverterDatabaseLayout
     Friend Shared Function ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer) As Integer
         Return stream.Read(buffer, offset, count)
+    End Function
+End Class
+
+Friend Class PackageDictionary
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
     End Function
 End Class
 
@@ -555,10 +777,28 @@ Friend Class PcitureDesigner
     End Function
 End Class
 
+Partial Class PcitureInvoker
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class PcitureProviderDatabaseLayout
+    Friend Shared Sub ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        dictionary.Add(key, value)
+    End Sub
+End Class
+
 Partial Class PluginConverter
     Friend Shared Function ReduceProject(ByVal value As Object) As String
         Return Conversions.ToString(value)
     End Function
+End Class
+
+Partial Class PluginDictionary
+    Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
 End Class
 
 Partial Class PluginInvoker
@@ -570,6 +810,12 @@ End Class
 Partial Class PluginToken
     Friend Shared Function ReduceProject(ByVal box As System.Windows.Forms.ComboBox) As System.Windows.Forms.ComboBox.ObjectCollection
         Return box.Items
+    End Function
+End Class
+
+Partial Class ProcessDesigner
+    Friend Shared Function ReduceProject(ByVal value As String) As Integer
+        Return Conversions.ToInteger(value)
     End Function
 End Class
 
@@ -597,6 +843,12 @@ Partial Class ProjectSerializer
     End Function
 End Class
 
+Partial Class ProjectStack
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal totalWidth As Integer, ByVal paddingChar As Char) As String
+        Return text.PadLeft(totalWidth, paddingChar)
+    End Function
+End Class
+
 Partial Class QueueContext
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
@@ -615,6 +867,18 @@ Partial Class QueueSerializer
     End Sub
 End Class
 
+Partial Class QueueSite
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal separators As String(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Class ReferenceConverter
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal rank As Integer) As Integer
+        Return Information.UBound(values, rank)
+    End Function
+End Class
+
 Partial Class ReferenceEventArgs
     Friend Shared Sub ReduceProject(ByVal controls As System.Windows.Forms.Control.ControlCollection, ByVal control As System.Windows.Forms.Control)
         controls.Add(control)
@@ -627,9 +891,21 @@ Partial Class ReferenceManager
     End Function
 End Class
 
+Partial Class ReferenceScopeDatabaseLayout
+    Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal iv As Byte())
+        algorithm.IV = iv
+    End Sub
+End Class
+
 Partial Class Registry
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Partial Class RegistryAttributeDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
     End Function
 End Class
 
@@ -654,6 +930,18 @@ End Class
 Partial Class RegistryQueue
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Integer
         Return Decimal.Compare(left, right)
+    End Function
+End Class
+
+Partial Class RegistryScope
+    Friend Shared Function ReduceProject(ByVal value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Class RegistrySerializer
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
     End Function
 End Class
 
@@ -729,9 +1017,21 @@ Partial Class StreamLayoutDatabaseLayout
     End Function
 End Class
 
+Partial Class StreamStack
+    Friend Shared Function ReduceProject(ByVal value As Object, ByVal style As String) As String
+        Return Strings.Format(value, style)
+    End Function
+End Class
+
 Partial Class StubDatabaseLayout
     Friend Shared Function ReduceProject() As List(Of DialogConverter)
         Return New List(Of DialogConverter)()
+    End Function
+End Class
+
+Partial Class StubFactory
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.DivideObject(left, right)
     End Function
 End Class
 
@@ -786,6 +1086,12 @@ End Class
 Partial Class TemplateStack
     Friend Shared Function ReduceProject(ByVal text As String) As Integer
         Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Class TextFileList
+    Friend Shared Function ReduceProject(ByVal value As Date) As String
+        Return Conversions.ToString(value)
     End Function
 End Class
 
@@ -859,6 +1165,12 @@ Friend Class WindowManager
     Friend Shared Sub ReduceProject(ByVal ex As Exception)
         ProjectData.SetProjectError(ex)
     End Sub
+End Class
+
+Friend Class WindowType
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal find As String, ByVal replacement As String, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Strings.Replace(text, find, replacement, start, count, compare)
+    End Function
 End Class
 
 Friend Class XmlFile

@@ -47,16 +47,46 @@ Friend Class AssemblyDesigner
     End Function
 End Class
 
+Friend Class AssemblyEventArgs
+    Friend Shared Sub ReduceProject(ByVal reference As BlockReference, ByVal scale As Scale3d)
+        reference.ScaleFactors = scale
+    End Sub
+End Class
+
+Friend Class AssemblyStack
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal layer As ObjectId)
+        entity.LayerId = layer
+    End Sub
+End Class
+
 Friend Class AssistantConverter
     Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal colorIndex As Integer)
         entity.ColorIndex = colorIndex
     End Sub
 End Class
 
+Friend Class BitmapScope
+    Friend Shared Function ReduceProject() As AttributeReference
+        Return New AttributeReference()
+    End Function
+End Class
+
 Friend Class BuilderProvider
     Friend Shared Sub ReduceProject(ByVal attribute As AttributeReference, ByVal text As String)
         attribute.TextString = text
     End Sub
+End Class
+
+Friend Class ClientList
+    Friend Shared Function ReduceProject(ByVal dictionary As DBDictionary, ByVal key As String, ByVal value As DBObject) As ObjectId
+        Return dictionary.SetAt(key, value)
+    End Function
+End Class
+
+Friend Class CommandLoader
+    Friend Shared Function ReduceProject(ByVal reference As BlockReference) As Matrix3d
+        Return reference.BlockTransform
+    End Function
 End Class
 
 Friend Class ComponentAttribute
@@ -75,6 +105,18 @@ Friend Class ConditionTable
     Friend Shared Function ReduceProject(ByVal point As Point3d) As Double
         Return point.Y
     End Function
+End Class
+
+Friend Class ConfigFactory
+    Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
+        Return db.Clayer
+    End Function
+End Class
+
+Friend Class ContextEditor
+    Friend Shared Sub ReduceProject(ByRef scale As Scale3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        scale = New Scale3d(x, y, z)
+    End Sub
 End Class
 
 Friend Class ContextManager
@@ -104,6 +146,12 @@ End Class
 Friend Class DeploymentEventArgs
     Friend Shared Function ReduceProject(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
         Return Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Friend Class DeploymentLoader
+    Friend Shared Function ReduceProject(ByVal result As PromptResult) As PromptStatus
+        Return result.Status
     End Function
 End Class
 
@@ -149,15 +197,69 @@ Friend Class DirectorySerializer
     End Function
 End Class
 
+Friend Class DiskContext
+    Friend Shared Function ReduceProject(ByVal table As SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
+        Return table.Add(record)
+    End Function
+End Class
+
 Friend Class DomainCollection
     Friend Shared Sub ReduceProject(ByVal pline As Polyline, ByVal index As Integer, ByVal point As Point2d)
         pline.SetPointAt(index, point)
     End Sub
 End Class
 
+Friend Class DomainProvider
+    Friend Shared Function ReduceProject(ByVal id As ObjectId, ByVal mode As OpenMode) As DBObject
+        Return id.GetObject(mode)
+    End Function
+End Class
+
+Friend Class DriveEditor
+    Friend Shared Function ReduceProject(ByVal circle As Circle) As Point3d
+        Return circle.Center
+    End Function
+End Class
+
 Friend Class EmulatorAttribute
     Friend Shared Function ReduceProject(ByVal documents As DocumentCollection) As Document
         Return documents.MdiActiveDocument
+    End Function
+End Class
+
+Friend Class EmulatorScope
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal range As CellRange)
+        table.MergeCells(range)
+    End Sub
+End Class
+
+Friend Class FileInvoker
+    Friend Shared Function ReduceProject(ByVal position As Point3d, ByVal blockId As ObjectId) As BlockReference
+        Return New BlockReference(position, blockId)
+    End Function
+End Class
+
+Friend Class FormEditor
+    Friend Shared Sub ReduceProject(ByRef value As TypedValue, ByVal typeCode As Integer, ByVal data As Object)
+        value = New TypedValue(typeCode, data)
+    End Sub
+End Class
+
+Friend Class FormHelper
+    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal db As Database)
+        text.AdjustAlignment(db)
+    End Sub
+End Class
+
+Friend Class FormSettings
+    Friend Shared Function ReduceProject() As DBDictionary
+        Return New DBDictionary()
+    End Function
+End Class
+
+Friend Class FormSite
+    Friend Shared Function ReduceProject(ByVal table As Table) As RowsCollection
+        Return table.Rows
     End Function
 End Class
 
@@ -167,9 +269,21 @@ Friend Class FormStack
     End Function
 End Class
 
+Friend Class IconEditor
+    Friend Shared Sub ReduceProject(ByVal record As SymbolTableRecord, ByVal name As String)
+        record.Name = name
+    End Sub
+End Class
+
 Friend Class IconManager
     Friend Shared Function ReduceProject(ByVal db As Database) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
         Return db.TransactionManager
+    End Function
+End Class
+
+Friend Class IconProvider
+    Friend Shared Function ReduceProject(ByVal dictionary As DBDictionary, ByVal key As String) As Boolean
+        Return dictionary.Contains(key)
     End Function
 End Class
 
@@ -185,6 +299,12 @@ Friend Class ImageSite
     End Function
 End Class
 
+Friend Class ImageType
+    Friend Shared Function ReduceProject(ByVal attributes As AttributeCollection, ByVal reference As AttributeReference) As ObjectId
+        Return attributes.AppendAttribute(reference)
+    End Function
+End Class
+
 Friend Class LineDictionary
     Friend Shared Function ReduceProject(ByVal pline As Polyline) As Boolean
         Return pline.Closed
@@ -195,6 +315,18 @@ Friend Class LineList
     Friend Shared Function ReduceProject() As ObjectId
         Return ObjectId.Null
     End Function
+End Class
+
+Friend Class LineSettings
+    Friend Shared Sub ReduceProject(ByVal reference As AttributeReference, ByVal definition As AttributeDefinition, ByVal transform As Matrix3d)
+        reference.SetAttributeFromBlock(definition, transform)
+    End Sub
+End Class
+
+Friend Class MemoryInvoker
+    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal point As Point3d)
+        text.AlignmentPoint = point
+    End Sub
 End Class
 
 Friend Class MemoryStream
@@ -215,10 +347,34 @@ Friend Class MethodHelper
     End Function
 End Class
 
+Friend Class MethodSettings
+    Friend Shared Function ReduceProject(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
+        Return left = right
+    End Function
+End Class
+
 Friend Class MethodSite
     Friend Shared Sub ReduceProject(ByVal buffer As ResultBuffer, ByVal value As TypedValue)
         buffer.Add(value)
     End Sub
+End Class
+
+Friend Class MethodToken
+    Friend Shared Function ReduceProject(ByVal rows As RowsCollection, ByVal index As Integer) As Row
+        Return rows(index)
+    End Function
+End Class
+
+Friend Class NetworkSerializer
+    Friend Shared Function ReduceProject(ByVal record As SymbolTableRecord) As String
+        Return record.Name
+    End Function
+End Class
+
+Friend Class NodeStream
+    Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal options As PromptSelectionOptions, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return editor.GetSelection(options, filter)
+    End Function
 End Class
 
 Friend Class OptionsDictionary
@@ -227,10 +383,22 @@ Friend Class OptionsDictionary
     End Function
 End Class
 
+Friend Class OptionsToken
+    Friend Shared Sub ReduceProject(ByVal row As Row, ByVal height As Double)
+        row.Height = height
+    End Sub
+End Class
+
 Friend Class OutlineList
     Friend Shared Function ReduceProject(ByVal buffer As ResultBuffer) As TypedValue()
         Return buffer.AsArray()
     End Function
+End Class
+
+Friend Class PackageCollection
+    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal mode As TextHorizontalMode)
+        text.HorizontalMode = mode
+    End Sub
 End Class
 
 Friend Class PackageEditor
@@ -257,6 +425,18 @@ Friend Class PageTable
     End Sub
 End Class
 
+Friend Class PaneLoader
+    Friend Shared Sub ReduceProject(ByVal circle As Circle, ByVal center As Point3d)
+        circle.Center = center
+    End Sub
+End Class
+
+Partial Class PcitureType
+    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal mode As TextVerticalMode)
+        text.VerticalMode = mode
+    End Sub
+End Class
+
 Partial Class PluginFactory
     Friend Shared Function ReduceProject(ByVal curve As Curve) As Point3d
         Return curve.StartPoint
@@ -267,6 +447,24 @@ Partial Class PluginProvider
     Friend Shared Sub ReduceProject(ByVal entity As Entity)
         entity.SetDatabaseDefaults()
     End Sub
+End Class
+
+Partial Class ProjectOptions
+    Friend Shared Sub ReduceProject(ByVal point As Point3d, ByVal points As Point3dCollection)
+        points.Add(point)
+    End Sub
+End Class
+
+Partial Class QueueCollection
+    Friend Shared Sub ReduceProject(ByVal reference As BlockReference, ByVal position As Point3d)
+        reference.Position = position
+    End Sub
+End Class
+
+Partial Class QueueService
+    Friend Shared Function ReduceProject() As PromptSelectionOptions
+        Return New PromptSelectionOptions()
+    End Function
 End Class
 
 Partial Class ReferenceResolver
@@ -281,15 +479,45 @@ Partial Class ReferenceSerializer
     End Function
 End Class
 
+Partial Class ResourceDesigner
+    Friend Shared Function ReduceProject(ByVal point As Point3d) As Double
+        Return point.Z
+    End Function
+End Class
+
+Partial Class ServerEventArgs
+    Friend Shared Function ReduceProject(ByVal group As Group) As ObjectId()
+        Return group.GetAllEntityIds()
+    End Function
+End Class
+
 Partial Class SolutionResolver
     Friend Shared Sub ReduceProject(ByVal definition As DBText, ByVal position As Point3d)
         definition.Position = position
     End Sub
 End Class
 
+Partial Class SolutionSet
+    Friend Shared Function ReduceProject(ByVal table As Table, ByVal topRow As Integer, ByVal leftColumn As Integer, ByVal bottomRow As Integer, ByVal rightColumn As Integer) As CellRange
+        Return CellRange.Create(table, topRow, leftColumn, bottomRow, rightColumn)
+    End Function
+End Class
+
 Partial Class SolutionType
     Friend Shared Sub ReduceProject(ByVal tr As Transaction, ByVal obj As DBObject, ByVal add As Boolean)
         tr.AddNewlyCreatedDBObject(obj, add)
+    End Sub
+End Class
+
+Partial Class StoreInvoker
+    Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
+        Return db.LayerTableId
+    End Function
+End Class
+
+Partial Class StoreSet
+    Friend Shared Sub ReduceProject(ByVal pline As Polyline, ByVal index As Integer, ByVal point As Point2d, ByVal bulge As Double, ByVal startWidth As Double, ByVal endWidth As Double)
+        pline.AddVertexAt(index, point, bulge, startWidth, endWidth)
     End Sub
 End Class
 
@@ -317,6 +545,18 @@ Partial Class TemplateEditor
     End Function
 End Class
 
+Partial Class TemplateSet
+    Friend Shared Function ReduceProject(ByVal result As PromptPointResult) As Point3d
+        Return result.Value
+    End Function
+End Class
+
+Partial Class TextFileStream
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+        table.Cells(row, column).TextString = text
+    End Sub
+End Class
+
 Partial Class Toolbar
     Friend Shared Function ReduceProject(ByVal definition As AttributeDefinition) As String
         Return definition.Tag
@@ -329,10 +569,22 @@ Friend Class ToolboxQueue
     End Function
 End Class
 
+Friend Class VectorInfo
+    Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
+        Return db.NamedObjectsDictionaryId
+    End Function
+End Class
+
 Friend Class ViewScope
     Friend Shared Function ReduceProject(ByVal reference As BlockReference) As AttributeCollection
         Return reference.AttributeCollection
     End Function
+End Class
+
+Friend Class WindowProvider
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form)
+        Application.ShowModelessDialog(form)
+    End Sub
 End Class
 
 Friend Class XmlFileDesigner
