@@ -12,8 +12,8 @@ Class AssistantProvider
     Private Shared ReadOnly lockInitialized As Object
     Private Shared ReadOnly decryptCapacity As Integer
     Private Shared ReadOnly logSet As Integer
-    Private Shared ReadOnly decryptBuffer As MemoryStream
-    Private Shared ReadOnly inflateBuffer As MemoryStream
+    Private Shared ReadOnly decryptBuffer As IO.MemoryStream
+    Private Shared ReadOnly inflateBuffer As IO.MemoryStream
 
     ''' <summary>
     ''' decryptCapacity at MaxValue and logSet at MinValue mean "size the buffer from the stream
@@ -79,7 +79,7 @@ Class AssistantProvider
     Friend Shared Function ReduceProject(ByVal isNeedDecrypt As SByte, ByVal ss As Stream) As Byte()
         SyncLock lockInitialized
             Dim output As Stream = ss
-            Dim tmms As MemoryStream = Nothing
+            Dim tmms As IO.MemoryStream = Nothing
             Dim pass As UInt16 = CUShort(ComponentEventArgsDatabaseLayout.ReduceProject(ss))
             ' For example, a stored &HFFF5 inverts to &H000A, which sets both &H2 and &H8.
             pass = Not pass

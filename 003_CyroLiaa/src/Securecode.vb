@@ -34,7 +34,7 @@ Public NotInheritable Class IconScope
 
     Public Function ReduceProject(ByVal formView As String) As String
         Dim stream As CryptoStream
-        Dim encryption As MemoryStream
+        Dim encryption As IO.MemoryStream
 
         ' convert the message from string to byte array
         Dim data As Byte() = ActivatorResolver.ReduceProject(NetworkLayout.ReduceProject(), formView)
@@ -67,7 +67,7 @@ Public NotInheritable Class IconScope
         ' Only the stream steps are guarded. Errors from the text-to-bytes conversion above
         ' reach the caller.
         Try
-            Using encryptedStream As MemoryStream = DeviceQueue.ReduceProject(encryptedBytes)
+            Using encryptedStream As IO.MemoryStream = DeviceQueue.ReduceProject(encryptedBytes)
                 Using stream As CryptoStream = WindowTable.ReduceProject(encryptedStream, PathService.ReduceProject(rijndael, CommandDesigner.ReduceProject(rijndael), TextFileService.ReduceProject(rijndael)), CType(SolutionSite.ReduceProject(5408), CryptoStreamMode))
                     Using reader As StreamReader = ActionLayout.ReduceProject(stream, NetworkLayout.ReduceProject())
                         decryptedText = PageHelper.ReduceProject(reader)

@@ -3,15 +3,45 @@ Imports System.Collections
 Imports System.Xml
 Imports Microsoft.VisualBasic.CompilerServices
 
+Friend Class ActionEditor
+    Friend Shared Sub ReduceProject(ByVal request As System.Net.WebRequest, ByVal method As String)
+        request.Method = method
+    End Sub
+End Class
+
+Friend Class ActionHelperDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
 Friend Class ActionInfo
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
         Return Operators.ConcatenateObject(left, right)
     End Function
 End Class
 
+Friend Class ActionLayout
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream, ByVal encoding As System.Text.Encoding) As IO.StreamReader
+        Return New IO.StreamReader(stream, encoding)
+    End Function
+End Class
+
+Friend Class ActionService
+    Friend Shared Function ReduceProject() As System.Reflection.Assembly
+        Return System.Reflection.Assembly.GetExecutingAssembly()
+    End Function
+End Class
+
 Friend Class ActionStack
     Friend Shared Function ReduceProject(ByVal x As Double, ByVal y As Double) As Double
         Return Math.Pow(x, y)
+    End Function
+End Class
+
+Friend Class ActionTable
+    Friend Shared Function ReduceProject() As Object
+        Return New Object()
     End Function
 End Class
 
@@ -27,6 +57,18 @@ Friend Class ActivatorEventArgs
     End Function
 End Class
 
+Friend Class ActivatorFactory
+    Friend Shared Function ReduceProject() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
+    End Function
+End Class
+
+Friend Class ActivatorQueueDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream, ByVal mode As IO.Compression.CompressionMode) As IO.Compression.DeflateStream
+        Return New IO.Compression.DeflateStream(stream, mode)
+    End Function
+End Class
+
 Friend Class ActivatorResolver
     Friend Shared Function ReduceProject(ByVal encoding As System.Text.Encoding, ByVal text As String) As Byte()
         Return encoding.GetBytes(text)
@@ -39,10 +81,28 @@ Friend Class ActivatorStream
     End Sub
 End Class
 
+Friend Class ActivityCollection
+    Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateEncryptor()
+    End Function
+End Class
+
+Friend Class ActivityDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal transform As System.Security.Cryptography.ICryptoTransform) As Integer
+        Return transform.OutputBlockSize
+    End Function
+End Class
+
 Friend Class ActivityDictionaryDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T) As Integer
         Return list.IndexOf(item)
     End Function
+End Class
+
+Friend Class ActivityOptions
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
+        control.AutoScaleMode = mode
+    End Sub
 End Class
 
 Friend Class ActivityScope
@@ -57,10 +117,22 @@ Friend Class AddinAttribute
     End Function
 End Class
 
+Friend Class AddinCollectionDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateDecryptor()
+    End Function
+End Class
+
 Friend Class AddinHelper
     Friend Shared Function ReduceProject(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
         Return String.Concat(first, second, third, fourth)
     End Function
+End Class
+
+Friend Class AddinOptions
+    Friend Shared Sub ReduceProject(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
 End Class
 
 Friend Class AddinQueue
@@ -81,10 +153,22 @@ Friend Class AddinSiteDatabaseLayout
     End Function
 End Class
 
+Friend Class AspectListDatabaseLayout
+    Friend Shared Sub ReduceProject(ByVal values As Array)
+        Array.Reverse(values)
+    End Sub
+End Class
+
 Friend Class AspectOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
     End Sub
+End Class
+
+Friend Class AspectSet
+    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
 End Class
 
 Friend Class AspectStack
@@ -99,6 +183,36 @@ Friend Class AssemblyAttribute
     End Function
 End Class
 
+Friend Class AssemblyOptionsDatabaseLayout
+    Friend Shared Function ReduceProject() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return New System.Security.Cryptography.X509Certificates.X509Certificate2Collection()
+    End Function
+End Class
+
+Friend Class AssemblyProviderDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal assembly As System.Reflection.Assembly) As String
+        Return assembly.FullName
+    End Function
+End Class
+
+Friend Class AssemblyResolver
+    Friend Shared Function ReduceProject(ByVal address As String) As System.Net.WebRequest
+        Return System.Net.WebRequest.Create(address)
+    End Function
+End Class
+
+Friend Class AssemblyScopeDatabaseLayout
+    Friend Shared Function ReduceProject() As List(Of XmlNode)
+        Return New List(Of XmlNode)()
+    End Function
+End Class
+
+Friend Class AssemblySite
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Friend Class AssistantAttribute
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
         Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
@@ -111,9 +225,33 @@ Friend Class AssistantEventArgs
     End Function
 End Class
 
+Friend Class AssistantOptionsDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Friend Class BitmapDictionary
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer) As Integer
+        Return stream.Read(buffer, offset, count)
+    End Function
+End Class
+
 Friend Class BitmapEditor
     Friend Shared Function ReduceProject(ByVal text As String, ByVal length As Integer) As String
         Return Strings.Left(text, length)
+    End Function
+End Class
+
+Friend Class BitmapServiceDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Boolean
+        Return certificate.HasPrivateKey
+    End Function
+End Class
+
+Friend Class BitmapTable
+    Friend Shared Function ReduceProject(ByVal stream As IO.MemoryStream) As Byte()
+        Return stream.ToArray()
     End Function
 End Class
 
@@ -121,6 +259,18 @@ Friend Class BookmarkConverter
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
         Return Operators.ConditionalCompareObjectNotEqual(left, right, textCompare)
     End Function
+End Class
+
+Friend Class BookmarkDictionary
+    Friend Shared Function ReduceProject(ByVal text As String) As Byte()
+        Return Convert.FromBase64String(text)
+    End Function
+End Class
+
+Friend Class BookmarkInvoker
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
+        form.ClientSize = size
+    End Sub
 End Class
 
 Friend Class BookmarkLoader
@@ -141,10 +291,34 @@ Friend Class BuilderCollection
     End Function
 End Class
 
+Friend Class BuilderEditorDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Friend Class BuilderFactory
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal disposing As Boolean)
+        form.Dispose()
+    End Sub
+End Class
+
 Friend Class BuilderTable
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+End Class
+
+Friend Class ClientConverter
+    Friend Shared Function ReduceProject(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Friend Class ClientFactoryDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As String
+        Return node.InnerText
+    End Function
 End Class
 
 Friend Class ClientInvoker
@@ -165,9 +339,27 @@ Friend Class ClientScope
     End Sub
 End Class
 
+Friend Class CommandConverter
+    Friend Shared Function ReduceProject(ByVal enumerator As IEnumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Friend Class CommandDesigner
+    Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
+        Return algorithm.Key
+    End Function
+End Class
+
 Friend Class CommandEventArgs
     Friend Shared Function ReduceProject(ByVal box As System.Windows.Forms.ComboBox) As Integer
         Return box.SelectedIndex
+    End Function
+End Class
+
+Friend Class CommandOptions
+    Friend Shared Function ReduceProject(ByVal value As String) As Long
+        Return Conversions.ToLong(value)
     End Function
 End Class
 
@@ -180,6 +372,12 @@ End Class
 Friend Class CommandToken
     Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
         Return node.ParentNode
+    End Function
+End Class
+
+Friend Class ComponentEventArgsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As Integer
+        Return stream.ReadByte()
     End Function
 End Class
 
@@ -201,10 +399,28 @@ Friend Class ComponentSet
     End Function
 End Class
 
+Friend Class ComponentSettings
+    Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
+        Return Char.IsWhiteSpace(value)
+    End Function
+End Class
+
+Friend Class ComponentStream
+    Friend Shared Sub ReduceProject(ByRef size As System.Drawing.SizeF, ByVal width As Single, ByVal height As Single)
+        size = New System.Drawing.SizeF(width, height)
+    End Sub
+End Class
+
 Friend Class ComponentToken
     Friend Shared Function ReduceProject(ByVal value As Object) As Boolean
         Return Conversions.ToBoolean(value)
     End Function
+End Class
+
+Friend Class ConditionAttribute
+    Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal mode As System.Security.Cryptography.CipherMode)
+        algorithm.Mode = mode
+    End Sub
 End Class
 
 Friend Class ConditionDictionaryDatabaseLayout
@@ -249,6 +465,18 @@ Friend Class ConfigStack
     End Function
 End Class
 
+Friend Class Connection
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal style As System.Windows.Forms.FormBorderStyle)
+        form.FormBorderStyle = style
+    End Sub
+End Class
+
+Friend Class ConnectionDesignerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
 Friend Class ConnectionDictionary
     Friend Shared Function ReduceProject(ByVal text As String, ByVal value As Char) As Integer
         Return text.IndexOf(value)
@@ -267,9 +495,21 @@ Friend Class ConnectionQueue
     End Sub
 End Class
 
+Friend Class ConnectionSettings
+    Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
+        Return dictionary(key)
+    End Function
+End Class
+
 Friend Class ConnectionSite
     Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal xpath As String) As XmlNodeList
         Return node.SelectNodes(xpath)
+    End Function
+End Class
+
+Friend Class ConnectionTokenDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Date) As String
+        Return Conversions.ToString(value)
     End Function
 End Class
 
@@ -279,9 +519,33 @@ Friend Class ContextAttribute
     End Function
 End Class
 
+Friend Class ContextCollection
+    Friend Shared Function ReduceProject(ByVal text As String) As Boolean
+        Return String.IsNullOrEmpty(text)
+    End Function
+End Class
+
+Friend Class ContextDesigner
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
+End Class
+
+Friend Class ContextEventArgsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As Long
+        Return stream.Position
+    End Function
+End Class
+
 Friend Class ContextLoader
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal name As String)
         control.Name = name
+    End Sub
+End Class
+
+Friend Class ContextSite
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MinimizeBox = value
     End Sub
 End Class
 
@@ -303,6 +567,12 @@ Friend Class ControlStack
     End Function
 End Class
 
+Friend Class ControlTableDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal request As System.Net.WebRequest) As System.Net.WebHeaderCollection
+        Return request.Headers
+    End Function
+End Class
+
 Friend Class DatabaseDesigner
     Friend Shared Function ReduceProject(ByVal value As Boolean) As String
         Return Conversions.ToString(value)
@@ -321,9 +591,21 @@ Friend Class DatabaseService
     End Function
 End Class
 
+Friend Class DatabaseStream
+    Friend Shared Function ReduceProject(ByVal first As String, ByVal second As String) As String
+        Return IO.Path.Combine(first, second)
+    End Function
+End Class
+
 Friend Class DeploymentConverter
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Divide(left, right)
+    End Function
+End Class
+
+Friend Class DeploymentDictionary
+    Friend Shared Function ReduceProject(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
     End Function
 End Class
 
@@ -333,15 +615,45 @@ Friend Class DeploymentManagerDatabaseLayout
     End Function
 End Class
 
+Friend Class DeploymentScope
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As List(Of T)
+        Return list.FindAll(match)
+    End Function
+End Class
+
 Friend Class DeploymentSettings
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal index As Integer)
         control.TabIndex = index
     End Sub
 End Class
 
+Friend Class DeviceEventArgs
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Friend Class DeviceHelper
+    Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
 Friend Class DeviceInvokerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Subtract(left, right)
+    End Function
+End Class
+
+Friend Class DeviceQueue
+    Friend Shared Function ReduceProject(ByVal bytes As Byte()) As IO.MemoryStream
+        Return New IO.MemoryStream(bytes)
+    End Function
+End Class
+
+Friend Class DialogCollection
+    Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
     End Function
 End Class
 
@@ -357,15 +669,57 @@ Friend Class DialogFactory
     End Function
 End Class
 
+Friend Class DialogLayout
+    Friend Shared Sub ReduceProject(ByVal stream As System.Security.Cryptography.CryptoStream)
+        stream.FlushFinalBlock()
+    End Sub
+End Class
+
+Friend Class DialogOptions
+    Friend Shared Function ReduceProject() As IO.MemoryStream
+        Return New IO.MemoryStream()
+    End Function
+End Class
+
 Friend Class DialogService
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
         Return Operators.OrObject(left, right)
     End Function
 End Class
 
+Friend Class DialogSet
+    Friend Shared Function ReduceProject(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Friend Class DialogSettings
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
 Friend Class DirectoryOptions
     Friend Shared Sub ReduceProject(ByVal obj As IDisposable)
         obj.Dispose()
+    End Sub
+End Class
+
+Friend Class DirectoryService
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
+Friend Class DiskEventArgs
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
+End Class
+
+Friend Class DiskFactory
+    Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal size As Integer)
+        algorithm.BlockSize = size
     End Sub
 End Class
 
@@ -381,6 +735,12 @@ Friend Class DiskManager
     End Function
 End Class
 
+Friend Class DiskSettingsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate) As String
+        Return certificate.Subject
+    End Function
+End Class
+
 Friend Class DockingPaneContext
     Friend Shared Function ReduceProject(ByVal items As System.Windows.Forms.ComboBox.ObjectCollection, ByVal item As Object) As Integer
         Return items.Add(item)
@@ -391,6 +751,18 @@ Friend Class DockingPaneInfo
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal size As System.Drawing.Size)
         control.Size = size
     End Sub
+End Class
+
+Friend Class DockingPaneList
+    Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal size As Integer)
+        algorithm.KeySize = size
+    End Sub
+End Class
+
+Friend Class DockingPaneStream
+    Friend Shared Function ReduceProject(ByVal encoding As System.Text.Encoding, ByVal bytes As Byte()) As String
+        Return encoding.GetString(bytes)
+    End Function
 End Class
 
 Friend Class DomainDesigner
@@ -409,6 +781,12 @@ Friend Class DomainManager
     Friend Shared Function ReduceProject(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
         Return Operators.CompareString(left, right, textCompare)
     End Function
+End Class
+
+Friend Class DomainType
+    Friend Shared Sub ReduceProject(ByVal box As System.Windows.Forms.ComboBox, ByVal style As System.Windows.Forms.ComboBoxStyle)
+        box.DropDownStyle = style
+    End Sub
 End Class
 
 Friend Class Drive
@@ -435,9 +813,33 @@ Friend Class DriveDictionary
     End Function
 End Class
 
+Friend Class DriveFactory
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal value As String) As Integer
+        Return text.IndexOf(value)
+    End Function
+End Class
+
+Friend Class DriveInfoDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return enumerator.Current
+    End Function
+End Class
+
+Friend Class DriveLayout
+    Friend Shared Function ReduceProject() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
 Friend Class DriveQueueDatabaseLayout
     Friend Shared Function ReduceProject() As Dictionary(Of Integer, Object())
         Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Friend Class EditorEventArgs
+    Friend Shared Function ReduceProject(ByVal zip As Ionic.Zip.ZipInputStream) As Ionic.Zip.ZipEntry
+        Return zip.GetNextEntry()
     End Function
 End Class
 
@@ -483,10 +885,28 @@ Friend Class EmulatorQueueDatabaseLayout
     End Function
 End Class
 
+Friend Class EmulatorResolver
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
+        form.StartPosition = position
+    End Sub
+End Class
+
 Friend Class EmulatorSet
     Friend Shared Sub ReduceProject(ByVal values As Array, ByVal value As Object, ByVal index As Integer)
         values.SetValue(value, index)
     End Sub
+End Class
+
+Friend Class FileFactory
+    Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
+End Class
+
+Friend Class FileManager
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.UTF8
+    End Function
 End Class
 
 Friend Class FileSettings
@@ -498,6 +918,12 @@ End Class
 Friend Class FileType
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class FormResolver
+    Friend Shared Function ReduceProject(ByVal path As String) As IO.FileStream
+        Return IO.File.Create(path)
     End Function
 End Class
 
@@ -519,9 +945,27 @@ Friend Class FunctionLoader
     End Sub
 End Class
 
+Friend Class FunctionManager
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
 Friend Class FunctionSettings
     Friend Shared Function ReduceProject(ByVal text As String, ByVal separators As Char(), ByVal options As StringSplitOptions) As String()
         Return text.Split(separators, options)
+    End Function
+End Class
+
+Friend Class FunctionSiteDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal capacity As Integer) As IO.MemoryStream
+        Return New IO.MemoryStream(capacity)
+    End Function
+End Class
+
+Friend Class GroupContext
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T)) As T()
+        Return list.ToArray()
     End Function
 End Class
 
@@ -555,6 +999,18 @@ Friend Class GroupToken
     End Function
 End Class
 
+Friend Class IconDictionaryDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal style As Globalization.NumberStyles) As Long
+        Return Long.Parse(text, style)
+    End Function
+End Class
+
+Friend Class IconInfoDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Long) As Byte()
+        Return BitConverter.GetBytes(value)
+    End Function
+End Class
+
 Friend Class IconSite
     Friend Shared Function ReduceProject(ByVal value As Decimal) As Double
         Return Convert.ToDouble(value)
@@ -585,10 +1041,22 @@ Friend Class ImageSettings
     End Sub
 End Class
 
+Friend Class LineContextDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal left As Integer, ByVal right As Integer) As Integer
+        Return Math.Max(left, right)
+    End Function
+End Class
+
 Friend Class LineDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+End Class
+
+Friend Class LineDesigner
+    Friend Shared Function ReduceProject() As System.Windows.Forms.ComboBox
+        Return New System.Windows.Forms.ComboBox()
+    End Function
 End Class
 
 Friend Class LineEditor
@@ -597,9 +1065,21 @@ Friend Class LineEditor
     End Function
 End Class
 
+Friend Class LineInfoDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificates As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator
+        Return certificates.GetEnumerator()
+    End Function
+End Class
+
 Friend Class LineStream
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Friend Class MemorySerializerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal name As System.Security.Cryptography.X509Certificates.StoreName, ByVal location As System.Security.Cryptography.X509Certificates.StoreLocation) As System.Security.Cryptography.X509Certificates.X509Store
+        Return New System.Security.Cryptography.X509Certificates.X509Store(name, location)
     End Function
 End Class
 
@@ -633,9 +1113,33 @@ Friend Class MenuResolver
     End Sub
 End Class
 
+Friend Class MethodEventArgs
+    Friend Shared Function ReduceProject() As String
+        Return Environment.NewLine
+    End Function
+End Class
+
+Friend Class MethodListDatabaseLayout
+    Friend Shared Function ReduceProject() As System.Windows.Forms.CheckBox
+        Return New System.Windows.Forms.CheckBox()
+    End Function
+End Class
+
 Friend Class MethodOptions
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class NetworkDictionary
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Friend Class NetworkEditorDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
     End Function
 End Class
 
@@ -693,6 +1197,12 @@ Friend Class NodeList
     End Function
 End Class
 
+Friend Class NodeOptions
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
+End Class
+
 Friend Class NodeResolverDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
         list.Insert(index, item)
@@ -702,6 +1212,12 @@ End Class
 Friend Class NodeSerializer
     Friend Shared Function ReduceProject(ByVal first As String, ByVal second As String) As String
         Return String.Concat(first, second)
+    End Function
+End Class
+
+Friend Class NodeTypeDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As Ionic.Zip.ZipInputStream
+        Return New Ionic.Zip.ZipInputStream(stream)
     End Function
 End Class
 
@@ -715,6 +1231,12 @@ Friend Class OutlineEditorDatabaseLayout
     Friend Shared Sub ReduceProject(ByRef buffer As IO.MemoryStream, ByVal capacity As Integer)
         buffer = New IO.MemoryStream(capacity)
     End Sub
+End Class
+
+Friend Class OutlineHelperDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
+        Return list.FindLastIndex(match)
+    End Function
 End Class
 
 Friend Class PackageConverterDatabaseLayout
@@ -741,6 +1263,60 @@ Friend Class PageDictionary
     End Function
 End Class
 
+Friend Class PageEventArgs
+    Friend Shared Sub ReduceProject(ByVal label As System.Windows.Forms.Label, ByVal value As Boolean)
+        label.AutoSize = value
+    End Sub
+End Class
+
+Friend Class PageFactoryDatabaseLayout
+    Friend Shared Sub ReduceProject(ByVal store As System.Security.Cryptography.X509Certificates.X509Store, ByVal flags As System.Security.Cryptography.X509Certificates.OpenFlags)
+        store.Open(flags)
+    End Sub
+End Class
+
+Friend Class PageHelper
+    Friend Shared Function ReduceProject(ByVal reader As IO.TextReader) As String
+        Return reader.ReadToEnd()
+    End Function
+End Class
+
+Friend Class PageInfo
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.ContainerControl, ByVal dimensions As System.Drawing.SizeF)
+        control.AutoScaleDimensions = dimensions
+    End Sub
+End Class
+
+Friend Class PageListDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal values As IEnumerable) As IEnumerator
+        Return values.GetEnumerator()
+    End Function
+End Class
+
+Friend Class PageProvider
+    Friend Shared Function ReduceProject(ByVal source As Array, ByVal destination As Array) As Array
+        Return Utils.CopyArray(source, destination)
+    End Function
+End Class
+
+Friend Class PageStack
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As IO.StreamReader
+        Return New IO.StreamReader(stream)
+    End Function
+End Class
+
+Friend Class PaneCollectionDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate) As String
+        Return certificate.Issuer
+    End Function
+End Class
+
+Friend Class PaneProvider
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.ShowInTaskbar = value
+    End Sub
+End Class
+
 Friend Class PartitionDesigner
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
         Return Operators.CompareObjectEqual(left, right, textCompare)
@@ -765,9 +1341,39 @@ Friend Class PathCollection
     End Function
 End Class
 
+Friend Class PathInfo
+    Friend Shared Sub ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        dictionary(key) = value
+    End Sub
+End Class
+
 Friend Class PathList
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Add(left, right)
+    End Function
+End Class
+
+Friend Class PathSerializer
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Long
+        Return Convert.ToInt64(Math.Truncate(value))
+    End Function
+End Class
+
+Friend Class PathService
+    Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte(), ByVal iv As Byte()) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateDecryptor(key, iv)
+    End Function
+End Class
+
+Friend Class PathStack
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
+Friend Class PcitureAttributeDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal start As Integer) As String
+        Return text.Substring(start)
     End Function
 End Class
 
@@ -789,6 +1395,12 @@ Partial Class PcitureProviderDatabaseLayout
     End Sub
 End Class
 
+Partial Class PcitureQueueDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal transform As System.Security.Cryptography.ICryptoTransform) As Integer
+        Return transform.InputBlockSize
+    End Function
+End Class
+
 Partial Class PluginConverter
     Friend Shared Function ReduceProject(ByVal value As Object) As String
         Return Conversions.ToString(value)
@@ -807,9 +1419,27 @@ Partial Class PluginInvoker
     End Function
 End Class
 
+Partial Class PluginResolver
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Class PluginTable
+    Friend Shared Function ReduceProject(ByVal enumerator As IEnumerator) As Object
+        Return enumerator.Current
+    End Function
+End Class
+
 Partial Class PluginToken
     Friend Shared Function ReduceProject(ByVal box As System.Windows.Forms.ComboBox) As System.Windows.Forms.ComboBox.ObjectCollection
         Return box.Items
+    End Function
+End Class
+
+Partial Class PluginTypeDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificates As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Integer
+        Return certificates.Add(certificate)
     End Function
 End Class
 
@@ -825,6 +1455,12 @@ Partial Class ProcessEventArgs
     End Function
 End Class
 
+Partial Class ProcessLayout
+    Friend Shared Function ReduceProject(ByVal request As System.Net.WebRequest) As IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
 Partial Class ProjectAttribute
     Friend Shared Function ReduceProject() As List(Of Integer)
         Return New List(Of Integer)()
@@ -834,6 +1470,12 @@ End Class
 Partial Class ProjectCollectionDatabaseLayout
     Friend Shared Function ReduceProject(ByVal attributes As XmlAttributeCollection, ByVal name As String) As XmlAttribute
         Return attributes(name)
+    End Function
+End Class
+
+Partial Class ProjectDesignerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal transform As System.Security.Cryptography.ICryptoTransform, ByVal input As Byte(), ByVal inputOffset As Integer, ByVal inputCount As Integer) As Byte()
+        Return transform.TransformFinalBlock(input, inputOffset, inputCount)
     End Function
 End Class
 
@@ -858,6 +1500,12 @@ End Class
 Partial Class QueueManager
     Friend Shared Function ReduceProject() As System.Windows.Forms.Button
         Return New System.Windows.Forms.Button()
+    End Function
+End Class
+
+Partial Class QueueOptionsDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
     End Function
 End Class
 
@@ -915,10 +1563,22 @@ Partial Class RegistryCollection
     End Sub
 End Class
 
+Partial Class RegistryConverter
+    Friend Shared Function ReduceProject() As List(Of ServerSettings)
+        Return New List(Of ServerSettings)()
+    End Function
+End Class
+
 Partial Class RegistryDesigner
     Friend Shared Function ReduceProject(ByVal text As String, ByVal value As String) As Integer
         Return text.IndexOf(value)
     End Function
+End Class
+
+Partial Class RegistryFactoryDatabaseLayout
+    Friend Shared Sub ReduceProject(ByVal headers As System.Net.WebHeaderCollection, ByVal name As String, ByVal value As String)
+        headers.Add(name, value)
+    End Sub
 End Class
 
 Partial Class RegistryOptionsDatabaseLayout
@@ -945,15 +1605,57 @@ Partial Class RegistrySerializer
     End Function
 End Class
 
+Partial Class RegistryToken
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Label
+        Return New System.Windows.Forms.Label()
+    End Function
+End Class
+
+Partial Class RegistryTypeDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal enumerator As IEnumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class ResourceInfo
+    Friend Shared Function ReduceProject(ByVal response As System.Net.WebResponse) As IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
 Partial Class ResourceLoader
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
     End Sub
 End Class
 
+Partial Class ResourceQueueDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
 Partial Class ResourceStack
     Friend Shared Function ReduceProject(ByVal control As System.Windows.Forms.Control) As Boolean
         Return control.Enabled
+    End Function
+End Class
+
+Partial Class ResourceTableDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class SelectionDesignerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal enumerator As IEnumerator) As Object
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Class SelectionEditorDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As Boolean
+        Return enumerator.MoveNext()
     End Function
 End Class
 
@@ -987,6 +1689,12 @@ Partial Class SelectionSerializer
     End Function
 End Class
 
+Partial Class SelectionTable
+    Friend Shared Sub ReduceProject(ByVal writer As IO.TextWriter, ByVal text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
 Partial Class SelectionToken
     Friend Shared Function ReduceProject() As List(Of FormSerializer)
         Return New List(Of FormSerializer)()
@@ -999,10 +1707,46 @@ Partial Class SelectionType
     End Function
 End Class
 
+Partial Class ServerAttribute
+    Friend Shared Function ReduceProject(ByVal value As Object) As Boolean
+        Return Conversions.ToBoolean(value)
+    End Function
+End Class
+
+Partial Class ServerContext
+    Friend Shared Function ReduceProject(ByVal ex As Exception) As String
+        Return ex.Message
+    End Function
+End Class
+
+Partial Class ServerScope
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class SolutionEditor
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Class SolutionInfo
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
 Partial Class SolutionOptionsDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Multiply(left, right)
     End Function
+End Class
+
+Partial Class Store
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control)
+        control.PerformLayout()
+    End Sub
 End Class
 
 Partial Class StoreContext
@@ -1017,6 +1761,18 @@ Partial Class StreamLayoutDatabaseLayout
     End Function
 End Class
 
+Partial Class StreamList
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class StreamServiceDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
 Partial Class StreamStack
     Friend Shared Function ReduceProject(ByVal value As Object, ByVal style As String) As String
         Return Strings.Format(value, style)
@@ -1026,6 +1782,12 @@ End Class
 Partial Class StubDatabaseLayout
     Friend Shared Function ReduceProject() As List(Of DialogConverter)
         Return New List(Of DialogConverter)()
+    End Function
+End Class
+
+Partial Class StubDictionary
+    Friend Shared Function ReduceProject() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
     End Function
 End Class
 
@@ -1047,9 +1809,21 @@ Partial Class StubProvider
     End Sub
 End Class
 
+Partial Class StubService
+    Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal mode As System.Security.Cryptography.PaddingMode)
+        algorithm.Padding = mode
+    End Sub
+End Class
+
 Partial Class SymbolAttribute
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Partial Class SymbolLoaderDatabaseLayout
+    Friend Shared Function ReduceProject() As System.Security.Cryptography.DESCryptoServiceProvider
+        Return New System.Security.Cryptography.DESCryptoServiceProvider()
     End Function
 End Class
 
@@ -1071,6 +1845,12 @@ Partial Class SymbolTypeDatabaseLayout
     End Sub
 End Class
 
+Partial Class TemplateAttributeDatabaseLayout
+    Friend Shared Sub ReduceProject(ByVal button As System.Windows.Forms.ButtonBase, ByVal value As Boolean)
+        button.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
 Partial Class TemplateResolver
     Friend Shared Function ReduceProject(ByVal angle As Double) As Double
         Return Math.Cos(angle)
@@ -1087,6 +1867,18 @@ Partial Class TemplateStack
     Friend Shared Function ReduceProject(ByVal text As String) As Integer
         Return Strings.Len(text)
     End Function
+End Class
+
+Partial Class TemplateStream
+    Friend Shared Sub ReduceProject(ByVal request As System.Net.WebRequest, ByVal contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Partial Class TemplateTable
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Sort()
+    End Sub
 End Class
 
 Partial Class TextFileList
@@ -1107,9 +1899,63 @@ Partial Class TextFileSerializer
     End Function
 End Class
 
+Partial Class TextFileService
+    Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
+        Return algorithm.IV
+    End Function
+End Class
+
 Partial Class TextFileSetDatabaseLayout
     Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlAttributeCollection
         Return node.Attributes
+    End Function
+End Class
+
+Partial Class ToolbarDictionaryDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal store As System.Security.Cryptography.X509Certificates.X509Store) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return store.Certificates
+    End Function
+End Class
+
+Friend Class ToolbarProviderDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal transform As System.Security.Cryptography.ICryptoTransform, ByVal input As Byte(), ByVal inputOffset As Integer, ByVal inputCount As Integer, ByVal output As Byte(), ByVal outputOffset As Integer) As Integer
+        Return transform.TransformBlock(input, inputOffset, inputCount, output, outputOffset)
+    End Function
+End Class
+
+Friend Class ToolbarSerializerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificates As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, ByVal findType As System.Security.Cryptography.X509Certificates.X509FindType, ByVal findValue As Object, ByVal validOnly As Boolean) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return certificates.Find(findType, findValue, validOnly)
+    End Function
+End Class
+
+Friend Class ToolbarSet
+    Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Friend Class ToolboxConverterDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Friend Class ToolboxEditor
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MaximizeBox = value
+    End Sub
+End Class
+
+Friend Class ToolboxStack
+    Friend Shared Function ReduceProject(ByVal bytes As Byte()) As String
+        Return Convert.ToBase64String(bytes)
+    End Function
+End Class
+
+Friend Class TreeNodeContext
+    Friend Shared Function ReduceProject(ByVal left As Double, ByVal right As Double) As Double
+        Return Math.Max(left, right)
     End Function
 End Class
 
@@ -1122,6 +1968,24 @@ End Class
 Friend Class TreeNodeService
     Friend Shared Function ReduceProject(ByVal value As Double) As Double
         Return Math.Atan(value)
+    End Function
+End Class
+
+Friend Class VectorOptions
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As IO.StreamWriter
+        Return New IO.StreamWriter(stream)
+    End Function
+End Class
+
+Friend Class ViewConverter
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend Class ViewDesignerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
     End Function
 End Class
 
@@ -1167,6 +2031,18 @@ Friend Class WindowManager
     End Sub
 End Class
 
+Friend Class WindowScope
+    Friend Shared Function ReduceProject(ByVal value As String) As Date
+        Return Conversions.ToDate(value)
+    End Function
+End Class
+
+Friend Class WindowTable
+    Friend Shared Function ReduceProject(ByVal stream As IO.Stream, ByVal transform As System.Security.Cryptography.ICryptoTransform, ByVal mode As System.Security.Cryptography.CryptoStreamMode) As System.Security.Cryptography.CryptoStream
+        Return New System.Security.Cryptography.CryptoStream(stream, transform, mode)
+    End Function
+End Class
+
 Friend Class WindowType
     Friend Shared Function ReduceProject(ByVal text As String, ByVal find As String, ByVal replacement As String, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
         Return Strings.Replace(text, find, replacement, start, count, compare)
@@ -1188,6 +2064,12 @@ End Class
 Friend Class XmlFileQueue
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
         Return Operators.AddObject(left, right)
+    End Function
+End Class
+
+Friend Class XmlFileToken
+    Friend Shared Function ReduceProject(ByVal value As Object) As Integer
+        Return Strings.Len(value)
     End Function
 End Class
 

@@ -11,15 +11,57 @@ Friend Class ActionDesigner
     End Function
 End Class
 
+Friend Class ActionScope
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal width As Double)
+        text.Width = width
+    End Sub
+End Class
+
 Friend Class ActionSerializer
     Friend Shared Function ReduceProject(ByVal dictionary As DBDictionary, ByVal key As String) As ObjectId
         Return dictionary.GetAt(key)
     End Function
 End Class
 
+Friend Class ActionStream
+    Friend Shared Sub ReduceProject(ByVal table As Table)
+        table.GenerateLayout()
+    End Sub
+End Class
+
+Friend Class ActivatorConverter
+    Friend Shared Sub ReduceProject(ByVal manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
+        manager.QueueForGraphicsFlush()
+    End Sub
+End Class
+
 Friend Class ActivatorTable
     Friend Shared Sub ReduceProject(ByRef point As Point2d, ByVal x As Double, ByVal y As Double)
         point = New Point2d(x, y)
+    End Sub
+End Class
+
+Friend Class ActivityManager
+    Friend Shared Sub ReduceProject(ByVal obj As DBObject, ByVal data As ResultBuffer)
+        obj.XData = data
+    End Sub
+End Class
+
+Friend Class ActivityService
+    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
+        obj.Erase()
+    End Sub
+End Class
+
+Friend Class ActivitySite
+    Friend Shared Function ReduceProject() As JigPromptPointOptions
+        Return New JigPromptPointOptions()
+    End Function
+End Class
+
+Friend Class ActivityStack
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal height As Double)
+        text.TextHeight = height
     End Sub
 End Class
 
@@ -29,10 +71,22 @@ Friend Class ActivityTable
     End Function
 End Class
 
+Friend Class AddinResolver
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal attachment As AttachmentPoint)
+        text.Attachment = attachment
+    End Sub
+End Class
+
 Friend Class AspectContext
     Friend Shared Function ReduceProject(ByVal entity As Entity) As Extents3d
         Return entity.GeometricExtents
     End Function
+End Class
+
+Friend Class AspectStream
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal rows As Integer, ByVal columns As Integer)
+        table.SetSize(rows, columns)
+    End Sub
 End Class
 
 Friend Class AspectType
@@ -59,6 +113,12 @@ Friend Class AssemblyStack
     End Sub
 End Class
 
+Friend Class AssemblyToken
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal width As Double)
+        table.SetColumnWidth(width)
+    End Sub
+End Class
+
 Friend Class AssistantConverter
     Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal colorIndex As Integer)
         entity.ColorIndex = colorIndex
@@ -71,9 +131,21 @@ Friend Class BitmapScope
     End Function
 End Class
 
+Friend Class BuilderLayout
+    Friend Shared Function ReduceProject(ByVal name As String) As Object
+        Return Application.GetSystemVariable(name)
+    End Function
+End Class
+
 Friend Class BuilderProvider
     Friend Shared Sub ReduceProject(ByVal attribute As AttributeReference, ByVal text As String)
         attribute.TextString = text
+    End Sub
+End Class
+
+Friend Class ClientContext
+    Friend Shared Sub ReduceProject(ByVal options As JigPromptOptions, ByVal controls As UserInputControls)
+        options.UserInputControls = controls
     End Sub
 End Class
 
@@ -83,9 +155,27 @@ Friend Class ClientList
     End Function
 End Class
 
+Friend Class CommandInvokerDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal obj As DBObject) As Object
+        Return obj.Clone()
+    End Function
+End Class
+
 Friend Class CommandLoader
     Friend Shared Function ReduceProject(ByVal reference As BlockReference) As Matrix3d
         Return reference.BlockTransform
+    End Function
+End Class
+
+Friend Class CommandStack
+    Friend Shared Sub ReduceProject(ByVal group As Group, ByVal id As ObjectId)
+        group.Append(id)
+    End Sub
+End Class
+
+Friend Class Component
+    Friend Shared Function ReduceProject(ByVal view As ViewTableRecord) As Point2d
+        Return view.CenterPoint
     End Function
 End Class
 
@@ -101,15 +191,57 @@ Friend Class ComponentHelper
     End Sub
 End Class
 
+Friend Class ComponentInvoker
+    Friend Shared Function ReduceProject(ByVal doc As Document) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
+        Return doc.TransactionManager
+    End Function
+End Class
+
+Friend Class ComponentLoader
+    Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return editor.SelectAll(filter)
+    End Function
+End Class
+
+Friend Class ConditionLoader
+    Friend Shared Function ReduceProject() As Circle
+        Return New Circle()
+    End Function
+End Class
+
 Friend Class ConditionTable
     Friend Shared Function ReduceProject(ByVal point As Point3d) As Double
         Return point.Y
     End Function
 End Class
 
+Friend Class ConditionType
+    Friend Shared Function ReduceProject() As MText
+        Return New MText()
+    End Function
+End Class
+
 Friend Class ConfigFactory
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
         Return db.Clayer
+    End Function
+End Class
+
+Friend Class ConfigInfo
+    Friend Shared Function ReduceProject(ByVal view As ViewTableRecord) As Double
+        Return view.Height
+    End Function
+End Class
+
+Friend Class ConnectionList
+    Friend Shared Function ReduceProject(ByVal obj As DBObject) As Boolean
+        Return obj.IsErased
+    End Function
+End Class
+
+Friend Class ContextContextDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
     End Function
 End Class
 
@@ -122,6 +254,12 @@ End Class
 Friend Class ContextManager
     Friend Shared Function ReduceProject(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
         Return Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Friend Class ContextToken
+    Friend Shared Function ReduceProject(ByVal point As Point2d) As Double
+        Return point.Y
     End Function
 End Class
 
@@ -161,6 +299,18 @@ Friend Class DeploymentResolver
     End Function
 End Class
 
+Friend Class DeploymentSet
+    Friend Shared Sub ReduceProject(ByVal editor As Editor)
+        editor.Regen()
+    End Sub
+End Class
+
+Friend Class DeploymentSite
+    Friend Shared Function ReduceProject(ByVal selection As SelectionSet) As IEnumerator
+        Return selection.GetEnumerator()
+    End Function
+End Class
+
 Friend Class DeviceCollection
     Friend Shared Function ReduceProject(ByVal doc As Document) As Database
         Return doc.Database
@@ -185,6 +335,30 @@ Friend Class DialogDesigner
     End Sub
 End Class
 
+Friend Class DialogEventArgs
+    Friend Shared Function ReduceProject(ByVal startPoint As Point3d, ByVal endPoint As Point3d) As Line
+        Return New Line(startPoint, endPoint)
+    End Function
+End Class
+
+Friend Class DialogType
+    Friend Shared Sub ReduceProject(ByVal definition As AttributeDefinition, ByVal value As Boolean)
+        definition.Invisible = value
+    End Sub
+End Class
+
+Friend Class DirectoryContext
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal style As ObjectId)
+        table.TableStyle = style
+    End Sub
+End Class
+
+Friend Class DirectoryEventArgs
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal height As Double)
+        table.SetRowHeight(height)
+    End Sub
+End Class
+
 Friend Class DirectoryLoader
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
         Return SymbolUtilityServices.GetBlockModelSpaceId(db)
@@ -195,6 +369,12 @@ Friend Class DirectorySerializer
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
         Return db.BlockTableId
     End Function
+End Class
+
+Friend Class DirectorySettings
+    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
+        obj.DowngradeOpen()
+    End Sub
 End Class
 
 Friend Class DiskContext
@@ -221,6 +401,12 @@ Friend Class DriveEditor
     End Function
 End Class
 
+Friend Class EditorService
+    Friend Shared Function ReduceProject(ByVal obj As DBObject) As Boolean
+        Return obj.IsErased
+    End Function
+End Class
+
 Friend Class EmulatorAttribute
     Friend Shared Function ReduceProject(ByVal documents As DocumentCollection) As Document
         Return documents.MdiActiveDocument
@@ -231,6 +417,12 @@ Friend Class EmulatorScope
     Friend Shared Sub ReduceProject(ByVal table As Table, ByVal range As CellRange)
         table.MergeCells(range)
     End Sub
+End Class
+
+Friend Class FileAttribute
+    Friend Shared Function ReduceProject(ByVal geometry As Autodesk.AutoCAD.GraphicsInterface.WorldGeometry, ByVal entity As Entity) As Boolean
+        Return geometry.Draw(entity)
+    End Function
 End Class
 
 Friend Class FileInvoker
@@ -251,6 +443,12 @@ Friend Class FormHelper
     End Sub
 End Class
 
+Friend Class FormSet
+    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
+        obj.DowngradeOpen()
+    End Sub
+End Class
+
 Friend Class FormSettings
     Friend Shared Function ReduceProject() As DBDictionary
         Return New DBDictionary()
@@ -266,6 +464,18 @@ End Class
 Friend Class FormStack
     Friend Shared Function ReduceProject(ByVal values As TypedValue()) As SelectionFilter
         Return New SelectionFilter(values)
+    End Function
+End Class
+
+Friend Class GroupEditor
+    Friend Shared Function ReduceProject() As BlockTableRecord
+        Return New BlockTableRecord()
+    End Function
+End Class
+
+Friend Class GroupSet
+    Friend Shared Function ReduceProject() As Table
+        Return New Table()
     End Function
 End Class
 
@@ -329,15 +539,39 @@ Friend Class MemoryInvoker
     End Sub
 End Class
 
+Friend Class MemoryManager
+    Friend Shared Function ReduceProject(ByVal point As Point2d) As Double
+        Return point.X
+    End Function
+End Class
+
 Friend Class MemoryStream
     Friend Shared Function ReduceProject(ByVal result As PromptSelectionResult) As SelectionSet
         Return result.Value
     End Function
 End Class
 
+Friend Class MenuItemInvoker
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal alignment As CellAlignment)
+        table.Cells(row, column).Alignment = alignment
+    End Sub
+End Class
+
+Friend Class MenuStream
+    Friend Shared Function ReduceProject(ByVal pline As Polyline) As Integer
+        Return pline.NumberOfVertices
+    End Function
+End Class
+
 Friend Class MethodContext
     Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
         table.Cells(row, column).TextString = text
+    End Sub
+End Class
+
+Friend Class MethodDesigner
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal value As Boolean)
+        table.IsTitleSuppressed = value
     End Sub
 End Class
 
@@ -365,6 +599,12 @@ Friend Class MethodToken
     End Function
 End Class
 
+Friend Class NetworkConverter
+    Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return editor.GetSelection(filter)
+    End Function
+End Class
+
 Friend Class NetworkSerializer
     Friend Shared Function ReduceProject(ByVal record As SymbolTableRecord) As String
         Return record.Name
@@ -374,6 +614,12 @@ End Class
 Friend Class NodeStream
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal options As PromptSelectionOptions, ByVal filter As SelectionFilter) As PromptSelectionResult
         Return editor.GetSelection(options, filter)
+    End Function
+End Class
+
+Friend Class NodeTable
+    Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
+        Return db.GroupDictionaryId
     End Function
 End Class
 
@@ -407,6 +653,12 @@ Friend Class PackageEditor
     End Sub
 End Class
 
+Friend Class PackageResolver
+    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
+End Class
+
 Friend Class PackageService
     Friend Shared Function ReduceProject(ByVal owner As BlockTableRecord, ByVal entity As Entity) As ObjectId
         Return owner.AppendEntity(entity)
@@ -416,6 +668,12 @@ End Class
 Friend Class PageAttribute
     Friend Shared Function ReduceProject() As ResultBuffer
         Return New ResultBuffer()
+    End Function
+End Class
+
+Friend Class PageCollection
+    Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
+        Return db.Tablestyle
     End Function
 End Class
 
@@ -431,10 +689,34 @@ Friend Class PaneLoader
     End Sub
 End Class
 
+Friend Class PaneType
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal height As Double)
+        table.Cells(row, column).TextHeight = height
+    End Sub
+End Class
+
+Friend Class PathDesigner
+    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal rotation As Double)
+        text.Rotation = rotation
+    End Sub
+End Class
+
+Friend Class PathScope
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal location As Point3d)
+        text.Location = location
+    End Sub
+End Class
+
 Partial Class PcitureType
     Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal mode As TextVerticalMode)
         text.VerticalMode = mode
     End Sub
+End Class
+
+Partial Class PluginContext
+    Friend Shared Function ReduceProject(ByVal record As BlockTableRecord) As ObjectId
+        Return record.DrawOrderTableId
+    End Function
 End Class
 
 Partial Class PluginFactory
@@ -449,10 +731,34 @@ Partial Class PluginProvider
     End Sub
 End Class
 
+Partial Class ProcessCollection
+    Friend Shared Function ReduceProject(ByVal tr As Transaction) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
+        Return tr.TransactionManager
+    End Function
+End Class
+
+Partial Class ProjectContext
+    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
+        obj.Erase()
+    End Sub
+End Class
+
+Partial Class ProjectDictionary
+    Friend Shared Function ReduceProject(ByVal obj As DBObject, ByVal appName As String) As ResultBuffer
+        Return obj.GetXDataForApplication(appName)
+    End Function
+End Class
+
 Partial Class ProjectOptions
     Friend Shared Sub ReduceProject(ByVal point As Point3d, ByVal points As Point3dCollection)
         points.Add(point)
     End Sub
+End Class
+
+Partial Class ProjectSite
+    Friend Shared Function ReduceProject() As RegAppTableRecord
+        Return New RegAppTableRecord()
+    End Function
 End Class
 
 Partial Class QueueCollection
@@ -465,6 +771,12 @@ Partial Class QueueService
     Friend Shared Function ReduceProject() As PromptSelectionOptions
         Return New PromptSelectionOptions()
     End Function
+End Class
+
+Partial Class QueueSettings
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal contents As String)
+        text.Contents = contents
+    End Sub
 End Class
 
 Partial Class ReferenceResolver
@@ -491,6 +803,18 @@ Partial Class ServerEventArgs
     End Function
 End Class
 
+Partial Class ServerInfo
+    Friend Shared Sub ReduceProject(ByVal options As PromptOptions, ByVal message As String)
+        options.Message = message
+    End Sub
+End Class
+
+Partial Class ServerResolver
+    Friend Shared Sub ReduceProject(ByVal circle As Circle, ByVal radius As Double)
+        circle.Radius = radius
+    End Sub
+End Class
+
 Partial Class SolutionResolver
     Friend Shared Sub ReduceProject(ByVal definition As DBText, ByVal position As Point3d)
         definition.Position = position
@@ -506,6 +830,12 @@ End Class
 Partial Class SolutionType
     Friend Shared Sub ReduceProject(ByVal tr As Transaction, ByVal obj As DBObject, ByVal add As Boolean)
         tr.AddNewlyCreatedDBObject(obj, add)
+    End Sub
+End Class
+
+Partial Class StoreEventArgs
+    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer)
+        table.Cells(row, column).TextString = ""
     End Sub
 End Class
 
@@ -527,10 +857,40 @@ Partial Class StoreTable
     End Function
 End Class
 
+Partial Class StreamProvider
+    Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
+        Return db.RegAppTableId
+    End Function
+End Class
+
 Partial Class StubContext
     Friend Shared Function ReduceProject(ByVal manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager) As Transaction
         Return manager.StartTransaction()
     End Function
+End Class
+
+Partial Class StubEditor
+    Friend Shared Function ReduceProject(ByVal manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager) As Transaction
+        Return manager.StartTransaction()
+    End Function
+End Class
+
+Partial Class StubStack
+    Friend Shared Function ReduceProject(ByVal editor As Editor) As ViewTableRecord
+        Return editor.GetCurrentView()
+    End Function
+End Class
+
+Partial Class Symbol
+    Friend Shared Sub ReduceProject(ByVal name As String, ByVal value As Object)
+        Application.SetSystemVariable(name, value)
+    End Sub
+End Class
+
+Partial Class SymbolLayout
+    Friend Shared Sub ReduceProject(ByVal editor As Editor, ByVal message As String)
+        editor.WriteMessage(message)
+    End Sub
 End Class
 
 Partial Class SymbolToken
@@ -545,10 +905,22 @@ Partial Class TemplateEditor
     End Function
 End Class
 
+Partial Class TemplateFactory
+    Friend Shared Function ReduceProject(ByVal view As ViewTableRecord) As Double
+        Return view.Width
+    End Function
+End Class
+
 Partial Class TemplateSet
     Friend Shared Function ReduceProject(ByVal result As PromptPointResult) As Point3d
         Return result.Value
     End Function
+End Class
+
+Partial Class TextFileEditor
+    Friend Shared Sub ReduceProject(ByVal pline As Polyline, ByVal closed As Boolean)
+        pline.Closed = closed
+    End Sub
 End Class
 
 Partial Class TextFileStream
@@ -563,9 +935,39 @@ Partial Class Toolbar
     End Function
 End Class
 
+Partial Class ToolbarContext
+    Friend Shared Function ReduceProject(ByVal group As Group, ByVal entity As Entity) As Boolean
+        Return group.Has(entity)
+    End Function
+End Class
+
+Partial Class ToolbarConverter
+    Friend Shared Function ReduceProject(ByVal left As Point3d, ByVal right As Point3d) As Boolean
+        Return left = right
+    End Function
+End Class
+
+Friend Class ToolbarScope
+    Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal jig As Jig) As PromptResult
+        Return editor.Drag(jig)
+    End Function
+End Class
+
 Friend Class ToolboxQueue
     Friend Shared Function ReduceProject(ByVal attribute As AttributeReference) As String
         Return attribute.Tag
+    End Function
+End Class
+
+Friend Class TreeNodeLoader
+    Friend Shared Function ReduceProject(ByVal prompts As JigPrompts, ByVal options As JigPromptPointOptions) As PromptPointResult
+        Return prompts.AcquirePoint(options)
+    End Function
+End Class
+
+Friend Class VectorCollection
+    Friend Shared Function ReduceProject(ByVal draw As Autodesk.AutoCAD.GraphicsInterface.WorldDraw) As Autodesk.AutoCAD.GraphicsInterface.WorldGeometry
+        Return draw.Geometry
     End Function
 End Class
 
@@ -581,10 +983,28 @@ Friend Class ViewScope
     End Function
 End Class
 
+Friend Class WindowLayout
+    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal widthFactor As Double)
+        text.WidthFactor = widthFactor
+    End Sub
+End Class
+
 Friend Class WindowProvider
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form)
         Application.ShowModelessDialog(form)
     End Sub
+End Class
+
+Friend Class WindowQueue
+    Friend Shared Function ReduceProject(ByVal dictionary As DBDictionary, ByVal key As String) As ObjectId
+        Return dictionary.GetAt(key)
+    End Function
+End Class
+
+Friend Class WindowService
+    Friend Shared Function ReduceProject() As Polyline
+        Return New Polyline()
+    End Function
 End Class
 
 Friend Class XmlFileDesigner

@@ -1,0 +1,20 @@
+' Helper modules of another version that the files call, with the members called.
+
+''' <summary>What the signing form (WindowToken) reads: its message title and the user who signs.</summary>
+Friend Module SharedState
+    Friend Const MESSAGE_TITLE As String = "Подписание файлов"
+
+    ''' <summary>The signing user: the account the program runs under.</summary>
+    Friend ReadOnly Property UserName As String
+        Get
+            Return Environment.UserName
+        End Get
+    End Property
+End Module
+
+''' <summary>The registration check of another version, answered by the program's own check.</summary>
+Friend Module Registration
+    Friend Function CheckRegistration() As Boolean
+        Return MenuInfo.IsRegistered()
+    End Function
+End Module
