@@ -49,3 +49,10 @@ Partial Public Class ControlConverter
         Return New ProjectService()
     End Function
 End Class
+
+''' <summary>The registration check of another version, answered by the program's own check.</summary>
+Friend Module Registration
+    Friend Function CheckRegistration() As Boolean
+        Return MenuInfo.IsRegistered()
+    End Function
+End Module

@@ -11,10 +11,3 @@ Friend Module SharedState
         End Get
     End Property
 End Module
-
-''' <summary>The registration check of another version, answered by the program's own check.</summary>
-Friend Module Registration
-    Friend Function CheckRegistration() As Boolean
-        Return MenuInfo.IsRegistered()
-    End Function
-End Module

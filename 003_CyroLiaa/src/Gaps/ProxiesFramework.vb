@@ -807,12 +807,6 @@ Friend Class DriveDesigner
     End Function
 End Class
 
-Friend Class DriveDictionary
-    Friend Shared Function ReduceProject() As List(Of WindowSite)
-        Return New List(Of WindowSite)()
-    End Function
-End Class
-
 Friend Class DriveFactory
     Friend Shared Function ReduceProject(ByVal text As String, ByVal value As String) As Integer
         Return text.IndexOf(value)
@@ -1776,12 +1770,6 @@ End Class
 Partial Class StreamStack
     Friend Shared Function ReduceProject(ByVal value As Object, ByVal style As String) As String
         Return Strings.Format(value, style)
-    End Function
-End Class
-
-Partial Class StubDatabaseLayout
-    Friend Shared Function ReduceProject() As List(Of DialogConverter)
-        Return New List(Of DialogConverter)()
     End Function
 End Class
 

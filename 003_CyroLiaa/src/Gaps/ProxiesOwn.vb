@@ -1,0 +1,13 @@
+' Proxies that stand for framework members on lists of the part's own types.
+
+Friend Class DriveDictionary
+    Friend Shared Function ReduceProject() As List(Of WindowSite)
+        Return New List(Of WindowSite)()
+    End Function
+End Class
+
+Partial Class StubDatabaseLayout
+    Friend Shared Function ReduceProject() As List(Of NodeDictionary.DialogConverter)
+        Return New List(Of NodeDictionary.DialogConverter)()
+    End Function
+End Class
