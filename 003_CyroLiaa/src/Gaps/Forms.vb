@@ -49,3 +49,30 @@ Friend Class DeviceConverter
         Throw New NotSupportedException("Rumb_clean_param")
     End Sub
 End Class
+
+''' <summary>The progress window of long jobs: a bar, and a Cancel button that sets ve.</summary>
+Friend Class SymbolContext
+    Inherits System.Windows.Forms.Form
+    Friend ve As Boolean
+    Private ReadOnly bar As System.Windows.Forms.ProgressBar
+    Private WithEvents CancelButton1 As System.Windows.Forms.Button
+
+    Public Sub New()
+        bar = New System.Windows.Forms.ProgressBar With {.Dock = System.Windows.Forms.DockStyle.Top}
+        CancelButton1 = New System.Windows.Forms.Button With {.Text = "Cancel", .Dock = System.Windows.Forms.DockStyle.Bottom}
+        Controls.Add(bar)
+        Controls.Add(CancelButton1)
+        FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        ClientSize = New System.Drawing.Size(320, 60)
+    End Sub
+
+    ''' <summary>The progress bar.</summary>
+    Friend Function CloneMemory() As System.Windows.Forms.ProgressBar
+        Return bar
+    End Function
+
+    Private Sub CancelButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CancelButton1.Click
+        ve = True
+    End Sub
+End Class

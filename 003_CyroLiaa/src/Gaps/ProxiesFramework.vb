@@ -171,6 +171,12 @@ Friend Class AspectSet
     End Function
 End Class
 
+Friend Class AspectSite
+    Friend Shared Function ReduceProject(ByVal color As Integer) As Integer
+        Return Information.QBColor(color)
+    End Function
+End Class
+
 Friend Class AspectStack
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
@@ -723,6 +729,12 @@ Friend Class DiskFactory
     End Sub
 End Class
 
+Friend Class DiskHelper
+    Friend Shared Sub ReduceProject(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Minimum = value
+    End Sub
+End Class
+
 Friend Class DiskList
     Friend Shared Function ReduceProject(ByVal value As Object) As Double
         Return Conversions.ToDouble(value)
@@ -969,6 +981,12 @@ Friend Class GroupConverter
     End Function
 End Class
 
+Friend Class GroupEventArgs
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
 Friend Class GroupFactory
     Friend Shared Sub ReduceProject(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
         NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
@@ -1162,8 +1180,8 @@ Friend Class NodeAttribute
 End Class
 
 Friend Class NodeCollectionDatabaseLayout
-    Friend Shared Function ReduceProject(ByVal values As Array, ByVal index As Integer) As Object
-        Return values.GetValue(index)
+    Friend Shared Function ReduceProject(ByVal values As IList, ByVal index As Integer) As Object
+        Return values(index)
     End Function
 End Class
 
@@ -1248,6 +1266,12 @@ End Class
 Friend Class PackageLoader
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
         list.AddRange(items)
+    End Sub
+End Class
+
+Friend Class PackageOptions
+    Friend Shared Sub ReduceProject(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Value = value
     End Sub
 End Class
 
@@ -1836,6 +1860,12 @@ End Class
 Partial Class TemplateAttributeDatabaseLayout
     Friend Shared Sub ReduceProject(ByVal button As System.Windows.Forms.ButtonBase, ByVal value As Boolean)
         button.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
+Partial Class TemplateDictionary
+    Friend Shared Sub ReduceProject(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Maximum = value
     End Sub
 End Class
 

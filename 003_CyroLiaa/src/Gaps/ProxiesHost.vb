@@ -23,12 +23,6 @@ Friend Class ActionSerializer
     End Function
 End Class
 
-Friend Class ActionStream
-    Friend Shared Sub ReduceProject(ByVal table As Table)
-        table.GenerateLayout()
-    End Sub
-End Class
-
 Friend Class ActivatorConverter
     Friend Shared Sub ReduceProject(ByVal manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
         manager.QueueForGraphicsFlush()
@@ -83,12 +77,6 @@ Friend Class AspectContext
     End Function
 End Class
 
-Friend Class AspectStream
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal rows As Integer, ByVal columns As Integer)
-        table.SetSize(rows, columns)
-    End Sub
-End Class
-
 Friend Class AspectType
     Friend Shared Function ReduceProject() As DocumentCollection
         Return Application.DocumentManager
@@ -113,12 +101,6 @@ Friend Class AssemblyStack
     End Sub
 End Class
 
-Friend Class AssemblyToken
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal width As Double)
-        table.SetColumnWidth(width)
-    End Sub
-End Class
-
 Friend Class AssistantConverter
     Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal colorIndex As Integer)
         entity.ColorIndex = colorIndex
@@ -140,6 +122,9 @@ End Class
 Friend Class BuilderProvider
     Friend Shared Sub ReduceProject(ByVal attribute As AttributeReference, ByVal text As String)
         attribute.TextString = text
+    End Sub
+    Friend Shared Sub ReduceProject(ByVal definition As AttributeDefinition, ByVal text As String)
+        definition.TextString = text
     End Sub
 End Class
 
@@ -297,6 +282,9 @@ Friend Class DeploymentResolver
     Friend Shared Function ReduceProject(ByVal result As PromptResult) As PromptStatus
         Return result.Status
     End Function
+    Friend Shared Function ReduceProject(ByVal result As PromptSelectionResult) As PromptStatus
+        Return result.Status
+    End Function
 End Class
 
 Friend Class DeploymentSet
@@ -347,18 +335,6 @@ Friend Class DialogType
     End Sub
 End Class
 
-Friend Class DirectoryContext
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal style As ObjectId)
-        table.TableStyle = style
-    End Sub
-End Class
-
-Friend Class DirectoryEventArgs
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal height As Double)
-        table.SetRowHeight(height)
-    End Sub
-End Class
-
 Friend Class DirectoryLoader
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
         Return SymbolUtilityServices.GetBlockModelSpaceId(db)
@@ -378,7 +354,7 @@ Friend Class DirectorySettings
 End Class
 
 Friend Class DiskContext
-    Friend Shared Function ReduceProject(ByVal table As SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
+    Friend Shared Function ReduceProject(ByVal table As Autodesk.AutoCAD.DatabaseServices.SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
         Return table.Add(record)
     End Function
 End Class
@@ -411,12 +387,6 @@ Friend Class EmulatorAttribute
     Friend Shared Function ReduceProject(ByVal documents As DocumentCollection) As Document
         Return documents.MdiActiveDocument
     End Function
-End Class
-
-Friend Class EmulatorScope
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal range As CellRange)
-        table.MergeCells(range)
-    End Sub
 End Class
 
 Friend Class FileAttribute
@@ -455,12 +425,6 @@ Friend Class FormSettings
     End Function
 End Class
 
-Friend Class FormSite
-    Friend Shared Function ReduceProject(ByVal table As Table) As RowsCollection
-        Return table.Rows
-    End Function
-End Class
-
 Friend Class FormStack
     Friend Shared Function ReduceProject(ByVal values As TypedValue()) As SelectionFilter
         Return New SelectionFilter(values)
@@ -470,12 +434,6 @@ End Class
 Friend Class GroupEditor
     Friend Shared Function ReduceProject() As BlockTableRecord
         Return New BlockTableRecord()
-    End Function
-End Class
-
-Friend Class GroupSet
-    Friend Shared Function ReduceProject() As Table
-        Return New Table()
     End Function
 End Class
 
@@ -504,7 +462,7 @@ Friend Class IconResolver
 End Class
 
 Friend Class ImageSite
-    Friend Shared Function ReduceProject(ByVal table As SymbolTable, ByVal name As String) As ObjectId
+    Friend Shared Function ReduceProject(ByVal table As Autodesk.AutoCAD.DatabaseServices.SymbolTable, ByVal name As String) As ObjectId
         Return table(name)
     End Function
 End Class
@@ -551,28 +509,10 @@ Friend Class MemoryStream
     End Function
 End Class
 
-Friend Class MenuItemInvoker
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal alignment As CellAlignment)
-        table.Cells(row, column).Alignment = alignment
-    End Sub
-End Class
-
 Friend Class MenuStream
     Friend Shared Function ReduceProject(ByVal pline As Polyline) As Integer
         Return pline.NumberOfVertices
     End Function
-End Class
-
-Friend Class MethodContext
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
-        table.Cells(row, column).TextString = text
-    End Sub
-End Class
-
-Friend Class MethodDesigner
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal value As Boolean)
-        table.IsTitleSuppressed = value
-    End Sub
 End Class
 
 Friend Class MethodHelper
@@ -591,12 +531,6 @@ Friend Class MethodSite
     Friend Shared Sub ReduceProject(ByVal buffer As ResultBuffer, ByVal value As TypedValue)
         buffer.Add(value)
     End Sub
-End Class
-
-Friend Class MethodToken
-    Friend Shared Function ReduceProject(ByVal rows As RowsCollection, ByVal index As Integer) As Row
-        Return rows(index)
-    End Function
 End Class
 
 Friend Class NetworkConverter
@@ -629,10 +563,10 @@ Friend Class OptionsDictionary
     End Function
 End Class
 
-Friend Class OptionsToken
-    Friend Shared Sub ReduceProject(ByVal row As Row, ByVal height As Double)
-        row.Height = height
-    End Sub
+Friend Class OutlineInvoker
+    Friend Shared Function ReduceProject() As LayerTableRecord
+        Return New LayerTableRecord()
+    End Function
 End Class
 
 Friend Class OutlineList
@@ -686,12 +620,6 @@ End Class
 Friend Class PaneLoader
     Friend Shared Sub ReduceProject(ByVal circle As Circle, ByVal center As Point3d)
         circle.Center = center
-    End Sub
-End Class
-
-Friend Class PaneType
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal height As Double)
-        table.Cells(row, column).TextHeight = height
     End Sub
 End Class
 
@@ -797,6 +725,12 @@ Partial Class ResourceDesigner
     End Function
 End Class
 
+Partial Class ResourceManager
+    Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal value As Boolean)
+        record.IsFrozen = value
+    End Sub
+End Class
+
 Partial Class ServerEventArgs
     Friend Shared Function ReduceProject(ByVal group As Group) As ObjectId()
         Return group.GetAllEntityIds()
@@ -821,21 +755,9 @@ Partial Class SolutionResolver
     End Sub
 End Class
 
-Partial Class SolutionSet
-    Friend Shared Function ReduceProject(ByVal table As Table, ByVal topRow As Integer, ByVal leftColumn As Integer, ByVal bottomRow As Integer, ByVal rightColumn As Integer) As CellRange
-        Return CellRange.Create(table, topRow, leftColumn, bottomRow, rightColumn)
-    End Function
-End Class
-
 Partial Class SolutionType
     Friend Shared Sub ReduceProject(ByVal tr As Transaction, ByVal obj As DBObject, ByVal add As Boolean)
         tr.AddNewlyCreatedDBObject(obj, add)
-    End Sub
-End Class
-
-Partial Class StoreEventArgs
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer)
-        table.Cells(row, column).TextString = ""
     End Sub
 End Class
 
@@ -923,15 +845,12 @@ Partial Class TextFileEditor
     End Sub
 End Class
 
-Partial Class TextFileStream
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
-        table.Cells(row, column).TextString = text
-    End Sub
-End Class
-
 Partial Class Toolbar
     Friend Shared Function ReduceProject(ByVal definition As AttributeDefinition) As String
         Return definition.Tag
+    End Function
+    Friend Shared Function ReduceProject(ByVal reference As AttributeReference) As String
+        Return reference.Tag
     End Function
 End Class
 
@@ -1008,7 +927,7 @@ Friend Class WindowService
 End Class
 
 Friend Class XmlFileDesigner
-    Friend Shared Function ReduceProject(ByVal table As SymbolTable, ByVal name As String) As Boolean
+    Friend Shared Function ReduceProject(ByVal table As Autodesk.AutoCAD.DatabaseServices.SymbolTable, ByVal name As String) As Boolean
         Return table.Has(name)
     End Function
 End Class

@@ -34,9 +34,6 @@ End Structure
 Public Structure AssistantSettings
 End Structure
 
-Friend Class SymbolContext
-End Class
-
 Public Class EditorEditor
 End Class
 

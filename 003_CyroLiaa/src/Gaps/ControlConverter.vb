@@ -1,0 +1,79 @@
+' Builder.fe, the object of another version whose helpers this version keeps in the module NodeInfo: each member
+' called hands on to the NodeInfo function of the same shape. Members with no counterpart in the project throw,
+' naming themselves.
+Partial Public Class ControlConverter
+    ''' <summary>The number a label stands for (NodeInfo.abh).</summary>
+    Public Function ReduceProject(ByVal text As String) As Double
+        Return NodeInfo.abh(text)
+    End Function
+
+    ''' <summary>The digits of a label joined into a number (NodeInfo.ReduceProject(String)).</summary>
+    Public Function aaq(ByVal text As String) As Integer
+        Return NodeInfo.ReduceProject(text)
+    End Function
+
+    ''' <summary>The area sum of an outline (NodeInfo.abf).</summary>
+    Public Function aap(ByVal points As List(Of FormSerializer)) As Double
+        Return NodeInfo.abf(points)
+    End Function
+
+    Public Function ReduceProject(ByVal point As FormSerializer, ByVal points As List(Of FormSerializer)) As Integer
+        Return NodeInfo.ReduceProject(point, points)
+    End Function
+
+    Public Function ReduceProject(ByVal sites As List(Of WindowSite), ByVal key As Integer) As List(Of WindowSite)
+        Return NodeInfo.ReduceProject(sites, key)
+    End Function
+
+    ''' <summary>The outline rotated to start at index (NodeInfo.ReduceProject(List, Integer)).</summary>
+    Public Function ReduceProject(ByVal points As List(Of FormSerializer), ByVal index As Integer) As List(Of FormSerializer)
+        Return NodeInfo.ReduceProject(points, index)
+    End Function
+
+    ''' <summary>Whether the polygon holds the point (NodeInfo.ReduceProject(FormSerializer(), Double, Double)).</summary>
+    Public Function ReduceProject(ByVal polygon As FormSerializer(), ByVal x As Double, ByVal y As Double) As Boolean
+        Return NodeInfo.ReduceProject(polygon, x, y)
+    End Function
+
+    ''' <summary>The index of the first point at the vertex's place, or -1.</summary>
+    Public Function OrderBookmark(ByVal points As List(Of FormSerializer), ByVal vertex As FormSerializer) As Long
+        Return points.FindIndex(Function(p) p.lockInitialized = vertex.lockInitialized AndAlso p.windowCollection = vertex.windowCollection)
+    End Function
+
+    Public Function ReduceProject(ByVal points As List(Of FormSerializer), ByVal vertex As FormSerializer) As Long
+        Return OrderBookmark(points, vertex)
+    End Function
+
+    ''' <summary>Whether a point of the list already carries the number.</summary>
+    Public Function ReduceProject(ByVal points As List(Of FormSerializer), ByVal number As Long) As Boolean
+        Return points.Exists(Function(p) p.au = CStr(number))
+    End Function
+
+    Public Function aao() As Integer
+        Throw New NotSupportedException("ControlConverter.aao")
+    End Function
+
+    Public Function ReduceProject(ByVal points As List(Of FormSerializer)) As Integer
+        Throw New NotSupportedException("ControlConverter.ReduceProject(points)")
+    End Function
+
+    Public Function ReduceProject(ByVal text As String, ByVal tag As String) As Integer
+        Throw New NotSupportedException("ControlConverter.ReduceProject(text, tag)")
+    End Function
+
+    Public Function ReduceProject(ByVal vertex As FormSerializer, ByVal nextVertex As FormSerializer, ByVal points As List(Of FormSerializer), ByVal mode As String) As Boolean
+        Throw New NotSupportedException("ControlConverter.ReduceProject(vertex, nextVertex, points, mode)")
+    End Function
+
+    Public Function ReduceProject(ByVal points As List(Of FormSerializer), ByVal color As Integer, ByVal renumbered As Object, ByVal start As Integer, ByVal flag As Boolean) As Integer
+        Throw New NotSupportedException("ControlConverter.ReduceProject(points, color, renumbered, start, flag)")
+    End Function
+
+    Public Sub ReduceProject(ByVal distances As Double(), ByVal points As FormSerializer(), ByVal first As Long, ByVal last As Long)
+        Throw New NotSupportedException("ControlConverter.ReduceProject(distances, points, first, last)")
+    End Sub
+
+    Public Sub ReduceProject(ByVal offsets As List(Of Double), ByRef points As FormSerializer(), ByRef distances As Double(), ByVal distance As Double, ByVal startPoint As FormSerializer, ByVal nextPoint As FormSerializer)
+        Throw New NotSupportedException("ControlConverter.ReduceProject(offsets, points, distances, distance, start, next)")
+    End Sub
+End Class
