@@ -1,0 +1,334 @@
+' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Class DialogSite
+    Friend Function UnregisterProject() As System.Windows.Forms.Button
+        Return CommandButton2
+    End Function
+
+    Friend Property wl As List(Of ObjectId)
+        Get
+            Return selSet
+        End Get
+        Set(ByVal value As List(Of ObjectId))
+            selSet = value
+        End Set
+    End Property
+
+    Friend Property wm As Boolean
+        Get
+            Return OK
+        End Get
+        Set(ByVal value As Boolean)
+            OK = value
+        End Set
+    End Property
+
+    Friend Property wn As Boolean
+        Get
+            Return IsCmdDiesel
+        End Get
+        Set(ByVal value As Boolean)
+            IsCmdDiesel = value
+        End Set
+    End Property
+
+    Friend Property wo As Boolean
+        Get
+            Return IsCmdPlusbuss
+        End Get
+        Set(ByVal value As Boolean)
+            IsCmdPlusbuss = value
+        End Set
+    End Property
+
+    Friend Property wp As String
+        Get
+            Return CWriter
+        End Get
+        Set(ByVal value As String)
+            CWriter = value
+        End Set
+    End Property
+
+End Class
+
+Partial Class MethodLayout
+    Friend Function ReduceProject() As System.Windows.Forms.TextBox
+        Return txtXmlArea
+    End Function
+
+    Friend Property iw As Double
+        Get
+            Return LevelHeight
+        End Get
+        Set(ByVal value As Double)
+            LevelHeight = value
+        End Set
+    End Property
+
+    Friend Property ix As Boolean
+        Get
+            Return DynamicPreview
+        End Get
+        Set(ByVal value As Boolean)
+            DynamicPreview = value
+        End Set
+    End Property
+
+    Friend Property iy As WindowSite
+        Get
+            Return TargetWindowSite
+        End Get
+        Set(ByVal value As WindowSite)
+            TargetWindowSite = value
+        End Set
+    End Property
+
+    Friend Property jb As List(Of Integer)
+        Get
+            Return LineCollection
+        End Get
+        Set(ByVal value As List(Of Integer))
+            LineCollection = value
+        End Set
+    End Property
+
+    Friend Property jc As Boolean
+        Get
+            Return isCancelWindowMoved
+        End Get
+        Set(ByVal value As Boolean)
+            isCancelWindowMoved = value
+        End Set
+    End Property
+
+End Class
+
+Partial Class EmulatorSettings
+    Friend Function AttachComponent() As System.Windows.Forms.TextBox
+        Return TextBox1
+    End Function
+
+    Friend Function DisableServer() As System.Windows.Forms.TextBox
+        Return txtAngle
+    End Function
+
+    Friend Function FormatActivator() As System.Windows.Forms.TextBox
+        Return txtXmlArea
+    End Function
+
+    Friend Function RebuildGroup() As System.Windows.Forms.CheckBox
+        Return CheckBox1
+    End Function
+
+    Friend Function ViewXmlFile() As System.Windows.Forms.ComboBox
+        Return ComboBox1
+    End Function
+
+    Friend Property hy As WindowSite
+        Get
+            Return site
+        End Get
+        Set(ByVal value As WindowSite)
+            site = value
+        End Set
+    End Property
+
+    Friend Property hz As List(Of Integer)
+        Get
+            Return orderList
+        End Get
+        Set(ByVal value As List(Of Integer))
+            orderList = value
+        End Set
+    End Property
+
+End Class
+
+Partial Class PartitionEditor
+    Friend Function BuildActivator() As System.Windows.Forms.CheckBox
+        Return chkWithoutNumer
+    End Function
+
+    Friend Function BuildSelection() As System.Windows.Forms.CheckBox
+        Return CheckBox2
+    End Function
+
+    Friend Function ChangeReference() As System.Windows.Forms.RadioButton
+        Return rbtNewXdata
+    End Function
+
+    Friend Function ExitWindow() As System.Windows.Forms.CheckBox
+        Return chkNumberChange
+    End Function
+
+    Friend Function FormatGroup() As System.Windows.Forms.RadioButton
+        Return rbtNoDelXdata
+    End Function
+
+    Friend Function GenerateDialog() As System.Windows.Forms.CheckBox
+        Return chkDelOtherBlocks
+    End Function
+
+    Friend Function InsertTextFile() As System.Windows.Forms.TextBox
+        Return txtNumbers
+    End Function
+
+    Friend Function LoadMethod() As System.Windows.Forms.RadioButton
+        Return rbtExistXdata
+    End Function
+
+    Friend Function OrderMethod() As System.Windows.Forms.CheckBox
+        Return chkNumeration
+    End Function
+
+    Friend Function OrderStream() As System.Windows.Forms.CheckBox
+        Return chkRename
+    End Function
+
+    Friend Function PrintTextFile() As System.Windows.Forms.TextBox
+        Return TextBox2
+    End Function
+
+    Friend Function ResolveConfig() As System.Windows.Forms.CheckBox
+        Return chkAllWithoutN
+    End Function
+
+    Friend Function UncheckView() As System.Windows.Forms.ComboBox
+        Return cboNumbers
+    End Function
+
+    Friend Function UnregisterProject() As System.Windows.Forms.ComboBox
+        Return TypeParcel
+    End Function
+
+    Friend Property zf As Boolean
+        Get
+            Return IsAccepted
+        End Get
+        Set(ByVal value As Boolean)
+            IsAccepted = value
+        End Set
+    End Property
+
+    Friend Property zg As Boolean
+        Get
+            Return RenameObjects
+        End Get
+        Set(ByVal value As Boolean)
+            RenameObjects = value
+        End Set
+    End Property
+
+    Friend Property zh As Boolean
+        Get
+            Return InteractiveNumbering
+        End Get
+        Set(ByVal value As Boolean)
+            InteractiveNumbering = value
+        End Set
+    End Property
+
+End Class
+
+Partial Class MethodQueue
+    Friend Function BuildSelection() As System.Windows.Forms.CheckBox
+        Return chkRenameBlock
+    End Function
+
+    Friend Function DeployNode() As System.Windows.Forms.CheckBox
+        Return chkCreateOZ
+    End Function
+
+    Friend Function DisposeResource() As System.Windows.Forms.CheckBox
+        Return chkCreateParcel
+    End Function
+
+    Friend Function FormatActivator() As System.Windows.Forms.CheckBox
+        Return chkCreateOks
+    End Function
+
+    Friend Function InsertOutline() As System.Windows.Forms.CheckBox
+        Return chkCreateKD
+    End Function
+
+    Friend Function UncheckControl() As System.Windows.Forms.CheckBox
+        Return chkCraeteBlock
+    End Function
+
+    Friend Property qs As System.Windows.Rect
+        Get
+            Return mapExt
+        End Get
+        Set(ByVal value As System.Windows.Rect)
+            mapExt = value
+        End Set
+    End Property
+
+End Class
+
+Partial Class DockingPaneFactory
+    Friend Function DeployNode() As System.Windows.Forms.CheckBox
+        Return chkCraeteBlock
+    End Function
+
+    Friend Function DisableServer() As System.Windows.Forms.CheckBox
+        Return chkRenameBlock
+    End Function
+
+    Friend Property yg As System.Windows.Rect
+        Get
+            Return dwgRect
+        End Get
+        Set(ByVal value As System.Windows.Rect)
+            dwgRect = value
+        End Set
+    End Property
+
+End Class
+
+Partial Class ConnectionContext
+    Friend Function BuildActivator() As System.Windows.Forms.TextBox
+        Return txtAngle2
+    End Function
+
+    Friend Function DetachFunction() As System.Windows.Forms.TextBox
+        Return TextBox1
+    End Function
+
+    Friend Function DisableServer() As System.Windows.Forms.TextBox
+        Return txtAngleParall
+    End Function
+
+    Friend Function EditPane() As System.Windows.Forms.TextBox
+        Return txtDistance
+    End Function
+
+    Friend Function FormatActivator() As System.Windows.Forms.TextBox
+        Return txtXmlArea
+    End Function
+
+    Friend Function InsertOutline() As System.Windows.Forms.CheckBox
+        Return CheckBox1
+    End Function
+
+    Friend Property hc As WindowSite
+        Get
+            Return placeForm
+        End Get
+        Set(ByVal value As WindowSite)
+            placeForm = value
+        End Set
+    End Property
+
+    Friend Property hd As List(Of Integer)
+        Get
+            Return numVertexArray
+        End Get
+        Set(ByVal value As List(Of Integer))
+            numVertexArray = value
+        End Set
+    End Property
+
+End Class
