@@ -8,7 +8,7 @@ Module AssistantCollection
     ''' a constant and is reassigned only when the layer already exists; creating a new layer leaves
     ''' it at the starting value.
     ''' </summary>
-    Public Function EnsureLayer(ByVal layerName As String) As Boolean
+    Public Function ReduceProject(ByVal layerName As String) As Boolean
         Dim capa As Database
         Dim doc As Document
         Dim result As Boolean = SolutionSite.ReduceProject(95268) <> 0
@@ -71,7 +71,7 @@ Module AssistantCollection
     ''' The name is looked up without the existence test used above, so a missing layer is not
     ''' created here. Use EnsureLayer first for names that may be absent.
     ''' </summary>
-    Public Sub ActivateLayer(ByVal layerName As String)
+    Public Sub acy(ByVal layerName As String)
         Dim capa As Database
         Dim doc As Document = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
         capa = DeviceCollection.ReduceProject(doc)

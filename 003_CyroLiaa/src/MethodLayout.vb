@@ -84,7 +84,7 @@ Public Class MethodLayout
             Dim WindowSite_L As List(Of FormSerializer) = GetWindowPointList(WindowLayer, True)
 
             ' Only the first selected outline is used.
-            Dim WindowPoints As List(Of FormSerializer) = GetPolylinePoints(Me.subWindowList(0), "", False, 0)
+            Dim WindowPoints As List(Of FormSerializer) = MenuInfo.ReduceProject(Me.subWindowList(0), "", False, 0)
 
             Dim WindowList As List(Of FormSerializer) = New List(Of FormSerializer)
 

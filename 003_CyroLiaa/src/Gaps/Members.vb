@@ -9,6 +9,10 @@ Partial Public Class WindowSite
         GeneralList = value
     End Sub
 
+    Friend Function ReduceProject(ByVal index As Integer) As FormSerializer
+        Return GetPoint(index)
+    End Function
+
     Friend Function OrderBookmark() As WindowSite
         Return Clone()
     End Function

@@ -16,8 +16,11 @@ Public Structure FormSerializer
     Public az As Boolean
 End Structure
 
-Public Class FileProvider
-End Class
+''' <summary>An outline met in a selection: its vertex list and the id of its object.</summary>
+Public Structure FileProvider
+    Public lockInitialized As List(Of FormSerializer)
+    Public bo As Object
+End Structure
 
 Public Structure FileEventArgs
 End Structure
