@@ -2,7 +2,7 @@ Module AspectContext
     ''' <summary>
     ''' Builds one SymbolDesigner per id in nec, in the order of nec, and returns them in lov.
     ''' </summary>
-    Friend Function FreeView(ByVal nec As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal lovCut As List(Of ViewQueue)) As List(Of SymbolDesigner)
+    Friend Function FreeView(ByVal nec As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal lovCut As List(Of AssemblyScope)) As List(Of SymbolDesigner)
 
         Dim lov As List(Of SymbolDesigner) = DialogEventArgs.FreeView()
         Dim schdoTesns As Long
@@ -12,8 +12,8 @@ Module AspectContext
             ' previous object.
             Dim a1sDispose As New List(Of Object)
             Dim xas As New SymbolDesigner
-            Dim blanko As New List(Of ViewQueue)
-            Dim unre As New List(Of ViewQueue)
+            Dim blanko As New List(Of AssemblyScope)
+            Dim unre As New List(Of AssemblyScope)
             Dim wurschtList As New List(Of Integer)
 
             Dim newVal As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), nec(CInt(gbglov)), wurschtList, a1sDispose)
@@ -22,7 +22,7 @@ Module AspectContext
             Dim urieinTesns As Long = CommandFactory.FreeView(unre) - PackageScope.FreeView(150076)
             XmlFileConverter.FreeView(blanko)
             For h As Long = PackageScope.FreeView(150080) To urieinTesns Step PackageScope.FreeView(150100)
-                Dim ch As New ViewQueue
+                Dim ch As New AssemblyScope
                 schdoTesns = schdoTesns + PackageScope.FreeView(150084)
                 Dim eineZuDoa As Long
                 ch.uriDisposed = ToolbarConverter.FreeView(unre, CInt(h)).uriDisposed
@@ -30,7 +30,7 @@ Module AspectContext
                 ch.userDataCache = PackageScope.aaa(150088)
                 ch.aw = nec(CInt(gbglov))
 
-                eineZuDoa = DockingPaneLoader.fe.DetachTreeNode(blanko, ch)
+                eineZuDoa = ContextDictionary.fe.DetachTreeNode(blanko, ch)
 
                 ' When the lookup in blanko returns this value, the entry is looked up in lovCut,
                 ' and the lovCut entry at the index found is added to blanko.
@@ -39,7 +39,7 @@ Module AspectContext
                     ' Any exception here is swallowed, so that entry is left out and the loop goes
                     ' on.
                     Try
-                        eineZuDoa = DockingPaneLoader.fe.DetachTreeNode(lovCut, ch)
+                        eineZuDoa = ContextDictionary.fe.DetachTreeNode(lovCut, ch)
                         PaneCollection.FreeView(blanko, ToolbarConverter.FreeView(lovCut, CInt(eineZuDoa)))
                     Catch ex As Exception
                     End Try

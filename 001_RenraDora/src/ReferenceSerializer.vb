@@ -19,8 +19,8 @@ Module ReferenceSerializer
         Dim StartRim As Point3d
         Dim ObjStart As Point3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
-        Dim ed As Editor = ConditionContext.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor = ConditionContext.FreeView(ThisDrawing)
 
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             ' This exit comes before any table is opened, so the drawing is unchanged on this
@@ -44,13 +44,13 @@ Module ReferenceSerializer
                 ' FunNum is used twice: it is passed to the circle, and it scales the offset of
                 ' the attribute column in Pos. TxtHei is both the attribute height and the step
                 ' between attributes.
-                Dim FunNum As Double = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))))
+                Dim FunNum As Double = ServerEditor.FreeView(ContextDictionary.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))))
                 Args = New Object(PackageScope.FreeView(92392) - 1) {}
                 Args(PackageScope.FreeView(92396)) = PackageScope.FreeView(92400)
-                Dim TxtHei As Double = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))))
+                Dim TxtHei As Double = ServerEditor.FreeView(ContextDictionary.HideDatabase(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))))
                 Args = New Object(PackageScope.FreeView(92404) - 1) {}
                 Args(PackageScope.FreeView(92408)) = PackageScope.FreeView(92412)
-                Dim LayerName As String = PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))
+                Dim LayerName As String = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                 ' SelectionToken.FreeView is given every layer name before that name is looked up
                 ' in the layer table below. Keep the call ahead of the lookup.
                 SelectionToken.FreeView(LayerName)
@@ -96,7 +96,7 @@ Module ReferenceSerializer
                 FunctionDesigner.FreeView(StartRim, PackageScope.aaa(92444), PackageScope.aaa(92452), PackageScope.aaa(92460))
                 Args = New Object(PackageScope.FreeView(92468) - 1) {}
                 Args(PackageScope.FreeView(92472)) = PackageScope.FreeView(92476)
-                SelectionToken.FreeView(DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing)))
+                SelectionToken.FreeView(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing)))
 
                 'Circle
                 Dim acCirc As Circle
@@ -111,7 +111,7 @@ Module ReferenceSerializer
                 ServerOptions.FreeView(acCirc, FunNum)
                 Args = New Object(PackageScope.FreeView(92480) - 1) {}
                 Args(PackageScope.FreeView(92484)) = PackageScope.FreeView(92488)
-                ConditionDesigner.FreeView(acCirc, DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing)))
+                ConditionDesigner.FreeView(acCirc, DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing)))
                 ToolbarProvider.FreeView(acCirc, PackageScope.FreeView(92492))
 
                 ' Each entity is passed to SymbolStream with acBlkTblRec first, then to
@@ -124,10 +124,10 @@ Module ReferenceSerializer
                 Args(PackageScope.FreeView(92504)) = PackageScope.FreeView(92508)
                 ' CShort throws OverflowException for a value outside -32768 to 32767, and nothing
                 ' here catches it.
-                Dim ColorIdx As Short = CShort(ReferenceInvoker.FreeView(IconConverter.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))))
+                Dim ColorIdx As Short = CShort(ReferenceInvoker.FreeView(IconConverter.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))))
                 Args = New Object(PackageScope.FreeView(92512) - 1) {}
                 Args(PackageScope.FreeView(92516)) = PackageScope.FreeView(92520)
-                Dim AttLayerName As String = DomainSettings.FreeView(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))
+                Dim AttLayerName As String = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                 ' AttLayerName goes through the same SelectionToken-then-lookup order as
                 ' LayerName.
                 SelectionToken.FreeView(AttLayerName)
@@ -356,12 +356,12 @@ Module ReferenceSerializer
     ''' (19397) get text1, text2 and text3. layerName is applied only when it passes the comparison
     ''' with an empty string. colorIndex goes on the reference and on the matched attributes.
     ''' </summary>
-    Public Function FreeView(blockName As String, view As ViewQueue, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional scale As Integer = 1) As ObjectId
+    Public Function FreeView(blockName As String, view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional scale As Integer = 1) As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim blkScale As Scale3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkTbl As BlockTable = ControlQueue.FreeView(t, StoreCollection.FreeView(db), CType(PackageScope.FreeView(93504), OpenMode))
             Dim acBlkTblRecOrigin As BlockTableRecord = ControlQueue.FreeView(t, BookmarkResolver.FreeView(db), CType(PackageScope.FreeView(93508), OpenMode))
@@ -455,12 +455,12 @@ Module ReferenceSerializer
     ''' text4, the order in which that method creates them. The branches are tested in a different
     ''' order from the parameter list, but each tag still gets its own text.
     ''' </summary>
-    Public Function FreeView(blockName As String, view As ViewQueue, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional scale As Integer = 1) As ObjectId
+    Public Function FreeView(blockName As String, view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional scale As Integer = 1) As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim blkScale As Scale3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkTbl As BlockTable = ControlQueue.FreeView(t, StoreCollection.FreeView(db), CType(PackageScope.FreeView(93588), OpenMode))
             Dim acBlkTblRecOrigin As BlockTableRecord = ControlQueue.FreeView(t, BookmarkResolver.FreeView(db), CType(PackageScope.FreeView(93592), OpenMode))
@@ -553,18 +553,18 @@ Module ReferenceSerializer
         Dim FirPos As Point3d
         Dim sPos As Point3d
         Dim ObjStart As Point3d
-        Dim db As Database
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim ThisDrawing As Document
         Dim WFac As Double
-        Dim ed As Editor
+        Dim ed As Autodesk.AutoCAD.EditorInput.Editor
         Dim FunNumTxtHei As Double
         Dim answer As Integer
         Dim result As Boolean = PackageScope.FreeView(93688) <> 0
 
-        ' When DockingPaneLoader.fe.FreeView() fails, only WindowInfo is shown. result keeps its
+        ' When ContextDictionary.fe.FreeView() fails, only WindowInfo is shown. result keeps its
         ' first value, and no drawing is touched.
-        If Not DockingPaneLoader.fe.FreeView() Then
-            WindowInfo.FreeView(DockingPaneLoader.fe.aan())
+        If Not ContextDictionary.fe.FreeView() Then
+            WindowInfo.FreeView(ContextDictionary.fe.aan())
         Else
             result = PackageScope.FreeView(93692) <> 0
             ' The prompt and the ConnectionType form are offered only when doCreate is set. Any
@@ -606,7 +606,7 @@ Module ReferenceSerializer
                 If doCreate Then
                     Dim Args As Object() = New Object(PackageScope.FreeView(93724) - 1) {}
                     Args(PackageScope.FreeView(93728)) = PackageScope.FreeView(93732)
-                    Dim ksname As String = PathLoader.DetachTreeNode(PaneStack.FreeView(DockingPaneLoader.fp, Args, Nothing))
+                    Dim ksname As String = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                     SelectionToken.FreeView(ksname)
 
                     RimFunI = ActivityDesigner.FreeView(db)
@@ -651,14 +651,14 @@ Module ReferenceSerializer
                     FunctionDesigner.FreeView(FirPos, GroupStream.FreeView(sPos) - PackageScope.aaa(93776), PartitionType.FreeView(sPos), FunctionManager.FreeView(sPos))
                     FunctionDesigner.FreeView(SecPos, GroupStream.FreeView(sPos) + PackageScope.aaa(93784), PartitionType.FreeView(sPos), FunctionManager.FreeView(sPos))
 
-                    Dim OriLine1 As Line = PluginStream.FreeView(FirPos, SecPos)
+                    Dim OriLine1 As Autodesk.AutoCAD.DatabaseServices.Line = PluginStream.FreeView(FirPos, SecPos)
                     Dim OriL1Id As ObjectId = SymbolStream.FreeView(acBlkTblRec, OriLine1)
                     DialogHelper.FreeView(t, OriLine1, PackageScope.FreeView(93792) <> 0)
                     ConditionDesigner.FreeView(OriLine1, ksname)
 
                     FunctionDesigner.FreeView(FirPos, GroupStream.FreeView(sPos), PartitionType.FreeView(sPos) - PackageScope.aaa(93796), FunctionManager.FreeView(sPos))
                     FunctionDesigner.FreeView(SecPos, GroupStream.FreeView(sPos), PartitionType.FreeView(sPos) + PackageScope.aaa(93804), FunctionManager.FreeView(sPos))
-                    Dim OriLine2 As Line = PluginStream.FreeView(FirPos, SecPos)
+                    Dim OriLine2 As Autodesk.AutoCAD.DatabaseServices.Line = PluginStream.FreeView(FirPos, SecPos)
                     Dim OriL2Id As ObjectId = SymbolStream.FreeView(acBlkTblRec, OriLine2)
                     DialogHelper.FreeView(t, OriLine2, PackageScope.FreeView(93812) <> 0)
                     ConditionDesigner.FreeView(OriLine2, ksname)
@@ -761,15 +761,15 @@ Module ReferenceSerializer
     ''' NodeEventArgs.FreeView(18586) when False, NodeEventArgs.FreeView(19030) when True. The other
     ''' of the two is ignored.
     ''' </summary>
-    Public Function FreeView(groupKey As Object, Optional altNumber As Boolean = False) As List(Of ViewQueue)
+    Public Function FreeView(groupKey As Object, Optional altNumber As Boolean = False) As List(Of AssemblyScope)
 
-        Dim acViews As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim acViews As List(Of AssemblyScope) = DiskToken.FreeView()
         Dim GroupViewError As Boolean = SolutionSettings.FreeView(PathLoader.DetachTreeNode(groupKey))
-        Dim LineAO As ViewQueue
+        Dim LineAO As AssemblyScope
 
         'SW
         Dim acDoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim acdb As Database = ImageInvoker.FreeView(acDoc)
+        Dim acdb As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(acDoc)
 
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(acdb))
             Dim acFun As Group
@@ -783,7 +783,7 @@ Module ReferenceSerializer
                 Dim Fun As Entity = ControlQueue.FreeView(t, fid, CType(PackageScope.FreeView(94028), OpenMode))
                 If TypeOf Fun Is BlockReference Then
                     Dim bld As BlockReference = Fun
-                    LineAO = New ViewQueue
+                    LineAO = New AssemblyScope
                     Dim Atts As AttributeCollection = SelectionScope.FreeView(bld)
                     Dim ArId As ObjectId
                     For Each ArId In Atts
@@ -806,11 +806,11 @@ Module ReferenceSerializer
                             ' A value that fails IconSet.FreeView is not parsed and leaves idList
                             ' unchanged. The same guard protects logHeader below.
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.idList = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.idList = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18616), PackageScope.FreeView(94076) <> 0) = PackageScope.FreeView(94080) Then
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.logHeader = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.logHeader = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         End If
 
@@ -850,15 +850,15 @@ Module ReferenceSerializer
     ''' Identical to the reader above, except that ar receives MethodDictionary.FreeView(fid)
     ''' instead of fid. Keep the two readers in step when changing either.
     ''' </summary>
-    Public Function DetachTreeNode(groupKey As Object, Optional altNumber As Boolean = False) As List(Of ViewQueue)
+    Public Function DetachTreeNode(groupKey As Object, Optional altNumber As Boolean = False) As List(Of AssemblyScope)
 
-        Dim acViews As List(Of ViewQueue) = DiskToken.FreeView()
+        Dim acViews As List(Of AssemblyScope) = DiskToken.FreeView()
         Dim GroupViewError As Boolean = SolutionSettings.FreeView(PathLoader.DetachTreeNode(groupKey))
-        Dim LineAO As ViewQueue
+        Dim LineAO As AssemblyScope
 
         'SW
         Dim acDoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim acdb As Database = ImageInvoker.FreeView(acDoc)
+        Dim acdb As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(acDoc)
 
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(acdb))
             Dim acFun As Group
@@ -872,7 +872,7 @@ Module ReferenceSerializer
                 Dim Fun As Entity = ControlQueue.FreeView(t, fid, CType(PackageScope.FreeView(94104), OpenMode))
                 If TypeOf Fun Is BlockReference Then
                     Dim bld As BlockReference = Fun
-                    LineAO = New ViewQueue
+                    LineAO = New AssemblyScope
                     Dim Atts As AttributeCollection = SelectionScope.FreeView(bld)
                     Dim ArId As ObjectId
                     For Each ArId In Atts
@@ -891,11 +891,11 @@ Module ReferenceSerializer
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18611), PackageScope.FreeView(94144) <> 0) = PackageScope.FreeView(94148) Then
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.idList = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.idList = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18616), PackageScope.FreeView(94152) <> 0) = PackageScope.FreeView(94156) Then
                             If IconSet.FreeView(DirectoryDesigner.FreeView(Ar)) Then
-                                LineAO.logHeader = ServerEditor.FreeView(DockingPaneLoader.HideDatabase(DirectoryDesigner.FreeView(Ar)))
+                                LineAO.logHeader = ServerEditor.FreeView(ContextDictionary.HideDatabase(DirectoryDesigner.FreeView(Ar)))
                             End If
                         End If
 
@@ -927,12 +927,12 @@ Module ReferenceSerializer
     ''' attributes in the order that method creates them. The scale comes from fixed values rather
     ''' than a parameter. Returns the new reference's id.
     ''' </summary>
-    Public Function FreeView(view As ViewQueue, layerName As String, Optional colorIndex As Integer = 1, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "", Optional text7 As String = "", Optional text8 As String = "", Optional text9 As String = "", Optional ByVal text10 As String = "", Optional ByVal text11 As String = "", Optional ByVal text12 As String = "", Optional ByVal text13 As String = "", Optional ByVal text14 As String = "") As ObjectId
+    Public Function FreeView(view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 1, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "", Optional text7 As String = "", Optional text8 As String = "", Optional text9 As String = "", Optional ByVal text10 As String = "", Optional ByVal text11 As String = "", Optional ByVal text12 As String = "", Optional ByVal text13 As String = "", Optional ByVal text14 As String = "") As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim arotationing As Scale3d
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkTbl As BlockTable
             Dim acBlkTblRecOrigin As BlockTableRecord
@@ -1075,7 +1075,7 @@ Module ReferenceSerializer
     Public Sub FreeView(blockId As ObjectId, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "")
 
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
 
             Dim acBlkRef As BlockReference
@@ -1122,7 +1122,7 @@ Module ReferenceSerializer
     Public Sub DetachTreeNode(blockId As ObjectId, Optional text1 As String = "", Optional text2 As String = "")
 
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
 
             Dim acBlkRef As BlockReference
@@ -1151,22 +1151,22 @@ Module ReferenceSerializer
     End Sub
 
     ''' <summary>
-    ''' Renumbers entries of views whose au passes DockingPaneLoader.fe.FreeView and whose fe.aaq
+    ''' Renumbers entries of views whose au passes ContextDictionary.fe.FreeView and whose fe.aaq
     ''' value is below maxNumber. For each such entry, fe.aaq(au) plus a fixed step is written into
     ''' the NodeEventArgs.FreeView(18583) attribute of the block in ar. Entries at or above
     ''' maxNumber are left alone.
     ''' </summary>
-    Public Sub FreeView(ByRef views As List(Of ViewQueue), maxNumber As Long)
-        Dim LineAO As ViewQueue
+    Public Sub FreeView(ByRef views As List(Of AssemblyScope), maxNumber As Long)
+        Dim LineAO As AssemblyScope
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
 
             ' An empty list skips the loop, but the transaction is still committed.
             If CommandFactory.FreeView(views) <> PackageScope.FreeView(94712) Then
                 For index As Long = PackageScope.FreeView(94716) To CommandFactory.FreeView(views) - PackageScope.FreeView(94720) Step PackageScope.FreeView(94760)
                     LineAO = ToolbarConverter.FreeView(views, CInt(index))
-                    If DockingPaneLoader.fe.FreeView(LineAO.au) = PackageScope.aaa(94724) And If(DockingPaneLoader.fe.aaq(LineAO.au) < maxNumber, 1, 0) = PackageScope.FreeView(94732) Then
+                    If ContextDictionary.fe.FreeView(LineAO.au) = PackageScope.aaa(94724) And If(ContextDictionary.fe.aaq(LineAO.au) < maxNumber, 1, 0) = PackageScope.FreeView(94732) Then
                         Dim acBlkRef As BlockReference
                         ' ar is converted with CType, so the list must come from a reader whose ar
                         ' converts to ObjectId. FreeView(groupKey) stores fid itself.
@@ -1181,7 +1181,7 @@ Module ReferenceSerializer
                                 For Each attrid In attrs
                                     Dim attef As AttributeReference = ControlQueue.FreeView(t, attrid, CType(PackageScope.FreeView(94744), OpenMode))
                                     If BitmapResolver.FreeView(ComponentEventArgs.FreeView(attef), NodeEventArgs.FreeView(18583), PackageScope.FreeView(94748) <> 0) = PackageScope.FreeView(94752) Then
-                                        Dim nextNum As Integer = DockingPaneLoader.fe.aaq(LineAO.au) + PackageScope.FreeView(94756)
+                                        Dim nextNum As Integer = ContextDictionary.fe.aaq(LineAO.au) + PackageScope.FreeView(94756)
                                         DialogType.FreeView(attef, OutlineProvider.FreeView(NodeEventArgs.FreeView(7827), ServerToken.FreeView(nextNum)))
                                         ' au is re-read from the attribute rather than formatted
                                         ' again, so it holds exactly the text that was written. av
@@ -1211,7 +1211,7 @@ Module ReferenceSerializer
     ''' </summary>
     Public Sub FreeView(blockId As ObjectId, number As Long)
         Dim ThisDrawing As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim db As Database = ImageInvoker.FreeView(ThisDrawing)
+        Dim db As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(ThisDrawing)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(db))
             Dim acBlkRef As BlockReference
             acBlkRef = OutlineSite.FreeView(t, blockId, CType(PackageScope.FreeView(94764), OpenMode), PackageScope.FreeView(94768) <> 0)
@@ -1250,7 +1250,7 @@ Module ReferenceSerializer
         Dim Fundwgtitle1 As String = ""
         'SW
         Dim acDoc As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())
-        Dim acdb As Database = ImageInvoker.FreeView(acDoc)
+        Dim acdb As Autodesk.AutoCAD.DatabaseServices.Database = ImageInvoker.FreeView(acDoc)
         Using t As Transaction = ImageType.FreeView(NetworkResolver.FreeView(acdb))
             Dim ent As Entity = ControlQueue.FreeView(t, blockId, CType(PackageScope.FreeView(94784), OpenMode))
             ' The transaction is committed even when the entity is not a block reference.
