@@ -98,7 +98,7 @@ met01:
                 Exit Sub
             End If
             Dim blockName As String = NetworkToken.settingsValues(35).ToString
-            DatabaseQueue.UncheckAspect(blockName, True)
+            DatabaseQueue.BuildCrossBlock4(blockName, True)
             Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
             Dim acCurDb As Database = acDoc.Database
 

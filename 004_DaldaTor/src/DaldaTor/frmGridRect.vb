@@ -174,7 +174,7 @@ Public Class frmGridRect
             i = 0
 
             strLayer0 = NetworkToken.m_NameList(32).ToString
-            Dim blnLayer0 As Boolean = DatabaseQueue.BatchBuildCommand(strLayer0, True)
+            Dim blnLayer0 As Boolean = DatabaseQueue.BuildCrossBlock(strLayer0, True)
             Select Case MessageBox.Show(LanguageSet.c_processProject_1 & MenuSettings.userData & LanguageSet.c_processProject_2 & MegenGitter & LanguageSet.c_processpointno, LanguageSet.c_cogoNumber, MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                 Case Windows.Forms.DialogResult.Yes
 

@@ -241,7 +241,7 @@ Partial Public Class frmParameter
 
         ' This only disables controls. Nothing here re-enables them, so when unlocked they keep
         ' their designer state.
-        isLocked = DatabaseQueue.BatchBuildCommand(NetworkToken.cq(32).ToString, False)
+        isLocked = DatabaseQueue.BuildCrossBlock(NetworkToken.cq(32).ToString, False)
         If isLocked Then
             Me.EditStore.Enabled = False
             Me.Print.Enabled = False
@@ -252,7 +252,7 @@ Partial Public Class frmParameter
         End If
 
         ' Same one-way lock as above, keyed on the value at index 35.
-        isLocked = DatabaseQueue.UncheckAspect(NetworkToken.cq(35).ToString, False)
+        isLocked = DatabaseQueue.BuildCrossBlock4(NetworkToken.cq(35).ToString, False)
         If isLocked Then
             Me.NavigateTreeNode.Enabled = False
             Me.HideContext.Enabled = False

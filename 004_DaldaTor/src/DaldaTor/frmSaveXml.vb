@@ -406,7 +406,7 @@ Partial Public Class frmSaveXml
                 Listres = (From t1 As SymbolItem In Listres Order By t1.SetNumbKDC).ToList
             End If
             'Сортировка по возрастанию
-            Listres.Sort(Function(first As SymbolItem, second As SymbolItem) CyroLia.c.DiskScope.UncheckAspect(first.NameVysdel).CompareTo(CyroLia.c.DiskScope.UncheckAspect(second.NameVysdel)))
+            Listres.Sort(Function(first As SymbolItem, second As SymbolItem) CyroLia.c.DiskScope.GetSortKey(first.NameVysdel).CompareTo(CyroLia.c.DiskScope.GetSortKey(second.NameVysdel)))
             GetForeignSymbols = Listres
 
             transaction.Commit()

@@ -123,6 +123,9 @@ Namespace CyroLia.c
         Function GetNumPointMinX(ByRef coords() As Double, ByVal count As Integer, ByVal minX As Double) As Integer
             Return CommandSet.BatchBuildCommand(coords, count, minX)
         End Function
+        Function GetNumPointMinX(ByRef points As List(Of MyPoint3d), ByVal count As Integer, ByVal minX As Double) As Integer
+            Return CommandSet.BatchBuildCommand(points, count, minX)
+        End Function
         Sub ShiftLeft(ByRef points As List(Of MyPoint3d), ByVal last As Integer, ByVal times As Integer)
             CommandSet.BatchBuildCommand(points, last, times)
         End Sub

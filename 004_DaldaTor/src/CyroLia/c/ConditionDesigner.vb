@@ -480,7 +480,7 @@ RestartCollection:  For n = j To UBound(userData)
                     ' CurObjectId of the merged parcel lists the CurObjectId of every source
                     ' parcel, and CadNumb holds the key, not any full number.
                     prc.CurObjectId = ParcelList
-                    UncheckAspect(UBound(UncheckAspect)) = prc
+                    UncheckAspect.SetValue(prc, UBound(UncheckAspect))
                     ReDim prc.Segments(0)
                     k = 0
                     If found Then k = 1

@@ -339,7 +339,7 @@ Module DatabaseQueue
     ''' definitions. Returns True only when a block of that name already exists. A fresh build, or a
     ''' refused prompt, leaves the result False.
     ''' </summary>
-    Public Function BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As Boolean) As Boolean
+    Public Function BuildCrossBlock(ByVal userData As String, ByVal pathDisposed As Boolean) As Boolean
 
         Dim layerOldObject As ObjectId
         If Not NetworkToken.cf.IsRegist() Then
@@ -351,7 +351,7 @@ Module DatabaseQueue
         Dim originHeight As Double
         Dim rotationAngle As Double
         Dim Dr As Boolean
-        BatchBuildCommand = False
+        BuildCrossBlock = False
         Dim arrayPreview(2) As Double
         Dim originPosition(2) As Double
         ' Any runtime error from here on jumps to L0, which restores the current layer and returns
@@ -373,7 +373,7 @@ Module DatabaseQueue
         ' The settings check runs again after the parameter dialog. If it still fails, the
         ' function exits with the False set above and builds nothing.
         If Not MenuSettings.BatchBuildCommand() Then Exit Function
-        BatchBuildCommand = False
+        BuildCrossBlock = False
         'Get active document, database, editor
 
         Dim activeDocument As Document = Application.DocumentManager.MdiActiveDocument
@@ -384,7 +384,7 @@ Module DatabaseQueue
             ' An existing definition is left as it is. Leaving the Using without Commit changes
             ' nothing, and the current layer has not been touched yet.
             If batchObject.Has(userData) Then
-                BatchBuildCommand = True
+                BuildCrossBlock = True
                 Exit Function
             End If
             ' With pathDisposed False, a missing definition is not built. The transaction still
@@ -711,7 +711,7 @@ L0:
     ''' Returns True only when the name already exists. A fresh build, a refused prompt or a failed
     ''' registration check returns False.
     ''' </summary>
-    Public Function UncheckAspect(ByVal userData As String, ByVal pathDisposed As Boolean) As Boolean
+    Public Function BuildCrossBlock4(ByVal userData As String, ByVal pathDisposed As Boolean) As Boolean
 
         Dim objectMap As Boolean = False
         Dim intResult As Integer

@@ -570,7 +570,7 @@ Module DiskScope
             Next
             myTrans.Commit()
         End Using
-        NetworkToken.BatchBuildCommand(listLineIds, Nothing)
+        NetworkToken.BatchBuildCommand(listLineIds, New ObjectId())
         FuncForGroup.AddObjsToGrp(lineLayer, listLineIds, Nothing)
     End Sub
 

@@ -444,7 +444,7 @@ Namespace CyroLia.c
 
                                 ' -1 means the point has no paired point. Otherwise the pair takes
                                 ' the same number.
-                                pairIndex = CInt(DiskScope.UncheckAspect(points, vertex))
+                                pairIndex = CInt(DiskScope.FindPointByOrigin(points, vertex))
 
                                 If pairIndex <> -1 Then
                                     pairPoint = points(pairIndex)
@@ -2013,15 +2013,15 @@ Namespace CyroLia.c
                                         ' prefix and the next new number. All others take the next
                                         ' old number.
                                         If cf.Val(existingPoint.number) = 0 Then
-                                            If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                                DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
+                                            If cf.IsExistNewBlock(points, nextNewNumber) Then
+                                                DiskScope.ShiftIntroNumbers(points, pointType, nextNewNumber)
                                             End If
 
                                             existingPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
                                             nextNewNumber = nextNewNumber + 1
                                         Else
                                             If ViewStack.BatchBuildCommand(points, nextOldNumber, numberType) Then
-                                                DiskScope.UncheckAspect(points, nextOldNumber, numberType)
+                                                DiskScope.ShiftPointNumbers(points, nextOldNumber, numberType)
                                             End If
 
                                             existingPoint.number = nextOldNumber.ToString
@@ -2034,7 +2034,7 @@ Namespace CyroLia.c
                                         points(neighbourIndex) = existingPoint
                                     Else
                                         If ViewStack.BatchBuildCommand(points, nextOldNumber, numberType) Then
-                                            DiskScope.UncheckAspect(points, nextOldNumber, numberType)
+                                            DiskScope.ShiftPointNumbers(points, nextOldNumber, numberType)
                                         End If
                                         newData = New Dictionary(Of String, Object)
                                         neighbourPoint.number = nextOldNumber.ToString
@@ -2093,8 +2093,8 @@ Namespace CyroLia.c
                             End If
 
                             If ViewStack.xk(renamedPoint.number) = 0 Then
-                                If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                    DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
+                                If cf.IsExistNewBlock(points, nextNewNumber) Then
+                                    DiskScope.ShiftIntroNumbers(points, pointType, nextNewNumber)
                                 End If
 
                                 renamedPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2104,7 +2104,7 @@ Namespace CyroLia.c
                                 points(index) = renamedPoint
                             ElseIf pointType <> 0 And pointType <> 1 Then
                                 If ViewStack.BatchBuildCommand(points, nextOldNumber, pointType) Then
-                                    DiskScope.UncheckAspect(points, nextOldNumber, pointType)
+                                    DiskScope.ShiftPointNumbers(points, nextOldNumber, pointType)
                                 End If
 
                                 renamedPoint.number = nextOldNumber.ToString
@@ -2120,8 +2120,8 @@ Namespace CyroLia.c
                         data = New Dictionary(Of String, Object)
 
                         If ct = True Then
-                            If ViewStack.BatchBuildCommand(points, nextNewNumber) Then
-                                DiskScope.ShiftPointNumbers(points, nextNewNumber, pointType)
+                            If cf.IsExistNewBlock(points, nextNewNumber) Then
+                                DiskScope.ShiftIntroNumbers(points, pointType, nextNewNumber)
                             End If
                             vertex.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
                             data.Add(SolutionStream.BatchBuildCommand(9119), pointType)
@@ -2143,7 +2143,7 @@ Namespace CyroLia.c
 
                             If numberType <> 0 And numberType <> 1 Then
                                 If ViewStack.BatchBuildCommand(points, nextOldNumber, numberType) Then
-                                    DiskScope.UncheckAspect(points, nextOldNumber, numberType)
+                                    DiskScope.ShiftPointNumbers(points, nextOldNumber, numberType)
                                 End If
                             ElseIf numberType = 0 Or numberType = 1 Then
                                 ' For types 0 and 1, the old number is taken again from points for

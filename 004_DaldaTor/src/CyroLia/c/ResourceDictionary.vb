@@ -696,7 +696,7 @@ L0:
             Dim strMass() As String
             Dim strList As List(Of Object) = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), userData(i), inpolydat, syncObjectList)
             strMass = syncObjectList(25).ToString.Split(New String() {SolutionStream.BatchBuildCommand(1142)}, StringSplitOptions.None)
-            Dim strCadNumb As String = DiskScope.UncheckAspect(CStr(syncObjectList(7)))
+            Dim strCadNumb As String = DiskScope.GetSortKey(CStr(syncObjectList(7)))
 
             'Если вместо кадастрового номера записан текст, то этот участок ни с чем не объединяется
             For Each Ch As Char In strCadNumb
@@ -891,7 +891,7 @@ L0:
         listParcelPodl.AddRange(FunctionResolver.BatchBuildCommand(categoryCount, idPosition))
         Dim bufListPoints As List(Of MyPoint3d) = FunctionResolver.BatchBuildCommand(listParcelPodl)
         For i = 0 To idPosition.AllPoints.Count - 1
-            DiskScope.UncheckAspect(bufListPoints, idPosition.AllPoints(i))
+            DiskScope.FindPointByOrigin(bufListPoints, idPosition.AllPoints(i))
         Next
 
         tPointList = MenuSettings.BatchBuildCommand(userData, "", False, 0)
@@ -1376,10 +1376,10 @@ L0:
 
     'Преверка номера участка с Excel или CSV
     Private Function BatchBuildCommand(ByVal userData As String) As Boolean
-        ' After DiskScope.BatchBuildForm, a number is accepted only if it splits at ':' into
+        ' After DiskScope.GetSheetPrefix, a number is accepted only if it splits at ':' into
         ' exactly four non-empty parts. Empty parts are dropped, so "a::b:c:d" passes and "a:b:c"
         ' fails.
-        Dim pb As String = DiskScope.BatchBuildForm(userData)
+        Dim pb As String = DiskScope.GetSheetPrefix(userData)
         Dim list() As String = pb.Split(":".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
 
         If list.Length = 4 Then Return True

@@ -14,18 +14,18 @@ Module StoreScope
             mainString = pathDisposed
             ' Keeps the text from three characters past where the marker starts, so anything
             ' before the marker is dropped.
-            mainString = mainString.Substring(mainString.IndexOf(CyroLia.SolutionStream.BatchBuildCommand(37679)) + 3)
+            mainString = mainString.Substring(mainString.IndexOf(SolutionStream.BatchBuildCommand(37679)) + 3)
             ' Cuts at the first separator so only one field value remains.
-            If mainString.Contains(CyroLia.SolutionStream.BatchBuildCommand(8275)) Then mainString = mainString.Substring(0, mainString.IndexOf(CyroLia.SolutionStream.BatchBuildCommand(8275)))
-            mainString = mainString & CyroLia.SolutionStream.BatchBuildCommand(37686) & syncObjectSet.ToShortDateString
-            mainString = mainString & CyroLia.SolutionStream.BatchBuildCommand(1135) & pathCache.ToShortDateString & CyroLia.SolutionStream.BatchBuildCommand(9256)
+            If mainString.Contains(SolutionStream.BatchBuildCommand(8275)) Then mainString = mainString.Substring(0, mainString.IndexOf(SolutionStream.BatchBuildCommand(8275)))
+            mainString = mainString & SolutionStream.BatchBuildCommand(37686) & syncObjectSet.ToShortDateString
+            mainString = mainString & SolutionStream.BatchBuildCommand(1135) & pathCache.ToShortDateString & SolutionStream.BatchBuildCommand(9256)
             Dim XX As String = userData
-            XX = XX.Substring(XX.IndexOf(CyroLia.SolutionStream.BatchBuildCommand(37679)) + 3)
-            If XX.Contains(CyroLia.SolutionStream.BatchBuildCommand(8275)) Then XX = XX.Substring(0, XX.IndexOf(CyroLia.SolutionStream.BatchBuildCommand(8275)))
+            XX = XX.Substring(XX.IndexOf(SolutionStream.BatchBuildCommand(37679)) + 3)
+            If XX.Contains(SolutionStream.BatchBuildCommand(8275)) Then XX = XX.Substring(0, XX.IndexOf(SolutionStream.BatchBuildCommand(8275)))
 
-            Return mainString & CyroLia.SolutionStream.BatchBuildCommand(37686) & XX & CyroLia.SolutionStream.BatchBuildCommand(9256)
+            Return mainString & SolutionStream.BatchBuildCommand(37686) & XX & SolutionStream.BatchBuildCommand(9256)
         Catch
-            Return CyroLia.SolutionStream.BatchBuildCommand(7011)
+            Return SolutionStream.BatchBuildCommand(7011)
         End Try
     End Function
     ''' <summary>
