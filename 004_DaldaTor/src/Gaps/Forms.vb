@@ -65,6 +65,8 @@ Namespace DaldaTor
         Friend vu As System.Windows.Rect
         Friend WithEvents txtName As New TextBox
         Friend WithEvents SelectPackage As New ComboBox
+        Friend WithEvents ConnectPackage As New CheckBox
+        Friend WithEvents OrderFunction As New CheckBox
         Friend WithEvents OK As New Button
         Friend WithEvents Cancel As New Button
 
@@ -75,7 +77,7 @@ Namespace DaldaTor
             SelectPackage.SelectedIndex = 0
             OK.Text = "OK" : OK.DialogResult = DialogResult.OK
             Cancel.Text = "Cancel" : Cancel.DialogResult = DialogResult.Cancel
-            panel.Controls.AddRange(New Control() {txtName, SelectPackage, OK, Cancel})
+            panel.Controls.AddRange(New Control() {txtName, SelectPackage, ConnectPackage, OrderFunction, OK, Cancel})
             Controls.Add(panel)
             AcceptButton = OK
             CancelButton = Cancel

@@ -1,0 +1,231 @@
+' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
+Namespace DaldaTor
+    Partial Class frmProgress
+        Friend ReadOnly Property UncheckAspect As ProgressBar
+            Get
+                Return ProgressBar1
+            End Get
+        End Property
+    End Class
+    Partial Class frmSelObjTable
+        Friend ReadOnly Property FreeSymbol As CheckBox
+            Get
+                Return chkSearch
+            End Get
+        End Property
+    End Class
+    Partial Class frmSelObjProperty
+        Friend ReadOnly Property ExitDialog As CheckBox
+            Get
+                Return chkLicvid
+            End Get
+        End Property
+        Friend ReadOnly Property UncheckAspect As CheckBox
+            Get
+                Return chkLicvid
+            End Get
+        End Property
+    End Class
+    Partial Class frmDeclareDigitLn
+        Friend ReadOnly Property it As String
+            Get
+                Return SelectedLy
+            End Get
+        End Property
+        Friend ReadOnly Property iq As List(Of Teigha.DatabaseServices.ObjectId)
+            Get
+                Return Lns
+            End Get
+        End Property
+        Friend ReadOnly Property im As Boolean
+            Get
+                Return isUCS
+            End Get
+        End Property
+        Friend ReadOnly Property FreeSymbol As CheckBox
+            Get
+                Return chkNotRename
+            End Get
+        End Property
+        Friend ReadOnly Property BatchBuildCommand As ComboBox
+            Get
+                Return TypeParcel
+            End Get
+        End Property
+    End Class
+    Partial Class frmPointAtrr
+        Friend ReadOnly Property ExitDialog As ComboBox
+            Get
+                Return CboPatrZakr
+            End Get
+        End Property
+        Friend ReadOnly Property BatchBuildForm As ComboBox
+            Get
+                Return CboPatrType
+            End Get
+        End Property
+        Friend ReadOnly Property ChangeMethod As TextBox
+            Get
+                Return TxtPatrS
+            End Get
+        End Property
+        Friend ReadOnly Property DisableAspect As ComboBox
+            Get
+                Return Cbo_Geopoint_Opred
+            End Get
+        End Property
+        Friend ReadOnly Property FreeSymbol As TextBox
+            Get
+                Return TxtFormula
+            End Get
+        End Property
+    End Class
+    Partial Class frmAbutOwn
+        Friend ReadOnly Property ChangeMethod As TextBox
+            Get
+                Return cboAbutName
+            End Get
+        End Property
+        Friend ReadOnly Property ExitDialog As TextBox
+            Get
+                Return cboAbutOwner
+            End Get
+        End Property
+        Friend ReadOnly Property BatchBuildForm As TextBox
+            Get
+                Return cboAbutLocation
+            End Get
+        End Property
+        Friend ReadOnly Property UncheckAspect As ComboBox
+            Get
+                Return cboLandCategory
+            End Get
+        End Property
+        Friend ReadOnly Property DisableAspect As TextBox
+            Get
+                Return cboKadSquare
+            End Get
+        End Property
+        Friend ReadOnly Property BatchBuildActivity As ComboBox
+            Get
+                Return cboAbutKadNumb
+            End Get
+        End Property
+        Friend ReadOnly Property QuoteProject As RichTextBox
+            Get
+                Return Prohogd
+            End Get
+        End Property
+    End Class
+    Partial Class frmContourParcelUpdate
+        Friend ReadOnly Property ga As List(Of Integer)
+            Get
+                Return indexes
+            End Get
+        End Property
+        Friend ReadOnly Property fz As Parcel
+            Get
+                Return tmp_mpolygon
+            End Get
+        End Property
+        Friend ReadOnly Property QuoteProject As ComboBox
+            Get
+                Return ComboBox1
+            End Get
+        End Property
+        Friend ReadOnly Property SaveNetwork As CheckBox
+            Get
+                Return CheckBox1
+            End Get
+        End Property
+        Friend ReadOnly Property ExtractBookmark As TextBox
+            Get
+                Return TextBox1
+            End Get
+        End Property
+        Friend ReadOnly Property OrderFunction As TextBox
+            Get
+                Return txtAngle
+            End Get
+        End Property
+        Friend ReadOnly Property PublishEditor As TextBox
+            Get
+                Return txtXmlArea
+            End Get
+        End Property
+    End Class
+    Partial Class frmContourParcelCut
+        Friend ReadOnly Property fe As List(Of Integer)
+            Get
+                Return ContourPoints
+            End Get
+        End Property
+        Friend ReadOnly Property fd As Parcel
+            Get
+                Return Parcel
+            End Get
+        End Property
+        Friend ReadOnly Property CloseImage As CheckBox
+            Get
+                Return CheckBox1
+            End Get
+        End Property
+        Friend ReadOnly Property BatchBuildActivity As TextBox
+            Get
+                Return TextBox1
+            End Get
+        End Property
+        Friend ReadOnly Property OrderFunction As TextBox
+            Get
+                Return txtAngleParall
+            End Get
+        End Property
+        Friend ReadOnly Property DeployLine As TextBox
+            Get
+                Return txtAngle2
+            End Get
+        End Property
+        Friend ReadOnly Property ClonePage As TextBox
+            Get
+                Return txtDistance
+            End Get
+        End Property
+        Friend ReadOnly Property PublishEditor As TextBox
+            Get
+                Return txtXmlArea
+            End Get
+        End Property
+    End Class
+    Partial Class frmSelectContourAreaUpdate
+        Friend ReadOnly Property gw As Parcel
+            Get
+                Return CurParcel
+            End Get
+        End Property
+        Friend ReadOnly Property gz As List(Of Integer)
+            Get
+                Return selectedIndices
+            End Get
+        End Property
+        Friend ReadOnly Property ha As Boolean
+            Get
+                Return ValidRange
+            End Get
+        End Property
+        Friend ReadOnly Property gv As Boolean
+            Get
+                Return ApplyAngulo
+            End Get
+        End Property
+        Friend ReadOnly Property gu As Double
+            Get
+                Return Angulo
+            End Get
+        End Property
+        Friend ReadOnly Property BatchBuildCommand As TextBox
+            Get
+                Return txtXmlArea
+            End Get
+        End Property
+    End Class
+End Namespace
