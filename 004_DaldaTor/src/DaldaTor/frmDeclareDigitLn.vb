@@ -177,7 +177,7 @@ Public Class frmDeclareDigitLn
             Dim Ent As Entity
             For i = 0 To ObjectIds.Count - 1
                 Ent = Trans.GetObject(ObjectIds(i), OpenMode.ForRead)
-                EntInfo = Curve(AcMapEbrWR(5611), ObjectIds(i))
+                EntInfo = CyroLia.c.StreamSet.BatchBuildCommand(AcMapEbrWR(5611), ObjectIds(i))
                 If EntInfo.Count >= 2 Then
                     CurrentLayer = EntInfo(7)
                     ' InStr returns 0 when filterText does not occur, so only values without it
@@ -196,7 +196,7 @@ Public Class frmDeclareDigitLn
             End If
             ' List.Sort is not stable, so values with equal normalized keys may not keep the order
             ' from the sort above.
-            mList.Sort(Function(x As String, y As String) NormalizeNumber(x).CompareTo(NormalizeNumber(y)))
+            mList.Sort(AddressOf CompareNormalized)
             GetNumberList = mList
             Trans.Commit()
         End Using

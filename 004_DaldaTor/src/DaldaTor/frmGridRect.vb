@@ -274,7 +274,7 @@ Public Class frmGridRect
         dblPoint(2) = 0
 
         Dim StrPntName As String = NetworkToken.m_NameList(4).ToString
-        Dim ObjectId1 As ObjectId = DatabaseQueue.BatchBuildCommand(strLayer0, New MyPoint3d With {.x = dblPoint(0), .y = dblPoint(1)}, strLayer1, 0, CStr(doubleDW), CStr(pointlist), StrPntName, longPImgX)
+        Dim ObjectId1 As ObjectId = DatabaseQueue.BatchBuildCommand(strLayer0, New MyPoint3d With {.x = dblPoint(0), .y = dblPoint(1)}, strLayer1, 0, CStr(doubleDW), CStr(pointlist), StrPntName, CInt(longPImgX))
 
     End Sub
 End Class

@@ -122,6 +122,38 @@ Namespace CyroLia.c
         Function xk(ByVal label As String) As Double
             Return ParseNumber(label)
         End Function
+        Function DoubleParseString(ByVal label As String) As Double
+            Return ParseNumber(label)
+        End Function
+        Function xi(ByVal points As List(Of MyPoint3d)) As Double
+            Return PolygonArea(points)
+        End Function
+    End Module
+
+    Partial Module ConnectionDictionary
+        ' Set when the user closed the progress window.
+        ReadOnly Property UserExited As Object
+            Get
+                Return cx
+            End Get
+        End Property
+        ReadOnly Property cancelParam As Object
+            Get
+                Return cx
+            End Get
+        End Property
+    End Module
+
+    Partial Module AssemblyQueue
+        Function GetLayerId(ByVal layerName As String) As Teigha.DatabaseServices.ObjectId
+            Return ym(layerName)
+        End Function
+    End Module
+
+    Partial Module DirectoryList
+        Function BatchBuildCommand(ByVal commandName As String) As String
+            Return GetBaseName(commandName)
+        End Function
     End Module
 
     Partial Module MenuSettings
@@ -179,6 +211,9 @@ Namespace CyroLia.Common
         End Function
         Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
             Return CyroLia.c.DiskScope.GetParcelIdsByTable(tableName, groupName, tableNumber)
+        End Function
+        Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of Teigha.DatabaseServices.ObjectId)
+            Return CyroLia.c.DiskScope.GetParcelIdsByName(tableName, groupName, includeAll, parcelName)
         End Function
     End Module
 

@@ -84,6 +84,15 @@ Namespace CyroLia.c
         Function IsContainsLine(ByVal lines() As MyLine, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As Long
             Return ViewStack.BatchBuildCommand(lines, x1, y1, x2, y2)
         End Function
+        Sub CreatePointoNPolyline1(ByVal coords() As Double, ByRef found As MyPoint3d(), ByRef distances() As Double, ByVal tolerance As Double, ByVal p1 As MyPoint3d, ByVal p2 As MyPoint3d)
+            ViewStack.BatchBuildCommand(coords, found, distances, tolerance, p1, p2)
+        End Sub
+        Sub CreatePointoNPolyline1(ByVal coords As List(Of Double), ByRef found As MyPoint3d(), ByRef distances() As Double, ByVal tolerance As Double, ByVal p1 As MyPoint3d, ByVal p2 As MyPoint3d)
+            ViewStack.BatchBuildCommand(coords, found, distances, tolerance, p1, p2)
+        End Sub
+        Sub SortArray(ByRef keys As Double(), ByRef points As MyPoint3d(), ByVal first As Long, ByVal last As Long)
+            ViewStack.BatchBuildCommand(keys, points, first, last)
+        End Sub
         Function Contains(ByVal items As Object, ByVal item As Object) As Boolean
             Return ViewStack.BatchBuildCommand(items, item)
         End Function

@@ -229,3 +229,13 @@ Namespace DaldaTor
         End Property
     End Class
 End Namespace
+Namespace DaldaTor
+    Partial Class XmlGalrivanParameter1
+        Friend Function BatchBuildCommand() As Teigha.DatabaseServices.ObjectId
+            Return GetDigitObjectId()
+        End Function
+        Friend Sub BatchBuildCommand(ByVal ID As Teigha.DatabaseServices.ObjectId)
+            SetDigitObjectId(ID)
+        End Sub
+    End Class
+End Namespace

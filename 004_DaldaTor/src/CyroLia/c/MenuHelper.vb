@@ -804,7 +804,7 @@ ErrExit:
         On Error Resume Next
         MenuSettings.BatchBuildCommand()
         find = False
-        aan = points.FindAll(Function(point) (Math.Abs(point.x - px) <= 0.00001) And (Math.Abs(point.y - py) <= 0.00001))
+        aan = FindPointsAt(points, px, py)
         For j = 0 To aan.Count - 1
             Dim ZD_No_temp As MyPoint3d = aan(CInt(j))
             find = True

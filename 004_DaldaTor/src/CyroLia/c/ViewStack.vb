@@ -543,7 +543,7 @@ Module ViewStack
                 ' Reset before every call: if FindIndex throws, On Error Resume Next skips the
                 ' assignment and −1 stands, so the number counts as free.
                 foundIndex = -1
-                foundIndex = Array.FindIndex(sameTypePoints, Function(point As MyPoint3d) CDbl(point.number) = currentNumber)
+                foundIndex = FindNumberIndex(sameTypePoints, currentNumber)
                 If foundIndex = -1 Then
                     freeNumber = currentNumber
                     Exit For
@@ -564,7 +564,7 @@ Module ViewStack
             ' firstNumber is returned instead of the free number.
             If idPosition Then
                 currentNumber = -1
-                currentNumber = Array.FindIndex(sameTypePoints, Function(point As MyPoint3d) CDbl(point.number) = firstNumber)
+                currentNumber = FindNumberIndex(sameTypePoints, firstNumber)
                 If currentNumber <> -1 Then
                     foundPoint = sameTypePoints(currentNumber)
                     DatabaseQueue.BatchBuildCommand(CType(foundPoint.Objec, Teigha.DatabaseServices.ObjectId), newNumber)
