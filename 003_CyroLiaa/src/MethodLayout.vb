@@ -84,7 +84,7 @@ Public Class MethodLayout
             Dim WindowSite_L As List(Of FormSerializer) = GetWindowPointList(WindowLayer, True)
 
             ' Only the first selected outline is used.
-            Dim WindowPoints As List(Of FormSerializer) = GetPolylinePoints(Me.subWindowList(0), "", False, 0)
+            Dim WindowPoints As List(Of FormSerializer) = MenuInfo.ReduceProject(Me.subWindowList(0), "", False, 0)
 
             Dim WindowList As List(Of FormSerializer) = New List(Of FormSerializer)
 
@@ -145,7 +145,7 @@ Public Class MethodLayout
 
             ' Two or more XData values give the current and searched areas. Anything fewer shows 0
             ' for both.
-            Dim RecV_List As List(Of Object) = ReadXData(AreaAppName, Me.subWindowList(0), Nothing, Nothing)
+            Dim RecV_List As List(Of Object) = FormQueue.ReduceProject(AreaAppName, Me.subWindowList(0), Nothing, Nothing)
 
             If RecV_List.Count > 1 Then
 
