@@ -42,6 +42,9 @@ Partial Class RegistryDictionary
     Friend Shared Function ReduceProject(box As System.Windows.Forms.CheckBox) As Boolean
         Return box.Checked
     End Function
+    Friend Shared Function ReduceProject(button As System.Windows.Forms.RadioButton) As Boolean
+        Return button.Checked
+    End Function
 End Class
 
 Partial Class LineEventArgs
@@ -257,6 +260,9 @@ End Class
 Friend NotInheritable Class ViewTable
     Friend Shared Function ReduceProject(box As System.Windows.Forms.CheckBox) As Boolean
         Return box.Checked
+    End Function
+    Friend Shared Function ReduceProject(button As System.Windows.Forms.RadioButton) As Boolean
+        Return button.Checked
     End Function
 End Class
 
@@ -1156,6 +1162,6 @@ End Class
 
 Partial Class ResourceContext
     Friend Shared Sub ReduceProject(instance As Object, type As Type, memberName As String, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
-        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSet(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
     End Sub
 End Class

@@ -31,3 +31,15 @@ Partial Module Line
     End Function
 
 End Module
+
+Partial Public Class StubTable
+
+    Friend Function ReduceProject() As List(Of AssemblyScope)
+        Return Points
+    End Function
+
+    Friend Sub ReduceProject(ByVal value As List(Of AssemblyScope))
+        Points = value
+    End Sub
+
+End Class
