@@ -343,3 +343,153 @@ Partial Class DeploymentToken
         Return id.GetObject(mode)
     End Function
 End Class
+
+Friend NotInheritable Class SymbolList
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.LayerTableId
+    End Function
+End Class
+
+Friend NotInheritable Class ServerTable
+    Friend Shared Function ReduceProject(a As ObjectId, b As ObjectId) As Boolean
+        Return a = b
+    End Function
+End Class
+
+Friend NotInheritable Class ClientSerializer
+    Friend Shared Function ReduceProject(position As Point3d, blockId As ObjectId) As BlockReference
+        Return New BlockReference(position, blockId)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeInvoker
+    Friend Shared Function ReduceProject(message As String) As PromptPointOptions
+        Return New PromptPointOptions(message)
+    End Function
+End Class
+
+Partial Class OutlineSerializer
+    Friend Shared Sub ReduceProject(options As PromptPointOptions, value As Boolean)
+        options.AllowNone = value
+    End Sub
+End Class
+
+Partial Class GroupSerializer
+    Friend Shared Function ReduceProject(pline As Polyline) As Integer
+        Return pline.NumberOfVertices
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblyHelper
+    Friend Shared Function ReduceProject(record As SymbolTableRecord) As String
+        Return record.Name
+    End Function
+End Class
+
+Friend NotInheritable Class ServerOptions
+    Friend Shared Function ReduceProject() As PromptSelectionOptions
+        Return New PromptSelectionOptions()
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityEventArgs
+    Friend Shared Sub ReduceProject(options As PromptSelectionOptions, message As String)
+        options.MessageForAdding = message
+    End Sub
+End Class
+
+Partial Class PathHelper
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, options As PromptSelectionOptions, filter As SelectionFilter) As PromptSelectionResult
+        Return editor.GetSelection(options, filter)
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkService
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
+    End Sub
+End Class
+
+Partial Class ProcessStream
+    Friend Shared Function ReduceProject(curve As Curve) As Double
+        Return curve.GetDistanceAtParameter(curve.EndParam)
+    End Function
+End Class
+
+Partial Class IconSet
+    Friend Shared Function ReduceProject() As Polyline
+        Return New Polyline()
+    End Function
+End Class
+
+Friend NotInheritable Class CommandContext
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor)
+        editor.Regen()
+    End Sub
+End Class
+
+Partial Class GroupQueue
+    Friend Shared Sub ReduceProject(table As Table, range As CellRange)
+        table.MergeCells(range)
+    End Sub
+End Class
+
+Friend NotInheritable Class SymbolQueue
+    Friend Shared Sub ReduceProject(options As JigPromptOptions, message As String)
+        options.Message = message
+    End Sub
+End Class
+
+Partial Class ProcessManager
+    Friend Shared Sub ReduceProject(entity As Entity)
+        entity.SetDatabaseDefaults()
+    End Sub
+End Class
+
+Partial Class DriveLoader
+    Friend Shared Sub ReduceProject(table As Table, row As Integer, column As Integer, text As String)
+        table.Cells(row, column).TextString = text
+    End Sub
+End Class
+
+Friend NotInheritable Class TemplateLoader
+    Friend Shared Sub ReduceProject(record As LayerTableRecord, value As Boolean)
+        record.IsOff = value
+    End Sub
+End Class
+
+Friend NotInheritable Class VectorType
+    Friend Shared Function ReduceProject() As LayerTableRecord
+        Return New LayerTableRecord()
+    End Function
+End Class
+
+Partial Class PaneQueue
+    Friend Shared Function ReduceProject(obj As DBObject, applicationName As String) As ResultBuffer
+        Return obj.GetXDataForApplication(applicationName)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandQueue
+    Friend Shared Sub ReduceProject(obj As DBObject, buffer As ResultBuffer)
+        obj.XData = buffer
+    End Sub
+End Class
+
+Partial Class DiskSite
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.RegAppTableId
+    End Function
+End Class
+
+Friend NotInheritable Class ControlScope
+    Friend Shared Function ReduceProject() As RegAppTableRecord
+        Return New RegAppTableRecord()
+    End Function
+End Class
+
+Friend NotInheritable Class SelectionOptions
+    Friend Shared Sub ReduceProject(obj As DBObject)
+        obj.Erase()
+    End Sub
+End Class

@@ -81,6 +81,9 @@ Partial Class ResourceStream
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, items As IEnumerable(Of T))
         list.InsertRange(index, items)
     End Sub
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, item As T)
+        list(index) = item
+    End Sub
 End Class
 
 Partial Class PackageAttribute
@@ -624,6 +627,9 @@ Partial Class PageInvoker
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
         list.Add(item)
     End Sub
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
 End Class
 
 Partial Class SelectionConverter
@@ -1032,6 +1038,9 @@ Friend NotInheritable Class AddinCollection
     Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, text As String)
         box.AppendText(text)
     End Sub
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
 End Class
 
 Partial Class DomainLoader
@@ -1164,4 +1173,250 @@ Partial Class ResourceContext
     Friend Shared Sub ReduceProject(instance As Object, type As Type, memberName As String, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
         Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
     End Sub
+End Class
+
+Partial Class LineFactory
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionEventArgs
+    Friend Shared Function ReduceProject(value As Object) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionResolver
+    Friend Shared Sub ReduceProject(dictionary As Dictionary(Of String, String), key As String, value As Object)
+        dictionary(key) = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Sub
+End Class
+
+Partial Class EmulatorManager
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Step = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentStack
+    Friend Shared Function ReduceProject() As Guid
+        Return Guid.NewGuid()
+    End Function
+End Class
+
+Partial Class PaneTable
+    Friend Shared Function ReduceProject(handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Class EditorOptions
+    Friend Shared Function ReduceProject(value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderManager
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class ReferenceProvider
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Class FormToken
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class NodeSite
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Class
+
+Partial Class NetworkScope
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument) As System.Xml.XmlElement
+        Return document.DocumentElement
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityContext
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As System.Xml.XmlDocument
+        Return node.OwnerDocument
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateCollection
+    Friend Shared Function ReduceProject(store As System.Security.Cryptography.X509Certificates.X509Store) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return store.Certificates
+    End Function
+End Class
+
+Partial Class EmulatorHelper
+    Friend Shared Function ReduceProject(zip As Ionic.Zip.ZipFile, name As String, content As Byte()) As Ionic.Zip.ZipEntry
+        Return zip.AddEntry(name, content)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorSerializer
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Class DialogResolver
+    Friend Shared Function ReduceProject(value As DateTime) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeFactory
+    Friend Shared Function ReduceProject(expression As String, find As String, replacement As String, start As Integer, count As Integer, compare As CompareMethod) As String
+        Return Strings.Replace(expression, find, replacement, start, count, compare)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionStack
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Class FormLayout
+    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblySerializer
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument, name As String, namespaceUri As String) As System.Xml.XmlElement
+        Return document.CreateElement(name, namespaceUri)
+    End Function
+End Class
+
+Partial Class PageQueue
+    Friend Shared Function ReduceProject(Of TKey, TValue)(pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
+    End Function
+End Class
+
+Friend NotInheritable Class WindowLoader
+    Friend Shared Function ReduceProject(Of TKey, TValue)(pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
+End Class
+
+Friend NotInheritable Class CommandCollection
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Friend NotInheritable Class AddinDictionary
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Partial Class PageType
+    Friend Shared Function ReduceProject(code As Integer) As String
+        Return Strings.ChrW(code).ToString()
+    End Function
+End Class
+
+Partial Class PackageProvider
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Class OptionsLayout
+    Friend Shared Sub ReduceProject(ByRef point As System.Windows.Point, x As Double, y As Double)
+        point = New System.Windows.Point(x, y)
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentEventArgs
+    Friend Shared Function ReduceProject(text As String, separators As String(), options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolHelper
+    Friend Shared Function ReduceProject(list As ArrayList, index As Integer) As Object
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigAttribute
+    Friend Shared Function ReduceProject(name As System.Security.Cryptography.X509Certificates.StoreName, location As System.Security.Cryptography.X509Certificates.StoreLocation) As System.Security.Cryptography.X509Certificates.X509Store
+        Return New System.Security.Cryptography.X509Certificates.X509Store(name, location)
+    End Function
+End Class
+
+Partial Class MenuItemEditor
+    Friend Shared Sub ReduceProject(store As System.Security.Cryptography.X509Certificates.X509Store, flags As System.Security.Cryptography.X509Certificates.OpenFlags)
+        store.Open(flags)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConditionToken
+    Friend Shared Function ReduceProject(row As System.Windows.Forms.DataGridViewRow) As Integer
+        Return row.Index
+    End Function
+End Class
+
+Partial Class DomainHelper
+    Friend Shared Function ReduceProject(a As DateTime, b As DateTime) As Integer
+        Return DateTime.Compare(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeDictionary
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), match As Predicate(Of T)) As List(Of T)
+        Return list.FindAll(match)
+    End Function
+End Class
+
+Partial Class DeploymentStream
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Truncate(value)
+    End Function
+End Class
+
+Friend NotInheritable Class StubResolver
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Class PartitionContext
+    Friend Shared Function ReduceProject(value As Object) As Decimal
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandHelper
+    Friend Shared Function ReduceProject(pointer As IntPtr) As String
+        Return System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pointer)
+    End Function
+End Class
+
+Partial Class PackageConverter
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ComponentList
+    Friend Shared Function ReduceProject(text As String, ByRef result As Double) As Boolean
+        Return Double.TryParse(text, result)
+    End Function
 End Class
