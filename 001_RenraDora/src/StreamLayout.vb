@@ -214,7 +214,7 @@ Partial Public Class StreamLayout
         Finally
             ' Disposing is passed through unchanged, so this cleanup can still tell an explicit
             ' Dispose from finalization.
-            XmlFileEventArgs.ReduceProject(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

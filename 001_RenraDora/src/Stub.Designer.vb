@@ -16,7 +16,7 @@ Partial Public Class Stub
                 NetworkEditor.ReduceProject(components)
             End If
         Finally
-            XmlFileEventArgs.ReduceProject(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

@@ -80,7 +80,7 @@ Partial Public Class Stub
                         Dim BlkRec As BlockTableRecord
                         Dim id2 As ObjectId
                         Dim BlkRec2 As BlockTableRecord
-                        Dim AttributeCol As AttributeCollection
+                        Dim AttributeCol As Autodesk.AutoCAD.DatabaseServices.AttributeCollection
                         Dim AttItem As AttributeReference
                         Dim attId As ObjectId
                         Dim args As Object()
@@ -135,7 +135,7 @@ Partial Public Class Stub
                             result1 = ContextDictionary.fg.UnregisterProject(valueB, valueA, MenuScope.ReduceProject(newString2))
                             result2 = ContextDictionary.fg.DisposeAspect(valueB, valueA, MenuScope.ReduceProject(newString2))
                             attrText = TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(33275), newString2)
-                            AttributeCol = CType(Activity.ReduceProject(blref, Nothing, OutlineProvider.ReduceProject(33296), New Object(DriveQueue.ReduceProject(119204) - 1) {}, Nothing, Nothing, Nothing), AttributeCollection)
+                            AttributeCol = CType(Activity.ReduceProject(blref, Nothing, OutlineProvider.ReduceProject(33296), New Object(DriveQueue.ReduceProject(119204) - 1) {}, Nothing, Nothing, Nothing), Autodesk.AutoCAD.DatabaseServices.AttributeCollection)
                             For Each attId In AttributeCol
                                 AttItem = CType(LineInfo.ReduceProject(tr, attId, DriveQueue.ReduceProject(119208)), AttributeReference)
                                 ' The tag tests run in order and the first match wins, so each

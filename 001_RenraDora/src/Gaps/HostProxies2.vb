@@ -493,3 +493,63 @@ Friend NotInheritable Class SelectionOptions
         obj.Erase()
     End Sub
 End Class
+
+Friend NotInheritable Class WindowSet
+    Friend Shared Sub ReduceProject(pline As Polyline, closed As Boolean)
+        pline.Closed = closed
+    End Sub
+End Class
+
+Friend NotInheritable Class ControlSite
+    Friend Shared Function ReduceProject(name As String) As Object
+        Return Autodesk.AutoCAD.ApplicationServices.Application.GetSystemVariable(name)
+    End Function
+End Class
+
+Friend NotInheritable Class ControlQueue
+    Friend Shared Sub ReduceProject(name As String, value As Object)
+        Autodesk.AutoCAD.ApplicationServices.Application.SetSystemVariable(name, value)
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeOptions
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, command As String)
+        editor.Command(command)
+    End Sub
+End Class
+
+Partial Class PageSite
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor) As ViewTableRecord
+        Return editor.GetCurrentView()
+    End Function
+End Class
+
+Partial Class FunctionSite
+    Friend Shared Sub ReduceProject(view As ViewTableRecord, center As Point2d)
+        view.CenterPoint = center
+    End Sub
+End Class
+
+Partial Class ImageSet
+    Friend Shared Sub ReduceProject(view As ViewTableRecord, width As Double)
+        view.Width = width
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarSettings
+    Friend Shared Sub ReduceProject(view As ViewTableRecord, height As Double)
+        view.Height = height
+    End Sub
+End Class
+
+Friend NotInheritable Class DeploymentFactory
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, view As ViewTableRecord)
+        editor.SetCurrentView(view)
+    End Sub
+End Class
+
+Friend NotInheritable Class AssemblyProvider
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, form As System.Windows.Forms.Control) As EditorUserInteraction
+        Return editor.StartUserInteraction(form)
+    End Function
+End Class

@@ -20,3 +20,63 @@ Partial Module ClientFactory
     End Function
 
 End Module
+
+Partial Module TemplateScope
+
+    Sub CloseAll()
+        Throw New NotSupportedException("TemplateScope.CloseAll: its body is in no file of this part")
+    End Sub
+
+End Module
+
+Partial Module DeploymentSerializer
+
+    Public Sub ReduceProject(ByVal points As List(Of AssemblyScope), ByVal id As ObjectId)
+        Throw New NotSupportedException("DeploymentSerializer.ReduceProject(points, id): its body is in no file of this part")
+    End Sub
+
+End Module
+
+Partial Class IconTable
+
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal handler As System.Windows.Forms.MethodInvoker)
+        Throw New NotSupportedException("IconTable.ReduceProject(form, handler): what it does with the form is in no file of this part")
+    End Sub
+
+End Class
+
+Partial Public Class SolutionToken
+
+    Private Function NavigateLine(ByVal text As String, ByVal index As Integer) As List(Of Object)
+        Throw New NotSupportedException("SolutionToken.NavigateLine(text, index): its body is in no file of this part")
+    End Function
+
+    Private Sub DetachPage(ByVal o As Object, ByVal x As EventArgs)
+        Throw New NotSupportedException("SolutionToken.DetachPage: the TypeParcel handler is in no file of this part")
+    End Sub
+
+End Class
+
+Partial Public Class SelectionDesigner
+
+    Private Sub DeployConfig(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("SelectionDesigner.DeployConfig: the btnGetCoordLocal handler is in no file of this part")
+    End Sub
+
+    Private Sub ViewGroup(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("SelectionDesigner.ViewGroup: the btnInsert handler is in no file of this part")
+    End Sub
+
+    Private Sub Format(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("SelectionDesigner.Format: the txtZonePlkv handler is in no file of this part")
+    End Sub
+
+End Class
+
+Partial Public Class Stub
+
+    Private Sub EditCommand(ByRef hasError As Boolean)
+        Throw New NotSupportedException("Stub.EditCommand(hasError): its body is in no file of this part")
+    End Sub
+
+End Class

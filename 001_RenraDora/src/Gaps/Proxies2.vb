@@ -1420,3 +1420,159 @@ Friend NotInheritable Class ComponentList
         Return Double.TryParse(text, result)
     End Function
 End Class
+
+Friend NotInheritable Class StubLoader
+    Friend Shared Function ReduceProject() As System.Windows.Forms.FolderBrowserDialog
+        Return New System.Windows.Forms.FolderBrowserDialog()
+    End Function
+End Class
+
+Partial Class EmulatorLayout
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FolderBrowserDialog, text As String)
+        dialog.Description = text
+    End Sub
+End Class
+
+Partial Class PartitionSerializer
+    Friend Shared Function ReduceProject() As System.Windows.Forms.SaveFileDialog
+        Return New System.Windows.Forms.SaveFileDialog()
+    End Function
+End Class
+
+Friend NotInheritable Class ComponentCollection
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, filter As String)
+        dialog.Filter = filter
+    End Sub
+End Class
+
+Partial Class LineLayout
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, value As Boolean)
+        dialog.RestoreDirectory = value
+    End Sub
+End Class
+
+Partial Class PluginAttribute
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, title As String)
+        dialog.Title = title
+    End Sub
+End Class
+
+Partial Class PackageSet
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, index As Integer)
+        dialog.FilterIndex = index
+    End Sub
+End Class
+
+Partial Class RegistryHelper
+    Friend Shared Function ReduceProject(text As String, format As String, provider As IFormatProvider, styles As System.Globalization.DateTimeStyles, ByRef result As DateTime) As Boolean
+        Return DateTime.TryParseExact(text, format, provider, styles, result)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowSettings
+    Friend Shared Function ReduceProject(input As String, pattern As String, options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionStream
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue)) As Integer
+        Return dictionary.Count
+    End Function
+End Class
+
+Friend NotInheritable Class StoreList
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class TextFileInfo
+    Friend Shared Function ReduceProject(text As String) As Boolean
+        Return String.IsNullOrEmpty(text)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderSerializer
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class Options
+    Friend Shared Function ReduceProject(value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolEventArgs
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Unicode
+    End Function
+End Class
+
+Partial Class DeviceDesigner
+    Friend Shared Function ReduceProject(encoding As System.Text.Encoding, text As String) As Byte()
+        Return encoding.GetBytes(text)
+    End Function
+End Class
+
+Partial Class OutlineManager
+    Friend Shared Function ReduceProject(bytes As Byte()) As String
+        Return Convert.ToBase64String(bytes)
+    End Function
+End Class
+
+Partial Class DialogStream
+    Friend Shared Function ReduceProject(encoding As System.Text.Encoding, bytes As Byte()) As String
+        Return encoding.GetString(bytes)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileStack
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class ImageResolver
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderStream
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseToken
+    Friend Shared Function ReduceProject(value As Double) As Decimal
+        Return Convert.ToDecimal(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ServerProvider
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Friend NotInheritable Class SelectionService
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control)
+        control.Focus()
+    End Sub
+End Class
+
+Partial Class DriveOptions
+    Friend Shared Function ReduceProject(items As System.Windows.Forms.ComboBox.ObjectCollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarManager
+    Friend Shared Function ReduceProject() As List(Of MenuItemSerializer)
+        Return New List(Of MenuItemSerializer)()
+    End Function
+End Class

@@ -409,3 +409,9 @@ Partial Public Class DirectoryProvider
         Return EntityStack(entityId)
     End Function
 End Class
+
+Partial Module Line
+    Friend Function ReduceProject(ByVal point1 As AssemblyScope, ByVal line1b1 As AssemblyScope, ByVal line1b2 As AssemblyScope) As Double
+        Return GetDistanceFromlinePoint(point1, line1b1, line1b2)
+    End Function
+End Module
