@@ -351,9 +351,9 @@ Partial Module ActionCollection
             End If
             ' Recursion depth follows tree depth. Children get the next level and this
             ' object's label as their prefix, so their labels build on it.
-            If AssemblyCollection.ReduceProject(currentStub.ReduceProject()) > DriveQueue.ReduceProject(68832) Then
+            If AssemblyCollection.ReduceProject(currentStub.Children) > DriveQueue.ReduceProject(68832) Then
                 childLevel = level + DriveQueue.ReduceProject(68836)
-                Dim children As List(Of StubTable) = currentStub.ReduceProject()
+                Dim children As List(Of StubTable) = currentStub.Children
                 Call ReduceProject(children, childLevel, currentText, token)
                 ' The child list is passed by reference and may come back as a different list,
                 ' so it is stored back on the stub after the call. Skipping this would lose
@@ -389,7 +389,7 @@ Partial Module ActionCollection
             Call DomainSerializer.OrderBookmark(ConfigScope.ReduceProject(stubs, index).lockInitialized, codes, values)
             ' Children are handled only after this stub's record has been stored.
             If AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(stubs, index).ReduceProject()) > DriveQueue.ReduceProject(68896) Then
-                Call ReduceProject(ConfigScope.ReduceProject(stubs, index).ReduceProject(), token)
+                Call ReduceProject(ConfigScope.ReduceProject(stubs, index).Children, token)
             End If
         Next
     End Sub
@@ -463,9 +463,9 @@ Partial Module ActionCollection
                 Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(69080), firstPart)
             End If
             Call DomainSerializer.OrderBookmark(current.lockInitialized, codes, values)
-            If AssemblyCollection.ReduceProject(current.ReduceProject()) > DriveQueue.ReduceProject(69084) Then
+            If AssemblyCollection.ReduceProject(current.Children) > DriveQueue.ReduceProject(69084) Then
                 counter += DriveQueue.ReduceProject(69088)
-                Dim children As List(Of StubTable) = current.ReduceProject()
+                Dim children As List(Of StubTable) = current.Children
                 Call ReduceProject(children, counter, style)
                 current.ReduceProject(children)
             End If
@@ -733,8 +733,8 @@ Partial Module ActionCollection
                 End If
                 ' The slot still holds the current stub here. The recursive call uses its own
                 ' array, so this slot is not disturbed.
-                If AssemblyCollection.ReduceProject(stubArray(DriveQueue.ReduceProject(70172)).ReduceProject()) > DriveQueue.ReduceProject(70176) Then
-                    total += OrderBookmark(stubArray(DriveQueue.ReduceProject(70180)).ReduceProject())
+                If AssemblyCollection.ReduceProject(stubArray(DriveQueue.ReduceProject(70172)).Children) > DriveQueue.ReduceProject(70176) Then
+                    total += OrderBookmark(stubArray(DriveQueue.ReduceProject(70180)).Children)
                 End If
             Next
             result = total

@@ -297,7 +297,7 @@ Partial Friend Module FormInvoker
                     inner = ConfigScope.ReduceProject(outlines, innerIndex)
                     If OrderBookmark(outer, inner) Then
                         If Not UnregisterProject(outer.ReduceProject(), inner.ReduceProject()) Then
-                            StubToken.ReduceProject(outer.ReduceProject(), inner)
+                            StubToken.ReduceProject(outer.Children, inner)
                         End If
                     End If
                 Next
@@ -311,7 +311,7 @@ Partial Friend Module FormInvoker
                     ' never lowered. After the call it counts nested lists visited, not the
                     ' deepest level.
                     depth += DriveQueue.ReduceProject(55716)
-                    Dim children As List(Of StubTable) = outer.ReduceProject()
+                    Dim children As List(Of StubTable) = outer.Children
                     ' children is ByRef as well; after the call it refers to the top level of
                     ' that child list.
                     Dim nested As List(Of StubTable) = ReduceProject(children, depth)
@@ -693,7 +693,7 @@ Partial Friend Module FormInvoker
                         ' The recursive call into the next level returns that level's
                         ' outlines, which become this outline's children. Their own children
                         ' have gone into collected by then.
-                        evenOutline.ReduceProject(ReduceProject(evenOutline.ReduceProject(), collected, level + DriveQueue.ReduceProject(56028)))
+                        evenOutline.ReduceProject(ReduceProject(evenOutline.Children, collected, level + DriveQueue.ReduceProject(56028)))
                     End If
                     ' The same evenOutline object serves every entry. collected gets what
                     ' evenOutline.OrderBookmark() returns, and aav is called before the next
@@ -710,7 +710,7 @@ Partial Friend Module FormInvoker
                         oddOutline.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject())
                         ' The result of this call is not kept, because it adds its outlines to
                         ' collected through the ByRef argument.
-                        ReduceProject(oddOutline.ReduceProject(), collected, level + DriveQueue.ReduceProject(56048))
+                        ReduceProject(oddOutline.Children, collected, level + DriveQueue.ReduceProject(56048))
                     End If
                     StubToken.ReduceProject(flattened, oddOutline.aau())
                     oddOutline.aav()

@@ -553,3 +553,87 @@ Friend NotInheritable Class AssemblyProvider
         Return editor.StartUserInteraction(form)
     End Function
 End Class
+
+Partial Class DialogSerializer
+    Friend Shared Function ReduceProject() As MText
+        Return New MText()
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigLayout
+    Friend Shared Sub ReduceProject(text As MText, location As Point3d)
+        text.Location = location
+    End Sub
+End Class
+
+Partial Class EmulatorToken
+    Friend Shared Sub ReduceProject(text As MText, height As Double)
+        text.TextHeight = height
+    End Sub
+End Class
+
+Friend NotInheritable Class TemplateToken
+    Friend Shared Sub ReduceProject(text As MText, contents As String)
+        text.Contents = contents
+    End Sub
+End Class
+
+Partial Class PcitureEventArgs
+    Friend Shared Sub ReduceProject(text As MText, value As Boolean)
+        text.BackgroundFill = value
+    End Sub
+End Class
+
+Partial Class FunctionStack
+    Friend Shared Sub ReduceProject(text As MText, width As Double)
+        text.Width = width
+    End Sub
+End Class
+
+Partial Class QueueAttribute
+    Friend Shared Sub ReduceProject(text As MText, attachment As AttachmentPoint)
+        text.Attachment = attachment
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionConverter
+    Friend Shared Sub ReduceProject(ByRef point As Point3d, coordinates As Double())
+        point = New Point3d(coordinates)
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinScope
+    Friend Shared Sub ReduceProject(circle As Circle, center As Point3d)
+        circle.Center = center
+    End Sub
+End Class
+
+Partial Class PartitionProvider
+    Friend Shared Sub ReduceProject(line As Autodesk.AutoCAD.DatabaseServices.Line, point As Point3d)
+        line.StartPoint = point
+    End Sub
+End Class
+
+Friend NotInheritable Class StubCollection
+    Friend Shared Sub ReduceProject(line As Autodesk.AutoCAD.DatabaseServices.Line, point As Point3d)
+        line.EndPoint = point
+    End Sub
+End Class
+
+Partial Class FileOptions
+    Friend Shared Sub ReduceProject(reference As BlockReference, position As Point3d)
+        reference.Position = position
+    End Sub
+End Class
+
+Partial Class GroupProvider
+    Friend Shared Sub ReduceProject(ByRef point As Point2d, coordinates As Double())
+        point = New Point2d(coordinates)
+    End Sub
+End Class
+
+Partial Class OutlineService
+    Friend Shared Sub ReduceProject(tr As Transaction)
+        tr.Abort()
+    End Sub
+End Class

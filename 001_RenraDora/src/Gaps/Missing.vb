@@ -80,3 +80,31 @@ Partial Public Class Stub
     End Sub
 
 End Class
+
+Partial Module TextFileSet
+
+    Public Function ReduceProject(ByVal first As Boolean, ByVal second As Boolean) As String
+        Throw New NotSupportedException("TextFileSet.ReduceProject(first, second): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module EditorHelper
+
+    Public Sub OrderBookmark(ByRef minBound As Double(), ByRef maxBound As Double(), ByVal x As Double, ByVal y As Double)
+        Throw New NotSupportedException("EditorHelper.OrderBookmark(minBound, maxBound, x, y): its body is in no file of this part")
+    End Sub
+
+End Module
+
+Partial Module ActionCollection
+
+    Public Sub OrderBookmark(ByVal stubs As List(Of StubTable), ByVal token As SolutionToken)
+        Throw New NotSupportedException("ActionCollection.OrderBookmark(stubs, token): its body is in no file of this part")
+    End Sub
+
+    Public Sub ReduceProject(ByVal count As Integer, ByVal number As Long, ByVal label As String, ByVal token As SolutionToken)
+        Throw New NotSupportedException("ActionCollection.ReduceProject(count, number, label, token): its body is in no file of this part")
+    End Sub
+
+End Module

@@ -10,7 +10,7 @@ Imports Autodesk.AutoCAD.Geometry
 
 Partial Class DialogQueue
     Friend Shared Function ReduceProject(a As Object, b As Object) As Object
-        Return Microsoft.VisualBasic.CompilerServices.Operators.ConcatenateObject(a, b)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.AddObject(a, b)
     End Function
 End Class
 
@@ -396,14 +396,14 @@ Friend NotInheritable Class TreeNodeDesigner
 End Class
 
 Friend NotInheritable Class AssistantLayout
-    Friend Shared Function ReduceProject() As System.Windows.Forms.DataGridViewButtonColumn
-        Return New System.Windows.Forms.DataGridViewButtonColumn()
+    Friend Shared Function ReduceProject() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
     End Function
 End Class
 
 Friend NotInheritable Class AssemblyLoader
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 
@@ -851,6 +851,9 @@ End Class
 Friend NotInheritable Class TemplateSettings
     Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
         bar.Maximum = value
+    End Sub
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, value As Boolean)
+        box.Checked = value
     End Sub
 End Class
 
@@ -1574,5 +1577,281 @@ End Class
 Friend NotInheritable Class ToolbarManager
     Friend Shared Function ReduceProject() As List(Of MenuItemSerializer)
         Return New List(Of MenuItemSerializer)()
+    End Function
+End Class
+
+Partial Class NetworkType
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.DivideObject(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class SelectionStream
+    Friend Shared Sub ReduceProject(button As System.Windows.Forms.RadioButton, value As Boolean)
+        button.Checked = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextQueue
+    Friend Shared Sub ReduceProject(page As System.Windows.Forms.TabPage, value As Boolean)
+        page.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
+Partial Class FunctionScope
+    Friend Shared Sub ReduceProject(tabs As System.Windows.Forms.TabControl, index As Integer)
+        tabs.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Class PaneSet
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, padding As System.Windows.Forms.Padding)
+        control.Padding = padding
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeSet
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class VectorStack
+    Friend Shared Function ReduceProject(text As String) As DateTime
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDate(text)
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateSerializer
+    Friend Shared Function ReduceProject(text As String) As Long
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToLong(text)
+    End Function
+End Class
+
+Partial Class PcitureSerializer
+    Friend Shared Function ReduceProject(text As String) As String
+        Return Environment.ExpandEnvironmentVariables(text)
+    End Function
+End Class
+
+Friend NotInheritable Class Command
+    Friend Shared Function ReduceProject(a As DateTime, b As DateTime) As TimeSpan
+        Return a.Subtract(b)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorScope
+    Friend Shared Function ReduceProject(span As TimeSpan) As Integer
+        Return span.Days
+    End Function
+End Class
+
+Partial Class QueueDesigner
+    Friend Shared Sub ReduceProject(node As System.Xml.XmlNode, text As String)
+        node.InnerText = text
+    End Sub
+End Class
+
+Partial Class DiskDictionary
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
+Friend NotInheritable Class TextFile
+    Friend Shared Function ReduceProject(path As String) As DateTime
+        Return System.IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Partial Class IconLayout
+    Friend Shared Function ReduceProject(path As String) As DateTime
+        Return System.IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandStream
+    Friend Shared Function ReduceProject(path As String) As DateTime
+        Return System.IO.File.GetLastWriteTime(path)
+    End Function
+End Class
+
+Partial Class DockingPaneTable
+    Friend Shared Sub ReduceProject(path As String, text As String, encoding As System.Text.Encoding)
+        System.IO.File.WriteAllText(path, text, encoding)
+    End Sub
+End Class
+
+Partial Class NodeManager
+    Friend Shared Sub ReduceProject(path As String, time As DateTime)
+        System.IO.File.SetCreationTime(path, time)
+    End Sub
+End Class
+
+Friend NotInheritable Class ViewStack
+    Friend Shared Sub ReduceProject(path As String, time As DateTime)
+        System.IO.File.SetLastWriteTime(path, time)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderSite
+    Friend Shared Sub ReduceProject(path As String, time As DateTime)
+        System.IO.File.SetLastAccessTime(path, time)
+    End Sub
+End Class
+
+Friend NotInheritable Class AssemblyTable
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseSerializer
+    Friend Shared Function ReduceProject(value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Class DirectoryInfo
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeLayout
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Round(value)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileInvoker
+    Friend Shared Function ReduceProject() As List(Of MethodProvider)
+        Return New List(Of MethodProvider)()
+    End Function
+End Class
+
+Partial Class ReferenceScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowStack
+    Friend Shared Function ReduceProject() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
+Partial Class PaneOptions
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class PluginScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Class FormConverter
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeScope
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class CommandDictionary
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowInfo
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class PageService
+    Friend Shared Function ReduceProject(array As Array, dimension As Integer) As Integer
+        Return array.GetLowerBound(dimension)
+    End Function
+End Class
+
+Partial Class OptionsEventArgs
+    Friend Shared Function ReduceProject(y As Double, x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
+End Class
+
+Partial Class RegistryStream
+    Friend Shared Function ReduceProject(text As String) As String
+        Return text.Trim()
+    End Function
+End Class
+
+Partial Class MenuDictionary
+    Friend Shared Function ReduceProject(color As Integer) As Integer
+        Return Information.QBColor(color)
+    End Function
+End Class
+
+Partial Class MemoryDictionary
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.MultiplyObject(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class StubStream
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.MultiplyObject(a, b)
+    End Function
+End Class
+
+Partial Class QueueInvoker
+    Friend Shared Function ReduceProject(expression As Object, style As String) As String
+        Return Strings.Format(expression, style)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreConverter
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Strings.Len(value)
+    End Function
+End Class
+
+Partial Class ProjectInfo
+    Friend Shared Function ReduceProject(path As String, encoding As System.Text.Encoding) As System.IO.StreamReader
+        Return New System.IO.StreamReader(path, encoding)
+    End Function
+End Class
+
+Partial Class PartitionEventArgs
+    Friend Shared Function ReduceProject(reader As System.IO.TextReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
+Friend NotInheritable Class WindowList
+    Friend Shared Function ReduceProject(expression As String, delimiter As String, limit As Integer, compare As CompareMethod) As String()
+        Return Strings.Split(expression, delimiter, limit, compare)
+    End Function
+End Class
+
+Partial Class FileScope
+    Friend Shared Function ReduceProject(a As System.Windows.Rect, b As System.Windows.Rect) As Boolean
+        Return System.Windows.Rect.Equals(a, b)
+    End Function
+End Class
+
+Partial Class IconStack
+    Friend Shared Function ReduceProject(rect As System.Windows.Rect, point As System.Windows.Point) As Boolean
+        Return rect.Contains(point)
     End Function
 End Class

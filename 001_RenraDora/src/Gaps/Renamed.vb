@@ -43,6 +43,10 @@ Partial Public Class StubTable
         Points = value
     End Sub
 
+    Friend Sub ReduceProject(ByVal value As List(Of StubTable))
+        Children = value
+    End Sub
+
 End Class
 
 ' Fields that callers reach under the build's names while the declaring file spells them out: each name stands for the field declared in its place.
@@ -415,3 +419,9 @@ Partial Module Line
         Return GetDistanceFromlinePoint(point1, line1b1, line1b2)
     End Function
 End Module
+
+Partial Public Class AspectDictionary
+    Friend Function ReduceProject(ByVal text As String) As String
+        Return Encrypt(text)
+    End Function
+End Class
