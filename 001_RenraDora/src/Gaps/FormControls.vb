@@ -166,3 +166,10 @@ Partial Class DeviceInvoker
     End Function
 
 End Class
+
+Partial Class Form
+    Friend Function ReduceProject() As System.Windows.Forms.TextBox
+        Return txtXmlArea
+    End Function
+
+End Class

@@ -108,6 +108,9 @@ Partial Class ProcessResolver
     Friend Shared Function ReduceProject(result As PromptResult) As PromptStatus
         Return result.Status
     End Function
+    Friend Shared Function ReduceProject(result As PromptSelectionResult) As PromptStatus
+        Return result.Status
+    End Function
 End Class
 
 Friend NotInheritable Class BookmarkAttribute
@@ -274,6 +277,9 @@ End Class
 
 Partial Class PcitureAttribute
     Friend Shared Function ReduceProject(result As PromptResult) As PromptStatus
+        Return result.Status
+    End Function
+    Friend Shared Function ReduceProject(result As PromptSelectionResult) As PromptStatus
         Return result.Status
     End Function
 End Class
@@ -636,4 +642,40 @@ Partial Class OutlineService
     Friend Shared Sub ReduceProject(tr As Transaction)
         tr.Abort()
     End Sub
+End Class
+
+Friend NotInheritable Class ServerConverter
+    Friend Shared Function ReduceProject(vector As Vector3d) As Matrix3d
+        Return Matrix3d.Displacement(vector)
+    End Function
+End Class
+
+Partial Class DiskStream
+    Friend Shared Function ReduceProject(a As Point3d, b As Point3d) As Vector3d
+        Return a - b
+    End Function
+End Class
+
+Partial Class MenuItemQueue
+    Friend Shared Sub ReduceProject(entity As Entity, transform As Matrix3d)
+        entity.TransformBy(transform)
+    End Sub
+End Class
+
+Partial Class ImageStack
+    Friend Shared Function ReduceProject(text As MText) As String
+        Return text.Text
+    End Function
+End Class
+
+Partial Class DeviceManager
+    Friend Shared Function ReduceProject(text As MText) As Point3d
+        Return text.Location
+    End Function
+End Class
+
+Friend NotInheritable Class ConditionManager
+    Friend Shared Function ReduceProject(obj As DBObject) As Object
+        Return obj.Clone()
+    End Function
 End Class

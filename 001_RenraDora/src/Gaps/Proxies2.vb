@@ -855,6 +855,9 @@ Friend NotInheritable Class TemplateSettings
     Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, value As Boolean)
         box.Checked = value
     End Sub
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
 End Class
 
 Friend NotInheritable Class TreeNodeToken
@@ -1853,5 +1856,215 @@ End Class
 Partial Class IconStack
     Friend Shared Function ReduceProject(rect As System.Windows.Rect, point As System.Windows.Point) As Boolean
         Return rect.Contains(point)
+    End Function
+End Class
+
+Partial Class ProjectSet
+    Friend Shared Function ReduceProject() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseSettings
+    Friend Shared Sub ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue), key As TKey, value As TValue)
+        dictionary.Add(key, value)
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarStream
+    Friend Shared Function ReduceProject(value As String) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorManager
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue)) As Integer
+        Return dictionary.Count
+    End Function
+End Class
+
+Partial Class PackageType
+    Friend Shared Function ReduceProject(value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class MemoryScope
+    Friend Shared Function ReduceProject() As List(Of RegistryOptions.OutlineHelper)
+        Return New List(Of RegistryOptions.OutlineHelper)()
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class MenuItemSet
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantService
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionFactory
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeEventArgs
+    Friend Shared Function ReduceProject(a As Integer, b As Integer) As Integer
+        Return Math.Max(a, b)
+    End Function
+End Class
+
+Partial Class PartitionHelper
+    Friend Shared Function ReduceProject(a As Double, b As Double) As Double
+        Return Math.Max(a, b)
+    End Function
+End Class
+
+Partial Class ImageScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Class DialogToken
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
+    End Function
+End Class
+
+Friend NotInheritable Class AddinType
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), match As Predicate(Of T)) As Integer
+        Return list.FindLastIndex(match)
+    End Function
+End Class
+
+Friend NotInheritable Class ActionProvider
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientTable
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class DiskConverter
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class ControlResolver
+    Friend Shared Function ReduceProject() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
+    End Function
+End Class
+
+Partial Class PluginCollection
+    Friend Shared Sub ReduceProject(serializer As System.Web.Script.Serialization.JavaScriptSerializer, length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
+End Class
+
+Friend NotInheritable Class StubSite
+    Friend Shared Function ReduceProject() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
+End Class
+
+Friend NotInheritable Class StreamEditor
+    Friend Shared Function ReduceProject(name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class DockingPane
+    Friend Shared Function ReduceProject(serializer As System.Web.Script.Serialization.JavaScriptSerializer, value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderOptions
+    Friend Shared Function ReduceProject(url As String) As System.Net.HttpWebRequest
+        Return CType(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
+    End Function
+End Class
+
+Partial Class ImageList
+    Friend Shared Sub ReduceProject(request As System.Net.HttpWebRequest, method As String)
+        request.Method = method
+    End Sub
+End Class
+
+Partial Class EditorToken
+    Friend Shared Function ReduceProject(request As System.Net.HttpWebRequest) As System.Net.WebHeaderCollection
+        Return request.Headers
+    End Function
+End Class
+
+Friend NotInheritable Class ServerType
+    Friend Shared Sub ReduceProject(headers As System.Net.WebHeaderCollection, name As String, value As String)
+        headers.Add(name, value)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderConverter
+    Friend Shared Sub ReduceProject(request As System.Net.HttpWebRequest, contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivityProvider
+    Friend Shared Function ReduceProject(request As System.Net.WebRequest) As System.IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigType
+    Friend Shared Function ReduceProject(stream As System.IO.Stream) As System.IO.StreamWriter
+        Return New System.IO.StreamWriter(stream)
+    End Function
+End Class
+
+Partial Class NetworkInfo
+    Friend Shared Sub ReduceProject(writer As System.IO.TextWriter, text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConfigSerializer
+    Friend Shared Function ReduceProject(request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
+    End Function
+End Class
+
+Partial Class ProcessEditor
+    Friend Shared Function ReduceProject(response As System.Net.WebResponse) As System.IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorManager
+    Friend Shared Function ReduceProject(stream As System.IO.Stream) As System.IO.StreamReader
+        Return New System.IO.StreamReader(stream)
+    End Function
+End Class
+
+Partial Class SelectionLayout
+    Friend Shared Function ReduceProject(reader As System.IO.TextReader) As String
+        Return reader.ReadToEnd()
     End Function
 End Class

@@ -425,3 +425,9 @@ Partial Public Class AspectDictionary
         Return Encrypt(text)
     End Function
 End Class
+
+Partial Public Class AspectDictionary
+    Friend Function OrderBookmark(ByVal text As String) As String
+        Return Decrypt(text)
+    End Function
+End Class
