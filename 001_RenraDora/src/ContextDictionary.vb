@@ -792,7 +792,7 @@ Module ContextDictionary
             result = FileSite.ReduceProject()
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(64892) Then
                 ToolbarSerializer.ReduceProject(result, CType(table.lockInitialized, ObjectId))
-                For Each child As StubTable In table.ReduceProject()
+                For Each child As StubTable In table.Children
                     ToolbarSerializer.ReduceProject(result, CType(child.lockInitialized, ObjectId))
                 Next
                 ImageAttribute.OrderBookmark(result)
@@ -1018,7 +1018,7 @@ Module ContextDictionary
                 ' level is ByRef. This increment stays in effect for the caller and for the
                 ' tables that follow in this loop.
                 level = level + DriveQueue.ReduceProject(65172)
-                ReduceProject(table.ReduceProject(), lineItems, points, message, stage, total, result, level, layerName, token)
+                ReduceProject(table.Children, lineItems, points, message, stage, total, result, level, layerName, token)
             End If
             ReduceProject(tableIds, DriveQueue.ReduceProject(65176), lineItems, points, message, total, stage, layerName, token)
         Next
@@ -1556,7 +1556,7 @@ Module ContextDictionary
                         ' Child tables get the same treatment before this table is stored back
                         ' into sorted at position i.
                         If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(66748) Then
-                            table.ReduceProject(ReduceProject(table.ReduceProject(), token))
+                            table.ReduceProject(ReduceProject(table.Children, token))
                         End If
                         SymbolEditor.ReduceProject(sorted, i, table)
                     End If
@@ -1662,7 +1662,7 @@ Module ContextDictionary
             Next
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(67068) Then
                 Dim childMinimum As Integer = DriveQueue.ReduceProject(67072)
-                childMinimum = FindMinimumNumber(table.ReduceProject(), points, byText, level, minimum)
+                childMinimum = FindMinimumNumber(table.Children, points, byText, level, minimum)
                 If (minimum > childMinimum Or minimum < DriveQueue.ReduceProject(67076)) And (If(childMinimum = DriveQueue.ReduceProject(67080), 1, 0) = DriveQueue.ReduceProject(67084)) Then
                     minimum = childMinimum
                 End If
@@ -1987,7 +1987,7 @@ Module ContextDictionary
             acm()
             ' Children are numbered after the parent, with number and textNumber carried over.
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(67624) Then
-                children = table.ReduceProject()
+                children = table.Children
                 ReduceProject(children, prefix, counter, message, total, stage, points, token, number, textNumber)
                 table.ReduceProject(children)
             End If
@@ -2161,7 +2161,7 @@ Module ContextDictionary
             ' its children are numbered.
             ImageAttribute.ReduceProject(groupName, newIds, emptyId)
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(67940) Then
-                children = table.ReduceProject()
+                children = table.Children
                 OrderBookmark(children, prefix, counter, message, total, stage, points, token)
                 table.ReduceProject(children)
             End If

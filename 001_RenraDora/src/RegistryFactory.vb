@@ -540,7 +540,7 @@ Partial Module RegistryFactory
                 ' depth is raised before each descent and never lowered here, so it counts the
                 ' descents made so far, not the current nesting level.
                 depth = depth + DriveQueue.ReduceProject(123492)
-                ReduceProject(room.ReduceProject(), methods, segments, caption, progressPos, progressMax, drawMode, depth, modeText)
+                ReduceProject(room.Children, methods, segments, caption, progressPos, progressMax, drawMode, depth, modeText)
             End If
             ' The collected ids are drawn a second time with a different mode after the child
             ' rooms are done.
@@ -881,7 +881,7 @@ Partial Module RegistryFactory
                         ' Child rooms get their own start edge by the same rules, one level at
                         ' a time.
                         If AssemblyCollection.ReduceProject(room.ReduceProject()) > DriveQueue.ReduceProject(124928) Then
-                            room.ReduceProject(ReduceProject(room.ReduceProject(), mode))
+                            room.ReduceProject(ReduceProject(room.Children, mode))
                         End If
                     End If
                 Else
@@ -1179,7 +1179,7 @@ Partial Module RegistryFactory
             ' children is passed ByRef, so the list stored back on room is whatever the nested
             ' call leaves in it.
             If AssemblyCollection.ReduceProject(room.ReduceProject()) > DriveQueue.ReduceProject(125652) Then
-                children = room.ReduceProject()
+                children = room.Children
                 ' roomNo and prefixedNo are shared ByRef with the nested call, so numbering
                 ' carries on through child rooms instead of restarting for each room.
                 ReduceProject(children, index, caption, progressMax, progressPos, segments, keepNumbers, fromTemplate, roomNo, prefixedNo)

@@ -679,3 +679,81 @@ Friend NotInheritable Class ConditionManager
         Return obj.Clone()
     End Function
 End Class
+
+Friend NotInheritable Class TextFileEventArgs
+    Friend Shared Function ReduceProject() As Point3dCollection
+        Return New Point3dCollection()
+    End Function
+End Class
+
+Partial Class GroupInvoker
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.GroupDictionaryId
+    End Function
+End Class
+
+Partial Class PcitureSet
+    Friend Shared Function ReduceProject(dictionary As DBDictionary, name As String) As Boolean
+        Return dictionary.Contains(name)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorResolver
+    Friend Shared Function ReduceProject(dictionary As DBDictionary, name As String) As ObjectId
+        Return dictionary.GetAt(name)
+    End Function
+End Class
+
+Partial Class NetworkTable
+    Friend Shared Function ReduceProject(group As Group) As ObjectId()
+        Return group.GetAllEntityIds()
+    End Function
+End Class
+
+Partial Class PathTable
+    Friend Shared Function ReduceProject(entity As Entity) As String
+        Return entity.Layer
+    End Function
+End Class
+
+Partial Class FunctionSerializer
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor)
+        editor.UpdateScreen()
+    End Sub
+End Class
+
+Partial Class RegistrySettings
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, filter As SelectionFilter) As PromptSelectionResult
+        Return editor.SelectAll(filter)
+    End Function
+End Class
+
+Friend NotInheritable Class DeploymentContext
+    Friend Shared Function ReduceProject(group As Group, entity As Entity) As Boolean
+        Return group.Has(entity)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapHelper
+    Friend Shared Sub ReduceProject(group As Group, id As ObjectId)
+        group.Append(id)
+    End Sub
+End Class
+
+Partial Class PartitionStream
+    Friend Shared Function ReduceProject(record As BlockTableRecord) As ObjectId
+        Return record.DrawOrderTableId
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolStack
+    Friend Shared Sub ReduceProject(table As DrawOrderTable, ids As ObjectIdCollection)
+        table.MoveToBottom(ids)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderInfo
+    Friend Shared Function ReduceProject(ids As ObjectId()) As ObjectIdCollection
+        Return New ObjectIdCollection(ids)
+    End Function
+End Class

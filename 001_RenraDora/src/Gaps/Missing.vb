@@ -164,3 +164,51 @@ Partial Module AssemblyContext
     End Sub
 
 End Module
+
+Partial Module ContextDictionary
+
+    Public Sub ReduceProject(ByVal vertex As AssemblyScope, ByRef points As List(Of AssemblyScope), ByVal flag As Boolean)
+        Throw New NotSupportedException("ContextDictionary.ReduceProject(vertex, points, flag): its body is in no file of this part")
+    End Sub
+
+    Public Sub OrderBookmark(ByRef points As List(Of AssemblyScope), ByVal flag As Boolean)
+        Throw New NotSupportedException("ContextDictionary.OrderBookmark(points, flag): its body is in no file of this part")
+    End Sub
+
+    Public Function ReduceProject(ByVal startPoint As AssemblyScope, ByVal endPoint As AssemblyScope, ByVal pointMode As Integer, ByVal data As Object, ByVal lineItems As List(Of MethodProvider), ByVal layerName As String, ByVal token As SolutionToken) As ObjectId
+        Throw New NotSupportedException("ContextDictionary.ReduceProject(startPoint, endPoint, ...): its body is in no file of this part")
+    End Function
+
+    Public Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal item As MenuItemSerializer) As MenuItemSerializer
+        Throw New NotSupportedException("ContextDictionary.ReduceProject(items, item): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module RegistryFactory
+
+    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal table As StubTable) As List(Of MenuItemSerializer)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, table): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal vertex As AssemblyScope) As List(Of MenuItemSerializer)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, vertex): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal points As List(Of AssemblyScope)) As Integer
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(points): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module FormInvoker
+
+    Public Function ReduceProject(ByVal points As List(Of AssemblyScope), ByVal number As Long) As Boolean
+        Throw New NotSupportedException("FormInvoker.ReduceProject(points, number): its body is in no file of this part")
+    End Function
+
+    Public Function ReduceProject(ByVal points As List(Of AssemblyScope), ByVal number As Long, ByVal level As Integer) As Boolean
+        Throw New NotSupportedException("FormInvoker.ReduceProject(points, number, level): its body is in no file of this part")
+    End Function
+
+End Module

@@ -848,18 +848,6 @@ Friend NotInheritable Class ConnectionManager
     End Sub
 End Class
 
-Friend NotInheritable Class TemplateSettings
-    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
-        bar.Maximum = value
-    End Sub
-    Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, value As Boolean)
-        box.Checked = value
-    End Sub
-    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
-        control.Enabled = value
-    End Sub
-End Class
-
 Friend NotInheritable Class TreeNodeToken
     Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
         bar.Value = value
@@ -1589,6 +1577,18 @@ Partial Class NetworkType
     End Function
 End Class
 
+Friend NotInheritable Class TemplateSettings
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, value As Boolean)
+        box.Checked = value
+    End Sub
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
 Friend NotInheritable Class SelectionStream
     Friend Shared Sub ReduceProject(button As System.Windows.Forms.RadioButton, value As Boolean)
         button.Checked = value
@@ -2067,4 +2067,94 @@ Partial Class SelectionLayout
     Friend Shared Function ReduceProject(reader As System.IO.TextReader) As String
         Return reader.ReadToEnd()
     End Function
+End Class
+
+Friend NotInheritable Class XmlFileSet
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class MethodConverter
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Class PageConverter
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.NotObject(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ActionAttribute
+    Friend Shared Function ReduceProject(text As String, find As String, compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowContext
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorList
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class ProjectConverter
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class DockingPaneSerializer
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+End Class
+
+Partial Class IconLoader
+    Friend Shared Sub ReduceProject(ByRef value As DateTime, year As Integer, month As Integer, day As Integer)
+        value = New DateTime(year, month, day)
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionList
+    Friend Shared Function ReduceProject(value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorConverter
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
+End Class
+
+Friend NotInheritable Class BitmapInvoker
+    Friend Shared Function OrderBookmark(a As Object, b As Object) As Boolean
+        Return Object.Equals(a, b)
+    End Function
+End Class
+
+Partial Class ResourceToken
+    Friend Shared Function ReduceProject(value As Object) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class IconContext
+    Friend Shared Function ReduceProject(text As String, find As String) As Integer
+        Return Strings.InStr(text, find)
+    End Function
+End Class
+
+Partial Class FunctionDesigner
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, value As T)
+        list(index) = value
+    End Sub
 End Class
