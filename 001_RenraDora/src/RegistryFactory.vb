@@ -329,7 +329,7 @@ Partial Module RegistryFactory
                 End If
 
                 For KuohaoCount As Integer = DriveQueue.ReduceProject(123084) To AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(allRooms, GFACount1_q).ReduceProject()) - DriveQueue.ReduceProject(123088) Step DriveQueue.ReduceProject(123180)
-                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(allRooms, GFACount1_q).ReduceProject(), KuohaoCount).lockInitialized, ObjectId), attrKeys, attrValues)
+                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(allRooms, GFACount1_q).Children, KuohaoCount).lockInitialized, ObjectId), attrKeys, attrValues)
 
                     If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(attrValues, DriveQueue.ReduceProject(123092)), "", DriveQueue.ReduceProject(123096) <> 0) Then
                         If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(attrValues, DriveQueue.ReduceProject(123100)), DriveQueue.ReduceProject(123104), DriveQueue.ReduceProject(123108) <> 0) Then

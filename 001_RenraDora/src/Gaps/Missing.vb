@@ -212,3 +212,47 @@ Partial Module FormInvoker
     End Function
 
 End Module
+
+Partial Module RegistryFactory
+
+    Friend Function ReduceProject(ByVal name As String, ByVal setting As Object) As List(Of Object)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal name As String, ByVal rooms As List(Of StubTable), ByVal search As String) As List(Of StubTable)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, rooms, search): its body is in no file of this part")
+    End Function
+
+    Friend Function OrderBookmark(ByVal name As String, ByVal rooms As List(Of StubTable), ByVal search As Integer) As List(Of StubTable)
+        Throw New NotSupportedException("RegistryFactory.OrderBookmark(name, rooms, search): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal segment As AssemblyScope, ByVal nextSegment As AssemblyScope, ByVal drawMode As Integer, ByVal values As List(Of Object), ByVal methods As List(Of MethodProvider), ByVal modeText As String) As ObjectId
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(segment, nextSegment, ...): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module QueueScope
+
+    Public Function ReduceProject(ByRef coords As Double(), ByRef points As List(Of AssemblyScope), ByRef foundId As ObjectId, ByRef foundText As String, ByVal mode As Integer) As Boolean
+        Throw New NotSupportedException("QueueScope.ReduceProject(coords, points, ...): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module EditorHelper
+
+    Public Function ReduceProject(ByVal blockName As String, ByVal x As Double, ByVal y As Double, ByVal scale As Double, ByVal angle As Double, ByVal data As String, ByRef scopes As List(Of AssemblyScope), ByVal info As String, ByVal target As String, ByVal firstValue As String, ByVal secondValue As String, ByVal flag As Boolean, ByVal layer As String, ByVal mode As Integer, ByVal firstText As String, ByVal secondText As String) As ObjectId
+        Throw New NotSupportedException("EditorHelper.ReduceProject(blockName, x, y, ...): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module ViewQueue
+
+    Private Function ReduceProject(ByVal ids As List(Of ObjectId)) As List(Of ObjectId)
+        Throw New NotSupportedException("ViewQueue.ReduceProject(ids): its body is in no file of this part")
+    End Function
+
+End Module

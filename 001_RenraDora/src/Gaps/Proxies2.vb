@@ -846,6 +846,9 @@ Friend NotInheritable Class ConnectionManager
     Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
         bar.Minimum = value
     End Sub
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
 End Class
 
 Friend NotInheritable Class TreeNodeToken
@@ -1001,6 +1004,9 @@ End Class
 Friend NotInheritable Class ContextEventArgs
     Friend Shared Function ReduceProject(text As String) As Integer
         Return Strings.Len(text)
+    End Function
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
     End Function
 End Class
 
@@ -2156,5 +2162,59 @@ End Class
 Partial Class FunctionDesigner
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, value As T)
         list(index) = value
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionQueue
+    Friend Shared Function ReduceProject(c As Char) As Boolean
+        Return Char.IsDigit(c)
+    End Function
+End Class
+
+Partial Class MenuList
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class MenuItem
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeSite
+    Friend Shared Function ReduceProject(source As Array, destination As Array) As Array
+        Return Microsoft.VisualBasic.CompilerServices.Utils.CopyArray(source, destination)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorInvoker
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextSet
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class PackageTable
+    Friend Shared Sub ReduceProject(array As String(,), i As Integer, j As Integer, value As String)
+        array(i, j) = value
+    End Sub
+End Class
+
+Partial Class ProcessTable
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class Project
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, item As T)
+        list(index) = item
     End Sub
 End Class
