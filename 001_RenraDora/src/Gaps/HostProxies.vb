@@ -54,6 +54,9 @@ Friend NotInheritable Class TemplateContext
     Friend Shared Sub ReduceProject(attribute As AttributeReference, text As String)
         attribute.TextString = text
     End Sub
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, text As String)
+        attribute.TextString = text
+    End Sub
 End Class
 
 Friend NotInheritable Class AddinEditor

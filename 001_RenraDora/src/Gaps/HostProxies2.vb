@@ -209,12 +209,6 @@ Friend NotInheritable Class StoreDictionary
     End Function
 End Class
 
-Friend NotInheritable Class AspectInvoker
-    Friend Shared Sub ReduceProject(obj As DBObject)
-        obj.UpgradeOpen()
-    End Sub
-End Class
-
 Partial Class QueueInfo
     Friend Shared Function ReduceProject(entity As Entity) As Extents3d
         Return entity.GeometricExtents
@@ -756,4 +750,130 @@ Friend NotInheritable Class BuilderInfo
     Friend Shared Function ReduceProject(ids As ObjectId()) As ObjectIdCollection
         Return New ObjectIdCollection(ids)
     End Function
+End Class
+
+Partial Class DirectoryType
+    Friend Shared Function ReduceProject() As Dictionary(Of String, List(Of ObjectId))
+        Return New Dictionary(Of String, List(Of ObjectId))()
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeStack
+    Friend Shared Sub ReduceProject(entity As Entity)
+        entity.Draw()
+    End Sub
+End Class
+
+Partial Class ResourceInvoker
+    Friend Shared Function ReduceProject(tr As Transaction) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
+        Return tr.TransactionManager
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateLayout
+    Friend Shared Sub ReduceProject(manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
+        manager.QueueForGraphicsFlush()
+    End Sub
+End Class
+
+Partial Class DiskAttribute
+    Friend Shared Sub ReduceProject(record As LayerTableRecord, color As Autodesk.AutoCAD.Colors.Color)
+        record.Color = color
+    End Sub
+End Class
+
+Partial Class PathOptions
+    Friend Shared Function ReduceProject(method As Autodesk.AutoCAD.Colors.ColorMethod, index As Short) As Autodesk.AutoCAD.Colors.Color
+        Return Autodesk.AutoCAD.Colors.Color.FromColorIndex(method, index)
+    End Function
+End Class
+
+Partial Class PageContext
+    Friend Shared Function ReduceProject() As BlockTableRecord
+        Return New BlockTableRecord()
+    End Function
+End Class
+
+Partial Class NetworkOptions
+    Friend Shared Function ReduceProject() As Circle
+        Return New Circle()
+    End Function
+End Class
+
+Partial Class DialogAttribute
+    Friend Shared Sub ReduceProject(circle As Circle, radius As Double)
+        circle.Radius = radius
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderDesigner
+    Friend Shared Sub ReduceProject(ByRef scale As Scale3d, x As Double, y As Double, z As Double)
+        scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionLayout
+    Friend Shared Sub ReduceProject(reference As BlockReference, scale As Scale3d)
+        reference.ScaleFactors = scale
+    End Sub
+End Class
+
+Partial Class LineHelper
+    Friend Shared Function ReduceProject() As AttributeReference
+        Return New AttributeReference()
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantStack
+    Friend Shared Function ReduceProject(reference As BlockReference) As Matrix3d
+        Return reference.BlockTransform
+    End Function
+End Class
+
+Partial Class PartitionService
+    Friend Shared Sub ReduceProject(attribute As AttributeReference, definition As AttributeDefinition, transform As Matrix3d)
+        attribute.SetAttributeFromBlock(definition, transform)
+    End Sub
+End Class
+
+Partial Class MethodType
+    Friend Shared Sub ReduceProject(attribute As AttributeReference, db As Autodesk.AutoCAD.DatabaseServices.Database)
+        attribute.AdjustAlignment(db)
+    End Sub
+End Class
+
+Partial Class PathSettings
+    Friend Shared Function ReduceProject(collection As AttributeCollection, attribute As AttributeReference) As ObjectId
+        Return collection.AppendAttribute(attribute)
+    End Function
+End Class
+
+Partial Class MenuItemSite
+    Friend Shared Function ReduceProject(a As Point3d, b As Point3d) As Autodesk.AutoCAD.DatabaseServices.Line
+        Return New Autodesk.AutoCAD.DatabaseServices.Line(a, b)
+    End Function
+End Class
+
+Partial Class EmulatorSite
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, mode As TextVerticalMode)
+        attribute.VerticalMode = mode
+    End Sub
+End Class
+
+Friend NotInheritable Class StreamResolver
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, mode As TextHorizontalMode)
+        attribute.HorizontalMode = mode
+    End Sub
+End Class
+
+Partial Class GroupSettings
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, point As Point3d)
+        attribute.AlignmentPoint = point
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivatorHelper
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
+    End Sub
 End Class

@@ -256,3 +256,39 @@ Partial Module ViewQueue
     End Function
 
 End Module
+
+Partial Module EditorHelper
+
+    Private Function ReduceProject(ByVal ids As List(Of ObjectId)) As List(Of ControlAttribute)
+        Throw New NotSupportedException("EditorHelper.ReduceProject(ids): its body is in no file of this part")
+    End Function
+
+    Private Function OrderBookmark(ByVal ids As List(Of ObjectId)) As List(Of ControlAttribute)
+        Throw New NotSupportedException("EditorHelper.OrderBookmark(ids): its body is in no file of this part")
+    End Function
+
+    Private Function ReduceProject(ByVal name As String, ByVal items As List(Of ControlAttribute)) As List(Of Object)
+        Throw New NotSupportedException("EditorHelper.ReduceProject(name, items): its body is in no file of this part")
+    End Function
+
+    Private Function OrderBookmark(ByVal name As String, ByVal items As List(Of ControlAttribute)) As List(Of Object)
+        Throw New NotSupportedException("EditorHelper.OrderBookmark(name, items): its body is in no file of this part")
+    End Function
+
+    Private Function UnregisterProject(ByVal name As String, ByVal items As List(Of ControlAttribute)) As List(Of Object)
+        Throw New NotSupportedException("EditorHelper.UnregisterProject(name, items): its body is in no file of this part")
+    End Function
+
+    Private Function ReduceProject(ByVal name As String, ByVal items As List(Of ControlAttribute), ByVal index As Integer) As List(Of ObjectId)
+        Throw New NotSupportedException("EditorHelper.ReduceProject(name, items, index): its body is in no file of this part")
+    End Function
+
+    Private Function DisposeAspect(ByVal name As String, ByVal items As List(Of ControlAttribute), ByVal key As String) As List(Of ObjectId)
+        Throw New NotSupportedException("EditorHelper.DisposeAspect(name, items, key): its body is in no file of this part")
+    End Function
+
+    Private Function UnregisterProject(ByVal name As String, ByVal items As List(Of ControlAttribute), ByVal key As String) As List(Of ObjectId)
+        Throw New NotSupportedException("EditorHelper.UnregisterProject(name, items, key): its body is in no file of this part")
+    End Function
+
+End Module

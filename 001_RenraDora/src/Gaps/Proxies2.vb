@@ -2218,3 +2218,141 @@ Partial Class Project
         list(index) = item
     End Sub
 End Class
+
+Friend NotInheritable Class AspectInvoker
+    Friend Shared Sub ReduceProject(value As IDisposable)
+        value.Dispose()
+    End Sub
+End Class
+
+Partial Class NodeLoader
+    Friend Shared Function ReduceProject(type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
+    End Function
+End Class
+
+Partial Class NetworkCollection
+    Friend Shared Function ReduceProject(stream As System.IO.Stream) As Ionic.Zip.ZipInputStream
+        Return New Ionic.Zip.ZipInputStream(stream)
+    End Function
+End Class
+
+Friend NotInheritable Class StubAttribute
+    Friend Shared Sub ReduceProject(zip As Ionic.Zip.ZipInputStream, encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
+    End Sub
+End Class
+
+Partial Class MenuAttribute
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Friend NotInheritable Class VectorSite
+    Friend Shared Function ReduceProject(zip As Ionic.Zip.ZipInputStream) As Ionic.Zip.ZipEntry
+        Return zip.GetNextEntry()
+    End Function
+End Class
+
+Partial Class PathManager
+    Friend Shared Function ReduceProject(entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
+    End Function
+End Class
+
+Friend NotInheritable Class ActionToken
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetExtension(path)
+    End Function
+End Class
+
+Partial Class ProcessProvider
+    Friend Shared Function ReduceProject(text As String) As String
+        Return text.ToLower()
+    End Function
+End Class
+
+Partial Class QueueFactory
+    Friend Shared Function ReduceProject(folder As String, name As String) As String
+        Return System.IO.Path.Combine(folder, name)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreOptions
+    Friend Shared Function ReduceProject(path As String) As System.IO.FileStream
+        Return System.IO.File.Create(path)
+    End Function
+End Class
+
+Partial Class MenuItemType
+    Friend Shared Function ReduceProject(stream As System.IO.Stream, buffer As Byte(), offset As Integer, count As Integer) As Integer
+        Return stream.Read(buffer, offset, count)
+    End Function
+End Class
+
+Friend NotInheritable Class ContextSettings
+    Friend Shared Sub ReduceProject(stream As System.IO.Stream, buffer As Byte(), offset As Integer, count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Partial Class DialogInfo
+    Friend Shared Function ReduceProject() As System.IO.MemoryStream
+        Return New System.IO.MemoryStream()
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarLayout
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue), key As TKey) As TValue
+        Return dictionary(key)
+    End Function
+End Class
+
+Partial Class Device
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Cursor
+        Return System.Windows.Forms.Cursors.WaitCursor
+    End Function
+End Class
+
+Friend NotInheritable Class StreamCollection
+    Friend Shared Sub ReduceProject(cursor As System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = cursor
+    End Sub
+End Class
+
+Partial Class FunctionAttribute
+    Friend Shared Function ReduceProject() As List(Of System.Xml.XmlNode)
+        Return New List(Of System.Xml.XmlNode)()
+    End Function
+End Class
+
+Friend NotInheritable Class DeploymentAttribute
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Friend NotInheritable Class SymbolStream
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode, name As String) As System.Xml.XmlElement
+        Return node(name)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreManager
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorStack
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Friend NotInheritable Class StubType
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class

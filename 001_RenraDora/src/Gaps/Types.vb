@@ -15,6 +15,8 @@ Public Structure AssemblyScope
     Public ax As Object
     Public ay As Boolean
     Public az As Boolean
+    Public logSet As Double
+    Public outputID As Double
 End Structure
 
 ''' <summary>An element of the arrays BookmarkContext hands on.</summary>
