@@ -887,12 +887,6 @@ Partial Class EmulatorInvoker
     End Sub
 End Class
 
-Partial Class ReferenceToken
-    Friend Shared Function ReduceProject() As List(Of RegistryOptions.QueueOptions)
-        Return New List(Of RegistryOptions.QueueOptions)()
-    End Function
-End Class
-
 Friend NotInheritable Class BitmapEventArgs
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T), comparison As Comparison(Of T))
         list.Sort(comparison)
@@ -1892,12 +1886,6 @@ End Class
 Partial Class PackageType
     Friend Shared Function ReduceProject(value As Object) As Double
         Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
-    End Function
-End Class
-
-Partial Class MemoryScope
-    Friend Shared Function ReduceProject() As List(Of RegistryOptions.OutlineHelper)
-        Return New List(Of RegistryOptions.OutlineHelper)()
     End Function
 End Class
 

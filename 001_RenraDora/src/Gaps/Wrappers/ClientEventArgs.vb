@@ -2,6 +2,7 @@
 Imports System.Collections.Generic
 
 ''' <summary>ContextDictionary.fe: the licence check (ClientFactory), the registration window, the outline and text helpers of FormInvoker.</summary>
+
 Public Class ClientEventArgs
 
     Public Function ReduceProject() As Boolean
@@ -95,47 +96,5 @@ Public Class ClientEventArgs
     Public Sub ReduceProject(ByVal lengths As List(Of Double), ByRef points() As AssemblyScope, ByRef values() As Double, ByVal stepSize As Double, ByVal point As AssemblyScope, ByVal line As AssemblyScope)
         Throw New NotSupportedException("ClientEventArgs.ReduceProject(lengths, points, ...): its body is in no file of this part")
     End Sub
-
-End Class
-
-''' <summary>ContextDictionary.ff: text helpers; their module is in no file of this part.</summary>
-Public Class ResourceQueue
-
-    Public Function ReduceProject(ByVal text As String) As String
-        Throw New NotSupportedException("ResourceQueue.ReduceProject(text): its body is in no file of this part")
-    End Function
-
-    Public Function ReduceProject(ByVal text As String, ByVal index As Integer) As String
-        Throw New NotSupportedException("ResourceQueue.ReduceProject(text, index): its body is in no file of this part")
-    End Function
-
-End Class
-
-''' <summary>ContextDictionary.fh: the search, rotation and angle helpers of DeploymentType.</summary>
-Public Class CommandLayout
-
-    Public Function ReduceProject(ByRef arr As Double(), ByVal n As Integer, ByVal item As Double) As Integer
-        Return DeploymentType.ReduceProject(arr, n, item)
-    End Function
-
-    Public Function ReduceProject(ByRef arr As List(Of AssemblyScope), ByVal n As Integer, ByVal item As Double) As Integer
-        Return DeploymentType.ReduceProject(arr, n, item)
-    End Function
-
-    Public Sub ReduceProject(ByRef VarArray As List(Of AssemblyScope), ByVal i As Integer, ByVal ij As Integer)
-        DeploymentType.ReduceProject(VarArray, i, ij)
-    End Sub
-
-    Public Sub OrderBookmark(ByRef VarArray As List(Of AssemblyScope), ByVal i As Integer, ByVal ij As Integer)
-        DeploymentType.OrderBookmark(VarArray, i, ij)
-    End Sub
-
-    Public Function ReduceProject(ByVal dx1 As Double, ByVal dy1 As Double, ByVal dx2 As Double, ByVal dy2 As Double) As Decimal
-        Return DeploymentType.ReduceProject(dx1, dy1, dx2, dy2)
-    End Function
-
-    Public Function aar(ByVal dx1 As Double, ByVal dy1 As Double, ByVal dx2 As Double, ByVal dy2 As Double) As Double
-        Return DeploymentType.abb(dx1, dy1, dx2, dy2)
-    End Function
 
 End Class

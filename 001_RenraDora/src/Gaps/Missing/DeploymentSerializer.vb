@@ -1,0 +1,10 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Module DeploymentSerializer
+
+    Public Sub ReduceProject(ByVal points As List(Of AssemblyScope), ByVal id As ObjectId)
+        Throw New NotSupportedException("DeploymentSerializer.ReduceProject(points, id): its body is in no file of this part")
+    End Sub
+
+End Module

@@ -1,0 +1,54 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Module EditorHelper
+
+    Public Sub OrderBookmark(ByRef minBound As Double(), ByRef maxBound As Double(), ByVal x As Double, ByVal y As Double)
+        Throw New NotSupportedException("EditorHelper.OrderBookmark(minBound, maxBound, x, y): its body is in no file of this part")
+    End Sub
+
+End Module
+
+Partial Module EditorHelper
+
+    Public Function ReduceProject(ByVal blockName As String, ByVal x As Double, ByVal y As Double, ByVal scale As Double, ByVal angle As Double, ByVal data As String, ByRef scopes As List(Of AssemblyScope), ByVal info As String, ByVal target As String, ByVal firstValue As String, ByVal secondValue As String, ByVal flag As Boolean, ByVal layer As String, ByVal mode As Integer, ByVal firstText As String, ByVal secondText As String) As ObjectId
+        Throw New NotSupportedException("EditorHelper.ReduceProject(blockName, x, y, ...): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module EditorHelper
+
+    Private Function ReduceProject(ByVal ids As List(Of ObjectId)) As List(Of ControlAttribute)
+        Throw New NotSupportedException("EditorHelper.ReduceProject(ids): its body is in no file of this part")
+    End Function
+
+    Private Function OrderBookmark(ByVal ids As List(Of ObjectId)) As List(Of ControlAttribute)
+        Throw New NotSupportedException("EditorHelper.OrderBookmark(ids): its body is in no file of this part")
+    End Function
+
+    Private Function ReduceProject(ByVal name As String, ByVal items As List(Of ControlAttribute)) As List(Of Object)
+        Throw New NotSupportedException("EditorHelper.ReduceProject(name, items): its body is in no file of this part")
+    End Function
+
+    Private Function OrderBookmark(ByVal name As String, ByVal items As List(Of ControlAttribute)) As List(Of Object)
+        Throw New NotSupportedException("EditorHelper.OrderBookmark(name, items): its body is in no file of this part")
+    End Function
+
+    Private Function UnregisterProject(ByVal name As String, ByVal items As List(Of ControlAttribute)) As List(Of Object)
+        Throw New NotSupportedException("EditorHelper.UnregisterProject(name, items): its body is in no file of this part")
+    End Function
+
+    Private Function ReduceProject(ByVal name As String, ByVal items As List(Of ControlAttribute), ByVal index As Integer) As List(Of ObjectId)
+        Throw New NotSupportedException("EditorHelper.ReduceProject(name, items, index): its body is in no file of this part")
+    End Function
+
+    Private Function DisposeAspect(ByVal name As String, ByVal items As List(Of ControlAttribute), ByVal key As String) As List(Of ObjectId)
+        Throw New NotSupportedException("EditorHelper.DisposeAspect(name, items, key): its body is in no file of this part")
+    End Function
+
+    Private Function UnregisterProject(ByVal name As String, ByVal items As List(Of ControlAttribute), ByVal key As String) As List(Of ObjectId)
+        Throw New NotSupportedException("EditorHelper.UnregisterProject(name, items, key): its body is in no file of this part")
+    End Function
+
+End Module

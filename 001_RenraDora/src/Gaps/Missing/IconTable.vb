@@ -1,0 +1,10 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Class IconTable
+
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal handler As System.Windows.Forms.MethodInvoker)
+        Throw New NotSupportedException("IconTable.ReduceProject(form, handler): what it does with the form is in no file of this part")
+    End Sub
+
+End Class

@@ -1,0 +1,10 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Module QueueScope
+
+    Public Function ReduceProject(ByRef coords As Double(), ByRef points As List(Of AssemblyScope), ByRef foundId As ObjectId, ByRef foundText As String, ByVal mode As Integer) As Boolean
+        Throw New NotSupportedException("QueueScope.ReduceProject(coords, points, ...): its body is in no file of this part")
+    End Function
+
+End Module

@@ -1,0 +1,46 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Module RegistryFactory
+
+    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal table As StubTable) As List(Of MenuItemSerializer)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, table): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal vertex As AssemblyScope) As List(Of MenuItemSerializer)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, vertex): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal points As List(Of AssemblyScope)) As Integer
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(points): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module RegistryFactory
+
+    Friend Function ReduceProject(ByVal name As String, ByVal setting As Object) As List(Of Object)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal name As String, ByVal rooms As List(Of StubTable), ByVal search As String) As List(Of StubTable)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, rooms, search): its body is in no file of this part")
+    End Function
+
+    Friend Function OrderBookmark(ByVal name As String, ByVal rooms As List(Of StubTable), ByVal search As Integer) As List(Of StubTable)
+        Throw New NotSupportedException("RegistryFactory.OrderBookmark(name, rooms, search): its body is in no file of this part")
+    End Function
+
+    Friend Function ReduceProject(ByVal segment As AssemblyScope, ByVal nextSegment As AssemblyScope, ByVal drawMode As Integer, ByVal values As List(Of Object), ByVal methods As List(Of MethodProvider), ByVal modeText As String) As ObjectId
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(segment, nextSegment, ...): its body is in no file of this part")
+    End Function
+
+End Module
+
+Partial Module RegistryFactory
+
+    Friend Function ReduceProject(ByVal name As String, ByVal setting As Object, ByVal flag As Boolean) As List(Of Object)
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting, flag): its body is in no file of this part")
+    End Function
+
+End Module

@@ -1,0 +1,18 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Public Class SelectionDesigner
+
+    Private Sub DeployConfig(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("SelectionDesigner.DeployConfig: the btnGetCoordLocal handler is in no file of this part")
+    End Sub
+
+    Private Sub ViewGroup(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("SelectionDesigner.ViewGroup: the btnInsert handler is in no file of this part")
+    End Sub
+
+    Private Sub Format(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("SelectionDesigner.Format: the txtZonePlkv handler is in no file of this part")
+    End Sub
+
+End Class

@@ -1,0 +1,10 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Module TextFileSet
+
+    Public Function ReduceProject(ByVal first As Boolean, ByVal second As Boolean) As String
+        Throw New NotSupportedException("TextFileSet.ReduceProject(first, second): its body is in no file of this part")
+    End Function
+
+End Module

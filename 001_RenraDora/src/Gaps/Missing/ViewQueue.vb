@@ -1,0 +1,10 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Module ViewQueue
+
+    Private Function ReduceProject(ByVal ids As List(Of ObjectId)) As List(Of ObjectId)
+        Throw New NotSupportedException("ViewQueue.ReduceProject(ids): its body is in no file of this part")
+    End Function
+
+End Module

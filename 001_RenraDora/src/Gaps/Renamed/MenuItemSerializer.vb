@@ -1,0 +1,23 @@
+' Members that callers reach under the build's names while this version of the file declares them under readable ones: each hands the call on to its declaration.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+Partial Public Structure MenuItemSerializer
+    Friend Property bo As Object
+        Get
+            Return Value
+        End Get
+        Set(ByVal value As Object)
+            Value = value
+        End Set
+    End Property
+
+    Friend Property bp As String
+        Get
+            Return Text
+        End Get
+        Set(ByVal value As String)
+            Text = value
+        End Set
+    End Property
+
+End Structure
