@@ -1152,8 +1152,8 @@ Friend NotInheritable Class SymbolEditor
 End Class
 
 Partial Class FunctionList
-    Friend Shared Sub ReduceProject(document As System.Xml.XmlDocument, node As System.Xml.XmlNode)
-        document.AppendChild(node)
+    Friend Shared Sub ReduceProject(parent As System.Xml.XmlNode, node As System.Xml.XmlNode)
+        parent.AppendChild(node)
     End Sub
 End Class
 
@@ -2342,5 +2342,221 @@ End Class
 Friend NotInheritable Class StubType
     Friend Shared Function ReduceProject(value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class PackageList
+    Friend Shared Function ReduceProject() As System.Windows.Forms.LinkLabel
+        Return New System.Windows.Forms.LinkLabel()
+    End Function
+End Class
+
+Partial Class EmulatorFactory
+    Friend Shared Function ReduceProject() As System.Windows.Forms.PictureBox
+        Return New System.Windows.Forms.PictureBox()
+    End Function
+End Class
+
+Friend NotInheritable Class Vector
+    Friend Shared Sub ReduceProject(control As System.ComponentModel.ISupportInitialize)
+        control.BeginInit()
+    End Sub
+End Class
+
+Partial Class LineQueue
+    Friend Shared Sub ReduceProject(control As System.ComponentModel.ISupportInitialize)
+        control.EndInit()
+    End Sub
+End Class
+
+Partial Class NodeEditor
+    Friend Shared Sub ReduceProject(label As System.Windows.Forms.Label, alignment As System.Drawing.ContentAlignment)
+        label.TextAlign = alignment
+    End Sub
+End Class
+
+Friend NotInheritable Class Config
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Class PaneInfo
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Class PageSet
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, value As Boolean)
+        box.ReadOnly = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionAttribute
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, length As Integer)
+        box.MaxLength = length
+    End Sub
+End Class
+
+Friend NotInheritable Class ActionResolver
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.PictureBox, image As System.Drawing.Image)
+        box.Image = image
+    End Sub
+End Class
+
+Friend NotInheritable Class ServerHelper
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.PictureBox, mode As System.Windows.Forms.PictureBoxSizeMode)
+        box.SizeMode = mode
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolboxLoader
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, index As Integer)
+        control.TabIndex = index
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowStream
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivityConverter
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As System.Drawing.Point
+        Return control.Location
+    End Function
+End Class
+
+Partial Class DockingPaneDictionary
+    Friend Shared Function ReduceProject(assembly As System.Reflection.Assembly) As String
+        Return assembly.Location
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityList
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Friend NotInheritable Class AspectConverter
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
+End Class
+
+Partial Class PartitionLayout
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Friend NotInheritable Class StreamSet
+    Friend Shared Sub ReduceProject(parent As System.Windows.Forms.Control, url As String, navigator As System.Windows.Forms.HelpNavigator, parameter As Object)
+        System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
+    End Sub
+End Class
+
+Partial Class ProcessOptions
+    Friend Shared Sub ReduceProject(fileName As String)
+        System.Diagnostics.Process.Start(fileName)
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentInfo
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Class FunctionConverter
+    Friend Shared Function ReduceProject() As System.Xml.XmlDocument
+        Return New System.Xml.XmlDocument()
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantDesigner
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument, target As String, data As String) As System.Xml.XmlProcessingInstruction
+        Return document.CreateProcessingInstruction(target, data)
+    End Function
+End Class
+
+Partial Class ProjectHelper
+    Friend Shared Function ReduceProject() As String
+        Return Environment.MachineName
+    End Function
+End Class
+
+Partial Class ProjectSettings
+    Friend Shared Function ReduceProject(value As DateTime, format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorProvider
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Clipboard.Clear()
+    End Sub
+End Class
+
+Partial Class MethodService
+    Friend Shared Sub ReduceProject(text As String)
+        System.Windows.Forms.Clipboard.SetText(text)
+    End Sub
+End Class
+
+Partial Class FunctionSet
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Partial Class NodeConverter
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
+End Class
+
+Partial Class Disk
+    Friend Shared Function ReduceProject(path As String) As Boolean
+        Return System.IO.Directory.Exists(path)
+    End Function
+End Class
+
+Partial Class MethodInvoker
+    Friend Shared Sub ReduceProject(path As String)
+        System.IO.Directory.CreateDirectory(path)
+    End Sub
+End Class
+
+Friend NotInheritable Class BookmarkSerializer
+    Friend Shared Function ReduceProject(path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
+End Class
+
+Partial Class Editor
+    Friend Shared Sub ReduceProject(path As String)
+        System.IO.File.Delete(path)
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinInfo
+    Friend Shared Function ReduceProject(form As System.Windows.Forms.Form, owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
+        Return form.ShowDialog(owner)
+    End Function
+End Class
+
+Friend NotInheritable Class StreamOptions
+    Friend Shared Function ReduceProject(form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return form.DialogResult
+    End Function
+End Class
+
+Partial Class LineStack
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue), key As TKey) As Boolean
+        Return dictionary.ContainsKey(key)
     End Function
 End Class

@@ -72,8 +72,9 @@ Public Class PageList
     Private ReadOnly password As New System.Windows.Forms.TextBox With {.Top = 40, .Left = 12, .Width = 240, .UseSystemPasswordChar = True}
     Private ReadOnly ok As New System.Windows.Forms.Button With {.Top = 70, .Left = 96, .Text = "OK", .DialogResult = System.Windows.Forms.DialogResult.OK}
     Private ReadOnly cancel As New System.Windows.Forms.Button With {.Top = 70, .Left = 177, .Text = "Cancel", .DialogResult = System.Windows.Forms.DialogResult.Cancel}
+    Private ReadOnly remember As New System.Windows.Forms.CheckBox With {.Top = 70, .Left = 12, .Width = 80}
     Public Sub New()
-        Controls.AddRange(New System.Windows.Forms.Control() {login, password, ok, cancel})
+        Controls.AddRange(New System.Windows.Forms.Control() {login, password, ok, cancel, remember})
         AcceptButton = ok
         CancelButton = cancel
     End Sub
@@ -82,6 +83,9 @@ Public Class PageList
     End Function
     Public Function UncheckView() As System.Windows.Forms.TextBox
         Return password
+    End Function
+    Public Function FormatGroup() As System.Windows.Forms.CheckBox
+        Return remember
     End Function
 End Class
 
