@@ -877,3 +877,33 @@ Friend NotInheritable Class ActivatorHelper
         attribute.Rotation = rotation
     End Sub
 End Class
+
+Partial Class MemoryConverter
+    Friend Shared Function ReduceProject(message As String) As PromptAngleOptions
+        Return New PromptAngleOptions(message)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeSettings
+    Friend Shared Sub ReduceProject(options As PromptAngleOptions, value As Boolean)
+        options.AllowNone = value
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowDesigner
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, options As PromptAngleOptions) As PromptDoubleResult
+        Return editor.GetAngle(options)
+    End Function
+End Class
+
+Friend NotInheritable Class Aspect
+    Friend Shared Function ReduceProject(result As PromptDoubleResult) As Double
+        Return result.Value
+    End Function
+End Class
+
+Partial Class GroupHelper
+    Friend Shared Sub ReduceProject(options As PromptPointOptions, value As Boolean)
+        options.AllowNone = value
+    End Sub
+End Class

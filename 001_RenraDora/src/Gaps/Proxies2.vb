@@ -2560,3 +2560,111 @@ Partial Class LineStack
         Return dictionary.ContainsKey(key)
     End Function
 End Class
+
+Partial Class FileSet
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Friend NotInheritable Class ViewLayout
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, height As Integer)
+        form.Height = height
+    End Sub
+End Class
+
+Partial Class OptionsDesigner
+    Friend Shared Function ReduceProject() As EventArgs
+        Return EventArgs.Empty
+    End Function
+End Class
+
+Partial Class DiskResolver
+    Friend Shared Function ReduceProject() As Exception
+        Return New Exception()
+    End Function
+End Class
+
+Friend NotInheritable Class StreamContext
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.TextBoxBase) As Integer
+        Return box.SelectionStart
+    End Function
+End Class
+
+Friend NotInheritable Class StubSerializer
+    Friend Shared Function ReduceProject(text As String, start As Integer, count As Integer) As String
+        Return text.Remove(start, count)
+    End Function
+End Class
+
+Friend NotInheritable Class Control
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, start As Integer)
+        box.SelectionStart = start
+    End Sub
+End Class
+
+Partial Class NetworkSettings
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, length As Integer)
+        box.SelectionLength = length
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConditionSet
+    Friend Shared Function ReduceProject(text As String, start As Integer) As String
+        Return Strings.Mid(text, start)
+    End Function
+End Class
+
+Partial Class DriveStack
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As Integer
+        Return collection.Count
+    End Function
+End Class
+
+Partial Class EditorInfo
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, findType As System.Security.Cryptography.X509Certificates.X509FindType, value As Object, validOnly As Boolean) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return collection.Find(findType, value, validOnly)
+    End Function
+End Class
+
+Partial Class PcitureInfo
+    Friend Shared Function ReduceProject() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return New System.Security.Cryptography.X509Certificates.X509Certificate2Collection()
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderDictionary
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator
+        Return collection.GetEnumerator()
+    End Function
+End Class
+
+Partial Class PcitureOptions
+    Friend Shared Function ReduceProject(enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class ImageFactory
+    Friend Shared Function ReduceProject(enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return enumerator.Current
+    End Function
+End Class
+
+Friend NotInheritable Class ControlStream
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Boolean
+        Return certificate.HasPrivateKey
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileTable
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Integer
+        Return collection.Add(certificate)
+    End Function
+End Class

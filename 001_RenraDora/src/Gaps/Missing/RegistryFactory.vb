@@ -19,8 +19,8 @@ End Module
 
 Partial Module RegistryFactory
 
-    Friend Function ReduceProject(ByVal name As String, ByVal setting As Object) As List(Of Object)
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting): its body is in no file of this part")
+    Friend Function ReduceProject(ByVal name As String, ByVal setting As Object, Optional ByVal flag As Object = Nothing, Optional ByVal value As Object = Nothing) As Object
+        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting, ...): its body is in no file of this part")
     End Function
 
     Friend Function ReduceProject(ByVal name As String, ByVal rooms As List(Of StubTable), ByVal search As String) As List(Of StubTable)
@@ -39,8 +39,5 @@ End Module
 
 Partial Module RegistryFactory
 
-    Friend Function ReduceProject(ByVal name As String, ByVal setting As Object, ByVal flag As Boolean) As List(Of Object)
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting, flag): its body is in no file of this part")
-    End Function
 
 End Module

@@ -38,3 +38,9 @@ Partial Module Line
         Return GetDistanceFromlinePoint(point1, line1b1, line1b2)
     End Function
 End Module
+
+Partial Module Line
+    Friend Function ReduceProject(ByVal inputForm As Form, ByVal commit As Boolean) As ObjectId
+        Return ApplyFormPoints(inputForm, commit)
+    End Function
+End Module
