@@ -438,6 +438,9 @@ Friend NotInheritable Class SymbolQueue
     Friend Shared Sub ReduceProject(options As JigPromptOptions, message As String)
         options.Message = message
     End Sub
+    Friend Shared Sub ReduceProject(options As PromptOptions, message As String)
+        options.Message = message
+    End Sub
 End Class
 
 Partial Class ProcessManager
@@ -906,4 +909,256 @@ Partial Class GroupHelper
     Friend Shared Sub ReduceProject(options As PromptPointOptions, value As Boolean)
         options.AllowNone = value
     End Sub
+End Class
+
+Partial Class OutlineLoader
+    Friend Shared Sub ReduceProject(options As PromptPointOptions, point As Point3d)
+        options.BasePoint = point
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionSettings
+    Friend Shared Sub ReduceProject(options As PromptPointOptions, value As Boolean)
+        options.UseBasePoint = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarDesigner
+    Friend Shared Function ReduceProject(points As Point3dCollection, point As Point3d) As Integer
+        Return points.IndexOf(point)
+    End Function
+End Class
+
+Partial Class DeviceEditor
+    Friend Shared Function ReduceProject(points As Point3dCollection) As Integer
+        Return points.Count
+    End Function
+End Class
+
+Partial Class NodeScope
+    Friend Shared Sub ReduceProject(pline As Polyline, index As Integer)
+        pline.RemoveVertexAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class BookmarkCollection
+    Friend Shared Function ReduceProject() As JigPromptPointOptions
+        Return New JigPromptPointOptions()
+    End Function
+End Class
+
+Partial Class MemoryService
+    Friend Shared Sub ReduceProject(options As JigPromptOptions, controls As UserInputControls)
+        options.UserInputControls = controls
+    End Sub
+End Class
+
+Partial Class PaneHelper
+    Friend Shared Sub ReduceProject(options As JigPromptPointOptions, point As Point3d)
+        options.BasePoint = point
+    End Sub
+End Class
+
+Partial Class OptionsAttribute
+    Friend Shared Function ReduceProject(points As Point3dCollection, index As Integer) As Point3d
+        Return points(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ActionType
+    Friend Shared Sub ReduceProject(options As JigPromptPointOptions, value As Boolean)
+        options.UseBasePoint = value
+    End Sub
+End Class
+
+Partial Class ProcessDictionary
+    Friend Shared Function ReduceProject(prompts As JigPrompts, options As JigPromptPointOptions) As PromptPointResult
+        Return prompts.AcquirePoint(options)
+    End Function
+End Class
+
+Partial Class EmulatorService
+    Friend Shared Function ReduceProject(a As Point3d, b As Point3d) As Boolean
+        Return a.IsEqualTo(b)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionTable
+    Friend Shared Function ReduceProject() As Table
+        Return New Table()
+    End Function
+End Class
+
+Partial Class ProcessLoader
+    Friend Shared Sub ReduceProject(table As Table, styleId As ObjectId)
+        table.TableStyle = styleId
+    End Sub
+End Class
+
+Friend NotInheritable Class ClientEditor
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.Tablestyle
+    End Function
+End Class
+
+Friend NotInheritable Class ActionInvoker
+    Friend Shared Sub ReduceProject(table As Table, rows As Integer, columns As Integer)
+        table.SetSize(rows, columns)
+    End Sub
+End Class
+
+Partial Class MenuTable
+    Friend Shared Sub ReduceProject(table As Table, value As Boolean)
+        table.IsTitleSuppressed = value
+    End Sub
+End Class
+
+Partial Class MemorySettings
+    Friend Shared Sub ReduceProject(table As Table, row As Integer, height As Double)
+        table.SetRowHeight(row, height)
+    End Sub
+End Class
+
+Partial Class MemorySerializer
+    Friend Shared Function ReduceProject(table As Table, row As Integer) As Double
+        Return table.RowHeight(row)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandType
+    Friend Shared Sub ReduceProject(ByRef range As CellRange, topRow As Integer, leftColumn As Integer, bottomRow As Integer, rightColumn As Integer)
+        range = CellRange.Create(Nothing, topRow, leftColumn, bottomRow, rightColumn)
+    End Sub
+End Class
+
+Friend NotInheritable Class BookmarkQueue
+    Friend Shared Sub ReduceProject(table As Table, column As Integer, width As Double)
+        table.SetColumnWidth(column, width)
+    End Sub
+End Class
+
+Friend NotInheritable Class TemplateList
+    Friend Shared Sub ReduceProject(table As Table)
+        table.GenerateLayout()
+    End Sub
+End Class
+
+Partial Class DeviceContext
+    Friend Shared Function ReduceProject(doc As Autodesk.AutoCAD.ApplicationServices.Document) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
+        Return doc.TransactionManager
+    End Function
+End Class
+
+Friend NotInheritable Class StoreSite
+    Friend Shared Function ReduceProject(manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager) As Transaction
+        Return manager.StartTransaction()
+    End Function
+End Class
+
+Partial Class PaneCollection
+    Friend Shared Sub ReduceProject(table As Table, row As Integer, column As Integer, alignment As CellAlignment)
+        table.SetAlignment(row, column, alignment)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderEditor
+    Friend Shared Sub ReduceProject(table As Table, row As Integer, column As Integer, height As Double)
+        table.SetTextHeight(row, column, height)
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolboxConverter
+    Friend Shared Sub ReduceProject(table As Table, height As Double)
+        table.SetRowHeight(height)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionToken
+    Friend Shared Sub ReduceProject(table As Table, width As Double)
+        table.SetColumnWidth(width)
+    End Sub
+End Class
+
+Friend NotInheritable Class BookmarkInfo
+    Friend Shared Sub ReduceProject(entity As Entity, layerId As ObjectId)
+        entity.LayerId = layerId
+    End Sub
+End Class
+
+Partial Class PluginType
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, filter As SelectionFilter) As PromptSelectionResult
+        Return editor.GetSelection(filter)
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolSite
+    Friend Shared Function ReduceProject(view As ViewTableRecord) As Point2d
+        Return view.CenterPoint
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseList
+    Friend Shared Function ReduceProject(view As ViewTableRecord) As Double
+        Return view.Height
+    End Function
+End Class
+
+Partial Class PageOptions
+    Friend Shared Function ReduceProject(view As ViewTableRecord) As Double
+        Return view.Width
+    End Function
+End Class
+
+Partial Class MenuEditor
+    Friend Shared Function ReduceProject(point As Point2d) As Double
+        Return point.X
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigHelper
+    Friend Shared Function ReduceProject(point As Point2d) As Double
+        Return point.Y
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeTable
+    Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
+        options.SingleOnly = value
+    End Sub
+End Class
+
+Friend NotInheritable Class DeploymentInfo
+    Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
+        options.SinglePickInSpace = value
+    End Sub
+End Class
+
+Friend NotInheritable Class AspectHelper
+    Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
+        options.AllowDuplicates = value
+    End Sub
+End Class
+
+Friend NotInheritable Class AspectCollection
+    Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
+        options.RejectObjectsOnLockedLayers = value
+    End Sub
+End Class
+
+Partial Class FormDictionary
+    Friend Shared Function ReduceProject(draw As Autodesk.AutoCAD.GraphicsInterface.WorldDraw) As Autodesk.AutoCAD.GraphicsInterface.WorldGeometry
+        Return draw.Geometry
+    End Function
+End Class
+
+Partial Class MenuService
+    Friend Shared Function ReduceProject(geometry As Autodesk.AutoCAD.GraphicsInterface.WorldGeometry, entity As Object) As Boolean
+        Return geometry.Draw(entity)
+    End Function
+End Class
+
+Partial Class NetworkSet
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, jig As Jig) As PromptResult
+        Return editor.Drag(jig)
+    End Function
 End Class

@@ -2668,3 +2668,27 @@ Friend NotInheritable Class XmlFileTable
         Return collection.Add(certificate)
     End Function
 End Class
+
+Partial Class EmulatorStream
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Class ReferenceLayout
+    Friend Shared Function ReduceProject(value As Double, format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Partial Class MemoryLoader
+    Friend Shared Function ReduceProject(Of T)(array As T(,), i As Integer, j As Integer) As T
+        Return array(i, j)
+    End Function
+End Class
+
+Partial Class DeviceSite
+    Friend Shared Sub ReduceProject(ByRef rect As System.Windows.Rect, a As System.Windows.Point, b As System.Windows.Point)
+        rect = New System.Windows.Rect(a, b)
+    End Sub
+End Class

@@ -1,0 +1,9 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+
+Partial Module DriveContext
+
+    Friend Sub ReduceProject(ByVal owner As System.Windows.Forms.Form, ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))
+        Throw New NotSupportedException("DriveContext.ReduceProject(owner, ids): its body is in no file of this part")
+    End Sub
+
+End Module
