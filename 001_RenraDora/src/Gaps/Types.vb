@@ -17,6 +17,26 @@ Public Structure AssemblyScope
     Public az As Boolean
     Public logSet As Double
     Public outputID As Double
+    ''' <summary>The position of the point in its outline, as another version of AssistantManager numbers it.</summary>
+    Public Index As Integer
+    ''' <summary>The X coordinate under the other version's name.</summary>
+    Public Property X As Double
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As Double)
+            lockInitialized = value
+        End Set
+    End Property
+    ''' <summary>The Y coordinate under the other version's name.</summary>
+    Public Property Y As Double
+        Get
+            Return windowCollection
+        End Get
+        Set(ByVal value As Double)
+            windowCollection = value
+        End Set
+    End Property
 End Structure
 
 ''' <summary>An element of the arrays BookmarkContext hands on.</summary>

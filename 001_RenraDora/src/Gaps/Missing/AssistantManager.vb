@@ -1,0 +1,87 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+Imports Autodesk.AutoCAD.DatabaseServices
+
+''' <summary>
+''' The helpers another version of this window calls. Where this part holds the same job under
+''' another name, the helper hands on to it; the others are in no file of this part.
+''' </summary>
+Partial Public Class AssistantManager
+
+    Private ReadOnly nodeFinder As New ListIndexFinder()
+
+    Private ReadOnly Property promptPrefix As String
+        Get
+            Throw New NotSupportedException("AssistantManager.promptPrefix: its text is in no file of this part")
+        End Get
+    End Property
+
+    Private ReadOnly Property appSettings As Object()
+        Get
+            Throw New NotSupportedException("AssistantManager.appSettings: they are in no file of this part")
+        End Get
+    End Property
+
+    Private Function StartInteraction(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
+        Return VectorSettings.ReduceProject(form)
+    End Function
+
+    Private Sub ZoomWindow(ByVal maxX As Double, ByVal minX As Double, ByVal maxY As Double, ByVal minY As Double)
+        VectorSettings.ReduceProject(maxX, minX, maxY, minY)
+    End Sub
+
+    Private Sub UpdateBounds(ByRef minPt As Double(), ByRef maxPt As Double(), ByVal x As Double, ByVal y As Double)
+        EditorHelper.OrderBookmark(minPt, maxPt, x, y)
+    End Sub
+
+    Private Function AreaValue(ByVal text As String) As Double
+        Return FormInvoker.abh(text)
+    End Function
+
+    Private Function NumberValue(ByVal text As String) As Double
+        Return FormInvoker.abh(text)
+    End Function
+
+    Private Function GetScreenRect() As System.Windows.Rect
+        Return DriveContext.ReduceProject()
+    End Function
+
+    Private Function GetVertices(ByVal polylineId As ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of AssemblyScope)
+        Return TemplateScope.ReduceProject(polylineId, layerName, flag, mode)
+    End Function
+
+    Private Function ReadXData(ByVal applicationName As String, ByVal id As ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
+        Return DomainSerializer.ReduceProject(applicationName, id, codes, values)
+    End Function
+
+    Private Sub EraseObjects(ByVal ids As List(Of ObjectId), ByVal keep As ObjectId)
+        Throw New NotSupportedException("AssistantManager.EraseObjects: it is in no file of this part")
+    End Sub
+
+    Private Sub SelectBorders(ByVal ids As List(Of ObjectId))
+        Throw New NotSupportedException("AssistantManager.SelectBorders: it is in no file of this part")
+    End Sub
+
+    Private Function CollectBorders(ByVal owner As System.Windows.Forms.Form) As List(Of ObjectId)
+        Throw New NotSupportedException("AssistantManager.CollectBorders: it is in no file of this part")
+    End Function
+
+    Private Sub CheckSetting(ByVal name As String)
+        Throw New NotSupportedException("AssistantManager.CheckSetting: it is in no file of this part")
+    End Sub
+
+    Private Sub ReloadSettings()
+        Throw New NotSupportedException("AssistantManager.ReloadSettings: it is in no file of this part")
+    End Sub
+
+    Private Function CrossProduct(ByVal x1 As Double, ByVal y1 As Double, ByVal centreX As Double, ByVal centreY As Double, ByVal x2 As Double, ByVal y2 As Double) As Double
+        Throw New NotSupportedException("AssistantManager.CrossProduct: it is in no file of this part")
+    End Function
+
+End Class
+
+''' <summary>The index of an item in a list, as AssistantManager's nodeFinder gives it.</summary>
+Friend NotInheritable Class ListIndexFinder
+    Friend Function FindIndex(Of T)(ByVal list As List(Of T), ByVal item As T) As Integer
+        Return list.IndexOf(item)
+    End Function
+End Class
