@@ -1,0 +1,142 @@
+' Rules of 004's code that need no table: Simple3Des, and geometry/numbering rules of the CyroLia.c modules (reached by reflection: the modules are Friend).
+Imports System.Reflection
+Imports DaldaTor
+Imports Xunit
+
+Namespace Part004
+    Public Class Simple3DesRules
+        Private Const Key As String = "0123456789abcdefXYZ"
+
+        <Fact>
+        Public Sub TextComesBackWithTheSameKey()
+            Dim des As New Simple3Des(Key)
+            Dim secret = des.EncryptData("участок 77:01:0001:12")
+            Assert.NotEqual("участок 77:01:0001:12", secret)
+            Assert.Equal("участок 77:01:0001:12", New Simple3Des(Key).DecryptData(secret))
+        End Sub
+
+        <Fact>
+        Public Sub OnlyTheFirstSixteenCharactersOfTheKeyCount()
+            Assert.Equal(New Simple3Des("0123456789abcdef").EncryptData("x"), New Simple3Des("0123456789abcdef-other").EncryptData("x"))
+            Assert.Throws(Of ArgumentOutOfRangeException)(Function() New Simple3Des("short"))
+        End Sub
+
+        <Fact>
+        Public Sub EcbGivesEqualBlocksForEqualText()
+            Dim bytes = Convert.FromBase64String(New Simple3Des(Key).EncryptData(New String("a"c, 32)))
+            Assert.Equal(bytes.Skip(0).Take(16), bytes.Skip(16).Take(16))
+        End Sub
+
+        <Fact>
+        Public Sub The256BitBlockModePadsWithZerosThatDecryptingKeeps()
+            Dim des As New Simple3Des(Key, True)
+            Dim secret = des.EncryptData("abc")
+            Assert.Equal(32, Convert.FromBase64String(secret).Length)
+            Assert.Equal("abc" & New String(ChrW(0), 29), des.DecryptData(secret))
+        End Sub
+
+        <Fact>
+        Public Sub AWrongKeyGivesAnEmptyText()
+            Dim secret = New Simple3Des(Key).EncryptData("licence")
+            Assert.Equal("", New Simple3Des("fedcba9876543210").DecryptData(secret))
+        End Sub
+    End Class
+
+    Public Class GeometryRules
+        Private Shared ReadOnly Asm As Assembly = GetType(RumbCommands).Assembly
+        Private Shared ReadOnly ViewStack As Type = Asm.GetType("CyroLia.c.ViewStack", True)
+        Private Shared ReadOnly NetworkToken As Type = Asm.GetType("CyroLia.c.NetworkToken", True)
+
+        Private Shared Function P(x As Double, y As Double) As MyPoint3d
+            Return New MyPoint3d With {.X = x, .Y = y}
+        End Function
+
+        Private Shared Function Square() As List(Of MyPoint3d)
+            Return New List(Of MyPoint3d) From {P(0, 0), P(1, 0), P(1, 1), P(0, 1)}
+        End Function
+
+        Private Shared Function CallViewStack(name As String, types As Type(), ParamArray args As Object()) As Object
+            Try
+                Return ViewStack.GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static, Nothing, types, Nothing).Invoke(Nothing, args)
+            Catch ex As TargetInvocationException
+                Throw ex.InnerException
+            End Try
+        End Function
+
+        ''' <summary>The licence flag, set here by the test's own call.</summary>
+        Private Shared Sub SetLicensed(value As Boolean)
+            NetworkToken.GetField("cp", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, value)
+        End Sub
+
+        <Fact>
+        Public Sub PolygonAreaIsNegativeCounterClockwiseAndTheSameForOpenAndClosedRings()
+            SetLicensed(True)
+            Try
+                Dim area = Function(pts As List(Of MyPoint3d)) CDbl(CallViewStack("PolygonArea", {GetType(List(Of MyPoint3d))}, pts))
+                Assert.Equal(-1.0, area(Square()))
+                Dim clockwise = Square()
+                clockwise.Reverse()
+                Assert.Equal(1.0, area(clockwise))
+                Dim closed = Square()
+                closed.Add(P(0, 0))
+                Assert.Equal(-1.0, area(closed))
+                Assert.Equal(0.0, area(New List(Of MyPoint3d) From {P(3, 4)}))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub WithoutTheLicenceFlagTheGateRunsTheLicenceCheck()
+            SetLicensed(False)
+            Dim ex = Record.Exception(Function() CallViewStack("PolygonArea", {GetType(List(Of MyPoint3d))}, Square()))
+            Assert.IsType(Of DllNotFoundException)(ex)
+        End Sub
+
+        <Fact>
+        Public Sub FindPointIndexMatchesInASquareWindowOfOneThousandth()
+            SetLicensed(True)
+            Try
+                Dim find = Function(pt As MyPoint3d) CLng(CallViewStack("FindPointIndex", {GetType(List(Of MyPoint3d)), GetType(MyPoint3d)}, Square(), pt))
+                Assert.Equal(2L, find(P(1.0009, 0.9991)))
+                Assert.Equal(-1L, find(P(1.002, 1)))
+                Assert.Equal(-1L, CLng(CallViewStack("FindPointIndex", {GetType(List(Of MyPoint3d)), GetType(MyPoint3d)}, New List(Of MyPoint3d), P(0, 0))))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub WindingTestTellsInsideFromOutside()
+            SetLicensed(True)
+            Try
+                Dim inside = Function(x As Double, y As Double) CBool(CallViewStack("BatchBuildCommand", {GetType(MyPoint3d()), GetType(Double), GetType(Double)}, Square().ToArray(), x, y))
+                Assert.True(inside(0.5, 0.5))
+                Assert.False(inside(1.5, 0.5))
+                Assert.False(inside(-0.1, 0.9))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub RotatingAContourPutsTheStartVertexFirst()
+            SetLicensed(True)
+            Try
+                Dim pts = New List(Of MyPoint3d) From {P(0, 0), P(1, 0), P(2, 0), P(3, 0)}
+                Dim turned = CType(CallViewStack("BatchBuildCommand", {GetType(List(Of MyPoint3d)).MakeByRefType(), GetType(Integer)}, pts, 2), List(Of MyPoint3d))
+                Assert.Equal({2.0, 3.0, 0.0, 1.0}, turned.Select(Function(q) q.X))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub DistanceToASegmentUsesTheFootOrTheNearerEnd()
+            Dim dist = Function(q As MyPoint3d) CDbl(CallViewStack("BatchBuildCommand", {GetType(MyPoint3d), GetType(MyPoint3d), GetType(MyPoint3d)}, q, P(0, 0), P(10, 0)))
+            Assert.Equal(3.0, dist(P(5, 3)))
+            Assert.Equal(5.0, dist(P(13, 4)))
+            Assert.Equal(5.0, dist(P(-3, -4)))
+        End Sub
+    End Class
+End Namespace
