@@ -131,6 +131,29 @@ Namespace Part004
             End Try
         End Sub
 
+        ''' <summary>SK-42 Gauss-Kruger (ImageScope, reached as ClassConvSK42 by frmInsertPoint and frmCalcLB).</summary>
+        <Fact>
+        Public Sub GaussKrugerRoundTripsAndPrefixesTheZone()
+            SetLicensed(True)
+            Try
+                Dim scope = Asm.GetType("CyroLia.c.ImageScope", True)
+                Dim sig = {GetType(Double), GetType(Double), GetType(Integer)}
+                Dim run = Function(name As String, a As Double, b As Double) CDbl(scope.GetMethod(name, BindingFlags.Public Or BindingFlags.Static, Nothing, sig, Nothing).Invoke(Nothing, New Object() {a, b, 7}))
+                Dim x = run("BatchBuildCommand", 55.75, 39.0)
+                Dim y = run("UncheckAspect", 55.75, 39.0)
+                Assert.InRange(y, 7000000.0, 7999999.0)
+                Assert.InRange(x, 6100000.0, 6200000.0)
+                Assert.Equal(55.75, run("ChangeMethod", x, y), 6)
+                Assert.Equal(39.0, run("ExitDialog", x, y), 6)
+                Dim x2 = run("BatchBuildCommand", 56.1, 40.3)
+                Dim y2 = run("UncheckAspect", 56.1, 40.3)
+                Assert.Equal(56.1, run("ChangeMethod", x2, y2), 6)
+                Assert.Equal(40.3, run("ExitDialog", x2, y2), 6)
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
         <Fact>
         Public Sub DistanceToASegmentUsesTheFootOrTheNearerEnd()
             Dim dist = Function(q As MyPoint3d) CDbl(CallViewStack("BatchBuildCommand", {GetType(MyPoint3d), GetType(MyPoint3d), GetType(MyPoint3d)}, q, P(0, 0), P(10, 0)))
