@@ -50,6 +50,14 @@ Partial Module WindowFactory
         Return AddGroup(groupName)
     End Function
 
+    Public Sub NavigateReference(ByVal groupName As String, ByVal selectable As Boolean)
+        SetGroupSelectable(groupName, selectable)
+    End Sub
+
+    Public Sub NavigateReference(ByVal groupName As String, ByVal entitiesInList As List(Of ObjectId), ByVal entityToAdd As ObjectId)
+        MoveToGroup(groupName, entitiesInList, entityToAdd)
+    End Sub
+
     Public Function acm(ByVal groupName As String) As List(Of ObjectId)
         Return GetGroupMembers(groupName)
     End Function
@@ -71,6 +79,17 @@ Partial Friend Class ClientEventArgs
         Return Directory.NavigateReference()
     End Function
 End Class
+
+Partial Module DatabaseStack
+    ''' <summary>Whether the drawing is ready for the commands (IsActive, read under this name).</summary>
+    Public Function NavigateReference() As Boolean
+        Return IsActive
+    End Function
+
+    Public Function CloseToolbox(ByVal vertices As List(Of ConfigStream), ByVal layerName As String, ByVal constantWidth As Integer, ByVal close As Boolean) As ObjectId
+        Return DrawPolyline(vertices, layerName, constantWidth, close)
+    End Function
+End Module
 
 Partial Friend Class StreamInvoker
     Friend Shared Function acu(ByRef number As Integer, ByRef flag As Boolean) As String

@@ -233,3 +233,57 @@ Partial Friend Class NodeLayout
         Return attribute.TextString
     End Function
 End Class
+
+Partial Friend Class EmulatorEditor
+    Friend Shared Function NavigateReference() As ObjectId
+        Return ObjectId.Null
+    End Function
+End Class
+
+Partial Class MenuItemOptions
+    Friend Shared Function NavigateCondition() As List(Of ObjectId)
+        Return New List(Of ObjectId)()
+    End Function
+End Class
+
+Partial Friend Class PathDesigner
+    Friend Shared Function NavigateCondition(ByVal obj As DBObject) As ObjectId
+        Return obj.ObjectId
+    End Function
+End Class
+
+Partial Friend Class DirectoryAttribute
+    Friend Shared Sub NavigateReference(ByVal obj As DBObject)
+        obj.Dispose()
+    End Sub
+End Class
+
+Partial Friend Class PackageProvider
+    Friend Shared Function NavigateReference(ByVal obj As DBObject) As ObjectId
+        Return obj.ObjectId
+    End Function
+End Class
+
+Partial Friend Class ToolbarInfo
+    Friend Shared Function NavigateReference(ByVal reference As BlockReference) As AttributeCollection
+        Return reference.AttributeCollection
+    End Function
+End Class
+
+Partial Class OutlineDictionary
+    Friend Shared Sub NavigateCondition(ByVal tr As Transaction)
+        tr.Dispose()
+    End Sub
+End Class
+
+Partial Module BuilderContext
+    Friend Sub ShowMessage(ByVal text As String)
+        Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage(text)
+    End Sub
+End Module
+
+Partial Friend Class FunctionEventArgs
+    Friend Shared Function NavigateReference(ByVal ex As Exception) As String
+        Return ex.Message
+    End Function
+End Class

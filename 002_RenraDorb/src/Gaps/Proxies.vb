@@ -531,8 +531,8 @@ Partial Friend Class SymbolSite
 End Class
 
 Partial Friend Class ActivatorHelper
-    Friend Shared Function NavigateReference(ByVal value As Long) As Integer
-        Return CInt(value)
+    Friend Shared Function NavigateReference(ByVal value As Long) As String
+        Return Conversions.ToString(value)
     End Function
 End Class
 
@@ -617,5 +617,407 @@ End Class
 Partial Friend Class SelectionOptions
     Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
         Return control.Text
+    End Function
+End Class
+
+Partial Friend Class ClientList
+    Friend Shared Function NavigateCondition() As List(Of AspectContext)
+        Return New List(Of AspectContext)()
+    End Function
+End Class
+
+Partial Friend Class PathDesigner
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Button
+        Return New System.Windows.Forms.Button()
+    End Function
+End Class
+
+Partial Friend Class Addin
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Label
+        Return New System.Windows.Forms.Label()
+    End Function
+End Class
+
+Partial Friend Class StoreSet
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String) As String
+        Return String.Concat(first, second, third)
+    End Function
+End Class
+
+Partial Friend Class DiskHelper
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, False)
+    End Function
+End Class
+
+Partial Friend Class ToolboxFactory
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Integer
+        Return Strings.InStr(text, value)
+    End Function
+End Class
+
+Partial Friend Class ReferenceCollection
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class ResourceInvoker
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.AndObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class IconAttribute
+    Friend Shared Function NavigateReference(ByVal value As Object) As Boolean
+        Return Conversions.ToBoolean(value)
+    End Function
+End Class
+
+Partial Friend Class DeploymentStream
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class DockingPaneSite
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class XmlFileType
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.OrObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ConditionQueue
+    Friend Shared Function NavigateReference(ByVal handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeCollection
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.SubtractObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ActivitySettings
+    Friend Shared Function NavigateReference(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.UBound(items, rank)
+    End Function
+End Class
+
+Partial Friend Class PartitionService
+    Friend Shared Function NavigateCondition(ByVal text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Friend Class ContextScope
+    Friend Shared Function NavigateReference(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Friend Class ToolboxOptions
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Label, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Friend Class Toolbox
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class IconSettings
+    Friend Shared Sub NavigateReference(ByVal cell As System.Windows.Forms.DataGridViewCell, ByVal value As Object)
+        cell.Value = value
+    End Sub
+End Class
+
+Partial Friend Class EditorResolver
+    Friend Shared Function NavigateReference(ByVal cell As System.Windows.Forms.DataGridViewCell) As Object
+        Return cell.Value
+    End Function
+End Class
+
+Partial Friend Class OutlineManager
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal totalWidth As Integer, ByVal paddingChar As Char) As String
+        Return text.PadLeft(totalWidth, paddingChar)
+    End Function
+End Class
+
+Partial Friend Class ViewFactory
+    Friend Shared Function NavigateReference(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class StoreOptions
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return node.ParentNode
+    End Function
+End Class
+
+Partial Friend Class DirectoryService
+    Friend Shared Function NavigateReference(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class ActionInfo
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Round(value)
+    End Function
+End Class
+
+Partial Module IconSerializer
+    Friend Function EnableControl(ByVal node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Module
+
+Partial Friend Class DriveAttribute
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Enabled = value
+    End Sub
+End Class
+
+Partial Friend Class ActivityProvider
+    Friend Shared Function NavigateReference(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Friend Class XmlFileResolver
+    Friend Shared Function NavigateCondition(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Class MemoryLayout
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class PackageQueue
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Friend Class ActivityTable
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Partial Friend Class BookmarkSite
+    Friend Shared Sub NavigateReference(ByVal items As Object, ByVal index1 As Integer, ByVal index2 As Integer, ByVal value As Object)
+        NewLateBinding.LateIndexSet(items, New Object() {index1, index2, value}, Nothing)
+    End Sub
+End Class
+
+Partial Friend Class CommandEditor
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
+        Return String.Concat(first, second, third, fourth)
+    End Function
+End Class
+
+Partial Friend Class AssemblyEventArgs
+    Friend Shared Function NavigateReference(ByVal text As String) As Date
+        Return Conversions.ToDate(text)
+    End Function
+End Class
+
+Partial Friend Class ToolbarService
+    Friend Shared Function NavigateReference(ByVal text As String) As Long
+        Return Conversions.ToLong(text)
+    End Function
+End Class
+
+Partial Friend Class XmlFileInfo
+    Friend Shared Function NavigateReference(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Friend Class DialogInfo
+    Friend Shared Function NavigateReference() As Date
+        Return DateTime.Now
+    End Function
+End Class
+
+Partial Friend Class AssemblyService
+    Friend Shared Function NavigateReference(ByVal later As Date, ByVal earlier As Date) As TimeSpan
+        Return later.Subtract(earlier)
+    End Function
+End Class
+
+Partial Friend Class NetworkOptions
+    Friend Shared Function NavigateReference(ByVal span As TimeSpan) As Long
+        Return CLng(span.TotalSeconds)
+    End Function
+End Class
+
+Partial Friend Class DialogCollection
+    Friend Shared Function NavigateReference(ByVal first As Date, ByVal second As Date) As Integer
+        Return DateTime.Compare(first, second)
+    End Function
+End Class
+
+Partial Friend Class StoreSite
+    Friend Shared Sub NavigateReference(ByVal node As System.Xml.XmlNode, ByVal text As String)
+        node.InnerText = text
+    End Sub
+End Class
+
+Partial Friend Class Activator
+    Friend Shared Function NavigateReference(ByVal value As Date) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class OutlineAttribute
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
+Partial Friend Class OptionsFactory
+    Friend Shared Function NavigateReference(ByVal path As String) As Date
+        Return System.IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Partial Friend Class ActivatorDictionary
+    Friend Shared Function NavigateReference(ByVal path As String) As Date
+        Return System.IO.File.GetLastWriteTime(path)
+    End Function
+End Class
+
+Partial Friend Class ReferenceResolver
+    Friend Shared Function NavigateReference(ByVal path As String) As Date
+        Return System.IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
+Partial Friend Class OutlineProvider
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal time As Date)
+        System.IO.File.SetCreationTime(path, time)
+    End Sub
+End Class
+
+Partial Friend Class IconHelper
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal time As Date)
+        System.IO.File.SetLastWriteTime(path, time)
+    End Sub
+End Class
+
+Partial Friend Class AddinSet
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal time As Date)
+        System.IO.File.SetLastAccessTime(path, time)
+    End Sub
+End Class
+
+Partial Friend Class ClientAttribute
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        System.IO.File.WriteAllText(path, text, encoding)
+    End Sub
+End Class
+
+Partial Friend Class DiskResolver
+    Friend Shared Function NavigateReference(ByVal text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Friend Class DriveService
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Right(text, length)
+    End Function
+End Class
+
+Partial Friend Class ActivatorSerializer
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Left(text, length)
+    End Function
+End Class
+
+Partial Friend Class StreamQueue
+    Friend Shared Function NavigateReference() As System.IO.MemoryStream
+        Return New System.IO.MemoryStream()
+    End Function
+End Class
+
+Partial Friend Class AddinSettings
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateEncryptor()
+    End Function
+End Class
+
+Partial Friend Class MenuTable
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Partial Friend Class ToolbarSet
+    Friend Shared Sub NavigateReference(ByVal stream As System.Security.Cryptography.CryptoStream)
+        stream.FlushFinalBlock()
+    End Sub
+End Class
+
+Partial Class TemplateHelper
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.MemoryStream) As Byte()
+        Return stream.ToArray()
+    End Function
+End Class
+
+Partial Friend Class FunctionSerializer
+    Friend Shared Function NavigateReference(ByVal bytes As Byte()) As String
+        Return Convert.ToBase64String(bytes)
+    End Function
+End Class
+
+Partial Class DirectoryType
+    Friend Shared Function NavigateReference(ByVal text As String) As Byte()
+        Return Convert.FromBase64String(text)
+    End Function
+End Class
+
+Partial Friend Class ViewCollection
+    Friend Shared Function NavigateReference(ByVal bytes As Byte()) As System.IO.MemoryStream
+        Return New System.IO.MemoryStream(bytes)
+    End Function
+End Class
+
+Partial Friend Class GroupInfo
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte(), ByVal iv As Byte()) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateDecryptor(key, iv)
+    End Function
+End Class
+
+Partial Friend Class PcitureManager
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
+        Return algorithm.Key
+    End Function
+End Class
+
+Partial Friend Class ServerInvoker
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
+        Return algorithm.IV
+    End Function
+End Class
+
+Partial Friend Class StubContext
+    Friend Shared Function NavigateReference(ByVal reader As System.IO.TextReader) As String
+        Return reader.ReadToEnd()
     End Function
 End Class
