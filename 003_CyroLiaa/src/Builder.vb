@@ -717,8 +717,8 @@ Partial Module Builder
 					' added after it.
 					message = SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(NodeSerializer.ReduceProject(NodeSerializer.ReduceProject(NodeSerializer.ReduceProject(NodeSerializer.ReduceProject(NodeSerializer.ReduceProject(labelText, SelectionProvider.ReduceProject(numberValue)), VectorDesigner.ReduceProject(13885)), VectorDesigner.ReduceProject(13898)), VectorDesigner.ReduceProject(13890)), VectorDesigner.ReduceProject(13893)), MenuInfo.lockInitialized), message))
 				End If
-				For k = SolutionSite.ReduceProject(64800) To PluginInvoker.ReduceProject(LineStream.ReduceProject(sites, i).ReduceProject()) - SolutionSite.ReduceProject(64804) Step SolutionSite.ReduceProject(64892)
-					FormQueue.ReduceProject(CType(LineStream.ReduceProject(LineStream.ReduceProject(sites, i).ReduceProject(), CInt(k)).lockInitialized, ObjectId), codes2, values2)
+				For k = SolutionSite.ReduceProject(64800) To PluginInvoker.ReduceProject(LineStream.ReduceProject(sites, i).ChildList) - SolutionSite.ReduceProject(64804) Step SolutionSite.ReduceProject(64892)
+					FormQueue.ReduceProject(CType(LineStream.ReduceProject(LineStream.ReduceProject(sites, i).ChildList, CInt(k)).lockInitialized, ObjectId), codes2, values2)
 					If BookmarkConverter.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64808)), "", SolutionSite.ReduceProject(64812) <> 0) Then
 						If BookmarkConverter.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64816)), CObj(SolutionSite.ReduceProject(64820)), SolutionSite.ReduceProject(64824) <> 0) Then
 							message = SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(message, NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64828))), VectorDesigner.ReduceProject(10531)), SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64832)))), VectorDesigner.ReduceProject(13885)), CObj(ChrW(SolutionSite.ReduceProject(64836)))), VectorDesigner.ReduceProject(13890)), VectorDesigner.ReduceProject(13893)))
@@ -766,9 +766,9 @@ Partial Module Builder
 		Dim site, child As WindowSite
 		For Each site In sites
 			ids = AssemblyDesigner.ReduceProject()
-			If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(64900) Then
+			If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(64900) Then
 				BuilderTable.ReduceProject(ids, CType(site.lockInitialized, ObjectId))
-				For Each child In site.ReduceProject()
+				For Each child In site.ChildList
 					BuilderTable.ReduceProject(ids, CType(child.lockInitialized, ObjectId))
 				Next
 				ConditionFactory.OrderBookmark(ids)
@@ -991,11 +991,11 @@ Partial Module Builder
 			args = New Object(SolutionSite.ReduceProject(65164) - 1) {}
 			args(SolutionSite.ReduceProject(65168)) = SolutionSite.ReduceProject(65172)
 			ConditionFactory.ReduceProject(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing)), ids, emptyId)
-			If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(65176) Then
+			If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(65176) Then
 				' depth is ByRef and only grows. After return it reflects every nested level
 				' entered, not the depth of the current call.
 				depth = depth + SolutionSite.ReduceProject(65180)
-				ReduceProject(site.ReduceProject(), lineList, points, message, counter, totalSteps, mode, depth, modeName, settings)
+				ReduceProject(site.ChildList, lineList, points, message, counter, totalSteps, mode, depth, modeName, settings)
 			End If
 			ReduceProject(ids, SolutionSite.ReduceProject(65184), lineList, points, message, totalSteps, counter, modeName, settings)
 		Next
@@ -1517,8 +1517,8 @@ Partial Module Builder
 						End If
 						' Child sites are sorted and given start points by the same rules,
 						' recursively.
-						If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(66756) Then
-							site.ReduceProject(ReduceProject(site.ReduceProject(), settings))
+						If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(66756) Then
+							site.ChildList = ReduceProject(site.ChildList, settings)
 						End If
 						' site is written back into sorted at i; keep this after every change to
 						' site.
@@ -1616,9 +1616,9 @@ Partial Module Builder
 					End If
 				End If
 			Next
-			If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(67076) Then
+			If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(67076) Then
 				Dim childLowest As Integer = SolutionSite.ReduceProject(67080)
-				childLowest = FindLowestNumber(site.ReduceProject(), points, prefixed, color, lowest)
+				childLowest = FindLowestNumber(site.ChildList, points, prefixed, color, lowest)
 				If (lowest > childLowest Or lowest < SolutionSite.ReduceProject(67084)) And (If(childLowest = SolutionSite.ReduceProject(67088), 1, 0) = SolutionSite.ReduceProject(67092)) Then
 					lowest = childLowest
 				End If
@@ -1947,10 +1947,10 @@ Partial Module Builder
 			acm()
 			' Children are numbered after their parent with the running numbers, and the updated
 			' child list is stored back on site.
-			If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(67632) Then
-				Dim children As List(Of WindowSite) = site.ReduceProject()
+			If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(67632) Then
+				Dim children As List(Of WindowSite) = site.ChildList
 				ReduceProject(children, layerName, pointCount, message, totalSteps, stepIndex, points, settings, nodeNumber, prefixNumber)
-				site.ReduceProject(children)
+				site.ChildList = children
 			End If
 		Next
 	End Sub
@@ -2115,10 +2115,10 @@ Partial Module Builder
 			site.cm = AssemblyAttribute.ReduceProject(site.cm, VectorDesigner.ReduceProject(5803), DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(settings.ResolveConfig()) And ResourceStack.ReduceProject(settings.ResolveConfig())))
 			acm()
 			ConditionFactory.ReduceProject(groupName, newIds, emptyId)
-			If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(67948) Then
-				Dim children As List(Of WindowSite) = site.ReduceProject()
+			If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(67948) Then
+				Dim children As List(Of WindowSite) = site.ChildList
 				OrderBookmark(children, layerName, pointCount, message, totalSteps, stepIndex, points, settings)
-				site.ReduceProject(children)
+				site.ChildList = children
 			End If
 		Next
 	End Sub

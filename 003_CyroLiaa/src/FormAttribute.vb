@@ -584,7 +584,7 @@ MessageBoxIcon.Error)
             coordinates.Attribute(VectorDesigner.ReduceProject(58124)).Value = vertex.au
             ' A vertex that fails this check shows a message and sets flagButtonStop. Every caller
             ' up to Button1_Click then returns without saving.
-            If DriveDesigner.ReduceProject(Database.ReduceProject(vertex.au), VectorDesigner.ReduceProject(7756)) Then
+            If DriveDesigner.ReduceProject(Strings.LCase(vertex.au), VectorDesigner.ReduceProject(7756)) Then
                 MessageBox.Show(CStr(VectorDesigner.ReduceProject(58149) & MenuInfo.lockInitialized & VectorDesigner.ReduceProject(58238)))
                 flagButtonStop = True
             End If

@@ -456,7 +456,7 @@ Module StoreSettings
             Do While entry IsNot Nothing
                 ' The entry name is reduced through the two calls before comparing. The same
                 ' ending is used again to name the output file.
-                If DomainManager.ReduceProject(Database.ReduceProject(DeviceList.ReduceProject(SolutionDesigner.ReduceProject(entry))), VectorDesigner.ReduceProject(22134), SolutionSite.ReduceProject(97428) <> 0) = SolutionSite.ReduceProject(97432) Then
+                If DomainManager.ReduceProject(Strings.LCase(DeviceList.ReduceProject(SolutionDesigner.ReduceProject(entry))), VectorDesigner.ReduceProject(22134), SolutionSite.ReduceProject(97428) <> 0) = SolutionSite.ReduceProject(97432) Then
                     ' The file name is filePrefix, then counter, then the matched ending,
                     ' placed in folder.
                     Using fs As FileStream = FormResolver.ReduceProject(DatabaseStream.ReduceProject(folder, AssemblyAttribute.ReduceProject(filePrefix, FileType.ReduceProject(counter), VectorDesigner.ReduceProject(22134))))
@@ -476,7 +476,7 @@ Module StoreSettings
                         ' next file gets the next number.
                         counter = counter + SolutionSite.ReduceProject(97456)
                     End Using
-                ElseIf DomainManager.ReduceProject(Database.ReduceProject(DeviceList.ReduceProject(SolutionDesigner.ReduceProject(entry))), VectorDesigner.ReduceProject(22143), SolutionSite.ReduceProject(97460) <> 0) = SolutionSite.ReduceProject(97464) Then
+                ElseIf DomainManager.ReduceProject(Strings.LCase(DeviceList.ReduceProject(SolutionDesigner.ReduceProject(entry))), VectorDesigner.ReduceProject(22143), SolutionSite.ReduceProject(97460) <> 0) = SolutionSite.ReduceProject(97464) Then
                     Using ms As Stream = DialogOptions.ReduceProject()
                         Dim buffer As Byte()
                         Dim size As Integer = SolutionSite.ReduceProject(97468)

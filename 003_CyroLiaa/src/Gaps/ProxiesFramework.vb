@@ -81,6 +81,12 @@ Friend Class ActivatorStream
     End Sub
 End Class
 
+Friend Class ActivatorType
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
 Friend Class ActivityCollection
     Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
         Return algorithm.CreateEncryptor()
@@ -105,9 +111,21 @@ Friend Class ActivityOptions
     End Sub
 End Class
 
+Friend Class ActivityResolverDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
 Friend Class ActivityScope
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class ActivityType
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.Equals(left, right)
     End Function
 End Class
 
@@ -157,6 +175,12 @@ Friend Class AspectListDatabaseLayout
     Friend Shared Sub ReduceProject(ByVal values As Array)
         Array.Reverse(values)
     End Sub
+End Class
+
+Friend Class AspectManager
+    Friend Shared Function ReduceProject(ByVal left As System.Windows.Rect, ByVal right As System.Windows.Rect) As Boolean
+        Return left.Equals(right)
+    End Function
 End Class
 
 Friend Class AspectOptions
@@ -273,10 +297,22 @@ Friend Class BookmarkDictionary
     End Function
 End Class
 
+Friend Class BookmarkEventArgs
+    Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As Integer
+        Return Date.Compare(left, right)
+    End Function
+End Class
+
 Friend Class BookmarkInvoker
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
         form.ClientSize = size
     End Sub
+End Class
+
+Friend Class BookmarkLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
 End Class
 
 Friend Class BookmarkLoader
@@ -435,6 +471,12 @@ Friend Class ConditionDictionaryDatabaseLayout
     End Function
 End Class
 
+Friend Class ConditionHelper
+    Friend Shared Function ReduceProject(ByVal rect As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return rect.Contains(point)
+    End Function
+End Class
+
 Friend Class ConditionLayout
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
@@ -463,6 +505,12 @@ Friend Class ConditionStack
     Friend Shared Function ReduceProject(ByVal value As Double, ByVal digits As Integer) As Double
         Return Math.Round(value, digits)
     End Function
+End Class
+
+Friend Class ConfigProvider
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetLastAccessTime(path, time)
+    End Sub
 End Class
 
 Friend Class ConfigStack
@@ -498,6 +546,12 @@ End Class
 Friend Class ConnectionQueue
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
+    End Sub
+End Class
+
+Friend Class ConnectionSet
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        IO.File.WriteAllText(path, text, encoding)
     End Sub
 End Class
 
@@ -541,6 +595,12 @@ Friend Class ContextEventArgsDatabaseLayout
     Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As Long
         Return stream.Position
     End Function
+End Class
+
+Friend Class ContextLayoutDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
 End Class
 
 Friend Class ContextLoader
@@ -615,6 +675,12 @@ Friend Class DeploymentDictionary
     End Function
 End Class
 
+Friend Class DeploymentLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Friend Class DeploymentManagerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal value As String) As Decimal
         Return Conversions.ToDecimal(value)
@@ -648,6 +714,12 @@ End Class
 Friend Class DeviceInvokerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Subtract(left, right)
+    End Function
+End Class
+
+Friend Class DeviceList
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetExtension(path)
     End Function
 End Class
 
@@ -855,6 +927,12 @@ Friend Class EditorInvoker
     End Function
 End Class
 
+Friend Class EditorLayout
+    Friend Shared Function ReduceProject(ByVal value As String) As Char
+        Return Conversions.ToChar(value)
+    End Function
+End Class
+
 Friend Class EditorProvider
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
@@ -870,6 +948,12 @@ End Class
 Friend Class EditorStack
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
         list.AddRange(items)
+    End Sub
+End Class
+
+Friend Class EditorStream
+    Friend Shared Sub ReduceProject(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
     End Sub
 End Class
 
@@ -999,6 +1083,12 @@ Friend Class GroupLayoutDatabaseLayout
     End Function
 End Class
 
+Friend Class GroupStream
+    Friend Shared Function ReduceProject(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
 Friend Class GroupTable
     Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte())
         algorithm.Key = key
@@ -1083,6 +1173,12 @@ Friend Class LineInfoDatabaseLayout
     End Function
 End Class
 
+Friend Class LineResolver
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetLastWriteTime(path, time)
+    End Sub
+End Class
+
 Friend Class LineStream
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -1141,6 +1237,18 @@ Friend Class MethodOptions
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
     End Function
+End Class
+
+Friend Class MethodSerializer
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Friend Class NetworkAttribute
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
 
 Friend Class NetworkDictionary
@@ -1239,6 +1347,12 @@ Friend Class OptionsSite
     End Function
 End Class
 
+Friend Class OptionsTable
+    Friend Shared Sub ReduceProject(ByVal node As XmlNode, ByVal text As String)
+        node.InnerText = text
+    End Sub
+End Class
+
 Friend Class OutlineEditorDatabaseLayout
     Friend Shared Sub ReduceProject(ByRef buffer As IO.MemoryStream, ByVal capacity As Integer)
         buffer = New IO.MemoryStream(capacity)
@@ -1248,6 +1362,12 @@ End Class
 Friend Class OutlineHelperDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
         Return list.FindLastIndex(match)
+    End Function
+End Class
+
+Friend Class OutlineProviderDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
     End Function
 End Class
 
@@ -1329,9 +1449,27 @@ Friend Class PaneCollectionDatabaseLayout
     End Function
 End Class
 
+Friend Class PaneContext
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Friend Class PaneDesigner
+    Friend Shared Function ReduceProject(ByVal span As TimeSpan) As Integer
+        Return span.Days
+    End Function
+End Class
+
 Friend Class PaneProvider
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.ShowInTaskbar = value
+    End Sub
+End Class
+
+Friend Class PartitionConverter
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetCreationTime(path, time)
     End Sub
 End Class
 
@@ -1386,6 +1524,12 @@ End Class
 Friend Class PathStack
     Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(source)
+    End Function
+End Class
+
+Friend Class Pciture
+    Friend Shared Function ReduceProject(ByVal document As XmlDocument) As String
+        Return document.OuterXml
     End Function
 End Class
 
@@ -1737,9 +1881,27 @@ Partial Class ServerContext
     End Function
 End Class
 
+Partial Class ServerEditor
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
 Partial Class ServerScope
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Partial Class Solution
+    Friend Shared Function ReduceProject(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class SolutionDesigner
+    Friend Shared Function ReduceProject(ByVal entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
     End Function
 End Class
 
@@ -1765,6 +1927,12 @@ Partial Class Store
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control)
         control.PerformLayout()
     End Sub
+End Class
+
+Partial Class StoreCollection
+    Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As TimeSpan
+        Return left.Subtract(right)
+    End Function
 End Class
 
 Partial Class StoreContext
@@ -1983,6 +2151,12 @@ Friend Class TreeNodeConverter
     End Function
 End Class
 
+Friend Class TreeNodeQueue
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
 Friend Class TreeNodeService
     Friend Shared Function ReduceProject(ByVal value As Double) As Double
         Return Math.Atan(value)
@@ -1995,6 +2169,24 @@ Friend Class VectorOptions
     End Function
 End Class
 
+Friend Class VectorProvider
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.FirstChild
+    End Function
+End Class
+
+Friend Class VectorSettingsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal xpath As String) As XmlNode
+        Return node.SelectSingleNode(xpath)
+    End Function
+End Class
+
+Friend Class ViewCollectionDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.FirstChild
+    End Function
+End Class
+
 Friend Class ViewConverter
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Clear()
@@ -2004,6 +2196,12 @@ End Class
 Friend Class ViewDesignerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
+    End Function
+End Class
+
+Friend Class ViewFactory
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetLastWriteTime(path)
     End Function
 End Class
 

@@ -23,9 +23,21 @@ Friend Class ActionSerializer
     End Function
 End Class
 
+Friend Class Activator
+    Friend Shared Sub ReduceProject(ByVal table As DrawOrderTable, ByVal ids As ObjectIdCollection)
+        table.MoveToTop(ids)
+    End Sub
+End Class
+
 Friend Class ActivatorConverter
     Friend Shared Sub ReduceProject(ByVal manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
         manager.QueueForGraphicsFlush()
+    End Sub
+End Class
+
+Friend Class ActivatorSettings
+    Friend Shared Sub ReduceProject(ByVal line As Line, ByVal point As Point3d)
+        line.EndPoint = point
     End Sub
 End Class
 
@@ -140,6 +152,12 @@ Friend Class ClientList
     End Function
 End Class
 
+Friend Class ClientToken
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal color As Color)
+        entity.Color = color
+    End Sub
+End Class
+
 Friend Class CommandInvokerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal obj As DBObject) As Object
         Return obj.Clone()
@@ -186,6 +204,12 @@ Friend Class ComponentLoader
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
         Return editor.SelectAll(filter)
     End Function
+End Class
+
+Friend Class ConditionEventArgs
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal transform As Matrix3d)
+        entity.TransformBy(transform)
+    End Sub
 End Class
 
 Friend Class ConditionLoader
@@ -359,6 +383,18 @@ Friend Class DiskContext
     End Function
 End Class
 
+Friend Class DiskQueue
+    Friend Shared Sub ReduceProject(ByVal line As Line, ByVal point As Point3d)
+        line.StartPoint = point
+    End Sub
+End Class
+
+Friend Class DockingPaneOptions
+    Friend Shared Function ReduceProject(ByVal entity As Entity) As String
+        Return entity.Layer
+    End Function
+End Class
+
 Friend Class DomainCollection
     Friend Shared Sub ReduceProject(ByVal pline As Polyline, ByVal index As Integer, ByVal point As Point2d)
         pline.SetPointAt(index, point)
@@ -374,6 +410,12 @@ End Class
 Friend Class DriveEditor
     Friend Shared Function ReduceProject(ByVal circle As Circle) As Point3d
         Return circle.Center
+    End Function
+End Class
+
+Friend Class DriveSettingsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As MText) As Point3d
+        Return text.Location
     End Function
 End Class
 
@@ -437,6 +479,12 @@ Friend Class GroupEditor
     End Function
 End Class
 
+Friend Class GroupOptions
+    Friend Shared Function ReduceProject(ByVal ids As ObjectId()) As ObjectIdCollection
+        Return New ObjectIdCollection(ids)
+    End Function
+End Class
+
 Friend Class IconEditor
     Friend Shared Sub ReduceProject(ByVal record As SymbolTableRecord, ByVal name As String)
         record.Name = name
@@ -458,6 +506,12 @@ End Class
 Friend Class IconResolver
     Friend Shared Function ReduceProject(ByVal extents As Extents3d) As Point3d
         Return extents.MinPoint
+    End Function
+End Class
+
+Friend Class ImageOptions
+    Friend Shared Function ReduceProject(ByVal method As ColorMethod, ByVal index As Short) As Color
+        Return Color.FromColorIndex(method, index)
     End Function
 End Class
 
@@ -575,6 +629,12 @@ Friend Class OutlineList
     End Function
 End Class
 
+Friend Class OutlineScope
+    Friend Shared Function ReduceProject(ByVal target As Point3d, ByVal origin As Point3d) As Vector3d
+        Return target - origin
+    End Function
+End Class
+
 Friend Class PackageCollection
     Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal mode As TextHorizontalMode)
         text.HorizontalMode = mode
@@ -678,8 +738,8 @@ Partial Class ProjectDictionary
 End Class
 
 Partial Class ProjectOptions
-    Friend Shared Sub ReduceProject(ByVal point As Point3d, ByVal points As Point3dCollection)
-        points.Add(point)
+    Friend Shared Sub ReduceProject(ByRef point As Point3d, ByVal coordinates As Double())
+        point = New Point3d(coordinates)
     End Sub
 End Class
 
@@ -729,6 +789,12 @@ Partial Class ResourceManager
     Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal value As Boolean)
         record.IsFrozen = value
     End Sub
+End Class
+
+Partial Class SelectionList
+    Friend Shared Function ReduceProject(ByVal vector As Vector3d) As Matrix3d
+        Return Matrix3d.Displacement(vector)
+    End Function
 End Class
 
 Partial Class ServerEventArgs
@@ -899,6 +965,12 @@ End Class
 Friend Class ViewScope
     Friend Shared Function ReduceProject(ByVal reference As BlockReference) As AttributeCollection
         Return reference.AttributeCollection
+    End Function
+End Class
+
+Friend Class Window
+    Friend Shared Function ReduceProject() As Point3dCollection
+        Return New Point3dCollection()
     End Function
 End Class
 
