@@ -174,7 +174,7 @@ Public Class frmGridRect
             i = 0
 
             strLayer0 = NetworkToken.m_NameList(32).ToString
-            Dim blnLayer0 As Boolean = DatabaseQueue.BatchBuildCommand(strLayer0, True)
+            Dim blnLayer0 As Boolean = DatabaseQueue.BuildCrossBlock(strLayer0, True)
             Select Case MessageBox.Show(LanguageSet.c_processProject_1 & MenuSettings.userData & LanguageSet.c_processProject_2 & MegenGitter & LanguageSet.c_processpointno, LanguageSet.c_cogoNumber, MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                 Case Windows.Forms.DialogResult.Yes
 
@@ -274,7 +274,7 @@ Public Class frmGridRect
         dblPoint(2) = 0
 
         Dim StrPntName As String = NetworkToken.m_NameList(4).ToString
-        Dim ObjectId1 As ObjectId = DatabaseQueue.BatchBuildCommand(strLayer0, New MyPoint3d With {.x = dblPoint(0), .y = dblPoint(1)}, strLayer1, 0, CStr(doubleDW), CStr(pointlist), StrPntName, longPImgX)
+        Dim ObjectId1 As ObjectId = DatabaseQueue.BatchBuildCommand(strLayer0, New MyPoint3d With {.x = dblPoint(0), .y = dblPoint(1)}, strLayer1, 0, CStr(doubleDW), CStr(pointlist), StrPntName, CInt(longPImgX))
 
     End Sub
 End Class
