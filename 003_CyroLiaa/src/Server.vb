@@ -37,10 +37,10 @@ Public Structure ServerSettings
     Public lockInitialized As FormSerializer
     Public logSet As FormSerializer
     ''' <summary>
-    ''' Tag is Object, so copies of a ServerSettings point at the same object. A value type
+    ''' bb is Object, so copies of a ServerSettings point at the same object. A value type
     ''' stored here is boxed. The default is Nothing.
     ''' </summary>
-    Public Tag As Object
+    Public bb As Object
 End Structure
 
 Friend NotInheritable Class ServerSite

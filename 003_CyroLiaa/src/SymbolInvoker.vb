@@ -1,4 +1,4 @@
-Module SymbolInvoker
+Partial Module SymbolInvoker
 
     Private lockInitialized As Long = SolutionSite.ReduceProject(79896)
 

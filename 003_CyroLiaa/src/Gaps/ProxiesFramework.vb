@@ -105,6 +105,12 @@ Friend Class ActivityDictionaryDatabaseLayout
     End Function
 End Class
 
+Friend Class ActivityFactory
+    Friend Shared Function ReduceProject(ByVal input As String, ByVal pattern As String, ByVal options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
 Friend Class ActivityOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
         control.AutoScaleMode = mode
@@ -190,8 +196,8 @@ Friend Class AspectOptions
 End Class
 
 Friend Class AspectSet
-    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
-        Return New Dictionary(Of String, Object)()
+    Friend Shared Function ReduceProject() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
     End Function
 End Class
 
@@ -687,6 +693,12 @@ Friend Class DeploymentManagerDatabaseLayout
     End Function
 End Class
 
+Friend Class DeploymentQueue
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
 Friend Class DeploymentScope
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As List(Of T)
         Return list.FindAll(match)
@@ -732,6 +744,12 @@ End Class
 Friend Class DialogCollection
     Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
         Return Char.IsDigit(value)
+    End Function
+End Class
+
+Friend Class DialogDictionary
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return value
     End Function
 End Class
 
@@ -934,9 +952,9 @@ Friend Class EditorLayout
 End Class
 
 Friend Class EditorProvider
-    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
-    End Sub
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
 End Class
 
 Friend Class EditorSerializer
@@ -1251,6 +1269,12 @@ Friend Class NetworkAttribute
     End Sub
 End Class
 
+Friend Class NetworkDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
+End Class
+
 Friend Class NetworkDictionary
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
@@ -1467,6 +1491,12 @@ Friend Class PaneProvider
     End Sub
 End Class
 
+Friend Class Partition
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
+End Class
+
 Friend Class PartitionConverter
     Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
         IO.File.SetCreationTime(path, time)
@@ -1657,6 +1687,12 @@ Partial Class QueueContext
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+End Class
+
+Partial Class QueueEditor
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
 End Class
 
 Partial Class QueueManager
@@ -1953,6 +1989,12 @@ Partial Class StreamList
     End Function
 End Class
 
+Partial Class StreamLoader
+    Friend Shared Function ReduceProject(ByVal text As String, ByRef value As Double) As Boolean
+        Return Double.TryParse(text, value)
+    End Function
+End Class
+
 Partial Class StreamServiceDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
@@ -2035,6 +2077,12 @@ Partial Class TemplateDictionary
     Friend Shared Sub ReduceProject(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
         bar.Maximum = value
     End Sub
+End Class
+
+Partial Class TemplateQueueDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
 End Class
 
 Partial Class TemplateResolver
@@ -2268,6 +2316,12 @@ End Class
 Friend Class XmlFile
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Friend Class XmlFileInfo
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal styles As Globalization.DateTimeStyles, ByRef result As Date) As Boolean
+        Return Date.TryParseExact(text, format, provider, styles, result)
     End Function
 End Class
 

@@ -11,6 +11,12 @@ Friend Class ActionDesigner
     End Function
 End Class
 
+Friend Class ActionDictionary
+    Friend Shared Function ReduceProject(ByVal record As Xrecord) As ResultBuffer
+        Return record.Data
+    End Function
+End Class
+
 Friend Class ActionScope
     Friend Shared Sub ReduceProject(ByVal text As MText, ByVal width As Double)
         text.Width = width
@@ -155,6 +161,9 @@ End Class
 Friend Class ClientToken
     Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal color As Color)
         entity.Color = color
+    End Sub
+    Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal color As Color)
+        record.Color = color
     End Sub
 End Class
 
@@ -365,6 +374,12 @@ Friend Class DirectoryLoader
     End Function
 End Class
 
+Friend Class DirectoryManager
+    Friend Shared Sub ReduceProject(ByVal record As Xrecord, ByVal data As ResultBuffer)
+        record.Data = data
+    End Sub
+End Class
+
 Friend Class DirectorySerializer
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
         Return db.BlockTableId
@@ -483,6 +498,12 @@ Friend Class GroupOptions
     Friend Shared Function ReduceProject(ByVal ids As ObjectId()) As ObjectIdCollection
         Return New ObjectIdCollection(ids)
     End Function
+End Class
+
+Friend Class IconConverter
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal value As Boolean)
+        text.BackgroundFill = value
+    End Sub
 End Class
 
 Friend Class IconEditor
@@ -965,6 +986,12 @@ End Class
 Friend Class ViewScope
     Friend Shared Function ReduceProject(ByVal reference As BlockReference) As AttributeCollection
         Return reference.AttributeCollection
+    End Function
+End Class
+
+Friend Class ViewSerializer
+    Friend Shared Function ReduceProject() As Xrecord
+        Return New Xrecord()
     End Function
 End Class
 

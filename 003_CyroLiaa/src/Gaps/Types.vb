@@ -5,6 +5,8 @@ Public Structure FormSerializer
     Public lockInitialized As Double
     Public windowCollection As Double
     Public urlInstance As Double
+    Public logSet As Double
+    Public outputID As Double
     Public aq As Integer
     Public ar As Object
     Public at As Integer
@@ -36,9 +38,6 @@ End Structure
 
 Public Structure AssistantSettings
 End Structure
-
-Public Class EditorEditor
-End Class
 
 Partial Public Class ControlConverter
 End Class

@@ -1,0 +1,74 @@
+' The wrapper objects that Builder holds (fe..fj) and no file declares: each member hands on to the module of this
+' version that has its shape, as Image does for DeploymentInvoker. Members with no counterpart throw, naming themselves.
+
+''' <summary>Builder.fh: the angle and list helpers of GroupStack.</summary>
+Public Class Bitmap
+    Public Function aar(ByVal o As Double, ByVal x As Double, ByVal y As Double, ByVal z As Double) As Decimal
+        Return GroupStack.ReduceProject(o, x, y, z)
+    End Function
+
+    Public Function ReduceProject(ByVal o As Double, ByVal x As Double, ByVal y As Double, ByVal z As Double) As Double
+        Return GroupStack.abb(o, x, y, z)
+    End Function
+
+    Public Function ReduceProject(ByVal o As Double, ByVal x As Integer) As String
+        Return GroupStack.ReduceProject(o, x)
+    End Function
+
+    Public Function ReduceProject(ByRef o As Double(), ByVal x As Integer, ByVal y As Double) As Integer
+        Return GroupStack.ReduceProject(o, x, y)
+    End Function
+
+    Public Function ReduceProject(ByRef o As List(Of FormSerializer), ByVal x As Integer, ByVal y As Double) As Integer
+        Return GroupStack.ReduceProject(o, x, y)
+    End Function
+
+    Public Sub ReduceProject(ByRef o As List(Of FormSerializer), ByVal x As Integer, ByVal y As Integer)
+        GroupStack.ReduceProject(o, x, y)
+    End Sub
+
+    Public Sub OrderBookmark(ByRef o As List(Of FormSerializer), ByVal x As Integer, ByVal y As Integer)
+        GroupStack.OrderBookmark(o, x, y)
+    End Sub
+End Class
+
+''' <summary>Builder.ff: no module of this version has its shape.</summary>
+Partial Public Class EditorEditor
+    Public Function ReduceProject(ByVal value As String) As String
+        Throw New NotSupportedException("EditorEditor.ReduceProject(value)")
+    End Function
+
+    Public Function ReduceProject(ByVal value As String, ByVal mode As Integer) As String
+        Throw New NotSupportedException("EditorEditor.ReduceProject(value, mode)")
+    End Function
+End Class
+
+Partial Module SymbolInvoker
+    ''' <summary>Closes the progress window, if one is open.</summary>
+    Public Sub ReduceProject()
+        If currentContext IsNot Nothing Then
+            ImageManager.ReduceProject(currentContext)
+            currentContext = Nothing
+        End If
+    End Sub
+End Module
+
+Partial Module DialogList
+    Private Function aad() As String
+        Throw New NotSupportedException("DialogList.aad: the machine key is not in the project")
+    End Function
+End Module
+
+Partial Public Class DatabaseEventArgs
+    Private Sub DeployConfig(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("Rumb_Insert_Point: btnGetCoordLocal")
+    End Sub
+
+    Private Sub ViewGroup(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("Rumb_Insert_Point: btnInsert")
+    End Sub
+
+    Private Sub Format(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("Rumb_Insert_Point: txtZonePlkv")
+    End Sub
+End Class
