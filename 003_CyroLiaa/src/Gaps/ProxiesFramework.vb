@@ -81,6 +81,12 @@ Friend Class ActivatorStream
     End Sub
 End Class
 
+Friend Class ActivatorType
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
 Friend Class ActivityCollection
     Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
         Return algorithm.CreateEncryptor()
@@ -99,15 +105,33 @@ Friend Class ActivityDictionaryDatabaseLayout
     End Function
 End Class
 
+Friend Class ActivityFactory
+    Friend Shared Function ReduceProject(ByVal input As String, ByVal pattern As String, ByVal options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
 Friend Class ActivityOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
         control.AutoScaleMode = mode
     End Sub
 End Class
 
+Friend Class ActivityResolverDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
 Friend Class ActivityScope
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class ActivityType
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.Equals(left, right)
     End Function
 End Class
 
@@ -159,6 +183,12 @@ Friend Class AspectListDatabaseLayout
     End Sub
 End Class
 
+Friend Class AspectManager
+    Friend Shared Function ReduceProject(ByVal left As System.Windows.Rect, ByVal right As System.Windows.Rect) As Boolean
+        Return left.Equals(right)
+    End Function
+End Class
+
 Friend Class AspectOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
@@ -166,8 +196,8 @@ Friend Class AspectOptions
 End Class
 
 Friend Class AspectSet
-    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
-        Return New Dictionary(Of String, Object)()
+    Friend Shared Function ReduceProject() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
     End Function
 End Class
 
@@ -273,10 +303,22 @@ Friend Class BookmarkDictionary
     End Function
 End Class
 
+Friend Class BookmarkEventArgs
+    Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As Integer
+        Return Date.Compare(left, right)
+    End Function
+End Class
+
 Friend Class BookmarkInvoker
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
         form.ClientSize = size
     End Sub
+End Class
+
+Friend Class BookmarkLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
 End Class
 
 Friend Class BookmarkLoader
@@ -435,6 +477,12 @@ Friend Class ConditionDictionaryDatabaseLayout
     End Function
 End Class
 
+Friend Class ConditionHelper
+    Friend Shared Function ReduceProject(ByVal rect As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return rect.Contains(point)
+    End Function
+End Class
+
 Friend Class ConditionLayout
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
@@ -463,6 +511,12 @@ Friend Class ConditionStack
     Friend Shared Function ReduceProject(ByVal value As Double, ByVal digits As Integer) As Double
         Return Math.Round(value, digits)
     End Function
+End Class
+
+Friend Class ConfigProvider
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetLastAccessTime(path, time)
+    End Sub
 End Class
 
 Friend Class ConfigStack
@@ -498,6 +552,12 @@ End Class
 Friend Class ConnectionQueue
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
+    End Sub
+End Class
+
+Friend Class ConnectionSet
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        IO.File.WriteAllText(path, text, encoding)
     End Sub
 End Class
 
@@ -541,6 +601,12 @@ Friend Class ContextEventArgsDatabaseLayout
     Friend Shared Function ReduceProject(ByVal stream As IO.Stream) As Long
         Return stream.Position
     End Function
+End Class
+
+Friend Class ContextLayoutDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
 End Class
 
 Friend Class ContextLoader
@@ -615,9 +681,21 @@ Friend Class DeploymentDictionary
     End Function
 End Class
 
+Friend Class DeploymentLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Friend Class DeploymentManagerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal value As String) As Decimal
         Return Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Friend Class DeploymentQueue
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
     End Function
 End Class
 
@@ -651,6 +729,12 @@ Friend Class DeviceInvokerDatabaseLayout
     End Function
 End Class
 
+Friend Class DeviceList
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetExtension(path)
+    End Function
+End Class
+
 Friend Class DeviceQueue
     Friend Shared Function ReduceProject(ByVal bytes As Byte()) As IO.MemoryStream
         Return New IO.MemoryStream(bytes)
@@ -660,6 +744,12 @@ End Class
 Friend Class DialogCollection
     Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
         Return Char.IsDigit(value)
+    End Function
+End Class
+
+Friend Class DialogDictionary
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return value
     End Function
 End Class
 
@@ -855,10 +945,16 @@ Friend Class EditorInvoker
     End Function
 End Class
 
+Friend Class EditorLayout
+    Friend Shared Function ReduceProject(ByVal value As String) As Char
+        Return Conversions.ToChar(value)
+    End Function
+End Class
+
 Friend Class EditorProvider
-    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
-    End Sub
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
 End Class
 
 Friend Class EditorSerializer
@@ -870,6 +966,12 @@ End Class
 Friend Class EditorStack
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
         list.AddRange(items)
+    End Sub
+End Class
+
+Friend Class EditorStream
+    Friend Shared Sub ReduceProject(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
     End Sub
 End Class
 
@@ -999,6 +1101,12 @@ Friend Class GroupLayoutDatabaseLayout
     End Function
 End Class
 
+Friend Class GroupStream
+    Friend Shared Function ReduceProject(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
 Friend Class GroupTable
     Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte())
         algorithm.Key = key
@@ -1083,6 +1191,12 @@ Friend Class LineInfoDatabaseLayout
     End Function
 End Class
 
+Friend Class LineResolver
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetLastWriteTime(path, time)
+    End Sub
+End Class
+
 Friend Class LineStream
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -1140,6 +1254,24 @@ End Class
 Friend Class MethodOptions
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class MethodSerializer
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Friend Class NetworkAttribute
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend Class NetworkDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
     End Function
 End Class
 
@@ -1239,6 +1371,12 @@ Friend Class OptionsSite
     End Function
 End Class
 
+Friend Class OptionsTable
+    Friend Shared Sub ReduceProject(ByVal node As XmlNode, ByVal text As String)
+        node.InnerText = text
+    End Sub
+End Class
+
 Friend Class OutlineEditorDatabaseLayout
     Friend Shared Sub ReduceProject(ByRef buffer As IO.MemoryStream, ByVal capacity As Integer)
         buffer = New IO.MemoryStream(capacity)
@@ -1248,6 +1386,12 @@ End Class
 Friend Class OutlineHelperDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
         Return list.FindLastIndex(match)
+    End Function
+End Class
+
+Friend Class OutlineProviderDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
     End Function
 End Class
 
@@ -1329,9 +1473,33 @@ Friend Class PaneCollectionDatabaseLayout
     End Function
 End Class
 
+Friend Class PaneContext
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Friend Class PaneDesigner
+    Friend Shared Function ReduceProject(ByVal span As TimeSpan) As Integer
+        Return span.Days
+    End Function
+End Class
+
 Friend Class PaneProvider
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.ShowInTaskbar = value
+    End Sub
+End Class
+
+Friend Class Partition
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
+End Class
+
+Friend Class PartitionConverter
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetCreationTime(path, time)
     End Sub
 End Class
 
@@ -1386,6 +1554,12 @@ End Class
 Friend Class PathStack
     Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(source)
+    End Function
+End Class
+
+Friend Class Pciture
+    Friend Shared Function ReduceProject(ByVal document As XmlDocument) As String
+        Return document.OuterXml
     End Function
 End Class
 
@@ -1513,6 +1687,12 @@ Partial Class QueueContext
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+End Class
+
+Partial Class QueueEditor
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
 End Class
 
 Partial Class QueueManager
@@ -1737,9 +1917,27 @@ Partial Class ServerContext
     End Function
 End Class
 
+Partial Class ServerEditor
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
 Partial Class ServerScope
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Partial Class Solution
+    Friend Shared Function ReduceProject(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class SolutionDesigner
+    Friend Shared Function ReduceProject(ByVal entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
     End Function
 End Class
 
@@ -1767,6 +1965,12 @@ Partial Class Store
     End Sub
 End Class
 
+Partial Class StoreCollection
+    Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As TimeSpan
+        Return left.Subtract(right)
+    End Function
+End Class
+
 Partial Class StoreContext
     Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
         Return dictionary(key)
@@ -1782,6 +1986,12 @@ End Class
 Partial Class StreamList
     Friend Shared Function ReduceProject(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class StreamLoader
+    Friend Shared Function ReduceProject(ByVal text As String, ByRef value As Double) As Boolean
+        Return Double.TryParse(text, value)
     End Function
 End Class
 
@@ -1867,6 +2077,12 @@ Partial Class TemplateDictionary
     Friend Shared Sub ReduceProject(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
         bar.Maximum = value
     End Sub
+End Class
+
+Partial Class TemplateQueueDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
 End Class
 
 Partial Class TemplateResolver
@@ -1983,6 +2199,12 @@ Friend Class TreeNodeConverter
     End Function
 End Class
 
+Friend Class TreeNodeQueue
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
 Friend Class TreeNodeService
     Friend Shared Function ReduceProject(ByVal value As Double) As Double
         Return Math.Atan(value)
@@ -1995,6 +2217,24 @@ Friend Class VectorOptions
     End Function
 End Class
 
+Friend Class VectorProvider
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.FirstChild
+    End Function
+End Class
+
+Friend Class VectorSettingsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal xpath As String) As XmlNode
+        Return node.SelectSingleNode(xpath)
+    End Function
+End Class
+
+Friend Class ViewCollectionDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.FirstChild
+    End Function
+End Class
+
 Friend Class ViewConverter
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Clear()
@@ -2004,6 +2244,12 @@ End Class
 Friend Class ViewDesignerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
+    End Function
+End Class
+
+Friend Class ViewFactory
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetLastWriteTime(path)
     End Function
 End Class
 
@@ -2070,6 +2316,12 @@ End Class
 Friend Class XmlFile
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Friend Class XmlFileInfo
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal styles As Globalization.DateTimeStyles, ByRef result As Date) As Boolean
+        Return Date.TryParseExact(text, format, provider, styles, result)
     End Function
 End Class
 
