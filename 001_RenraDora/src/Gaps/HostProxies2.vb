@@ -108,6 +108,9 @@ Partial Class ProcessResolver
     Friend Shared Function ReduceProject(result As PromptResult) As PromptStatus
         Return result.Status
     End Function
+    Friend Shared Function ReduceProject(result As PromptSelectionResult) As PromptStatus
+        Return result.Status
+    End Function
 End Class
 
 Friend NotInheritable Class BookmarkAttribute
@@ -206,12 +209,6 @@ Friend NotInheritable Class StoreDictionary
     End Function
 End Class
 
-Friend NotInheritable Class AspectInvoker
-    Friend Shared Sub ReduceProject(obj As DBObject)
-        obj.UpgradeOpen()
-    End Sub
-End Class
-
 Partial Class QueueInfo
     Friend Shared Function ReduceProject(entity As Entity) As Extents3d
         Return entity.GeometricExtents
@@ -274,6 +271,9 @@ End Class
 
 Partial Class PcitureAttribute
     Friend Shared Function ReduceProject(result As PromptResult) As PromptStatus
+        Return result.Status
+    End Function
+    Friend Shared Function ReduceProject(result As PromptSelectionResult) As PromptStatus
         Return result.Status
     End Function
 End Class
@@ -342,4 +342,538 @@ Partial Class DeploymentToken
     Friend Shared Function ReduceProject(id As ObjectId, mode As OpenMode) As DBObject
         Return id.GetObject(mode)
     End Function
+End Class
+
+Friend NotInheritable Class SymbolList
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.LayerTableId
+    End Function
+End Class
+
+Friend NotInheritable Class ServerTable
+    Friend Shared Function ReduceProject(a As ObjectId, b As ObjectId) As Boolean
+        Return a = b
+    End Function
+End Class
+
+Friend NotInheritable Class ClientSerializer
+    Friend Shared Function ReduceProject(position As Point3d, blockId As ObjectId) As BlockReference
+        Return New BlockReference(position, blockId)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeInvoker
+    Friend Shared Function ReduceProject(message As String) As PromptPointOptions
+        Return New PromptPointOptions(message)
+    End Function
+End Class
+
+Partial Class OutlineSerializer
+    Friend Shared Sub ReduceProject(options As PromptPointOptions, value As Boolean)
+        options.AllowNone = value
+    End Sub
+End Class
+
+Partial Class GroupSerializer
+    Friend Shared Function ReduceProject(pline As Polyline) As Integer
+        Return pline.NumberOfVertices
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblyHelper
+    Friend Shared Function ReduceProject(record As SymbolTableRecord) As String
+        Return record.Name
+    End Function
+End Class
+
+Friend NotInheritable Class ServerOptions
+    Friend Shared Function ReduceProject() As PromptSelectionOptions
+        Return New PromptSelectionOptions()
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityEventArgs
+    Friend Shared Sub ReduceProject(options As PromptSelectionOptions, message As String)
+        options.MessageForAdding = message
+    End Sub
+End Class
+
+Partial Class PathHelper
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, options As PromptSelectionOptions, filter As SelectionFilter) As PromptSelectionResult
+        Return editor.GetSelection(options, filter)
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkService
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
+    End Sub
+End Class
+
+Partial Class ProcessStream
+    Friend Shared Function ReduceProject(curve As Curve) As Double
+        Return curve.GetDistanceAtParameter(curve.EndParam)
+    End Function
+End Class
+
+Partial Class IconSet
+    Friend Shared Function ReduceProject() As Polyline
+        Return New Polyline()
+    End Function
+End Class
+
+Friend NotInheritable Class CommandContext
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor)
+        editor.Regen()
+    End Sub
+End Class
+
+Partial Class GroupQueue
+    Friend Shared Sub ReduceProject(table As Table, range As CellRange)
+        table.MergeCells(range)
+    End Sub
+End Class
+
+Friend NotInheritable Class SymbolQueue
+    Friend Shared Sub ReduceProject(options As JigPromptOptions, message As String)
+        options.Message = message
+    End Sub
+End Class
+
+Partial Class ProcessManager
+    Friend Shared Sub ReduceProject(entity As Entity)
+        entity.SetDatabaseDefaults()
+    End Sub
+End Class
+
+Partial Class DriveLoader
+    Friend Shared Sub ReduceProject(table As Table, row As Integer, column As Integer, text As String)
+        table.Cells(row, column).TextString = text
+    End Sub
+End Class
+
+Friend NotInheritable Class TemplateLoader
+    Friend Shared Sub ReduceProject(record As LayerTableRecord, value As Boolean)
+        record.IsOff = value
+    End Sub
+End Class
+
+Friend NotInheritable Class VectorType
+    Friend Shared Function ReduceProject() As LayerTableRecord
+        Return New LayerTableRecord()
+    End Function
+End Class
+
+Partial Class PaneQueue
+    Friend Shared Function ReduceProject(obj As DBObject, applicationName As String) As ResultBuffer
+        Return obj.GetXDataForApplication(applicationName)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandQueue
+    Friend Shared Sub ReduceProject(obj As DBObject, buffer As ResultBuffer)
+        obj.XData = buffer
+    End Sub
+End Class
+
+Partial Class DiskSite
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.RegAppTableId
+    End Function
+End Class
+
+Friend NotInheritable Class ControlScope
+    Friend Shared Function ReduceProject() As RegAppTableRecord
+        Return New RegAppTableRecord()
+    End Function
+End Class
+
+Friend NotInheritable Class SelectionOptions
+    Friend Shared Sub ReduceProject(obj As DBObject)
+        obj.Erase()
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowSet
+    Friend Shared Sub ReduceProject(pline As Polyline, closed As Boolean)
+        pline.Closed = closed
+    End Sub
+End Class
+
+Friend NotInheritable Class ControlSite
+    Friend Shared Function ReduceProject(name As String) As Object
+        Return Autodesk.AutoCAD.ApplicationServices.Application.GetSystemVariable(name)
+    End Function
+End Class
+
+Friend NotInheritable Class ControlQueue
+    Friend Shared Sub ReduceProject(name As String, value As Object)
+        Autodesk.AutoCAD.ApplicationServices.Application.SetSystemVariable(name, value)
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeOptions
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, command As String)
+        editor.Command(command)
+    End Sub
+End Class
+
+Partial Class PageSite
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor) As ViewTableRecord
+        Return editor.GetCurrentView()
+    End Function
+End Class
+
+Partial Class FunctionSite
+    Friend Shared Sub ReduceProject(view As ViewTableRecord, center As Point2d)
+        view.CenterPoint = center
+    End Sub
+End Class
+
+Partial Class ImageSet
+    Friend Shared Sub ReduceProject(view As ViewTableRecord, width As Double)
+        view.Width = width
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarSettings
+    Friend Shared Sub ReduceProject(view As ViewTableRecord, height As Double)
+        view.Height = height
+    End Sub
+End Class
+
+Friend NotInheritable Class DeploymentFactory
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, view As ViewTableRecord)
+        editor.SetCurrentView(view)
+    End Sub
+End Class
+
+Friend NotInheritable Class AssemblyProvider
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, form As System.Windows.Forms.Control) As EditorUserInteraction
+        Return editor.StartUserInteraction(form)
+    End Function
+End Class
+
+Partial Class DialogSerializer
+    Friend Shared Function ReduceProject() As MText
+        Return New MText()
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigLayout
+    Friend Shared Sub ReduceProject(text As MText, location As Point3d)
+        text.Location = location
+    End Sub
+End Class
+
+Partial Class EmulatorToken
+    Friend Shared Sub ReduceProject(text As MText, height As Double)
+        text.TextHeight = height
+    End Sub
+End Class
+
+Friend NotInheritable Class TemplateToken
+    Friend Shared Sub ReduceProject(text As MText, contents As String)
+        text.Contents = contents
+    End Sub
+End Class
+
+Partial Class PcitureEventArgs
+    Friend Shared Sub ReduceProject(text As MText, value As Boolean)
+        text.BackgroundFill = value
+    End Sub
+End Class
+
+Partial Class FunctionStack
+    Friend Shared Sub ReduceProject(text As MText, width As Double)
+        text.Width = width
+    End Sub
+End Class
+
+Partial Class QueueAttribute
+    Friend Shared Sub ReduceProject(text As MText, attachment As AttachmentPoint)
+        text.Attachment = attachment
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionConverter
+    Friend Shared Sub ReduceProject(ByRef point As Point3d, coordinates As Double())
+        point = New Point3d(coordinates)
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinScope
+    Friend Shared Sub ReduceProject(circle As Circle, center As Point3d)
+        circle.Center = center
+    End Sub
+End Class
+
+Partial Class PartitionProvider
+    Friend Shared Sub ReduceProject(line As Autodesk.AutoCAD.DatabaseServices.Line, point As Point3d)
+        line.StartPoint = point
+    End Sub
+End Class
+
+Friend NotInheritable Class StubCollection
+    Friend Shared Sub ReduceProject(line As Autodesk.AutoCAD.DatabaseServices.Line, point As Point3d)
+        line.EndPoint = point
+    End Sub
+End Class
+
+Partial Class FileOptions
+    Friend Shared Sub ReduceProject(reference As BlockReference, position As Point3d)
+        reference.Position = position
+    End Sub
+End Class
+
+Partial Class GroupProvider
+    Friend Shared Sub ReduceProject(ByRef point As Point2d, coordinates As Double())
+        point = New Point2d(coordinates)
+    End Sub
+End Class
+
+Partial Class OutlineService
+    Friend Shared Sub ReduceProject(tr As Transaction)
+        tr.Abort()
+    End Sub
+End Class
+
+Friend NotInheritable Class ServerConverter
+    Friend Shared Function ReduceProject(vector As Vector3d) As Matrix3d
+        Return Matrix3d.Displacement(vector)
+    End Function
+End Class
+
+Partial Class DiskStream
+    Friend Shared Function ReduceProject(a As Point3d, b As Point3d) As Vector3d
+        Return a - b
+    End Function
+End Class
+
+Partial Class MenuItemQueue
+    Friend Shared Sub ReduceProject(entity As Entity, transform As Matrix3d)
+        entity.TransformBy(transform)
+    End Sub
+End Class
+
+Partial Class ImageStack
+    Friend Shared Function ReduceProject(text As MText) As String
+        Return text.Text
+    End Function
+End Class
+
+Partial Class DeviceManager
+    Friend Shared Function ReduceProject(text As MText) As Point3d
+        Return text.Location
+    End Function
+End Class
+
+Friend NotInheritable Class ConditionManager
+    Friend Shared Function ReduceProject(obj As DBObject) As Object
+        Return obj.Clone()
+    End Function
+End Class
+
+Friend NotInheritable Class TextFileEventArgs
+    Friend Shared Function ReduceProject() As Point3dCollection
+        Return New Point3dCollection()
+    End Function
+End Class
+
+Partial Class GroupInvoker
+    Friend Shared Function ReduceProject(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.GroupDictionaryId
+    End Function
+End Class
+
+Partial Class PcitureSet
+    Friend Shared Function ReduceProject(dictionary As DBDictionary, name As String) As Boolean
+        Return dictionary.Contains(name)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorResolver
+    Friend Shared Function ReduceProject(dictionary As DBDictionary, name As String) As ObjectId
+        Return dictionary.GetAt(name)
+    End Function
+End Class
+
+Partial Class NetworkTable
+    Friend Shared Function ReduceProject(group As Group) As ObjectId()
+        Return group.GetAllEntityIds()
+    End Function
+End Class
+
+Partial Class PathTable
+    Friend Shared Function ReduceProject(entity As Entity) As String
+        Return entity.Layer
+    End Function
+End Class
+
+Partial Class FunctionSerializer
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor)
+        editor.UpdateScreen()
+    End Sub
+End Class
+
+Partial Class RegistrySettings
+    Friend Shared Function ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, filter As SelectionFilter) As PromptSelectionResult
+        Return editor.SelectAll(filter)
+    End Function
+End Class
+
+Friend NotInheritable Class DeploymentContext
+    Friend Shared Function ReduceProject(group As Group, entity As Entity) As Boolean
+        Return group.Has(entity)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapHelper
+    Friend Shared Sub ReduceProject(group As Group, id As ObjectId)
+        group.Append(id)
+    End Sub
+End Class
+
+Partial Class PartitionStream
+    Friend Shared Function ReduceProject(record As BlockTableRecord) As ObjectId
+        Return record.DrawOrderTableId
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolStack
+    Friend Shared Sub ReduceProject(table As DrawOrderTable, ids As ObjectIdCollection)
+        table.MoveToBottom(ids)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderInfo
+    Friend Shared Function ReduceProject(ids As ObjectId()) As ObjectIdCollection
+        Return New ObjectIdCollection(ids)
+    End Function
+End Class
+
+Partial Class DirectoryType
+    Friend Shared Function ReduceProject() As Dictionary(Of String, List(Of ObjectId))
+        Return New Dictionary(Of String, List(Of ObjectId))()
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeStack
+    Friend Shared Sub ReduceProject(entity As Entity)
+        entity.Draw()
+    End Sub
+End Class
+
+Partial Class ResourceInvoker
+    Friend Shared Function ReduceProject(tr As Transaction) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
+        Return tr.TransactionManager
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateLayout
+    Friend Shared Sub ReduceProject(manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
+        manager.QueueForGraphicsFlush()
+    End Sub
+End Class
+
+Partial Class DiskAttribute
+    Friend Shared Sub ReduceProject(record As LayerTableRecord, color As Autodesk.AutoCAD.Colors.Color)
+        record.Color = color
+    End Sub
+End Class
+
+Partial Class PathOptions
+    Friend Shared Function ReduceProject(method As Autodesk.AutoCAD.Colors.ColorMethod, index As Short) As Autodesk.AutoCAD.Colors.Color
+        Return Autodesk.AutoCAD.Colors.Color.FromColorIndex(method, index)
+    End Function
+End Class
+
+Partial Class PageContext
+    Friend Shared Function ReduceProject() As BlockTableRecord
+        Return New BlockTableRecord()
+    End Function
+End Class
+
+Partial Class NetworkOptions
+    Friend Shared Function ReduceProject() As Circle
+        Return New Circle()
+    End Function
+End Class
+
+Partial Class DialogAttribute
+    Friend Shared Sub ReduceProject(circle As Circle, radius As Double)
+        circle.Radius = radius
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderDesigner
+    Friend Shared Sub ReduceProject(ByRef scale As Scale3d, x As Double, y As Double, z As Double)
+        scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionLayout
+    Friend Shared Sub ReduceProject(reference As BlockReference, scale As Scale3d)
+        reference.ScaleFactors = scale
+    End Sub
+End Class
+
+Partial Class LineHelper
+    Friend Shared Function ReduceProject() As AttributeReference
+        Return New AttributeReference()
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantStack
+    Friend Shared Function ReduceProject(reference As BlockReference) As Matrix3d
+        Return reference.BlockTransform
+    End Function
+End Class
+
+Partial Class PartitionService
+    Friend Shared Sub ReduceProject(attribute As AttributeReference, definition As AttributeDefinition, transform As Matrix3d)
+        attribute.SetAttributeFromBlock(definition, transform)
+    End Sub
+End Class
+
+Partial Class MethodType
+    Friend Shared Sub ReduceProject(attribute As AttributeReference, db As Autodesk.AutoCAD.DatabaseServices.Database)
+        attribute.AdjustAlignment(db)
+    End Sub
+End Class
+
+Partial Class PathSettings
+    Friend Shared Function ReduceProject(collection As AttributeCollection, attribute As AttributeReference) As ObjectId
+        Return collection.AppendAttribute(attribute)
+    End Function
+End Class
+
+Partial Class MenuItemSite
+    Friend Shared Function ReduceProject(a As Point3d, b As Point3d) As Autodesk.AutoCAD.DatabaseServices.Line
+        Return New Autodesk.AutoCAD.DatabaseServices.Line(a, b)
+    End Function
+End Class
+
+Partial Class EmulatorSite
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, mode As TextVerticalMode)
+        attribute.VerticalMode = mode
+    End Sub
+End Class
+
+Friend NotInheritable Class StreamResolver
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, mode As TextHorizontalMode)
+        attribute.HorizontalMode = mode
+    End Sub
+End Class
+
+Partial Class GroupSettings
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, point As Point3d)
+        attribute.AlignmentPoint = point
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivatorHelper
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
+    End Sub
 End Class

@@ -10,7 +10,7 @@ Imports Autodesk.AutoCAD.Geometry
 
 Partial Class DialogQueue
     Friend Shared Function ReduceProject(a As Object, b As Object) As Object
-        Return Microsoft.VisualBasic.CompilerServices.Operators.ConcatenateObject(a, b)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.AddObject(a, b)
     End Function
 End Class
 
@@ -80,6 +80,9 @@ End Class
 Partial Class ResourceStream
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, items As IEnumerable(Of T))
         list.InsertRange(index, items)
+    End Sub
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, item As T)
+        list(index) = item
     End Sub
 End Class
 
@@ -393,14 +396,14 @@ Friend NotInheritable Class TreeNodeDesigner
 End Class
 
 Friend NotInheritable Class AssistantLayout
-    Friend Shared Function ReduceProject() As System.Windows.Forms.DataGridViewButtonColumn
-        Return New System.Windows.Forms.DataGridViewButtonColumn()
+    Friend Shared Function ReduceProject() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
     End Function
 End Class
 
 Friend NotInheritable Class AssemblyLoader
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 
@@ -624,6 +627,9 @@ Partial Class PageInvoker
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
         list.Add(item)
     End Sub
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
 End Class
 
 Partial Class SelectionConverter
@@ -840,11 +846,8 @@ Friend NotInheritable Class ConnectionManager
     Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
         bar.Minimum = value
     End Sub
-End Class
-
-Friend NotInheritable Class TemplateSettings
-    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
-        bar.Maximum = value
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
     End Sub
 End Class
 
@@ -882,12 +885,6 @@ Partial Class EmulatorInvoker
     Friend Shared Sub ReduceProject(element As System.Xml.XmlElement, name As String, value As String)
         element.SetAttribute(name, value)
     End Sub
-End Class
-
-Partial Class ReferenceToken
-    Friend Shared Function ReduceProject() As List(Of RegistryOptions.QueueOptions)
-        Return New List(Of RegistryOptions.QueueOptions)()
-    End Function
 End Class
 
 Friend NotInheritable Class BitmapEventArgs
@@ -1002,6 +999,9 @@ Friend NotInheritable Class ContextEventArgs
     Friend Shared Function ReduceProject(text As String) As Integer
         Return Strings.Len(text)
     End Function
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
 End Class
 
 Friend NotInheritable Class BitmapToken
@@ -1031,6 +1031,9 @@ End Class
 Friend NotInheritable Class AddinCollection
     Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, text As String)
         box.AppendText(text)
+    End Sub
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
     End Sub
 End Class
 
@@ -1164,4 +1167,1180 @@ Partial Class ResourceContext
     Friend Shared Sub ReduceProject(instance As Object, type As Type, memberName As String, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
         Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
     End Sub
+End Class
+
+Partial Class LineFactory
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionEventArgs
+    Friend Shared Function ReduceProject(value As Object) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionResolver
+    Friend Shared Sub ReduceProject(dictionary As Dictionary(Of String, String), key As String, value As Object)
+        dictionary(key) = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Sub
+End Class
+
+Partial Class EmulatorManager
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Step = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentStack
+    Friend Shared Function ReduceProject() As Guid
+        Return Guid.NewGuid()
+    End Function
+End Class
+
+Partial Class PaneTable
+    Friend Shared Function ReduceProject(handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Class EditorOptions
+    Friend Shared Function ReduceProject(value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderManager
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class ReferenceProvider
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Class FormToken
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class NodeSite
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Class
+
+Partial Class NetworkScope
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument) As System.Xml.XmlElement
+        Return document.DocumentElement
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityContext
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As System.Xml.XmlDocument
+        Return node.OwnerDocument
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateCollection
+    Friend Shared Function ReduceProject(store As System.Security.Cryptography.X509Certificates.X509Store) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return store.Certificates
+    End Function
+End Class
+
+Partial Class EmulatorHelper
+    Friend Shared Function ReduceProject(zip As Ionic.Zip.ZipFile, name As String, content As Byte()) As Ionic.Zip.ZipEntry
+        Return zip.AddEntry(name, content)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorSerializer
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Class DialogResolver
+    Friend Shared Function ReduceProject(value As DateTime) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeFactory
+    Friend Shared Function ReduceProject(expression As String, find As String, replacement As String, start As Integer, count As Integer, compare As CompareMethod) As String
+        Return Strings.Replace(expression, find, replacement, start, count, compare)
+    End Function
+End Class
+
+Friend NotInheritable Class ConnectionStack
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Class FormLayout
+    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Friend NotInheritable Class AssemblySerializer
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument, name As String, namespaceUri As String) As System.Xml.XmlElement
+        Return document.CreateElement(name, namespaceUri)
+    End Function
+End Class
+
+Partial Class PageQueue
+    Friend Shared Function ReduceProject(Of TKey, TValue)(pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
+    End Function
+End Class
+
+Friend NotInheritable Class WindowLoader
+    Friend Shared Function ReduceProject(Of TKey, TValue)(pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
+End Class
+
+Friend NotInheritable Class CommandCollection
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Friend NotInheritable Class AddinDictionary
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Partial Class PageType
+    Friend Shared Function ReduceProject(code As Integer) As String
+        Return Strings.ChrW(code).ToString()
+    End Function
+End Class
+
+Partial Class PackageProvider
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Class OptionsLayout
+    Friend Shared Sub ReduceProject(ByRef point As System.Windows.Point, x As Double, y As Double)
+        point = New System.Windows.Point(x, y)
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentEventArgs
+    Friend Shared Function ReduceProject(text As String, separators As String(), options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolHelper
+    Friend Shared Function ReduceProject(list As ArrayList, index As Integer) As Object
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigAttribute
+    Friend Shared Function ReduceProject(name As System.Security.Cryptography.X509Certificates.StoreName, location As System.Security.Cryptography.X509Certificates.StoreLocation) As System.Security.Cryptography.X509Certificates.X509Store
+        Return New System.Security.Cryptography.X509Certificates.X509Store(name, location)
+    End Function
+End Class
+
+Partial Class MenuItemEditor
+    Friend Shared Sub ReduceProject(store As System.Security.Cryptography.X509Certificates.X509Store, flags As System.Security.Cryptography.X509Certificates.OpenFlags)
+        store.Open(flags)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConditionToken
+    Friend Shared Function ReduceProject(row As System.Windows.Forms.DataGridViewRow) As Integer
+        Return row.Index
+    End Function
+End Class
+
+Partial Class DomainHelper
+    Friend Shared Function ReduceProject(a As DateTime, b As DateTime) As Integer
+        Return DateTime.Compare(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeDictionary
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), match As Predicate(Of T)) As List(Of T)
+        Return list.FindAll(match)
+    End Function
+End Class
+
+Partial Class DeploymentStream
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Truncate(value)
+    End Function
+End Class
+
+Friend NotInheritable Class StubResolver
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Class PartitionContext
+    Friend Shared Function ReduceProject(value As Object) As Decimal
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandHelper
+    Friend Shared Function ReduceProject(pointer As IntPtr) As String
+        Return System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pointer)
+    End Function
+End Class
+
+Partial Class PackageConverter
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ComponentList
+    Friend Shared Function ReduceProject(text As String, ByRef result As Double) As Boolean
+        Return Double.TryParse(text, result)
+    End Function
+End Class
+
+Friend NotInheritable Class StubLoader
+    Friend Shared Function ReduceProject() As System.Windows.Forms.FolderBrowserDialog
+        Return New System.Windows.Forms.FolderBrowserDialog()
+    End Function
+End Class
+
+Partial Class EmulatorLayout
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FolderBrowserDialog, text As String)
+        dialog.Description = text
+    End Sub
+End Class
+
+Partial Class PartitionSerializer
+    Friend Shared Function ReduceProject() As System.Windows.Forms.SaveFileDialog
+        Return New System.Windows.Forms.SaveFileDialog()
+    End Function
+End Class
+
+Friend NotInheritable Class ComponentCollection
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, filter As String)
+        dialog.Filter = filter
+    End Sub
+End Class
+
+Partial Class LineLayout
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, value As Boolean)
+        dialog.RestoreDirectory = value
+    End Sub
+End Class
+
+Partial Class PluginAttribute
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, title As String)
+        dialog.Title = title
+    End Sub
+End Class
+
+Partial Class PackageSet
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, index As Integer)
+        dialog.FilterIndex = index
+    End Sub
+End Class
+
+Partial Class RegistryHelper
+    Friend Shared Function ReduceProject(text As String, format As String, provider As IFormatProvider, styles As System.Globalization.DateTimeStyles, ByRef result As DateTime) As Boolean
+        Return DateTime.TryParseExact(text, format, provider, styles, result)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowSettings
+    Friend Shared Function ReduceProject(input As String, pattern As String, options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionStream
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue)) As Integer
+        Return dictionary.Count
+    End Function
+End Class
+
+Friend NotInheritable Class StoreList
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class TextFileInfo
+    Friend Shared Function ReduceProject(text As String) As Boolean
+        Return String.IsNullOrEmpty(text)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderSerializer
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class Options
+    Friend Shared Function ReduceProject(value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolEventArgs
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Unicode
+    End Function
+End Class
+
+Partial Class DeviceDesigner
+    Friend Shared Function ReduceProject(encoding As System.Text.Encoding, text As String) As Byte()
+        Return encoding.GetBytes(text)
+    End Function
+End Class
+
+Partial Class OutlineManager
+    Friend Shared Function ReduceProject(bytes As Byte()) As String
+        Return Convert.ToBase64String(bytes)
+    End Function
+End Class
+
+Partial Class DialogStream
+    Friend Shared Function ReduceProject(encoding As System.Text.Encoding, bytes As Byte()) As String
+        Return encoding.GetString(bytes)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileStack
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class ImageResolver
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderStream
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseToken
+    Friend Shared Function ReduceProject(value As Double) As Decimal
+        Return Convert.ToDecimal(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ServerProvider
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Friend NotInheritable Class SelectionService
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control)
+        control.Focus()
+    End Sub
+End Class
+
+Partial Class DriveOptions
+    Friend Shared Function ReduceProject(items As System.Windows.Forms.ComboBox.ObjectCollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarManager
+    Friend Shared Function ReduceProject() As List(Of MenuItemSerializer)
+        Return New List(Of MenuItemSerializer)()
+    End Function
+End Class
+
+Partial Class NetworkType
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.DivideObject(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateSettings
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.CheckBox, value As Boolean)
+        box.Checked = value
+    End Sub
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
+    Friend Shared Sub ReduceProject(bar As System.Windows.Forms.ProgressBar, value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
+Friend NotInheritable Class SelectionStream
+    Friend Shared Sub ReduceProject(button As System.Windows.Forms.RadioButton, value As Boolean)
+        button.Checked = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextQueue
+    Friend Shared Sub ReduceProject(page As System.Windows.Forms.TabPage, value As Boolean)
+        page.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
+Partial Class FunctionScope
+    Friend Shared Sub ReduceProject(tabs As System.Windows.Forms.TabControl, index As Integer)
+        tabs.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Class PaneSet
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, padding As System.Windows.Forms.Padding)
+        control.Padding = padding
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeSet
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Friend NotInheritable Class VectorStack
+    Friend Shared Function ReduceProject(text As String) As DateTime
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDate(text)
+    End Function
+End Class
+
+Friend NotInheritable Class TemplateSerializer
+    Friend Shared Function ReduceProject(text As String) As Long
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToLong(text)
+    End Function
+End Class
+
+Partial Class PcitureSerializer
+    Friend Shared Function ReduceProject(text As String) As String
+        Return Environment.ExpandEnvironmentVariables(text)
+    End Function
+End Class
+
+Friend NotInheritable Class Command
+    Friend Shared Function ReduceProject(a As DateTime, b As DateTime) As TimeSpan
+        Return a.Subtract(b)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorScope
+    Friend Shared Function ReduceProject(span As TimeSpan) As Integer
+        Return span.Days
+    End Function
+End Class
+
+Partial Class QueueDesigner
+    Friend Shared Sub ReduceProject(node As System.Xml.XmlNode, text As String)
+        node.InnerText = text
+    End Sub
+End Class
+
+Partial Class DiskDictionary
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
+Friend NotInheritable Class TextFile
+    Friend Shared Function ReduceProject(path As String) As DateTime
+        Return System.IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Partial Class IconLayout
+    Friend Shared Function ReduceProject(path As String) As DateTime
+        Return System.IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
+Friend NotInheritable Class CommandStream
+    Friend Shared Function ReduceProject(path As String) As DateTime
+        Return System.IO.File.GetLastWriteTime(path)
+    End Function
+End Class
+
+Partial Class DockingPaneTable
+    Friend Shared Sub ReduceProject(path As String, text As String, encoding As System.Text.Encoding)
+        System.IO.File.WriteAllText(path, text, encoding)
+    End Sub
+End Class
+
+Partial Class NodeManager
+    Friend Shared Sub ReduceProject(path As String, time As DateTime)
+        System.IO.File.SetCreationTime(path, time)
+    End Sub
+End Class
+
+Friend NotInheritable Class ViewStack
+    Friend Shared Sub ReduceProject(path As String, time As DateTime)
+        System.IO.File.SetLastWriteTime(path, time)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderSite
+    Friend Shared Sub ReduceProject(path As String, time As DateTime)
+        System.IO.File.SetLastAccessTime(path, time)
+    End Sub
+End Class
+
+Friend NotInheritable Class AssemblyTable
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseSerializer
+    Friend Shared Function ReduceProject(value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Class DirectoryInfo
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeLayout
+    Friend Shared Function ReduceProject(value As Double) As Double
+        Return Math.Round(value)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileInvoker
+    Friend Shared Function ReduceProject() As List(Of MethodProvider)
+        Return New List(Of MethodProvider)()
+    End Function
+End Class
+
+Partial Class ReferenceScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowStack
+    Friend Shared Function ReduceProject() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
+Partial Class PaneOptions
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class PluginScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Class FormConverter
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeScope
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class CommandDictionary
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowInfo
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class PageService
+    Friend Shared Function ReduceProject(array As Array, dimension As Integer) As Integer
+        Return array.GetLowerBound(dimension)
+    End Function
+End Class
+
+Partial Class OptionsEventArgs
+    Friend Shared Function ReduceProject(y As Double, x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
+End Class
+
+Partial Class RegistryStream
+    Friend Shared Function ReduceProject(text As String) As String
+        Return text.Trim()
+    End Function
+End Class
+
+Partial Class MenuDictionary
+    Friend Shared Function ReduceProject(color As Integer) As Integer
+        Return Information.QBColor(color)
+    End Function
+End Class
+
+Partial Class MemoryDictionary
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.MultiplyObject(a, b)
+    End Function
+End Class
+
+Friend NotInheritable Class StubStream
+    Friend Shared Function ReduceProject(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.MultiplyObject(a, b)
+    End Function
+End Class
+
+Partial Class QueueInvoker
+    Friend Shared Function ReduceProject(expression As Object, style As String) As String
+        Return Strings.Format(expression, style)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreConverter
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Strings.Len(value)
+    End Function
+End Class
+
+Partial Class ProjectInfo
+    Friend Shared Function ReduceProject(path As String, encoding As System.Text.Encoding) As System.IO.StreamReader
+        Return New System.IO.StreamReader(path, encoding)
+    End Function
+End Class
+
+Partial Class PartitionEventArgs
+    Friend Shared Function ReduceProject(reader As System.IO.TextReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
+Friend NotInheritable Class WindowList
+    Friend Shared Function ReduceProject(expression As String, delimiter As String, limit As Integer, compare As CompareMethod) As String()
+        Return Strings.Split(expression, delimiter, limit, compare)
+    End Function
+End Class
+
+Partial Class FileScope
+    Friend Shared Function ReduceProject(a As System.Windows.Rect, b As System.Windows.Rect) As Boolean
+        Return System.Windows.Rect.Equals(a, b)
+    End Function
+End Class
+
+Partial Class IconStack
+    Friend Shared Function ReduceProject(rect As System.Windows.Rect, point As System.Windows.Point) As Boolean
+        Return rect.Contains(point)
+    End Function
+End Class
+
+Partial Class ProjectSet
+    Friend Shared Function ReduceProject() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Friend NotInheritable Class DatabaseSettings
+    Friend Shared Sub ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue), key As TKey, value As TValue)
+        dictionary.Add(key, value)
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolbarStream
+    Friend Shared Function ReduceProject(value As String) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorManager
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue)) As Integer
+        Return dictionary.Count
+    End Function
+End Class
+
+Partial Class PackageType
+    Friend Shared Function ReduceProject(value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class MenuItemSet
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantService
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionFactory
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class TreeNodeEventArgs
+    Friend Shared Function ReduceProject(a As Integer, b As Integer) As Integer
+        Return Math.Max(a, b)
+    End Function
+End Class
+
+Partial Class PartitionHelper
+    Friend Shared Function ReduceProject(a As Double, b As Double) As Double
+        Return Math.Max(a, b)
+    End Function
+End Class
+
+Partial Class ImageScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Class DialogToken
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
+    End Function
+End Class
+
+Friend NotInheritable Class AddinType
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T), match As Predicate(Of T)) As Integer
+        Return list.FindLastIndex(match)
+    End Function
+End Class
+
+Friend NotInheritable Class ActionProvider
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientTable
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class DiskConverter
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class ControlResolver
+    Friend Shared Function ReduceProject() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
+    End Function
+End Class
+
+Partial Class PluginCollection
+    Friend Shared Sub ReduceProject(serializer As System.Web.Script.Serialization.JavaScriptSerializer, length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
+End Class
+
+Friend NotInheritable Class StubSite
+    Friend Shared Function ReduceProject() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
+End Class
+
+Friend NotInheritable Class StreamEditor
+    Friend Shared Function ReduceProject(name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class DockingPane
+    Friend Shared Function ReduceProject(serializer As System.Web.Script.Serialization.JavaScriptSerializer, value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderOptions
+    Friend Shared Function ReduceProject(url As String) As System.Net.HttpWebRequest
+        Return CType(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
+    End Function
+End Class
+
+Partial Class ImageList
+    Friend Shared Sub ReduceProject(request As System.Net.HttpWebRequest, method As String)
+        request.Method = method
+    End Sub
+End Class
+
+Partial Class EditorToken
+    Friend Shared Function ReduceProject(request As System.Net.HttpWebRequest) As System.Net.WebHeaderCollection
+        Return request.Headers
+    End Function
+End Class
+
+Friend NotInheritable Class ServerType
+    Friend Shared Sub ReduceProject(headers As System.Net.WebHeaderCollection, name As String, value As String)
+        headers.Add(name, value)
+    End Sub
+End Class
+
+Friend NotInheritable Class BuilderConverter
+    Friend Shared Sub ReduceProject(request As System.Net.HttpWebRequest, contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivityProvider
+    Friend Shared Function ReduceProject(request As System.Net.WebRequest) As System.IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigType
+    Friend Shared Function ReduceProject(stream As System.IO.Stream) As System.IO.StreamWriter
+        Return New System.IO.StreamWriter(stream)
+    End Function
+End Class
+
+Partial Class NetworkInfo
+    Friend Shared Sub ReduceProject(writer As System.IO.TextWriter, text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConfigSerializer
+    Friend Shared Function ReduceProject(request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
+    End Function
+End Class
+
+Partial Class ProcessEditor
+    Friend Shared Function ReduceProject(response As System.Net.WebResponse) As System.IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorManager
+    Friend Shared Function ReduceProject(stream As System.IO.Stream) As System.IO.StreamReader
+        Return New System.IO.StreamReader(stream)
+    End Function
+End Class
+
+Partial Class SelectionLayout
+    Friend Shared Function ReduceProject(reader As System.IO.TextReader) As String
+        Return reader.ReadToEnd()
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileSet
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class MethodConverter
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Class PageConverter
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.NotObject(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ActionAttribute
+    Friend Shared Function ReduceProject(text As String, find As String, compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowContext
+    Friend Shared Function ReduceProject(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorList
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class ProjectConverter
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class DockingPaneSerializer
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+End Class
+
+Partial Class IconLoader
+    Friend Shared Sub ReduceProject(ByRef value As DateTime, year As Integer, month As Integer, day As Integer)
+        value = New DateTime(year, month, day)
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionList
+    Friend Shared Function ReduceProject(value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorConverter
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
+End Class
+
+Friend NotInheritable Class BitmapInvoker
+    Friend Shared Function OrderBookmark(a As Object, b As Object) As Boolean
+        Return Object.Equals(a, b)
+    End Function
+End Class
+
+Partial Class ResourceToken
+    Friend Shared Function ReduceProject(value As Object) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class IconContext
+    Friend Shared Function ReduceProject(text As String, find As String) As Integer
+        Return Strings.InStr(text, find)
+    End Function
+End Class
+
+Partial Class FunctionDesigner
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Friend NotInheritable Class SolutionQueue
+    Friend Shared Function ReduceProject(c As Char) As Boolean
+        Return Char.IsDigit(c)
+    End Function
+End Class
+
+Partial Class MenuList
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class MenuItem
+    Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Friend NotInheritable Class TreeNodeSite
+    Friend Shared Function ReduceProject(source As Array, destination As Array) As Array
+        Return Microsoft.VisualBasic.CompilerServices.Utils.CopyArray(source, destination)
+    End Function
+End Class
+
+Friend NotInheritable Class VectorInvoker
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class ContextSet
+    Friend Shared Function ReduceProject(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class PackageTable
+    Friend Shared Sub ReduceProject(array As String(,), i As Integer, j As Integer, value As String)
+        array(i, j) = value
+    End Sub
+End Class
+
+Partial Class ProcessTable
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class Project
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer, item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Friend NotInheritable Class AspectInvoker
+    Friend Shared Sub ReduceProject(value As IDisposable)
+        value.Dispose()
+    End Sub
+End Class
+
+Partial Class NodeLoader
+    Friend Shared Function ReduceProject(type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
+    End Function
+End Class
+
+Partial Class NetworkCollection
+    Friend Shared Function ReduceProject(stream As System.IO.Stream) As Ionic.Zip.ZipInputStream
+        Return New Ionic.Zip.ZipInputStream(stream)
+    End Function
+End Class
+
+Friend NotInheritable Class StubAttribute
+    Friend Shared Sub ReduceProject(zip As Ionic.Zip.ZipInputStream, encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
+    End Sub
+End Class
+
+Partial Class MenuAttribute
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Friend NotInheritable Class VectorSite
+    Friend Shared Function ReduceProject(zip As Ionic.Zip.ZipInputStream) As Ionic.Zip.ZipEntry
+        Return zip.GetNextEntry()
+    End Function
+End Class
+
+Partial Class PathManager
+    Friend Shared Function ReduceProject(entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
+    End Function
+End Class
+
+Friend NotInheritable Class ActionToken
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetExtension(path)
+    End Function
+End Class
+
+Partial Class ProcessProvider
+    Friend Shared Function ReduceProject(text As String) As String
+        Return text.ToLower()
+    End Function
+End Class
+
+Partial Class QueueFactory
+    Friend Shared Function ReduceProject(folder As String, name As String) As String
+        Return System.IO.Path.Combine(folder, name)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreOptions
+    Friend Shared Function ReduceProject(path As String) As System.IO.FileStream
+        Return System.IO.File.Create(path)
+    End Function
+End Class
+
+Partial Class MenuItemType
+    Friend Shared Function ReduceProject(stream As System.IO.Stream, buffer As Byte(), offset As Integer, count As Integer) As Integer
+        Return stream.Read(buffer, offset, count)
+    End Function
+End Class
+
+Friend NotInheritable Class ContextSettings
+    Friend Shared Sub ReduceProject(stream As System.IO.Stream, buffer As Byte(), offset As Integer, count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Partial Class DialogInfo
+    Friend Shared Function ReduceProject() As System.IO.MemoryStream
+        Return New System.IO.MemoryStream()
+    End Function
+End Class
+
+Friend NotInheritable Class ToolbarLayout
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue), key As TKey) As TValue
+        Return dictionary(key)
+    End Function
+End Class
+
+Partial Class Device
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Cursor
+        Return System.Windows.Forms.Cursors.WaitCursor
+    End Function
+End Class
+
+Friend NotInheritable Class StreamCollection
+    Friend Shared Sub ReduceProject(cursor As System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = cursor
+    End Sub
+End Class
+
+Partial Class FunctionAttribute
+    Friend Shared Function ReduceProject() As List(Of System.Xml.XmlNode)
+        Return New List(Of System.Xml.XmlNode)()
+    End Function
+End Class
+
+Friend NotInheritable Class DeploymentAttribute
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Friend NotInheritable Class SymbolStream
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode, name As String) As System.Xml.XmlElement
+        Return node(name)
+    End Function
+End Class
+
+Friend NotInheritable Class StoreManager
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorStack
+    Friend Shared Function ReduceProject(node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Friend NotInheritable Class StubType
+    Friend Shared Function ReduceProject(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
 End Class
