@@ -97,7 +97,7 @@ Partial Public Class BuilderTable
                 circle.g = i
                 circles(i) = circle
             Next
-            outline.NavigateReference(circles)
+            outline.NavigateReference = circles
             ' This is kept as its own list so that confirming and previewing can restore the
             ' circles to their state at selection.
             originalCircles = New List(Of ConfigStream)(circles)
@@ -533,7 +533,7 @@ Partial Public Class BuilderTable
         Dim erased As Object = EraseEntities(Nothing, previewId)
         ' The circles are restored before returning OK, so the caller gets the list as read at
         ' selection.
-        outline.NavigateReference(New List(Of ConfigStream)(originalCircles))
+        outline.NavigateReference = New List(Of ConfigStream)(originalCircles)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

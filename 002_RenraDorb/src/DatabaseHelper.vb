@@ -87,7 +87,7 @@ Module DatabaseHelper
 
             OptionsResolver.NavigateReference(settings, BookmarkEventArgs.NavigateReference(objectIds, i))
 
-            add.NavigateReference(settings)
+            add.NavigateReference = settings
 
 
             add.az = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(attValues2, DirectorySet.NavigateReference(150100)))

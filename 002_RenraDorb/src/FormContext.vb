@@ -388,7 +388,7 @@ Partial Module FormContext
                 NavigateReference(children, nextLevel, itemCode, info)
                 ' The child list is passed ByRef, so it is stored back on the parent in case
                 ' the call replaced it.
-                parent.NavigateReference(children)
+                parent.NavigateReference = children
             End If
         Next
     End Sub
@@ -497,7 +497,7 @@ Partial Module FormContext
                 Dim parent As OutlineSettings = current
                 Dim children As List(Of OutlineSettings) = parent.NavigateReference()
                 NavigateReference(children, counter, mode)
-                parent.NavigateReference(children)
+                parent.NavigateReference = children
             End If
         Next
     End Sub

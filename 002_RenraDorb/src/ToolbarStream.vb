@@ -892,7 +892,7 @@ Partial Public Class ToolbarStream
     ''' Data for one grid row: key, shown number and title, validity, one entity id and the ids
     ''' counted for the row.
     ''' </summary>
-    Private Class ConnectionService
+    Friend Class ConnectionService
         Public Title As String
         Public Key As Object
         Public Number As String

@@ -1,4 +1,4 @@
-' The global module's state the files read (spelled AddinManager in 38 files, AssemblySet in 14), and members called under other spellings of the ones that exist (DeploymentLoader, WindowFactory, ImageResolver).
+' The global module's state the files read (spelled AddinManager in 38 files, AssemblySet in 14), and members called under other spellings of the ones that exist (DeploymentLoader, WindowFactory, DatabaseStack, FunctionLayout, BuilderTable, ImageResolver).
 Imports Teigha.DatabaseServices
 
 Partial Module AssemblySet
@@ -90,6 +90,53 @@ Partial Module DatabaseStack
         Return DrawPolyline(vertices, layerName, constantWidth, close)
     End Function
 End Module
+
+Partial Module FunctionLayout
+    Public Function NavigateReference(ByVal tableName As String, ByVal setId As ObjectId, ByRef GetXDataIndex As List(Of Integer), ByRef getXdataHeaders As List(Of Object)) As List(Of Object)
+        Return GetTableLayout(tableName, setId, GetXDataIndex, getXdataHeaders)
+    End Function
+
+    Public Sub NavigateReference(ByVal setId As ObjectId, ByVal xHeaders As List(Of Integer), ByVal xdatas As List(Of Object))
+        SetTableLayout(setId, xHeaders, xdatas)
+    End Sub
+End Module
+
+Partial Class BuilderTable
+    ''' <summary>The area box PathSerializer reads the target area from.</summary>
+    Friend Function NavigateReference() As System.Windows.Forms.TextBox
+        Return txtXmlArea
+    End Function
+
+    Friend ReadOnly Property ix As Double
+        Get
+            Return rotationAngle
+        End Get
+    End Property
+
+    Friend ReadOnly Property iy As Boolean
+        Get
+            Return useAngle
+        End Get
+    End Property
+
+    Friend ReadOnly Property iz As OutlineSettings
+        Get
+            Return outline
+        End Get
+    End Property
+
+    Friend ReadOnly Property jc As List(Of Integer)
+        Get
+            Return segmentIndices
+        End Get
+    End Property
+
+    Friend ReadOnly Property jd As Boolean
+        Get
+            Return isSplit
+        End Get
+    End Property
+End Class
 
 Partial Friend Class StreamInvoker
     Friend Shared Function acu(ByRef number As Integer, ByRef flag As Boolean) As String

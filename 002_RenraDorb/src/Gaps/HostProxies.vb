@@ -287,3 +287,15 @@ Partial Friend Class FunctionEventArgs
         Return ex.Message
     End Function
 End Class
+
+Partial Friend Class DeploymentOptions
+    Friend Shared Sub NavigateReference(ByVal buffer As ResultBuffer, ByVal value As TypedValue)
+        buffer.Add(value)
+    End Sub
+End Class
+
+Partial Friend Class ActivityLayout
+    Friend Shared Function NavigateReference(ByVal buffer As ResultBuffer) As TypedValue()
+        Return buffer.AsArray()
+    End Function
+End Class

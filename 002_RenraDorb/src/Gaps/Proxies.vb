@@ -72,6 +72,9 @@ Partial Friend Class MenuItemManager
     Friend Shared Sub NavigateCondition(ByVal controls As System.Windows.Forms.Control.ControlCollection, ByVal child As System.Windows.Forms.Control)
         controls.Add(child)
     End Sub
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
+        control.AutoScaleMode = mode
+    End Sub
 End Class
 
 Partial Class DockingPaneTable
@@ -426,17 +429,29 @@ Partial Friend Class QueueLayout
     Friend Shared Function NavigateCondition(ByVal left As String, ByVal right As String) As String
         Return String.Concat(left, right)
     End Function
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotBefore
+    End Function
 End Class
 
 Partial Friend Class FormCollection
     Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String, ByVal third As String) As String
         Return String.Concat(first, second, third)
     End Function
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotAfter
+    End Function
 End Class
 
 Partial Friend Class ImageSet
     Friend Shared Function NavigateReference(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean()) As Object
         Return NewLateBinding.LateGet(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack)
+    End Function
+End Class
+
+Partial Friend Class BuilderSettings
+    Friend Shared Function NavigateReference() As System.Windows.Forms.GroupBox
+        Return New System.Windows.Forms.GroupBox()
     End Function
 End Class
 
@@ -1019,5 +1034,773 @@ End Class
 Partial Friend Class StubContext
     Friend Shared Function NavigateReference(ByVal reader As System.IO.TextReader) As String
         Return reader.ReadToEnd()
+    End Function
+End Class
+
+Partial Friend Class DirectoryLayout
+    Friend Shared Function NavigateReference() As System.ComponentModel.Container
+        Return New System.ComponentModel.Container()
+    End Function
+End Class
+
+Partial Friend Class ActionLayout
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridView
+        Return New System.Windows.Forms.DataGridView()
+    End Function
+End Class
+
+Partial Friend Class QueueHelper
+    Friend Shared Function NavigateReference(ByVal container As System.ComponentModel.IContainer) As System.Windows.Forms.ContextMenuStrip
+        Return New System.Windows.Forms.ContextMenuStrip(container)
+    End Function
+End Class
+
+Partial Friend Class PluginInvoker
+    Friend Shared Function NavigateReference() As System.Windows.Forms.ToolStripMenuItem
+        Return New System.Windows.Forms.ToolStripMenuItem()
+    End Function
+End Class
+
+Partial Friend Class BuilderInvoker
+    Friend Shared Function NavigateReference() As System.Windows.Forms.ListBox
+        Return New System.Windows.Forms.ListBox()
+    End Function
+End Class
+
+Partial Friend Class DeploymentService
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Panel
+        Return New System.Windows.Forms.Panel()
+    End Function
+End Class
+
+Partial Friend Class VectorScope
+    Friend Shared Function NavigateReference() As System.Windows.Forms.CheckBox
+        Return New System.Windows.Forms.CheckBox()
+    End Function
+End Class
+
+Partial Friend Class DialogStack
+    Friend Shared Function NavigateReference() As System.Windows.Forms.ProgressBar
+        Return New System.Windows.Forms.ProgressBar()
+    End Function
+End Class
+
+Partial Friend Class StreamDictionary
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridViewCheckBoxColumn
+        Return New System.Windows.Forms.DataGridViewCheckBoxColumn()
+    End Function
+End Class
+
+Partial Friend Class TextFileList
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridViewTextBoxColumn
+        Return New System.Windows.Forms.DataGridViewTextBoxColumn()
+    End Function
+End Class
+
+Partial Friend Class VectorAttribute
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridViewButtonColumn
+        Return New System.Windows.Forms.DataGridViewButtonColumn()
+    End Function
+End Class
+
+Partial Friend Class ActivatorType
+    Friend Shared Sub NavigateReference(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.BeginInit()
+    End Sub
+End Class
+
+Partial Friend Class RegistryType
+    Friend Shared Sub NavigateReference(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.EndInit()
+    End Sub
+End Class
+
+Partial Friend Class DialogContext
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
+End Class
+
+Partial Friend Class BitmapSite
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Friend Class ViewTable
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control)
+        control.PerformLayout()
+    End Sub
+End Class
+
+Partial Friend Class NodeTable
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToAddRows = value
+    End Sub
+End Class
+
+Partial Friend Class NetworkDesigner
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToDeleteRows = value
+    End Sub
+End Class
+
+Partial Friend Class StubInfo
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToResizeColumns = value
+    End Sub
+End Class
+
+Partial Friend Class ClientInvoker
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToResizeRows = value
+    End Sub
+End Class
+
+Partial Friend Class PackageSerializer
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.BorderStyle)
+        grid.BorderStyle = value
+    End Sub
+End Class
+
+Partial Friend Class ConditionCollection
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewHeaderBorderStyle)
+        grid.ColumnHeadersBorderStyle = value
+    End Sub
+End Class
+
+Partial Friend Class ToolbarConverter
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode)
+        grid.ColumnHeadersHeightSizeMode = value
+    End Sub
+End Class
+
+Partial Friend Class NodeCollection
+    Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewColumnCollection
+        Return grid.Columns
+    End Function
+End Class
+
+Partial Friend Class PackageContext
+    Friend Shared Sub NavigateReference(ByVal columns As System.Windows.Forms.DataGridViewColumnCollection, ByVal items As System.Windows.Forms.DataGridViewColumn())
+        columns.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class NetworkHelper
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewHeaderBorderStyle)
+        grid.RowHeadersBorderStyle = value
+    End Sub
+End Class
+
+Partial Friend Class VectorEventArgs
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.RowHeadersVisible = value
+    End Sub
+End Class
+
+Partial Friend Class AspectList
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode)
+        grid.RowHeadersWidthSizeMode = value
+    End Sub
+End Class
+
+Partial Friend Class StreamManager
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewSelectionMode)
+        grid.SelectionMode = value
+    End Sub
+End Class
+
+Partial Friend Class OptionsScope
+    Friend Shared Function NavigateReference(ByVal strip As System.Windows.Forms.ToolStrip) As System.Windows.Forms.ToolStripItemCollection
+        Return strip.Items
+    End Function
+End Class
+
+Partial Friend Class NetworkContext
+    Friend Shared Sub NavigateReference(ByVal items As System.Windows.Forms.ToolStripItemCollection, ByVal values As System.Windows.Forms.ToolStripItem())
+        items.AddRange(values)
+    End Sub
+End Class
+
+Partial Friend Class ResourceTable
+    Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal name As String)
+        item.Name = name
+    End Sub
+End Class
+
+Partial Friend Class FileSet
+    Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal size As System.Drawing.Size)
+        item.Size = size
+    End Sub
+End Class
+
+Partial Friend Class ImageConverter
+    Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal text As String)
+        item.Text = text
+    End Sub
+End Class
+
+Partial Friend Class SelectionDesigner
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.ListControl, ByVal value As Boolean)
+        box.FormattingEnabled = value
+    End Sub
+End Class
+
+Partial Friend Class TextFileSerializer
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Friend Class DiskAttribute
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class Template
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Class ViewProvider
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.CheckBox, ByVal value As Boolean)
+        box.Checked = value
+    End Sub
+End Class
+
+Partial Friend Class TextFileManager
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.CheckBox, ByVal value As System.Windows.Forms.CheckState)
+        box.CheckState = value
+    End Sub
+End Class
+
+Partial Friend Class DatabaseSet
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
+End Class
+
+Partial Friend Class DialogScope
+    Friend Shared Sub NavigateReference(ByVal label As System.Windows.Forms.Label, ByVal value As System.Drawing.ContentAlignment)
+        label.TextAlign = value
+    End Sub
+End Class
+
+Partial Friend Class ActivatorCollection
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As Boolean)
+        column.Frozen = value
+    End Sub
+End Class
+
+Partial Friend Class AspectEventArgs
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal text As String)
+        column.HeaderText = text
+    End Sub
+End Class
+
+Partial Friend Class ProcessHelper
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal name As String)
+        column.Name = name
+    End Sub
+End Class
+
+Partial Friend Class DirectoryScope
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As Boolean)
+        column.ReadOnly = value
+    End Sub
+End Class
+
+Partial Friend Class StubList
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As System.Windows.Forms.DataGridViewTriState)
+        column.Resizable = value
+    End Sub
+End Class
+
+Partial Friend Class WindowToken
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As System.Windows.Forms.DataGridViewColumnSortMode)
+        column.SortMode = value
+    End Sub
+End Class
+
+Partial Friend Class FunctionManager
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal width As Integer)
+        column.Width = width
+    End Sub
+End Class
+
+Partial Friend Class TreeNodeEventArgs
+    Friend Shared Sub NavigateReference(ByRef size As System.Drawing.SizeF, ByVal width As Single, ByVal height As Single)
+        size = New System.Drawing.SizeF(width, height)
+    End Sub
+End Class
+
+Partial Friend Class ClientManager
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.ContainerControl, ByVal size As System.Drawing.SizeF)
+        control.AutoScaleDimensions = size
+    End Sub
+End Class
+
+Partial Friend Class ActionSettings
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
+        form.ClientSize = size
+    End Sub
+End Class
+
+Partial Friend Class FormDictionary
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal style As System.Windows.Forms.FormBorderStyle)
+        form.FormBorderStyle = style
+    End Sub
+End Class
+
+Partial Friend Class ConfigAttribute
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MaximizeBox = value
+    End Sub
+End Class
+
+Partial Friend Class Path
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MinimizeBox = value
+    End Sub
+End Class
+
+Partial Class PageAttribute
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.ShowIcon = value
+    End Sub
+End Class
+
+Partial Friend Class ContextStream
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
+        form.StartPosition = position
+    End Sub
+End Class
+
+Partial Friend Class ResourceResolver
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class ProcessProvider
+    Friend Shared Function NavigateReference(ByVal name As System.Security.Cryptography.X509Certificates.StoreName, ByVal location As System.Security.Cryptography.X509Certificates.StoreLocation) As System.Security.Cryptography.X509Certificates.X509Store
+        Return New System.Security.Cryptography.X509Certificates.X509Store(name, location)
+    End Function
+End Class
+
+Partial Friend Class FormStream
+    Friend Shared Sub NavigateReference(ByVal store As System.Security.Cryptography.X509Certificates.X509Store, ByVal flags As System.Security.Cryptography.X509Certificates.OpenFlags)
+        store.Open(flags)
+    End Sub
+End Class
+
+Partial Friend Class ResourceQueue
+    Friend Shared Function NavigateReference(ByVal store As System.Security.Cryptography.X509Certificates.X509Store) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return store.Certificates
+    End Function
+End Class
+
+Partial Friend Class ActivityResolver
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class BuilderManager
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
+        Return String.Concat(first, second, third, fourth)
+    End Function
+End Class
+
+Partial Friend Class AssemblyFactory
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Subject
+    End Function
+End Class
+
+Partial Friend Class PartitionLayout
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Issuer
+    End Function
+End Class
+
+Partial Friend Class PaneList
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Friend Class Action
+    Friend Shared Function NavigateReference(ByVal value As Date) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class SymbolEventArgs
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Partial Friend Class LineProvider
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Boolean
+        Return certificate.Verify()
+    End Function
+End Class
+
+Partial Friend Class NodeStream
+    Friend Shared Function NavigateReference(ByVal items As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, ByVal index As Integer) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return items(index)
+    End Function
+End Class
+
+Partial Friend Class ProjectQueue
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.ListControl) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Friend Class RegistryService
+    Friend Shared Function NavigateReference(ByVal items As System.Windows.Forms.ListBox.ObjectCollection, ByVal item As Object) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Friend Class DriveScope
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.ListBox) As System.Windows.Forms.ListBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Friend Class FileTable
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.ListControl, ByVal index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Friend Class ControlAttribute
+    Friend Shared Function NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String) As String
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class OptionsSettings
+    Friend Shared Function NavigateReference(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Friend Class DirectoryHelper
+    Friend Shared Function NavigateReference(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class ServerSerializer
+    Friend Shared Function NavigateReference(ByVal pair As KeyValuePair(Of String, String)) As String
+        Return pair.Key
+    End Function
+End Class
+
+Partial Friend Class ReferenceInvoker
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class XmlFileEditor
+    Friend Shared Sub NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
+        items.Add(key, value)
+    End Sub
+End Class
+
+Partial Friend Class MethodList
+    Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewRowCollection
+        Return grid.Rows
+    End Function
+End Class
+
+Partial Friend Class PageInvoker
+    Friend Shared Function NavigateReference(ByVal rows As System.Windows.Forms.DataGridViewRowCollection) As Integer
+        Return rows.Add()
+    End Function
+End Class
+
+Partial Friend Class SelectionQueue
+    Friend Shared Function NavigateReference(ByVal rows As System.Windows.Forms.DataGridViewRowCollection) As Integer
+        Return rows.Count
+    End Function
+End Class
+
+Partial Friend Class TemplateDictionary
+    Friend Shared Function NavigateReference(ByVal rows As System.Windows.Forms.DataGridViewRowCollection, ByVal index As Integer) As System.Windows.Forms.DataGridViewRow
+        Return rows(index)
+    End Function
+End Class
+
+Partial Friend Class MemoryEditor
+    Friend Shared Function NavigateReference(ByVal row As System.Windows.Forms.DataGridViewRow) As Integer
+        Return row.Index
+    End Function
+End Class
+
+Partial Friend Class IconSite
+    Friend Shared Sub NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
+Partial Friend Class DeviceQueue
+    Friend Shared Sub NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Minimum = value
+    End Sub
+End Class
+
+Partial Friend Class XmlFileStream
+    Friend Shared Sub NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Value = value
+    End Sub
+End Class
+
+Partial Friend Class DriveSite
+    Friend Shared Function NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar) As Integer
+        Return bar.Value
+    End Function
+End Class
+
+Partial Class BuilderLoader
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class MenuItemInvoker
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ToolbarEditor
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
+        Return items(index)
+    End Function
+End Class
+
+Partial Class DatabaseEventArgs
+    Friend Shared Sub NavigateReference(Of T)(ByVal items As List(Of T), ByVal item As T)
+        items.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class XmlFileInvoker
+    Friend Shared Function NavigateReference(ByVal path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
+End Class
+
+Partial Friend Class PathAttribute
+    Friend Shared Function NavigateReference() As List(Of ToolbarStream.ConnectionService)
+        Return New List(Of ToolbarStream.ConnectionService)()
+    End Function
+End Class
+
+Partial Friend Class TemplateStack
+    Friend Shared Function NavigateReference() As Guid
+        Return Guid.NewGuid()
+    End Function
+End Class
+
+Partial Friend Class DeploymentProvider
+    Friend Shared Sub NavigateReference(ByVal dialog As System.Windows.Forms.FileDialog, ByVal fileName As String)
+        dialog.FileName = fileName
+    End Sub
+End Class
+
+Partial Friend Class OptionsInfo
+    Friend Shared Function NavigateReference(ByVal dialog As System.Windows.Forms.CommonDialog) As System.Windows.Forms.DialogResult
+        Return dialog.ShowDialog()
+    End Function
+End Class
+
+Partial Friend Class WindowQueue
+    Friend Shared Function NavigateReference(ByVal text As String) As System.Xml.Linq.XDocument
+        Return System.Xml.Linq.XDocument.Parse(text)
+    End Function
+End Class
+
+Partial Friend Class StreamOptions
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.Linq.XDocument) As System.Xml.Linq.XElement
+        Return document.Root
+    End Function
+End Class
+
+Partial Friend Class DialogStream
+    Friend Shared Function NavigateReference(ByVal element As System.Xml.Linq.XElement, ByVal name As System.Xml.Linq.XName) As System.Xml.Linq.XAttribute
+        Return element.Attribute(name)
+    End Function
+End Class
+
+Partial Friend Class StubManager
+    Friend Shared Sub NavigateReference(ByVal attribute As System.Xml.Linq.XAttribute, ByVal value As String)
+        attribute.Value = value
+    End Sub
+End Class
+
+Partial Friend Class DialogProvider
+    Friend Shared Function NavigateReference(ByVal element As System.Xml.Linq.XContainer, ByVal name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
+        Return element.Element(name)
+    End Function
+End Class
+
+Partial Friend Class DomainToken
+    Friend Shared Sub NavigateReference(ByVal element As System.Xml.Linq.XElement, ByVal value As String)
+        element.Value = value
+    End Sub
+End Class
+
+Partial Friend Class ConditionEventArgs
+    Friend Shared Function NavigateReference(ByVal element As System.Xml.Linq.XElement) As System.Xml.Linq.XElement
+        Return New System.Xml.Linq.XElement(element)
+    End Function
+End Class
+
+Partial Friend Class ComponentDictionary
+    Friend Shared Sub NavigateReference(ByVal parent As System.Xml.Linq.XContainer, ByVal child As Object)
+        parent.Add(child)
+    End Sub
+End Class
+
+Partial Friend Class FunctionService
+    Friend Shared Sub NavigateReference(ByVal node As System.Xml.Linq.XNode)
+        node.Remove()
+    End Sub
+End Class
+
+Partial Friend Class EditorContext
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String) As String
+        Return System.IO.Path.Combine(first, second)
+    End Function
+End Class
+
+Partial Friend Class DatabaseFactory
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Friend Class TemplateLoader
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
+        Return items(index)
+    End Function
+End Class
+
+Partial Friend Class ControlScope
+    Friend Shared Function NavigateReference(ByVal dialog As System.Windows.Forms.FileDialog) As String
+        Return dialog.FileName
+    End Function
+End Class
+
+Partial Friend Class FormSerializer
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Friend Class ResourceSettings
+    Friend Shared Function NavigateReference(ByVal codePage As Integer) As System.Text.Encoding
+        Return System.Text.Encoding.GetEncoding(codePage)
+    End Function
+End Class
+
+Partial Friend Class GroupResolver
+    Friend Shared Function NavigateReference(ByVal encoding As System.Text.Encoding) As Ionic.Zip.ZipFile
+        Return New Ionic.Zip.ZipFile(encoding)
+    End Function
+End Class
+
+Partial Friend Class AddinList
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.Linq.XDocument) As String
+        Return document.ToString()
+    End Function
+End Class
+
+Partial Friend Class CommandHelper
+    Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal entryName As String, ByVal content As Byte()) As Ionic.Zip.ZipEntry
+        Return zip.AddEntry(entryName, content)
+    End Function
+End Class
+
+Partial Friend Class NetworkManager
+    Friend Shared Function NavigateReference(ByVal path As String) As Byte()
+        Return System.IO.File.ReadAllBytes(path)
+    End Function
+End Class
+
+Partial Friend Class DockingPaneLayout
+    Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal path As String) As Ionic.Zip.ZipEntry
+        Return zip.AddFile(path)
+    End Function
+End Class
+
+Partial Friend Class BitmapOptions
+    Friend Shared Sub NavigateReference(ByVal entry As Ionic.Zip.ZipEntry, ByVal name As String)
+        entry.FileName = name
+    End Sub
+End Class
+
+Partial Friend Class SolutionDictionary
+    Friend Shared Sub NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal path As String)
+        zip.Save(path)
+    End Sub
+End Class
+
+Partial Friend Class ActivatorOptions
+    Friend Shared Function NavigateReference(ByVal data As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
+        Return New System.Security.Cryptography.Pkcs.ContentInfo(data)
+    End Function
+End Class
+
+Partial Friend Class ContextLayout
+    Friend Shared Function NavigateReference(ByVal content As System.Security.Cryptography.Pkcs.ContentInfo, ByVal detached As Boolean) As System.Security.Cryptography.Pkcs.SignedCms
+        Return New System.Security.Cryptography.Pkcs.SignedCms(content, detached)
+    End Function
+End Class
+
+Partial Friend Class TemplateEventArgs
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As System.Security.Cryptography.Pkcs.CmsSigner
+        Return New System.Security.Cryptography.Pkcs.CmsSigner(certificate)
+    End Function
+End Class
+
+Partial Friend Class ServerList
+    Friend Shared Function NavigateReference(ByVal signer As System.Security.Cryptography.Pkcs.CmsSigner) As System.Security.Cryptography.CryptographicAttributeObjectCollection
+        Return signer.SignedAttributes
+    End Function
+End Class
+
+Partial Friend Class AssistantStack
+    Friend Shared Function NavigateReference() As System.Security.Cryptography.Pkcs.Pkcs9SigningTime
+        Return New System.Security.Cryptography.Pkcs.Pkcs9SigningTime()
+    End Function
+End Class
+
+Partial Friend Class PageScope
+    Friend Shared Function NavigateReference(ByVal items As System.Security.Cryptography.CryptographicAttributeObjectCollection, ByVal item As System.Security.Cryptography.AsnEncodedData) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Friend Class PackageResolver
+    Friend Shared Sub NavigateReference(ByVal cms As System.Security.Cryptography.Pkcs.SignedCms, ByVal signer As System.Security.Cryptography.Pkcs.CmsSigner, ByVal silent As Boolean)
+        cms.ComputeSignature(signer, silent)
+    End Sub
+End Class
+
+Partial Friend Class DialogHelper
+    Friend Shared Function NavigateReference(ByVal cms As System.Security.Cryptography.Pkcs.SignedCms) As Byte()
+        Return cms.Encode()
     End Function
 End Class

@@ -25,7 +25,13 @@ Partial Public Class ResourceSite
 End Class
 
 Partial Public Class OutlineSettings
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: one outline, with the members its call sites read. NavigateReference holds
+    ' its points (a List(Of ConfigStream)) where the geometry code reads it, and its child outlines
+    ' (a List(Of OutlineSettings)) where the nesting code does, so it is typed Object.
+    Public pathPosition As Object
+    Public Property NavigateReference As Object = New List(Of ConfigStream)
+    Public ModelComponent As New List(Of ConfigStream)
+    Public ax As Double
 End Class
 
 Partial Public Class ActivityDesigner
