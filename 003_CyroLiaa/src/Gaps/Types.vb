@@ -5,6 +5,8 @@ Public Structure FormSerializer
     Public lockInitialized As Double
     Public windowCollection As Double
     Public urlInstance As Double
+    Public logSet As Double
+    Public outputID As Double
     Public aq As Integer
     Public ar As Object
     Public at As Integer
@@ -16,8 +18,11 @@ Public Structure FormSerializer
     Public az As Boolean
 End Structure
 
-Public Class FileProvider
-End Class
+''' <summary>An outline met in a selection: its vertex list and the id of its object.</summary>
+Public Structure FileProvider
+    Public lockInitialized As List(Of FormSerializer)
+    Public bo As Object
+End Structure
 
 Public Structure FileEventArgs
 End Structure
@@ -33,12 +38,6 @@ End Structure
 
 Public Structure AssistantSettings
 End Structure
-
-Friend Class SymbolContext
-End Class
-
-Public Class EditorEditor
-End Class
 
 Partial Public Class ControlConverter
 End Class
