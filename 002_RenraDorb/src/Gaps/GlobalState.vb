@@ -1,4 +1,4 @@
-' The global module's state the files read (spelled AddinManager in 38 files, AssemblySet in 14), and members called under other spellings of the ones that exist (DeploymentLoader, WindowFactory, DatabaseStack, FunctionLayout, BuilderTable, ImageResolver).
+' The global module's state the files read (spelled AddinManager in 38 files, AssemblySet in 14) and its members that no file holds.
 Imports Teigha.DatabaseServices
 
 Partial Module AssemblySet
@@ -18,16 +18,6 @@ Partial Module AssemblySet
     Public ColorKeys As String()
     Public uriDisposed As Integer
     Public container As Integer
-    Public ReadOnly Property ee As DeploymentLoader
-        Get
-            Return deployLoader
-        End Get
-    End Property
-    Public ReadOnly Property eh As NodeProvider
-        Get
-            Return mLeMng
-        End Get
-    End Property
 
     ''' <summary>Number text for the parsers that follow: either decimal mark becomes the current culture's.</summary>
     Public Function PublishBuilder(ByVal text As String) As String
@@ -44,106 +34,3 @@ Partial Module AssemblySet
         System.Windows.Forms.Application.DoEvents()
     End Sub
 End Module
-
-Partial Module WindowFactory
-    Public Function NavigateReference(ByVal groupName As String) As Boolean
-        Return AddGroup(groupName)
-    End Function
-
-    Public Sub NavigateReference(ByVal groupName As String, ByVal selectable As Boolean)
-        SetGroupSelectable(groupName, selectable)
-    End Sub
-
-    Public Sub NavigateReference(ByVal groupName As String, ByVal entitiesInList As List(Of ObjectId), ByVal entityToAdd As ObjectId)
-        MoveToGroup(groupName, entitiesInList, entityToAdd)
-    End Sub
-
-    Public Function acm(ByVal groupName As String) As List(Of ObjectId)
-        Return GetGroupMembers(groupName)
-    End Function
-End Module
-
-Partial Public Class DeploymentLoader
-    Public Function NavigateReference() As Boolean
-        Return NavigateCondition()
-    End Function
-
-    Public Function aae() As System.Windows.Forms.Form
-        Return aaf()
-    End Function
-End Class
-
-Partial Friend Class ClientEventArgs
-    ''' <summary>The licence check the dialogs and DeploymentLoader ask: the gate's own check.</summary>
-    Friend Shared Function NavigateCondition() As Boolean
-        Return Directory.NavigateReference()
-    End Function
-End Class
-
-Partial Module DatabaseStack
-    ''' <summary>Whether the drawing is ready for the commands (IsActive, read under this name).</summary>
-    Public Function NavigateReference() As Boolean
-        Return IsActive
-    End Function
-
-    Public Function CloseToolbox(ByVal vertices As List(Of ConfigStream), ByVal layerName As String, ByVal constantWidth As Integer, ByVal close As Boolean) As ObjectId
-        Return DrawPolyline(vertices, layerName, constantWidth, close)
-    End Function
-End Module
-
-Partial Module FunctionLayout
-    Public Function NavigateReference(ByVal tableName As String, ByVal setId As ObjectId, ByRef GetXDataIndex As List(Of Integer), ByRef getXdataHeaders As List(Of Object)) As List(Of Object)
-        Return GetTableLayout(tableName, setId, GetXDataIndex, getXdataHeaders)
-    End Function
-
-    Public Sub NavigateReference(ByVal setId As ObjectId, ByVal xHeaders As List(Of Integer), ByVal xdatas As List(Of Object))
-        SetTableLayout(setId, xHeaders, xdatas)
-    End Sub
-End Module
-
-Partial Class BuilderTable
-    ''' <summary>The area box PathSerializer reads the target area from.</summary>
-    Friend Function NavigateReference() As System.Windows.Forms.TextBox
-        Return txtXmlArea
-    End Function
-
-    Friend ReadOnly Property ix As Double
-        Get
-            Return rotationAngle
-        End Get
-    End Property
-
-    Friend ReadOnly Property iy As Boolean
-        Get
-            Return useAngle
-        End Get
-    End Property
-
-    Friend ReadOnly Property iz As OutlineSettings
-        Get
-            Return outline
-        End Get
-    End Property
-
-    Friend ReadOnly Property jc As List(Of Integer)
-        Get
-            Return segmentIndices
-        End Get
-    End Property
-
-    Friend ReadOnly Property jd As Boolean
-        Get
-            Return isSplit
-        End Get
-    End Property
-End Class
-
-Partial Friend Class StreamInvoker
-    Friend Shared Function acu(ByRef number As Integer, ByRef flag As Boolean) As String
-        Return ImageResolver.acu(number, flag)
-    End Function
-
-    Friend Shared Function acv(ByRef number As Integer, ByRef flag As Boolean) As String
-        Return ImageResolver.act(number, flag)
-    End Function
-End Class

@@ -1601,12 +1601,6 @@ Partial Friend Class XmlFileInvoker
     End Function
 End Class
 
-Partial Friend Class PathAttribute
-    Friend Shared Function NavigateReference() As List(Of ToolbarStream.ConnectionService)
-        Return New List(Of ToolbarStream.ConnectionService)()
-    End Function
-End Class
-
 Partial Friend Class TemplateStack
     Friend Shared Function NavigateReference() As Guid
         Return Guid.NewGuid()

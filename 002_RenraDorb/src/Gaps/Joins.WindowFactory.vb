@@ -1,0 +1,20 @@
+' WindowFactory's members under the names the files call them by.
+Imports Teigha.DatabaseServices
+
+Partial Module WindowFactory
+    Public Function NavigateReference(ByVal groupName As String) As Boolean
+        Return AddGroup(groupName)
+    End Function
+
+    Public Sub NavigateReference(ByVal groupName As String, ByVal selectable As Boolean)
+        SetGroupSelectable(groupName, selectable)
+    End Sub
+
+    Public Sub NavigateReference(ByVal groupName As String, ByVal entitiesInList As List(Of ObjectId), ByVal entityToAdd As ObjectId)
+        MoveToGroup(groupName, entitiesInList, entityToAdd)
+    End Sub
+
+    Public Function acm(ByVal groupName As String) As List(Of ObjectId)
+        Return GetGroupMembers(groupName)
+    End Function
+End Module
