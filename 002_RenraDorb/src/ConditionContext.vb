@@ -612,7 +612,7 @@ Partial Public Class ConditionContext
     ''' </summary>
     Private Function PostRequest(ByVal url As String, ByVal data As String) As String
         Dim response As WebResponse
-        Dim responseStream As Stream
+        Dim responseStream As System.IO.Stream
         Dim reader As StreamReader
         ' CType throws InvalidCastException if the object returned for url is not an
         ' HttpWebRequest.

@@ -831,7 +831,7 @@ Partial Module FormContext
                 minPoint(DirectorySet.NavigateReference(65916)) = ControlHelper.NavigateReference(ToolboxInvoker.NavigateReference(ConfigOptions.NavigateReference(currentEntity)))
                 minPoint(DirectorySet.NavigateReference(65920)) = ImageScope.NavigateReference(PluginToken.NavigateReference(ConfigOptions.NavigateReference(currentEntity)))
                 lastIndex = PluginProvider.NavigateReference(points) - DirectorySet.NavigateReference(65924)
-                nearest = AddinManager.eh.NavigateReference(points, lastIndex, minPoint(DirectorySet.NavigateReference(65928)))
+                nearest = StubSerializer.NavigateReference(points, lastIndex, minPoint(DirectorySet.NavigateReference(65928)))
                 x0 = BuilderCollection.NavigateReference(points, nearest).pathPosition
                 y0 = BuilderCollection.NavigateReference(points, nearest).uriCache
                 reverse = DirectorySet.NavigateReference(65932) <> 0
@@ -883,11 +883,11 @@ Partial Module FormContext
                 ' then passes the list to ActivatorDesigner.
                 If reverse Then
                     If nearest > DirectorySet.NavigateReference(66020) Then
-                        AddinManager.eh.NavigateReference(points, lastIndex, nearest)
+                        StubSerializer.NavigateReference(points, lastIndex, nearest)
                     End If
                 Else
                     If nearest < lastIndex - DirectorySet.NavigateReference(66024) Then
-                        AddinManager.eh.CloseToolbox(points, lastIndex, lastIndex - DirectorySet.NavigateReference(66028) - nearest)
+                        StubSerializer.CloseToolbox(points, lastIndex, lastIndex - DirectorySet.NavigateReference(66028) - nearest)
                     End If
                     ActivatorDesigner.NavigateReference(points)
                 End If

@@ -82,12 +82,12 @@ Friend Class ImageList
     End Function
 
 
-    Friend Shared Function NavigateCondition(ByVal id As SByte, ByVal Stream As Stream) As Byte()
+    Friend Shared Function NavigateCondition(ByVal id As SByte, ByVal Stream As System.IO.Stream) As Byte()
 
         ' memData and memUncompressed are shared by every call, so all reading and writing of them
         ' stays inside this lock.
         SyncLock SyncTicket
-            Dim ss As Stream
+            Dim ss As System.IO.Stream
             Dim ms As MemoryStream = Nothing
             Dim streamInfo As UShort
             ss = Stream

@@ -140,7 +140,7 @@ Module MethodLoader
         ' On any other status nothing is added, but the loop below still runs over whatever ids
         ' already holds.
         If ResourceLayout.NavigateReference(rslt) = DirectorySet.NavigateReference(102932) Then
-            Dim ds As SelectionSet = CommandSettings.NavigateReference(rslt)
+            Dim ds As HostMgd.EditorInput.SelectionSet = CommandSettings.NavigateReference(rslt)
             Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(dbdocument)
             Dim objE As Entity
             Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))

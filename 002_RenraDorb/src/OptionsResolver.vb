@@ -498,7 +498,7 @@ Module OptionsResolver
             If objExploded Then
                 ' nearestIndex has to land on an x slot, since the matching y is read at the
                 ' fixed offset after it.
-                nearestIndex = AddinManager.eh.NavigateReference(ssXyz, maxIndex, ContextEditor.NavigateReference(NetworkCollection.NavigateReference(minEnt, DirectorySet.NavigateReference(74704))))
+                nearestIndex = StubSerializer.NavigateReference(ssXyz, maxIndex, ContextEditor.NavigateReference(NetworkCollection.NavigateReference(minEnt, DirectorySet.NavigateReference(74704))))
                 result = New ConfigStream With {
                     .pathPosition = ssXyz(nearestIndex),
                     .uriCache = ssXyz(nearestIndex + DirectorySet.NavigateReference(74708))

@@ -73,7 +73,7 @@ namevalue:
             Do
                 Dim sset As PromptSelectionResult = ConditionManager.NavigateReference(DeploymentAttribute.NavigateReference(adoc), PE22, ss1)
                 If (ResourceLayout.NavigateReference(sset) = DirectorySet.NavigateReference(&H1ABB4)) Then
-                    Dim selOl As SelectionSet = CommandSettings.NavigateReference(sset)
+                    Dim selOl As HostMgd.EditorInput.SelectionSet = CommandSettings.NavigateReference(sset)
                     For Each ent As SelectedObject In selOl
                         DatabaseResolver.NavigateReference(ptgroups, OutlineResolver.NavigateReference(ent))
                     Next
@@ -188,7 +188,7 @@ namevalue:
 
         Dim weird As String = ""
         Using response As WebResponse = AssemblyResolver.NavigateReference(request)
-            Using streamStream As Stream = OutlineStream.NavigateReference(response)
+            Using streamStream As System.IO.Stream = OutlineStream.NavigateReference(response)
                 Using reader As StreamReader = ConditionStream.NavigateReference(streamStream)
                     weird = StubContext.NavigateReference(reader)
                 End Using
@@ -201,7 +201,7 @@ namevalue:
         weird = NodeConverter.NavigateReference(NetworkSerializer.NavigateReference(p2dic, DeviceSite.NavigateReference(&H7830)))
 
         Dim SSP As New StubAttribute(DeviceSite.NavigateReference(&H7839), DirectorySet.NavigateReference(&H1B568) <> 0)
-        studname = SSP.CloseToolbox(weird)
+        studname = SSP.Dencrypt(weird)
 
         Dim pResDic As Dictionary(Of String, Object) = Serializer.Deserialize(Of Dictionary(Of String, Object))(studname)
         ' JavaScriptSerializer turns JSON arrays into ArrayList, which this DirectCast relies on;

@@ -556,7 +556,7 @@ Module PathSerializer
         Dim dy1 As Decimal = CDec(startPoint.uriCache - startCorner.uriCache)
         Dim dx2 As Decimal = CDec(previousPoint.pathPosition - startPoint.pathPosition)
         Dim dy2 As Decimal = CDec(previousPoint.uriCache - startPoint.uriCache)
-        Dim startAngle As Decimal = AddinManager.eh.aai(LineSerializer.NavigateReference(dx1), LineSerializer.NavigateReference(dy1), LineSerializer.NavigateReference(dx2), LineSerializer.NavigateReference(dy2))
+        Dim startAngle As Decimal = StubSerializer.NavigateReference(LineSerializer.NavigateReference(dx1), LineSerializer.NavigateReference(dy1), LineSerializer.NavigateReference(dx2), LineSerializer.NavigateReference(dy2))
 
         ' A negative target adjusts startAngle here, and endAngle the same way below.
         If sign < DirectorySet.NavigateReference(117940) Then
@@ -572,7 +572,7 @@ Module PathSerializer
         dy1 = CDec(endPoint.uriCache - endCorner.uriCache)
         dx2 = CDec(nextPoint.pathPosition - endPoint.pathPosition)
         dy2 = CDec(nextPoint.uriCache - endPoint.uriCache)
-        Dim endAngle As Decimal = AddinManager.eh.aai(LineSerializer.NavigateReference(dx1), LineSerializer.NavigateReference(dy1), LineSerializer.NavigateReference(dx2), LineSerializer.NavigateReference(dy2))
+        Dim endAngle As Decimal = StubSerializer.NavigateReference(LineSerializer.NavigateReference(dx1), LineSerializer.NavigateReference(dy1), LineSerializer.NavigateReference(dx2), LineSerializer.NavigateReference(dy2))
         If sign < DirectorySet.NavigateReference(117968) Then
             If LineSerializer.NavigateReference(endAngle) >= DirectorySet.zv(117972) Then
                 endAngle = CDec(LineSerializer.NavigateReference(endAngle) - DirectorySet.zv(117980))
@@ -614,7 +614,7 @@ Module PathSerializer
         dy1 = CDec(startPoint.uriCache - baseCorner.uriCache)
         dx2 = CDec(endPoint.pathPosition - startPoint.pathPosition)
         dy2 = CDec(endPoint.uriCache - startPoint.uriCache)
-        Dim baseAngle As Decimal = AddinManager.eh.aai(LineSerializer.NavigateReference(dx1), LineSerializer.NavigateReference(dy1), LineSerializer.NavigateReference(dx2), LineSerializer.NavigateReference(dy2))
+        Dim baseAngle As Decimal = StubSerializer.NavigateReference(LineSerializer.NavigateReference(dx1), LineSerializer.NavigateReference(dy1), LineSerializer.NavigateReference(dx2), LineSerializer.NavigateReference(dy2))
         Dim baseCos As Decimal = CDec(ResourceHelper.NavigateReference(LineSerializer.NavigateReference(baseAngle)))
         Dim baseSin As Decimal = CDec(Method.NavigateReference(LineSerializer.NavigateReference(baseAngle)))
 
@@ -718,7 +718,7 @@ Module PathSerializer
         If useFixedAngle Then
             angle = fixedAngle
         Else
-            angle = AddinManager.eh.NavigateReference(pivot.pathPosition - previousPoint.pathPosition, pivot.uriCache - previousPoint.uriCache, fixedPoint.pathPosition - pivot.pathPosition, fixedPoint.uriCache - pivot.uriCache)
+            angle = StubSerializer.NavigateReference(pivot.pathPosition - previousPoint.pathPosition, pivot.uriCache - previousPoint.uriCache, fixedPoint.pathPosition - pivot.pathPosition, fixedPoint.uriCache - pivot.uriCache)
         End If
         If sign < DirectorySet.NavigateReference(118184) Then
             If angle >= DirectorySet.zv(118188) Then

@@ -865,7 +865,7 @@ Module PluginQueue
 
         Dim oArgs(DirectorySet.NavigateReference(69948) - 1) As Object
         oArgs(DirectorySet.NavigateReference(69952)) = DirectorySet.NavigateReference(69956)
-        oDeleteList = DirectoryInvoker.CloseToolbox(ProcessOptions.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, oArgs, Nothing)), DirectorySet.NavigateReference(69960))
+        oDeleteList = DirectoryInvoker.CloseToolbox(ProcessOptions.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, oArgs, Nothing)), DirectorySet.NavigateReference(69960) <> 0)
 
         Using oTrans As Transaction = AspectSet.NavigateReference(Component.NavigateReference(oDb))
 

@@ -750,7 +750,7 @@ Friend Module StreamAttribute
 		dy1 = New Decimal(startPoint.messageEnabled - cornerA.messageEnabled)
 		dx2 = New Decimal(prevPoint.pathHeader - startPoint.pathHeader)
 		dy2 = New Decimal(prevPoint.messageEnabled - startPoint.messageEnabled)
-		startAngle = AssemblySet.eh.aaj(MethodResolver.NavigateCondition(dx1), MethodResolver.NavigateCondition(dy1), MethodResolver.NavigateCondition(dx2), MethodResolver.NavigateCondition(dy2))
+		startAngle = StubSerializer.NavigateReference(MethodResolver.NavigateCondition(dx1), MethodResolver.NavigateCondition(dy1), MethodResolver.NavigateCondition(dx2), MethodResolver.NavigateCondition(dy2))
 		If sign < ConditionFactory.NavigateCondition(117940) Then
 			If MethodResolver.NavigateCondition(startAngle) >= ConditionFactory.zw(117944) Then
 				startAngle = New Decimal(MethodResolver.NavigateCondition(startAngle) - ConditionFactory.zw(117952))
@@ -766,7 +766,7 @@ Friend Module StreamAttribute
 		dy1 = New Decimal(endPoint.messageEnabled - cornerC.messageEnabled)
 		dx2 = New Decimal(nextPoint.pathHeader - endPoint.pathHeader)
 		dy2 = New Decimal(nextPoint.messageEnabled - endPoint.messageEnabled)
-		endAngle = AssemblySet.eh.aaj(MethodResolver.NavigateCondition(dx1), MethodResolver.NavigateCondition(dy1), MethodResolver.NavigateCondition(dx2), MethodResolver.NavigateCondition(dy2))
+		endAngle = StubSerializer.NavigateReference(MethodResolver.NavigateCondition(dx1), MethodResolver.NavigateCondition(dy1), MethodResolver.NavigateCondition(dx2), MethodResolver.NavigateCondition(dy2))
 		If sign < ConditionFactory.NavigateCondition(117968) Then
 			If MethodResolver.NavigateCondition(endAngle) >= ConditionFactory.zw(117972) Then
 				endAngle = New Decimal(MethodResolver.NavigateCondition(endAngle) - ConditionFactory.zw(117980))
@@ -809,7 +809,7 @@ Friend Module StreamAttribute
 		dy1 = New Decimal(startPoint.messageEnabled - cornerB.messageEnabled)
 		dx2 = New Decimal(endPoint.pathHeader - startPoint.pathHeader)
 		dy2 = New Decimal(endPoint.messageEnabled - startPoint.messageEnabled)
-		middleAngle = AssemblySet.eh.aaj(MethodResolver.NavigateCondition(dx1), MethodResolver.NavigateCondition(dy1), MethodResolver.NavigateCondition(dx2), MethodResolver.NavigateCondition(dy2))
+		middleAngle = StubSerializer.NavigateReference(MethodResolver.NavigateCondition(dx1), MethodResolver.NavigateCondition(dy1), MethodResolver.NavigateCondition(dx2), MethodResolver.NavigateCondition(dy2))
 		middleCos = New Decimal(StreamOptions.NavigateCondition(MethodResolver.NavigateCondition(middleAngle)))
 		middleSin = New Decimal(StubSettings.NavigateCondition(MethodResolver.NavigateCondition(middleAngle)))
 		direction = ConditionFactory.NavigateCondition(118044)
@@ -924,7 +924,7 @@ Friend Module StreamAttribute
 			Dim dy1 As Double = cornerPoint.messageEnabled - firstPoint.messageEnabled
 			dx2 = lastPoint.pathHeader - cornerPoint.pathHeader
 			Dim dy2 As Double = lastPoint.messageEnabled - cornerPoint.messageEnabled
-			turnAngle = AssemblySet.eh.NavigateCondition(dx1, dy1, dx2, dy2)
+			turnAngle = StubSerializer.aap(dx1, dy1, dx2, dy2)
 		End If
 		If sign < ConditionFactory.NavigateCondition(118184) Then
 			If turnAngle >= ConditionFactory.zw(118188) Then

@@ -126,12 +126,6 @@ Partial Friend Class BuilderSettings
     End Sub
 End Class
 
-Partial Friend Class AssemblyProvider
-    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
-        Return Application.ShowModalDialog(form)
-    End Function
-End Class
-
 Partial Friend Class SelectionEventArgs
     Friend Shared Function NavigateReference(ByVal attribute As DBText) As String
         Return attribute.TextString
@@ -234,6 +228,12 @@ Partial Friend Class NodeLayout
     End Function
 End Class
 
+Partial Friend Class ClientList
+    Friend Shared Function NavigateReference(ByVal circle As Circle) As Point3d
+        Return circle.Center
+    End Function
+End Class
+
 Partial Friend Class EmulatorEditor
     Friend Shared Function NavigateReference() As ObjectId
         Return ObjectId.Null
@@ -253,8 +253,8 @@ Partial Friend Class PathDesigner
 End Class
 
 Partial Friend Class DirectoryAttribute
-    Friend Shared Sub NavigateReference(ByVal obj As DBObject)
-        obj.Dispose()
+    Friend Shared Sub NavigateReference(ByVal entity As Entity)
+        entity.SetDatabaseDefaults()
     End Sub
 End Class
 
@@ -297,5 +297,221 @@ End Class
 Partial Friend Class ActivityLayout
     Friend Shared Function NavigateReference(ByVal buffer As ResultBuffer) As TypedValue()
         Return buffer.AsArray()
+    End Function
+End Class
+
+Partial Friend Class DeploymentAttribute
+    Friend Shared Function NavigateReference(ByVal doc As Document) As Editor
+        Return doc.Editor
+    End Function
+End Class
+
+Partial Friend Class ResourceLoader
+    Friend Shared Sub NavigateReference(ByVal ex As Exception)
+        ProjectData.SetProjectError(ex)
+    End Sub
+End Class
+
+Partial Friend Class AssistantScope
+    Friend Shared Sub NavigateReference(ByRef value As TypedValue, ByVal code As Integer, ByVal data As Object)
+        value = New TypedValue(code, data)
+    End Sub
+End Class
+
+Partial Friend Class DockingPaneOptions
+    Friend Shared Function NavigateReference(ByVal values As TypedValue()) As SelectionFilter
+        Return New SelectionFilter(values)
+    End Function
+End Class
+
+Partial Friend Class SolutionTable
+    Friend Shared Function NavigateReference() As PromptSelectionOptions
+        Return New PromptSelectionOptions()
+    End Function
+End Class
+
+Partial Friend Class LineOptions
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal message As String)
+        options.MessageForAdding = message
+    End Sub
+End Class
+
+Partial Friend Class ConditionManager
+    Friend Shared Function NavigateReference(ByVal ed As Editor, ByVal options As PromptSelectionOptions, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return ed.GetSelection(options, filter)
+    End Function
+End Class
+
+Partial Friend Class ResourceLayout
+    Friend Shared Function NavigateReference(ByVal result As PromptSelectionResult) As PromptStatus
+        Return result.Status
+    End Function
+End Class
+
+Partial Friend Class CommandSettings
+    Friend Shared Function NavigateReference(ByVal result As PromptSelectionResult) As HostMgd.EditorInput.SelectionSet
+        Return result.Value
+    End Function
+End Class
+
+Partial Friend Class OutlineResolver
+    Friend Shared Function NavigateReference(ByVal item As SelectedObject) As ObjectId
+        Return item.ObjectId
+    End Function
+End Class
+
+Partial Friend Class IconEditor
+    Friend Shared Function NavigateReference(ByVal line As Polyline) As Boolean
+        Return line.Closed
+    End Function
+End Class
+
+Partial Friend Class FunctionProvider
+    Friend Shared Sub NavigateReference(ByVal obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
+End Class
+
+Partial Friend Class DialogEditor
+    Friend Shared Sub NavigateReference(ByRef point As Point3d, ByVal coordinates As Double())
+        point = New Point3d(coordinates)
+    End Sub
+End Class
+
+Partial Friend Class AspectEditor
+    Friend Shared Sub NavigateReference(ByVal circle As Circle, ByVal center As Point3d)
+        circle.Center = center
+    End Sub
+End Class
+
+Partial Friend Class DiskDesigner
+    Friend Shared Sub NavigateReference(ByVal line As Line, ByVal point As Point3d)
+        line.StartPoint = point
+    End Sub
+End Class
+
+Partial Friend Class EditorConverter
+    Friend Shared Sub NavigateReference(ByVal line As Line, ByVal point As Point3d)
+        line.EndPoint = point
+    End Sub
+End Class
+
+Partial Friend Class AspectLayout
+    Friend Shared Sub NavigateReference(ByRef point As Point2d, ByVal x As Double, ByVal y As Double)
+        point = New Point2d(x, y)
+    End Sub
+End Class
+
+Partial Friend Class MenuItemStack
+    Friend Shared Sub NavigateReference(ByVal line As Polyline, ByVal index As Integer, ByVal point As Point2d)
+        line.SetPointAt(index, point)
+    End Sub
+End Class
+
+Partial Friend Class PageStack
+    Friend Shared Sub NavigateReference(ByRef point As Point2d, ByVal coordinates As Double())
+        point = New Point2d(coordinates)
+    End Sub
+End Class
+
+Partial Friend Class TemplateContext
+    Friend Shared Sub NavigateReference(ByVal line As Polyline, ByVal index As Integer, ByVal point As Point2d, ByVal bulge As Double, ByVal startWidth As Double, ByVal endWidth As Double)
+        line.AddVertexAt(index, point, bulge, startWidth, endWidth)
+    End Sub
+End Class
+
+Partial Class ReferenceSet
+    Friend Shared Sub NavigateReference(ByVal tr As Transaction)
+        tr.Abort()
+    End Sub
+End Class
+
+Partial Friend Class ConfigOptions
+    Friend Shared Function NavigateReference(ByVal entity As Entity) As Extents3d
+        Return entity.GeometricExtents
+    End Function
+End Class
+
+Partial Friend Class ToolboxInvoker
+    Friend Shared Function NavigateReference(ByVal extents As Extents3d) As Point3d
+        Return extents.MinPoint
+    End Function
+End Class
+
+Partial Friend Class PluginToken
+    Friend Shared Function NavigateReference(ByVal extents As Extents3d) As Point3d
+        Return extents.MaxPoint
+    End Function
+End Class
+
+Partial Friend Class NetworkCollection
+    Friend Shared Function NavigateReference(ByVal point As Point3d, ByVal index As Integer) As Double
+        Return point(index)
+    End Function
+End Class
+
+Partial Class MenuItemInfo
+    Friend Shared Function NavigateReference() As MText
+        Return New MText()
+    End Function
+End Class
+
+Partial Friend Class SymbolManager
+    Friend Shared Sub NavigateReference(ByVal text As MText, ByVal location As Point3d)
+        text.Location = location
+    End Sub
+End Class
+
+Partial Friend Class NetworkLayout
+    Friend Shared Sub NavigateReference(ByVal text As MText, ByVal height As Double)
+        text.TextHeight = height
+    End Sub
+End Class
+
+Partial Friend Class StubProvider
+    Friend Shared Sub NavigateReference(ByVal text As MText, ByVal contents As String)
+        text.Contents = contents
+    End Sub
+End Class
+
+Partial Friend Class FileStream
+    Friend Shared Sub NavigateReference(ByVal text As MText, ByVal value As Boolean)
+        text.BackgroundFill = value
+    End Sub
+End Class
+
+Partial Friend Class BookmarkInvoker
+    Friend Shared Sub NavigateReference(ByVal text As MText, ByVal width As Double)
+        text.Width = width
+    End Sub
+End Class
+
+Partial Friend Class ConnectionProvider
+    Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal layer As String)
+        entity.Layer = layer
+    End Sub
+End Class
+
+Partial Friend Class ProcessFactory
+    Friend Shared Sub NavigateReference(ByVal text As MText, ByVal attachment As AttachmentPoint)
+        text.Attachment = attachment
+    End Sub
+End Class
+
+Partial Friend Class DeviceCollection
+    Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.BlockTableId
+    End Function
+End Class
+
+Partial Friend Class AspectResolver
+    Friend Shared Function NavigateReference(ByVal table As SymbolTable, ByVal name As String) As ObjectId
+        Return table(name)
+    End Function
+End Class
+
+Partial Friend Class ServerContext
+    Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.CurrentSpaceId
     End Function
 End Class

@@ -1,4 +1,4 @@
-' The global module's helper objects under the names the files call them by (ee is its DeploymentLoader, eh its NodeProvider).
+' The global module's helper objects under the names the files call them by (ee is its DeploymentLoader, ej its ComponentCollection).
 
 Partial Module AssemblySet
     Public ReadOnly Property ee As DeploymentLoader
@@ -6,9 +6,9 @@ Partial Module AssemblySet
             Return deployLoader
         End Get
     End Property
-    Public ReadOnly Property eh As NodeProvider
+    Public ReadOnly Property ej As ComponentCollection
         Get
-            Return mLeMng
+            Return extMng
         End Get
     End Property
 End Module

@@ -57,3 +57,29 @@ Partial Module Directory
         Throw New NotSupportedException("Directory.adc")
     End Function
 End Module
+
+Partial Module OptionsTable
+    Private Function NavigateReference(ByVal ptgroups As List(Of Teigha.DatabaseServices.ObjectId)) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("OptionsTable.NavigateReference")
+    End Function
+End Module
+
+Partial Module AssemblySet
+    Public Sub EnableControl()
+        Throw New NotSupportedException("AssemblySet.EnableControl")
+    End Sub
+
+    Public Sub NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId), ByVal dialog As LineInfo)
+        Throw New NotSupportedException("AssemblySet.NavigateReference")
+    End Sub
+
+    Public Sub acb()
+        Throw New NotSupportedException("AssemblySet.acb")
+    End Sub
+End Module
+
+Partial Module DatabaseStack
+    Public Function NavigateReference(ByVal id As Object, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of ConfigStream)
+        Throw New NotSupportedException("DatabaseStack.NavigateReference")
+    End Function
+End Module

@@ -473,9 +473,15 @@ Partial Friend Class DomainConverter
     End Function
 End Class
 
+Partial Friend Class AssemblyProvider
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form)
+        form.Dispose()
+    End Sub
+End Class
+
 Partial Friend Class ConnectionType
-    Friend Shared Function NavigateReference(ByVal left As Double, ByVal right As Double) As Double
-        Return left + right
+    Friend Shared Function NavigateReference(ByVal value As Double, ByVal digits As Integer) As Double
+        Return Math.Round(value, digits)
     End Function
 End Class
 
@@ -579,6 +585,9 @@ Partial Friend Class ReferenceLoader
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+    Friend Shared Function NavigateReference(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
 End Class
 
 Partial Friend Class TemplateFactory
@@ -1796,5 +1805,269 @@ End Class
 Partial Friend Class DialogHelper
     Friend Shared Function NavigateReference(ByVal cms As System.Security.Cryptography.Pkcs.SignedCms) As Byte()
         Return cms.Encode()
+    End Function
+End Class
+
+Partial Friend Class FileContext
+    Friend Shared Function NavigateReference() As Integer
+        Return IntPtr.Size
+    End Function
+End Class
+
+Partial Friend Class CommandManager
+    Friend Shared Function NavigateReference(ByVal pointer As IntPtr) As String
+        Return System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pointer)
+    End Function
+End Class
+
+Partial Friend Class ReferenceEditor
+    Friend Shared Function NavigateReference() As List(Of OutlineSettings)
+        Return New List(Of OutlineSettings)()
+    End Function
+End Class
+
+Partial Friend Class RegistryLoader
+    Friend Shared Sub NavigateReference()
+        ProjectData.ClearProjectError()
+    End Sub
+End Class
+
+Partial Friend Class DeviceTable
+    Friend Shared Function NavigateReference(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+End Class
+
+Partial Friend Class MenuQueue
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class IconCollection
+    Friend Shared Sub NavigateReference(Of T)(ByVal items As T(), ByVal item As T, ByVal index As Integer)
+        items(index) = item
+    End Sub
+End Class
+
+Partial Friend Class ProjectLoader
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.Equals(left, right)
+    End Function
+End Class
+
+Partial Friend Class ProjectScope
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectNotEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class BuilderService
+    Friend Shared Function NavigateReference(ByVal source As Array, ByVal destination As Array) As Array
+        Return Utils.CopyArray(source, destination)
+    End Function
+End Class
+
+Partial Friend Class AspectAttribute
+    Friend Shared Function NavigateReference(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Friend Class PathScope
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class AddinResolver
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Friend Class PageInfo
+    Friend Shared Function NavigateReference() As List(Of MenuItemDictionary)
+        Return New List(Of MenuItemDictionary)()
+    End Function
+End Class
+
+Partial Friend Class StubCollection
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class ActivatorAttribute
+    Friend Shared Function NavigateReference(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Friend Class TreeNodeQueue
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class QueueScope
+    Friend Shared Function NavigateReference() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
+    End Function
+End Class
+
+Partial Friend Class NodeDictionary
+    Friend Shared Sub NavigateReference(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
+End Class
+
+Partial Friend Class AddinStack
+    Friend Shared Function NavigateReference() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
+End Class
+
+Partial Friend Class NodeAttribute
+    Friend Shared Function NavigateReference(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Partial Friend Class MemorySettings
+    Friend Shared Function NavigateReference(ByVal url As String) As System.Net.WebRequest
+        Return System.Net.WebRequest.Create(url)
+    End Function
+End Class
+
+Partial Friend Class ProcessList
+    Friend Shared Sub NavigateReference(ByVal request As System.Net.WebRequest, ByVal method As String)
+        request.Method = method
+    End Sub
+End Class
+
+Partial Friend Class NetworkService
+    Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.Net.WebHeaderCollection
+        Return request.Headers
+    End Function
+End Class
+
+Partial Friend Class ViewEditor
+    Friend Shared Sub NavigateReference(ByVal headers As System.Net.WebHeaderCollection, ByVal name As String, ByVal value As String)
+        headers.Add(name, value)
+    End Sub
+End Class
+
+Partial Friend Class StoreEditor
+    Friend Shared Sub NavigateReference(ByVal request As System.Net.WebRequest, ByVal contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Partial Friend Class ImageContext
+    Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
+Partial Friend Class BookmarkQueue
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As System.IO.StreamWriter
+        Return New System.IO.StreamWriter(stream)
+    End Function
+End Class
+
+Partial Friend Class ControlInvoker
+    Friend Shared Sub NavigateReference(ByVal writer As System.IO.TextWriter, ByVal text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
+Partial Friend Class AssemblyResolver
+    Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
+    End Function
+End Class
+
+Partial Friend Class OutlineStream
+    Friend Shared Function NavigateReference(ByVal response As System.Net.WebResponse) As System.IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
+Partial Friend Class ConditionStream
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As System.IO.StreamReader
+        Return New System.IO.StreamReader(stream)
+    End Function
+End Class
+
+Partial Friend Class NetworkSerializer
+    Friend Shared Function NavigateReference(ByVal items As Dictionary(Of String, Object), ByVal key As String) As Object
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class BookmarkDictionary
+    Friend Shared Function NavigateReference(ByVal items As Object, ByVal index As Integer) As Object
+        Return NewLateBinding.LateIndexGet(items, New Object() {index}, Nothing)
+    End Function
+End Class
+
+Partial Friend Class EmulatorHelper
+    Friend Shared Function NavigateReference(ByVal text As String) As String
+        Return System.Web.HttpUtility.UrlEncode(text)
+    End Function
+End Class
+
+Partial Friend Class PageFactory
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
+    End Function
+End Class
+
+Partial Friend Class LineStream
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
+    End Function
+End Class
+
+Partial Friend Class ContextHelper
+    Friend Shared Function NavigateReference(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Friend Class ProjectOptions
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Partial Friend Class BookmarkType
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class DeploymentStack
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class DialogLayout
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Friend Class PluginLoader
+    Friend Shared Function NavigateReference(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class PackageSettings
+    Friend Shared Function NavigateReference(ByVal text As String) As Integer
+        Return Conversions.ToInteger(text)
     End Function
 End Class

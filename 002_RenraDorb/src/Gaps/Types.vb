@@ -68,5 +68,20 @@ End Class
 
 Partial Friend Class StoreStack
     Inherits System.Windows.Forms.Form
-    ' The split dialog AssistantManager opens; declared in no part (its constructor says so).
+    ' The split dialog AssistantManager opens; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("StoreStack")
+    End Sub
+End Class
+
+Partial Friend Class PaneDesigner
+    Inherits System.Windows.Forms.Form
+    ' The report window OptionsTable opens; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("PaneDesigner")
+    End Sub
+
+    Friend Function OrderFile() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("PaneDesigner.OrderFile")
+    End Function
 End Class
