@@ -9,8 +9,8 @@ Imports System.Reflection
 Friend Class ImageList
 
     Private Shared ReadOnly SyncTicket As Object
-    Private Shared ReadOnly memData As MemoryStream = Nothing
-    Private Shared ReadOnly memUncompressed As MemoryStream = Nothing
+    Private Shared ReadOnly memData As System.IO.MemoryStream = Nothing
+    Private Shared ReadOnly memUncompressed As System.IO.MemoryStream = Nothing
     ''' <summary>
     ''' Integer.MaxValue and Integer.MinValue act as markers: the first sizes memData from the
     ''' stream, the second sizes memUncompressed at twice the input length, e.g. 20000 for 10000
@@ -88,7 +88,7 @@ Friend Class ImageList
         ' stays inside this lock.
         SyncLock SyncTicket
             Dim ss As System.IO.Stream
-            Dim ms As MemoryStream = Nothing
+            Dim ms As System.IO.MemoryStream = Nothing
             Dim streamInfo As UShort
             ss = Stream
 

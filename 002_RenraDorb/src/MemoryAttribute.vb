@@ -16,8 +16,8 @@ Friend Class MemoryAttribute
     Private Shared ReadOnly syncRoot As Object
     Private Shared ReadOnly decryptCapacity As Integer
     Private Shared ReadOnly decompressCapacity As Integer
-    Private Shared ReadOnly dtor_mstream As MemoryStream
-    Private Shared ReadOnly decomp_mstream As MemoryStream
+    Private Shared ReadOnly dtor_mstream As System.IO.MemoryStream
+    Private Shared ReadOnly decomp_mstream As System.IO.MemoryStream
 
     Shared Sub New()
         dtor_mstream = Nothing
@@ -96,7 +96,7 @@ Friend Class MemoryAttribute
 
         Try
             Dim source As System.IO.Stream = assembly_stream
-            Dim m2_mstream As MemoryStream = Nothing
+            Dim m2_mstream As System.IO.MemoryStream = Nothing
             ' Flags are stored inverted. After the Not, bit 2 means encrypted and bit 8 means
             ' compressed; for example, stored 0xFFF5 becomes 0x000A, which sets both.
             Dim flags As UShort = CUShort(OutlineTable.ReadValue(assembly_stream) And &HFFFF)

@@ -515,3 +515,33 @@ Partial Friend Class ServerContext
         Return db.CurrentSpaceId
     End Function
 End Class
+
+Partial Friend Class ProjectSite
+    Friend Shared Function NavigateReference(ByVal reference As BlockReference) As Point3d
+        Return reference.Position
+    End Function
+End Class
+
+Partial Friend Class SolutionFactory
+    Friend Shared Function NavigateReference(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
+        Return left = right
+    End Function
+End Class
+
+Partial Friend Class FileHelper
+    Friend Shared Function NavigateReference(ByVal target As Point3d, ByVal origin As Point3d) As Vector3d
+        Return origin.GetVectorTo(target)
+    End Function
+End Class
+
+Partial Friend Class PathEditor
+    Friend Shared Function NavigateReference(ByVal vector As Vector3d) As Matrix3d
+        Return Matrix3d.Displacement(vector)
+    End Function
+End Class
+
+Partial Friend Class MenuService
+    Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal transform As Matrix3d)
+        entity.TransformBy(transform)
+    End Sub
+End Class

@@ -1,9 +1,19 @@
-' The global module's helper objects under the names the files call them by (ee is its DeploymentLoader, ej its ComponentCollection).
+' The global module's helper objects under the names the files call them by (in declaration order: ee its DeploymentLoader, ef its AssemblyTable, eg its ControlService, ej its ComponentCollection).
 
 Partial Module AssemblySet
     Public ReadOnly Property ee As DeploymentLoader
         Get
             Return deployLoader
+        End Get
+    End Property
+    Public ReadOnly Property ef As AssemblyTable
+        Get
+            Return mLeHandle
+        End Get
+    End Property
+    Public ReadOnly Property eg As ControlService
+        Get
+            Return mLeSym
         End Get
     End Property
     Public ReadOnly Property ej As ComponentCollection

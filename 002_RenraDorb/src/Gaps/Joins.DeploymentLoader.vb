@@ -42,6 +42,10 @@ Partial Public Class DeploymentLoader
         Return DatabaseDictionary.NavigateReference(item, items)
     End Function
 
+    Public Sub NavigateReference(ByRef listB() As Double, ByRef listA() As ConfigStream, ByVal intervalAction As Long, ByVal stepAction As Long)
+        DatabaseDictionary.NavigateReference(listB, listA, intervalAction, stepAction)
+    End Sub
+
     Public Function aag(ByVal points As List(Of ConfigStream)) As Double
         Return DatabaseDictionary.aaw(points)
     End Function

@@ -83,3 +83,56 @@ Partial Module DatabaseStack
         Throw New NotSupportedException("DatabaseStack.NavigateReference")
     End Function
 End Module
+
+Partial Module ControlSettings
+    Public Sub NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId), ByVal found As List(Of Teigha.DatabaseServices.ObjectId), ByVal mode As Integer, ByVal flag As Boolean)
+        Throw New NotSupportedException("ControlSettings.NavigateReference")
+    End Sub
+End Module
+
+Partial Module ActionSite
+    Public Function NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId)) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("ActionSite.NavigateReference")
+    End Function
+End Module
+
+Partial Friend Class PluginInfo
+    ''' <summary>The export's XML template, held by no file of the part.</summary>
+    Friend Shared Function NavigateReference() As String
+        Throw New NotSupportedException("PluginInfo.NavigateReference")
+    End Function
+End Class
+
+Partial Public Class DeploymentLoader
+    Public Sub NavigateReference(ByVal arr As List(Of Double), ByRef tarray() As ConfigStream, ByRef vRangles() As Double, ByVal dAngle As Double, ByVal ptCenter As ConfigStream, ByVal ptLeft As ConfigStream)
+        Throw New NotSupportedException("DeploymentLoader.NavigateReference")
+    End Sub
+End Class
+
+Partial Public Class ComponentCollection
+    Public Function NavigateReference(ByVal arr As List(Of MenuItemDictionary), ByVal x As Double, ByVal y As Double, ByVal W As Double, ByVal h As Double) As MenuItemDictionary
+        Throw New NotSupportedException("ComponentCollection.NavigateReference")
+    End Function
+End Class
+
+Partial Friend Class PageManager
+    Friend Shared Sub NavigateReference(ByVal db As Teigha.DatabaseServices.Database, ByVal spaceId As Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("PageManager.NavigateReference")
+    End Sub
+End Class
+
+Partial Friend Class MenuItemStream
+    Friend Shared Sub NavigateReference(ByVal reference As Teigha.DatabaseServices.BlockReference, ByVal block As Object)
+        Throw New NotSupportedException("MenuItemStream.NavigateReference")
+    End Sub
+End Class
+
+Partial Class AssemblyTable
+    Public Function NavigateReference(ByVal text As String, ByVal width As Integer) As String
+        Throw New NotSupportedException("AssemblyTable.NavigateReference")
+    End Function
+
+    Public Function NavigateReference(ByVal path As String) As String
+        Throw New NotSupportedException("AssemblyTable.NavigateReference")
+    End Function
+End Class

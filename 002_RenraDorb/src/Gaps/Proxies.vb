@@ -247,7 +247,7 @@ End Class
 
 Partial Friend Class RegistryEventArgs
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
-        Return Operators.ConcatenateObject(left, right)
+        Return Operators.AddObject(left, right)
     End Function
 End Class
 
@@ -267,6 +267,9 @@ Partial Friend Class QueueSerializer
     Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.ComboBox) As Integer
         Return box.SelectedIndex
     End Function
+    Friend Shared Sub NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        items(key) = value
+    End Sub
 End Class
 
 Partial Friend Class MethodResolver
@@ -1422,6 +1425,9 @@ Partial Friend Class BuilderManager
     Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
         Return String.Concat(first, second, third, fourth)
     End Function
+    Friend Shared Function NavigateReference() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return New System.Security.Cryptography.X509Certificates.X509Certificate2Collection()
+    End Function
 End Class
 
 Partial Friend Class AssemblyFactory
@@ -2069,5 +2075,275 @@ End Class
 Partial Friend Class PackageSettings
     Friend Shared Function NavigateReference(ByVal text As String) As Integer
         Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Friend Class NodeSettings
+    Friend Shared Function NavigateReference() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Partial Friend Class ClientDictionary
+    Friend Shared Function NavigateReference(ByVal value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class PaneAttribute
+    Friend Shared Function NavigateReference(ByVal text As String) As Decimal
+        Return Conversions.ToDecimal(text)
+    End Function
+End Class
+
+Partial Friend Class OptionsProvider
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ConnectionResolver
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
+    End Function
+End Class
+
+Partial Class MethodQueue
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.MultiplyObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ControlCollection
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.DivideObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ConfigProvider
+    Friend Shared Function NavigateReference(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Partial Friend Class ResourceHelper
+    Friend Shared Function NavigateReference(ByVal angle As Double) As Double
+        Return Math.Cos(angle)
+    End Function
+End Class
+
+Partial Friend Class Method
+    Friend Shared Function NavigateReference(ByVal angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+End Class
+
+Partial Friend Class AddinLayout
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ActivatorDesigner
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Friend Class EmulatorContext
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Friend Class ServerDictionary
+    Friend Shared Function NavigateReference() As List(Of PcitureHelper)
+        Return New List(Of PcitureHelper)()
+    End Function
+End Class
+
+Partial Friend Class GroupCollection
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class ConfigInfo
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class ProjectService
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class ImageLayout
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class NetworkToken
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class MemorySet
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T) As Integer
+        Return list.IndexOf(item)
+    End Function
+End Class
+
+Partial Friend Class TextFileStream
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class PathDictionary
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class DeviceProvider
+    Friend Shared Function NavigateReference(ByVal value As Decimal) As Long
+        Return Decimal.ToInt64(value)
+    End Function
+End Class
+
+Partial Friend Class ComponentSet
+    Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Divide(left, right)
+    End Function
+End Class
+
+Partial Friend Class ClientInfo
+    Friend Shared Function NavigateReference(ByVal value As Decimal) As Decimal
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class DialogDesigner
+    Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Integer
+        Return Decimal.Compare(left, right)
+    End Function
+End Class
+
+Partial Friend Class ActivatorConverter
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class EmulatorSet
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class StubDictionary
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal comparison As Comparison(Of T))
+        list.Sort(comparison)
+    End Sub
+End Class
+
+Partial Friend Class AddinHelper
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class PackageAttribute
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.ComboBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Friend Class ActivityStream
+    Friend Shared Function NavigateReference(ByVal text As String) As String
+        Return Strings.Trim(text)
+    End Function
+End Class
+
+Partial Friend Class ClientSettings
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.Linq.XObject) As System.Xml.Linq.XElement
+        Return node.Parent
+    End Function
+End Class
+
+Partial Friend Class ImageProvider
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Friend Class DeviceLayout
+    Friend Shared Sub NavigateReference(ByVal items As System.Collections.IList)
+        items.Clear()
+    End Sub
+End Class
+
+Partial Friend Class BitmapQueue
+    Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+End Class
+
+Partial Friend Class DockingPaneManager
+    Friend Shared Function NavigateReference(ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As System.Windows.Forms.MouseButtons
+        Return e.Button
+    End Function
+End Class
+
+Partial Friend Class DeploymentSerializer
+    Friend Shared Function NavigateReference(ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.RowIndex
+    End Function
+End Class
+
+Partial Friend Class NetworkEditor
+    Friend Shared Function NavigateReference(ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.ColumnIndex
+    End Function
+End Class
+
+Partial Friend Class SymbolResolver
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal cell As System.Windows.Forms.DataGridViewCell)
+        grid.CurrentCell = cell
+    End Sub
+End Class
+
+Partial Friend Class TemplateSettings
+    Friend Shared Sub NavigateReference(ByVal strip As System.Windows.Forms.ToolStripDropDown, ByVal position As System.Drawing.Point, ByVal direction As System.Windows.Forms.ToolStripDropDownDirection)
+        strip.Show(position, direction)
+    End Sub
+End Class
+
+Partial Friend Class AddinLoader
+    Friend Shared Function NavigateReference() As System.Drawing.Point
+        Return System.Windows.Forms.Cursor.Position
+    End Function
+End Class
+
+Partial Friend Class MethodManager
+    Friend Shared Function NavigateReference(ByVal cell As System.Windows.Forms.DataGridViewCell) As Integer
+        Return cell.RowIndex
+    End Function
+End Class
+
+Partial Friend Class MemoryStream
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
+End Class
+
+Partial Friend Class ContextEditor
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Round(value)
     End Function
 End Class

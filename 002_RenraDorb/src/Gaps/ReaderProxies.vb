@@ -80,8 +80,8 @@ Partial Friend Class TreeNodeFactory
 End Class
 
 Partial Friend Class FormFactory
-    Friend Shared Function CreateStream(ByVal capacity As Integer) As MemoryStream
-        Return New MemoryStream(capacity)
+    Friend Shared Function CreateStream(ByVal capacity As Integer) As System.IO.MemoryStream
+        Return New System.IO.MemoryStream(capacity)
     End Function
 End Class
 
@@ -182,7 +182,7 @@ Partial Friend Class DatabaseLayout
 End Class
 
 Partial Friend Class PackageInvoker
-    Friend Shared Sub SetCapacity(ByVal ms As MemoryStream, ByVal capacity As Integer)
+    Friend Shared Sub SetCapacity(ByVal ms As System.IO.MemoryStream, ByVal capacity As Integer)
         ms.Capacity = capacity
     End Sub
 End Class
@@ -248,7 +248,7 @@ Partial Friend Class ProcessType
 End Class
 
 Partial Friend Class TemplateHelper
-    Friend Shared Function ToArray(ByVal ms As MemoryStream) As Byte()
+    Friend Shared Function ToArray(ByVal ms As System.IO.MemoryStream) As Byte()
         Return ms.ToArray()
     End Function
 End Class

@@ -59,7 +59,14 @@ Partial Public Class IconCollection
 End Class
 
 Partial Public Class ControlService
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: the global module's coordinate converter (AssemblySet.eg); its work is held by no file.
+    Public Function PublishBuilder(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Throw New NotSupportedException("ControlService.PublishBuilder")
+    End Function
+
+    Public Function EnableControl(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Throw New NotSupportedException("ControlService.EnableControl")
+    End Function
 End Class
 
 Partial Public Class BuilderLoader
@@ -69,9 +76,32 @@ End Class
 Partial Friend Class StoreStack
     Inherits System.Windows.Forms.Form
     ' The split dialog AssistantManager opens; declared in no part, so it cannot be built.
+    Friend ia As List(Of Integer)
+    Friend hz As OutlineSettings
+
     Public Sub New()
         Throw New NotSupportedException("StoreStack")
     End Sub
+
+    Friend Function CloseOptions() As System.Windows.Forms.ComboBox
+        Throw New NotSupportedException("StoreStack.CloseOptions")
+    End Function
+
+    Friend Function SelectStore() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("StoreStack.SelectStore")
+    End Function
+
+    Friend Function DeployForm() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("StoreStack.DeployForm")
+    End Function
+
+    Friend Function CopyResource() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("StoreStack.CopyResource")
+    End Function
+
+    Friend Function UnregisterEmulator() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("StoreStack.UnregisterEmulator")
+    End Function
 End Class
 
 Partial Friend Class PaneDesigner
