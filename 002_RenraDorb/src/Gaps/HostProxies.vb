@@ -228,7 +228,7 @@ Partial Friend Class NodeLayout
     End Function
 End Class
 
-Partial Friend Class ClientList
+Partial Class ClientList
     Friend Shared Function NavigateReference(ByVal circle As Circle) As Point3d
         Return circle.Center
     End Function
@@ -345,12 +345,6 @@ End Class
 Partial Friend Class ResourceLayout
     Friend Shared Function NavigateReference(ByVal result As PromptSelectionResult) As PromptStatus
         Return result.Status
-    End Function
-End Class
-
-Partial Friend Class CommandSettings
-    Friend Shared Function NavigateReference(ByVal result As PromptSelectionResult) As HostMgd.EditorInput.SelectionSet
-        Return result.Value
     End Function
 End Class
 

@@ -137,12 +137,6 @@ Partial Class MenuType
     End Function
 End Class
 
-Partial Friend Class DeviceLoader
-    Friend Shared Function NavigateReference() As List(Of ConfigStream)
-        Return New List(Of ConfigStream)()
-    End Function
-End Class
-
 Partial Friend Class SolutionScope
     Friend Shared Function CloseToolbox(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
@@ -644,12 +638,6 @@ End Class
 Partial Friend Class SelectionOptions
     Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
         Return control.Text
-    End Function
-End Class
-
-Partial Friend Class ClientList
-    Friend Shared Function NavigateCondition() As List(Of AspectContext)
-        Return New List(Of AspectContext)()
     End Function
 End Class
 
@@ -1892,12 +1880,6 @@ Partial Friend Class AddinResolver
     End Sub
 End Class
 
-Partial Friend Class PageInfo
-    Friend Shared Function NavigateReference() As List(Of MenuItemDictionary)
-        Return New List(Of MenuItemDictionary)()
-    End Function
-End Class
-
 Partial Friend Class StubCollection
     Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -2154,12 +2136,6 @@ Partial Friend Class EmulatorContext
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
         list.Reverse()
     End Sub
-End Class
-
-Partial Friend Class ServerDictionary
-    Friend Shared Function NavigateReference() As List(Of PcitureHelper)
-        Return New List(Of PcitureHelper)()
-    End Function
 End Class
 
 Partial Friend Class GroupCollection

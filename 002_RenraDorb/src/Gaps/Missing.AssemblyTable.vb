@@ -1,0 +1,11 @@
+' AssemblyTable's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+
+Partial Class AssemblyTable
+    Public Function NavigateReference(ByVal text As String, ByVal width As Integer) As String
+        Throw New NotSupportedException("AssemblyTable.NavigateReference")
+    End Function
+
+    Public Function NavigateReference(ByVal path As String) As String
+        Throw New NotSupportedException("AssemblyTable.NavigateReference")
+    End Function
+End Class

@@ -1,0 +1,7 @@
+' DeploymentLoader's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+
+Partial Public Class DeploymentLoader
+    Public Sub NavigateReference(ByVal arr As List(Of Double), ByRef tarray() As ConfigStream, ByRef vRangles() As Double, ByVal dAngle As Double, ByVal ptCenter As ConfigStream, ByVal ptLeft As ConfigStream)
+        Throw New NotSupportedException("DeploymentLoader.NavigateReference")
+    End Sub
+End Class

@@ -1,0 +1,15 @@
+' RegistryQueue's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+
+Partial Friend Class RegistryQueue
+    Friend Shared Function NavigateReference(ByVal first As Boolean, ByVal second As Boolean) As String
+        Throw New NotSupportedException("RegistryQueue.NavigateReference")
+    End Function
+
+    Friend Shared Function NavigateReference(ByVal text As String) As String
+        Throw New NotSupportedException("RegistryQueue.NavigateReference")
+    End Function
+
+    Friend Shared Function PublishBuilder(ByVal text As String) As String
+        Throw New NotSupportedException("RegistryQueue.PublishBuilder")
+    End Function
+End Class

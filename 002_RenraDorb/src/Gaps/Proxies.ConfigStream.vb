@@ -1,0 +1,13 @@
+' Proxies over the part's own types declared in ConfigStream.vb (they join the build with that file).
+Imports Teigha.DatabaseServices
+Imports Teigha.Geometry
+Imports HostMgd.EditorInput
+Imports HostMgd.ApplicationServices
+
+Imports Microsoft.VisualBasic.CompilerServices
+
+Partial Class DeviceLoader
+    Friend Shared Function NavigateReference() As List(Of ConfigStream)
+        Return New List(Of ConfigStream)()
+    End Function
+End Class
