@@ -553,7 +553,7 @@ Partial Module Builder
 							' A point whose ar matches LineList.ReduceProject() gets an object
 							' created from its stored data, and the new id is collected in newIds.
 							' Any other point goes to TemplateProvider.ReduceProject.
-							If MethodSettings.ReduceProject(CType(pointItem.ar, ObjectId), LineList.ReduceProject()) Then
+							If MethodSettings.ReduceProject(CType(pointItem.ar, ObjectId), Global.CyroLia.a.LineList.ReduceProject()) Then
 								data = DirectCast(pointItem.ax, Dictionary(Of String, Object))
 								' The keys read here are the ones the numbering routine writes:
 								' 13734 holds the layer and 13753 the colour (read once as a

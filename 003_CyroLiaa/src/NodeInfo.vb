@@ -87,7 +87,7 @@ Partial Module NodeInfo
 
                 For y = SolutionSite.ReduceProject(54184) To PluginInvoker.ReduceProject(curSlab.ReduceProject()) - SolutionSite.ReduceProject(54188) Step SolutionSite.ReduceProject(54196)
 
-                    curWall = curSlab.ReduceProject(y)
+                    curWall = curSlab.GetChild(y)
 
                     If PluginInvoker.ReduceProject(curWall.ReduceProject()) > SolutionSite.ReduceProject(54192) Then
                         sumMinBounds += ReduceProject(curWall.ReduceProject())
@@ -298,7 +298,7 @@ Partial Module NodeInfo
 
                     If OrderBookmark(Px, Py) = True Then
                         If UnregisterProject(Px.ReduceProject(), Py.ReduceProject()) = False Then
-                            PartitionManager.ReduceProject(Px.ReduceProject(), Py)
+                            PartitionManager.ReduceProject(Px.ChildList, Py)
                         End If
                     End If
                 Next
@@ -312,15 +312,15 @@ Partial Module NodeInfo
 
                 Px = LineStream.ReduceProject(vertexList, p)
 
-                If PluginInvoker.ReduceProject(Px.ReduceProject()) > SolutionSite.ReduceProject(55720) Then
+                If PluginInvoker.ReduceProject(Px.ChildList) > SolutionSite.ReduceProject(55720) Then
                     ' f goes ByRef into the recursive call, so every nested level adds to the same
                     ' counter. After the loop, f counts all nested calls made below here, not only
                     ' the depth.
                     f += SolutionSite.ReduceProject(55724)
-                    Dim children As List(Of WindowSite) = Px.ReduceProject()
+                    Dim children As List(Of WindowSite) = Px.ChildList
                     Dim ordered As List(Of WindowSite) = ReduceProject(children, f)
-                    Px.ReduceProject(children)
-                    Px.ReduceProject(ordered)
+                    Px.ChildList = children
+                    Px.ChildList = ordered
                 End If
 
             Next

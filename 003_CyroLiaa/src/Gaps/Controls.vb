@@ -332,3 +332,13 @@ Partial Class ConnectionContext
     End Property
 
 End Class
+Partial Class [Function]
+    Friend Property kn As Boolean
+        Get
+            Return isAllSelected
+        End Get
+        Set(ByVal value As Boolean)
+            isAllSelected = value
+        End Set
+    End Property
+End Class

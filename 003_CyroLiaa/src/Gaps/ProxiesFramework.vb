@@ -165,6 +165,12 @@ Friend Class AddinQueue
     End Function
 End Class
 
+Friend Class AddinSerializer
+    Friend Shared Function ReduceProject(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
+End Class
+
 Friend Class AddinSet
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal enabled As Boolean)
         control.Enabled = enabled
@@ -384,6 +390,12 @@ End Class
 Friend Class ClientScope
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
+    End Sub
+End Class
+
+Friend Class ClientSet
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Application.DoEvents()
     End Sub
 End Class
 
@@ -666,6 +678,12 @@ End Class
 Friend Class DatabaseStream
     Friend Shared Function ReduceProject(ByVal first As String, ByVal second As String) As String
         Return IO.Path.Combine(first, second)
+    End Function
+End Class
+
+Friend Class DatabaseTable
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(values, rank)
     End Function
 End Class
 
@@ -1593,6 +1611,12 @@ Partial Class PcitureQueueDatabaseLayout
     End Function
 End Class
 
+Partial Class PcitureSettings
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
 Partial Class PluginConverter
     Friend Shared Function ReduceProject(ByVal value As Object) As String
         Return Conversions.ToString(value)
@@ -1974,6 +1998,12 @@ End Class
 Partial Class StoreContext
     Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
         Return dictionary(key)
+    End Function
+End Class
+
+Partial Class StoreService
+    Friend Shared Function ReduceProject(ByVal value As Double) As Integer
+        Return Math.Sign(value)
     End Function
 End Class
 

@@ -146,6 +146,12 @@ Friend Class BuilderProvider
     End Sub
 End Class
 
+Friend Class BuilderResolver
+    Friend Shared Sub ReduceProject(ByVal tr As Transaction)
+        tr.Abort()
+    End Sub
+End Class
+
 Friend Class ClientContext
     Friend Shared Sub ReduceProject(ByVal options As JigPromptOptions, ByVal controls As UserInputControls)
         options.UserInputControls = controls
@@ -266,6 +272,12 @@ End Class
 Friend Class ContextEditor
     Friend Shared Sub ReduceProject(ByRef scale As Scale3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
         scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
+Friend Class ContextInfo
+    Friend Shared Sub ReduceProject(ByRef point As Point2d, ByVal coordinates As Double())
+        point = New Point2d(coordinates)
     End Sub
 End Class
 

@@ -36,7 +36,9 @@ End Class
 Public Structure Memory
 End Structure
 
+''' <summary>A vertex record sorted by its first value.</summary>
 Public Structure AssistantSettings
+    Public lockInitialized As Double
 End Structure
 
 Partial Public Class ControlConverter

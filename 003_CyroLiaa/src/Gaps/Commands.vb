@@ -1,0 +1,66 @@
+' Command targets that AspectTable calls and that no file of this version holds, under the name called or any other:
+' each throws NotSupportedException naming its command.
+
+Partial Module StoreSettings
+    Public Sub ReduceProject()
+        Throw New NotSupportedException("Rumb_Xml_open")
+    End Sub
+End Module
+
+Partial Module DockingPaneService
+    Public Sub ReduceProject()
+        Throw New NotSupportedException("Rumb_Csv_open")
+    End Sub
+End Module
+
+Partial Module TextFileDesigner
+    Public Sub UnregisterProject()
+        Throw New NotSupportedException("Rumb_Predobr")
+    End Sub
+
+    Public Sub DisposeAspect()
+        Throw New NotSupportedException("Rumb_Reverse")
+    End Sub
+End Module
+
+Partial Module ConfigEditor
+    Public Sub ReduceProject()
+        Throw New NotSupportedException("Rumb_TextToBlockRefAtrr")
+    End Sub
+
+    Public Sub OrderBookmark()
+        Throw New NotSupportedException("Rumb_DeclarRefAtrr")
+    End Sub
+
+    Public Sub UnregisterProject()
+        Throw New NotSupportedException("Rumb_DesistRefAtrr")
+    End Sub
+
+    Public Sub DisposeAspect()
+        Throw New NotSupportedException("Rumb_RumbAbutOwn")
+    End Sub
+
+    Public Sub CloneMemory()
+        Throw New NotSupportedException("Rumb_RumbLotData")
+    End Sub
+End Module
+
+Partial Module PathConverter
+    Public Sub ReduceProject()
+        Throw New NotSupportedException("Rumb_RumbDrwNumb")
+    End Sub
+
+    Public Sub UnregisterProject()
+        Throw New NotSupportedException("Rumb_RumbOrderMap")
+    End Sub
+
+    Public Sub DisposeAspect()
+        Throw New NotSupportedException("Rumb_RumbGridRect")
+    End Sub
+End Module
+
+Partial Module PaneService
+    Public Sub ReduceProject(ByVal kind As Integer, ByVal flag As Boolean)
+        Throw New NotSupportedException("Rumb_Create_Dwg_Table")
+    End Sub
+End Module
