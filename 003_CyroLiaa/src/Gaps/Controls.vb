@@ -342,3 +342,78 @@ Partial Class [Function]
         End Set
     End Property
 End Class
+
+Partial Public Structure ResourceService
+    Public Property bc As Double
+        Get
+            Return FirstNumber
+        End Get
+        Set(ByVal value As Double)
+            FirstNumber = value
+        End Set
+    End Property
+
+    Public Property bd As Double
+        Get
+            Return SecondNumber
+        End Get
+        Set(ByVal value As Double)
+            SecondNumber = value
+        End Set
+    End Property
+
+    Public Property be As Object
+        Get
+            Return FirstItem
+        End Get
+        Set(ByVal value As Object)
+            FirstItem = value
+        End Set
+    End Property
+
+    Public Property bf As Object
+        Get
+            Return SecondItem
+        End Get
+        Set(ByVal value As Object)
+            SecondItem = value
+        End Set
+    End Property
+
+    Public Property bg As String
+        Get
+            Return Label
+        End Get
+        Set(ByVal value As String)
+            Label = value
+        End Set
+    End Property
+
+    Public Property bh As Integer
+        Get
+            Return Count
+        End Get
+        Set(ByVal value As Integer)
+            Count = value
+        End Set
+    End Property
+
+    Public Property bi As String
+        Get
+            Return FirstText
+        End Get
+        Set(ByVal value As String)
+            FirstText = value
+        End Set
+    End Property
+
+    Public Property bj As String
+        Get
+            Return SecondText
+        End Get
+        Set(ByVal value As String)
+            SecondText = value
+        End Set
+    End Property
+
+End Structure
