@@ -527,7 +527,7 @@ Public Class ConnectionContext
     ''' </summary>
     Private Sub SelectDockingPane(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommandButton5.Click
         If numVertexArray.Count < 2 Then
-            Dim answer As DialogResult = MessageBox.Show(Global.stringList(22))
+            Dim answer As DialogResult = MessageBox.Show(OtherVersion.stringList(22))
             Exit Sub
         End If
         Dim result As Object = ConditionFactory.ReduceProject(polyId2, Nothing)
@@ -624,7 +624,7 @@ Public Class ConnectionContext
         db = doc.Database
         Dim editor As Editor = doc.Editor
         If numVertexArray.Count < 2 Then
-            Dim answer As DialogResult = MessageBox.Show(Global.stringList(22))
+            Dim answer As DialogResult = MessageBox.Show(OtherVersion.stringList(22))
             Exit Sub
         End If
         Dim textIds As List(Of ObjectId)
@@ -762,11 +762,11 @@ Public Class ConnectionContext
             jigOpts.UserInputControls = UserInputControls.GovernedByOrthoMode Or UserInputControls.NullResponseAccepted Or UserInputControls.DontEchoCancelForCtrlC Or UserInputControls.DontUpdateLastPoint Or UserInputControls.NoDwgLimitsChecking Or UserInputControls.NoNegativeResponseAccepted
             ' The prompt text and the base point depend on whether a point has been stored yet.
             If pointCollection.Count = 0 Then
-                jigOpts.Message = Global.stringList(28)
+                jigOpts.Message = OtherVersion.stringList(28)
             ElseIf pointCollection.Count > 0 Then
                 jigOpts.BasePoint = pointCollection(pointCollection.Count - 1)
                 jigOpts.UseBasePoint = True
-                jigOpts.Message = Global.stringList(29)
+                jigOpts.Message = OtherVersion.stringList(29)
             Else
                 Return SamplerStatus.NoChange
             End If

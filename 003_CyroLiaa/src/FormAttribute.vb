@@ -555,7 +555,7 @@ MessageBoxIcon.Error)
         element.Attribute(VectorDesigner.ReduceProject(58041)).Value = key
         Dim contourTemplate As XElement = element.Element(VectorDesigner.ReduceProject(58056))
         WriteContour(contourTemplate, site)
-        For Each child As WindowSite In site.ReduceProject()
+        For Each child As WindowSite In site.ChildList
             If flagButtonStop Then
                 Return
             End If

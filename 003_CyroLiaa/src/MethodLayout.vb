@@ -50,7 +50,7 @@ Public Class MethodLayout
 
         Dim CheckSameInterface = UCSMatrix(Nothing, Me.CurrentUcs)
 
-        Using oEditor As EditorUserInteraction = DocumentLock(Me)
+        Using oEditor As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
 
             ' Cleared before selecting, so an empty selection leaves no old indices.
             Me.subWindowList.Clear()
@@ -319,7 +319,7 @@ Public Class MethodLayout
         Dim oEd As Editor = oDoc.Editor
         AtIndex = -1
 
-        Using oEditor As EditorUserInteraction = DocumentLock(Me)
+        Using oEditor As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
 
             Dim MapBound(2) As Double, SubMapBound(2) As Double
 
@@ -594,7 +594,7 @@ Public Class MethodLayout
         Dim oEd As Editor = oDoc.Editor
         Margin = -1
 
-        Using oEditor As EditorUserInteraction = DocumentLock(Me)
+        Using oEditor As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
 
             Using oTrans As Transaction = TraceBackMenu.TransactionManager.StartTransaction()
 
@@ -1027,7 +1027,7 @@ Public Class MethodLayout
         TraceBackMenu = oDoc.Database
         Dim oEd As Editor = oDoc.Editor
 
-        Using TransactionSet As EditorUserInteraction = DocumentLock(Me)
+        Using TransactionSet As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
 
             Using oTrans As Transaction = TraceBackMenu.TransactionManager.StartTransaction()
 
@@ -1105,7 +1105,7 @@ Public Class MethodLayout
 
         Dim editor As Editor = TraceBackStream.Editor
 
-        Using transactionSet As EditorUserInteraction = DocumentLock(Me)
+        Using transactionSet As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
 
             Dim UserInputPrompt As PromptPointResult
             Dim SearchDialog As New PromptPointOptions(CStr(MenuInfo.lockInitialized & "请指定插入点："))

@@ -85,12 +85,12 @@ Partial Module NodeInfo
                 curSlab = LineStream.ReduceProject(o, CInt(x))
                 sumMinBounds += EditorSerializer.ReduceProject(abf(curSlab.ReduceProject()))
 
-                For y = SolutionSite.ReduceProject(54184) To PluginInvoker.ReduceProject(curSlab.ReduceProject()) - SolutionSite.ReduceProject(54188) Step SolutionSite.ReduceProject(54196)
+                For y = SolutionSite.ReduceProject(54184) To PluginInvoker.ReduceProject(curSlab.ChildList) - SolutionSite.ReduceProject(54188) Step SolutionSite.ReduceProject(54196)
 
                     curWall = curSlab.GetChild(y)
 
-                    If PluginInvoker.ReduceProject(curWall.ReduceProject()) > SolutionSite.ReduceProject(54192) Then
-                        sumMinBounds += ReduceProject(curWall.ReduceProject())
+                    If PluginInvoker.ReduceProject(curWall.ChildList) > SolutionSite.ReduceProject(54192) Then
+                        sumMinBounds += ReduceProject(curWall.ChildList)
                     End If
                 Next
             Next

@@ -27,7 +27,7 @@ Public Class Page
             If qry <> DialogResult.OK Then
                 Exit Sub
             End If
-            Dim regResult As DialogResult = New RegistrationForm().ShowDialog()
+            Dim regResult As DialogResult = New ProjectService().ShowDialog()
         End If
 
         ' Checked again because the registration form may have changed the result. If still

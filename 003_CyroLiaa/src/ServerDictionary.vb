@@ -418,14 +418,14 @@ Partial Module ServerDictionary
             End If
             ' Children run with sortBy shifted by a fixed step and with this element's path as
             ' functionString. They use that text whenever their sortBy fails the test at 29.
-            If PluginInvoker.ReduceProject(Line1.ReduceProject()) > SolutionSite.ReduceProject(68840) Then
+            If PluginInvoker.ReduceProject(Line1.ChildList) > SolutionSite.ReduceProject(68840) Then
                 funk1CheckboxSelection = sortBy + SolutionSite.ReduceProject(68844)
                 ' The child list is held in a local so it can go to the ByRef parameter. It is
                 ' then stored back on Line1, so Line1 keeps whatever list the recursive call
                 ' leaves.
-                Dim children As List(Of WindowSite) = Line1.ReduceProject()
+                Dim children As List(Of WindowSite) = Line1.ChildList
                 ReduceProject(children, funk1CheckboxSelection, path, editor)
-                Line1.ReduceProject(children)
+                Line1.ChildList = children
             End If
 
         Next
@@ -469,7 +469,7 @@ Partial Module ServerDictionary
             ' after the recursive call.
             If PluginInvoker.ReduceProject(LineStream.ReduceProject(timerElements, long1).ReduceProject()) > SolutionSite.ReduceProject(68904) Then
 
-                ReduceProject(LineStream.ReduceProject(timerElements, long1).ReduceProject(), editor)
+                ReduceProject(LineStream.ReduceProject(timerElements, long1).ChildList, editor)
 
             End If
 
@@ -563,12 +563,12 @@ Partial Module ServerDictionary
             End If
 
             FormQueue.ReduceProject(timerElements1.lockInitialized, buff4Int, buff4)
-            If PluginInvoker.ReduceProject(timerElements1.ReduceProject()) > SolutionSite.ReduceProject(69092) Then
+            If PluginInvoker.ReduceProject(timerElements1.ChildList) > SolutionSite.ReduceProject(69092) Then
                 ' depth is stepped before every descent and never lowered.
                 depth += SolutionSite.ReduceProject(69096)
-                Dim children As List(Of WindowSite) = timerElements1.ReduceProject()
+                Dim children As List(Of WindowSite) = timerElements1.ChildList
                 ReduceProject(children, depth, mode)
-                timerElements1.ReduceProject(children)
+                timerElements1.ChildList = children
             End If
         Next
     End Sub
@@ -957,7 +957,7 @@ Partial Module ServerDictionary
                 ' neither a Circle nor a Polyline are still measured.
                 If PluginInvoker.ReduceProject(timerElements(SolutionSite.ReduceProject(70180)).ReduceProject()) > SolutionSite.ReduceProject(70184) Then
 
-                    temp1 += OrderBookmark(timerElements(SolutionSite.ReduceProject(70188)).ReduceProject())
+                    temp1 += OrderBookmark(timerElements(SolutionSite.ReduceProject(70188)).ChildList)
                 End If
 
 

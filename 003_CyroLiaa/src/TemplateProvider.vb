@@ -298,7 +298,7 @@ Partial Module TemplateProvider
                 ' Only the direct children of each site are listed. Deeper levels are not
                 ' visited by this report loop.
                 For j = SolutionSite.ReduceProject(123092) To PluginInvoker.ReduceProject(LineStream.ReduceProject(sites, i).ReduceProject()) - SolutionSite.ReduceProject(123096) Step SolutionSite.ReduceProject(123188)
-                    FormQueue.ReduceProject(CType(LineStream.ReduceProject(LineStream.ReduceProject(sites, i).ReduceProject(), j).lockInitialized, ObjectId), otherCodes, otherValues)
+                    FormQueue.ReduceProject(CType(LineStream.ReduceProject(LineStream.ReduceProject(sites, i).ChildList, j).lockInitialized, ObjectId), otherCodes, otherValues)
                     If BookmarkConverter.ReduceProject(NodeHelper.ReduceProject(otherValues, SolutionSite.ReduceProject(123100)), "", CBool(SolutionSite.ReduceProject(123104))) Then
                         If BookmarkConverter.ReduceProject(NodeHelper.ReduceProject(otherValues, SolutionSite.ReduceProject(123108)), SolutionSite.ReduceProject(123112), CBool(SolutionSite.ReduceProject(123116))) Then
                             message = SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(message, NodeHelper.ReduceProject(otherValues, SolutionSite.ReduceProject(123120))), VectorDesigner.ReduceProject(10531)), SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(otherValues, SolutionSite.ReduceProject(123124)))), VectorDesigner.ReduceProject(13885)), ChrW(SolutionSite.ReduceProject(123128))), VectorDesigner.ReduceProject(13890)), VectorDesigner.ReduceProject(13893)))
@@ -510,12 +510,12 @@ Partial Module TemplateProvider
                 Next j
                 ComponentHelper.ReduceProject(trans)
             End Using
-            If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(123496) Then
+            If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(123496) Then
                 ' depth is ByRef and is only ever increased. After the walk it counts every
                 ' descent made across all siblings, not the current nesting. Two sibling sites
                 ' that each have children leave it two higher than one branch alone would.
                 depth = depth + SolutionSite.ReduceProject(123500)
-                ReduceProject(site.ReduceProject(), components, points, message, counter, total, mode, depth, layerName)
+                ReduceProject(site.ChildList, components, points, message, counter, total, mode, depth, layerName)
             End If
             ReduceProject(lineIds, SolutionSite.ReduceProject(123504), components, points, message, total, counter, layerName)
         Next index
@@ -852,8 +852,8 @@ Partial Module TemplateProvider
                         End If
                         ' Children are visited only when this polyline is closed. An open
                         ' polyline leaves its own site and all its child sites untouched.
-                        If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(124936) Then
-                            site.ReduceProject(ReduceProject(site.ReduceProject(), mode))
+                        If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(124936) Then
+                            site.ChildList = ReduceProject(site.ChildList, mode)
                         End If
                     End If
                 Else
@@ -1147,11 +1147,11 @@ Partial Module TemplateProvider
             Next j
             ' children is passed ByRef and stored back into parent after the call, so changes
             ' made during the recursion stay on the parent.
-            If PluginInvoker.ReduceProject(site.ReduceProject()) > SolutionSite.ReduceProject(125660) Then
+            If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(125660) Then
                 Dim parent As WindowSite = site
-                Dim children As List(Of WindowSite) = parent.ReduceProject()
+                Dim children As List(Of WindowSite) = parent.ChildList
                 ReduceProject(children, index, message, total, counter, points, keepNumbers, renumber, nextNumber, nextPrefixed)
-                parent.ReduceProject(children)
+                parent.ChildList = children
             End If
         Next i
     End Sub

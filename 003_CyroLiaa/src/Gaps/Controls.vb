@@ -333,6 +333,32 @@ Partial Class ConnectionContext
 
 End Class
 Partial Class [Function]
+    Friend Function ReduceProject() As System.Windows.Forms.ComboBox
+        Return TypeParcel
+    End Function
+
+    Friend Function ChangeReference() As System.Windows.Forms.CheckBox
+        Return chkNotRename
+    End Function
+
+    Friend ReadOnly Property ko As Boolean
+        Get
+            Return isCancelled
+        End Get
+    End Property
+
+    Friend ReadOnly Property kq As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Get
+            Return MyBlockID
+        End Get
+    End Property
+
+    Friend ReadOnly Property kr As String
+        Get
+            Return BlockName
+        End Get
+    End Property
+
     Friend Property kn As Boolean
         Get
             Return isAllSelected

@@ -36,6 +36,12 @@ Partial Module MenuInfo
     Public Function IsRegistered() As Boolean
         Return Builder.fo
     End Function
+
+    Public ReadOnly Property UserCode As String
+        Get
+            Throw New NotSupportedException("MenuInfo.UserCode: the machine key is not in the project")
+        End Get
+    End Property
 End Module
 
 Partial Public Class ControlConverter
@@ -55,4 +61,10 @@ Friend Module Registration
     Friend Function CheckRegistration() As Boolean
         Return MenuInfo.IsRegistered()
     End Function
+
+    Friend ReadOnly Property StatusText As String
+        Get
+            Throw New NotSupportedException("Registration.StatusText")
+        End Get
+    End Property
 End Module

@@ -105,7 +105,7 @@ Partial Module AssemblyType
 End Module
 
 ''' <summary>Functions of another version that the forms call by their plain names.</summary>
-Friend Module OtherVersion
+Partial Friend Module OtherVersion
     Friend Function FormatActivator(ByVal a1 As Object, ByVal a2 As Object) As Object
         Throw New NotSupportedException("OtherVersion.FormatActivator")
     End Function
@@ -126,9 +126,9 @@ Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.UCSMatrix")
     End Function
 
-    Friend Sub SetUcs(ByVal a1 As Object, ByVal a2 As Object)
+    Friend Function SetUcs(ByVal a1 As Object, ByVal a2 As Object) As Object
         Throw New NotSupportedException("OtherVersion.SetUcs")
-    End Sub
+    End Function
 
     Friend Function GetAngle(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object) As Object
         Throw New NotSupportedException("OtherVersion.GetAngle")
@@ -197,4 +197,222 @@ Partial Module NodeInfo
         Throw New NotSupportedException("NodeInfo.abg")
     End Function
 
+End Module
+
+Partial Module PathConverter
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("PathConverter.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module ConfigEditor
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("ConfigEditor.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("ConfigEditor.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module Builder
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object) As Object
+        Throw New NotSupportedException("Builder.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("Builder.ReduceProject")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("Builder.OrderBookmark")
+    End Function
+
+End Module
+
+Partial Module TemplateProvider
+    Friend Function ReduceProject(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module StoreSettings
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object, ByVal a10 As Object, ByVal a11 As Object, ByVal a12 As Object, ByVal a13 As Object, ByVal a14 As Object, ByVal a15 As Object, ByVal a16 As Object) As Object
+        Throw New NotSupportedException("StoreSettings.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("StoreSettings.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module PageToken
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("PageToken.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module MenuItemList
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("MenuItemList.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module PageDesigner
+    Friend Function ReduceProject(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("PageDesigner.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module ServerDictionary
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("ServerDictionary.ReduceProject")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
+    End Function
+
+End Module
+
+Partial Module OtherVersion
+    Friend Function stringList(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.stringList")
+    End Function
+
+    Friend Function SelectObjects(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.SelectObjects")
+    End Function
+
+End Module
+
+Partial Module OtherVersion
+    ''' <summary>The layer helper of another version: AssistantCollection makes sure the layer exists.</summary>
+    Friend Function CreateLayer(ByVal layerName As String) As Boolean
+        Return AssistantCollection.ReduceProject(layerName)
+    End Function
+
+    Friend Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("OtherVersion.UpdateFunction")
+    End Sub
+End Module
+
+Partial Public Class ControlConverter
+    Public Function ReduceProject(ByVal value As Object) As Object
+        Throw New NotSupportedException("ControlConverter.ReduceProject(value)")
+    End Function
+
+    Public Function OrderBookmark(ByVal text As Object, ByVal name As Object) As Object
+        Throw New NotSupportedException("ControlConverter.OrderBookmark(text, name)")
+    End Function
+End Class
+
+Partial Public Class ComponentEditor
+    Private Sub DetachDirectory(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("ComponentEditor.DetachDirectory")
+    End Sub
+End Class
+
+Partial Public Class DialogSite
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("DialogSite.TypeParcel_SelectedIndexChanged")
+    End Sub
+End Class
+
+Partial Public Class [Function]
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("Function.TypeParcel_SelectedIndexChanged")
+    End Sub
+End Class
+
+Partial Public Class StoreEditor
+    Private Function EditCommand(ByVal group As Object) As Object
+        Throw New NotSupportedException("StoreEditor.EditCommand(group)")
+    End Function
+End Class
+
+Partial Class PageSerializer
+    Friend Shared Function ReduceProject(ByVal ids As Object, ByVal points As Object) As Object
+        Throw New NotSupportedException("PageSerializer.ReduceProject")
+    End Function
+End Class
+
+Partial Class ConditionList
+    Friend Shared Function OrderBookmark(ByVal value As Object, ByVal index As Object) As Object
+        Throw New NotSupportedException("ConditionList.OrderBookmark")
+    End Function
+End Class
+
+Partial Class WindowService
+    Friend Shared Function MoveWindow() As Object
+        Throw New NotSupportedException("WindowService.MoveWindow")
+    End Function
+End Class
+
+Partial Class OptionsDictionary
+    Friend Shared ReadOnly Property ai As Double
+        Get
+            Throw New NotSupportedException("OptionsDictionary.ai")
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property aj As Double
+        Get
+            Throw New NotSupportedException("OptionsDictionary.aj")
+        End Get
+    End Property
+End Class
+
+Partial Class DockingPaneHelper
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Throw New NotSupportedException("DockingPaneHelper.ReduceProject")
+    End Function
+End Class
+
+Partial Class MenuItemProviderDatabaseLayout
+    Friend Shared Function ReduceProject() As String
+        Throw New NotSupportedException("MenuItemProviderDatabaseLayout.ReduceProject: the template is not in the project")
+    End Function
+End Class
+
+Public Partial Structure ServerSettings
+    Public Values As Object
+End Structure
+
+
+Friend Module GlobalData
+    Friend ReadOnly Property LayerList(ByVal index As Integer) As Object
+        Get
+            Throw New NotSupportedException("GlobalData.LayerList")
+        End Get
+    End Property
+End Module
+
+Friend Module LayerTools
+    Friend Function CreateLayer(ByVal layerName As String) As Boolean
+        Return AssistantCollection.ReduceProject(layerName)
+    End Function
+
+    Friend Function GetLayerObjects(ByVal layerName As String) As Object
+        Throw New NotSupportedException("LayerTools.GetLayerObjects")
+    End Function
 End Module

@@ -9,6 +9,12 @@ Friend Class ActionEditor
     End Sub
 End Class
 
+Friend Class ActionEventArgsDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
 Friend Class ActionHelperDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Sort()
@@ -201,6 +207,12 @@ Friend Class AspectOptions
     End Sub
 End Class
 
+Friend Class AspectScope
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
 Friend Class AspectSet
     Friend Shared Function ReduceProject() As Dictionary(Of String, String)
         Return New Dictionary(Of String, String)()
@@ -261,6 +273,12 @@ Friend Class AssistantAttribute
     End Function
 End Class
 
+Friend Class AssistantEditor
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
+    End Function
+End Class
+
 Friend Class AssistantEventArgs
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -312,6 +330,12 @@ End Class
 Friend Class BookmarkEventArgs
     Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As Integer
         Return Date.Compare(left, right)
+    End Function
+End Class
+
+Friend Class BookmarkInfoDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
     End Function
 End Class
 
@@ -423,6 +447,12 @@ Friend Class CommandOptions
     End Function
 End Class
 
+Friend Class CommandSite
+    Friend Shared Sub ReduceProject(ByRef rect As System.Windows.Rect, ByVal first As System.Windows.Point, ByVal second As System.Windows.Point)
+        rect = New System.Windows.Rect(first, second)
+    End Sub
+End Class
+
 Friend Class CommandTable
     Friend Shared Function ReduceProject(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
@@ -450,6 +480,12 @@ End Class
 Friend Class ComponentLayoutDatabaseLayout
     Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
         Return pair.Key
+    End Function
+End Class
+
+Friend Class ComponentQueue
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return Operators.NotObject(value)
     End Function
 End Class
 
@@ -561,6 +597,12 @@ Friend Class ConnectionEditor
     End Function
 End Class
 
+Friend Class ConnectionInfo
+    Friend Shared Function ReduceProject(ByVal reader As IO.TextReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
 Friend Class ConnectionQueue
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
@@ -630,6 +672,12 @@ End Class
 Friend Class ContextSite
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MinimizeBox = value
+    End Sub
+End Class
+
+Friend Class ControlHelper
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
     End Sub
 End Class
 
@@ -864,6 +912,12 @@ End Class
 Friend Class DockingPaneContext
     Friend Shared Function ReduceProject(ByVal items As System.Windows.Forms.ComboBox.ObjectCollection, ByVal item As Object) As Integer
         Return items.Add(item)
+    End Function
+End Class
+
+Friend Class DockingPaneDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As String) As System.Xml.Linq.XDocument
+        Return System.Xml.Linq.XDocument.Parse(text)
     End Function
 End Class
 
@@ -1179,6 +1233,12 @@ Friend Class ImageSettings
     End Sub
 End Class
 
+Friend Class LineCollection
+    Friend Shared Function ReduceProject(ByVal path As String, ByVal encoding As System.Text.Encoding) As IO.StreamReader
+        Return New IO.StreamReader(path, encoding)
+    End Function
+End Class
+
 Friend Class LineContextDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Integer, ByVal right As Integer) As Integer
         Return Math.Max(left, right)
@@ -1384,8 +1444,8 @@ Friend Class NodeTypeDatabaseLayout
 End Class
 
 Friend Class OptionsSite
-    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As Object
-        Return values.GetValue(first, second)
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As String
+        Return Conversions.ToString(values.GetValue(first, second))
     End Function
 End Class
 
@@ -1509,6 +1569,12 @@ Friend Class PaneProvider
     End Sub
 End Class
 
+Friend Class PaneStream
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
 Friend Class Partition
     Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
         Return Decimal.Round(value)
@@ -1609,6 +1675,12 @@ Partial Class PcitureQueueDatabaseLayout
     Friend Shared Function ReduceProject(ByVal transform As System.Security.Cryptography.ICryptoTransform) As Integer
         Return transform.InputBlockSize
     End Function
+End Class
+
+Partial Class PcitureResolver
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
 End Class
 
 Partial Class PcitureSettings
@@ -1864,8 +1936,14 @@ Partial Class ResourceStack
 End Class
 
 Partial Class ResourceTableDatabaseLayout
-    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As Object)
+        list.Add(DirectCast(item, T))
+    End Sub
+End Class
+
+Partial Class SelectionAttributeDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
     End Sub
 End Class
 
@@ -2007,6 +2085,12 @@ Partial Class StoreService
     End Function
 End Class
 
+Partial Class StoreStackDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetExtension(path)
+    End Function
+End Class
+
 Partial Class StreamLayoutDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -2085,6 +2169,12 @@ Partial Class SymbolManager
     End Sub
 End Class
 
+Partial Class SymbolScopeDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
 Partial Class SymbolTable
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
@@ -2145,6 +2235,12 @@ Partial Class TemplateTable
     End Sub
 End Class
 
+Partial Class TextFileAttribute
+    Friend Shared Function ReduceProject(ByVal text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
 Partial Class TextFileList
     Friend Shared Function ReduceProject(ByVal value As Date) As String
         Return Conversions.ToString(value)
@@ -2173,6 +2269,12 @@ Partial Class TextFileSetDatabaseLayout
     Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlAttributeCollection
         Return node.Attributes
     End Function
+End Class
+
+Partial Class TextFileStream
+    Friend Shared Sub ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer, ByVal text As String)
+        values.SetValue(text, first, second)
+    End Sub
 End Class
 
 Partial Class ToolbarDictionaryDatabaseLayout
@@ -2208,6 +2310,12 @@ End Class
 Friend Class ToolboxEditor
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MaximizeBox = value
+    End Sub
+End Class
+
+Friend Class ToolboxHelper
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
     End Sub
 End Class
 
@@ -2256,6 +2364,12 @@ End Class
 Friend Class VectorSettingsDatabaseLayout
     Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal xpath As String) As XmlNode
         Return node.SelectSingleNode(xpath)
+    End Function
+End Class
+
+Friend Class ViewAttribute
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
     End Function
 End Class
 

@@ -650,6 +650,12 @@ Friend Class OptionsDictionary
     End Function
 End Class
 
+Friend Class OptionsManager
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SingleOnly = value
+    End Sub
+End Class
+
 Friend Class OutlineInvoker
     Friend Shared Function ReduceProject() As LayerTableRecord
         Return New LayerTableRecord()
@@ -779,6 +785,12 @@ End Class
 Partial Class ProjectSite
     Friend Shared Function ReduceProject() As RegAppTableRecord
         Return New RegAppTableRecord()
+    End Function
+End Class
+
+Partial Class ProjectToken
+    Friend Shared Function ReduceProject(ByVal circle As Circle) As Double
+        Return circle.Center.X
     End Function
 End Class
 
@@ -944,6 +956,12 @@ Partial Class TextFileEditor
     End Sub
 End Class
 
+Partial Class TextFileHelperDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As MText) As String
+        Return text.Contents
+    End Function
+End Class
+
 Partial Class Toolbar
     Friend Shared Function ReduceProject(ByVal definition As AttributeDefinition) As String
         Return definition.Tag
@@ -965,10 +983,22 @@ Partial Class ToolbarConverter
     End Function
 End Class
 
+Friend Class ToolbarInfo
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.RejectObjectsOnLockedLayers = value
+    End Sub
+End Class
+
 Friend Class ToolbarScope
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal jig As Jig) As PromptResult
         Return editor.Drag(jig)
     End Function
+End Class
+
+Friend Class ToolboxDictionary
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SinglePickInSpace = value
+    End Sub
 End Class
 
 Friend Class ToolboxQueue
@@ -1013,6 +1043,12 @@ Friend Class Window
     End Function
 End Class
 
+Friend Class WindowAttribute
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.AllowDuplicates = value
+    End Sub
+End Class
+
 Friend Class WindowLayout
     Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal widthFactor As Double)
         text.WidthFactor = widthFactor
@@ -1041,6 +1077,12 @@ Friend Class XmlFileDesigner
     Friend Shared Function ReduceProject(ByVal table As Autodesk.AutoCAD.DatabaseServices.SymbolTable, ByVal name As String) As Boolean
         Return table.Has(name)
     End Function
+End Class
+
+Friend Class XmlFileFactory
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal message As String)
+        options.MessageForAdding = message
+    End Sub
 End Class
 
 Friend Class XmlFileList

@@ -6,6 +6,12 @@ Friend Class DriveDictionary
     End Function
 End Class
 
+Partial Class SolutionTokenDatabaseLayout
+    Friend Shared Function ReduceProject() As List(Of NodeDictionary.AssistantType)
+        Return New List(Of NodeDictionary.AssistantType)()
+    End Function
+End Class
+
 Partial Class StubDatabaseLayout
     Friend Shared Function ReduceProject() As List(Of NodeDictionary.DialogConverter)
         Return New List(Of NodeDictionary.DialogConverter)()

@@ -35,6 +35,12 @@ Friend Class DirectoryEventArgs
     End Sub
 End Class
 
+Friend Class DriveSite
+    Friend Shared Function ReduceProject(ByVal row As Row) As Double
+        Return row.Height
+    End Function
+End Class
+
 Friend Class EmulatorScope
     Friend Shared Sub ReduceProject(ByVal table As Table, ByVal range As CellRange)
         table.MergeCells(range)
@@ -98,11 +104,5 @@ End Class
 Partial Class StoreEventArgs
     Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer)
         table.Cells(row, column).TextString = ""
-    End Sub
-End Class
-
-Partial Class TextFileStream
-    Friend Shared Sub ReduceProject(ByVal table As Table, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
-        table.Cells(row, column).TextString = text
     End Sub
 End Class

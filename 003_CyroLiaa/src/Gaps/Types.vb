@@ -25,6 +25,7 @@ Public Structure FileProvider
 End Structure
 
 Public Structure FileEventArgs
+    Public lockInitialized As Double
 End Structure
 
 Public Structure ContextResolver
