@@ -77,7 +77,7 @@ Public Class MethodLayout
 
             Dim WindowLayer As String = CStr(Builder.fp(0))
 
-            Dim isLayerExists As Boolean = CreateLayer(WindowLayer)
+            Dim isLayerExists As Boolean = OtherVersion.CreateLayer(WindowLayer)
 
             Builder.acm()
 

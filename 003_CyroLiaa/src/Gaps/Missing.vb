@@ -218,6 +218,10 @@ Partial Module ConfigEditor
 End Module
 
 Partial Module Builder
+    Friend Function ReduceProject(ByVal matches As List(Of FileProvider), ByVal match As FileProvider) As List(Of FileProvider)
+        Throw New NotSupportedException("Builder.ReduceProject(matches, match)")
+    End Function
+
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object) As Object
         Throw New NotSupportedException("Builder.ReduceProject")
     End Function
@@ -258,12 +262,6 @@ Partial Module StoreSettings
 
 End Module
 
-Partial Module PageToken
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("PageToken.ReduceProject")
-    End Function
-
-End Module
 
 Partial Module MenuItemList
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
