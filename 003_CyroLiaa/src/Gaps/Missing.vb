@@ -150,9 +150,6 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.Params")
     End Function
 
-    Friend Function SelectObjects(ByVal a1 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.SelectObjects")
-    End Function
 
     Friend Function CheckZone(ByVal a1 As Object) As Object
         Throw New NotSupportedException("OtherVersion.CheckZone")
@@ -297,9 +294,6 @@ Partial Module OtherVersion
         Throw New NotSupportedException("OtherVersion.stringList")
     End Function
 
-    Friend Function SelectObjects(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.SelectObjects")
-    End Function
 
 End Module
 
@@ -414,3 +408,48 @@ Friend Module LayerTools
         Throw New NotSupportedException("LayerTools.GetLayerObjects")
     End Function
 End Module
+
+Partial Module AssemblySettings
+    Friend Function ReduceProject(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("AssemblySettings.ReduceProject(points)")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("AssemblySettings.ReduceProject(values, value)")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("AssemblySettings.ReduceProject(data, layer, numbers, number, oldNumbers)")
+    End Function
+End Module
+
+Partial Public Class PartitionEditor
+    Private Function NavigateLine(ByVal fileName As String, ByVal folder As String) As List(Of Object)
+        Throw New NotSupportedException("PartitionEditor.NavigateLine(file, folder)")
+    End Function
+
+    Private Sub DetachPage(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("PartitionEditor.DetachPage")
+    End Sub
+
+    Private Function SelectObjects(ByVal ids As Object) As Object
+        Throw New NotSupportedException("PartitionEditor.SelectObjects")
+    End Function
+End Class
+
+Namespace Global.World
+    ''' <summary>The state module of another version that PartitionEditor imports (World).</summary>
+    Friend Module WorldState
+        Friend NumberingMode As Integer
+        Friend FormLoaded As Boolean
+        Friend SelectedIds As New List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Friend CurrentParam As Object
+        Friend NumberHint As String = ""
+
+        Friend ReadOnly Property Params(ByVal index As Integer) As Object
+            Get
+                Throw New NotSupportedException("World.Params")
+            End Get
+        End Property
+    End Module
+End Namespace
