@@ -453,3 +453,67 @@ Namespace Global.World
         End Property
     End Module
 End Namespace
+
+Friend Module BlockHistory
+    Friend ReadOnly Property Names(ByVal index As Integer) As Object
+        Get
+            Throw New NotSupportedException("BlockHistory.Names")
+        End Get
+    End Property
+
+    Friend Sub CheckName(ByVal name As String)
+        Throw New NotSupportedException("BlockHistory.CheckName")
+    End Sub
+End Module
+
+Friend Module RegionAnalysis
+    Friend Function GetDrawingRect() As System.Windows.Rect
+        Throw New NotSupportedException("RegionAnalysis.GetDrawingRect")
+    End Function
+
+    Friend Function UserSelectRegionDWG(ByVal editor As Object) As Autodesk.AutoCAD.EditorInput.PromptSelectionResult
+        Throw New NotSupportedException("RegionAnalysis.UserSelectRegionDWG")
+    End Function
+End Module
+
+Partial Module StoreSettings
+    Friend Function ReduceProject(ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)) As List(Of BitmapStack)
+        Throw New NotSupportedException("StoreSettings.ReduceProject(ids)")
+    End Function
+
+    Friend Function OrderBookmark(ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)) As List(Of BitmapStack)
+        Throw New NotSupportedException("StoreSettings.OrderBookmark(ids)")
+    End Function
+
+    Friend Function ReduceProject(ByVal prefix As String, ByVal items As List(Of BitmapStack)) As List(Of Object)
+        Throw New NotSupportedException("StoreSettings.ReduceProject(prefix, items)")
+    End Function
+
+    Friend Function OrderBookmark(ByVal prefix As String, ByVal items As List(Of BitmapStack)) As List(Of Object)
+        Throw New NotSupportedException("StoreSettings.OrderBookmark(prefix, items)")
+    End Function
+
+    Friend Function UnregisterProject(ByVal prefix As String, ByVal items As List(Of BitmapStack)) As List(Of Object)
+        Throw New NotSupportedException("StoreSettings.UnregisterProject(prefix, items)")
+    End Function
+
+    Friend Function UnregisterProject(ByVal prefix As String, ByVal items As List(Of BitmapStack), ByVal groupName As String) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("StoreSettings.UnregisterProject(prefix, items, group)")
+    End Function
+
+    Friend Function DisposeAspect(ByVal prefix As String, ByVal items As List(Of BitmapStack), ByVal groupName As String) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("StoreSettings.DisposeAspect(prefix, items, group)")
+    End Function
+End Module
+
+Friend Class TreeNodeSerializer
+    Friend Shared Function ReduceProject() As Object
+        Throw New NotSupportedException("TreeNodeSerializer.ReduceProject")
+    End Function
+End Class
+
+Friend Class DeviceInfo
+    Friend Shared Sub ReduceProject(ByVal value As Object)
+        Throw New NotSupportedException("DeviceInfo.ReduceProject")
+    End Sub
+End Class

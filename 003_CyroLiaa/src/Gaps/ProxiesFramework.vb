@@ -352,7 +352,7 @@ Friend Class BookmarkLayout
 End Class
 
 Friend Class BookmarkLoader
-    Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Char
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Object
         Return text.Chars(index)
     End Function
 End Class
@@ -657,6 +657,12 @@ Friend Class ContextEventArgsDatabaseLayout
     End Function
 End Class
 
+Friend Class ContextHelperDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.ParentNode
+    End Function
+End Class
+
 Friend Class ContextLayoutDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Reverse()
@@ -672,6 +678,12 @@ End Class
 Friend Class ContextSite
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MinimizeBox = value
+    End Sub
+End Class
+
+Friend Class ControlFactory
+    Friend Shared Sub ReduceProject(ByVal source As Array, ByVal sourceOffset As Integer, ByVal destination As Array, ByVal destinationOffset As Integer, ByVal count As Integer)
+        Buffer.BlockCopy(source, sourceOffset, destination, destinationOffset, count)
     End Sub
 End Class
 
@@ -954,6 +966,12 @@ End Class
 Friend Class DomainManager
     Friend Shared Function ReduceProject(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
         Return Operators.CompareString(left, right, textCompare)
+    End Function
+End Class
+
+Friend Class DomainTable
+    Friend Shared Function ReduceProject(ByVal type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
     End Function
 End Class
 
@@ -1461,6 +1479,12 @@ Friend Class OutlineEditorDatabaseLayout
     End Sub
 End Class
 
+Friend Class OutlineEventArgs
+    Friend Shared Sub ReduceProject(ByVal zip As Ionic.Zip.ZipInputStream, ByVal encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
+    End Sub
+End Class
+
 Friend Class OutlineHelperDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
         Return list.FindLastIndex(match)
@@ -1699,6 +1723,12 @@ Partial Class PluginDictionary
     Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
         stream.Write(buffer, offset, count)
     End Sub
+End Class
+
+Partial Class PluginEditor
+    Friend Shared Function ReduceProject() As Dictionary(Of String, List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))
+        Return New Dictionary(Of String, List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))()
+    End Function
 End Class
 
 Partial Class PluginInvoker
@@ -2169,6 +2199,12 @@ Partial Class SymbolManager
     End Sub
 End Class
 
+Partial Class SymbolOptions
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
 Partial Class SymbolScopeDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
         Return enumerator.MoveNext()
@@ -2313,10 +2349,22 @@ Friend Class ToolboxEditor
     End Sub
 End Class
 
+Friend Class ToolboxFactory
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As String
+        Return node.LocalName
+    End Function
+End Class
+
 Friend Class ToolboxHelper
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Clear()
     End Sub
+End Class
+
+Friend Class ToolboxResolver
+    Friend Shared Function ReduceProject(ByVal text As String) As String
+        Return text.ToLower()
+    End Function
 End Class
 
 Friend Class ToolboxStack
@@ -2362,8 +2410,8 @@ Friend Class VectorProvider
 End Class
 
 Friend Class VectorSettingsDatabaseLayout
-    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal xpath As String) As XmlNode
-        Return node.SelectSingleNode(xpath)
+    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal name As String) As XmlAttribute
+        Return node.Attributes(name)
     End Function
 End Class
 
@@ -2374,8 +2422,8 @@ Friend Class ViewAttribute
 End Class
 
 Friend Class ViewCollectionDatabaseLayout
-    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
-        Return node.FirstChild
+    Friend Shared Function ReduceProject(ByVal attribute As XmlAttribute) As String
+        Return attribute.Value
     End Function
 End Class
 
