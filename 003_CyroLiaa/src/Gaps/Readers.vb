@@ -42,7 +42,7 @@ Friend Class VectorDesigner
     End Sub
 
     Friend Shared Function ReduceProject(ByVal offset As Int32) As String
-        Return OptionsInfo.ReadString(lockInitialized, offset)
+        Return TableText.ReadString(lockInitialized, offset)
     End Function
 End Class
 
@@ -54,15 +54,15 @@ Friend Module OptionsInfo
     Private ReadOnly lockInitialized As Byte() = AssistantProvider.ReduceProject(CType(0, SByte), GetType(OptionsInfo).Assembly.GetManifestResourceStream(NameOf(OptionsInfo)))
 
     Friend Function zr(ByVal offset As Int32, ByVal flag As Boolean) As String
-        Return ReadString(lockInitialized, offset)
+        Return TableText.ReadString(lockInitialized, offset)
     End Function
 
     Friend Function zs(ByVal offset As Int32, ByVal flag As Boolean) As String
-        Return ReadString(lockInitialized, offset)
+        Return TableText.ReadString(lockInitialized, offset)
     End Function
 
     Friend Function ReadText(ByVal offset As Int32, ByVal flag As Boolean) As String
-        Return ReadString(lockInitialized, offset)
+        Return TableText.ReadString(lockInitialized, offset)
     End Function
 
     ''' <summary>Takes the value its callers read and keeps nothing.</summary>
@@ -76,7 +76,10 @@ Friend Module OptionsInfo
     Friend Function EnableBookmark(ByVal offset As Int32, Optional ByVal flag As Boolean = False) As Boolean
         Return BitConverter.ToInt32(lockInitialized, offset) <> 0
     End Function
+End Module
 
+''' <summary>The string layout of the tables, shared by the string readers; it holds no state.</summary>
+Friend Module TableText
     ''' <summary>Reads a length-prefixed UTF-8 string at offset, as 001's OutlineProvider does.</summary>
     Friend Function ReadString(ByVal table As Byte(), ByVal offset As Int32) As String
         Dim length As Int32 = 0
