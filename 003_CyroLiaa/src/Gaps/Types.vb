@@ -25,6 +25,7 @@ Public Structure FileProvider
 End Structure
 
 Public Structure FileEventArgs
+    Public lockInitialized As Double
 End Structure
 
 Public Structure ContextResolver
@@ -36,7 +37,9 @@ End Class
 Public Structure Memory
 End Structure
 
+''' <summary>A vertex record sorted by its first value.</summary>
 Public Structure AssistantSettings
+    Public lockInitialized As Double
 End Structure
 
 Partial Public Class ControlConverter

@@ -1,0 +1,519 @@
+' Members that the files call and that no file of this version holds (functions of another version, or
+' overloads that are missing): each throws NotSupportedException naming itself. The README lists them.
+
+Partial Module ToolboxAttribute
+    Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
+    End Sub
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
+    End Function
+
+    Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
+    End Sub
+
+    Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
+    End Sub
+
+    Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
+    End Sub
+
+    Friend Sub OrderBookmark(ByVal a1 As Object, ByVal a2 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.OrderBookmark")
+    End Sub
+
+    Friend Sub UnregisterProject(ByVal a1 As Object, ByVal a2 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.UnregisterProject")
+    End Sub
+
+    Friend Sub DisposeAspect(ByVal a1 As Object, ByVal a2 As Object)
+        Throw New NotSupportedException("ToolboxAttribute.DisposeAspect")
+    End Sub
+
+End Module
+
+Partial Module ConditionFactory
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("ConditionFactory.ReduceProject")
+    End Function
+
+    Friend Function SelectAll(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("ConditionFactory.SelectAll")
+    End Function
+
+End Module
+
+Partial Module MenuItemList
+    Friend Function SelectObjects(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("MenuItemList.SelectObjects")
+    End Function
+
+End Module
+
+Partial Module TemplateProvider
+    Friend Function GetValues(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.GetValues")
+    End Function
+
+    Friend Function GetValues(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.GetValues")
+    End Function
+
+    Friend Function SelectByValue(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.SelectByValue")
+    End Function
+
+    Friend Function SelectByValue(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.SelectByValue")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.OrderBookmark")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.OrderBookmark")
+    End Function
+
+End Module
+
+Partial Module AssemblyType
+    Friend Function adk(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("AssemblyType.adk")
+    End Function
+
+End Module
+
+''' <summary>Functions of another version that the forms call by their plain names.</summary>
+Partial Friend Module OtherVersion
+    Friend Function FormatActivator(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.FormatActivator")
+    End Function
+
+    Friend Function BitmapHelper(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.BitmapHelper")
+    End Function
+
+    Friend Function GetAttributesFromFile(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetAttributesFromFile")
+    End Function
+
+    Friend Function GetAttributesFromDb(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetAttributesFromDb")
+    End Function
+
+    Friend Function UCSMatrix(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.UCSMatrix")
+    End Function
+
+    Friend Function SetUcs(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.SetUcs")
+    End Function
+
+    Friend Function GetAngle(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetAngle")
+    End Function
+
+    Friend Function GetWindowPointList(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetWindowPointList")
+    End Function
+
+    Friend Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.UpdateFunction")
+    End Function
+
+    Friend Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.UpdateFunction")
+    End Function
+
+    Friend Function Params(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.Params")
+    End Function
+
+
+    Friend Function CheckZone(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.CheckZone")
+    End Function
+
+    Friend Function IsAreaLocked(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.IsAreaLocked")
+    End Function
+
+    Friend Function GetParcelBlockIds(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetParcelBlockIds")
+    End Function
+
+    Friend Function GetParcelBlockIds(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetParcelBlockIds")
+    End Function
+
+    Friend Function AreaLayers(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.AreaLayers")
+    End Function
+
+    Friend Function IsAreaRenamed(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.IsAreaRenamed")
+    End Function
+
+    Friend Function HasParcelAreas(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.HasParcelAreas")
+    End Function
+
+    Friend Function GetParcelValues(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetParcelValues")
+    End Function
+
+    Friend Function GetParcelValues(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.GetParcelValues")
+    End Function
+
+End Module
+
+Partial Module NodeInfo
+    Friend Function abg(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("NodeInfo.abg")
+    End Function
+
+End Module
+
+Partial Module PathConverter
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("PathConverter.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module ConfigEditor
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("ConfigEditor.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("ConfigEditor.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module Builder
+    Friend Function ReduceProject(ByVal matches As List(Of FileProvider), ByVal match As FileProvider) As List(Of FileProvider)
+        Throw New NotSupportedException("Builder.ReduceProject(matches, match)")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object) As Object
+        Throw New NotSupportedException("Builder.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("Builder.ReduceProject")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("Builder.OrderBookmark")
+    End Function
+
+End Module
+
+Partial Module TemplateProvider
+    Friend Function ReduceProject(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("TemplateProvider.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module StoreSettings
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object, ByVal a10 As Object, ByVal a11 As Object, ByVal a12 As Object, ByVal a13 As Object, ByVal a14 As Object, ByVal a15 As Object, ByVal a16 As Object) As Object
+        Throw New NotSupportedException("StoreSettings.ReduceProject")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
+        Throw New NotSupportedException("StoreSettings.ReduceProject")
+    End Function
+
+End Module
+
+
+Partial Module MenuItemList
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("MenuItemList.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module PageDesigner
+    Friend Function ReduceProject(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("PageDesigner.ReduceProject")
+    End Function
+
+End Module
+
+Partial Module ServerDictionary
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+        Throw New NotSupportedException("ServerDictionary.ReduceProject")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
+    End Function
+
+    Friend Function OrderBookmark(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
+    End Function
+
+End Module
+
+Partial Module OtherVersion
+    Friend Function stringList(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("OtherVersion.stringList")
+    End Function
+
+
+End Module
+
+Partial Module OtherVersion
+    ''' <summary>The layer helper of another version: AssistantCollection makes sure the layer exists.</summary>
+    Friend Function CreateLayer(ByVal layerName As String) As Boolean
+        Return AssistantCollection.ReduceProject(layerName)
+    End Function
+
+    Friend Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("OtherVersion.UpdateFunction")
+    End Sub
+End Module
+
+Partial Public Class ControlConverter
+    Public Function ReduceProject(ByVal value As Object) As Object
+        Throw New NotSupportedException("ControlConverter.ReduceProject(value)")
+    End Function
+
+    Public Function OrderBookmark(ByVal text As Object, ByVal name As Object) As Object
+        Throw New NotSupportedException("ControlConverter.OrderBookmark(text, name)")
+    End Function
+End Class
+
+Partial Public Class ComponentEditor
+    Private Sub DetachDirectory(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("ComponentEditor.DetachDirectory")
+    End Sub
+End Class
+
+Partial Public Class DialogSite
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("DialogSite.TypeParcel_SelectedIndexChanged")
+    End Sub
+End Class
+
+Partial Public Class [Function]
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("Function.TypeParcel_SelectedIndexChanged")
+    End Sub
+End Class
+
+Partial Public Class StoreEditor
+    Private Function EditCommand(ByVal group As Object) As Object
+        Throw New NotSupportedException("StoreEditor.EditCommand(group)")
+    End Function
+End Class
+
+Partial Class PageSerializer
+    Friend Shared Function ReduceProject(ByVal ids As Object, ByVal points As Object) As Object
+        Throw New NotSupportedException("PageSerializer.ReduceProject")
+    End Function
+End Class
+
+Partial Class ConditionList
+    Friend Shared Function OrderBookmark(ByVal value As Object, ByVal index As Object) As Object
+        Throw New NotSupportedException("ConditionList.OrderBookmark")
+    End Function
+End Class
+
+Partial Class WindowService
+    Friend Shared Function MoveWindow() As Object
+        Throw New NotSupportedException("WindowService.MoveWindow")
+    End Function
+End Class
+
+Partial Class OptionsDictionary
+    Friend Shared ReadOnly Property ai As Double
+        Get
+            Throw New NotSupportedException("OptionsDictionary.ai")
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property aj As Double
+        Get
+            Throw New NotSupportedException("OptionsDictionary.aj")
+        End Get
+    End Property
+End Class
+
+Partial Class DockingPaneHelper
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Throw New NotSupportedException("DockingPaneHelper.ReduceProject")
+    End Function
+End Class
+
+Partial Class MenuItemProviderDatabaseLayout
+    Friend Shared Function ReduceProject() As String
+        Throw New NotSupportedException("MenuItemProviderDatabaseLayout.ReduceProject: the template is not in the project")
+    End Function
+End Class
+
+Public Partial Structure ServerSettings
+    Public Values As Object
+End Structure
+
+
+Friend Module GlobalData
+    Friend ReadOnly Property LayerList(ByVal index As Integer) As Object
+        Get
+            Throw New NotSupportedException("GlobalData.LayerList")
+        End Get
+    End Property
+End Module
+
+Friend Module LayerTools
+    Friend Function CreateLayer(ByVal layerName As String) As Boolean
+        Return AssistantCollection.ReduceProject(layerName)
+    End Function
+
+    Friend Function GetLayerObjects(ByVal layerName As String) As Object
+        Throw New NotSupportedException("LayerTools.GetLayerObjects")
+    End Function
+End Module
+
+Partial Module AssemblySettings
+    Friend Function ReduceProject(ByVal a1 As Object) As Object
+        Throw New NotSupportedException("AssemblySettings.ReduceProject(points)")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
+        Throw New NotSupportedException("AssemblySettings.ReduceProject(values, value)")
+    End Function
+
+    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("AssemblySettings.ReduceProject(data, layer, numbers, number, oldNumbers)")
+    End Function
+End Module
+
+Partial Public Class PartitionEditor
+    Private Function NavigateLine(ByVal fileName As String, ByVal folder As String) As List(Of Object)
+        Throw New NotSupportedException("PartitionEditor.NavigateLine(file, folder)")
+    End Function
+
+    Private Sub DetachPage(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("PartitionEditor.DetachPage")
+    End Sub
+
+    Private Function SelectObjects(ByVal ids As Object) As Object
+        Throw New NotSupportedException("PartitionEditor.SelectObjects")
+    End Function
+End Class
+
+Namespace Global.World
+    ''' <summary>The state module of another version that PartitionEditor imports (World).</summary>
+    Friend Module WorldState
+        Friend NumberingMode As Integer
+        Friend FormLoaded As Boolean
+        Friend SelectedIds As New List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Friend CurrentParam As Object
+        Friend NumberHint As String = ""
+
+        Friend ReadOnly Property Params(ByVal index As Integer) As Object
+            Get
+                Throw New NotSupportedException("World.Params")
+            End Get
+        End Property
+    End Module
+End Namespace
+
+Friend Module BlockHistory
+    Friend ReadOnly Property Names(ByVal index As Integer) As Object
+        Get
+            Throw New NotSupportedException("BlockHistory.Names")
+        End Get
+    End Property
+
+    Friend Sub CheckName(ByVal name As String)
+        Throw New NotSupportedException("BlockHistory.CheckName")
+    End Sub
+End Module
+
+Friend Module RegionAnalysis
+    Friend Function GetDrawingRect() As System.Windows.Rect
+        Throw New NotSupportedException("RegionAnalysis.GetDrawingRect")
+    End Function
+
+    Friend Function UserSelectRegionDWG(ByVal editor As Object) As Autodesk.AutoCAD.EditorInput.PromptSelectionResult
+        Throw New NotSupportedException("RegionAnalysis.UserSelectRegionDWG")
+    End Function
+End Module
+
+Partial Module StoreSettings
+    Friend Function ReduceProject(ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)) As List(Of BitmapStack)
+        Throw New NotSupportedException("StoreSettings.ReduceProject(ids)")
+    End Function
+
+    Friend Function OrderBookmark(ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)) As List(Of BitmapStack)
+        Throw New NotSupportedException("StoreSettings.OrderBookmark(ids)")
+    End Function
+
+    Friend Function ReduceProject(ByVal prefix As String, ByVal items As List(Of BitmapStack)) As List(Of Object)
+        Throw New NotSupportedException("StoreSettings.ReduceProject(prefix, items)")
+    End Function
+
+    Friend Function OrderBookmark(ByVal prefix As String, ByVal items As List(Of BitmapStack)) As List(Of Object)
+        Throw New NotSupportedException("StoreSettings.OrderBookmark(prefix, items)")
+    End Function
+
+    Friend Function UnregisterProject(ByVal prefix As String, ByVal items As List(Of BitmapStack)) As List(Of Object)
+        Throw New NotSupportedException("StoreSettings.UnregisterProject(prefix, items)")
+    End Function
+
+    Friend Function UnregisterProject(ByVal prefix As String, ByVal items As List(Of BitmapStack), ByVal groupName As String) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("StoreSettings.UnregisterProject(prefix, items, group)")
+    End Function
+
+    Friend Function DisposeAspect(ByVal prefix As String, ByVal items As List(Of BitmapStack), ByVal groupName As String) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("StoreSettings.DisposeAspect(prefix, items, group)")
+    End Function
+End Module
+
+Friend Class TreeNodeSerializer
+    Friend Shared Function ReduceProject() As Object
+        Throw New NotSupportedException("TreeNodeSerializer.ReduceProject")
+    End Function
+End Class
+
+Friend Class DeviceInfo
+    Friend Shared Sub ReduceProject(ByVal value As Object)
+        Throw New NotSupportedException("DeviceInfo.ReduceProject")
+    End Sub
+End Class
