@@ -1502,7 +1502,7 @@ Module DiskScope
     ''' keeping the prefix. Example: with startNumber 5, prefixed 4, 5, 6 become 4, 6, 7, which
     ''' frees 5. Each point is raised once, so the list order does not matter.
     ''' </summary>
-    Friend Sub ShiftIntroNumbers(ByRef listPoints As List(Of MyPoint3d), ByVal pointType As Integer, ByVal startNumber As Long)
+    Friend Sub ShiftIntroNumbers(ByRef listPoints As List(Of MyPoint3d), ByVal startNumber As Long, ByVal pointType As Integer)
         Dim MyPoint3dPage As MyPoint3d
         If listPoints.Count <> 0 Then
             For i As Integer = 0 To listPoints.Count - 1

@@ -2014,7 +2014,7 @@ Namespace CyroLia.c
                                         ' old number.
                                         If cf.Val(existingPoint.number) = 0 Then
                                             If cf.IsExistNewBlock(points, nextNewNumber) Then
-                                                DiskScope.ShiftIntroNumbers(points, pointType, nextNewNumber)
+                                                DiskScope.ShiftIntroNumbers(points, nextNewNumber, pointType)
                                             End If
 
                                             existingPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2094,7 +2094,7 @@ Namespace CyroLia.c
 
                             If ViewStack.xk(renamedPoint.number) = 0 Then
                                 If cf.IsExistNewBlock(points, nextNewNumber) Then
-                                    DiskScope.ShiftIntroNumbers(points, pointType, nextNewNumber)
+                                    DiskScope.ShiftIntroNumbers(points, nextNewNumber, pointType)
                                 End If
 
                                 renamedPoint.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
@@ -2121,7 +2121,7 @@ Namespace CyroLia.c
 
                         If ct = True Then
                             If cf.IsExistNewBlock(points, nextNewNumber) Then
-                                DiskScope.ShiftIntroNumbers(points, pointType, nextNewNumber)
+                                DiskScope.ShiftIntroNumbers(points, nextNewNumber, pointType)
                             End If
                             vertex.number = SolutionStream.BatchBuildCommand(3104) + nextNewNumber.ToString
                             data.Add(SolutionStream.BatchBuildCommand(9119), pointType)
