@@ -161,5 +161,75 @@ Namespace Part004
             Assert.Equal(5.0, dist(P(13, 4)))
             Assert.Equal(5.0, dist(P(-3, -4)))
         End Sub
+
+        ''' <summary>ViewLoader (cj.PovAngle/DirAngle): the angle at each vertex of a contour, read for the coordinate tables.</summary>
+        <Fact>
+        Public Sub EveryCornerOfASquareGetsTheSameAngleOnTheSameSide()
+            SetLicensed(True)
+            Try
+                Dim loader = Asm.GetType("CyroLia.c.ViewLoader", True)
+                Dim dbl = GetType(Double)
+                Dim corner = Function(a As MyPoint3d, b As MyPoint3d, c As MyPoint3d) CDbl(loader.GetMethod("BatchBuildCommand", {dbl, dbl, dbl, dbl, dbl, dbl}).Invoke(Nothing, New Object() {a.X, a.Y, b.X, b.Y, c.X, c.Y}))
+                Dim sq = Square()
+                For i = 0 To 3
+                    Assert.Equal(3 * Math.PI / 2, corner(sq((i + 3) Mod 4), sq(i), sq((i + 1) Mod 4)), 9)
+                    Assert.Equal(Math.PI / 2, corner(sq((i + 1) Mod 4), sq(i), sq((i + 3) Mod 4)), 9)
+                Next
+                Dim direction = loader.GetMethod("UncheckAspect", {dbl, dbl, dbl, dbl})
+                Assert.Equal(3 * Math.PI / 4, CDbl(direction.Invoke(Nothing, New Object() {0.0, 0.0, 1.0, -1.0})), 9)
+                Assert.Equal(0.0, CDbl(direction.Invoke(Nothing, New Object() {2.0, 2.0, 2.0, 2.0})))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
+        ''' <summary>CommandSet (ci.DegToMinSec): rounded seconds carry into minutes and degrees.</summary>
+        <Fact>
+        Public Sub DegreesOnlyLayoutCarriesRoundedSecondsAndKeepsTheSign()
+            SetLicensed(True)
+            Try
+                Dim format = Function(value As Double, layout As Integer) CStr(Asm.GetType("CyroLia.c.CommandSet", True).GetMethod("BatchBuildCommand", {GetType(Double), GetType(Integer)}).Invoke(Nothing, New Object() {value, layout}))
+                Assert.Equal("11" & Chr(176), format(10.99999, 3))
+                Assert.Equal("-12" & Chr(176), format(-12.2, 3))
+                Assert.Equal("", format(12.2, 7))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
+        ''' <summary>MenuHelper: segment intersection counts a touching end, the crossing test does not.</summary>
+        <Fact>
+        Public Sub IntersectionCountsTouchingEndsButACrossingDoesNot()
+            Dim helper = Asm.GetType("CyroLia.c.MenuHelper", True)
+            Dim four = {GetType(MyPoint3d), GetType(MyPoint3d), GetType(MyPoint3d), GetType(MyPoint3d)}
+            Dim hit = Function(c As MyPoint3d, d As MyPoint3d) CType(helper.GetMethod("BatchBuildCommand", four).Invoke(Nothing, New Object() {P(0, 0), P(0, 10), c, d}), MyPoint3d)
+            Dim crosses = Function(c As MyPoint3d, d As MyPoint3d) CBool(helper.GetMethod("SegmentsCross", four).Invoke(Nothing, New Object() {P(0, 0), P(0, 10), c, d}))
+            Dim h = hit(P(-5, 4), P(5, 4))
+            Assert.Equal({0.0, 4.0, 1.0}, {h.X, h.Y, h.Z})
+            Assert.True(crosses(P(-5, 4), P(5, 4)))
+            Assert.Equal(1.0, hit(P(0, 4), P(5, 4)).Z)
+            Assert.False(crosses(P(0, 4), P(5, 4)))
+            Assert.Equal(0.0, hit(P(1, 0), P(1, 10)).Z)
+            Assert.Equal(0.0, hit(P(1, 4), P(5, 4)).Z)
+        End Sub
+
+        ''' <summary>ViewStack: a label's number is its digits; a number is taken when a point of that type has it.</summary>
+        <Fact>
+        Public Sub ANumberIsTakenOnlyByAPointOfTheSameType()
+            SetLicensed(True)
+            Try
+                Assert.Equal(15, CInt(CallViewStack("BatchBuildCommand", {GetType(String)}, "н15")))
+                Dim a = P(0, 0) : a.number = "н5" : a.Type = 0
+                Dim b = P(1, 0) : b.number = "7" : b.Type = 2
+                Dim pts = New List(Of MyPoint3d) From {a, b}
+                Dim taken = Function(n As Long, t As Integer) CBool(CallViewStack("BatchBuildCommand", {GetType(List(Of MyPoint3d)), GetType(Long), GetType(Integer)}, pts, n, t))
+                Assert.True(taken(5, 0))
+                Assert.False(taken(5, 2))
+                Assert.True(taken(7, 2))
+                Assert.False(taken(8, 2))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
     End Class
 End Namespace

@@ -46,7 +46,7 @@ Namespace CyroLia.c
             End If
 
             If angle < 0 Then
-                angle = 2 * pi - angle
+                angle = 2 * pi + angle
             End If
             If angle > 2 * pi Then
                 angle = angle - 2 * pi
