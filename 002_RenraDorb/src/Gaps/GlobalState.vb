@@ -1,4 +1,4 @@
-' The global module's state the files read (spelled AddinManager in 38 files, AssemblySet in 14), and members called under other spellings of the ones that exist (DeploymentLoader, WindowFactory, ImageResolver).
+' The global module's state the files read (spelled AddinManager in 38 files, AssemblySet in 14) and its members that no file holds.
 Imports Teigha.DatabaseServices
 
 Partial Module AssemblySet
@@ -18,16 +18,6 @@ Partial Module AssemblySet
     Public ColorKeys As String()
     Public uriDisposed As Integer
     Public container As Integer
-    Public ReadOnly Property ee As DeploymentLoader
-        Get
-            Return deployLoader
-        End Get
-    End Property
-    Public ReadOnly Property eh As NodeProvider
-        Get
-            Return mLeMng
-        End Get
-    End Property
 
     ''' <summary>Number text for the parsers that follow: either decimal mark becomes the current culture's.</summary>
     Public Function PublishBuilder(ByVal text As String) As String
@@ -44,40 +34,3 @@ Partial Module AssemblySet
         System.Windows.Forms.Application.DoEvents()
     End Sub
 End Module
-
-Partial Module WindowFactory
-    Public Function NavigateReference(ByVal groupName As String) As Boolean
-        Return AddGroup(groupName)
-    End Function
-
-    Public Function acm(ByVal groupName As String) As List(Of ObjectId)
-        Return GetGroupMembers(groupName)
-    End Function
-End Module
-
-Partial Public Class DeploymentLoader
-    Public Function NavigateReference() As Boolean
-        Return NavigateCondition()
-    End Function
-
-    Public Function aae() As System.Windows.Forms.Form
-        Return aaf()
-    End Function
-End Class
-
-Partial Friend Class ClientEventArgs
-    ''' <summary>The licence check the dialogs and DeploymentLoader ask: the gate's own check.</summary>
-    Friend Shared Function NavigateCondition() As Boolean
-        Return Directory.NavigateReference()
-    End Function
-End Class
-
-Partial Friend Class StreamInvoker
-    Friend Shared Function acu(ByRef number As Integer, ByRef flag As Boolean) As String
-        Return ImageResolver.acu(number, flag)
-    End Function
-
-    Friend Shared Function acv(ByRef number As Integer, ByRef flag As Boolean) As String
-        Return ImageResolver.act(number, flag)
-    End Function
-End Class

@@ -72,6 +72,9 @@ Partial Friend Class MenuItemManager
     Friend Shared Sub NavigateCondition(ByVal controls As System.Windows.Forms.Control.ControlCollection, ByVal child As System.Windows.Forms.Control)
         controls.Add(child)
     End Sub
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
+        control.AutoScaleMode = mode
+    End Sub
 End Class
 
 Partial Class DockingPaneTable
@@ -131,12 +134,6 @@ End Class
 Partial Class MenuType
     Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String) As String
         Return String.Concat(first, second)
-    End Function
-End Class
-
-Partial Friend Class DeviceLoader
-    Friend Shared Function NavigateReference() As List(Of ConfigStream)
-        Return New List(Of ConfigStream)()
     End Function
 End Class
 
@@ -244,7 +241,7 @@ End Class
 
 Partial Friend Class RegistryEventArgs
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
-        Return Operators.ConcatenateObject(left, right)
+        Return Operators.AddObject(left, right)
     End Function
 End Class
 
@@ -264,6 +261,9 @@ Partial Friend Class QueueSerializer
     Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.ComboBox) As Integer
         Return box.SelectedIndex
     End Function
+    Friend Shared Sub NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        items(key) = value
+    End Sub
 End Class
 
 Partial Friend Class MethodResolver
@@ -426,17 +426,29 @@ Partial Friend Class QueueLayout
     Friend Shared Function NavigateCondition(ByVal left As String, ByVal right As String) As String
         Return String.Concat(left, right)
     End Function
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotBefore
+    End Function
 End Class
 
 Partial Friend Class FormCollection
     Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String, ByVal third As String) As String
         Return String.Concat(first, second, third)
     End Function
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotAfter
+    End Function
 End Class
 
 Partial Friend Class ImageSet
     Friend Shared Function NavigateReference(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean()) As Object
         Return NewLateBinding.LateGet(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack)
+    End Function
+End Class
+
+Partial Friend Class BuilderSettings
+    Friend Shared Function NavigateReference() As System.Windows.Forms.GroupBox
+        Return New System.Windows.Forms.GroupBox()
     End Function
 End Class
 
@@ -458,9 +470,15 @@ Partial Friend Class DomainConverter
     End Function
 End Class
 
+Partial Friend Class AssemblyProvider
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form)
+        form.Dispose()
+    End Sub
+End Class
+
 Partial Friend Class ConnectionType
-    Friend Shared Function NavigateReference(ByVal left As Double, ByVal right As Double) As Double
-        Return left + right
+    Friend Shared Function NavigateReference(ByVal value As Double, ByVal digits As Integer) As Double
+        Return Math.Round(value, digits)
     End Function
 End Class
 
@@ -531,8 +549,8 @@ Partial Friend Class SymbolSite
 End Class
 
 Partial Friend Class ActivatorHelper
-    Friend Shared Function NavigateReference(ByVal value As Long) As Integer
-        Return CInt(value)
+    Friend Shared Function NavigateReference(ByVal value As Long) As String
+        Return Conversions.ToString(value)
     End Function
 End Class
 
@@ -564,6 +582,9 @@ Partial Friend Class ReferenceLoader
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+    Friend Shared Function NavigateReference(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
 End Class
 
 Partial Friend Class TemplateFactory
@@ -617,5 +638,1688 @@ End Class
 Partial Friend Class SelectionOptions
     Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
         Return control.Text
+    End Function
+End Class
+
+Partial Friend Class PathDesigner
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Button
+        Return New System.Windows.Forms.Button()
+    End Function
+End Class
+
+Partial Friend Class Addin
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Label
+        Return New System.Windows.Forms.Label()
+    End Function
+End Class
+
+Partial Friend Class StoreSet
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String) As String
+        Return String.Concat(first, second, third)
+    End Function
+End Class
+
+Partial Friend Class DiskHelper
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, False)
+    End Function
+End Class
+
+Partial Friend Class ToolboxFactory
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Integer
+        Return Strings.InStr(text, value)
+    End Function
+End Class
+
+Partial Friend Class ReferenceCollection
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class ResourceInvoker
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.AndObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class IconAttribute
+    Friend Shared Function NavigateReference(ByVal value As Object) As Boolean
+        Return Conversions.ToBoolean(value)
+    End Function
+End Class
+
+Partial Friend Class DeploymentStream
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class DockingPaneSite
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class XmlFileType
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.OrObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ConditionQueue
+    Friend Shared Function NavigateReference(ByVal handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeCollection
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.SubtractObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ActivitySettings
+    Friend Shared Function NavigateReference(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.UBound(items, rank)
+    End Function
+End Class
+
+Partial Friend Class PartitionService
+    Friend Shared Function NavigateCondition(ByVal text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Friend Class ContextScope
+    Friend Shared Function NavigateReference(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Friend Class ToolboxOptions
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Label, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Friend Class Toolbox
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class IconSettings
+    Friend Shared Sub NavigateReference(ByVal cell As System.Windows.Forms.DataGridViewCell, ByVal value As Object)
+        cell.Value = value
+    End Sub
+End Class
+
+Partial Friend Class EditorResolver
+    Friend Shared Function NavigateReference(ByVal cell As System.Windows.Forms.DataGridViewCell) As Object
+        Return cell.Value
+    End Function
+End Class
+
+Partial Friend Class OutlineManager
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal totalWidth As Integer, ByVal paddingChar As Char) As String
+        Return text.PadLeft(totalWidth, paddingChar)
+    End Function
+End Class
+
+Partial Friend Class ViewFactory
+    Friend Shared Function NavigateReference(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class StoreOptions
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return node.ParentNode
+    End Function
+End Class
+
+Partial Friend Class DirectoryService
+    Friend Shared Function NavigateReference(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class ActionInfo
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Round(value)
+    End Function
+End Class
+
+Partial Module IconSerializer
+    Friend Function EnableControl(ByVal node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Module
+
+Partial Friend Class DriveAttribute
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Enabled = value
+    End Sub
+End Class
+
+Partial Friend Class ActivityProvider
+    Friend Shared Function NavigateReference(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Friend Class XmlFileResolver
+    Friend Shared Function NavigateCondition(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Class MemoryLayout
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class PackageQueue
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Friend Class ActivityTable
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Partial Friend Class BookmarkSite
+    Friend Shared Sub NavigateReference(ByVal items As Object, ByVal index1 As Integer, ByVal index2 As Integer, ByVal value As Object)
+        NewLateBinding.LateIndexSet(items, New Object() {index1, index2, value}, Nothing)
+    End Sub
+End Class
+
+Partial Friend Class CommandEditor
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
+        Return String.Concat(first, second, third, fourth)
+    End Function
+End Class
+
+Partial Friend Class AssemblyEventArgs
+    Friend Shared Function NavigateReference(ByVal text As String) As Date
+        Return Conversions.ToDate(text)
+    End Function
+End Class
+
+Partial Friend Class ToolbarService
+    Friend Shared Function NavigateReference(ByVal text As String) As Long
+        Return Conversions.ToLong(text)
+    End Function
+End Class
+
+Partial Friend Class XmlFileInfo
+    Friend Shared Function NavigateReference(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Friend Class DialogInfo
+    Friend Shared Function NavigateReference() As Date
+        Return DateTime.Now
+    End Function
+End Class
+
+Partial Friend Class AssemblyService
+    Friend Shared Function NavigateReference(ByVal later As Date, ByVal earlier As Date) As TimeSpan
+        Return later.Subtract(earlier)
+    End Function
+End Class
+
+Partial Friend Class NetworkOptions
+    Friend Shared Function NavigateReference(ByVal span As TimeSpan) As Long
+        Return CLng(span.TotalSeconds)
+    End Function
+End Class
+
+Partial Friend Class DialogCollection
+    Friend Shared Function NavigateReference(ByVal first As Date, ByVal second As Date) As Integer
+        Return DateTime.Compare(first, second)
+    End Function
+End Class
+
+Partial Friend Class StoreSite
+    Friend Shared Sub NavigateReference(ByVal node As System.Xml.XmlNode, ByVal text As String)
+        node.InnerText = text
+    End Sub
+End Class
+
+Partial Friend Class Activator
+    Friend Shared Function NavigateReference(ByVal value As Date) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class OutlineAttribute
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
+Partial Friend Class OptionsFactory
+    Friend Shared Function NavigateReference(ByVal path As String) As Date
+        Return System.IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Partial Friend Class ActivatorDictionary
+    Friend Shared Function NavigateReference(ByVal path As String) As Date
+        Return System.IO.File.GetLastWriteTime(path)
+    End Function
+End Class
+
+Partial Friend Class ReferenceResolver
+    Friend Shared Function NavigateReference(ByVal path As String) As Date
+        Return System.IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
+Partial Friend Class OutlineProvider
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal time As Date)
+        System.IO.File.SetCreationTime(path, time)
+    End Sub
+End Class
+
+Partial Friend Class IconHelper
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal time As Date)
+        System.IO.File.SetLastWriteTime(path, time)
+    End Sub
+End Class
+
+Partial Friend Class AddinSet
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal time As Date)
+        System.IO.File.SetLastAccessTime(path, time)
+    End Sub
+End Class
+
+Partial Friend Class ClientAttribute
+    Friend Shared Sub NavigateReference(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        System.IO.File.WriteAllText(path, text, encoding)
+    End Sub
+End Class
+
+Partial Friend Class DiskResolver
+    Friend Shared Function NavigateReference(ByVal text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Friend Class DriveService
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Right(text, length)
+    End Function
+End Class
+
+Partial Friend Class ActivatorSerializer
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Left(text, length)
+    End Function
+End Class
+
+Partial Friend Class StreamQueue
+    Friend Shared Function NavigateReference() As System.IO.MemoryStream
+        Return New System.IO.MemoryStream()
+    End Function
+End Class
+
+Partial Friend Class AddinSettings
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateEncryptor()
+    End Function
+End Class
+
+Partial Friend Class MenuTable
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Partial Friend Class ToolbarSet
+    Friend Shared Sub NavigateReference(ByVal stream As System.Security.Cryptography.CryptoStream)
+        stream.FlushFinalBlock()
+    End Sub
+End Class
+
+Partial Class TemplateHelper
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.MemoryStream) As Byte()
+        Return stream.ToArray()
+    End Function
+End Class
+
+Partial Friend Class FunctionSerializer
+    Friend Shared Function NavigateReference(ByVal bytes As Byte()) As String
+        Return Convert.ToBase64String(bytes)
+    End Function
+End Class
+
+Partial Class DirectoryType
+    Friend Shared Function NavigateReference(ByVal text As String) As Byte()
+        Return Convert.FromBase64String(text)
+    End Function
+End Class
+
+Partial Friend Class ViewCollection
+    Friend Shared Function NavigateReference(ByVal bytes As Byte()) As System.IO.MemoryStream
+        Return New System.IO.MemoryStream(bytes)
+    End Function
+End Class
+
+Partial Friend Class GroupInfo
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte(), ByVal iv As Byte()) As System.Security.Cryptography.ICryptoTransform
+        Return algorithm.CreateDecryptor(key, iv)
+    End Function
+End Class
+
+Partial Friend Class PcitureManager
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
+        Return algorithm.Key
+    End Function
+End Class
+
+Partial Friend Class ServerInvoker
+    Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
+        Return algorithm.IV
+    End Function
+End Class
+
+Partial Friend Class StubContext
+    Friend Shared Function NavigateReference(ByVal reader As System.IO.TextReader) As String
+        Return reader.ReadToEnd()
+    End Function
+End Class
+
+Partial Friend Class DirectoryLayout
+    Friend Shared Function NavigateReference() As System.ComponentModel.Container
+        Return New System.ComponentModel.Container()
+    End Function
+End Class
+
+Partial Friend Class ActionLayout
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridView
+        Return New System.Windows.Forms.DataGridView()
+    End Function
+End Class
+
+Partial Friend Class QueueHelper
+    Friend Shared Function NavigateReference(ByVal container As System.ComponentModel.IContainer) As System.Windows.Forms.ContextMenuStrip
+        Return New System.Windows.Forms.ContextMenuStrip(container)
+    End Function
+End Class
+
+Partial Friend Class PluginInvoker
+    Friend Shared Function NavigateReference() As System.Windows.Forms.ToolStripMenuItem
+        Return New System.Windows.Forms.ToolStripMenuItem()
+    End Function
+End Class
+
+Partial Friend Class BuilderInvoker
+    Friend Shared Function NavigateReference() As System.Windows.Forms.ListBox
+        Return New System.Windows.Forms.ListBox()
+    End Function
+End Class
+
+Partial Friend Class DeploymentService
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Panel
+        Return New System.Windows.Forms.Panel()
+    End Function
+End Class
+
+Partial Friend Class VectorScope
+    Friend Shared Function NavigateReference() As System.Windows.Forms.CheckBox
+        Return New System.Windows.Forms.CheckBox()
+    End Function
+End Class
+
+Partial Friend Class DialogStack
+    Friend Shared Function NavigateReference() As System.Windows.Forms.ProgressBar
+        Return New System.Windows.Forms.ProgressBar()
+    End Function
+End Class
+
+Partial Friend Class StreamDictionary
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridViewCheckBoxColumn
+        Return New System.Windows.Forms.DataGridViewCheckBoxColumn()
+    End Function
+End Class
+
+Partial Friend Class TextFileList
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridViewTextBoxColumn
+        Return New System.Windows.Forms.DataGridViewTextBoxColumn()
+    End Function
+End Class
+
+Partial Friend Class VectorAttribute
+    Friend Shared Function NavigateReference() As System.Windows.Forms.DataGridViewButtonColumn
+        Return New System.Windows.Forms.DataGridViewButtonColumn()
+    End Function
+End Class
+
+Partial Friend Class ActivatorType
+    Friend Shared Sub NavigateReference(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.BeginInit()
+    End Sub
+End Class
+
+Partial Friend Class RegistryType
+    Friend Shared Sub NavigateReference(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.EndInit()
+    End Sub
+End Class
+
+Partial Friend Class DialogContext
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
+End Class
+
+Partial Friend Class BitmapSite
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Friend Class ViewTable
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control)
+        control.PerformLayout()
+    End Sub
+End Class
+
+Partial Friend Class NodeTable
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToAddRows = value
+    End Sub
+End Class
+
+Partial Friend Class NetworkDesigner
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToDeleteRows = value
+    End Sub
+End Class
+
+Partial Friend Class StubInfo
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToResizeColumns = value
+    End Sub
+End Class
+
+Partial Friend Class ClientInvoker
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.AllowUserToResizeRows = value
+    End Sub
+End Class
+
+Partial Friend Class PackageSerializer
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.BorderStyle)
+        grid.BorderStyle = value
+    End Sub
+End Class
+
+Partial Friend Class ConditionCollection
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewHeaderBorderStyle)
+        grid.ColumnHeadersBorderStyle = value
+    End Sub
+End Class
+
+Partial Friend Class ToolbarConverter
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode)
+        grid.ColumnHeadersHeightSizeMode = value
+    End Sub
+End Class
+
+Partial Friend Class NodeCollection
+    Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewColumnCollection
+        Return grid.Columns
+    End Function
+End Class
+
+Partial Friend Class PackageContext
+    Friend Shared Sub NavigateReference(ByVal columns As System.Windows.Forms.DataGridViewColumnCollection, ByVal items As System.Windows.Forms.DataGridViewColumn())
+        columns.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class NetworkHelper
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewHeaderBorderStyle)
+        grid.RowHeadersBorderStyle = value
+    End Sub
+End Class
+
+Partial Friend Class VectorEventArgs
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As Boolean)
+        grid.RowHeadersVisible = value
+    End Sub
+End Class
+
+Partial Friend Class AspectList
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode)
+        grid.RowHeadersWidthSizeMode = value
+    End Sub
+End Class
+
+Partial Friend Class StreamManager
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewSelectionMode)
+        grid.SelectionMode = value
+    End Sub
+End Class
+
+Partial Friend Class OptionsScope
+    Friend Shared Function NavigateReference(ByVal strip As System.Windows.Forms.ToolStrip) As System.Windows.Forms.ToolStripItemCollection
+        Return strip.Items
+    End Function
+End Class
+
+Partial Friend Class NetworkContext
+    Friend Shared Sub NavigateReference(ByVal items As System.Windows.Forms.ToolStripItemCollection, ByVal values As System.Windows.Forms.ToolStripItem())
+        items.AddRange(values)
+    End Sub
+End Class
+
+Partial Friend Class ResourceTable
+    Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal name As String)
+        item.Name = name
+    End Sub
+End Class
+
+Partial Friend Class FileSet
+    Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal size As System.Drawing.Size)
+        item.Size = size
+    End Sub
+End Class
+
+Partial Friend Class ImageConverter
+    Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal text As String)
+        item.Text = text
+    End Sub
+End Class
+
+Partial Friend Class SelectionDesigner
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.ListControl, ByVal value As Boolean)
+        box.FormattingEnabled = value
+    End Sub
+End Class
+
+Partial Friend Class TextFileSerializer
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Friend Class DiskAttribute
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class Template
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Class ViewProvider
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.CheckBox, ByVal value As Boolean)
+        box.Checked = value
+    End Sub
+End Class
+
+Partial Friend Class TextFileManager
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.CheckBox, ByVal value As System.Windows.Forms.CheckState)
+        box.CheckState = value
+    End Sub
+End Class
+
+Partial Friend Class DatabaseSet
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
+End Class
+
+Partial Friend Class DialogScope
+    Friend Shared Sub NavigateReference(ByVal label As System.Windows.Forms.Label, ByVal value As System.Drawing.ContentAlignment)
+        label.TextAlign = value
+    End Sub
+End Class
+
+Partial Friend Class ActivatorCollection
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As Boolean)
+        column.Frozen = value
+    End Sub
+End Class
+
+Partial Friend Class AspectEventArgs
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal text As String)
+        column.HeaderText = text
+    End Sub
+End Class
+
+Partial Friend Class ProcessHelper
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal name As String)
+        column.Name = name
+    End Sub
+End Class
+
+Partial Friend Class DirectoryScope
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As Boolean)
+        column.ReadOnly = value
+    End Sub
+End Class
+
+Partial Friend Class StubList
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As System.Windows.Forms.DataGridViewTriState)
+        column.Resizable = value
+    End Sub
+End Class
+
+Partial Friend Class WindowToken
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As System.Windows.Forms.DataGridViewColumnSortMode)
+        column.SortMode = value
+    End Sub
+End Class
+
+Partial Friend Class FunctionManager
+    Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal width As Integer)
+        column.Width = width
+    End Sub
+End Class
+
+Partial Friend Class TreeNodeEventArgs
+    Friend Shared Sub NavigateReference(ByRef size As System.Drawing.SizeF, ByVal width As Single, ByVal height As Single)
+        size = New System.Drawing.SizeF(width, height)
+    End Sub
+End Class
+
+Partial Friend Class ClientManager
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.ContainerControl, ByVal size As System.Drawing.SizeF)
+        control.AutoScaleDimensions = size
+    End Sub
+End Class
+
+Partial Friend Class ActionSettings
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
+        form.ClientSize = size
+    End Sub
+End Class
+
+Partial Friend Class FormDictionary
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal style As System.Windows.Forms.FormBorderStyle)
+        form.FormBorderStyle = style
+    End Sub
+End Class
+
+Partial Friend Class ConfigAttribute
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MaximizeBox = value
+    End Sub
+End Class
+
+Partial Friend Class Path
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MinimizeBox = value
+    End Sub
+End Class
+
+Partial Class PageAttribute
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.ShowIcon = value
+    End Sub
+End Class
+
+Partial Friend Class ContextStream
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
+        form.StartPosition = position
+    End Sub
+End Class
+
+Partial Friend Class ResourceResolver
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class ProcessProvider
+    Friend Shared Function NavigateReference(ByVal name As System.Security.Cryptography.X509Certificates.StoreName, ByVal location As System.Security.Cryptography.X509Certificates.StoreLocation) As System.Security.Cryptography.X509Certificates.X509Store
+        Return New System.Security.Cryptography.X509Certificates.X509Store(name, location)
+    End Function
+End Class
+
+Partial Friend Class FormStream
+    Friend Shared Sub NavigateReference(ByVal store As System.Security.Cryptography.X509Certificates.X509Store, ByVal flags As System.Security.Cryptography.X509Certificates.OpenFlags)
+        store.Open(flags)
+    End Sub
+End Class
+
+Partial Friend Class ResourceQueue
+    Friend Shared Function NavigateReference(ByVal store As System.Security.Cryptography.X509Certificates.X509Store) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return store.Certificates
+    End Function
+End Class
+
+Partial Friend Class ActivityResolver
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class BuilderManager
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
+        Return String.Concat(first, second, third, fourth)
+    End Function
+    Friend Shared Function NavigateReference() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return New System.Security.Cryptography.X509Certificates.X509Certificate2Collection()
+    End Function
+End Class
+
+Partial Friend Class AssemblyFactory
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Subject
+    End Function
+End Class
+
+Partial Friend Class PartitionLayout
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Issuer
+    End Function
+End Class
+
+Partial Friend Class PaneList
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Friend Class Action
+    Friend Shared Function NavigateReference(ByVal value As Date) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class SymbolEventArgs
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Date
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Partial Friend Class LineProvider
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Boolean
+        Return certificate.Verify()
+    End Function
+End Class
+
+Partial Friend Class NodeStream
+    Friend Shared Function NavigateReference(ByVal items As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, ByVal index As Integer) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return items(index)
+    End Function
+End Class
+
+Partial Friend Class ProjectQueue
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.ListControl) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Friend Class RegistryService
+    Friend Shared Function NavigateReference(ByVal items As System.Windows.Forms.ListBox.ObjectCollection, ByVal item As Object) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Friend Class DriveScope
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.ListBox) As System.Windows.Forms.ListBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Friend Class FileTable
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.ListControl, ByVal index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Friend Class ControlAttribute
+    Friend Shared Function NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String) As String
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class OptionsSettings
+    Friend Shared Function NavigateReference(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Friend Class DirectoryHelper
+    Friend Shared Function NavigateReference(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class ServerSerializer
+    Friend Shared Function NavigateReference(ByVal pair As KeyValuePair(Of String, String)) As String
+        Return pair.Key
+    End Function
+End Class
+
+Partial Friend Class ReferenceInvoker
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class XmlFileEditor
+    Friend Shared Sub NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
+        items.Add(key, value)
+    End Sub
+End Class
+
+Partial Friend Class MethodList
+    Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewRowCollection
+        Return grid.Rows
+    End Function
+End Class
+
+Partial Friend Class PageInvoker
+    Friend Shared Function NavigateReference(ByVal rows As System.Windows.Forms.DataGridViewRowCollection) As Integer
+        Return rows.Add()
+    End Function
+End Class
+
+Partial Friend Class SelectionQueue
+    Friend Shared Function NavigateReference(ByVal rows As System.Windows.Forms.DataGridViewRowCollection) As Integer
+        Return rows.Count
+    End Function
+End Class
+
+Partial Friend Class TemplateDictionary
+    Friend Shared Function NavigateReference(ByVal rows As System.Windows.Forms.DataGridViewRowCollection, ByVal index As Integer) As System.Windows.Forms.DataGridViewRow
+        Return rows(index)
+    End Function
+End Class
+
+Partial Friend Class MemoryEditor
+    Friend Shared Function NavigateReference(ByVal row As System.Windows.Forms.DataGridViewRow) As Integer
+        Return row.Index
+    End Function
+End Class
+
+Partial Friend Class IconSite
+    Friend Shared Sub NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
+Partial Friend Class DeviceQueue
+    Friend Shared Sub NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Minimum = value
+    End Sub
+End Class
+
+Partial Friend Class XmlFileStream
+    Friend Shared Sub NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Value = value
+    End Sub
+End Class
+
+Partial Friend Class DriveSite
+    Friend Shared Function NavigateReference(ByVal bar As System.Windows.Forms.ProgressBar) As Integer
+        Return bar.Value
+    End Function
+End Class
+
+Partial Class BuilderLoader
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class MenuItemInvoker
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ToolbarEditor
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
+        Return items(index)
+    End Function
+End Class
+
+Partial Class DatabaseEventArgs
+    Friend Shared Sub NavigateReference(Of T)(ByVal items As List(Of T), ByVal item As T)
+        items.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class XmlFileInvoker
+    Friend Shared Function NavigateReference(ByVal path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
+End Class
+
+Partial Friend Class TemplateStack
+    Friend Shared Function NavigateReference() As Guid
+        Return Guid.NewGuid()
+    End Function
+End Class
+
+Partial Friend Class DeploymentProvider
+    Friend Shared Sub NavigateReference(ByVal dialog As System.Windows.Forms.FileDialog, ByVal fileName As String)
+        dialog.FileName = fileName
+    End Sub
+End Class
+
+Partial Friend Class OptionsInfo
+    Friend Shared Function NavigateReference(ByVal dialog As System.Windows.Forms.CommonDialog) As System.Windows.Forms.DialogResult
+        Return dialog.ShowDialog()
+    End Function
+End Class
+
+Partial Friend Class WindowQueue
+    Friend Shared Function NavigateReference(ByVal text As String) As System.Xml.Linq.XDocument
+        Return System.Xml.Linq.XDocument.Parse(text)
+    End Function
+End Class
+
+Partial Friend Class StreamOptions
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.Linq.XDocument) As System.Xml.Linq.XElement
+        Return document.Root
+    End Function
+End Class
+
+Partial Friend Class DialogStream
+    Friend Shared Function NavigateReference(ByVal element As System.Xml.Linq.XElement, ByVal name As System.Xml.Linq.XName) As System.Xml.Linq.XAttribute
+        Return element.Attribute(name)
+    End Function
+End Class
+
+Partial Friend Class StubManager
+    Friend Shared Sub NavigateReference(ByVal attribute As System.Xml.Linq.XAttribute, ByVal value As String)
+        attribute.Value = value
+    End Sub
+End Class
+
+Partial Friend Class DialogProvider
+    Friend Shared Function NavigateReference(ByVal element As System.Xml.Linq.XContainer, ByVal name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
+        Return element.Element(name)
+    End Function
+End Class
+
+Partial Friend Class DomainToken
+    Friend Shared Sub NavigateReference(ByVal element As System.Xml.Linq.XElement, ByVal value As String)
+        element.Value = value
+    End Sub
+End Class
+
+Partial Friend Class ConditionEventArgs
+    Friend Shared Function NavigateReference(ByVal element As System.Xml.Linq.XElement) As System.Xml.Linq.XElement
+        Return New System.Xml.Linq.XElement(element)
+    End Function
+End Class
+
+Partial Friend Class ComponentDictionary
+    Friend Shared Sub NavigateReference(ByVal parent As System.Xml.Linq.XContainer, ByVal child As Object)
+        parent.Add(child)
+    End Sub
+End Class
+
+Partial Friend Class FunctionService
+    Friend Shared Sub NavigateReference(ByVal node As System.Xml.Linq.XNode)
+        node.Remove()
+    End Sub
+End Class
+
+Partial Friend Class EditorContext
+    Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String) As String
+        Return System.IO.Path.Combine(first, second)
+    End Function
+End Class
+
+Partial Friend Class DatabaseFactory
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Friend Class TemplateLoader
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
+        Return items(index)
+    End Function
+End Class
+
+Partial Friend Class ControlScope
+    Friend Shared Function NavigateReference(ByVal dialog As System.Windows.Forms.FileDialog) As String
+        Return dialog.FileName
+    End Function
+End Class
+
+Partial Friend Class FormSerializer
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Friend Class ResourceSettings
+    Friend Shared Function NavigateReference(ByVal codePage As Integer) As System.Text.Encoding
+        Return System.Text.Encoding.GetEncoding(codePage)
+    End Function
+End Class
+
+Partial Friend Class GroupResolver
+    Friend Shared Function NavigateReference(ByVal encoding As System.Text.Encoding) As Ionic.Zip.ZipFile
+        Return New Ionic.Zip.ZipFile(encoding)
+    End Function
+End Class
+
+Partial Friend Class AddinList
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.Linq.XDocument) As String
+        Return document.ToString()
+    End Function
+End Class
+
+Partial Friend Class CommandHelper
+    Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal entryName As String, ByVal content As Byte()) As Ionic.Zip.ZipEntry
+        Return zip.AddEntry(entryName, content)
+    End Function
+End Class
+
+Partial Friend Class NetworkManager
+    Friend Shared Function NavigateReference(ByVal path As String) As Byte()
+        Return System.IO.File.ReadAllBytes(path)
+    End Function
+End Class
+
+Partial Friend Class DockingPaneLayout
+    Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal path As String) As Ionic.Zip.ZipEntry
+        Return zip.AddFile(path)
+    End Function
+End Class
+
+Partial Friend Class BitmapOptions
+    Friend Shared Sub NavigateReference(ByVal entry As Ionic.Zip.ZipEntry, ByVal name As String)
+        entry.FileName = name
+    End Sub
+End Class
+
+Partial Friend Class SolutionDictionary
+    Friend Shared Sub NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal path As String)
+        zip.Save(path)
+    End Sub
+End Class
+
+Partial Friend Class ActivatorOptions
+    Friend Shared Function NavigateReference(ByVal data As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
+        Return New System.Security.Cryptography.Pkcs.ContentInfo(data)
+    End Function
+End Class
+
+Partial Friend Class ContextLayout
+    Friend Shared Function NavigateReference(ByVal content As System.Security.Cryptography.Pkcs.ContentInfo, ByVal detached As Boolean) As System.Security.Cryptography.Pkcs.SignedCms
+        Return New System.Security.Cryptography.Pkcs.SignedCms(content, detached)
+    End Function
+End Class
+
+Partial Friend Class TemplateEventArgs
+    Friend Shared Function NavigateReference(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As System.Security.Cryptography.Pkcs.CmsSigner
+        Return New System.Security.Cryptography.Pkcs.CmsSigner(certificate)
+    End Function
+End Class
+
+Partial Friend Class ServerList
+    Friend Shared Function NavigateReference(ByVal signer As System.Security.Cryptography.Pkcs.CmsSigner) As System.Security.Cryptography.CryptographicAttributeObjectCollection
+        Return signer.SignedAttributes
+    End Function
+End Class
+
+Partial Friend Class AssistantStack
+    Friend Shared Function NavigateReference() As System.Security.Cryptography.Pkcs.Pkcs9SigningTime
+        Return New System.Security.Cryptography.Pkcs.Pkcs9SigningTime()
+    End Function
+End Class
+
+Partial Friend Class PageScope
+    Friend Shared Function NavigateReference(ByVal items As System.Security.Cryptography.CryptographicAttributeObjectCollection, ByVal item As System.Security.Cryptography.AsnEncodedData) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Friend Class PackageResolver
+    Friend Shared Sub NavigateReference(ByVal cms As System.Security.Cryptography.Pkcs.SignedCms, ByVal signer As System.Security.Cryptography.Pkcs.CmsSigner, ByVal silent As Boolean)
+        cms.ComputeSignature(signer, silent)
+    End Sub
+End Class
+
+Partial Friend Class DialogHelper
+    Friend Shared Function NavigateReference(ByVal cms As System.Security.Cryptography.Pkcs.SignedCms) As Byte()
+        Return cms.Encode()
+    End Function
+End Class
+
+Partial Friend Class FileContext
+    Friend Shared Function NavigateReference() As Integer
+        Return IntPtr.Size
+    End Function
+End Class
+
+Partial Friend Class CommandManager
+    Friend Shared Function NavigateReference(ByVal pointer As IntPtr) As String
+        Return System.Runtime.InteropServices.Marshal.PtrToStringAnsi(pointer)
+    End Function
+End Class
+
+Partial Friend Class ReferenceEditor
+    Friend Shared Function NavigateReference() As List(Of OutlineSettings)
+        Return New List(Of OutlineSettings)()
+    End Function
+End Class
+
+Partial Friend Class RegistryLoader
+    Friend Shared Sub NavigateReference()
+        ProjectData.ClearProjectError()
+    End Sub
+End Class
+
+Partial Friend Class DeviceTable
+    Friend Shared Function NavigateReference(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+End Class
+
+Partial Friend Class MenuQueue
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class IconCollection
+    Friend Shared Sub NavigateReference(Of T)(ByVal items As T(), ByVal item As T, ByVal index As Integer)
+        items(index) = item
+    End Sub
+End Class
+
+Partial Friend Class ProjectLoader
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.Equals(left, right)
+    End Function
+End Class
+
+Partial Friend Class ProjectScope
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectNotEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class BuilderService
+    Friend Shared Function NavigateReference(ByVal source As Array, ByVal destination As Array) As Array
+        Return Utils.CopyArray(source, destination)
+    End Function
+End Class
+
+Partial Friend Class AspectAttribute
+    Friend Shared Function NavigateReference(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Friend Class PathScope
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class AddinResolver
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Friend Class StubCollection
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class ActivatorAttribute
+    Friend Shared Function NavigateReference(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Friend Class TreeNodeQueue
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class QueueScope
+    Friend Shared Function NavigateReference() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
+    End Function
+End Class
+
+Partial Friend Class NodeDictionary
+    Friend Shared Sub NavigateReference(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
+End Class
+
+Partial Friend Class AddinStack
+    Friend Shared Function NavigateReference() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
+End Class
+
+Partial Friend Class NodeAttribute
+    Friend Shared Function NavigateReference(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Partial Friend Class MemorySettings
+    Friend Shared Function NavigateReference(ByVal url As String) As System.Net.WebRequest
+        Return System.Net.WebRequest.Create(url)
+    End Function
+End Class
+
+Partial Friend Class ProcessList
+    Friend Shared Sub NavigateReference(ByVal request As System.Net.WebRequest, ByVal method As String)
+        request.Method = method
+    End Sub
+End Class
+
+Partial Friend Class NetworkService
+    Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.Net.WebHeaderCollection
+        Return request.Headers
+    End Function
+End Class
+
+Partial Friend Class ViewEditor
+    Friend Shared Sub NavigateReference(ByVal headers As System.Net.WebHeaderCollection, ByVal name As String, ByVal value As String)
+        headers.Add(name, value)
+    End Sub
+End Class
+
+Partial Friend Class StoreEditor
+    Friend Shared Sub NavigateReference(ByVal request As System.Net.WebRequest, ByVal contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Partial Friend Class ImageContext
+    Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
+Partial Friend Class BookmarkQueue
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As System.IO.StreamWriter
+        Return New System.IO.StreamWriter(stream)
+    End Function
+End Class
+
+Partial Friend Class ControlInvoker
+    Friend Shared Sub NavigateReference(ByVal writer As System.IO.TextWriter, ByVal text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
+Partial Friend Class AssemblyResolver
+    Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
+    End Function
+End Class
+
+Partial Friend Class OutlineStream
+    Friend Shared Function NavigateReference(ByVal response As System.Net.WebResponse) As System.IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
+Partial Friend Class ConditionStream
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As System.IO.StreamReader
+        Return New System.IO.StreamReader(stream)
+    End Function
+End Class
+
+Partial Friend Class NetworkSerializer
+    Friend Shared Function NavigateReference(ByVal items As Dictionary(Of String, Object), ByVal key As String) As Object
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class BookmarkDictionary
+    Friend Shared Function NavigateReference(ByVal items As Object, ByVal index As Integer) As Object
+        Return NewLateBinding.LateIndexGet(items, New Object() {index}, Nothing)
+    End Function
+End Class
+
+Partial Friend Class EmulatorHelper
+    Friend Shared Function NavigateReference(ByVal text As String) As String
+        Return System.Web.HttpUtility.UrlEncode(text)
+    End Function
+End Class
+
+Partial Friend Class PageFactory
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
+    End Function
+End Class
+
+Partial Friend Class LineStream
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
+        Return list.FindIndex(match)
+    End Function
+End Class
+
+Partial Friend Class ContextHelper
+    Friend Shared Function NavigateReference(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Friend Class ProjectOptions
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Partial Friend Class BookmarkType
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class DeploymentStack
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class DialogLayout
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Friend Class PluginLoader
+    Friend Shared Function NavigateReference(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class PackageSettings
+    Friend Shared Function NavigateReference(ByVal text As String) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Friend Class NodeSettings
+    Friend Shared Function NavigateReference() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Partial Friend Class ClientDictionary
+    Friend Shared Function NavigateReference(ByVal value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class PaneAttribute
+    Friend Shared Function NavigateReference(ByVal text As String) As Decimal
+        Return Conversions.ToDecimal(text)
+    End Function
+End Class
+
+Partial Friend Class OptionsProvider
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ConnectionResolver
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
+    End Function
+End Class
+
+Partial Class MethodQueue
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.MultiplyObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ControlCollection
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.DivideObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class ConfigProvider
+    Friend Shared Function NavigateReference(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Partial Friend Class ResourceHelper
+    Friend Shared Function NavigateReference(ByVal angle As Double) As Double
+        Return Math.Cos(angle)
+    End Function
+End Class
+
+Partial Friend Class Method
+    Friend Shared Function NavigateReference(ByVal angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+End Class
+
+Partial Friend Class AddinLayout
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ActivatorDesigner
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Friend Class EmulatorContext
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Friend Class GroupCollection
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class ConfigInfo
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class ProjectService
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class ImageLayout
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class NetworkToken
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class MemorySet
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T) As Integer
+        Return list.IndexOf(item)
+    End Function
+End Class
+
+Partial Friend Class TextFileStream
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class PathDictionary
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class DeviceProvider
+    Friend Shared Function NavigateReference(ByVal value As Decimal) As Long
+        Return Decimal.ToInt64(value)
+    End Function
+End Class
+
+Partial Friend Class ComponentSet
+    Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Divide(left, right)
+    End Function
+End Class
+
+Partial Friend Class ClientInfo
+    Friend Shared Function NavigateReference(ByVal value As Decimal) As Decimal
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class DialogDesigner
+    Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Integer
+        Return Decimal.Compare(left, right)
+    End Function
+End Class
+
+Partial Friend Class ActivatorConverter
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class EmulatorSet
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class StubDictionary
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal comparison As Comparison(Of T))
+        list.Sort(comparison)
+    End Sub
+End Class
+
+Partial Friend Class AddinHelper
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class PackageAttribute
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.ComboBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Friend Class ActivityStream
+    Friend Shared Function NavigateReference(ByVal text As String) As String
+        Return Strings.Trim(text)
+    End Function
+End Class
+
+Partial Friend Class ClientSettings
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.Linq.XObject) As System.Xml.Linq.XElement
+        Return node.Parent
+    End Function
+End Class
+
+Partial Friend Class ImageProvider
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Friend Class DeviceLayout
+    Friend Shared Sub NavigateReference(ByVal items As System.Collections.IList)
+        items.Clear()
+    End Sub
+End Class
+
+Partial Friend Class BitmapQueue
+    Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+End Class
+
+Partial Friend Class DockingPaneManager
+    Friend Shared Function NavigateReference(ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As System.Windows.Forms.MouseButtons
+        Return e.Button
+    End Function
+End Class
+
+Partial Friend Class DeploymentSerializer
+    Friend Shared Function NavigateReference(ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.RowIndex
+    End Function
+End Class
+
+Partial Friend Class NetworkEditor
+    Friend Shared Function NavigateReference(ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.ColumnIndex
+    End Function
+End Class
+
+Partial Friend Class SymbolResolver
+    Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal cell As System.Windows.Forms.DataGridViewCell)
+        grid.CurrentCell = cell
+    End Sub
+End Class
+
+Partial Friend Class TemplateSettings
+    Friend Shared Sub NavigateReference(ByVal strip As System.Windows.Forms.ToolStripDropDown, ByVal position As System.Drawing.Point, ByVal direction As System.Windows.Forms.ToolStripDropDownDirection)
+        strip.Show(position, direction)
+    End Sub
+End Class
+
+Partial Friend Class AddinLoader
+    Friend Shared Function NavigateReference() As System.Drawing.Point
+        Return System.Windows.Forms.Cursor.Position
+    End Function
+End Class
+
+Partial Friend Class MethodManager
+    Friend Shared Function NavigateReference(ByVal cell As System.Windows.Forms.DataGridViewCell) As Integer
+        Return cell.RowIndex
+    End Function
+End Class
+
+Partial Friend Class MemoryStream
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
+End Class
+
+Partial Friend Class ContextEditor
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Round(value)
     End Function
 End Class

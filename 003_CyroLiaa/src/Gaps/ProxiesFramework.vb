@@ -9,6 +9,12 @@ Friend Class ActionEditor
     End Sub
 End Class
 
+Friend Class ActionEventArgsDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
 Friend Class ActionHelperDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Sort()
@@ -81,6 +87,12 @@ Friend Class ActivatorStream
     End Sub
 End Class
 
+Friend Class ActivatorType
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
 Friend Class ActivityCollection
     Friend Shared Function ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As System.Security.Cryptography.ICryptoTransform
         Return algorithm.CreateEncryptor()
@@ -99,15 +111,33 @@ Friend Class ActivityDictionaryDatabaseLayout
     End Function
 End Class
 
+Friend Class ActivityFactory
+    Friend Shared Function ReduceProject(ByVal input As String, ByVal pattern As String, ByVal options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
 Friend Class ActivityOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
         control.AutoScaleMode = mode
     End Sub
 End Class
 
+Friend Class ActivityResolverDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
 Friend Class ActivityScope
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class ActivityType
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.Equals(left, right)
     End Function
 End Class
 
@@ -141,6 +171,12 @@ Friend Class AddinQueue
     End Function
 End Class
 
+Friend Class AddinSerializer
+    Friend Shared Function ReduceProject(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
+End Class
+
 Friend Class AddinSet
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal enabled As Boolean)
         control.Enabled = enabled
@@ -159,15 +195,27 @@ Friend Class AspectListDatabaseLayout
     End Sub
 End Class
 
+Friend Class AspectManager
+    Friend Shared Function ReduceProject(ByVal left As System.Windows.Rect, ByVal right As System.Windows.Rect) As Boolean
+        Return left.Equals(right)
+    End Function
+End Class
+
 Friend Class AspectOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
     End Sub
 End Class
 
+Friend Class AspectScope
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
 Friend Class AspectSet
-    Friend Shared Function ReduceProject() As Dictionary(Of String, Object)
-        Return New Dictionary(Of String, Object)()
+    Friend Shared Function ReduceProject() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
     End Function
 End Class
 
@@ -225,6 +273,12 @@ Friend Class AssistantAttribute
     End Function
 End Class
 
+Friend Class AssistantEditor
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
+    End Function
+End Class
+
 Friend Class AssistantEventArgs
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -273,14 +327,32 @@ Friend Class BookmarkDictionary
     End Function
 End Class
 
+Friend Class BookmarkEventArgs
+    Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As Integer
+        Return Date.Compare(left, right)
+    End Function
+End Class
+
+Friend Class BookmarkInfoDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+End Class
+
 Friend Class BookmarkInvoker
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
         form.ClientSize = size
     End Sub
 End Class
 
+Friend Class BookmarkLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
 Friend Class BookmarkLoader
-    Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Char
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Object
         Return text.Chars(index)
     End Function
 End Class
@@ -345,6 +417,12 @@ Friend Class ClientScope
     End Sub
 End Class
 
+Friend Class ClientSet
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+End Class
+
 Friend Class CommandConverter
     Friend Shared Function ReduceProject(ByVal enumerator As IEnumerator) As Boolean
         Return enumerator.MoveNext()
@@ -367,6 +445,12 @@ Friend Class CommandOptions
     Friend Shared Function ReduceProject(ByVal value As String) As Long
         Return Conversions.ToLong(value)
     End Function
+End Class
+
+Friend Class CommandSite
+    Friend Shared Sub ReduceProject(ByRef rect As System.Windows.Rect, ByVal first As System.Windows.Point, ByVal second As System.Windows.Point)
+        rect = New System.Windows.Rect(first, second)
+    End Sub
 End Class
 
 Friend Class CommandTable
@@ -396,6 +480,12 @@ End Class
 Friend Class ComponentLayoutDatabaseLayout
     Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
         Return pair.Key
+    End Function
+End Class
+
+Friend Class ComponentQueue
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return Operators.NotObject(value)
     End Function
 End Class
 
@@ -435,6 +525,12 @@ Friend Class ConditionDictionaryDatabaseLayout
     End Function
 End Class
 
+Friend Class ConditionHelper
+    Friend Shared Function ReduceProject(ByVal rect As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return rect.Contains(point)
+    End Function
+End Class
+
 Friend Class ConditionLayout
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
@@ -463,6 +559,12 @@ Friend Class ConditionStack
     Friend Shared Function ReduceProject(ByVal value As Double, ByVal digits As Integer) As Double
         Return Math.Round(value, digits)
     End Function
+End Class
+
+Friend Class ConfigProvider
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetLastAccessTime(path, time)
+    End Sub
 End Class
 
 Friend Class ConfigStack
@@ -495,9 +597,21 @@ Friend Class ConnectionEditor
     End Function
 End Class
 
+Friend Class ConnectionInfo
+    Friend Shared Function ReduceProject(ByVal reader As IO.TextReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
 Friend Class ConnectionQueue
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
+    End Sub
+End Class
+
+Friend Class ConnectionSet
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        IO.File.WriteAllText(path, text, encoding)
     End Sub
 End Class
 
@@ -543,6 +657,18 @@ Friend Class ContextEventArgsDatabaseLayout
     End Function
 End Class
 
+Friend Class ContextHelperDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.ParentNode
+    End Function
+End Class
+
+Friend Class ContextLayoutDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
 Friend Class ContextLoader
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal name As String)
         control.Name = name
@@ -552,6 +678,18 @@ End Class
 Friend Class ContextSite
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MinimizeBox = value
+    End Sub
+End Class
+
+Friend Class ControlFactory
+    Friend Shared Sub ReduceProject(ByVal source As Array, ByVal sourceOffset As Integer, ByVal destination As Array, ByVal destinationOffset As Integer, ByVal count As Integer)
+        Buffer.BlockCopy(source, sourceOffset, destination, destinationOffset, count)
+    End Sub
+End Class
+
+Friend Class ControlHelper
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
     End Sub
 End Class
 
@@ -603,6 +741,12 @@ Friend Class DatabaseStream
     End Function
 End Class
 
+Friend Class DatabaseTable
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(values, rank)
+    End Function
+End Class
+
 Friend Class DeploymentConverter
     Friend Shared Function ReduceProject(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Divide(left, right)
@@ -615,9 +759,21 @@ Friend Class DeploymentDictionary
     End Function
 End Class
 
+Friend Class DeploymentLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Friend Class DeploymentManagerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal value As String) As Decimal
         Return Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Friend Class DeploymentQueue
+    Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
+        Return list.Count
     End Function
 End Class
 
@@ -651,6 +807,12 @@ Friend Class DeviceInvokerDatabaseLayout
     End Function
 End Class
 
+Friend Class DeviceList
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetExtension(path)
+    End Function
+End Class
+
 Friend Class DeviceQueue
     Friend Shared Function ReduceProject(ByVal bytes As Byte()) As IO.MemoryStream
         Return New IO.MemoryStream(bytes)
@@ -660,6 +822,12 @@ End Class
 Friend Class DialogCollection
     Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
         Return Char.IsDigit(value)
+    End Function
+End Class
+
+Friend Class DialogDictionary
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return value
     End Function
 End Class
 
@@ -759,6 +927,12 @@ Friend Class DockingPaneContext
     End Function
 End Class
 
+Friend Class DockingPaneDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As String) As System.Xml.Linq.XDocument
+        Return System.Xml.Linq.XDocument.Parse(text)
+    End Function
+End Class
+
 Friend Class DockingPaneInfo
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal size As System.Drawing.Size)
         control.Size = size
@@ -792,6 +966,12 @@ End Class
 Friend Class DomainManager
     Friend Shared Function ReduceProject(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
         Return Operators.CompareString(left, right, textCompare)
+    End Function
+End Class
+
+Friend Class DomainTable
+    Friend Shared Function ReduceProject(ByVal type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
     End Function
 End Class
 
@@ -855,10 +1035,16 @@ Friend Class EditorInvoker
     End Function
 End Class
 
+Friend Class EditorLayout
+    Friend Shared Function ReduceProject(ByVal value As String) As Char
+        Return Conversions.ToChar(value)
+    End Function
+End Class
+
 Friend Class EditorProvider
-    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
-    End Sub
+    Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
 End Class
 
 Friend Class EditorSerializer
@@ -870,6 +1056,12 @@ End Class
 Friend Class EditorStack
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
         list.AddRange(items)
+    End Sub
+End Class
+
+Friend Class EditorStream
+    Friend Shared Sub ReduceProject(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
     End Sub
 End Class
 
@@ -999,6 +1191,12 @@ Friend Class GroupLayoutDatabaseLayout
     End Function
 End Class
 
+Friend Class GroupStream
+    Friend Shared Function ReduceProject(ByVal value As Integer) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
 Friend Class GroupTable
     Friend Shared Sub ReduceProject(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte())
         algorithm.Key = key
@@ -1053,6 +1251,12 @@ Friend Class ImageSettings
     End Sub
 End Class
 
+Friend Class LineCollection
+    Friend Shared Function ReduceProject(ByVal path As String, ByVal encoding As System.Text.Encoding) As IO.StreamReader
+        Return New IO.StreamReader(path, encoding)
+    End Function
+End Class
+
 Friend Class LineContextDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Integer, ByVal right As Integer) As Integer
         Return Math.Max(left, right)
@@ -1081,6 +1285,12 @@ Friend Class LineInfoDatabaseLayout
     Friend Shared Function ReduceProject(ByVal certificates As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator
         Return certificates.GetEnumerator()
     End Function
+End Class
+
+Friend Class LineResolver
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetLastWriteTime(path, time)
+    End Sub
 End Class
 
 Friend Class LineStream
@@ -1140,6 +1350,24 @@ End Class
 Friend Class MethodOptions
     Friend Shared Function ReduceProject(ByVal value As Integer) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Friend Class MethodSerializer
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Friend Class NetworkAttribute
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend Class NetworkDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
     End Function
 End Class
 
@@ -1234,9 +1462,15 @@ Friend Class NodeTypeDatabaseLayout
 End Class
 
 Friend Class OptionsSite
-    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As Object
-        Return values.GetValue(first, second)
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As String
+        Return Conversions.ToString(values.GetValue(first, second))
     End Function
+End Class
+
+Friend Class OptionsTable
+    Friend Shared Sub ReduceProject(ByVal node As XmlNode, ByVal text As String)
+        node.InnerText = text
+    End Sub
 End Class
 
 Friend Class OutlineEditorDatabaseLayout
@@ -1245,9 +1479,21 @@ Friend Class OutlineEditorDatabaseLayout
     End Sub
 End Class
 
+Friend Class OutlineEventArgs
+    Friend Shared Sub ReduceProject(ByVal zip As Ionic.Zip.ZipInputStream, ByVal encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
+    End Sub
+End Class
+
 Friend Class OutlineHelperDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
         Return list.FindLastIndex(match)
+    End Function
+End Class
+
+Friend Class OutlineProviderDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
     End Function
 End Class
 
@@ -1329,9 +1575,39 @@ Friend Class PaneCollectionDatabaseLayout
     End Function
 End Class
 
+Friend Class PaneContext
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetCreationTime(path)
+    End Function
+End Class
+
+Friend Class PaneDesigner
+    Friend Shared Function ReduceProject(ByVal span As TimeSpan) As Integer
+        Return span.Days
+    End Function
+End Class
+
 Friend Class PaneProvider
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.ShowInTaskbar = value
+    End Sub
+End Class
+
+Friend Class PaneStream
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
+Friend Class Partition
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
+End Class
+
+Friend Class PartitionConverter
+    Friend Shared Sub ReduceProject(ByVal path As String, ByVal time As Date)
+        IO.File.SetCreationTime(path, time)
     End Sub
 End Class
 
@@ -1389,6 +1665,12 @@ Friend Class PathStack
     End Function
 End Class
 
+Friend Class Pciture
+    Friend Shared Function ReduceProject(ByVal document As XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
 Friend Class PcitureAttributeDatabaseLayout
     Friend Shared Function ReduceProject(ByVal text As String, ByVal start As Integer) As String
         Return text.Substring(start)
@@ -1419,6 +1701,18 @@ Partial Class PcitureQueueDatabaseLayout
     End Function
 End Class
 
+Partial Class PcitureResolver
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
+End Class
+
+Partial Class PcitureSettings
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
 Partial Class PluginConverter
     Friend Shared Function ReduceProject(ByVal value As Object) As String
         Return Conversions.ToString(value)
@@ -1429,6 +1723,12 @@ Partial Class PluginDictionary
     Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
         stream.Write(buffer, offset, count)
     End Sub
+End Class
+
+Partial Class PluginEditor
+    Friend Shared Function ReduceProject() As Dictionary(Of String, List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))
+        Return New Dictionary(Of String, List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))()
+    End Function
 End Class
 
 Partial Class PluginInvoker
@@ -1513,6 +1813,12 @@ Partial Class QueueContext
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+End Class
+
+Partial Class QueueEditor
+    Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
+        Return Decimal.Round(value)
+    End Function
 End Class
 
 Partial Class QueueManager
@@ -1660,8 +1966,14 @@ Partial Class ResourceStack
 End Class
 
 Partial Class ResourceTableDatabaseLayout
-    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As Object)
+        list.Add(DirectCast(item, T))
+    End Sub
+End Class
+
+Partial Class SelectionAttributeDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
     End Sub
 End Class
 
@@ -1737,9 +2049,27 @@ Partial Class ServerContext
     End Function
 End Class
 
+Partial Class ServerEditor
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetLastAccessTime(path)
+    End Function
+End Class
+
 Partial Class ServerScope
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Partial Class Solution
+    Friend Shared Function ReduceProject(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class SolutionDesigner
+    Friend Shared Function ReduceProject(ByVal entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
     End Function
 End Class
 
@@ -1767,9 +2097,27 @@ Partial Class Store
     End Sub
 End Class
 
+Partial Class StoreCollection
+    Friend Shared Function ReduceProject(ByVal left As Date, ByVal right As Date) As TimeSpan
+        Return left.Subtract(right)
+    End Function
+End Class
+
 Partial Class StoreContext
     Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal dictionary As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
         Return dictionary(key)
+    End Function
+End Class
+
+Partial Class StoreService
+    Friend Shared Function ReduceProject(ByVal value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Partial Class StoreStackDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetExtension(path)
     End Function
 End Class
 
@@ -1782,6 +2130,12 @@ End Class
 Partial Class StreamList
     Friend Shared Function ReduceProject(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class StreamLoader
+    Friend Shared Function ReduceProject(ByVal text As String, ByRef value As Double) As Boolean
+        Return Double.TryParse(text, value)
     End Function
 End Class
 
@@ -1845,6 +2199,18 @@ Partial Class SymbolManager
     End Sub
 End Class
 
+Partial Class SymbolOptions
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Class SymbolScopeDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
 Partial Class SymbolTable
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
@@ -1867,6 +2233,12 @@ Partial Class TemplateDictionary
     Friend Shared Sub ReduceProject(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
         bar.Maximum = value
     End Sub
+End Class
+
+Partial Class TemplateQueueDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
 End Class
 
 Partial Class TemplateResolver
@@ -1899,6 +2271,12 @@ Partial Class TemplateTable
     End Sub
 End Class
 
+Partial Class TextFileAttribute
+    Friend Shared Function ReduceProject(ByVal text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
 Partial Class TextFileList
     Friend Shared Function ReduceProject(ByVal value As Date) As String
         Return Conversions.ToString(value)
@@ -1927,6 +2305,12 @@ Partial Class TextFileSetDatabaseLayout
     Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlAttributeCollection
         Return node.Attributes
     End Function
+End Class
+
+Partial Class TextFileStream
+    Friend Shared Sub ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer, ByVal text As String)
+        values.SetValue(text, first, second)
+    End Sub
 End Class
 
 Partial Class ToolbarDictionaryDatabaseLayout
@@ -1965,6 +2349,24 @@ Friend Class ToolboxEditor
     End Sub
 End Class
 
+Friend Class ToolboxFactory
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As String
+        Return node.LocalName
+    End Function
+End Class
+
+Friend Class ToolboxHelper
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend Class ToolboxResolver
+    Friend Shared Function ReduceProject(ByVal text As String) As String
+        Return text.ToLower()
+    End Function
+End Class
+
 Friend Class ToolboxStack
     Friend Shared Function ReduceProject(ByVal bytes As Byte()) As String
         Return Convert.ToBase64String(bytes)
@@ -1983,6 +2385,12 @@ Friend Class TreeNodeConverter
     End Function
 End Class
 
+Friend Class TreeNodeQueue
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
 Friend Class TreeNodeService
     Friend Shared Function ReduceProject(ByVal value As Double) As Double
         Return Math.Atan(value)
@@ -1995,6 +2403,30 @@ Friend Class VectorOptions
     End Function
 End Class
 
+Friend Class VectorProvider
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.FirstChild
+    End Function
+End Class
+
+Friend Class VectorSettingsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal name As String) As XmlAttribute
+        Return node.Attributes(name)
+    End Function
+End Class
+
+Friend Class ViewAttribute
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Friend Class ViewCollectionDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal attribute As XmlAttribute) As String
+        Return attribute.Value
+    End Function
+End Class
+
 Friend Class ViewConverter
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Clear()
@@ -2004,6 +2436,12 @@ End Class
 Friend Class ViewDesignerDatabaseLayout
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
+    End Function
+End Class
+
+Friend Class ViewFactory
+    Friend Shared Function ReduceProject(ByVal path As String) As Date
+        Return IO.File.GetLastWriteTime(path)
     End Function
 End Class
 
@@ -2070,6 +2508,12 @@ End Class
 Friend Class XmlFile
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Friend Class XmlFileInfo
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal styles As Globalization.DateTimeStyles, ByRef result As Date) As Boolean
+        Return Date.TryParseExact(text, format, provider, styles, result)
     End Function
 End Class
 

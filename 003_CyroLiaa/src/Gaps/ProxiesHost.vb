@@ -11,6 +11,12 @@ Friend Class ActionDesigner
     End Function
 End Class
 
+Friend Class ActionDictionary
+    Friend Shared Function ReduceProject(ByVal record As Xrecord) As ResultBuffer
+        Return record.Data
+    End Function
+End Class
+
 Friend Class ActionScope
     Friend Shared Sub ReduceProject(ByVal text As MText, ByVal width As Double)
         text.Width = width
@@ -23,9 +29,21 @@ Friend Class ActionSerializer
     End Function
 End Class
 
+Friend Class Activator
+    Friend Shared Sub ReduceProject(ByVal table As DrawOrderTable, ByVal ids As ObjectIdCollection)
+        table.MoveToTop(ids)
+    End Sub
+End Class
+
 Friend Class ActivatorConverter
     Friend Shared Sub ReduceProject(ByVal manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
         manager.QueueForGraphicsFlush()
+    End Sub
+End Class
+
+Friend Class ActivatorSettings
+    Friend Shared Sub ReduceProject(ByVal line As Line, ByVal point As Point3d)
+        line.EndPoint = point
     End Sub
 End Class
 
@@ -128,6 +146,12 @@ Friend Class BuilderProvider
     End Sub
 End Class
 
+Friend Class BuilderResolver
+    Friend Shared Sub ReduceProject(ByVal tr As Transaction)
+        tr.Abort()
+    End Sub
+End Class
+
 Friend Class ClientContext
     Friend Shared Sub ReduceProject(ByVal options As JigPromptOptions, ByVal controls As UserInputControls)
         options.UserInputControls = controls
@@ -138,6 +162,15 @@ Friend Class ClientList
     Friend Shared Function ReduceProject(ByVal dictionary As DBDictionary, ByVal key As String, ByVal value As DBObject) As ObjectId
         Return dictionary.SetAt(key, value)
     End Function
+End Class
+
+Friend Class ClientToken
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal color As Color)
+        entity.Color = color
+    End Sub
+    Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal color As Color)
+        record.Color = color
+    End Sub
 End Class
 
 Friend Class CommandInvokerDatabaseLayout
@@ -188,6 +221,12 @@ Friend Class ComponentLoader
     End Function
 End Class
 
+Friend Class ConditionEventArgs
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal transform As Matrix3d)
+        entity.TransformBy(transform)
+    End Sub
+End Class
+
 Friend Class ConditionLoader
     Friend Shared Function ReduceProject() As Circle
         Return New Circle()
@@ -233,6 +272,12 @@ End Class
 Friend Class ContextEditor
     Friend Shared Sub ReduceProject(ByRef scale As Scale3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
         scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
+Friend Class ContextInfo
+    Friend Shared Sub ReduceProject(ByRef point As Point2d, ByVal coordinates As Double())
+        point = New Point2d(coordinates)
     End Sub
 End Class
 
@@ -341,6 +386,12 @@ Friend Class DirectoryLoader
     End Function
 End Class
 
+Friend Class DirectoryManager
+    Friend Shared Sub ReduceProject(ByVal record As Xrecord, ByVal data As ResultBuffer)
+        record.Data = data
+    End Sub
+End Class
+
 Friend Class DirectorySerializer
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
         Return db.BlockTableId
@@ -359,6 +410,18 @@ Friend Class DiskContext
     End Function
 End Class
 
+Friend Class DiskQueue
+    Friend Shared Sub ReduceProject(ByVal line As Line, ByVal point As Point3d)
+        line.StartPoint = point
+    End Sub
+End Class
+
+Friend Class DockingPaneOptions
+    Friend Shared Function ReduceProject(ByVal entity As Entity) As String
+        Return entity.Layer
+    End Function
+End Class
+
 Friend Class DomainCollection
     Friend Shared Sub ReduceProject(ByVal pline As Polyline, ByVal index As Integer, ByVal point As Point2d)
         pline.SetPointAt(index, point)
@@ -374,6 +437,12 @@ End Class
 Friend Class DriveEditor
     Friend Shared Function ReduceProject(ByVal circle As Circle) As Point3d
         Return circle.Center
+    End Function
+End Class
+
+Friend Class DriveSettingsDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As MText) As Point3d
+        Return text.Location
     End Function
 End Class
 
@@ -437,6 +506,18 @@ Friend Class GroupEditor
     End Function
 End Class
 
+Friend Class GroupOptions
+    Friend Shared Function ReduceProject(ByVal ids As ObjectId()) As ObjectIdCollection
+        Return New ObjectIdCollection(ids)
+    End Function
+End Class
+
+Friend Class IconConverter
+    Friend Shared Sub ReduceProject(ByVal text As MText, ByVal value As Boolean)
+        text.BackgroundFill = value
+    End Sub
+End Class
+
 Friend Class IconEditor
     Friend Shared Sub ReduceProject(ByVal record As SymbolTableRecord, ByVal name As String)
         record.Name = name
@@ -458,6 +539,12 @@ End Class
 Friend Class IconResolver
     Friend Shared Function ReduceProject(ByVal extents As Extents3d) As Point3d
         Return extents.MinPoint
+    End Function
+End Class
+
+Friend Class ImageOptions
+    Friend Shared Function ReduceProject(ByVal method As ColorMethod, ByVal index As Short) As Color
+        Return Color.FromColorIndex(method, index)
     End Function
 End Class
 
@@ -563,6 +650,12 @@ Friend Class OptionsDictionary
     End Function
 End Class
 
+Friend Class OptionsManager
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SingleOnly = value
+    End Sub
+End Class
+
 Friend Class OutlineInvoker
     Friend Shared Function ReduceProject() As LayerTableRecord
         Return New LayerTableRecord()
@@ -572,6 +665,12 @@ End Class
 Friend Class OutlineList
     Friend Shared Function ReduceProject(ByVal buffer As ResultBuffer) As TypedValue()
         Return buffer.AsArray()
+    End Function
+End Class
+
+Friend Class OutlineScope
+    Friend Shared Function ReduceProject(ByVal target As Point3d, ByVal origin As Point3d) As Vector3d
+        Return target - origin
     End Function
 End Class
 
@@ -678,14 +777,20 @@ Partial Class ProjectDictionary
 End Class
 
 Partial Class ProjectOptions
-    Friend Shared Sub ReduceProject(ByVal point As Point3d, ByVal points As Point3dCollection)
-        points.Add(point)
+    Friend Shared Sub ReduceProject(ByRef point As Point3d, ByVal coordinates As Double())
+        point = New Point3d(coordinates)
     End Sub
 End Class
 
 Partial Class ProjectSite
     Friend Shared Function ReduceProject() As RegAppTableRecord
         Return New RegAppTableRecord()
+    End Function
+End Class
+
+Partial Class ProjectToken
+    Friend Shared Function ReduceProject(ByVal circle As Circle) As Double
+        Return circle.Center.X
     End Function
 End Class
 
@@ -729,6 +834,12 @@ Partial Class ResourceManager
     Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal value As Boolean)
         record.IsFrozen = value
     End Sub
+End Class
+
+Partial Class SelectionList
+    Friend Shared Function ReduceProject(ByVal vector As Vector3d) As Matrix3d
+        Return Matrix3d.Displacement(vector)
+    End Function
 End Class
 
 Partial Class ServerEventArgs
@@ -845,6 +956,12 @@ Partial Class TextFileEditor
     End Sub
 End Class
 
+Partial Class TextFileHelperDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As MText) As String
+        Return text.Contents
+    End Function
+End Class
+
 Partial Class Toolbar
     Friend Shared Function ReduceProject(ByVal definition As AttributeDefinition) As String
         Return definition.Tag
@@ -866,10 +983,22 @@ Partial Class ToolbarConverter
     End Function
 End Class
 
+Friend Class ToolbarInfo
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.RejectObjectsOnLockedLayers = value
+    End Sub
+End Class
+
 Friend Class ToolbarScope
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal jig As Jig) As PromptResult
         Return editor.Drag(jig)
     End Function
+End Class
+
+Friend Class ToolboxDictionary
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SinglePickInSpace = value
+    End Sub
 End Class
 
 Friend Class ToolboxQueue
@@ -902,6 +1031,24 @@ Friend Class ViewScope
     End Function
 End Class
 
+Friend Class ViewSerializer
+    Friend Shared Function ReduceProject() As Xrecord
+        Return New Xrecord()
+    End Function
+End Class
+
+Friend Class Window
+    Friend Shared Function ReduceProject() As Point3dCollection
+        Return New Point3dCollection()
+    End Function
+End Class
+
+Friend Class WindowAttribute
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.AllowDuplicates = value
+    End Sub
+End Class
+
 Friend Class WindowLayout
     Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal widthFactor As Double)
         text.WidthFactor = widthFactor
@@ -930,6 +1077,12 @@ Friend Class XmlFileDesigner
     Friend Shared Function ReduceProject(ByVal table As Autodesk.AutoCAD.DatabaseServices.SymbolTable, ByVal name As String) As Boolean
         Return table.Has(name)
     End Function
+End Class
+
+Friend Class XmlFileFactory
+    Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal message As String)
+        options.MessageForAdding = message
+    End Sub
 End Class
 
 Friend Class XmlFileList

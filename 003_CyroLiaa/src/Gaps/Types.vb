@@ -5,6 +5,8 @@ Public Structure FormSerializer
     Public lockInitialized As Double
     Public windowCollection As Double
     Public urlInstance As Double
+    Public logSet As Double
+    Public outputID As Double
     Public aq As Integer
     Public ar As Object
     Public at As Integer
@@ -23,6 +25,7 @@ Public Structure FileProvider
 End Structure
 
 Public Structure FileEventArgs
+    Public lockInitialized As Double
 End Structure
 
 Public Structure ContextResolver
@@ -34,11 +37,10 @@ End Class
 Public Structure Memory
 End Structure
 
+''' <summary>A vertex record sorted by its first value.</summary>
 Public Structure AssistantSettings
+    Public lockInitialized As Double
 End Structure
-
-Public Class EditorEditor
-End Class
 
 Partial Public Class ControlConverter
 End Class
