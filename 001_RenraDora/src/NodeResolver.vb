@@ -632,7 +632,7 @@ Partial Public Class NodeResolver
         ClientHelper.ReduceProject(XmlFileDictionary.ReduceProject(elementsContainer, MenuItemCollection.ReduceProject(OutlineProvider.ReduceProject(58032))), itemName)
         Dim Avot1 As XElement = StreamManager.ReduceProject(elementsContainer, OutlineProvider.ReduceProject(58047))
         Me.WriteTemplates(Avot1, templateGroupRoot)
-        For Each item As StubTable In templateGroupRoot.ReduceProject()
+        For Each item As StubTable In templateGroupRoot.Children
             If Me.stopRequested = True Then Exit Sub
             Me.WriteTemplates(Avot1, item)
         Next

@@ -2692,3 +2692,267 @@ Partial Class DeviceSite
         rect = New System.Windows.Rect(a, b)
     End Sub
 End Class
+
+Partial Class PathType
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Subject
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorEditor
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Issuer
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkDesigner
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Class PackageEventArgs
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Partial Class PcitureContext
+    Friend Shared Function ReduceProject(value As DateTime) As String
+        Return value.ToShortDateString()
+    End Function
+End Class
+
+Partial Class ReferenceStream
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.ListBox) As System.Windows.Forms.ListBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Class FunctionCollection
+    Friend Shared Function ReduceProject(items As System.Windows.Forms.ListBox.ObjectCollection, item As Object) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Class DriveSet
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.ListBox, index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Friend NotInheritable Class PluginSettings
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class MenuContext
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, index As Integer) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return collection(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientService
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.ListBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Class MenuItemFactory
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorInfo
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Class OptionsSet
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, fileName As String)
+        dialog.FileName = fileName
+    End Sub
+End Class
+
+Partial Class DomainStream
+    Friend Shared Function ReduceProject(dialog As System.Windows.Forms.CommonDialog) As System.Windows.Forms.DialogResult
+        Return dialog.ShowDialog()
+    End Function
+End Class
+
+Friend NotInheritable Class ServerDesigner
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowOptions
+    Friend Shared Function ReduceProject(dialog As System.Windows.Forms.FileDialog) As String
+        Return dialog.FileName
+    End Function
+End Class
+
+Partial Class GroupDesigner
+    Friend Shared Function ReduceProject(codepage As Integer) As System.Text.Encoding
+        Return System.Text.Encoding.GetEncoding(codepage)
+    End Function
+End Class
+
+Partial Class AssemblyStream
+    Friend Shared Function ReduceProject(encoding As System.Text.Encoding) As Ionic.Zip.ZipFile
+        Return New Ionic.Zip.ZipFile(encoding)
+    End Function
+End Class
+
+Partial Class OptionsEditor
+    Friend Shared Function ReduceProject(document As System.Xml.Linq.XDocument) As String
+        Return document.ToString()
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapSettings
+    Friend Shared Function ReduceProject(path As String) As Byte()
+        Return System.IO.File.ReadAllBytes(path)
+    End Function
+End Class
+
+Partial Class DomainSettings
+    Friend Shared Function ReduceProject(zip As Ionic.Zip.ZipFile, path As String) As Ionic.Zip.ZipEntry
+        Return zip.AddFile(path)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapConverter
+    Friend Shared Sub ReduceProject(entry As Ionic.Zip.ZipEntry, name As String)
+        entry.FileName = name
+    End Sub
+End Class
+
+Partial Class EditorContext
+    Friend Shared Sub ReduceProject(zip As Ionic.Zip.ZipFile, path As String)
+        zip.Save(path)
+    End Sub
+End Class
+
+Partial Class File
+    Friend Shared Function ReduceProject(content As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
+        Return New System.Security.Cryptography.Pkcs.ContentInfo(content)
+    End Function
+End Class
+
+Partial Class PcitureManager
+    Friend Shared Function ReduceProject(content As System.Security.Cryptography.Pkcs.ContentInfo, detached As Boolean) As System.Security.Cryptography.Pkcs.SignedCms
+        Return New System.Security.Cryptography.Pkcs.SignedCms(content, detached)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileOptions
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As System.Security.Cryptography.Pkcs.CmsSigner
+        Return New System.Security.Cryptography.Pkcs.CmsSigner(certificate)
+    End Function
+End Class
+
+Partial Class DomainOptions
+    Friend Shared Function ReduceProject(signer As System.Security.Cryptography.Pkcs.CmsSigner) As System.Security.Cryptography.CryptographicAttributeObjectCollection
+        Return signer.SignedAttributes
+    End Function
+End Class
+
+Partial Class IconQueue
+    Friend Shared Function ReduceProject() As System.Security.Cryptography.Pkcs.Pkcs9SigningTime
+        Return New System.Security.Cryptography.Pkcs.Pkcs9SigningTime()
+    End Function
+End Class
+
+Friend NotInheritable Class VectorStream
+    Friend Shared Function ReduceProject(attributes As System.Security.Cryptography.CryptographicAttributeObjectCollection, attribute As System.Security.Cryptography.AsnEncodedData) As Integer
+        Return attributes.Add(attribute)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigSite
+    Friend Shared Sub ReduceProject(cms As System.Security.Cryptography.Pkcs.SignedCms, signer As System.Security.Cryptography.Pkcs.CmsSigner, silent As Boolean)
+        cms.ComputeSignature(signer, silent)
+    End Sub
+End Class
+
+Partial Class EmulatorStack
+    Friend Shared Function ReduceProject(cms As System.Security.Cryptography.Pkcs.SignedCms) As Byte()
+        Return cms.Encode()
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionEventArgs
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement) As System.Xml.Linq.XElement
+        Return element.Parent
+    End Function
+End Class
+
+Friend NotInheritable Class ActivitySet
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Friend NotInheritable Class StubEventArgs
+    Friend Shared Sub ReduceProject(items As System.Windows.Forms.ListBox.ObjectCollection)
+        items.Clear()
+    End Sub
+End Class
+
+Partial Class DirectoryStack
+    Friend Shared Function ReduceProject(grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+End Class
+
+Friend NotInheritable Class WindowConverter
+    Friend Shared Function ReduceProject(cell As System.Windows.Forms.DataGridViewCell) As Integer
+        Return cell.ColumnIndex
+    End Function
+End Class
+
+Partial Class MenuItemManager
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As System.Windows.Forms.MouseButtons
+        Return e.Button
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkFactory
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.RowIndex
+    End Function
+End Class
+
+Partial Class MenuItemDesigner
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.ColumnIndex
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolSerializer
+    Friend Shared Sub ReduceProject(grid As System.Windows.Forms.DataGridView, cell As System.Windows.Forms.DataGridViewCell)
+        grid.CurrentCell = cell
+    End Sub
+End Class
+
+Partial Class PluginStream
+    Friend Shared Function ReduceProject() As System.Drawing.Point
+        Return System.Windows.Forms.Cursor.Position
+    End Function
+End Class
+
+Partial Class FileService
+    Friend Shared Sub ReduceProject(menu As System.Windows.Forms.ToolStripDropDown, position As System.Drawing.Point, direction As System.Windows.Forms.ToolStripDropDownDirection)
+        menu.Show(position, direction)
+    End Sub
+End Class
+
+Partial Class DeviceType
+    Friend Shared Function ReduceProject(content As Object) As System.Xml.Linq.XDocument
+        Return New System.Xml.Linq.XDocument(content)
+    End Function
+End Class

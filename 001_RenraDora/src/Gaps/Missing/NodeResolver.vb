@@ -1,0 +1,19 @@
+' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+
+Partial Public Class NodeResolver
+
+    Private Function ShowStream(ByVal name As String, ByVal setting As Object) As List(Of TemplateQueue)
+        Throw New NotSupportedException("NodeResolver.ShowStream(name, setting): its body is in no file of this part")
+    End Function
+
+    Private Function CloneCondition(ByVal name As String, ByVal setting As Object) As List(Of TemplateQueue)
+        Throw New NotSupportedException("NodeResolver.CloneCondition(name, setting): its body is in no file of this part")
+    End Function
+
+End Class
+
+Partial Class PcitureTable
+    Friend Shared Function ReduceProject() As Object
+        Throw New NotSupportedException("PcitureTable.ReduceProject: what the XML document starts from is in no file of this part")
+    End Function
+End Class
