@@ -231,5 +231,29 @@ Namespace Part004
                 SetLicensed(False)
             End Try
         End Sub
+
+        ''' <summary>ServerService (pre-processing): vertices snap to a pooled point closer than the tolerance; the others join the pool.</summary>
+        <Fact>
+        Public Sub VerticesSnapToAPooledPointStrictlyWithinTheTolerance()
+            Dim snap = Asm.GetType("CyroLia.c.ServerService", True).GetMethod("BatchBuildCommand", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Double()).MakeByRefType(), GetType(Double()).MakeByRefType(), GetType(Double), GetType(Long).MakeByRefType()}, Nothing)
+            Dim args = New Object() {New Double() {10, 10}, New Double() {10.03, 10.02, 10.5, 10}, 0.5, 0L}
+            snap.Invoke(Nothing, args)
+            Assert.Equal(New Double() {10, 10, 10.5, 10}, CType(args(1), Double()))
+            Assert.Equal(New Double() {10, 10, 10.5, 10}, CType(args(0), Double()))
+            Assert.Equal(1L, CLng(args(3)))
+        End Sub
+
+        ''' <summary>ServerService: thinning measures each point from the last point kept, not from its neighbour.</summary>
+        <Fact>
+        Public Sub ThinningMeasuresFromTheLastKeptPoint()
+            Dim thin = Asm.GetType("CyroLia.c.ServerService", True).GetMethod("BatchBuildCommand", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Double()).MakeByRefType(), GetType(Double).MakeByRefType(), GetType(Long).MakeByRefType()}, Nothing)
+            Dim args = New Object() {New Double() {0, 0, 0.5, 0, 2, 0, 2.3, 0}, 1.0, 0L}
+            Assert.True(CBool(thin.Invoke(Nothing, args)))
+            Assert.Equal(New Double() {0, 0, 2, 0}, CType(args(0), Double()))
+            Assert.Equal(2L, CLng(args(2)))
+            args = New Object() {New Double() {0, 0, 0.5, 0}, 1.0, 7L}
+            Assert.False(CBool(thin.Invoke(Nothing, args)))
+            Assert.Equal(7L, CLng(args(2)))
+        End Sub
     End Class
 End Namespace
