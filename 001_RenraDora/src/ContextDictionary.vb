@@ -743,7 +743,7 @@ Module ContextDictionary
                     message = ResourceOptions.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(label, BitmapProvider.ReduceProject(number)), OutlineProvider.ReduceProject(13876)), OutlineProvider.ReduceProject(13889)), OutlineProvider.ReduceProject(13881)), OutlineProvider.ReduceProject(13884)), TemplateScope.lockInitialized), message))
                 End If
                 For k = DriveQueue.ReduceProject(64792) To AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(tables, i).ReduceProject()) - DriveQueue.ReduceProject(64796) Step DriveQueue.ReduceProject(64884)
-                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(tables, i).ReduceProject(), CInt(k)).lockInitialized, ObjectId), dataCodes, data)
+                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(tables, i).Children, CInt(k)).lockInitialized, ObjectId), dataCodes, data)
                     If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64800)), "", DriveQueue.ReduceProject(64804) <> 0) Then
                         If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64808)), CObj(DriveQueue.ReduceProject(64812)), DriveQueue.ReduceProject(64816) <> 0) Then
                             message = ResourceOptions.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(message, ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64820))), OutlineProvider.ReduceProject(10522)), ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64824)))), OutlineProvider.ReduceProject(13876)), CObj(ChrW(DriveQueue.ReduceProject(64828)))), OutlineProvider.ReduceProject(13881)), OutlineProvider.ReduceProject(13884)))
@@ -792,7 +792,7 @@ Module ContextDictionary
             result = FileSite.ReduceProject()
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(64892) Then
                 ToolbarSerializer.ReduceProject(result, CType(table.lockInitialized, ObjectId))
-                For Each child As StubTable In table.ReduceProject()
+                For Each child As StubTable In table.Children
                     ToolbarSerializer.ReduceProject(result, CType(child.lockInitialized, ObjectId))
                 Next
                 ImageAttribute.OrderBookmark(result)
@@ -1018,7 +1018,7 @@ Module ContextDictionary
                 ' level is ByRef. This increment stays in effect for the caller and for the
                 ' tables that follow in this loop.
                 level = level + DriveQueue.ReduceProject(65172)
-                ReduceProject(table.ReduceProject(), lineItems, points, message, stage, total, result, level, layerName, token)
+                ReduceProject(table.Children, lineItems, points, message, stage, total, result, level, layerName, token)
             End If
             ReduceProject(tableIds, DriveQueue.ReduceProject(65176), lineItems, points, message, total, stage, layerName, token)
         Next
@@ -1556,7 +1556,7 @@ Module ContextDictionary
                         ' Child tables get the same treatment before this table is stored back
                         ' into sorted at position i.
                         If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(66748) Then
-                            table.ReduceProject(ReduceProject(table.ReduceProject(), token))
+                            table.ReduceProject(ReduceProject(table.Children, token))
                         End If
                         SymbolEditor.ReduceProject(sorted, i, table)
                     End If
@@ -1662,7 +1662,7 @@ Module ContextDictionary
             Next
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(67068) Then
                 Dim childMinimum As Integer = DriveQueue.ReduceProject(67072)
-                childMinimum = FindMinimumNumber(table.ReduceProject(), points, byText, level, minimum)
+                childMinimum = FindMinimumNumber(table.Children, points, byText, level, minimum)
                 If (minimum > childMinimum Or minimum < DriveQueue.ReduceProject(67076)) And (If(childMinimum = DriveQueue.ReduceProject(67080), 1, 0) = DriveQueue.ReduceProject(67084)) Then
                     minimum = childMinimum
                 End If
@@ -1987,7 +1987,7 @@ Module ContextDictionary
             acm()
             ' Children are numbered after the parent, with number and textNumber carried over.
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(67624) Then
-                children = table.ReduceProject()
+                children = table.Children
                 ReduceProject(children, prefix, counter, message, total, stage, points, token, number, textNumber)
                 table.ReduceProject(children)
             End If
@@ -2161,7 +2161,7 @@ Module ContextDictionary
             ' its children are numbered.
             ImageAttribute.ReduceProject(groupName, newIds, emptyId)
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(67940) Then
-                children = table.ReduceProject()
+                children = table.Children
                 OrderBookmark(children, prefix, counter, message, total, stage, points, token)
                 table.ReduceProject(children)
             End If

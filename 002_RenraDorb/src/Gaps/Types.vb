@@ -25,7 +25,13 @@ Partial Public Class ResourceSite
 End Class
 
 Partial Public Class OutlineSettings
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: one outline, with the members its call sites read. NavigateReference holds
+    ' its points (a List(Of ConfigStream)) where the geometry code reads it, and its child outlines
+    ' (a List(Of OutlineSettings)) where the nesting code does, so it is typed Object.
+    Public pathPosition As Object
+    Public Property NavigateReference As Object = New List(Of ConfigStream)
+    Public ModelComponent As New List(Of ConfigStream)
+    Public ax As Double
 End Class
 
 Partial Public Class ActivityDesigner
@@ -53,7 +59,14 @@ Partial Public Class IconCollection
 End Class
 
 Partial Public Class ControlService
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: the global module's coordinate converter (AssemblySet.eg); its work is held by no file.
+    Public Function PublishBuilder(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Throw New NotSupportedException("ControlService.PublishBuilder")
+    End Function
+
+    Public Function EnableControl(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Throw New NotSupportedException("ControlService.EnableControl")
+    End Function
 End Class
 
 Partial Public Class BuilderLoader
@@ -62,5 +75,43 @@ End Class
 
 Partial Friend Class StoreStack
     Inherits System.Windows.Forms.Form
-    ' The split dialog AssistantManager opens; declared in no part (its constructor says so).
+    ' The split dialog AssistantManager opens; declared in no part, so it cannot be built.
+    Friend ia As List(Of Integer)
+    Friend hz As OutlineSettings
+
+    Public Sub New()
+        Throw New NotSupportedException("StoreStack")
+    End Sub
+
+    Friend Function CloseOptions() As System.Windows.Forms.ComboBox
+        Throw New NotSupportedException("StoreStack.CloseOptions")
+    End Function
+
+    Friend Function SelectStore() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("StoreStack.SelectStore")
+    End Function
+
+    Friend Function DeployForm() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("StoreStack.DeployForm")
+    End Function
+
+    Friend Function CopyResource() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("StoreStack.CopyResource")
+    End Function
+
+    Friend Function UnregisterEmulator() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("StoreStack.UnregisterEmulator")
+    End Function
+End Class
+
+Partial Friend Class PaneDesigner
+    Inherits System.Windows.Forms.Form
+    ' The report window OptionsTable opens; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("PaneDesigner")
+    End Sub
+
+    Friend Function OrderFile() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("PaneDesigner.OrderFile")
+    End Function
 End Class

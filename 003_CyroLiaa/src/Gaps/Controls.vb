@@ -332,3 +332,114 @@ Partial Class ConnectionContext
     End Property
 
 End Class
+Partial Class [Function]
+    Friend Function ReduceProject() As System.Windows.Forms.ComboBox
+        Return TypeParcel
+    End Function
+
+    Friend Function ChangeReference() As System.Windows.Forms.CheckBox
+        Return chkNotRename
+    End Function
+
+    Friend ReadOnly Property ko As Boolean
+        Get
+            Return isCancelled
+        End Get
+    End Property
+
+    Friend ReadOnly Property kq As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
+        Get
+            Return MyBlockID
+        End Get
+    End Property
+
+    Friend ReadOnly Property kr As String
+        Get
+            Return BlockName
+        End Get
+    End Property
+
+    Friend Property kn As Boolean
+        Get
+            Return isAllSelected
+        End Get
+        Set(ByVal value As Boolean)
+            isAllSelected = value
+        End Set
+    End Property
+End Class
+
+Partial Public Structure ResourceService
+    Public Property bc As Double
+        Get
+            Return FirstNumber
+        End Get
+        Set(ByVal value As Double)
+            FirstNumber = value
+        End Set
+    End Property
+
+    Public Property bd As Double
+        Get
+            Return SecondNumber
+        End Get
+        Set(ByVal value As Double)
+            SecondNumber = value
+        End Set
+    End Property
+
+    Public Property be As Object
+        Get
+            Return FirstItem
+        End Get
+        Set(ByVal value As Object)
+            FirstItem = value
+        End Set
+    End Property
+
+    Public Property bf As Object
+        Get
+            Return SecondItem
+        End Get
+        Set(ByVal value As Object)
+            SecondItem = value
+        End Set
+    End Property
+
+    Public Property bg As String
+        Get
+            Return Label
+        End Get
+        Set(ByVal value As String)
+            Label = value
+        End Set
+    End Property
+
+    Public Property bh As Integer
+        Get
+            Return Count
+        End Get
+        Set(ByVal value As Integer)
+            Count = value
+        End Set
+    End Property
+
+    Public Property bi As String
+        Get
+            Return FirstText
+        End Get
+        Set(ByVal value As String)
+            FirstText = value
+        End Set
+    End Property
+
+    Public Property bj As String
+        Get
+            Return SecondText
+        End Get
+        Set(ByVal value As String)
+            SecondText = value
+        End Set
+    End Property
+
+End Structure

@@ -9,6 +9,12 @@ Friend Class ActionEditor
     End Sub
 End Class
 
+Friend Class ActionEventArgsDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
 Friend Class ActionHelperDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Sort()
@@ -165,6 +171,12 @@ Friend Class AddinQueue
     End Function
 End Class
 
+Friend Class AddinSerializer
+    Friend Shared Function ReduceProject(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
+End Class
+
 Friend Class AddinSet
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal enabled As Boolean)
         control.Enabled = enabled
@@ -193,6 +205,12 @@ Friend Class AspectOptions
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
     End Sub
+End Class
+
+Friend Class AspectScope
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
 End Class
 
 Friend Class AspectSet
@@ -255,6 +273,12 @@ Friend Class AssistantAttribute
     End Function
 End Class
 
+Friend Class AssistantEditor
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
+    End Function
+End Class
+
 Friend Class AssistantEventArgs
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -309,6 +333,12 @@ Friend Class BookmarkEventArgs
     End Function
 End Class
 
+Friend Class BookmarkInfoDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+End Class
+
 Friend Class BookmarkInvoker
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
         form.ClientSize = size
@@ -322,7 +352,7 @@ Friend Class BookmarkLayout
 End Class
 
 Friend Class BookmarkLoader
-    Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Char
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal index As Integer) As Object
         Return text.Chars(index)
     End Function
 End Class
@@ -387,6 +417,12 @@ Friend Class ClientScope
     End Sub
 End Class
 
+Friend Class ClientSet
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+End Class
+
 Friend Class CommandConverter
     Friend Shared Function ReduceProject(ByVal enumerator As IEnumerator) As Boolean
         Return enumerator.MoveNext()
@@ -409,6 +445,12 @@ Friend Class CommandOptions
     Friend Shared Function ReduceProject(ByVal value As String) As Long
         Return Conversions.ToLong(value)
     End Function
+End Class
+
+Friend Class CommandSite
+    Friend Shared Sub ReduceProject(ByRef rect As System.Windows.Rect, ByVal first As System.Windows.Point, ByVal second As System.Windows.Point)
+        rect = New System.Windows.Rect(first, second)
+    End Sub
 End Class
 
 Friend Class CommandTable
@@ -438,6 +480,12 @@ End Class
 Friend Class ComponentLayoutDatabaseLayout
     Friend Shared Function ReduceProject(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
         Return pair.Key
+    End Function
+End Class
+
+Friend Class ComponentQueue
+    Friend Shared Function ReduceProject(ByVal value As Object) As Object
+        Return Operators.NotObject(value)
     End Function
 End Class
 
@@ -549,6 +597,12 @@ Friend Class ConnectionEditor
     End Function
 End Class
 
+Friend Class ConnectionInfo
+    Friend Shared Function ReduceProject(ByVal reader As IO.TextReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
 Friend Class ConnectionQueue
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
@@ -603,6 +657,12 @@ Friend Class ContextEventArgsDatabaseLayout
     End Function
 End Class
 
+Friend Class ContextHelperDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
+        Return node.ParentNode
+    End Function
+End Class
+
 Friend Class ContextLayoutDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
         list.Reverse()
@@ -618,6 +678,18 @@ End Class
 Friend Class ContextSite
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MinimizeBox = value
+    End Sub
+End Class
+
+Friend Class ControlFactory
+    Friend Shared Sub ReduceProject(ByVal source As Array, ByVal sourceOffset As Integer, ByVal destination As Array, ByVal destinationOffset As Integer, ByVal count As Integer)
+        Buffer.BlockCopy(source, sourceOffset, destination, destinationOffset, count)
+    End Sub
+End Class
+
+Friend Class ControlHelper
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
     End Sub
 End Class
 
@@ -666,6 +738,12 @@ End Class
 Friend Class DatabaseStream
     Friend Shared Function ReduceProject(ByVal first As String, ByVal second As String) As String
         Return IO.Path.Combine(first, second)
+    End Function
+End Class
+
+Friend Class DatabaseTable
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(values, rank)
     End Function
 End Class
 
@@ -849,6 +927,12 @@ Friend Class DockingPaneContext
     End Function
 End Class
 
+Friend Class DockingPaneDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal text As String) As System.Xml.Linq.XDocument
+        Return System.Xml.Linq.XDocument.Parse(text)
+    End Function
+End Class
+
 Friend Class DockingPaneInfo
     Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal size As System.Drawing.Size)
         control.Size = size
@@ -882,6 +966,12 @@ End Class
 Friend Class DomainManager
     Friend Shared Function ReduceProject(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
         Return Operators.CompareString(left, right, textCompare)
+    End Function
+End Class
+
+Friend Class DomainTable
+    Friend Shared Function ReduceProject(ByVal type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
     End Function
 End Class
 
@@ -1161,6 +1251,12 @@ Friend Class ImageSettings
     End Sub
 End Class
 
+Friend Class LineCollection
+    Friend Shared Function ReduceProject(ByVal path As String, ByVal encoding As System.Text.Encoding) As IO.StreamReader
+        Return New IO.StreamReader(path, encoding)
+    End Function
+End Class
+
 Friend Class LineContextDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Integer, ByVal right As Integer) As Integer
         Return Math.Max(left, right)
@@ -1366,8 +1462,8 @@ Friend Class NodeTypeDatabaseLayout
 End Class
 
 Friend Class OptionsSite
-    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As Object
-        Return values.GetValue(first, second)
+    Friend Shared Function ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer) As String
+        Return Conversions.ToString(values.GetValue(first, second))
     End Function
 End Class
 
@@ -1380,6 +1476,12 @@ End Class
 Friend Class OutlineEditorDatabaseLayout
     Friend Shared Sub ReduceProject(ByRef buffer As IO.MemoryStream, ByVal capacity As Integer)
         buffer = New IO.MemoryStream(capacity)
+    End Sub
+End Class
+
+Friend Class OutlineEventArgs
+    Friend Shared Sub ReduceProject(ByVal zip As Ionic.Zip.ZipInputStream, ByVal encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
     End Sub
 End Class
 
@@ -1491,6 +1593,12 @@ Friend Class PaneProvider
     End Sub
 End Class
 
+Friend Class PaneStream
+    Friend Shared Function ReduceProject(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
 Friend Class Partition
     Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
         Return Decimal.Round(value)
@@ -1593,6 +1701,18 @@ Partial Class PcitureQueueDatabaseLayout
     End Function
 End Class
 
+Partial Class PcitureResolver
+    Friend Shared Sub ReduceProject(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
+End Class
+
+Partial Class PcitureSettings
+    Friend Shared Function ReduceProject(Of T)(ByVal source As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(source)
+    End Function
+End Class
+
 Partial Class PluginConverter
     Friend Shared Function ReduceProject(ByVal value As Object) As String
         Return Conversions.ToString(value)
@@ -1603,6 +1723,12 @@ Partial Class PluginDictionary
     Friend Shared Sub ReduceProject(ByVal stream As IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
         stream.Write(buffer, offset, count)
     End Sub
+End Class
+
+Partial Class PluginEditor
+    Friend Shared Function ReduceProject() As Dictionary(Of String, List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))
+        Return New Dictionary(Of String, List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId))()
+    End Function
 End Class
 
 Partial Class PluginInvoker
@@ -1840,8 +1966,14 @@ Partial Class ResourceStack
 End Class
 
 Partial Class ResourceTableDatabaseLayout
-    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal item As Object)
+        list.Add(DirectCast(item, T))
+    End Sub
+End Class
+
+Partial Class SelectionAttributeDatabaseLayout
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
     End Sub
 End Class
 
@@ -1977,6 +2109,18 @@ Partial Class StoreContext
     End Function
 End Class
 
+Partial Class StoreService
+    Friend Shared Function ReduceProject(ByVal value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Partial Class StoreStackDatabaseLayout
+    Friend Shared Function ReduceProject(ByVal path As String) As String
+        Return IO.Path.GetExtension(path)
+    End Function
+End Class
+
 Partial Class StreamLayoutDatabaseLayout
     Friend Shared Function ReduceProject(Of T)(ByVal list As List(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -2055,6 +2199,18 @@ Partial Class SymbolManager
     End Sub
 End Class
 
+Partial Class SymbolOptions
+    Friend Shared Function ReduceProject() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Class SymbolScopeDatabaseLayout
+    Friend Shared Function ReduceProject(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
 Partial Class SymbolTable
     Friend Shared Function ReduceProject(ByVal list As ICollection) As Integer
         Return list.Count
@@ -2115,6 +2271,12 @@ Partial Class TemplateTable
     End Sub
 End Class
 
+Partial Class TextFileAttribute
+    Friend Shared Function ReduceProject(ByVal text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
 Partial Class TextFileList
     Friend Shared Function ReduceProject(ByVal value As Date) As String
         Return Conversions.ToString(value)
@@ -2143,6 +2305,12 @@ Partial Class TextFileSetDatabaseLayout
     Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlAttributeCollection
         Return node.Attributes
     End Function
+End Class
+
+Partial Class TextFileStream
+    Friend Shared Sub ReduceProject(ByVal values As Array, ByVal first As Integer, ByVal second As Integer, ByVal text As String)
+        values.SetValue(text, first, second)
+    End Sub
 End Class
 
 Partial Class ToolbarDictionaryDatabaseLayout
@@ -2179,6 +2347,24 @@ Friend Class ToolboxEditor
     Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MaximizeBox = value
     End Sub
+End Class
+
+Friend Class ToolboxFactory
+    Friend Shared Function ReduceProject(ByVal node As XmlNode) As String
+        Return node.LocalName
+    End Function
+End Class
+
+Friend Class ToolboxHelper
+    Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Friend Class ToolboxResolver
+    Friend Shared Function ReduceProject(ByVal text As String) As String
+        Return text.ToLower()
+    End Function
 End Class
 
 Friend Class ToolboxStack
@@ -2224,14 +2410,20 @@ Friend Class VectorProvider
 End Class
 
 Friend Class VectorSettingsDatabaseLayout
-    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal xpath As String) As XmlNode
-        Return node.SelectSingleNode(xpath)
+    Friend Shared Function ReduceProject(ByVal node As XmlNode, ByVal name As String) As XmlAttribute
+        Return node.Attributes(name)
+    End Function
+End Class
+
+Friend Class ViewAttribute
+    Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
     End Function
 End Class
 
 Friend Class ViewCollectionDatabaseLayout
-    Friend Shared Function ReduceProject(ByVal node As XmlNode) As XmlNode
-        Return node.FirstChild
+    Friend Shared Function ReduceProject(ByVal attribute As XmlAttribute) As String
+        Return attribute.Value
     End Function
 End Class
 

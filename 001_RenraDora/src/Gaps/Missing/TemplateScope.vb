@@ -13,10 +13,10 @@ Partial Module TemplateScope
 
 End Module
 
-Partial Module ClientFactory
+Partial Module TemplateScope
 
-    Private Function aad() As String
-        Throw New NotSupportedException("ClientFactory.aad: its body is in no file of this part")
-    End Function
+    Sub CloseAll()
+        Throw New NotSupportedException("TemplateScope.CloseAll: its body is in no file of this part")
+    End Sub
 
 End Module

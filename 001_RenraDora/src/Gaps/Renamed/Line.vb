@@ -1,4 +1,5 @@
 ' Members that callers reach under the build's names while this version of the file declares them under readable ones: each hands the call on to its declaration.
+Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module Line
 
@@ -32,14 +33,8 @@ Partial Module Line
 
 End Module
 
-Partial Public Class StubTable
-
-    Friend Function ReduceProject() As List(Of AssemblyScope)
-        Return Points
+Partial Module Line
+    Friend Function ReduceProject(ByVal point1 As AssemblyScope, ByVal line1b1 As AssemblyScope, ByVal line1b2 As AssemblyScope) As Double
+        Return GetDistanceFromlinePoint(point1, line1b1, line1b2)
     End Function
-
-    Friend Sub ReduceProject(ByVal value As List(Of AssemblyScope))
-        Points = value
-    End Sub
-
-End Class
+End Module
