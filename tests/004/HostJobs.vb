@@ -24,8 +24,8 @@ Namespace Part004
         End Sub
 
         ''' <summary>
-        ''' Every command of 002's list is registered and reaches its 004 handler, which stops at the
-        ''' string table (no resource in the build) or at the licence check's native DLL (not to be had);
+        ''' Every command of 002's list is registered and reaches its 004 handler, which stops at 002's
+        ''' string or number table (no resource in the build) or at the licence check's native DLL (not to be had);
         ''' a form whose load stops there is disposed before it shows.
         ''' </summary>
         <Fact>
@@ -41,6 +41,7 @@ Namespace Part004
             Assert.NotEmpty(failures)
             Assert.All(failures, Sub(l) Assert.True(
                 l.Contains("TypeInitializationException: The type initializer for 'RenraDor.b.DeviceSite'") OrElse
+                l.Contains("TypeInitializationException: The type initializer for 'RenraDor.b.DirectorySet'") OrElse
                 l.Contains("DllNotFoundException") AndAlso l.Contains("RumbNetC") OrElse
                 l.Contains("ObjectDisposedException"), l))
         End Sub

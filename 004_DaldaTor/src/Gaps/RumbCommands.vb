@@ -87,8 +87,8 @@ Namespace DaldaTor
         End Sub
         <CommandMethod("Rumb_Create_Dwg_Table")>
         Public Sub RumbCreateDwgTable()
-            ' Mode 6 fills the parcel list that True sends to the drawing-table routine.
-            ResourceDictionary.BatchBuildCommand(6, True)
+            ' Both arguments come from the constants table, as in 002's command.
+            ResourceDictionary.BatchBuildCommand(DirectorySet.getIntItem(312), CBool(DirectorySet.getIntItem(316)))
         End Sub
         <CommandMethod("Rumb_Create_XML")>
         Public Sub RumbCreateXML()
