@@ -7,7 +7,7 @@ Imports System.Text
 ''' Read-only table of constants loaded once from an embedded resource. Numbers used elsewhere in
 ''' the code are byte offsets into this table.
 ''' </summary>
-Friend Class DirectorySet
+Public Class DirectorySet
 
     Friend Shared ReadOnly data As Byte()
     Friend ReadOnly number As Integer
@@ -31,7 +31,7 @@ Friend Class DirectorySet
     ''' The index is a byte offset, not an element number, so ints sit at offsets such as 0, 4, 8
     ''' and 12.
     ''' </summary>
-    Friend Shared Function getIntItem(ByVal index As Integer) As Integer
+    Public Shared Function getIntItem(ByVal index As Integer) As Integer
         Return TextFileDictionary.ToInt32(data, index)
     End Function
 

@@ -7,9 +7,8 @@ Namespace CyroLia.c
     End Module
 
     Friend Module DirectorySet
-        ' 002 declares its number reader Friend, so it is reached by name.
         Friend Function getIntItem(ByVal index As Integer) As Integer
-            Return CInt(GetType(RenraDor.b.DeviceSite).Assembly.GetType("RenraDor.b.DirectorySet", True).GetMethod("getIntItem", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {index}))
+            Return RenraDor.b.DirectorySet.getIntItem(index)
         End Function
     End Module
 End Namespace
