@@ -61,7 +61,7 @@ Friend Module MethodHelper
     ''' The attributes written belong to blockId, not to the matched entry's block. The entry only
     ''' supplies the coordinates written into them.
     ''' </summary>
-    Public Function FreeView(ByVal point() As Double, ByVal entries As List(Of AssemblyScope), ByVal blockId As ObjectId, ByVal label As String, ByVal number As Integer) As Integer
+    Public Function DetachTreeNode(ByVal point() As Double, ByVal entries As List(Of AssemblyScope), ByVal blockId As ObjectId, ByVal label As String, ByVal number As Integer) As Integer
         Dim matches As List(Of AssemblyScope)
         Dim buffer(PackageScope.FreeView(80016) - 1) As Double
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database, doc As Document, proceed As Boolean = CBool(PackageScope.FreeView(80020))
