@@ -76,9 +76,9 @@ Partial Public Class ActivatorDictionary
 
             ' Each vertex gets its list position in aq. SelectOrder rotates and reverses copies of
             ' this list and uses aq to recover the original index.
-            Dim vertices As List(Of ViewQueue) = GetPolylineVertices(x(0), "", False, 0)
+            Dim vertices As List(Of AssemblyScope) = GetPolylineVertices(x(0), "", False, 0)
             For i As Integer = 0 To vertices.Count - 1
-                Dim vertex As ViewQueue = vertices(i)
+                Dim vertex As AssemblyScope = vertices(i)
                 vertex.aq = i
                 vertices(i) = vertex
             Next
@@ -87,7 +87,7 @@ Partial Public Class ActivatorDictionary
             Dim num As Integer = 0
             ' The numbering is repeated on the list SymbolSet returns, because SelectOrder reads
             ' aq from that list.
-            For Each item As ViewQueue In SymbolSet.FreeView()
+            For Each item As AssemblyScope In SymbolSet.FreeView()
                 item.aq = num
                 num += 1
             Next
@@ -369,14 +369,14 @@ Partial Public Class ActivatorDictionary
             Dim ent As Entity
             Dim pickPt As Point3d
             Dim isValid As Boolean
-            Dim target As ViewQueue
+            Dim target As AssemblyScope
             Dim answer As System.Windows.Forms.DialogResult
             Dim direction As Double
             Dim jig As EditorAttribute
-            Dim orderList As List(Of ViewQueue)
+            Dim orderList As List(Of AssemblyScope)
             Dim jigLine As Polyline
             Dim jigStatus As PromptStatus
-            Dim pt As ViewQueue
+            Dim pt As AssemblyScope
             For i As Integer = 0 To SymbolSet.FreeView().Count - 1
                 pt = SymbolSet.FreeView()(i)
                 px = pt.uriDisposed
@@ -437,7 +437,7 @@ Partial Public Class ActivatorDictionary
                     Exit Do
                 End If
                 pickPt = ppr.Value
-                target = New ViewQueue
+                target = New AssemblyScope
                 target.uriDisposed = pickPt.X
                 target.uriLength = pickPt.Y
                 startIndex = CInt(ContextDictionary.fe.FreeView(SymbolSet.FreeView(), target))
@@ -453,7 +453,7 @@ Partial Public Class ActivatorDictionary
                     If Not isValid Then
                         Exit Do
                     End If
-                    orderList = New List(Of ViewQueue)
+                    orderList = New List(Of AssemblyScope)
                     For idx As Integer = startIndex To SymbolSet.FreeView().Count - 1
                         orderList.Add(SymbolSet.FreeView()(idx))
                     Next
@@ -543,7 +543,7 @@ Partial Public Class ActivatorDictionary
             Dim plId As ObjectId
             Dim pickPt As Point3d
             Dim canAdd As Boolean
-            Dim target As ViewQueue
+            Dim target As AssemblyScope
             Dim answer As System.Windows.Forms.DialogResult
             Dim pl As Polyline
             Dim jig As EditorAttribute
@@ -603,7 +603,7 @@ Partial Public Class ActivatorDictionary
             started = False
             While ppr.Status = PromptStatus.OK
                 pickPt = ppr.Value
-                target = New ViewQueue
+                target = New AssemblyScope
                 target.uriDisposed = pickPt.X
                 target.uriLength = pickPt.Y
                 pointIndex = CInt(ContextDictionary.fe.FreeView(SymbolSet.FreeView(), target))

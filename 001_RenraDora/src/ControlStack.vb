@@ -249,7 +249,7 @@ Public Class ControlStack
         Dim ptlayer As String = CStr(ContextDictionary.fp(34))
         Dim fileName As String = strFile
 
-        Dim vports As ViewQueue
+        Dim vports As AssemblyScope
 
         With vports
             .uriDisposed = ptIns(0)

@@ -404,7 +404,7 @@ Partial Public Class RegistryCollection
                 SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(55920))
                 ContextDictionary.acm()
                 ' cdt is built once from str and reused for every checked file below.
-                Dim cdt As List(Of ViewQueue) = ReferenceSerializer.FreeView(CType(str, Object), PackageScope.FreeView(149652) <> 0)
+                Dim cdt As List(Of AssemblyScope) = ReferenceSerializer.FreeView(CType(str, Object), PackageScope.FreeView(149652) <> 0)
                 SelectionManager.FreeView(lblProgress, NodeEventArgs.FreeView(57418))
                 StubContext.FreeView(progressBar1, PackageScope.FreeView(149656) <> 0)
                 BitmapQueue.FreeView(progressBar1, PackageScope.FreeView(149660))
@@ -651,13 +651,13 @@ Partial Public Class RegistryCollection
         ' uriLength. So items A, B, C are written as A, B, C, A, while A, B, A is written as it
         ' is.
         Dim el15 As XElement = Nothing
-        Dim temp_num_cond As ViewQueue = Nothing
+        Dim temp_num_cond As AssemblyScope = Nothing
         Dim templ_el As XElement = TemplateStack.FreeView(o)
 
         Dim el2 As XElement = ToolbarSerializer.FreeView(templ_el, NodeEventArgs.FreeView(58147))
 
         For i As Integer = PackageScope.FreeView(149804) To CommandFactory.FreeView(x.FreeView()) - PackageScope.FreeView(149808) Step PackageScope.FreeView(149832)
-            Dim spec_cond As ViewQueue = ToolbarConverter.FreeView(x.FreeView(), i)
+            Dim spec_cond As AssemblyScope = ToolbarConverter.FreeView(x.FreeView(), i)
 
             Dim el4 As XElement = TemplateStack.FreeView(el2)
             Dim el5 As XElement = ToolbarSerializer.FreeView(el4, NodeEventArgs.FreeView(26280))

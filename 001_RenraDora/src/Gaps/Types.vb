@@ -28,6 +28,26 @@ Public Structure AssemblyScope
             lockInitialized = value
         End Set
     End Property
+    ''' <summary>The X coordinate under the other build's name.</summary>
+    Public Property uriDisposed As Double
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As Double)
+            lockInitialized = value
+        End Set
+    End Property
+    ''' <summary>The Y coordinate under the other build's name.</summary>
+    Public Property uriLength As Double
+        Get
+            Return windowCollection
+        End Get
+        Set(ByVal value As Double)
+            windowCollection = value
+        End Set
+    End Property
+    ''' <summary>A value the other build's files keep with the point.</summary>
+    Public userDataCache As Double
     ''' <summary>The Y coordinate under the other version's name.</summary>
     Public Property Y As Double
         Get
