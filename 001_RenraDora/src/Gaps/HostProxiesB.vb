@@ -349,3 +349,177 @@ Partial Class ResourceProvider
         Return attributes.GetEnumerator()
     End Function
 End Class
+
+Partial Class SymbolProvider
+    Friend Shared Sub FreeView(ByRef scale As Scale3d, x As Double, y As Double, z As Double)
+        scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
+Partial Class DialogList
+    Friend Shared Sub FreeView(reference As BlockReference, scale As Scale3d)
+        reference.ScaleFactors = scale
+    End Sub
+End Class
+
+Friend NotInheritable Class Selection
+    Friend Shared Function FreeView() As AttributeReference
+        Return New AttributeReference()
+    End Function
+End Class
+
+Partial Class MenuItemFactory
+    Friend Shared Function FreeView(reference As BlockReference) As Matrix3d
+        Return reference.BlockTransform
+    End Function
+End Class
+
+Partial Class PartitionManager
+    Friend Shared Sub FreeView(attribute As AttributeReference, definition As AttributeDefinition, transform As Matrix3d)
+        attribute.SetAttributeFromBlock(definition, transform)
+    End Sub
+End Class
+
+Partial Class DatabaseSettings
+    Friend Shared Sub FreeView(attribute As AttributeReference, db As Autodesk.AutoCAD.DatabaseServices.Database)
+        attribute.AdjustAlignment(db)
+    End Sub
+End Class
+
+Partial Class WindowLayout
+    Friend Shared Function FreeView(collection As AttributeCollection, attribute As AttributeReference) As ObjectId
+        Return collection.AppendAttribute(attribute)
+    End Function
+End Class
+
+Partial Class ConnectionEditor
+    Friend Shared Function FreeView(tr As Transaction) As Autodesk.AutoCAD.DatabaseServices.TransactionManager
+        Return tr.TransactionManager
+    End Function
+End Class
+
+Friend NotInheritable Class StreamDictionary
+    Friend Shared Sub FreeView(manager As Autodesk.AutoCAD.DatabaseServices.TransactionManager)
+        manager.QueueForGraphicsFlush()
+    End Sub
+End Class
+
+Partial Class ActivityEventArgs
+    Friend Shared Sub FreeView(attribute As AttributeDefinition, mode As TextVerticalMode)
+        attribute.VerticalMode = mode
+    End Sub
+End Class
+
+Partial Class PathOptions
+    Friend Shared Sub FreeView(attribute As AttributeDefinition, mode As TextHorizontalMode)
+        attribute.HorizontalMode = mode
+    End Sub
+End Class
+
+Partial Class BookmarkFactory
+    Friend Shared Sub FreeView(attribute As AttributeDefinition, point As Point3d)
+        attribute.AlignmentPoint = point
+    End Sub
+End Class
+
+Partial Class BitmapToken
+    Friend Shared Function FreeView(line As Autodesk.AutoCAD.DatabaseServices.Line) As Point3d
+        Return line.EndPoint
+    End Function
+End Class
+
+Partial Class PluginHelper
+    Friend Shared Function FreeView(a As ObjectId, b As ObjectId) As Boolean
+        Return a = b
+    End Function
+End Class
+
+Partial Class StubToken
+    Friend Shared Function FreeView(a As ObjectId, b As ObjectId) As Boolean
+        Return a = b
+    End Function
+End Class
+
+Partial Class OutlineStream
+    Friend Shared Function FreeView(form As System.Windows.Forms.Form) As EditorUserInteraction
+        Return Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(form)
+    End Function
+End Class
+
+Partial Class ActivityDesigner
+    Friend Shared Function FreeView(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.CurrentSpaceId
+    End Function
+End Class
+
+Partial Class MenuManager
+    Friend Shared Sub FreeView(record As LayerTableRecord, color As Autodesk.AutoCAD.Colors.Color)
+        record.Color = color
+    End Sub
+End Class
+
+Partial Class DriveQueue
+    Friend Shared Function FreeView(method As Autodesk.AutoCAD.Colors.ColorMethod, index As Short) As Autodesk.AutoCAD.Colors.Color
+        Return Autodesk.AutoCAD.Colors.Color.FromColorIndex(method, index)
+    End Function
+End Class
+
+Partial Class ToolboxProvider
+    Friend Shared Function FreeView() As BlockTableRecord
+        Return New BlockTableRecord()
+    End Function
+End Class
+
+Partial Class PluginStream
+    Friend Shared Function FreeView(a As Point3d, b As Point3d) As Autodesk.AutoCAD.DatabaseServices.Line
+        Return New Autodesk.AutoCAD.DatabaseServices.Line(a, b)
+    End Function
+End Class
+
+Partial Class DockingPaneSerializer
+    Friend Shared Sub FreeView(attribute As AttributeDefinition, factor As Double)
+        attribute.WidthFactor = factor
+    End Sub
+End Class
+
+Partial Class NetworkConverter
+    Friend Shared Function FreeView(group As Group) As ObjectId()
+        Return group.GetAllEntityIds()
+    End Function
+End Class
+
+Partial Class XmlFileStream
+    Friend Shared Function FreeView(entity As Entity) As Extents3d
+        Return entity.GeometricExtents
+    End Function
+End Class
+
+Partial Class DirectoryProvider
+    Friend Shared Sub FreeView(ByRef point As Point2d, x As Double, y As Double)
+        point = New Point2d(x, y)
+    End Sub
+End Class
+
+Partial Class MenuTable
+    Friend Shared Sub FreeView(pline As Polyline, index As Integer, point As Point2d, bulge As Double, startWidth As Double, endWidth As Double)
+        pline.AddVertexAt(index, point, bulge, startWidth, endWidth)
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentProvider
+    Friend Shared Sub FreeView(obj As DBObject, buffer As ResultBuffer)
+        obj.XData = buffer
+    End Sub
+End Class
+
+Partial Class ViewOptions
+    Friend Shared Function FreeView(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
+        Return db.RegAppTableId
+    End Function
+End Class
+
+Partial Class DriveDictionary
+    Friend Shared Function FreeView() As RegAppTableRecord
+        Return New RegAppTableRecord()
+    End Function
+End Class

@@ -829,3 +829,273 @@ Partial Class StubType
         box.Checked = value
     End Sub
 End Class
+
+Partial Class EditorService
+    Friend Shared Function FreeView(box As System.Windows.Forms.ListBox) As System.Windows.Forms.ListBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Class PathSettings
+    Friend Shared Function FreeView(row As System.Windows.Forms.DataGridViewRow) As Integer
+        Return row.Index
+    End Function
+End Class
+
+Partial Class OptionsScope
+    Friend Shared Function FreeView(box As System.Windows.Forms.ComboBox) As System.Windows.Forms.ComboBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Class VectorLayout
+    Friend Shared Function FreeView(items As System.Windows.Forms.ComboBox.ObjectCollection, value As Object) As Integer
+        Return items.IndexOf(value)
+    End Function
+End Class
+
+Partial Class Package
+    Friend Shared Sub FreeView(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class ReferenceInvoker
+    Friend Shared Function FreeView(value As Object) As Short
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToShort(value)
+    End Function
+End Class
+
+Partial Class ImageInfo
+    Friend Shared Function FreeView(values As String()) As String
+        Return String.Concat(values)
+    End Function
+End Class
+
+Partial Class DriveEditor
+    Friend Shared Sub FreeView(Of T)(list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class PcitureFactory
+    Friend Shared Function FreeView(text As String, length As Integer) As String
+        Return Strings.Left(text, length)
+    End Function
+End Class
+
+Partial Class ContextProvider
+    Friend Shared Function FreeView(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.SubtractObject(a, b)
+    End Function
+End Class
+
+Partial Class MenuItemContext
+    Friend Shared Function FreeView(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Class DeploymentFactory
+    Friend Shared Function FreeView(text As String, c As Char) As Integer
+        Return text.IndexOf(c)
+    End Function
+End Class
+
+Partial Class SolutionSerializer
+    Friend Shared Sub FreeView(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Class EditorInvoker
+    Friend Shared Function FreeView(text As String, length As Integer) As String
+        Return Strings.Left(text, length)
+    End Function
+End Class
+
+Partial Class DomainList
+    Friend Shared Function FreeView(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As Integer
+        Return collection.Count
+    End Function
+End Class
+
+Partial Class ServerAttribute
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Boolean
+        Return certificate.HasPrivateKey
+    End Function
+End Class
+
+Partial Class FunctionResolver
+    Friend Shared Function FreeView(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Integer
+        Return collection.Add(certificate)
+    End Function
+End Class
+
+Partial Class NodeResolver
+    Friend Shared Function FreeView(items As System.Windows.Forms.ListBox.ObjectCollection, value As Object) As Integer
+        Return items.Add(value)
+    End Function
+End Class
+
+Partial Class ServerConverter
+    Friend Shared Sub FreeView(box As System.Windows.Forms.ListBox, index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Class ContextScope
+    Friend Shared Function FreeView(a As DateTime, b As DateTime) As Integer
+        Return DateTime.Compare(a, b)
+    End Function
+End Class
+
+Partial Class StreamConverter
+    Friend Shared Function FreeView(dialog As System.Windows.Forms.FileDialog) As String
+        Return dialog.FileName
+    End Function
+End Class
+
+Partial Module StoreLayout
+    Friend Function FreeView(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Module
+
+Partial Class CommandEventArgs
+    Friend Shared Function FreeView(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Class ProcessHelper
+    Friend Shared Function FreeView(grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+End Class
+
+Partial Class Activator
+    Friend Shared Function FreeView(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As System.Windows.Forms.MouseButtons
+        Return e.Button
+    End Function
+End Class
+
+Partial Structure OptionsOptions
+    Friend Shared Function FreeView(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.RowIndex
+    End Function
+End Structure
+
+Partial Class EditorConverter
+    Friend Shared Function FreeView(value As Double) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class ToolboxSite
+    Friend Shared Function FreeView(value As Double) As Double
+        Return Math.Tan(value)
+    End Function
+End Class
+
+Partial Class ActivatorEditor
+    Friend Shared Function FreeView(text As String, find As String) As Integer
+        Return Strings.InStr(text, find)
+    End Function
+End Class
+
+Partial Class ProcessEventArgs
+    Friend Shared Sub FreeView(Of T)(list As List(Of T), index As Integer, value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Partial Class VectorStream
+    Friend Shared Function FreeView(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class FunctionSet
+    Friend Shared Function FreeView(handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Class DeviceQueue
+    Friend Shared Function FreeView(text As String, separators As Char(), options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Class OptionsList
+    Friend Shared Function FreeView(value As Long) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class
+
+Friend NotInheritable Class IconList
+    Friend Shared Function FreeView(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Class ResourceCollection
+    Friend Shared Function FreeView() As String
+        Return Environment.NewLine
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigInvoker
+    Friend Shared Function FreeView(value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class QueueCollection
+    Friend Shared Function FreeView() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Partial Class ActionDictionary
+    Friend Shared Function FreeView(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue)) As Integer
+        Return dictionary.Count
+    End Function
+End Class
+
+Partial Class ServerCollection
+    Friend Shared Function FreeView(input As String, pattern As String, options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
+Partial Class StubStack
+    Friend Shared Function FreeView(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, findType As System.Security.Cryptography.X509Certificates.X509FindType, value As Object, validOnly As Boolean) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return collection.Find(findType, value, validOnly)
+    End Function
+End Class
+
+Partial Class MemorySite
+    Friend Shared Function FreeView() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return New System.Security.Cryptography.X509Certificates.X509Certificate2Collection()
+    End Function
+End Class
+
+Partial Class AddinAttribute
+    Friend Shared Function FreeView(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator
+        Return collection.GetEnumerator()
+    End Function
+End Class
+
+Partial Class PluginList
+    Friend Shared Function FreeView(enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class TextFileContext
+    Friend Shared Sub FreeView(instance As Object, type As Type, memberName As String, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+End Class

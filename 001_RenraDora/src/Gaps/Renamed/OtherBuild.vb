@@ -3,7 +3,7 @@
 Imports Autodesk.AutoCAD.DatabaseServices
 
 ''' <summary>The other build's name for ImageAttribute (acv is the one global name both builds call).</summary>
-Friend NotInheritable Class SolutionSettings
+Partial Class SolutionSettings
     Friend Shared Function acv(ByVal name As String) As List(Of ObjectId)
         Return ImageAttribute.acv(name)
     End Function
@@ -78,3 +78,10 @@ Partial Module ContextDictionary
         Return DisposeAspect(value)
     End Function
 End Module
+
+''' <summary>The other build's names for ImageAttribute's group readers.</summary>
+Partial Class SolutionSettings
+    Friend Shared Function acw(ByVal name As String) As ObjectId
+        Return ImageAttribute.acw(name)
+    End Function
+End Class
