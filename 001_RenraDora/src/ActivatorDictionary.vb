@@ -19,7 +19,7 @@ Partial Public Class ActivatorDictionary
 
     Dim x As New List(Of ObjectId)
     Dim y As New List(Of ObjectId)
-    Friend SymbolSet As New SymbolDesigner
+    Friend SymbolSet As New StubTable
     Friend SymbolIDs As New List(Of Integer)
     ''' <summary>
     ''' DivisionTextChanged writes into TextBox1 and txtXmlArea, whose TextChanged events call it
@@ -62,7 +62,7 @@ Partial Public Class ActivatorDictionary
             Button2.Enabled = False
             PcitureType.DetachTreeNode(x)
             If x.Count = 0 Then
-                SymbolSet = New SymbolDesigner()
+                SymbolSet = New StubTable()
                 Return
             End If
             Button3.Enabled = True
@@ -82,7 +82,7 @@ Partial Public Class ActivatorDictionary
                 vertex.aq = i
                 vertices(i) = vertex
             Next
-            SymbolSet = New SymbolDesigner()
+            SymbolSet = New StubTable()
             SymbolSet.FreeView(vertices)
             Dim num As Integer = 0
             ' The numbering is repeated on the list SymbolSet returns, because SelectOrder reads

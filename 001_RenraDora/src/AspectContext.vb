@@ -1,17 +1,17 @@
 Module AspectContext
     ''' <summary>
-    ''' Builds one SymbolDesigner per id in nec, in the order of nec, and returns them in lov.
+    ''' Builds one StubTable per id in nec, in the order of nec, and returns them in lov.
     ''' </summary>
-    Friend Function FreeView(ByVal nec As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal lovCut As List(Of AssemblyScope)) As List(Of SymbolDesigner)
+    Friend Function FreeView(ByVal nec As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal lovCut As List(Of AssemblyScope)) As List(Of StubTable)
 
-        Dim lov As List(Of SymbolDesigner) = DialogEventArgs.FreeView()
+        Dim lov As List(Of StubTable) = DialogEventArgs.FreeView()
         Dim schdoTesns As Long
         For gbglov As Long = PackageScope.FreeView(150060) To ResourceInfo.FreeView(nec) - PackageScope.FreeView(150064) Step PackageScope.FreeView(150108)
 
             ' New lists for each object, so entries and attribute data never carry over from the
             ' previous object.
             Dim a1sDispose As New List(Of Object)
-            Dim xas As New SymbolDesigner
+            Dim xas As New StubTable
             Dim blanko As New List(Of AssemblyScope)
             Dim unre As New List(Of AssemblyScope)
             Dim wurschtList As New List(Of Integer)

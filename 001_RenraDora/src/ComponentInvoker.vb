@@ -104,10 +104,10 @@ Module ComponentInvoker
     End Function
 
     ''' <summary>
-    ''' For each Line in the ids returned for userKey, appends one BookmarkList to o and returns
+    ''' For each Line in the ids returned for userKey, appends one MethodProvider to o and returns
     ''' that same list. Entities of other types are skipped. o must not be Nothing.
     ''' </summary>
-    Function HideDatabase(ByVal o As List(Of BookmarkList), ByVal x As Boolean) As List(Of BookmarkList)
+    Function HideDatabase(ByVal o As List(Of MethodProvider), ByVal x As Boolean) As List(Of MethodProvider)
         Dim ids As List(Of ObjectId)
         Dim userKey As String
         Dim by As List(Of Object)
@@ -129,20 +129,20 @@ Module ComponentInvoker
             For i = PackageScope.FreeView(96148) To ResourceInfo.FreeView(ids) - PackageScope.FreeView(96152) Step PackageScope.FreeView(96188)
                 Dim acEnt As Entity = ControlQueue.FreeView(acTrans, PartitionAttribute.FreeView(ids, i), CType(PackageScope.FreeView(96156), OpenMode))
                 If TypeOf acEnt Is Autodesk.AutoCAD.DatabaseServices.Line Then
-                    Dim polyline1 As New BookmarkList
+                    Dim polyline1 As New MethodProvider
                     Dim acLn As Autodesk.AutoCAD.DatabaseServices.Line = DirectCast(acEnt, Autodesk.AutoCAD.DatabaseServices.Line)
                     Dim by1 As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), TextFileToken.FreeView(acLn), as1, by)
                     ' When x is True, bb comes from the by list filled on the line above.
                     ' Otherwise it comes from the line's own id.
                     polyline1.bb = IconConverter.FreeView(If(x, ClientEditor.FreeView(by, PackageScope.FreeView(96160)), CObj(TextFileToken.FreeView(acLn))))
-                    ' One end point of the line goes into uriDisposed and the other into idList,
-                    ' each as three coordinates.
-                    polyline1.uriDisposed.uriDisposed = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96164))
-                    polyline1.uriDisposed.uriLength = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96168))
-                    polyline1.uriDisposed.userDataCache = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96172))
-                    polyline1.idList.uriDisposed = PathEventArgs.FreeView(BitmapToken.FreeView(acLn), PackageScope.FreeView(96176))
-                    polyline1.idList.uriLength = PathEventArgs.FreeView(BitmapToken.FreeView(acLn), PackageScope.FreeView(96180))
-                    polyline1.idList.userDataCache = PathEventArgs.FreeView(BitmapToken.FreeView(acLn), PackageScope.FreeView(96184))
+                    ' One end point of the line goes into lockInitialized and the other into logSet (the
+                    ' other build's uriDisposed and idList), each as three coordinates.
+                    polyline1.lockInitialized.uriDisposed = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96164))
+                    polyline1.lockInitialized.uriLength = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96168))
+                    polyline1.lockInitialized.userDataCache = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96172))
+                    polyline1.logSet.uriDisposed = PathEventArgs.FreeView(BitmapToken.FreeView(acLn), PackageScope.FreeView(96176))
+                    polyline1.logSet.uriLength = PathEventArgs.FreeView(BitmapToken.FreeView(acLn), PackageScope.FreeView(96180))
+                    polyline1.logSet.userDataCache = PathEventArgs.FreeView(BitmapToken.FreeView(acLn), PackageScope.FreeView(96184))
 
                     ' Добавление ломаной в список polyline 
                     XmlFileType.FreeView(o, polyline1)

@@ -305,10 +305,10 @@ Module ConditionLayout
     End Function
 
     ''' <summary>
-    ''' Appends to o one ServerLayout for each id in x except index y. When [as] is set, entries
+    ''' Appends to o one MenuItemSerializer for each id in x except index y. When [as] is set, entries
     ''' of o whose field matches the key read from x(y) are removed first.
     ''' </summary>
-    Public Function FreeView(ByRef o As List(Of ServerLayout), ByVal x As List(Of ObjectId), ByVal y As Integer, ByVal [as] As Boolean) As List(Of ServerLayout)
+    Public Function FreeView(ByRef o As List(Of MenuItemSerializer), ByVal x As List(Of ObjectId), ByVal y As Integer, ByVal [as] As Boolean) As List(Of MenuItemSerializer)
         Dim values As List(Of Object) = DiskType.FreeView()
         Dim codes As List(Of Integer) = EmulatorInfo.FreeView()
         Dim key As String = ""
@@ -316,7 +316,7 @@ Module ConditionLayout
         Dim upper As Long
         Dim owner As ObjectId
         Dim items, source As List(Of AssemblyScope)
-        Dim layout As ServerLayout
+        Dim layout As MenuItemSerializer
         Dim item As AssemblyScope
         Dim texts As String()
         Dim k As Long
@@ -356,7 +356,7 @@ Module ConditionLayout
         For n = PackageScope.FreeView(90084) To ResourceInfo.FreeView(x) - PackageScope.FreeView(90088) Step PackageScope.FreeView(90232)
             ' Index y is the object that supplied the key, so it gets no layout of its own.
             If n <> y Then
-                layout = New ServerLayout
+                layout = New MenuItemSerializer
                 values = DiskType.FreeView()
                 codes = EmulatorInfo.FreeView()
                 items = DiskToken.FreeView()
@@ -427,24 +427,24 @@ Module ConditionLayout
     End Function
 
     ''' <summary>
-    ''' Builds one ServerLayout per id in o. Each point's entry is taken from x, not from the
+    ''' Builds one MenuItemSerializer per id in o. Each point's entry is taken from x, not from the
     ''' freshly built item.
     ''' </summary>
-    Public Function FreeView(ByVal o As List(Of ObjectId), ByVal x As List(Of AssemblyScope)) As List(Of ServerLayout)
+    Public Function FreeView(ByVal o As List(Of ObjectId), ByVal x As List(Of AssemblyScope)) As List(Of MenuItemSerializer)
         Dim y As Long
         Dim upper, pos, k, total As Long
-        Dim layouts As List(Of ServerLayout) = DriveList.FreeView()
+        Dim layouts As List(Of MenuItemSerializer) = DriveList.FreeView()
         Dim owner As ObjectId
         Dim items As List(Of AssemblyScope)
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
         Dim source As List(Of AssemblyScope)
-        Dim layout As ServerLayout
+        Dim layout As MenuItemSerializer
         Dim item As AssemblyScope
         Dim texts As String()
         For y = PackageScope.FreeView(90236) To ResourceInfo.FreeView(o) - PackageScope.FreeView(90240) Step PackageScope.FreeView(90332)
             values = DiskType.FreeView()
-            layout = New ServerLayout
+            layout = New MenuItemSerializer
             items = DiskToken.FreeView()
             source = DiskToken.FreeView()
             codes = EmulatorInfo.FreeView()
@@ -508,13 +508,13 @@ Module ConditionLayout
     ''' Builds layouts for the ids obtained from o. Progress goes through CommandResolver, and
     ''' the method returns Nothing when the check on CommandResolver.fz succeeds.
     ''' </summary>
-    Public Function FreeView(ByVal o As Object, ByVal x As List(Of ServerLayout), ByVal y As List(Of ObjectId)) As List(Of ServerLayout)
+    Public Function FreeView(ByVal o As Object, ByVal x As List(Of MenuItemSerializer), ByVal y As List(Of ObjectId)) As List(Of MenuItemSerializer)
         Dim loaded As Boolean = SolutionSettings.FreeView(PathLoader.DetachTreeNode(o))
         Dim ids As List(Of ObjectId) = ReferenceManager.FreeView()
         ids = SolutionSettings.acv(PathLoader.DetachTreeNode(o))
         Dim k As Long
         Dim ownerIndex, upper, j, total As Long
-        Dim layouts As List(Of ServerLayout) = DriveList.FreeView()
+        Dim layouts As List(Of MenuItemSerializer) = DriveList.FreeView()
 
         ' layouts starts from x's contents only when x's count differs from the constant.
         ' Otherwise it starts from DriveList.
@@ -538,7 +538,7 @@ Module ConditionLayout
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
         Dim source As List(Of AssemblyScope)
-        Dim layout As ServerLayout
+        Dim layout As MenuItemSerializer
         Dim item As AssemblyScope
         Dim texts As String()
         For k = PackageScope.FreeView(90360) To ResourceInfo.FreeView(ids) - PackageScope.FreeView(90364) Step PackageScope.FreeView(90524)
@@ -550,7 +550,7 @@ Module ConditionLayout
                     Return Nothing
                 End If
             End If
-            layout = New ServerLayout
+            layout = New MenuItemSerializer
             values = DiskType.FreeView()
             codes = EmulatorInfo.FreeView()
             items = DiskToken.FreeView()

@@ -11,8 +11,8 @@ Module DeploymentLoader
     ''' into blocks, can work out areas and lengths, and ends with a summary pane.
     ''' </summary>
     Friend Sub FreeView(ByVal helper As DatabaseHelper)
-        Dim bookmarkLists As List(Of BookmarkList)
-        Dim designers As List(Of SymbolDesigner)
+        Dim bookmarkLists As List(Of MethodProvider)
+        Dim designers As List(Of StubTable)
         Dim queueItems As List(Of AssemblyScope)
         Dim lastValue As Double
         Dim settingText As String
@@ -51,7 +51,7 @@ Module DeploymentLoader
         Dim otherIndex As Integer
         Dim attrTable As Dictionary(Of String, Object)
         Dim otherItem As AssemblyScope
-        Dim groupList As List(Of SymbolDesigner)
+        Dim groupList As List(Of StubTable)
         Dim fields As String()
         Dim separators As String()
         Dim firstVertex As AssemblyScope
@@ -110,7 +110,7 @@ Module DeploymentLoader
                     outline = FormOptions.FreeView()
                     ent = CType(ControlQueue.FreeView(tr, PartitionAttribute.FreeView(ids, index), PackageScope.FreeView(122692)), Entity)
                     ToolbarProvider.FreeView(ent, colorValue)
-                    Package.FreeView(designers, New SymbolDesigner())
+                    Package.FreeView(designers, New StubTable())
                     ' ContextEditor.FreeView(designers, index) expects the designer appended just
                     ' above to sit at position index. designers must therefore hold nothing else
                     ' when this loop starts, and exactly one designer is appended per id.
@@ -243,7 +243,7 @@ Module DeploymentLoader
             ' numbered in one flat pass.
             If FormHelper.FreeView(modeName, PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing), PackageScope.FreeView(122900) <> 0) Then
                 CommandResolver.FreeView(message, PackageScope.FreeView(122904), totalCount)
-                For Each designer As SymbolDesigner In designers
+                For Each designer As StubTable In designers
                     groupList = DialogEventArgs.FreeView()
                     Package.FreeView(groupList, designer)
                     DeploymentAttribute.FreeView(CType(designer.uriDisposed, ObjectId), attrKeys, attrValues)
@@ -358,11 +358,11 @@ Module DeploymentLoader
     ''' each such group. The field and the value list depend on modeName. When no setting matches,
     ''' fieldName stays empty and values stays as created by DiskType.FreeView().
     ''' </summary>
-    Friend Sub FreeView(ByVal designers As List(Of SymbolDesigner), ByVal modeName As String)
+    Friend Sub FreeView(ByVal designers As List(Of StubTable), ByVal modeName As String)
         Dim useText As Boolean
         Dim values As List(Of Object) = DiskType.FreeView()
         Dim fieldName As String = ""
-        Dim found As List(Of SymbolDesigner) = DialogEventArgs.FreeView()
+        Dim found As List(Of StubTable) = DialogEventArgs.FreeView()
         useText = (PackageScope.FreeView(123212) And &HFF) <> 0
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(123216) - 1) {}
         indexArgs(PackageScope.FreeView(123220)) = PackageScope.FreeView(123224)
@@ -421,7 +421,7 @@ Module DeploymentLoader
                 ' only when the group is larger than the threshold and the field is the one named
                 ' by NodeEventArgs.FreeView(13466). All other groups keep their order.
                 If ProjectTable.FreeView(found) > PackageScope.FreeView(123356) And BitmapResolver.FreeView(fieldName, NodeEventArgs.FreeView(13466), PackageScope.FreeView(123360) <> 0) = PackageScope.FreeView(123364) Then
-                    For Each designer As SymbolDesigner In found
+                    For Each designer As StubTable In found
                         DockingPaneType.FreeView(designers, designer)
                     Next
                     found = ContextDictionary.fe.FreeView(found, PackageScope.FreeView(123368))
@@ -440,8 +440,8 @@ Module DeploymentLoader
     ''' recurses into the children, and finally numbers the collected outlines again with a
     ''' different mode.
     ''' </summary>
-    Friend Sub FreeView(ByVal designers As List(Of SymbolDesigner), _
-                        ByRef bookmarkLists As List(Of BookmarkList), _
+    Friend Sub FreeView(ByVal designers As List(Of StubTable), _
+                        ByRef bookmarkLists As List(Of MethodProvider), _
                         ByVal queueItems As List(Of AssemblyScope), _
                         ByVal message As String, _
                         ByRef counter As Long, _
@@ -456,7 +456,7 @@ Module DeploymentLoader
         Dim current As AssemblyScope
         Dim vertexCount As Long
         Dim vertices As List(Of AssemblyScope)
-        Dim designer As SymbolDesigner = New SymbolDesigner()
+        Dim designer As StubTable = New StubTable()
         vertices = DiskToken.FreeView()
         layerIds = ReferenceManager.FreeView()
         Dim nextPoint As AssemblyScope
@@ -545,7 +545,7 @@ Module DeploymentLoader
     ''' </summary>
     Friend Sub FreeView(ByVal ids As List(Of ObjectId), _
                         ByVal mode As Integer, _
-                        ByRef bookmarkLists As List(Of BookmarkList), _
+                        ByRef bookmarkLists As List(Of MethodProvider), _
                         ByVal queueItems As List(Of AssemblyScope), _
                         ByVal message As String, _
                         ByRef totalCount As Long, _
@@ -663,10 +663,10 @@ Module DeploymentLoader
     ''' at that vertex. Children are handled recursively, and entities that are not polylines get a
     ''' fixed start index.
     ''' </summary>
-    Private Function FreeView(ByVal designers As List(Of SymbolDesigner), ByVal mode As Integer) As List(Of SymbolDesigner)
+    Private Function FreeView(ByVal designers As List(Of StubTable), ByVal mode As Integer) As List(Of StubTable)
         Dim distances As Double()
         Dim bestIndex As Integer, vertexIndex As Integer, lastVertex As Integer
-        Dim designer As SymbolDesigner = New SymbolDesigner()
+        Dim designer As StubTable = New StubTable()
         distances = New Double(ProjectTable.FreeView(designers) - PackageScope.FreeView(124520) + PackageScope.FreeView(124524) - 1) {}
         Dim bestPoint As AssemblyScope
         bestPoint = Nothing
@@ -902,12 +902,12 @@ Module DeploymentLoader
     ''' This collects every outline on the layer named in settings, each with its vertex list, for
     ''' the region pass of the numbering.
     ''' </summary>
-    Friend Function FreeView() As List(Of ServerLayout)
-        Dim result As List(Of ServerLayout)
-        Dim layouts As List(Of ServerLayout) = DriveList.FreeView()
+    Friend Function FreeView() As List(Of MenuItemSerializer)
+        Dim result As List(Of MenuItemSerializer)
+        Dim layouts As List(Of MenuItemSerializer) = DriveList.FreeView()
         Dim ids As List(Of ObjectId)
         Dim vertices As List(Of AssemblyScope)
-        Dim layout As ServerLayout
+        Dim layout As MenuItemSerializer
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(124972) - 1) {}
         indexArgs(PackageScope.FreeView(124976)) = PackageScope.FreeView(124980)
         ids = SolutionSettings.acv(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)))
@@ -916,7 +916,7 @@ Module DeploymentLoader
             vertices = DiskToken.FreeView()
             vertices = ComponentInvoker.FreeView(PartitionAttribute.FreeView(ids, CInt(index)), "", PackageScope.FreeView(124992) <> 0, PackageScope.FreeView(124996))
             ServerProvider.FreeView(vertices, PartitionAttribute.FreeView(ids, CInt(index)))
-            ' ServerLayout is a structure. It is reset to Nothing above so no vertex list from the
+            ' MenuItemSerializer is a structure. It is reset to Nothing above so no vertex list from the
             ' previous outline carries over.
             layout.uriDisposed = vertices
             layout.bo = PartitionAttribute.FreeView(ids, CInt(index))
@@ -930,7 +930,7 @@ Module DeploymentLoader
     ''' This is the core numbering. nextNumber and nextLetter are ByRef and shared across the
     ''' recursion, so children continue their parents' sequences instead of starting again.
     ''' </summary>
-    Private Sub FreeView(ByRef designers As List(Of SymbolDesigner), _
+    Private Sub FreeView(ByRef designers As List(Of StubTable), _
                          ByRef position As Integer, _
                          ByVal message As String, _
                          ByVal total As Long, _
@@ -941,8 +941,8 @@ Module DeploymentLoader
                          Optional ByRef nextNumber As Long = 0, _
                          Optional ByRef nextLetter As Long = 0)
 
-        Dim layouts As List(Of ServerLayout) = Nothing
-        Dim matches As List(Of ServerLayout) = Nothing
+        Dim layouts As List(Of MenuItemSerializer) = Nothing
+        Dim matches As List(Of MenuItemSerializer) = Nothing
         ' The outline list is read only when byLayout is off, and the region matches below are
         ' taken from it.
         If Not byLayout Then
@@ -950,7 +950,7 @@ Module DeploymentLoader
         End If
         Dim layerName As String
         Dim groupType As Integer
-        Dim designer As SymbolDesigner = New SymbolDesigner()
+        Dim designer As StubTable = New StubTable()
         Dim groupName As String, groupCode As String
         Dim values As List(Of Object)
         Dim keys As List(Of Integer)
@@ -962,14 +962,14 @@ Module DeploymentLoader
         Dim vertex As AssemblyScope
         Dim isNew As Boolean
         Dim existing As AssemblyScope
-        Dim region As List(Of ServerLayout)
-        Dim regionLayout As ServerLayout
+        Dim region As List(Of MenuItemSerializer)
+        Dim regionLayout As MenuItemSerializer
         Dim regionVertex As AssemblyScope
         Dim matchIndex As Integer
         Dim matchItem As AssemblyScope
         Dim attrTable As Dictionary(Of String, Object), vertexTable As Dictionary(Of String, Object)
         Dim found As AssemblyScope
-        Dim children As List(Of SymbolDesigner)
+        Dim children As List(Of StubTable)
         Dim indexArgs As Object() = New Object(PackageScope.FreeView(125316) - 1) {}
         indexArgs(PackageScope.FreeView(125320)) = PackageScope.FreeView(125324)
         layerName = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
@@ -1289,12 +1289,12 @@ Module DeploymentLoader
     ''' outline's data or extended data. With useTotals the totals are first summed over the whole
     ''' group; otherwise each designer's totals equal its own values.
     ''' </summary>
-    Private Sub FreeView(ByRef designers As List(Of SymbolDesigner), ByVal mode As Long, ByVal useTotals As Boolean)
+    Private Sub FreeView(ByRef designers As List(Of StubTable), ByVal mode As Long, ByVal useTotals As Boolean)
         Dim totalArea As Double, totalLength As Double, area As Double
         ' A one-element array lets a single designer be passed where a collection is expected,
         ' both to fe.FreeView and to ToList.
-        Dim current(PackageScope.FreeView(126664) - 1) As SymbolDesigner
-        current(PackageScope.FreeView(126668)) = New SymbolDesigner()
+        Dim current(PackageScope.FreeView(126664) - 1) As StubTable
+        current(PackageScope.FreeView(126668)) = New StubTable()
         If useTotals Then
             totalArea = DiskDictionary.FreeView(designers)
             totalLength = DiskDictionary.DetachTreeNode(designers)
@@ -1304,7 +1304,7 @@ Module DeploymentLoader
         Dim keys As List(Of Integer)
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document
-        Dim designer As SymbolDesigner
+        Dim designer As StubTable
         Dim tr As Transaction
         Dim ent As Entity
         Dim circleObject As Object

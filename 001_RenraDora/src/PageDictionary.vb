@@ -4,17 +4,17 @@ Module PageDictionary
 
 
     ''' <summary>
-    ''' Builds one ServerLayout per selected id, holding that block's view points and the selected
+    ''' Builds one MenuItemSerializer per selected id, holding that block's view points and the selected
     ''' id, and returns them in View.
     ''' </summary>
-    Public Function FreeView(ByVal SelView As List(Of ObjectId), ByVal ViewPool As List(Of AssemblyScope)) As List(Of ServerLayout)
+    Public Function FreeView(ByVal SelView As List(Of ObjectId), ByVal ViewPool As List(Of AssemblyScope)) As List(Of MenuItemSerializer)
         Dim LastIndex, Index, i As Long
         Dim Counter As Long = 0
-        Dim View As List(Of ServerLayout) = DriveList.FreeView()
+        Dim View As List(Of MenuItemSerializer) = DriveList.FreeView()
         'Extract Blocks
         For x As Long = PackageScope.FreeView(91112) To ResourceInfo.FreeView(SelView) - PackageScope.FreeView(91116) Step PackageScope.FreeView(91168)
             Dim Source As List(Of Object) = DiskType.FreeView()
-            Dim Block As New ServerLayout
+            Dim Block As New MenuItemSerializer
             Dim ProjectPath As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim ViewList As List(Of AssemblyScope) = DiskToken.FreeView()
             Dim DkList As List(Of Integer) = EmulatorInfo.FreeView()
@@ -80,7 +80,7 @@ Module PageDictionary
     ''' Blocks match on bo, which FreeView sets to the selected id, so this compares selected ids
     ''' and stops at the first match.
     ''' </summary>
-    Friend Function ContainsBlock(ByVal Blocks As List(Of ServerLayout), ByVal ToBeCheckedBlock As ServerLayout) As Boolean
+    Friend Function ContainsBlock(ByVal Blocks As List(Of MenuItemSerializer), ByVal ToBeCheckedBlock As MenuItemSerializer) As Boolean
         'This Function Check whether Block Pont it refferes to a Unique Block
         For x As Integer = PackageScope.FreeView(91756) To View.FreeView(Blocks) - PackageScope.FreeView(91760) Step PackageScope.FreeView(91772)
 
@@ -93,12 +93,12 @@ Module PageDictionary
         Return PackageScope.FreeView(91776) <> 0
     End Function
 
-    Friend Function FreeView(ByVal Layout As List(Of ServerLayout)) As List(Of AssemblyScope)
+    Friend Function FreeView(ByVal Layout As List(Of MenuItemSerializer)) As List(Of AssemblyScope)
         'Creates All Windows's LIFO Stack
         Dim Page As List(Of AssemblyScope) = DiskToken.FreeView()
         For x As Integer = PackageScope.FreeView(91780) To View.FreeView(Layout) - PackageScope.FreeView(91784) Step PackageScope.FreeView(91800)
 
-            Dim WinCollect As ServerLayout = BitmapType.FreeView(Layout, x)
+            Dim WinCollect As MenuItemSerializer = BitmapType.FreeView(Layout, x)
             For j As Integer = PackageScope.FreeView(91788) To CommandFactory.FreeView(WinCollect.uriDisposed) - PackageScope.FreeView(91792) Step PackageScope.FreeView(91796)
                 Dim LiFoView As AssemblyScope = ToolbarConverter.FreeView(WinCollect.uriDisposed, j)
                 ' Points whose au matches this value are left out of the result.

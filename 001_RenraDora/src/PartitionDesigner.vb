@@ -68,7 +68,7 @@ Friend Module PartitionDesigner
         Dim dbltolp As List(Of Integer) = ProcessResolver.FreeView(fmSettings.hz)
         ' viewGEOM is built from fPart's vertexes by ActivatorInvoker and is where the cut flags
         ' are set. primdsk is filled from viewGEOM further down.
-        Dim fPart As SymbolDesigner = fmSettings.hy
+        Dim fPart As StubTable = fmSettings.hy
         Dim intNumEntity As Integer = GroupProvider.FreeView(fmSettings.Quote())
         Dim viewGEOM As List(Of AssemblyScope) = ActivatorInvoker.FreeView(fPart.FreeView())
         Dim primdsk As List(Of AssemblyScope) = DiskToken.FreeView()

@@ -471,7 +471,7 @@ Partial Public Class RegistryCollection
                     End If
                     Dim attByApplied As XElement = ToolbarSerializer.FreeView(query, NodeEventArgs.FreeView(57686))
                     Dim attByValue As XElement = ToolbarSerializer.FreeView(query, NodeEventArgs.FreeView(57719))
-                    Dim data2 As List(Of SymbolDesigner) = AspectContext.FreeView(cond.ObjectIds, cdt)
+                    Dim data2 As List(Of StubTable) = AspectContext.FreeView(cond.ObjectIds, cdt)
                     Dim sizeLimit As Long = PackageScope.FreeView(149724)
                     data2 = ContextDictionary.fe.FreeView(data2, sizeLimit)
 
@@ -486,7 +486,7 @@ Partial Public Class RegistryCollection
                         For ik As Integer = PackageScope.FreeView(149732) To ProjectTable.FreeView(data2) - PackageScope.FreeView(149736) Step PackageScope.FreeView(149744)
 
                             ContextDictionary.acm()
-                            Dim sp_cond As SymbolDesigner = ContextEditor.FreeView(data2, ik)
+                            Dim sp_cond As StubTable = ContextEditor.FreeView(data2, ik)
 
                             Dim spData As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), CType(sp_cond.uriDisposed, ObjectId), Nothing, Nothing)
 
@@ -622,14 +622,14 @@ Partial Public Class RegistryCollection
     ''' x. _cancelThread is checked between children. The pattern element el is removed at the end,
     ''' but a cancel returns before that removal.
     ''' </summary>
-    Private Sub CloseReference(ByVal o As XElement, ByVal x As SymbolDesigner, ByVal y As String)
+    Private Sub CloseReference(ByVal o As XElement, ByVal x As StubTable, ByVal y As String)
         SelectionStream.FreeView(RegistryAttribute.FreeView(o, EmulatorInvoker.FreeView(NodeEventArgs.FreeView(58097))), y)
 
         Dim el As XElement = ToolbarSerializer.FreeView(o, NodeEventArgs.FreeView(58112))
 
         Me.CloseReference(el, x)
 
-        For Each sp_cond As SymbolDesigner In x.FreeView()
+        For Each sp_cond As StubTable In x.FreeView()
             If Me._cancelThread Then
                 Return
             End If
@@ -644,7 +644,7 @@ Partial Public Class RegistryCollection
     ''' </summary>
     ''' <param name="o"></param>
     ''' <param name="x"></param>
-    Private Sub CloseReference(ByVal o As XElement, ByVal x As SymbolDesigner)
+    Private Sub CloseReference(ByVal o As XElement, ByVal x As StubTable)
         ' Builds one block of o from the items of x.FreeView(). Each item becomes a copy of el2
         ' carrying two converted values and the au text. el15 is captured inside the loop and
         ' appended again after the last item, unless that last item has the same uriDisposed and

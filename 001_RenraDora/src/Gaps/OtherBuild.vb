@@ -1,17 +1,5 @@
 ' Types that the files of another build (and the forms nothing opens) use and no file declares.
 
-''' <summary>Record of the other build's symbol lists.</summary>
-Public Class SymbolDesigner
-End Class
-
-''' <summary>Record of the other build's block checks.</summary>
-Public Class ServerLayout
-End Class
-
-''' <summary>Record of the other build's polyline lists.</summary>
-Public Class BookmarkList
-End Class
-
 ''' <summary>Settings handed to DeploymentLoader.FreeView.</summary>
 Public Class DatabaseHelper
 End Class

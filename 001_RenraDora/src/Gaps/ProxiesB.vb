@@ -699,8 +699,8 @@ Partial Class Emulator
 End Class
 
 Partial Class DriveList
-    Friend Shared Function FreeView() As List(Of ServerLayout)
-        Return New List(Of ServerLayout)()
+    Friend Shared Function FreeView() As List(Of MenuItemSerializer)
+        Return New List(Of MenuItemSerializer)()
     End Function
 End Class
 
@@ -771,8 +771,8 @@ Partial Class StreamFactory
 End Class
 
 Partial Class DialogEventArgs
-    Friend Shared Function FreeView() As List(Of SymbolDesigner)
-        Return New List(Of SymbolDesigner)()
+    Friend Shared Function FreeView() As List(Of StubTable)
+        Return New List(Of StubTable)()
     End Function
 End Class
 
@@ -904,7 +904,7 @@ End Class
 
 Partial Class SolutionSerializer
     Friend Shared Sub FreeView(Of T)(list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 

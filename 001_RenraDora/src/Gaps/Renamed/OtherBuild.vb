@@ -85,3 +85,91 @@ Partial Class SolutionSettings
         Return ImageAttribute.acw(name)
     End Function
 End Class
+
+''' <summary>The other build's names for StubTable's outline, its points and its entity.</summary>
+Partial Public Class StubTable
+    Friend Function FreeView() As List(Of AssemblyScope)
+        Return Points
+    End Function
+    Friend Sub FreeView(ByVal value As List(Of AssemblyScope))
+        Points = value
+    End Sub
+    Friend Property uriDisposed As Object
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As Object)
+            lockInitialized = value
+        End Set
+    End Property
+End Class
+
+''' <summary>The other build's name for MenuItemSerializer's point list.</summary>
+Partial Public Structure MenuItemSerializer
+    Friend Property uriDisposed As List(Of AssemblyScope)
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As List(Of AssemblyScope))
+            lockInitialized = value
+        End Set
+    End Property
+End Structure
+
+''' <summary>The other build's names for MethodProvider's two ends.</summary>
+Partial Public Structure MethodProvider
+    Friend Property uriDisposed As AssemblyScope
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As AssemblyScope)
+            lockInitialized = value
+        End Set
+    End Property
+    Friend Property idList As AssemblyScope
+        Get
+            Return logSet
+        End Get
+        Set(ByVal value As AssemblyScope)
+            logSet = value
+        End Set
+    End Property
+End Structure
+
+''' <summary>The other build's names for LineLoader and DiskCollection.</summary>
+Partial Class CommandResolver
+    Friend Shared Property fz As Boolean
+        Get
+            Return LineLoader.fz
+        End Get
+        Set(ByVal value As Boolean)
+            LineLoader.fz = value
+        End Set
+    End Property
+End Class
+
+Partial Class FormDesigner
+    Friend Shared Function zx(ByRef number As Integer, ByRef flag As Boolean) As Boolean
+        Return DiskCollection.zx(number, flag)
+    End Function
+    Friend Shared Sub DeleteLine(ByVal value As Boolean)
+        DiskCollection.CloneMemory(value)
+    End Sub
+End Class
+
+' The other build's names for the zone length calculations.
+Partial Public Class Directory
+    Public Function HideDatabase(ByVal a As Double, ByVal b As Double, ByVal c As Integer) As Double
+        Return UnregisterProject(a, b, c)
+    End Function
+    Public Function ConnectAssembly(ByVal a As Double, ByVal b As Double, ByVal c As Integer) As Double
+        Return DisposeAspect(a, b, c)
+    End Function
+End Class
+
+' The other build's licence-file check (this build's DiskCollection.EnableBookmark(flag)).
+Partial Class FormDesigner
+    Friend Shared Function Insert(ByVal flag As Boolean) As Boolean
+        Return DiskCollection.EnableBookmark(flag)
+    End Function
+End Class

@@ -97,4 +97,50 @@ Public Class ClientEventArgs
         Throw New NotSupportedException("ClientEventArgs.ReduceProject(lengths, points, ...): its body is in no file of this part")
     End Sub
 
+    ' The other build's names for the same members (FreeView for ReduceProject, DetachTreeNode for OrderBookmark).
+
+    Public Function FreeView() As Boolean
+        Return ReduceProject()
+    End Function
+
+    Public Function FreeView(ByVal text As String) As Integer
+        Return ReduceProject(text)
+    End Function
+
+    Public Function FreeView(ByVal text As String, ByVal part As String) As Integer
+        Return ReduceProject(text, part)
+    End Function
+
+    Public Function FreeView(ByVal outline As List(Of AssemblyScope), ByVal point As AssemblyScope) As Boolean
+        Return ReduceProject(outline, point)
+    End Function
+
+    Public Function FreeView(ByVal target As AssemblyScope, ByVal points As List(Of AssemblyScope)) As Integer
+        Return ReduceProject(target, points)
+    End Function
+
+    Public Function FreeView(ByRef points As List(Of AssemblyScope), ByVal startIndex As Integer) As List(Of AssemblyScope)
+        Return ReduceProject(points, startIndex)
+    End Function
+
+    Public Function FreeView(ByRef outlines As List(Of StubTable), ByVal mode As Integer) As List(Of StubTable)
+        Return ReduceProject(outlines, mode)
+    End Function
+
+    Public Function FreeView(ByRef outlines As List(Of StubTable), ByRef depth As Long) As List(Of StubTable)
+        Return ReduceProject(outlines, depth)
+    End Function
+
+    Public Function FreeView(ByVal outlines() As StubTable) As Double
+        Return ReduceProject(outlines)
+    End Function
+
+    Public Function FreeView(ByVal first As AssemblyScope, ByVal second As AssemblyScope, ByVal points As List(Of AssemblyScope), ByVal name As String) As Boolean
+        Return ReduceProject(first, second, points, name)
+    End Function
+
+    Public Function DetachTreeNode(ByVal points As List(Of AssemblyScope), ByVal point As AssemblyScope) As Integer
+        Return OrderBookmark(points, point)
+    End Function
+
 End Class
