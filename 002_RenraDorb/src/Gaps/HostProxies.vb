@@ -78,6 +78,18 @@ Partial Friend Class TextFileQueue
     End Function
 End Class
 
+Partial Friend Class MenuItemEventArgs
+    Friend Shared Function NavigateCondition() As ObjectId
+        Return ObjectId.Null
+    End Function
+End Class
+
+Partial Friend Class Server
+    Friend Shared Function NavigateCondition(ByVal line As Line) As Point3d
+        Return line.StartPoint
+    End Function
+End Class
+
 Partial Class LineFactory
     Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
         Return Application.ShowModalDialog(form)
@@ -124,6 +136,18 @@ Partial Friend Class BuilderSettings
     Friend Shared Sub NavigateCondition(ByVal tr As Transaction, ByVal obj As DBObject, ByVal add As Boolean)
         tr.AddNewlyCreatedDBObject(obj, add)
     End Sub
+End Class
+
+Partial Friend Class DatabaseResolver
+    Friend Shared Sub NavigateCondition(ByVal obj As DBObject)
+        obj.Erase()
+    End Sub
+End Class
+
+Partial Friend Class MemoryCollection
+    Friend Shared Function NavigateCondition(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
+        Return left <> right
+    End Function
 End Class
 
 Partial Friend Class SelectionEventArgs
@@ -288,6 +312,18 @@ Partial Friend Class FunctionEventArgs
     End Function
 End Class
 
+Partial Friend Class DirectoryScope
+    Friend Shared Function NavigateCondition(ByVal item As SelectedObject) As ObjectId
+        Return item.ObjectId
+    End Function
+End Class
+
+Partial Friend Class AssemblyFactory
+    Friend Shared Function NavigateCondition(ByVal point As Point3d, ByVal index As Integer) As Double
+        Return point(index)
+    End Function
+End Class
+
 Partial Friend Class DeploymentOptions
     Friend Shared Sub NavigateReference(ByVal buffer As ResultBuffer, ByVal value As TypedValue)
         buffer.Add(value)
@@ -424,6 +460,9 @@ Partial Friend Class ConfigOptions
     Friend Shared Function NavigateReference(ByVal entity As Entity) As Extents3d
         Return entity.GeometricExtents
     End Function
+    Friend Shared Function NavigateCondition(ByVal entity As Entity) As String
+        Return entity.Layer
+    End Function
 End Class
 
 Partial Friend Class ToolboxInvoker
@@ -526,6 +565,9 @@ Partial Friend Class FileHelper
     Friend Shared Function NavigateReference(ByVal target As Point3d, ByVal origin As Point3d) As Vector3d
         Return origin.GetVectorTo(target)
     End Function
+    Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
+        Return point.Y
+    End Function
 End Class
 
 Partial Friend Class PathEditor
@@ -537,5 +579,221 @@ End Class
 Partial Friend Class MenuService
     Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal transform As Matrix3d)
         entity.TransformBy(transform)
+    End Sub
+End Class
+
+Partial Friend Class DockingPaneManager
+    Friend Shared Sub NavigateCondition(ByVal entity As Entity, ByVal layer As String)
+        entity.Layer = layer
+    End Sub
+End Class
+
+Partial Class ToolbarToken
+    Friend Shared Sub NavigateCondition(ByVal entity As Entity, ByVal colorIndex As Integer)
+        entity.ColorIndex = colorIndex
+    End Sub
+End Class
+
+Partial Class ActivatorFactory
+    Friend Shared Function NavigateCondition(ByVal reference As BlockReference) As AttributeCollection
+        Return reference.AttributeCollection
+    End Function
+End Class
+
+Partial Friend Class DriveLayout
+    Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
+        Return point.X
+    End Function
+End Class
+
+Partial Friend Class ToolbarLoader
+    Friend Shared Function NavigateCondition(ByVal line As Polyline) As Boolean
+        Return line.Closed
+    End Function
+End Class
+
+Partial Class FormSettings
+    Friend Shared Function NavigateCondition(ByVal table As SymbolTable, ByVal name As String) As ObjectId
+        Return table(name)
+    End Function
+End Class
+
+Partial Friend Class PcitureProvider
+    Friend Shared Function NavigateCondition(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
+        Return left <> right
+    End Function
+End Class
+
+Partial Friend Class DeviceScope
+    Friend Shared Function NavigateCondition(ByVal doc As Document) As Editor
+        Return doc.Editor
+    End Function
+End Class
+
+Partial Friend Class ControlManager
+    Friend Shared Function NavigateCondition(ByVal ed As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return ed.SelectAll(filter)
+    End Function
+End Class
+
+Partial Friend Class NodeManager
+    Friend Shared Function NavigateCondition(ByVal reference As BlockReference) As Point3d
+        Return reference.Position
+    End Function
+End Class
+
+Partial Class DockingPaneSet
+    Friend Shared Function NavigateCondition(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.BlockTableId
+    End Function
+End Class
+
+Partial Class AssemblyStack
+    Friend Shared Function NavigateCondition(ByVal tr As Transaction, ByVal id As ObjectId, ByVal mode As OpenMode, ByVal openErased As Boolean) As DBObject
+        Return tr.GetObject(id, mode, openErased)
+    End Function
+End Class
+
+Partial Friend Class StoreToken
+    Friend Shared Function NavigateCondition(ByVal obj As DBObject) As Boolean
+        Return obj.IsErased
+    End Function
+End Class
+
+Partial Class PathType
+    Friend Shared Sub NavigateCondition(ByRef value As TypedValue, ByVal code As Integer, ByVal data As Object)
+        value = New TypedValue(code, data)
+    End Sub
+End Class
+
+Partial Class FormLayout
+    Friend Shared Function NavigateCondition(ByVal values As TypedValue()) As SelectionFilter
+        Return New SelectionFilter(values)
+    End Function
+End Class
+
+Partial Friend Class ActionSet
+    Friend Shared Function NavigateCondition(ByVal result As PromptSelectionResult) As PromptStatus
+        Return result.Status
+    End Function
+End Class
+
+Partial Friend Class ToolboxStack
+    Friend Shared Function NavigateCondition(ByVal group As Teigha.DatabaseServices.Group, ByVal entity As Entity) As Boolean
+        Return group.Has(entity)
+    End Function
+End Class
+
+Partial Friend Class ImageInfo
+    Friend Shared Sub NavigateCondition(ByVal group As Teigha.DatabaseServices.Group, ByVal id As ObjectId)
+        group.Append(id)
+    End Sub
+End Class
+
+Partial Friend Class SymbolLayout
+    Friend Shared Sub NavigateCondition(ByVal obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
+End Class
+
+Partial Class XmlFileDictionary
+    Friend Shared Function NavigateCondition(ByVal record As BlockTableRecord) As ObjectId
+        Return record.DrawOrderTableId
+    End Function
+End Class
+
+Partial Class ComponentLayout
+    Friend Shared Sub NavigateCondition(ByVal table As DrawOrderTable, ByVal ids As ObjectIdCollection)
+        table.MoveToBottom(ids)
+    End Sub
+End Class
+
+Partial Friend Class PaneSite
+    Friend Shared Function NavigateCondition(ByVal ids As ObjectId()) As ObjectIdCollection
+        Return New ObjectIdCollection(ids)
+    End Function
+End Class
+
+Partial Friend Class ServerLoader
+    Friend Shared Function NavigateCondition(ByVal entity As Entity) As Extents3d
+        Return entity.GeometricExtents
+    End Function
+End Class
+
+Partial Friend Class BitmapDesigner
+    Friend Shared Function NavigateCondition(ByVal extents As Extents3d) As Point3d
+        Return extents.MinPoint
+    End Function
+End Class
+
+Partial Friend Class ProjectTable
+    Friend Shared Function NavigateCondition(ByVal extents As Extents3d) As Point3d
+        Return extents.MaxPoint
+    End Function
+End Class
+
+Partial Friend Class ClientService
+    Friend Shared Sub NavigateCondition(ByVal obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
+End Class
+
+Partial Friend Class ToolbarList
+    Friend Shared Function NavigateCondition(ByVal result As PromptPointResult) As PromptStatus
+        Return result.Status
+    End Function
+End Class
+
+Partial Friend Class FunctionDesigner
+    Friend Shared Function NavigateCondition(ByVal result As PromptPointResult) As Point3d
+        Return result.Value
+    End Function
+End Class
+
+Partial Friend Class VectorEditor
+    Friend Shared Sub NavigateCondition(ByRef point As Point2d, ByVal x As Double, ByVal y As Double)
+        point = New Point2d(x, y)
+    End Sub
+End Class
+
+Partial Class NodeResolver
+    Friend Shared Sub NavigateCondition(ByVal line As Polyline, ByVal index As Integer, ByVal point As Point2d)
+        line.SetPointAt(index, point)
+    End Sub
+End Class
+
+Partial Friend Class ReferenceAttribute
+    Friend Shared Function NavigateCondition(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.GroupDictionaryId
+    End Function
+End Class
+
+Partial Class OutlineLayout
+    Friend Shared Function NavigateCondition(ByVal dictionary As DBDictionary, ByVal name As String) As Boolean
+        Return dictionary.Contains(name)
+    End Function
+End Class
+
+Partial Class BookmarkSerializer
+    Friend Shared Function NavigateCondition(ByVal dictionary As DBDictionary, ByVal name As String) As ObjectId
+        Return dictionary.GetAt(name)
+    End Function
+End Class
+
+Partial Friend Class RegistryFactory
+    Friend Shared Function NavigateCondition(ByVal group As Teigha.DatabaseServices.Group) As ObjectId()
+        Return group.GetAllEntityIds()
+    End Function
+End Class
+
+Partial Friend Class RegistryLayout
+    Friend Shared Function NavigateCondition(ByVal line As Line) As Point3d
+        Return line.EndPoint
+    End Function
+End Class
+
+Partial Class AssemblyInfo
+    Friend Shared Sub NavigateCondition(ByVal ed As Editor)
+        ed.Regen()
     End Sub
 End Class

@@ -11,3 +11,15 @@ Partial Class CommandSettings
         Return result.Value
     End Function
 End Class
+
+Partial Class PartitionStack
+    Friend Shared Function NavigateCondition() As List(Of SelectionSet)
+        Return New List(Of SelectionSet)()
+    End Function
+End Class
+
+Partial Class NetworkConverter
+    Friend Shared Function NavigateCondition(ByVal result As PromptSelectionResult) As HostMgd.EditorInput.SelectionSet
+        Return result.Value
+    End Function
+End Class

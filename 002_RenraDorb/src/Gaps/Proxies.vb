@@ -18,6 +18,9 @@ Partial Friend Class NodeConverter
     Friend Shared Function NavigateReference(ByVal value As Object) As String
         Return Conversions.ToString(value)
     End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As String
+        Return Strings.Trim(text)
+    End Function
 End Class
 
 Partial Friend Class PluginProvider
@@ -320,7 +323,7 @@ Partial Class DiskCollection
     End Function
 End Class
 
-Partial Friend Class DomainStream
+Partial Class DomainStream
     Friend Shared Function NavigateReference(ByVal text As String) As Integer
         Return Strings.Len(text)
     End Function
@@ -837,6 +840,9 @@ Partial Friend Class BookmarkSite
     Friend Shared Sub NavigateReference(ByVal items As Object, ByVal index1 As Integer, ByVal index2 As Integer, ByVal value As Object)
         NewLateBinding.LateIndexSet(items, New Object() {index1, index2, value}, Nothing)
     End Sub
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
 End Class
 
 Partial Friend Class CommandEditor
@@ -1293,6 +1299,9 @@ Partial Friend Class ActivatorCollection
     Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As Boolean)
         column.Frozen = value
     End Sub
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
 End Class
 
 Partial Friend Class AspectEventArgs
@@ -1686,11 +1695,17 @@ Partial Friend Class DatabaseFactory
     Friend Shared Function NavigateReference(ByVal path As String) As String
         Return System.IO.Path.GetFileName(path)
     End Function
+    Friend Shared Sub NavigateCondition(Of T)(ByVal items As T(), ByVal item As T, ByVal index As Integer)
+        items(index) = item
+    End Sub
 End Class
 
 Partial Friend Class TemplateLoader
     Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
         Return items(index)
+    End Function
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Contains(item)
     End Function
 End Class
 
@@ -1842,6 +1857,12 @@ Partial Class IconCollection
     Friend Shared Sub NavigateReference(Of T)(ByVal items As T(), ByVal item As T, ByVal index As Integer)
         items(index) = item
     End Sub
+End Class
+
+Partial Friend Class DockingPaneOptions
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
 End Class
 
 Partial Friend Class ProjectLoader
@@ -2196,6 +2217,9 @@ Partial Friend Class ComponentSet
     Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Divide(left, right)
     End Function
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
 End Class
 
 Partial Friend Class ClientInfo
@@ -2321,5 +2345,281 @@ End Class
 Partial Friend Class ContextEditor
     Friend Shared Function NavigateReference(ByVal value As Double) As Double
         Return Math.Round(value)
+    End Function
+End Class
+
+Partial Friend Class PackageCollection
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class TextFileInvoker
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class DeviceHelper
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return text.Substring(start, length)
+    End Function
+End Class
+
+Partial Class OutlineFactory
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Boolean
+        Return Conversions.ToBoolean(value)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeDesigner
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.OrObject(left, right)
+    End Function
+End Class
+
+Partial Class CommandType
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.OrObject(left, right)
+    End Function
+End Class
+
+Partial Class ClientLoader
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class Window
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class SelectionStack
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class TextFileConverter
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal find As String, ByVal replacement As String) As String
+        Return Strings.Replace(text, find, replacement)
+    End Function
+End Class
+
+Partial Class BuilderInfo
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class SelectionCollection
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class OutlineDesigner
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class DockingPaneContext
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Friend Class DeploymentDesigner
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Class MethodInfo
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Class StubOptions
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As Boolean
+        Return control.Enabled
+    End Function
+End Class
+
+Partial Friend Class VectorToken
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class DeviceContext
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class PathLoader
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As String
+        Return String.Concat(first, second)
+    End Function
+End Class
+
+Partial Friend Class PageSettings
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Friend Class SymbolOptions
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class PaneTable
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal caption As String, ByVal buttons As System.Windows.Forms.MessageBoxButtons, ByVal icon As System.Windows.Forms.MessageBoxIcon) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text, caption, buttons, icon)
+    End Function
+End Class
+
+Partial Class PageToken
+    Friend Shared Function NavigateCondition(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+End Class
+
+Partial Class FunctionHelper
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class ClientStream
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As String
+        Return String.Concat(first, second)
+    End Function
+End Class
+
+Partial Class StreamInvoker
+    Friend Shared Function OrderGroup(ByVal value As Object) As Boolean
+        Return Not Object.ReferenceEquals(value, Nothing)
+    End Function
+End Class
+
+Partial Friend Class BuilderHelper
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class WindowScope
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
+End Class
+
+Partial Friend Class TemplateConverter
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
+        Return Strings.Len(Conversions.ToString(text))
+    End Function
+End Class
+
+Partial Class DiskSettings
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class ContextCollection
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class DeviceStream
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
+        Return String.Concat(first, second, third, fourth)
+    End Function
+End Class
+
+Partial Class ActionList
+    Friend Shared Function NavigateCondition() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
+End Class
+
+Partial Friend Class EmulatorConverter
+    Friend Shared Function NavigateCondition() As List(Of Object)
+        Return New List(Of Object)()
+    End Function
+End Class
+
+Partial Class AddinInvoker
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class PaneLoader
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Class MemoryManager
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class OutlineScope
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class ViewAttribute
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DatabaseToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Friend Class DirectoryManager
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class DialogType
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Class MenuAttribute
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Friend Class ViewStream
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class TextFileInfo
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
     End Function
 End Class

@@ -9,7 +9,10 @@ Partial Public Class ReferenceSet
 End Class
 
 Partial Public Class ReferenceDictionary
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: a reference line, with the members its call sites read.
+    Public r As Teigha.DatabaseServices.ObjectId
+    Public pathHeader As New AspectContext
+    Public uriLength As New AspectContext
 End Class
 
 Partial Public Class ClientToken

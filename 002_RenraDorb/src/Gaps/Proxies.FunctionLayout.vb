@@ -1,0 +1,13 @@
+' Proxies over the part's own types declared in FunctionLayout.vb (they join the build with that file).
+Imports Teigha.DatabaseServices
+Imports Teigha.Geometry
+Imports HostMgd.EditorInput
+Imports HostMgd.ApplicationServices
+
+Imports Microsoft.VisualBasic.CompilerServices
+
+Partial Class DomainStream
+    Friend Shared Sub NavigateCondition(ByVal id As ObjectId, ByVal codes As List(Of Integer), ByVal values As List(Of Object))
+        FunctionLayout.SetTableLayout(id, codes, values)
+    End Sub
+End Class
