@@ -846,8 +846,8 @@ Partial Module AssemblySet
                     text = Emulator.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(QueueLayout.NavigateCondition(QueueLayout.NavigateCondition(QueueLayout.NavigateCondition(QueueLayout.NavigateCondition(QueueLayout.NavigateCondition(baseText, OutlineDesigner.NavigateCondition(value)), TreeNodeSerializer.NavigateCondition(9251)), TreeNodeSerializer.NavigateCondition(9264)), TreeNodeSerializer.NavigateCondition(9256)), TreeNodeSerializer.NavigateCondition(9259)), PageLayout.pathHeader), text))
                 End If
 
-                For j = ConditionFactory.NavigateCondition(60480) To MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(sets, i).NavigateCondition()) - ConditionFactory.NavigateCondition(60484) Step ConditionFactory.NavigateCondition(60572)
-                    DomainStream.NavigateCondition(CType(ClientHelper.NavigateCondition(ClientHelper.NavigateCondition(sets, i).NavigateCondition(), CInt(j)).pathHeader, ObjectId), dataCodes, dataValues)
+                For j = ConditionFactory.NavigateCondition(60480) To MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(sets, i).ChildShapes) - ConditionFactory.NavigateCondition(60484) Step ConditionFactory.NavigateCondition(60572)
+                    DomainStream.NavigateCondition(CType(ClientHelper.NavigateCondition(ClientHelper.NavigateCondition(sets, i).ChildShapes, CInt(j)).pathHeader, ObjectId), dataCodes, dataValues)
                     If BuilderHelper.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60488)), "", ConditionFactory.NavigateCondition(60492) <> 0) Then
                         If BuilderHelper.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60496)), CObj(ConditionFactory.NavigateCondition(60500)), ConditionFactory.NavigateCondition(60504) <> 0) Then
                             text = Emulator.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(text, MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60508))), TreeNodeSerializer.NavigateCondition(5897)), Emulator.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60512)))), TreeNodeSerializer.NavigateCondition(9251)), CObj(ChrW(ConditionFactory.NavigateCondition(60516)))), TreeNodeSerializer.NavigateCondition(9256)), TreeNodeSerializer.NavigateCondition(9259)))
@@ -897,9 +897,9 @@ Partial Module AssemblySet
 
         For Each item In sets
             result = MenuItemOptions.NavigateCondition()
-            If MemoryOptions.NavigateCondition(item.NavigateCondition()) > ConditionFactory.NavigateCondition(60580) Then
+            If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(60580) Then
                 TemplateFactory.NavigateCondition(result, CType(item.pathHeader, ObjectId))
-                For Each child In item.NavigateCondition()
+                For Each child In item.ChildShapes
                     TemplateFactory.NavigateCondition(result, CType(child.pathHeader, ObjectId))
                 Next
                 BitmapTable.SearchServer(result)
@@ -1137,7 +1137,7 @@ Partial Module AssemblySet
                             End If
                             cur.pathHeader = QueueCollection.NavigateCondition(verts, CInt(k)).pathHeader
                             cur.messageEnabled = QueueCollection.NavigateCondition(verts, CInt(k)).messageEnabled
-                            If deployLoader.NavigateCondition(item.NavigateCondition(), cur) <> ConditionFactory.NavigateCondition(60832) Then
+                            If deployLoader.NavigateCondition(item.Points, cur) <> ConditionFactory.NavigateCondition(60832) Then
                                 TemplateFactory.NavigateCondition(ids, PathDesigner.NavigateCondition(pl))
                                 Exit For
                             End If
@@ -1154,9 +1154,9 @@ Partial Module AssemblySet
             ' depth changes before each descent and is never restored in this routine. On return
             ' it therefore reflects every descent made during the call, not the current nesting
             ' level.
-            If MemoryOptions.NavigateCondition(item.NavigateCondition()) > ConditionFactory.NavigateCondition(60856) Then
+            If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(60856) Then
                 depth = depth + ConditionFactory.NavigateCondition(60860)
-                NavigateCondition(item.NavigateCondition(), refLines, points, text, stage, total, answer, depth, modeName, opts)
+                NavigateCondition(item.Points, refLines, points, text, stage, total, answer, depth, modeName, opts)
             End If
             ' Once the children are done, ids goes through the segment routine again with a third
             ' mode.
@@ -1359,7 +1359,7 @@ Partial Module AssemblySet
         For n = ConditionFactory.NavigateCondition(61056) To MemoryOptions.NavigateCondition(sets) - ConditionFactory.NavigateCondition(61060) Step ConditionFactory.NavigateCondition(61080)
             item = ClientHelper.NavigateCondition(sets, n)
             matches = FormFactory.NavigateCondition(funcSets, item)
-            For k = ConditionFactory.NavigateCondition(61064) To Assistant.NavigateCondition(item.NavigateCondition()) - ConditionFactory.NavigateCondition(61068) Step ConditionFactory.NavigateCondition(61076)
+            For k = ConditionFactory.NavigateCondition(61064) To Assistant.NavigateCondition(item.Points) - ConditionFactory.NavigateCondition(61068) Step ConditionFactory.NavigateCondition(61076)
                 pt = item.NavigateCondition(k)
                 idx = CInt(deployLoader.SearchServer(points, pt))
                 If idx <> ConditionFactory.NavigateCondition(61072) Then
@@ -1573,11 +1573,11 @@ Partial Module AssemblySet
                         ' When the value aah returns for the vertex list falls below a fixed
                         ' threshold, AddinInvoker adjusts the list before the start vertex is
                         ' chosen. Start selection and reordering then work on the adjusted list.
-                        area = deployLoader.aah(item.NavigateCondition())
+                        area = deployLoader.aah(item.Points)
                         If area < ConditionFactory.zw(62044) Then
-                            AddinInvoker.NavigateCondition(item.NavigateCondition())
+                            AddinInvoker.NavigateCondition(item.Points)
                         End If
-                        lastVert = Assistant.NavigateCondition(item.NavigateCondition()) - ConditionFactory.NavigateCondition(62052)
+                        lastVert = Assistant.NavigateCondition(item.Points) - ConditionFactory.NavigateCondition(62052)
 
                         If userDataID = ConditionFactory.NavigateCondition(62056) Then
                             For k = ConditionFactory.NavigateCondition(62060) To lastVert Step ConditionFactory.NavigateCondition(62072)
@@ -1598,7 +1598,7 @@ Partial Module AssemblySet
                             MemoryLayout.NavigateCondition(codes, ConditionFactory.NavigateCondition(62080))
                             ReferenceLoader.NavigateCondition(values, CObj(minIdx))
                             DomainStream.NavigateCondition(PathDesigner.NavigateCondition(pl), codes, values)
-                            tmpPts = item.NavigateCondition()
+                            tmpPts = item.Points
                             ' shifted is the list deployLoader builds from tmpPts and minIdx. It
                             ' is set on item after tmpPts, so it is the list item ends with.
                             shifted = deployLoader.NavigateCondition(tmpPts, minIdx)
@@ -1620,7 +1620,7 @@ Partial Module AssemblySet
                             MemoryLayout.NavigateCondition(codes, ConditionFactory.NavigateCondition(62108))
                             ReferenceLoader.NavigateCondition(values, CObj(minIdx))
                             DomainStream.NavigateCondition(PathDesigner.NavigateCondition(pl), codes, values)
-                            tmpPts = item.NavigateCondition()
+                            tmpPts = item.Points
                             shifted = deployLoader.NavigateCondition(tmpPts, minIdx)
                             item.NavigateCondition(tmpPts)
                             item.NavigateCondition(shifted)
@@ -1634,13 +1634,13 @@ Partial Module AssemblySet
                             ext = ServerLoader.NavigateCondition(pl)
                             corner = ProjectTable.NavigateCondition(ext)
                             best.messageEnabled = FileHelper.NavigateCondition(corner)
-                            minIdx = deployLoader.NavigateCondition(best, item.NavigateCondition())
+                            minIdx = deployLoader.NavigateCondition(best, item.Points)
                             MemoryLayout.NavigateCondition(codes, ConditionFactory.NavigateCondition(62116))
                             ReferenceLoader.NavigateCondition(values, TreeNodeSerializer.NavigateCondition(9551))
                             MemoryLayout.NavigateCondition(codes, ConditionFactory.NavigateCondition(62120))
                             ReferenceLoader.NavigateCondition(values, CObj(minIdx))
                             DomainStream.NavigateCondition(PathDesigner.NavigateCondition(pl), codes, values)
-                            tmpPts = item.NavigateCondition()
+                            tmpPts = item.Points
                             shifted = deployLoader.NavigateCondition(tmpPts, minIdx)
                             item.NavigateCondition(tmpPts)
                             item.NavigateCondition(shifted)
@@ -1715,7 +1715,7 @@ Partial Module AssemblySet
                                     pickedPt = New AspectContext()
                                     pickedPt.pathHeader = DriveLayout.NavigateCondition(picked)
                                     pickedPt.messageEnabled = FileHelper.NavigateCondition(picked)
-                                    startIdx = CInt(deployLoader.NavigateCondition(item.NavigateCondition(), pickedPt))
+                                    startIdx = CInt(deployLoader.NavigateCondition(item.Points, pickedPt))
                                     If startIdx <> ConditionFactory.NavigateCondition(62412) Then
                                         Exit Do
                                     End If
@@ -1736,7 +1736,7 @@ Partial Module AssemblySet
                             MemoryLayout.NavigateCondition(codes, ConditionFactory.NavigateCondition(62432))
                             ReferenceLoader.NavigateCondition(values, CObj(startIdx))
                             DomainStream.NavigateCondition(PathDesigner.NavigateCondition(pl), codes, values)
-                            tmpPts = item.NavigateCondition()
+                            tmpPts = item.Points
                             shifted = deployLoader.NavigateCondition(tmpPts, startIdx)
                             item.NavigateCondition(tmpPts)
                             item.NavigateCondition(shifted)
@@ -1747,8 +1747,8 @@ Partial Module AssemblySet
 
                         ' Children are ordered by this same routine before the set is stored back,
                         ' so start vertices are chosen on every level.
-                        If MemoryOptions.NavigateCondition(item.NavigateCondition()) > ConditionFactory.NavigateCondition(62436) Then
-                            item.NavigateCondition(NavigateCondition(item.NavigateCondition(), opts))
+                        If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(62436) Then
+                            item.NavigateCondition(NavigateCondition(item.Points, opts))
                         End If
                         ControlProvider.NavigateCondition(ordered, i, item)
                     End If
@@ -1759,17 +1759,17 @@ Partial Module AssemblySet
                     ' other branch writes vertices into pl, through NodeResolver.
                     If MethodInfo.NavigateCondition(opts.DetachCommand()) And StubOptions.NavigateCondition(opts.DetachCommand()) Then
                         If ToolbarLoader.NavigateCondition(pl) Then
-                            FunctionStream.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition(), QueueCollection.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition(), ConditionFactory.NavigateCondition(62440)))
+                            FunctionStream.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points, QueueCollection.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points, ConditionFactory.NavigateCondition(62440)))
                         End If
-                        AddinInvoker.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition())
+                        AddinInvoker.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points)
                         If ToolbarLoader.NavigateCondition(pl) Then
-                            PageSettings.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition(), Assistant.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition()) - ConditionFactory.NavigateCondition(62444))
+                            PageSettings.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points, Assistant.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points) - ConditionFactory.NavigateCondition(62444))
                         End If
                         If Not ToolbarLoader.NavigateCondition(pl) Then
-                            For vi = ConditionFactory.NavigateCondition(62448) To Assistant.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition()) - ConditionFactory.NavigateCondition(62452) Step ConditionFactory.NavigateCondition(62456)
-                                vpt = QueueCollection.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition(), vi)
+                            For vi = ConditionFactory.NavigateCondition(62448) To Assistant.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points) - ConditionFactory.NavigateCondition(62452) Step ConditionFactory.NavigateCondition(62456)
+                                vpt = QueueCollection.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points, vi)
                                 Dim vx As Double = vpt.pathHeader
-                                vpt2 = QueueCollection.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).NavigateCondition(), vi)
+                                vpt2 = QueueCollection.NavigateCondition(ClientHelper.NavigateCondition(ordered, i).Points, vi)
                                 VectorEditor.NavigateCondition(pt2d, vx, vpt2.messageEnabled)
                                 NodeResolver.NavigateCondition(pl, vi, pt2d)
                             Next
@@ -1807,7 +1807,7 @@ Partial Module AssemblySet
         Dim i As Integer
         Dim pt As AspectContext
 
-        For i = ConditionFactory.NavigateCondition(62476) To Assistant.NavigateCondition(item.NavigateCondition()) - ConditionFactory.NavigateCondition(62480) Step ConditionFactory.NavigateCondition(62484)
+        For i = ConditionFactory.NavigateCondition(62476) To Assistant.NavigateCondition(item.Points) - ConditionFactory.NavigateCondition(62480) Step ConditionFactory.NavigateCondition(62484)
             ProcessUi()
             pt = item.NavigateCondition(i)
             NavigateCondition(pt, points, flag)
@@ -1839,7 +1839,7 @@ Partial Module AssemblySet
         Dim childBest As Integer
 
         For Each item In sets
-            For Each cur In item.NavigateCondition()
+            For Each cur In item.Points
                 idx = CInt(deployLoader.SearchServer(points, cur))
                 If idx <> ConditionFactory.NavigateCondition(62704) Then
                     ' This Return leaves the current level only. best is ByRef, so a parent then
@@ -1872,9 +1872,9 @@ Partial Module AssemblySet
             Next
             ' Children are searched after all of this set's own vertices, with best carried across
             ' ByRef.
-            If MemoryOptions.NavigateCondition(item.NavigateCondition()) > ConditionFactory.NavigateCondition(62756) Then
+            If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(62756) Then
                 childBest = ConditionFactory.NavigateCondition(62760)
-                childBest = NavigateCondition(item.NavigateCondition(), points, plain, mode, best)
+                childBest = NavigateCondition(item.Points, points, plain, mode, best)
                 If (best > childBest Or best < ConditionFactory.NavigateCondition(62764)) And If(childBest = ConditionFactory.NavigateCondition(62768), 1, 0) = ConditionFactory.NavigateCondition(62772) Then
                     best = childBest
                 End If
@@ -2004,7 +2004,7 @@ Partial Module AssemblySet
             firstNum = ConditionFactory.NavigateCondition(62924)
             firstTag = ConditionFactory.NavigateCondition(62928)
 
-            For k = ConditionFactory.NavigateCondition(62932) To Assistant.NavigateCondition(item.NavigateCondition()) - ConditionFactory.NavigateCondition(62936) Step ConditionFactory.NavigateCondition(63284)
+            For k = ConditionFactory.NavigateCondition(62932) To Assistant.NavigateCondition(item.Points) - ConditionFactory.NavigateCondition(62936) Step ConditionFactory.NavigateCondition(63284)
                 ProcessUi()
                 pt = item.NavigateCondition(k)
                 idx = CInt(deployLoader.SearchServer(points, pt))
@@ -2226,8 +2226,8 @@ Partial Module AssemblySet
             ' Children are numbered after all of the parent's vertices and continue the same
             ' sequence, because nextNumber, nextTag, counter and stage are all ByRef. The
             ' renumbered child list is stored back on item.
-            If MemoryOptions.NavigateCondition(item.NavigateCondition()) > ConditionFactory.NavigateCondition(63312) Then
-                Dim children As List(Of SelectionSet) = item.NavigateCondition()
+            If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(63312) Then
+                Dim children As List(Of SelectionSet) = item.ChildShapes
                 NavigateCondition(children, suffix, counter, text, total, stage, points, opts, nextNumber, nextTag)
                 item.NavigateCondition(children)
             End If
@@ -2301,7 +2301,7 @@ Partial Module AssemblySet
             firstNum = ConditionFactory.NavigateCondition(63408)
             firstTag = ConditionFactory.NavigateCondition(63412)
 
-            For k = ConditionFactory.NavigateCondition(63416) To Assistant.NavigateCondition(item.NavigateCondition()) - ConditionFactory.NavigateCondition(63420) Step ConditionFactory.NavigateCondition(63600)
+            For k = ConditionFactory.NavigateCondition(63416) To Assistant.NavigateCondition(item.Points) - ConditionFactory.NavigateCondition(63420) Step ConditionFactory.NavigateCondition(63600)
                 ProcessUi()
                 pt = item.NavigateCondition(k)
                 idx = CInt(deployLoader.SearchServer(points, pt))
@@ -2408,8 +2408,8 @@ Partial Module AssemblySet
             ProcessUi()
             ' Called once per set, with only the ids created for that set.
             BitmapTable.NavigateCondition(layerName, newIds, nullId)
-            If MemoryOptions.NavigateCondition(item.NavigateCondition()) > ConditionFactory.NavigateCondition(63628) Then
-                Dim children As List(Of SelectionSet) = item.NavigateCondition()
+            If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(63628) Then
+                Dim children As List(Of SelectionSet) = item.ChildShapes
                 SearchServer(children, suffix, counter, text, total, stage, points, opts)
                 item.NavigateCondition(children)
             End If

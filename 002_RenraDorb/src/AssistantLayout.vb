@@ -62,7 +62,7 @@ Module AssistantLayout
         Dim minX As Double
         Dim selection As SelectionSet = options.hz
         Dim mode As Integer = QueueSerializer.NavigateCondition(options.SelectPartition())
-        Dim points As List(Of AspectContext) = PluginTable.NavigateCondition(selection.NavigateCondition())
+        Dim points As List(Of AspectContext) = PluginTable.NavigateCondition(selection.Points)
         Dim route As List(Of AspectContext) = ClientList.NavigateCondition()
 
         ' limit defaults to 1000 and is replaced only by a positive number read from the options,
@@ -105,7 +105,7 @@ Module AssistantLayout
         Dim firstIndex As Integer
         ' Clipping runs only when indices does not cover the whole selection. Otherwise route is
         ' the full outline walk built below.
-        If ToolboxResolver.NavigateCondition(indices) <> Assistant.NavigateCondition(selection.NavigateCondition()) Then
+        If ToolboxResolver.NavigateCondition(indices) <> Assistant.NavigateCondition(selection.Points) Then
             Dim pt = QueueCollection.NavigateCondition(route, 1)
             minY = pt.messageEnabled
             pt = QueueCollection.NavigateCondition(route, 0)
@@ -196,7 +196,7 @@ Module AssistantLayout
             Next
         End If
 
-        If ToolboxResolver.NavigateCondition(indices) <> Assistant.NavigateCondition(selection.NavigateCondition()) Then
+        If ToolboxResolver.NavigateCondition(indices) <> Assistant.NavigateCondition(selection.Points) Then
             ' route is closed by repeating its first point, so the loop below also tests the
             ' closing edge.
             FunctionStream.NavigateCondition(route, QueueCollection.NavigateCondition(route, 0))

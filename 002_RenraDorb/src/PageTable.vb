@@ -143,7 +143,7 @@ Partial Friend Module PageTable
                 If TemplateQueue.NavigateCondition(site.urlID, TreeNodeSerializer.NavigateCondition(1167), ConditionFactory.NavigateCondition(66888) <> 0) = ConditionFactory.NavigateCondition(66892) Then
                     startNew = (ConditionFactory.NavigateCondition(66896) And &HFF) <> 0
                 End If
-                FunctionStream.NavigateCondition(pointSet.NavigateCondition(), pointItem)
+                FunctionStream.NavigateCondition(pointSet.Points, pointItem)
                 If inArea And canInsert Then
                     blockId = NavigateCondition(site.uriLength, site.t, site.u, site.z, createdItems, site.ab, count, layerName, Emulator.NavigateCondition(site.v), Emulator.NavigateCondition(site.w), MethodInfo.NavigateCondition(context.SaveTreeNode()))
                     TemplateFactory.NavigateCondition(blockIds, blockId)
@@ -153,7 +153,7 @@ Partial Friend Module PageTable
                 If TemplateQueue.NavigateCondition(site.urlID, TreeNodeSerializer.NavigateCondition(1167), ConditionFactory.NavigateCondition(66952) <> 0) = ConditionFactory.NavigateCondition(66956) Then
                     startNew = (ConditionFactory.NavigateCondition(66960) And &HFF) <> 0
                 End If
-                FunctionStream.NavigateCondition(pointSet.NavigateCondition(), pointItem)
+                FunctionStream.NavigateCondition(pointSet.Points, pointItem)
                 If inArea And canInsert Then
                     blockId = NavigateCondition(site.uriLength, site.t, site.u, site.z, createdItems, site.ab, count, layerName, Emulator.NavigateCondition(site.v), Emulator.NavigateCondition(site.w), MethodInfo.NavigateCondition(context.SaveTreeNode()))
                     TemplateFactory.NavigateCondition(blockIds, blockId)
@@ -163,7 +163,7 @@ Partial Friend Module PageTable
                 ' On the last element, a point that matches the run's first point is still
                 ' added with its block before the run is closed.
                 If i = points.Length - ConditionFactory.NavigateCondition(66968) And If(site.t = pointSet.NavigateCondition(ConditionFactory.NavigateCondition(66972)).pathHeader, 1, 0) = ConditionFactory.NavigateCondition(66976) And If(site.u = pointSet.NavigateCondition(ConditionFactory.NavigateCondition(66980)).messageEnabled, 1, 0) = ConditionFactory.NavigateCondition(66984) Then
-                    FunctionStream.NavigateCondition(pointSet.NavigateCondition(), pointItem)
+                    FunctionStream.NavigateCondition(pointSet.Points, pointItem)
                     If inArea And canInsert Then
                         blockId = NavigateCondition(site.uriLength, site.t, site.u, site.z, createdItems, site.ab, count, layerName, Emulator.NavigateCondition(site.v), Emulator.NavigateCondition(site.w), MethodInfo.NavigateCondition(context.SaveTreeNode()))
                         TemplateFactory.NavigateCondition(blockIds, blockId)
@@ -193,7 +193,7 @@ Partial Friend Module PageTable
                 ' together with xValues and yValues.
                 If PcitureDesigner.NavigateCondition(context.yi, emptyRect) Then
                     Try
-                        itemEnumerator = ActivityInfo.NavigateCondition(pointSet.NavigateCondition())
+                        itemEnumerator = ActivityInfo.NavigateCondition(pointSet.Points)
                         While EditorInfo.NavigateCondition(itemEnumerator)
                             listItem = BitmapSite.NavigateCondition(itemEnumerator)
                             Config.SearchServer(xValues, yValues, listItem.pathHeader, listItem.messageEnabled)
@@ -205,7 +205,7 @@ Partial Friend Module PageTable
                 If isInside Then
                     ' A run with no point inside the area produces no polyline. Its collected
                     ' points are dropped when pointSet is cleared below.
-                    lineId = PageLayout.SearchServer(pointSet.NavigateCondition(), layer, lineType, closed)
+                    lineId = PageLayout.SearchServer(pointSet.Points, layer, lineType, closed)
                     If startNew Then
                         args = New Object(ConditionFactory.NavigateCondition(67036) - 1) {}
                         args(ConditionFactory.NavigateCondition(67040)) = ConditionFactory.NavigateCondition(67044)
@@ -281,7 +281,7 @@ Partial Friend Module PageTable
                 ' The point that ended the run joins neither the closed run nor the next one,
                 ' and gets no block, except on the last element.
                 isInside = (ConditionFactory.NavigateCondition(67108) And &HFF) <> 0
-                SolutionFactory.NavigateCondition(pointSet.NavigateCondition())
+                SolutionFactory.NavigateCondition(pointSet.Points)
                 pointCounter = ConditionFactory.NavigateCondition(67112)
                 startNew = (ConditionFactory.NavigateCondition(67116) And &HFF) <> 0
             End If

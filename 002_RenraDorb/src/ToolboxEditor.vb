@@ -88,13 +88,13 @@ Partial Module ToolboxEditor
             total = ConditionFactory.zw(49848)
             For i = ConditionFactory.NavigateCondition(49856) To MemoryOptions.NavigateCondition(polygons) - ConditionFactory.NavigateCondition(49860) Step ConditionFactory.NavigateCondition(49880)
                 polygon = ClientHelper.NavigateCondition(polygons, CInt(i))
-                total += FileSettings.NavigateCondition(aax(polygon.NavigateCondition()))
+                total += FileSettings.NavigateCondition(aax(polygon.Points))
                 ' Recursion only goes into children that have children of their own. A child with
                 ' none is not visited by this loop.
-                For j = ConditionFactory.NavigateCondition(49864) To MemoryOptions.NavigateCondition(polygon.NavigateCondition()) - ConditionFactory.NavigateCondition(49868) Step ConditionFactory.NavigateCondition(49876)
+                For j = ConditionFactory.NavigateCondition(49864) To MemoryOptions.NavigateCondition(polygon.ChildShapes) - ConditionFactory.NavigateCondition(49868) Step ConditionFactory.NavigateCondition(49876)
                     child = polygon.NavigateCondition(j)
-                    If MemoryOptions.NavigateCondition(child.NavigateCondition()) > ConditionFactory.NavigateCondition(49872) Then
-                        total += NavigateCondition(child.NavigateCondition())
+                    If MemoryOptions.NavigateCondition(child.ChildShapes) > ConditionFactory.NavigateCondition(49872) Then
+                        total += NavigateCondition(child.ChildShapes)
                     End If
                 Next j
             Next i
@@ -300,7 +300,7 @@ Partial Module ToolboxEditor
                 For j = ConditionFactory.NavigateCondition(51352) To MemoryOptions.NavigateCondition(polygons) - ConditionFactory.NavigateCondition(51356) Step ConditionFactory.NavigateCondition(51360)
                     inner = ClientHelper.NavigateCondition(polygons, j)
                     If SearchServer(outer, inner) Then
-                        touching = HideTreeNode(outer.NavigateCondition(), inner.NavigateCondition())
+                        touching = HideTreeNode(outer.Points, inner.Points)
                         If Not touching Then
                             Dim removed As Boolean = TreeNodeSet.NavigateCondition(roots, inner)
                         End If
@@ -315,8 +315,8 @@ Partial Module ToolboxEditor
                 For j = ConditionFactory.NavigateCondition(51376) To MemoryOptions.NavigateCondition(polygons) - ConditionFactory.NavigateCondition(51380) Step ConditionFactory.NavigateCondition(51384)
                     inner = ClientHelper.NavigateCondition(polygons, j)
                     If SearchServer(outer, inner) Then
-                        If Not HideTreeNode(outer.NavigateCondition(), inner.NavigateCondition()) Then
-                            DeviceContext.NavigateCondition(outer.NavigateCondition(), inner)
+                        If Not HideTreeNode(outer.Points, inner.Points) Then
+                            DeviceContext.NavigateCondition(outer.ChildShapes, inner)
                         End If
                     End If
                 Next j
@@ -326,11 +326,11 @@ Partial Module ToolboxEditor
             polygons = roots
             For i = ConditionFactory.NavigateCondition(51392) To MemoryOptions.NavigateCondition(polygons) - ConditionFactory.NavigateCondition(51396) Step ConditionFactory.NavigateCondition(51408)
                 outer = ClientHelper.NavigateCondition(polygons, i)
-                If MemoryOptions.NavigateCondition(outer.NavigateCondition()) > ConditionFactory.NavigateCondition(51400) Then
+                If MemoryOptions.NavigateCondition(outer.ChildShapes) > ConditionFactory.NavigateCondition(51400) Then
                     ' level is ByRef and only increases, once for each polygon that has children,
                     ' across the whole recursion. It is not decremented on the way back up.
                     level = level + ConditionFactory.NavigateCondition(51404)
-                    Dim children As List(Of SelectionSet) = outer.NavigateCondition()
+                    Dim children As List(Of SelectionSet) = outer.ChildShapes
                     Dim nested As List(Of SelectionSet) = NavigateCondition(children, level)
                     outer.NavigateCondition(children)
                     outer.NavigateCondition(nested)
@@ -364,8 +364,8 @@ Partial Module ToolboxEditor
         Dim licenseAnswer As System.Windows.Forms.DialogResult
         If AssemblySet.eo Then
             allInside = CBool(ConditionFactory.NavigateCondition(51420))
-            lastFirst = Assistant.NavigateCondition(first.NavigateCondition()) - ConditionFactory.NavigateCondition(51424)
-            lastSecond = Assistant.NavigateCondition(second.NavigateCondition()) - ConditionFactory.NavigateCondition(51428)
+            lastFirst = Assistant.NavigateCondition(first.Points) - ConditionFactory.NavigateCondition(51424)
+            lastSecond = Assistant.NavigateCondition(second.Points) - ConditionFactory.NavigateCondition(51428)
             ' The vertices are copied into arrays because the point-in-polygon overload used below
             ' takes an array, not a list.
             firstPoints = New AspectContext(lastFirst + ConditionFactory.NavigateCondition(51432) - 1) {}
@@ -706,14 +706,14 @@ Partial Module ToolboxEditor
                     ' The same evenSet object is refilled for every polygon and reset with aan()
                     ' after use. What goes into collected is whatever SearchServer() returns,
                     ' never evenSet itself.
-                    evenSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).NavigateCondition())
+                    evenSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).Points)
                     evenSet.pathHeader = ProcessService.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).pathHeader)
 
-                    If MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).NavigateCondition()) > ConditionFactory.NavigateCondition(51712) Then
-                        evenSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).NavigateCondition())
+                    If MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).ChildShapes) > ConditionFactory.NavigateCondition(51712) Then
+                        evenSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).Points)
                         ' The recursive call receives collected ByRef, so outlines found at deeper
                         ' levels are appended to the same list as this level's.
-                        evenSet.NavigateCondition(NavigateCondition(evenSet.NavigateCondition(), collected, currentLevel + ConditionFactory.NavigateCondition(51716)))
+                        evenSet.NavigateCondition(NavigateCondition(evenSet.ChildShapes, collected, currentLevel + ConditionFactory.NavigateCondition(51716)))
                     End If
                     DeviceContext.NavigateCondition(collected, evenSet.SearchServer())
 
@@ -726,12 +726,12 @@ Partial Module ToolboxEditor
 
                     ' Same reuse as in the other branch: oddSet is reset after each polygon, and
                     ' only the value returned by aam() is kept.
-                    oddSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).NavigateCondition())
+                    oddSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).Points)
                     oddSet.pathHeader = ProcessService.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).pathHeader)
 
-                    If MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).NavigateCondition()) > ConditionFactory.NavigateCondition(51732) Then
-                        oddSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).NavigateCondition())
-                        Dim nested As List(Of SelectionSet) = NavigateCondition(oddSet.NavigateCondition(), collected, currentLevel + ConditionFactory.NavigateCondition(51736))
+                    If MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).ChildShapes) > ConditionFactory.NavigateCondition(51732) Then
+                        oddSet.NavigateCondition(ClientHelper.NavigateCondition(polygons, CInt(i)).Points)
+                        Dim nested As List(Of SelectionSet) = NavigateCondition(oddSet.ChildShapes, collected, currentLevel + ConditionFactory.NavigateCondition(51736))
                     End If
                     DeviceContext.NavigateCondition(gathered, oddSet.aam())
                     oddSet.aan()
@@ -816,14 +816,14 @@ Partial Module ToolboxEditor
         ' cross while no vertex of either lies inside the other are reported as not intersecting.
         Dim firstPoints As List(Of AspectContext).Enumerator
         Dim secondPoints As List(Of AspectContext).Enumerator
-        If HideTreeNode(SelectionSet1.NavigateCondition(), SelectionSet2.NavigateCondition()) Then
+        If HideTreeNode(SelectionSet1.Points, SelectionSet2.Points) Then
             Return CBool(ConditionFactory.NavigateCondition(51832))
         End If
         Try
-            firstPoints = ActivityInfo.NavigateCondition(SelectionSet1.NavigateCondition())
+            firstPoints = ActivityInfo.NavigateCondition(SelectionSet1.Points)
             Do While EditorInfo.NavigateCondition(firstPoints)
                 Dim point As AspectContext = BitmapSite.NavigateCondition(firstPoints)
-                If NavigateCondition(SelectionSet2.NavigateCondition(), point) Then
+                If NavigateCondition(SelectionSet2.Points, point) Then
                     Return CBool(ConditionFactory.NavigateCondition(51836))
                 End If
             Loop
@@ -833,10 +833,10 @@ Partial Module ToolboxEditor
             firstPoints.Dispose()
         End Try
         Try
-            secondPoints = ActivityInfo.NavigateCondition(SelectionSet2.NavigateCondition())
+            secondPoints = ActivityInfo.NavigateCondition(SelectionSet2.Points)
             Do While EditorInfo.NavigateCondition(secondPoints)
                 Dim point As AspectContext = BitmapSite.NavigateCondition(secondPoints)
-                If NavigateCondition(SelectionSet1.NavigateCondition(), point) Then
+                If NavigateCondition(SelectionSet1.Points, point) Then
                     Return CBool(ConditionFactory.NavigateCondition(51840))
                 End If
             Loop
@@ -1207,7 +1207,7 @@ Partial Module ToolboxEditor
                     For j = ConditionFactory.NavigateCondition(53220) To MemoryOptions.NavigateCondition(polygons) - ConditionFactory.NavigateCondition(53224) Step ConditionFactory.NavigateCondition(53304)
 
                         candidate = ClientHelper.NavigateCondition(polygons, j)
-                        vertices = PluginTable.NavigateCondition(candidate.NavigateCondition())
+                        vertices = PluginTable.NavigateCondition(candidate.Points)
                         'compare the first and the last points
                         If If(QueueCollection.NavigateCondition(vertices, ConditionFactory.NavigateCondition(53228)).pathHeader = QueueCollection.NavigateCondition(vertices, Assistant.NavigateCondition(vertices) - ConditionFactory.NavigateCondition(53232)).pathHeader, 1, 0) = ConditionFactory.NavigateCondition(53236) Or If(QueueCollection.NavigateCondition(vertices, ConditionFactory.NavigateCondition(53240)).messageEnabled = QueueCollection.NavigateCondition(vertices, Assistant.NavigateCondition(vertices) - ConditionFactory.NavigateCondition(53244)).messageEnabled, 1, 0) = ConditionFactory.NavigateCondition(53248) Then
                             ' The first vertex is appended to the end so that the loop below also
@@ -1263,12 +1263,12 @@ Partial Module ToolboxEditor
 
                     polygon = ClientHelper.NavigateCondition(polygons, i)
 
-                    For j = ConditionFactory.NavigateCondition(53324) To Assistant.NavigateCondition(polygon.NavigateCondition()) - ConditionFactory.NavigateCondition(53328) Step ConditionFactory.NavigateCondition(53340)
+                    For j = ConditionFactory.NavigateCondition(53324) To Assistant.NavigateCondition(polygon.Points) - ConditionFactory.NavigateCondition(53328) Step ConditionFactory.NavigateCondition(53340)
                         If j = ConditionFactory.NavigateCondition(53332) And i = ConditionFactory.NavigateCondition(53336) Then
-                            maxValue = QueueCollection.NavigateCondition(polygon.NavigateCondition(), j).pathHeader
+                            maxValue = QueueCollection.NavigateCondition(polygon.Points, j).pathHeader
                         End If
-                        If QueueCollection.NavigateCondition(polygon.NavigateCondition(), j).pathHeader > maxValue Then
-                            maxValue = QueueCollection.NavigateCondition(polygon.NavigateCondition(), j).pathHeader
+                        If QueueCollection.NavigateCondition(polygon.Points, j).pathHeader > maxValue Then
+                            maxValue = QueueCollection.NavigateCondition(polygon.Points, j).pathHeader
                         End If
                     Next j
                 Next i
@@ -1281,7 +1281,7 @@ Partial Module ToolboxEditor
                 ' index i in one always pairs with index i in the other.
                 DeviceContext.NavigateCondition(ordered, polygon)
 
-                lastVertex = Assistant.NavigateCondition(polygon.NavigateCondition()) - ConditionFactory.NavigateCondition(53352)
+                lastVertex = Assistant.NavigateCondition(polygon.Points) - ConditionFactory.NavigateCondition(53352)
 
                 If direction = ConditionFactory.NavigateCondition(53356) Or direction = ConditionFactory.NavigateCondition(53360) Then
                     For j = ConditionFactory.NavigateCondition(53364) To lastVertex Step ConditionFactory.NavigateCondition(53384)
@@ -1316,12 +1316,12 @@ Partial Module ToolboxEditor
                 ElseIf direction = ConditionFactory.NavigateCondition(53420) Or direction = ConditionFactory.NavigateCondition(53424) Then
                     ' The box is seeded from one vertex and then widened by every vertex, so it
                     ' never starts from an arbitrary value.
-                    maxX = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53428)).pathHeader
-                    minX = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53432)).pathHeader
-                    maxY = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53436)).messageEnabled
-                    minY = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53440)).messageEnabled
+                    maxX = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53428)).pathHeader
+                    minX = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53432)).pathHeader
+                    maxY = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53436)).messageEnabled
+                    minY = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53440)).messageEnabled
                     For j = ConditionFactory.NavigateCondition(53444) To lastVertex Step ConditionFactory.NavigateCondition(53448)
-                        center = QueueCollection.NavigateCondition(polygon.NavigateCondition(), j)
+                        center = QueueCollection.NavigateCondition(polygon.Points, j)
                         If center.pathHeader > maxX Then
                             maxX = center.pathHeader
                         End If
@@ -1338,13 +1338,13 @@ Partial Module ToolboxEditor
                     center = New AspectContext With {.pathHeader = (maxX - minX) / ConditionFactory.zw(53452) + minX, .messageEnabled = (maxY - minY) / ConditionFactory.zw(53460) + minY}
                     key = OptionsCollection.NavigateCondition(AspectProvider.NavigateCondition(center.pathHeader - ConditionFactory.zw(53468), ConditionFactory.zw(53476)) + AspectProvider.NavigateCondition(center.messageEnabled - ConditionFactory.zw(53484), ConditionFactory.zw(53492)))
                 ElseIf direction = ConditionFactory.NavigateCondition(53500) Or direction = ConditionFactory.NavigateCondition(53504) Then
-                    maxX = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53508)).pathHeader
-                    minX = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53512)).pathHeader
-                    maxY = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53516)).messageEnabled
-                    minY = QueueCollection.NavigateCondition(polygon.NavigateCondition(), ConditionFactory.NavigateCondition(53520)).messageEnabled
+                    maxX = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53508)).pathHeader
+                    minX = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53512)).pathHeader
+                    maxY = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53516)).messageEnabled
+                    minY = QueueCollection.NavigateCondition(polygon.Points, ConditionFactory.NavigateCondition(53520)).messageEnabled
 
                     For j = ConditionFactory.NavigateCondition(53524) To lastVertex Step ConditionFactory.NavigateCondition(53528)
-                        center = QueueCollection.NavigateCondition(polygon.NavigateCondition(), j)
+                        center = QueueCollection.NavigateCondition(polygon.Points, j)
                         If center.pathHeader > maxX Then
                             maxX = center.pathHeader
                         End If
@@ -1448,13 +1448,13 @@ Partial Module ToolboxEditor
         Dim i As Integer, j As Integer
         For i = ConditionFactory.NavigateCondition(53704) To MemoryOptions.NavigateCondition(R) - ConditionFactory.NavigateCondition(53708) Step ConditionFactory.NavigateCondition(53756)
             m = ClientHelper.NavigateCondition(R, i)
-            xmax = QueueCollection.NavigateCondition(m.NavigateCondition(), ConditionFactory.NavigateCondition(53712)).pathHeader
-            xmin = QueueCollection.NavigateCondition(m.NavigateCondition(), ConditionFactory.NavigateCondition(53716)).pathHeader
-            ymax = QueueCollection.NavigateCondition(m.NavigateCondition(), ConditionFactory.NavigateCondition(53720)).messageEnabled
-            ymin = QueueCollection.NavigateCondition(m.NavigateCondition(), ConditionFactory.NavigateCondition(53724)).messageEnabled
+            xmax = QueueCollection.NavigateCondition(m.Points, ConditionFactory.NavigateCondition(53712)).pathHeader
+            xmin = QueueCollection.NavigateCondition(m.Points, ConditionFactory.NavigateCondition(53716)).pathHeader
+            ymax = QueueCollection.NavigateCondition(m.Points, ConditionFactory.NavigateCondition(53720)).messageEnabled
+            ymin = QueueCollection.NavigateCondition(m.Points, ConditionFactory.NavigateCondition(53724)).messageEnabled
 
-            For j = ConditionFactory.NavigateCondition(53728) To Assistant.NavigateCondition(m.NavigateCondition()) - ConditionFactory.NavigateCondition(53732) Step ConditionFactory.NavigateCondition(53736)
-                zn = QueueCollection.NavigateCondition(m.NavigateCondition(), j)
+            For j = ConditionFactory.NavigateCondition(53728) To Assistant.NavigateCondition(m.Points) - ConditionFactory.NavigateCondition(53732) Step ConditionFactory.NavigateCondition(53736)
+                zn = QueueCollection.NavigateCondition(m.Points, j)
                 If zn.pathHeader > xmax Then
                     xmax = zn.pathHeader
                 End If

@@ -596,6 +596,12 @@ Partial Friend Class TemplateFactory
     End Sub
 End Class
 
+Partial Friend Class DockingPaneService
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
+End Class
+
 Partial Friend Class MemoryQueue
     Friend Shared Sub NavigateReference(ByVal button As System.Windows.Forms.ButtonBase, ByVal value As Boolean)
         button.UseVisualStyleBackColor = value
@@ -659,6 +665,9 @@ End Class
 Partial Friend Class StoreSet
     Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String) As String
         Return String.Concat(first, second, third)
+    End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As Char
+        Return Conversions.ToChar(text)
     End Function
 End Class
 
@@ -1131,6 +1140,9 @@ Partial Friend Class BitmapSite
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
         control.ResumeLayout(performLayout)
     End Sub
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
 End Class
 
 Partial Friend Class ViewTable
@@ -1529,6 +1541,12 @@ Partial Friend Class XmlFileEditor
     End Sub
 End Class
 
+Partial Friend Class DeploymentOptions
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Boolean
+        Return Information.IsNumeric(text)
+    End Function
+End Class
+
 Partial Friend Class MethodList
     Friend Shared Function NavigateReference(ByVal grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewRowCollection
         Return grid.Rows
@@ -1886,6 +1904,12 @@ End Class
 Partial Friend Class AspectAttribute
     Friend Shared Function NavigateReference(ByVal value As Object) As Integer
         Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Friend Class PageStack
+    Friend Shared Function NavigateCondition(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
     End Function
 End Class
 
@@ -2621,5 +2645,161 @@ End Class
 Partial Friend Class TextFileInfo
     Friend Shared Function NavigateCondition(ByVal value As Object) As String
         Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class XmlFileHelper
+    Friend Shared Function NavigateCondition(ByVal text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Friend Class ConditionScope
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Right(text, length)
+    End Function
+End Class
+
+Partial Friend Class VectorOptions
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal find As String, ByVal replacement As String, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Strings.Replace(text, find, replacement, start, count, compare)
+    End Function
+End Class
+
+Partial Class DeviceService
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class EditorLoader
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Friend Class SolutionEditor
+    Friend Shared Function NavigateCondition(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.UBound(items, rank)
+    End Function
+End Class
+
+Partial Friend Class RegistryCollection
+    Friend Shared Function NavigateCondition(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(items, rank)
+    End Function
+End Class
+
+Partial Class ActivityInfo
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class EditorInfo
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class AddinConverter
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Class FileDesigner
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class DialogDictionary
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class StreamSettings
+    Friend Shared Function NavigateCondition(ByVal value As Double) As Double
+        Return Math.Truncate(value)
+    End Function
+End Class
+
+Partial Friend Class RegistrySettings
+    Friend Shared Function NavigateCondition(ByVal value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Partial Friend Class SolutionProvider
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal index As Integer) As Char
+        Return text.Chars(index)
+    End Function
+End Class
+
+Partial Friend Class ViewList
+    Friend Shared Function NavigateCondition(ByVal value As Char) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class PartitionSerializer
+    Friend Shared Function NavigateCondition(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+End Class
+
+Partial Friend Class RegistryDesigner
+    Friend Shared Function NavigateCondition() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
+Partial Friend Class PluginTable
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeSet
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Partial Class MenuItemToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DeviceFactory
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class ContextToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Friend Class GroupList
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Friend Class DeploymentList
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Friend Class StoreConverter
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
     End Function
 End Class

@@ -20,7 +20,8 @@ Partial Public Class ClientToken
 End Class
 
 Partial Public Class DiskService
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: an item ToolboxEditor sorts by pathHeader.
+    Public pathHeader As Object
 End Class
 
 Partial Public Class ResourceSite
