@@ -1156,7 +1156,7 @@ Partial Module AssemblySet
             ' level.
             If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(60856) Then
                 depth = depth + ConditionFactory.NavigateCondition(60860)
-                NavigateCondition(item.Points, refLines, points, text, stage, total, answer, depth, modeName, opts)
+                NavigateCondition(item.ChildShapes, refLines, points, text, stage, total, answer, depth, modeName, opts)
             End If
             ' Once the children are done, ids goes through the segment routine again with a third
             ' mode.
@@ -1748,7 +1748,7 @@ Partial Module AssemblySet
                         ' Children are ordered by this same routine before the set is stored back,
                         ' so start vertices are chosen on every level.
                         If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(62436) Then
-                            item.NavigateCondition(NavigateCondition(item.Points, opts))
+                            item.NavigateCondition(NavigateCondition(item.ChildShapes, opts))
                         End If
                         ControlProvider.NavigateCondition(ordered, i, item)
                     End If
@@ -1874,7 +1874,7 @@ Partial Module AssemblySet
             ' ByRef.
             If MemoryOptions.NavigateCondition(item.ChildShapes) > ConditionFactory.NavigateCondition(62756) Then
                 childBest = ConditionFactory.NavigateCondition(62760)
-                childBest = NavigateCondition(item.Points, points, plain, mode, best)
+                childBest = NavigateCondition(item.ChildShapes, points, plain, mode, best)
                 If (best > childBest Or best < ConditionFactory.NavigateCondition(62764)) And If(childBest = ConditionFactory.NavigateCondition(62768), 1, 0) = ConditionFactory.NavigateCondition(62772) Then
                     best = childBest
                 End If

@@ -11,7 +11,7 @@ Partial Public Class ConditionContext
                 End If
             End If
         Finally
-            DockingPaneAttribute.NavigateCondition(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

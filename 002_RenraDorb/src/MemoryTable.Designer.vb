@@ -11,7 +11,7 @@ Partial Class MemoryTable
                 End If
             End If
         Finally
-            ActionDesigner.NavigateReference(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

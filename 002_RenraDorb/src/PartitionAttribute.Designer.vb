@@ -12,7 +12,7 @@ Partial Class PartitionAttribute
                 End If
             End If
         Finally
-            ActionDesigner.NavigateReference(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

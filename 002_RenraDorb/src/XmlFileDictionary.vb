@@ -220,7 +220,7 @@ Partial Class XmlFileDictionary
         Finally
             ' This receives the same disposing flag as this method, so the explicit path and the
             ' finalizer path stay distinct at the next level.
-            ActionDesigner.NavigateReference(Me, disposing)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 End Class

@@ -294,12 +294,6 @@ Partial Friend Class ToolbarInfo
     End Function
 End Class
 
-Partial Class OutlineDictionary
-    Friend Shared Sub NavigateCondition(ByVal tr As Transaction)
-        tr.Dispose()
-    End Sub
-End Class
-
 Partial Module BuilderContext
     Friend Sub ShowMessage(ByVal text As String)
         Application.DocumentManager.MdiActiveDocument.Editor.WriteMessage(text)
@@ -334,6 +328,12 @@ Partial Friend Class ActivityLayout
     Friend Shared Function NavigateReference(ByVal buffer As ResultBuffer) As TypedValue()
         Return buffer.AsArray()
     End Function
+End Class
+
+Partial Friend Class FormSerializer
+    Friend Shared Sub NavigateCondition()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
 End Class
 
 Partial Friend Class DeploymentAttribute
@@ -796,4 +796,10 @@ Partial Class AssemblyInfo
     Friend Shared Sub NavigateCondition(ByVal ed As Editor)
         ed.Regen()
     End Sub
+End Class
+
+Partial Class SelectionTable
+    Friend Shared Function NavigateCondition() As Point3dCollection
+        Return New Point3dCollection()
+    End Function
 End Class

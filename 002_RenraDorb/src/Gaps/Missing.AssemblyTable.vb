@@ -9,3 +9,9 @@ Partial Class AssemblyTable
         Throw New NotSupportedException("AssemblyTable.NavigateReference")
     End Function
 End Class
+
+Partial Class AssemblyTable
+    ''' <summary>The global module makes one empty instance at load.</summary>
+    Public Sub New()
+    End Sub
+End Class

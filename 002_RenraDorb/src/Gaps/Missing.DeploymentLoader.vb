@@ -5,3 +5,9 @@ Partial Public Class DeploymentLoader
         Throw New NotSupportedException("DeploymentLoader.NavigateReference")
     End Sub
 End Class
+
+Partial Public Class DeploymentLoader
+    Public Function aag() As Integer
+        Throw New NotSupportedException("DeploymentLoader.aag")
+    End Function
+End Class

@@ -11,3 +11,9 @@ Partial Module TreeNodeStream
         Return New List(Of Integer)()
     End Function
 End Module
+
+Partial Module RegistryContext
+    Friend Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Module

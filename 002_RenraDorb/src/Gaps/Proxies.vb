@@ -6,6 +6,9 @@ Partial Friend Class BuilderCollection
     Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal style As System.Windows.Forms.FormBorderStyle)
+        form.FormBorderStyle = style
+    End Sub
 End Class
 
 Partial Class EmulatorSite
@@ -252,6 +255,9 @@ Partial Friend Class NetworkSettings
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
+        control.AutoScaleMode = mode
+    End Sub
 End Class
 
 Partial Friend Class CommandList
@@ -465,6 +471,7 @@ Partial Friend Class QueueManager
     Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
     End Sub
+    Friend Shared ReadOnly pathHeader As QueueManager
 End Class
 
 Partial Friend Class DomainConverter
@@ -614,7 +621,7 @@ Partial Friend Class XmlFileScope
     End Function
 End Class
 
-Partial Friend Class ToolbarTable
+Partial Class ToolbarTable
     Friend Shared Function NavigateReference(ByVal name As String) As System.Xml.Linq.XName
         Return System.Xml.Linq.XName.Get(name)
     End Function
@@ -687,6 +694,9 @@ Partial Friend Class ReferenceCollection
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
         Return Operators.CompareObjectLess(left, right, textCompare)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
+        form.ClientSize = size
+    End Sub
 End Class
 
 Partial Friend Class ResourceInvoker
@@ -749,6 +759,12 @@ Partial Friend Class ContextScope
     End Function
 End Class
 
+Partial Friend Class DirectoryAttribute
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal mode As System.Windows.Forms.PictureBoxSizeMode)
+        box.SizeMode = mode
+    End Sub
+End Class
+
 Partial Friend Class ToolboxOptions
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Label, ByVal value As Boolean)
         control.AutoSize = value
@@ -783,6 +799,9 @@ Partial Friend Class ViewFactory
     Friend Shared Function NavigateReference(ByVal value As Integer) As String
         Return Conversions.ToString(value)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Enabled = value
+    End Sub
 End Class
 
 Partial Friend Class StoreOptions
@@ -795,6 +814,12 @@ Partial Friend Class DirectoryService
     Friend Shared Function NavigateReference(ByVal value As Integer) As String
         Return Conversions.ToString(value)
     End Function
+End Class
+
+Partial Class OutlineDictionary
+    Friend Shared Sub NavigateCondition(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
 End Class
 
 Partial Class ActionInfo
@@ -1322,7 +1347,7 @@ Partial Friend Class AspectEventArgs
     End Sub
 End Class
 
-Partial Friend Class ProcessHelper
+Partial Class ProcessHelper
     Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal name As String)
         column.Name = name
     End Sub
@@ -1397,6 +1422,9 @@ End Class
 Partial Friend Class ContextStream
     Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
         form.StartPosition = position
+    End Sub
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal index As Integer)
+        control.TabIndex = index
     End Sub
 End Class
 
@@ -1653,6 +1681,9 @@ Partial Friend Class WindowQueue
     Friend Shared Function NavigateReference(ByVal text As String) As System.Xml.Linq.XDocument
         Return System.Xml.Linq.XDocument.Parse(text)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
 End Class
 
 Partial Friend Class StreamOptions
@@ -1791,6 +1822,9 @@ Partial Friend Class ActivatorOptions
     Friend Shared Function NavigateReference(ByVal data As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
         Return New System.Security.Cryptography.Pkcs.ContentInfo(data)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal label As System.Windows.Forms.Label, ByVal value As System.Drawing.ContentAlignment)
+        label.TextAlign = value
+    End Sub
 End Class
 
 Partial Friend Class ContextLayout
@@ -2571,8 +2605,8 @@ Partial Class DeviceStream
 End Class
 
 Partial Class ActionList
-    Friend Shared Function NavigateCondition() As Dictionary(Of String, String)
-        Return New Dictionary(Of String, String)()
+    Friend Shared Function NavigateCondition() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
     End Function
 End Class
 
@@ -2603,12 +2637,6 @@ End Class
 Partial Class OutlineScope
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
         list.AddRange(items)
-    End Sub
-End Class
-
-Partial Friend Class ViewAttribute
-    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
-        list.Add(item)
     End Sub
 End Class
 
@@ -2802,4 +2830,226 @@ Partial Friend Class StoreConverter
     Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
         Return items.Count
     End Function
+End Class
+
+Partial Friend Class ViewAttribute
+    Friend Shared Sub NavigateCondition(ByVal list As System.Collections.IList, ByVal item As Object)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class PageConverter
+    Friend Shared Function NavigateCondition() As List(Of ReferenceDictionary)
+        Return New List(Of ReferenceDictionary)()
+    End Function
+End Class
+
+Partial Friend Class StoreAttribute
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class NetworkQueue
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Friend Class TemplateScope
+    Friend Shared Function NavigateCondition() As List(Of FunctionSet)
+        Return New List(Of FunctionSet)()
+    End Function
+End Class
+
+Partial Friend Class DirectoryList
+    Friend Shared Sub NavigateCondition(ByRef value As Date, ByVal year As Integer, ByVal month As Integer, ByVal day As Integer)
+        value = New Date(year, month, day)
+    End Sub
+End Class
+
+Partial Class DockingPaneConverter
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Friend Class ToolbarInvoker
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class ConfigType
+    Friend Shared Function NavigateCondition(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean()) As Object
+        Return NewLateBinding.LateGet(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack)
+    End Function
+End Class
+
+Partial Friend Class FunctionScope
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Class LineInfo
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class DatabaseTable
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal find As String, ByVal compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
+    End Function
+End Class
+
+Partial Class EditorDesigner
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.Label
+        Return New System.Windows.Forms.Label()
+    End Function
+End Class
+
+Partial Friend Class PluginSet
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.GroupBox
+        Return New System.Windows.Forms.GroupBox()
+    End Function
+End Class
+
+Partial Friend Class ViewSet
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.Button
+        Return New System.Windows.Forms.Button()
+    End Function
+End Class
+
+Partial Friend Class ServerService
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.LinkLabel
+        Return New System.Windows.Forms.LinkLabel()
+    End Function
+End Class
+
+Partial Friend Class TextFileLayout
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.TextBox
+        Return New System.Windows.Forms.TextBox()
+    End Function
+End Class
+
+Partial Class ConditionType
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.PictureBox
+        Return New System.Windows.Forms.PictureBox()
+    End Function
+End Class
+
+Partial Class MenuContext
+    Friend Shared Sub NavigateCondition(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.BeginInit()
+    End Sub
+End Class
+
+Partial Friend Class ProjectStack
+    Friend Shared Sub NavigateCondition(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.EndInit()
+    End Sub
+End Class
+
+Partial Class DockingPaneScope
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Friend Class TextFileProvider
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control)
+        control.PerformLayout()
+    End Sub
+End Class
+
+Partial Class DeviceResolver
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Friend Class TemplateAttribute
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class StreamEventArgs
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Class MenuScope
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class WindowSettings
+    Friend Shared Sub NavigateCondition(ByVal button As System.Windows.Forms.ButtonBase, ByVal value As Boolean)
+        button.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
+Partial Friend Class ProjectSet
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class View
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.TextBoxBase, ByVal value As Boolean)
+        box.Multiline = value
+    End Sub
+End Class
+
+Partial Class ClientStack
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.TextBox, ByVal value As System.Windows.Forms.ScrollBars)
+        box.ScrollBars = value
+    End Sub
+End Class
+
+Partial Class ConnectionQueue
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Friend Class SolutionSerializer
+    Friend Shared Sub NavigateCondition(ByRef size As System.Drawing.SizeF, ByVal width As Single, ByVal height As Single)
+        size = New System.Drawing.SizeF(width, height)
+    End Sub
+End Class
+
+Partial Friend Class TemplateManager
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.ContainerControl, ByVal size As System.Drawing.SizeF)
+        control.AutoScaleDimensions = size
+    End Sub
+End Class
+
+Partial Friend Class AspectStream
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MaximizeBox = value
+    End Sub
+End Class
+
+Partial Structure MenuItemDictionary
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
+        form.StartPosition = position
+    End Sub
+End Structure
+
+Partial Friend Class MenuDesigner
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.Image = image
+    End Sub
+End Class
+
+Partial Class LineHelper
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.InitialImage = image
+    End Sub
 End Class
