@@ -34,3 +34,10 @@ Partial Module AssemblySet
         System.Windows.Forms.Application.DoEvents()
     End Sub
 End Module
+
+Partial Module AssemblySet
+    ''' <summary>ActivatorSet's spelling of acd: its progress step ends with it as DiskFactory's ends with acd.</summary>
+    Public Sub ace()
+        acd()
+    End Sub
+End Module

@@ -803,3 +803,9 @@ Partial Class SelectionTable
         Return New Point3dCollection()
     End Function
 End Class
+
+Partial Friend Class OutlineQueue
+    Friend Shared Sub NavigateCondition(ByVal ex As Exception)
+        ProjectData.SetProjectError(ex)
+    End Sub
+End Class

@@ -233,6 +233,12 @@ Partial Friend Class ProjectDictionary
     End Sub
 End Class
 
+Partial Friend Class Component
+    Friend Shared Sub NavigateCondition(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Value = value
+    End Sub
+End Class
+
 Partial Friend Class BookmarkEventArgs
     Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -3052,4 +3058,70 @@ Partial Class LineHelper
     Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
         box.InitialImage = image
     End Sub
+End Class
+
+Partial Friend Class NodeEventArgs
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Floor(value)
+    End Function
+End Class
+
+Partial Friend Class DomainHelper
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Floor(value)
+    End Function
+End Class
+
+Partial Friend Class PackageHelper
+    Friend Shared Function NavigateReference(ByVal code As Integer) As Char
+        Return Strings.ChrW(code)
+    End Function
+End Class
+
+Partial Friend Class OutlineHelper
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Atan(value)
+    End Function
+End Class
+
+Partial Friend Class ActivatorList
+    Friend Shared Function NavigateReference(ByVal value As Double) As Decimal
+        Return Convert.ToDecimal(value)
+    End Function
+End Class
+
+Partial Friend Class RegistryDictionary
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form)
+        form.Dispose()
+    End Sub
+End Class
+
+Partial Friend Class AspectSettings
+    Friend Shared Sub NavigateCondition(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
+Partial Friend Class DriveResolver
+    Friend Shared Sub NavigateCondition(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Minimum = value
+    End Sub
+End Class
+
+Partial Friend Class CommandProvider
+    Friend Shared Sub NavigateCondition()
+        ProjectData.ClearProjectError()
+    End Sub
+End Class
+
+Partial Friend Class DomainAttribute
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As List(Of T)
+        Return list.FindAll(match)
+    End Function
+End Class
+
+Partial Friend Class XmlFileSettings
+    Friend Shared Function NavigateReference(ByVal text As String) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
 End Class

@@ -36,6 +36,7 @@ Partial Public Class OutlineSettings
     Public Property NavigateReference As Object = New List(Of ConfigStream)
     Public ModelComponent As New List(Of ConfigStream)
     Public ax As Double
+    Public az As String
 End Class
 
 Partial Public Class ActivityDesigner

@@ -1,0 +1,6 @@
+' Dialog and module members the files call that no file of any part holds: each throws NotSupportedException naming itself.
+
+Partial Friend Class ThemeConverter
+    ''' <summary>Set by no file of any part, so it reads False.</summary>
+    Friend Shared isOrderingArea As Boolean
+End Class
