@@ -695,7 +695,7 @@ Partial Public Class BuilderTable
             End If
         End If
         Dim erased As Object = EraseEntities(Nothing, previewId)
-        outline.NavigateReference(New List(Of ConfigStream)(originalCircles))
+        outline.NavigateReference = New List(Of ConfigStream)(originalCircles)
         ' The preview id is kept so the next preview, reselection, confirm or cancel erases it.
         previewId = DrawPreview(Me, True)
         Dim doc As Document = acApp.DocumentManager.MdiActiveDocument
@@ -710,7 +710,7 @@ Partial Public Class BuilderTable
         End Using
         ' The circles are restored again because drawing the preview may have changed the
         ' outline's list.
-        outline.NavigateReference(New List(Of ConfigStream)(originalCircles))
+        outline.NavigateReference = New List(Of ConfigStream)(originalCircles)
         Me.Activate()
     End Sub
 

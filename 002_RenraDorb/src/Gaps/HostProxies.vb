@@ -809,3 +809,9 @@ Partial Friend Class OutlineQueue
         ProjectData.SetProjectError(ex)
     End Sub
 End Class
+
+Partial Friend Class CadUtils
+    Friend Shared Function RegisterEventHandler(ByVal form As System.Windows.Forms.Control) As EditorUserInteraction
+        Return Application.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(form)
+    End Function
+End Class

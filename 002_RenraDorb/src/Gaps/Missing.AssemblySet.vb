@@ -37,3 +37,9 @@ Partial Module AssemblySet
         Throw New NotSupportedException("AssemblySet.NavigateCondition")
     End Function
 End Module
+
+Partial Module AssemblySet
+    Public Sub LoadData()
+        Throw New NotSupportedException("AssemblySet.LoadData")
+    End Sub
+End Module

@@ -15,3 +15,8 @@ Partial Class AssemblyTable
     Public Sub New()
     End Sub
 End Class
+
+Partial Class AssemblyTable
+    ''' <summary>The jig's result, set by no file of any part.</summary>
+    Public gg As Integer
+End Class

@@ -5,3 +5,9 @@ Partial Module WindowFactory
         Throw New NotSupportedException("WindowFactory.DeleteParameter")
     End Function
 End Module
+
+Partial Module WindowFactory
+    Public Function SelectAll(ByVal color As String) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("WindowFactory.SelectAll")
+    End Function
+End Module

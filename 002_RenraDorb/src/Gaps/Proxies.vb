@@ -99,6 +99,9 @@ Partial Friend Class CommandAttribute
     Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
         Return items(index)
     End Function
+    Friend Shared Function rstn(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
+        Return items(index)
+    End Function
 End Class
 
 Partial Friend Class Assistant
@@ -143,7 +146,7 @@ Partial Class MenuType
     End Function
 End Class
 
-Partial Friend Class SolutionScope
+Partial Class SolutionScope
     Friend Shared Function CloseToolbox(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
@@ -2842,6 +2845,9 @@ Partial Friend Class ViewAttribute
     Friend Shared Sub NavigateCondition(ByVal list As System.Collections.IList, ByVal item As Object)
         list.Add(item)
     End Sub
+    Friend Shared Function GetListBox(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
 End Class
 
 Partial Class PageConverter
