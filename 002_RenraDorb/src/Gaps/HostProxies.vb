@@ -648,6 +648,12 @@ Partial Class DockingPaneSet
     End Function
 End Class
 
+Partial Friend Class BuilderHelper
+    Friend Shared Function NavigateReference() As ResultBuffer
+        Return New ResultBuffer()
+    End Function
+End Class
+
 Partial Class AssemblyStack
     Friend Shared Function NavigateCondition(ByVal tr As Transaction, ByVal id As ObjectId, ByVal mode As OpenMode, ByVal openErased As Boolean) As DBObject
         Return tr.GetObject(id, mode, openErased)
@@ -736,6 +742,9 @@ Partial Friend Class ClientService
     Friend Shared Sub NavigateCondition(ByVal obj As DBObject)
         obj.UpgradeOpen()
     End Sub
+    Friend Shared Sub NavigateReference(ByVal record As SymbolTableRecord, ByVal name As String)
+        record.Name = name
+    End Sub
 End Class
 
 Partial Friend Class ToolbarList
@@ -813,5 +822,47 @@ End Class
 Partial Friend Class CadUtils
     Friend Shared Function RegisterEventHandler(ByVal form As System.Windows.Forms.Control) As EditorUserInteraction
         Return Application.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(form)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeScope
+    Friend Shared Function NavigateReference(ByVal tr As Transaction, ByVal id As ObjectId, ByVal mode As OpenMode, ByVal openErased As Boolean) As DBObject
+        Return tr.GetObject(id, mode, openErased)
+    End Function
+End Class
+
+Partial Class MethodInvoker
+    Friend Shared Function NavigateReference(ByVal obj As DBObject) As Boolean
+        Return obj.IsErased
+    End Function
+End Class
+
+Partial Friend Class BitmapManager
+    Friend Shared Sub NavigateReference(ByVal obj As DBObject, ByVal data As ResultBuffer)
+        obj.XData = data
+    End Sub
+End Class
+
+Partial Friend Class AssistantHelper
+    Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.RegAppTableId
+    End Function
+End Class
+
+Partial Friend Class ActivitySite
+    Friend Shared Function NavigateReference(ByVal table As SymbolTable, ByVal name As String) As Boolean
+        Return table.Has(name)
+    End Function
+End Class
+
+Partial Friend Class PackageStream
+    Friend Shared Function NavigateReference() As RegAppTableRecord
+        Return New RegAppTableRecord()
+    End Function
+End Class
+
+Partial Friend Class WindowContext
+    Friend Shared Function NavigateReference(ByVal table As SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
+        Return table.Add(record)
     End Function
 End Class

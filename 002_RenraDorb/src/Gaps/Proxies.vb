@@ -60,6 +60,9 @@ Partial Friend Class TextFileService
     Friend Shared Sub NavigateCondition(ByRef location As System.Drawing.Point, ByVal x As Integer, ByVal y As Integer)
         location = New System.Drawing.Point(x, y)
     End Sub
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
 End Class
 
 Partial Class ActionStream
@@ -2427,6 +2430,12 @@ Partial Friend Class TextFileInvoker
     End Function
 End Class
 
+Partial Class ToolbarToken
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Partial Friend Class DeviceHelper
     Friend Shared Function NavigateCondition(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
         Return text.Substring(start, length)
@@ -2902,6 +2911,9 @@ Partial Friend Class FunctionScope
     Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
         Return Conversions.ToInteger(text)
     End Function
+    Friend Shared Function NavigateReference(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
 End Class
 
 Partial Class LineInfo
@@ -3129,5 +3141,137 @@ End Class
 Partial Friend Class XmlFileSettings
     Friend Shared Function NavigateReference(ByVal text As String) As Integer
         Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Friend Class AspectHelper
+    Friend Shared Function NavigateReference() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
+Partial Friend Class MenuManager
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class LineLayout
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class Drive
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Class StreamToken
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Friend Class DomainSite
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal replacement As String, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Strings.Replace(text, find, replacement, start, count, compare)
+    End Function
+End Class
+
+Partial Friend Class SolutionDesigner
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Friend Class AssistantInvoker
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ConfigEditor
+    Friend Shared Function NavigateReference(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+End Class
+
+Partial Friend Class FunctionTable
+    Friend Shared Function NavigateReference(ByVal text As String) As Char
+        Return Conversions.ToChar(text)
+    End Function
+End Class
+
+Partial Friend Class ClientConverter
+    Friend Shared Function NavigateReference(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Friend Class TextFileAttribute
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class MenuSite
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeContext
+    Friend Shared Function NavigateReference(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(items, rank)
+    End Function
+End Class
+
+Partial Friend Class PluginContext
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class QueueTable
+    Friend Shared Function NavigateReference(ByVal value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Partial Class NodeContext
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As Char) As Integer
+        Return text.IndexOf(value)
+    End Function
+End Class
+
+Partial Friend Class RegistryConverter
+    Friend Shared Sub NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
+        items(key) = value
+    End Sub
+End Class
+
+Partial Friend Class MenuLoader
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ImageOptions
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class VectorFactory
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal style As System.Globalization.DateTimeStyles, ByRef result As Date) As Boolean
+        Return Date.TryParseExact(text, format, provider, style, result)
+    End Function
+End Class
+
+Partial Friend Class DeploymentSettings
+    Friend Shared Function NavigateReference(ByVal input As String, ByVal pattern As String, ByVal options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
     End Function
 End Class

@@ -25,7 +25,8 @@ Partial Public Class DiskService
 End Class
 
 Partial Public Class ResourceSite
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: an item DatabaseDictionary sorts by pathPosition.
+    Public pathPosition As Object
 End Class
 
 Partial Public Class OutlineSettings
