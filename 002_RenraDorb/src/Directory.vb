@@ -175,7 +175,7 @@ Partial Module Directory
 
             ' Encryption runs after the node update, so the saved text carries the new value.
             Dim encrypt As New StubAttribute(RegistryQueue.PublishBuilder(RegistryQueue.NavigateReference(AddinManager.em)), DirectorySet.NavigateReference(102176) <> 0)
-            Dim cryptoDatabase As String = encrypt.Encrypt(OutlineAttribute.NavigateReference(connectivity))
+            Dim cryptoDatabase As String = encrypt.NavigateReference(OutlineAttribute.NavigateReference(connectivity))
 
             ' The three Date values are read before ClientAttribute writes and are passed back
             ' afterwards. Reading them after the write would capture whatever the write produced.

@@ -201,7 +201,7 @@ namevalue:
         weird = NodeConverter.NavigateReference(NetworkSerializer.NavigateReference(p2dic, DeviceSite.NavigateReference(&H7830)))
 
         Dim SSP As New StubAttribute(DeviceSite.NavigateReference(&H7839), DirectorySet.NavigateReference(&H1B568) <> 0)
-        studname = SSP.Dencrypt(weird)
+        studname = SSP.CloseToolbox(weird)
 
         Dim pResDic As Dictionary(Of String, Object) = Serializer.Deserialize(Of Dictionary(Of String, Object))(studname)
         ' JavaScriptSerializer turns JSON arrays into ArrayList, which this DirectCast relies on;

@@ -156,12 +156,6 @@ Partial Friend Class SelectionEventArgs
     End Function
 End Class
 
-Partial Friend Class CommandQueue
-    Friend Shared Sub NavigateReference(ByVal tr As Transaction)
-        tr.Dispose()
-    End Sub
-End Class
-
 Partial Friend Class StoreTable
     Friend Shared Function NavigateReference() As List(Of ObjectId)
         Return New List(Of ObjectId)()
@@ -807,6 +801,12 @@ Partial Class AssemblyInfo
     End Sub
 End Class
 
+Partial Friend Class RegistrySettings
+    Friend Shared Function NavigateReference(ByVal dictionary As DBDictionary, ByVal name As String) As ObjectId
+        Return dictionary.GetAt(name)
+    End Function
+End Class
+
 Partial Class SelectionTable
     Friend Shared Function NavigateCondition() As Point3dCollection
         Return New Point3dCollection()
@@ -865,4 +865,52 @@ Partial Friend Class WindowContext
     Friend Shared Function NavigateReference(ByVal table As SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
         Return table.Add(record)
     End Function
+End Class
+
+Partial Friend Class ReferenceTable
+    Friend Shared Function NavigateReference(ByVal dictionary As DBDictionary, ByVal name As String) As Boolean
+        Return dictionary.Contains(name)
+    End Function
+End Class
+
+Partial Class BookmarkManager
+    Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.NamedObjectsDictionaryId
+    End Function
+End Class
+
+Partial Friend Class DiskQueue
+    Friend Shared Function NavigateReference(ByVal dictionary As DBDictionary, ByVal name As String, ByVal value As DBObject) As ObjectId
+        Return dictionary.SetAt(name, value)
+    End Function
+End Class
+
+Partial Friend Class WindowOptions
+    Friend Shared Function NavigateReference() As DBDictionary
+        Return New DBDictionary()
+    End Function
+End Class
+
+Partial Friend Class ConnectionEditor
+    Friend Shared Function NavigateReference(ByVal record As Xrecord) As ResultBuffer
+        Return record.Data
+    End Function
+End Class
+
+Partial Friend Class AssemblyQueue
+    Friend Shared Function NavigateReference() As Xrecord
+        Return New Xrecord()
+    End Function
+End Class
+
+Partial Friend Class PageStream
+    Friend Shared Sub NavigateReference(ByVal record As Xrecord, ByVal values As ResultBuffer)
+        record.Data = values
+    End Sub
+End Class
+
+Partial Friend Class WindowConverter
+    Friend Shared Sub NavigateReference(ByVal obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
 End Class

@@ -13,3 +13,13 @@ Partial Friend Class RegistryQueue
         Throw New NotSupportedException("RegistryQueue.PublishBuilder")
     End Function
 End Class
+
+Partial Friend Class RegistryQueue
+    Friend Shared Function ada(ByVal value As Object) As Object
+        Throw New NotSupportedException("RegistryQueue.ada")
+    End Function
+
+    Friend Shared Function adb(ByVal value As Object) As Object
+        Throw New NotSupportedException("RegistryQueue.adb")
+    End Function
+End Class

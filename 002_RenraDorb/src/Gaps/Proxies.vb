@@ -558,6 +558,12 @@ Partial Friend Class CommandInvoker
     End Function
 End Class
 
+Partial Friend Class CommandQueue
+    Friend Shared Sub NavigateReference(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
+End Class
+
 Partial Friend Class DatabaseManager
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
@@ -612,6 +618,9 @@ End Class
 Partial Friend Class TemplateFactory
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
+    End Sub
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
     End Sub
 End Class
 
@@ -2584,6 +2593,9 @@ Partial Class StreamInvoker
     Friend Shared Function OrderGroup(ByVal value As Object) As Boolean
         Return Not Object.ReferenceEquals(value, Nothing)
     End Function
+    Friend Shared Sub NavigateReference(ByVal text As String)
+        System.Windows.Forms.Clipboard.SetText(text)
+    End Sub
 End Class
 
 Partial Friend Class BuilderHelper
@@ -2662,6 +2674,9 @@ Partial Friend Class DatabaseToken
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
     End Sub
+    Friend Shared Function NavigateReference() As System.Windows.Forms.PictureBox
+        Return New System.Windows.Forms.PictureBox()
+    End Function
 End Class
 
 Partial Friend Class DirectoryManager
@@ -2848,6 +2863,9 @@ Partial Friend Class StoreConverter
     Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
         Return items.Count
     End Function
+    Friend Shared Function NavigateReference() As System.Windows.Forms.TextBox
+        Return New System.Windows.Forms.TextBox()
+    End Function
 End Class
 
 Partial Friend Class ViewAttribute
@@ -2868,6 +2886,9 @@ End Class
 Partial Friend Class StoreAttribute
     Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(items)
+    End Function
+    Friend Shared Function NavigateReference(ByVal text As String) As Char()
+        Return text.ToCharArray()
     End Function
 End Class
 
@@ -3057,6 +3078,9 @@ End Class
 Partial Friend Class AspectStream
     Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
         form.MaximizeBox = value
+    End Sub
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
     End Sub
 End Class
 
@@ -3274,4 +3298,220 @@ Partial Friend Class DeploymentSettings
     Friend Shared Function NavigateReference(ByVal input As String, ByVal pattern As String, ByVal options As System.Text.RegularExpressions.RegexOptions) As Boolean
         Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
     End Function
+End Class
+
+Partial Friend Class DeviceEventArgs
+    Friend Shared Sub NavigateReference(ByVal element As System.Xml.XmlElement, ByVal name As String, ByVal value As String)
+        element.SetAttribute(name, value)
+    End Sub
+End Class
+
+Partial Friend Class ResourceConverter
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal replacement As String) As String
+        Return Strings.Replace(text, find, replacement)
+    End Function
+End Class
+
+Partial Friend Class LineEditor
+    Friend Shared Function NavigateReference() As String
+        Return Environment.NewLine
+    End Function
+End Class
+
+Partial Friend Class ConditionSite
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Friend Class BookmarkAttribute
+    Friend Shared Function NavigateReference() As System.Windows.Forms.LinkLabel
+        Return New System.Windows.Forms.LinkLabel()
+    End Function
+End Class
+
+Partial Friend Class ToolboxSettings
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.Image = image
+    End Sub
+End Class
+
+Partial Friend Class ComponentResolver
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.InitialImage = image
+    End Sub
+End Class
+
+Partial Friend Class ActivatorSettings
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.PictureBox, ByVal mode As System.Windows.Forms.PictureBoxSizeMode)
+        box.SizeMode = mode
+    End Sub
+End Class
+
+Partial Friend Class DriveQueue
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal index As Integer)
+        control.TabIndex = index
+    End Sub
+End Class
+
+Partial Friend Class IconStream
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.TextBoxBase, ByVal value As Boolean)
+        box.Multiline = value
+    End Sub
+End Class
+
+Partial Friend Class DirectorySite
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.TextBox, ByVal value As System.Windows.Forms.ScrollBars)
+        box.ScrollBars = value
+    End Sub
+End Class
+
+Partial Friend Class EmulatorOptions
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Module WindowEditor
+    Friend Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Module
+
+Partial Friend Class BookmarkList
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.ReferenceEquals(left, right)
+    End Function
+End Class
+
+Partial Friend Class BookmarkSettings
+    Friend Shared Function NavigateReference(ByVal parent As System.Xml.XmlNode, ByVal child As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return parent.AppendChild(child)
+    End Function
+End Class
+
+Partial Friend Class AddinOptions
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument, ByVal name As String, ByVal namespaceUri As String) As System.Xml.XmlElement
+        Return document.CreateElement(name, namespaceUri)
+    End Function
+End Class
+
+Partial Friend Class ContextAttribute
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument, ByVal target As String, ByVal data As String) As System.Xml.XmlProcessingInstruction
+        Return document.CreateProcessingInstruction(target, data)
+    End Function
+End Class
+
+Partial Friend Class ToolbarType
+    Friend Shared Function NavigateReference() As System.Xml.XmlDocument
+        Return New System.Xml.XmlDocument()
+    End Function
+End Class
+
+Partial Friend Class DeviceStack
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal separators As Char(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Friend Class EmulatorTable
+    Friend Shared Function NavigateReference(ByVal fileName As String) As System.Diagnostics.Process
+        Return System.Diagnostics.Process.Start(fileName)
+    End Function
+End Class
+
+Partial Friend Class PartitionSettings
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Friend Class PathCollection
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As Boolean
+        Return items.ContainsKey(key)
+    End Function
+End Class
+
+Partial Friend Class ServerEditor
+    Friend Shared Function NavigateReference() As String
+        Return Environment.MachineName
+    End Function
+End Class
+
+Partial Friend Class ViewConverter
+    Friend Shared Function NavigateReference(ByVal value As Date, ByVal format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Partial Friend Class PcitureConverter
+    Friend Shared Sub NavigateReference()
+        System.Windows.Forms.Clipboard.Clear()
+    End Sub
+End Class
+
+Partial Class ProcessLoader
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
+End Class
+
+Partial Friend Class ActivityAttribute
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Partial Friend Class DirectoryStream
+    Friend Shared Sub NavigateReference(ByVal path As String)
+        System.IO.File.Delete(path)
+    End Sub
+End Class
+
+Partial Friend Class ConditionDesigner
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As System.Drawing.Point
+        Return control.Location
+    End Function
+End Class
+
+Partial Friend Class DiskConverter
+    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
+        Return form.ShowDialog(owner)
+    End Function
+End Class
+
+Partial Friend Class FunctionInvoker
+    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return form.DialogResult
+    End Function
+End Class
+
+Partial Class ProcessLayout
+    Friend Shared Function NavigateReference() As System.Reflection.Assembly
+        Return System.Reflection.Assembly.GetExecutingAssembly()
+    End Function
+End Class
+
+Partial Friend Class TemplateSet
+    Friend Shared Function NavigateReference(ByVal asm As System.Reflection.Assembly) As String
+        Return asm.Location
+    End Function
+End Class
+
+Partial Friend Class TemplateProvider
+    Friend Shared Function NavigateReference(ByVal path As String) As System.IO.FileInfo
+        Return New System.IO.FileInfo(path)
+    End Function
+End Class
+
+Partial Friend Class TemplateList
+    Friend Shared Function NavigateReference(ByVal file As System.IO.FileInfo) As String
+        Return file.DirectoryName
+    End Function
+End Class
+
+Partial Friend Class ResourceFactory
+    Friend Shared Sub NavigateReference(ByVal parent As System.Windows.Forms.Control, ByVal url As String, ByVal navigator As System.Windows.Forms.HelpNavigator, ByVal parameter As Object)
+        System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
+    End Sub
 End Class

@@ -182,3 +182,23 @@ Partial Friend Class PaneDesigner
         Throw New NotSupportedException("PaneDesigner.OrderFile")
     End Function
 End Class
+
+Partial Friend Class ConfigHelper
+    Inherits System.Windows.Forms.Form
+    ' The login dialog of the online activation; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("ConfigHelper")
+    End Sub
+
+    Friend Function LoadNetwork() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("ConfigHelper.LoadNetwork")
+    End Function
+
+    Friend Function OrderFile() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("ConfigHelper.OrderFile")
+    End Function
+
+    Friend Function ReduceSelection() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("ConfigHelper.ReduceSelection")
+    End Function
+End Class
