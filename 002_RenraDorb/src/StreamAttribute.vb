@@ -399,7 +399,7 @@ Friend Module StreamAttribute
 		If loader.je Then
 			' This may append to loader.jd itself, so a later call with the same loader sees
 			' the extra entry.
-			If PackageOptions.NavigateCondition(loader.jd, ConditionFactory.NavigateCondition(117408)) = ConditionFactory.NavigateCondition(117412) And PackageOptions.NavigateCondition(loader.jd, ToolboxResolver.NavigateCondition(loader.jd) - ConditionFactory.NavigateCondition(117416)) = Assistant.NavigateCondition(loader.ja.NavigateCondition()) - ConditionFactory.NavigateCondition(117420) And ToolboxResolver.NavigateCondition(loader.jd) > ConditionFactory.NavigateCondition(117424) Then
+			If PackageOptions.NavigateCondition(loader.jd, ConditionFactory.NavigateCondition(117408)) = ConditionFactory.NavigateCondition(117412) And PackageOptions.NavigateCondition(loader.jd, ToolboxResolver.NavigateCondition(loader.jd) - ConditionFactory.NavigateCondition(117416)) = Assistant.NavigateCondition(loader.ja.Points) - ConditionFactory.NavigateCondition(117420) And ToolboxResolver.NavigateCondition(loader.jd) > ConditionFactory.NavigateCondition(117424) Then
 				MemoryLayout.NavigateCondition(loader.jd, ConditionFactory.NavigateCondition(117428))
 			End If
 			lineTable = ProjectToken.NavigateCondition()
@@ -407,7 +407,7 @@ Friend Module StreamAttribute
 			' The working list is padded at both ends with points taken from near the opposite
 			' end. This is why indexes from loader.jd are shifted before use and why a pair
 			' spanning the two ends is handled separately below.
-			points = PluginTable.NavigateCondition(loader.ja.NavigateCondition())
+			points = PluginTable.NavigateCondition(loader.ja.Points)
 			PackageConverter.NavigateCondition(points, ConditionFactory.NavigateCondition(117432), QueueCollection.NavigateCondition(points, Assistant.NavigateCondition(points) - ConditionFactory.NavigateCondition(117436)))
 			FunctionStream.NavigateCondition(points, QueueCollection.NavigateCondition(points, ConditionFactory.NavigateCondition(117440)))
 			For nodeIndex = ConditionFactory.NavigateCondition(117444) To ToolboxResolver.NavigateCondition(loader.jd) - ConditionFactory.NavigateCondition(117448) Step ConditionFactory.NavigateCondition(117552)
@@ -443,7 +443,7 @@ Friend Module StreamAttribute
 				totalLength = ReferenceContext.NavigateCondition(totalLength, lineLength)
 				ConnectionDesigner.NavigateCondition(lineTable, nodeIndex, lineInfo)
 			Next
-			averageLength = AssemblySet.ee.aah(PluginTable.NavigateCondition(loader.ja.NavigateCondition()))
+			averageLength = AssemblySet.ee.aah(PluginTable.NavigateCondition(loader.ja.Points))
 			scale = ToolboxFactory.NavigateCondition(AssemblySet.HideTreeNode(ConnectionOptions.NavigateCondition(loader.NavigateCondition())))
 			For entryIndex = ConditionFactory.NavigateCondition(117556) To OptionsConverter.NavigateCondition(lineTable) - ConditionFactory.NavigateCondition(117560) Step ConditionFactory.NavigateCondition(117664)
 				entry = lineTable.ElementAt(entryIndex)
@@ -465,14 +465,14 @@ Friend Module StreamAttribute
 				If averageLength < ConditionFactory.zw(117572) Then
 					AddinInvoker.NavigateCondition(linePoints)
 				End If
-				offsetPoints = NavigateCondition(linePoints, offset, loader.ja.NavigateCondition())
+				offsetPoints = NavigateCondition(linePoints, offset, loader.ja.Points)
 				' An empty result means the area search failed, and the command returns here
 				' before anything is written to the drawing.
 				If Assistant.NavigateCondition(offsetPoints) = ConditionFactory.NavigateCondition(117580) Then
 					Return emptyId
 				End If
-				startPoint = QueueCollection.NavigateCondition(loader.ja.NavigateCondition(), PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117584)) - ConditionFactory.NavigateCondition(117588))
-				endPoint = QueueCollection.NavigateCondition(loader.ja.NavigateCondition(), PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117592)) - ConditionFactory.NavigateCondition(117596))
+				startPoint = QueueCollection.NavigateCondition(loader.ja.Points, PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117584)) - ConditionFactory.NavigateCondition(117588))
+				endPoint = QueueCollection.NavigateCondition(loader.ja.Points, PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117592)) - ConditionFactory.NavigateCondition(117596))
 				If averageLength < ConditionFactory.zw(117600) Then
 					startPoint.pathHeader = QueueCollection.NavigateCondition(offsetPoints, ConditionFactory.NavigateCondition(117608)).pathHeader
 					startPoint.messageEnabled = QueueCollection.NavigateCondition(offsetPoints, ConditionFactory.NavigateCondition(117612)).messageEnabled
@@ -484,8 +484,8 @@ Friend Module StreamAttribute
 					endPoint.pathHeader = QueueCollection.NavigateCondition(offsetPoints, ConditionFactory.NavigateCondition(117632)).pathHeader
 					endPoint.messageEnabled = QueueCollection.NavigateCondition(offsetPoints, ConditionFactory.NavigateCondition(117636)).messageEnabled
 				End If
-				FileService.NavigateCondition(loader.ja.NavigateCondition(), PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117640)) - ConditionFactory.NavigateCondition(117644), startPoint)
-				FileService.NavigateCondition(loader.ja.NavigateCondition(), PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117648)) - ConditionFactory.NavigateCondition(117652), endPoint)
+				FileService.NavigateCondition(loader.ja.Points, PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117640)) - ConditionFactory.NavigateCondition(117644), startPoint)
+				FileService.NavigateCondition(loader.ja.Points, PackageOptions.NavigateCondition(pointIndexes, ConditionFactory.NavigateCondition(117648)) - ConditionFactory.NavigateCondition(117652), endPoint)
 				' Both lists must move together. loader.ja has no padding and points does,
 				' hence the constant subtracted for loader.ja. Later entries read their corner
 				' points from points, so without this write they would be built from pre-move
@@ -498,7 +498,7 @@ Friend Module StreamAttribute
 			editor = DeviceScope.NavigateCondition(document)
 			' points is reset to the unpadded list so that vertexIndex matches the polyline's
 			' vertex index.
-			points = loader.ja.NavigateCondition()
+			points = loader.ja.Points
 			If applyChanges Then
 				tr = PluginEventArgs.NavigateCondition(ProcessAttribute.NavigateCondition(database))
 				Try
@@ -520,13 +520,13 @@ Friend Module StreamAttribute
 			Else
 				' Without applyChanges nothing is written, and the result comes from
 				' PageLayout.SearchServer on the adjusted points.
-				Return PageLayout.SearchServer(loader.ja.NavigateCondition(), "", ConditionFactory.NavigateCondition(117684), ConditionFactory.NavigateCondition(117688) <> 0)
+				Return PageLayout.SearchServer(loader.ja.Points, "", ConditionFactory.NavigateCondition(117684), ConditionFactory.NavigateCondition(117688) <> 0)
 			End If
 			Return emptyId
 		End If
 		' Same padding as in the paired branch. Each nodeStart yields three indexes and a
 		' length summed from its two segments, keyed by an index shifted from nodeStart.
-		nodePoints = PluginTable.NavigateCondition(loader.ja.NavigateCondition())
+		nodePoints = PluginTable.NavigateCondition(loader.ja.Points)
 		PackageConverter.NavigateCondition(nodePoints, ConditionFactory.NavigateCondition(117692), QueueCollection.NavigateCondition(nodePoints, Assistant.NavigateCondition(nodePoints) - ConditionFactory.NavigateCondition(117696)))
 		FunctionStream.NavigateCondition(nodePoints, QueueCollection.NavigateCondition(nodePoints, ConditionFactory.NavigateCondition(117700)))
 		nodeLines = ProjectToken.NavigateCondition()
@@ -552,7 +552,7 @@ Friend Module StreamAttribute
 			nodeEnumerator.Dispose()
 		End Try
 		nodeScale = ToolboxFactory.NavigateCondition(AssemblySet.HideTreeNode(ConnectionOptions.NavigateCondition(loader.NavigateCondition())))
-		nodeAverageLength = AssemblySet.ee.aah(loader.ja.NavigateCondition())
+		nodeAverageLength = AssemblySet.ee.aah(loader.ja.Points)
 		Dim nodeIndexEnumerator As List(Of Integer).Enumerator = Nothing
 		For nodeEntryIndex = ConditionFactory.NavigateCondition(117788) To OptionsConverter.NavigateCondition(nodeLines) - ConditionFactory.NavigateCondition(117792) Step ConditionFactory.NavigateCondition(117840)
 			nodeEntry = nodeLines.ElementAt(nodeEntryIndex)
@@ -573,15 +573,15 @@ Friend Module StreamAttribute
 			End If
 			' This branch moves one vertex per entry through the single-corner search, and
 			' loader.iz chooses whether loader.iy is used as a fixed angle.
-			nodeOffsetPoints = NavigateCondition(nodeLinePoints, nodeOffset, loader.ja.NavigateCondition(), loader.iz, loader.iy)
+			nodeOffsetPoints = NavigateCondition(nodeLinePoints, nodeOffset, loader.ja.Points, loader.iz, loader.iy)
 			If Assistant.NavigateCondition(nodeOffsetPoints) = ConditionFactory.NavigateCondition(117812) Then
 				Return emptyId
 			End If
 			' The entry key minus a constant maps the padded index back to loader.ja.
-			nodePoint = QueueCollection.NavigateCondition(loader.ja.NavigateCondition(), PackageSerializer.NavigateCondition(nodeEntry) - ConditionFactory.NavigateCondition(117816))
+			nodePoint = QueueCollection.NavigateCondition(loader.ja.Points, PackageSerializer.NavigateCondition(nodeEntry) - ConditionFactory.NavigateCondition(117816))
 			nodePoint.pathHeader = QueueCollection.NavigateCondition(nodeOffsetPoints, ConditionFactory.NavigateCondition(117820)).pathHeader
 			nodePoint.messageEnabled = QueueCollection.NavigateCondition(nodeOffsetPoints, ConditionFactory.NavigateCondition(117824)).messageEnabled
-			FileService.NavigateCondition(loader.ja.NavigateCondition(), PackageSerializer.NavigateCondition(nodeEntry) - ConditionFactory.NavigateCondition(117828), nodePoint)
+			FileService.NavigateCondition(loader.ja.Points, PackageSerializer.NavigateCondition(nodeEntry) - ConditionFactory.NavigateCondition(117828), nodePoint)
 			' The padded list holds this vertex a second time near its end. Both copies are
 			' written so that later entries reaching it through the padding see the moved
 			' position.
@@ -593,7 +593,7 @@ Friend Module StreamAttribute
 		nodeDocument = XmlFileCollection.NavigateCondition(BitmapLoader.NavigateCondition())
 		nodeDatabase = PartitionScope.NavigateCondition(nodeDocument)
 		nodeEditor = DeviceScope.NavigateCondition(nodeDocument)
-		nodePoints = loader.ja.NavigateCondition()
+		nodePoints = loader.ja.Points
 		If applyChanges Then
 			nodeTr = PluginEventArgs.NavigateCondition(ProcessAttribute.NavigateCondition(nodeDatabase))
 			Try
@@ -611,7 +611,7 @@ Friend Module StreamAttribute
 				End If
 			End Try
 		Else
-			Return PageLayout.SearchServer(loader.ja.NavigateCondition(), "", ConditionFactory.NavigateCondition(117860), ConditionFactory.NavigateCondition(117864) <> 0)
+			Return PageLayout.SearchServer(loader.ja.Points, "", ConditionFactory.NavigateCondition(117860), ConditionFactory.NavigateCondition(117864) <> 0)
 		End If
 		Return resultId
 	End Function

@@ -19,16 +19,6 @@ Partial Module AssemblySet
     Public uriDisposed As Integer
     Public container As Integer
 
-    ''' <summary>Number text for the parsers that follow: either decimal mark becomes the current culture's.</summary>
-    Public Function PublishBuilder(ByVal text As String) As String
-        Dim mark As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-        Return text.Replace(",", mark).Replace(".", mark)
-    End Function
-
-    Public Function EnableControl(ByVal text As String) As String
-        Return PublishBuilder(text)
-    End Function
-
     ''' <summary>Lets the dialogs' cancel buttons be clicked between items of a long run.</summary>
     Public Sub acd()
         System.Windows.Forms.Application.DoEvents()
@@ -41,3 +31,4 @@ Partial Module AssemblySet
         acd()
     End Sub
 End Module
+

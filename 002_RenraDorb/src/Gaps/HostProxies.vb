@@ -12,6 +12,12 @@ Partial Friend Class TreeNodeResolver
     End Function
 End Class
 
+Partial Class MenuType
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal mode As TextVerticalMode)
+        text.VerticalMode = mode
+    End Sub
+End Class
+
 Partial Friend Class DriveInvoker
     Friend Shared Function NavigateReference(ByVal attribute As AttributeReference) As String
         Return attribute.Tag
@@ -100,6 +106,9 @@ Partial Friend Class DirectoryToken
     Friend Shared Sub NavigateCondition(ByVal attribute As DBText, ByVal text As String)
         attribute.TextString = text
     End Sub
+    Friend Shared Function NavigateReference(ByVal group As Teigha.DatabaseServices.Group) As ObjectId()
+        Return group.GetAllEntityIds()
+    End Function
 End Class
 
 Partial Friend Class ProjectLayout
@@ -246,6 +255,12 @@ Partial Friend Class NodeLayout
     End Function
 End Class
 
+Partial Friend Class SelectionOptions
+    Friend Shared Sub NavigateCondition(ByRef scale As Scale3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
 Partial Class ClientList
     Friend Shared Function NavigateReference(ByVal circle As Circle) As Point3d
         Return circle.Center
@@ -300,6 +315,24 @@ Partial Friend Class FunctionEventArgs
     End Function
 End Class
 
+Partial Friend Class DirectoryLayout
+    Friend Shared Function NavigateCondition(ByVal vector As Vector3d) As Matrix3d
+        Return Matrix3d.Displacement(vector)
+    End Function
+End Class
+
+Partial Friend Class DeploymentService
+    Friend Shared Sub NavigateCondition(ByVal circle As Circle, ByVal center As Point3d)
+        circle.Center = center
+    End Sub
+End Class
+
+Partial Friend Class DatabaseSet
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal mode As TextHorizontalMode)
+        text.HorizontalMode = mode
+    End Sub
+End Class
+
 Partial Friend Class DirectoryScope
     Friend Shared Function NavigateCondition(ByVal item As SelectedObject) As ObjectId
         Return item.ObjectId
@@ -309,6 +342,12 @@ End Class
 Partial Friend Class AssemblyFactory
     Friend Shared Function NavigateCondition(ByVal point As Point3d, ByVal index As Integer) As Double
         Return point(index)
+    End Function
+End Class
+
+Partial Friend Class LineProvider
+    Friend Shared Function NavigateCondition(ByVal id As ObjectId) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(id)
     End Function
 End Class
 
@@ -327,6 +366,18 @@ End Class
 Partial Friend Class FormSerializer
     Friend Shared Sub NavigateCondition()
         System.Windows.Forms.Application.DoEvents()
+    End Sub
+End Class
+
+Partial Friend Class ResourceSettings
+    Friend Shared Sub NavigateCondition(ByVal obj As DBObject)
+        obj.DowngradeOpen()
+    End Sub
+End Class
+
+Partial Friend Class GroupResolver
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal height As Double)
+        text.Height = height
     End Sub
 End Class
 
@@ -364,6 +415,9 @@ Partial Friend Class LineOptions
     Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal message As String)
         options.MessageForAdding = message
     End Sub
+    Friend Shared Function NavigateCondition(ByVal target As Point3d, ByVal origin As Point3d) As Vector3d
+        Return origin.GetVectorTo(target)
+    End Function
 End Class
 
 Partial Friend Class ConditionManager
@@ -382,6 +436,12 @@ Partial Friend Class OutlineResolver
     Friend Shared Function NavigateReference(ByVal item As SelectedObject) As ObjectId
         Return item.ObjectId
     End Function
+End Class
+
+Partial Friend Class ProjectLoader
+    Friend Shared Sub NavigateCondition(ByVal tm As Teigha.DatabaseServices.TransactionManager)
+        tm.QueueForGraphicsFlush()
+    End Sub
 End Class
 
 Partial Friend Class IconEditor
@@ -432,6 +492,12 @@ Partial Friend Class MenuItemStack
     End Sub
 End Class
 
+Partial Friend Class BuilderService
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal height As Double)
+        text.Height = height
+    End Sub
+End Class
+
 Partial Friend Class PageStack
     Friend Shared Sub NavigateReference(ByRef point As Point2d, ByVal coordinates As Double())
         point = New Point2d(coordinates)
@@ -474,6 +540,9 @@ End Class
 Partial Friend Class NetworkCollection
     Friend Shared Function NavigateReference(ByVal point As Point3d, ByVal index As Integer) As Double
         Return point(index)
+    End Function
+    Friend Shared Function NavigateCondition() As AttributeReference
+        Return New AttributeReference()
     End Function
 End Class
 
@@ -714,6 +783,12 @@ Partial Friend Class PaneSite
     End Function
 End Class
 
+Partial Friend Class DirectoryManager
+    Friend Shared Function NavigateReference() As AttributeDefinition
+        Return New AttributeDefinition()
+    End Function
+End Class
+
 Partial Friend Class ServerLoader
     Friend Shared Function NavigateCondition(ByVal entity As Entity) As Extents3d
         Return entity.GeometricExtents
@@ -805,6 +880,12 @@ Partial Friend Class RegistrySettings
     Friend Shared Function NavigateReference(ByVal dictionary As DBDictionary, ByVal name As String) As ObjectId
         Return dictionary.GetAt(name)
     End Function
+End Class
+
+Partial Friend Class GroupList
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal point As Point3d)
+        text.AlignmentPoint = point
+    End Sub
 End Class
 
 Partial Class SelectionTable
@@ -913,4 +994,391 @@ Partial Friend Class WindowConverter
     Friend Shared Sub NavigateReference(ByVal obj As DBObject)
         obj.UpgradeOpen()
     End Sub
+End Class
+
+Partial Friend Class EmulatorTable
+    Friend Shared Sub NavigateCondition(ByVal record As LayerTableRecord, ByVal color As Teigha.Colors.Color)
+        record.Color = color
+    End Sub
+End Class
+
+Partial Class DirectoryOptions
+    Friend Shared Sub NavigateCondition(ByVal entity As Entity)
+        entity.SetDatabaseDefaults()
+    End Sub
+End Class
+
+Partial Friend Class PaneQueue
+    Friend Shared Sub NavigateCondition(ByVal circle As Circle, ByVal radius As Double)
+        circle.Radius = radius
+    End Sub
+End Class
+
+Partial Friend Class DiskSite
+    Friend Shared Function NavigateCondition() As Circle
+        Return New Circle()
+    End Function
+End Class
+
+Partial Friend Class BuilderStream
+    Friend Shared Function NavigateReference() As Circle
+        Return New Circle()
+    End Function
+End Class
+
+Partial Friend Class BuilderType
+    Friend Shared Sub NavigateReference(ByVal circle As Circle, ByVal radius As Double)
+        circle.Radius = radius
+    End Sub
+End Class
+
+Partial Class ContextQueue
+    Friend Shared Function NavigateCondition() As AttributeDefinition
+        Return New AttributeDefinition()
+    End Function
+End Class
+
+Partial Friend Class DialogSerializer
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal height As Double)
+        text.Height = height
+    End Sub
+End Class
+
+Partial Friend Class DomainInfo
+    Friend Shared Sub NavigateReference(ByVal attribute As AttributeDefinition, ByVal tag As String)
+        attribute.Tag = tag
+    End Sub
+End Class
+
+Partial Friend Class ProcessDesigner
+    Friend Shared Sub NavigateCondition(ByVal attribute As AttributeDefinition, ByVal tag As String)
+        attribute.Tag = tag
+    End Sub
+End Class
+
+Partial Friend Class FunctionQueue
+    Friend Shared Sub NavigateReference(ByVal attribute As AttributeDefinition, ByVal value As Boolean)
+        attribute.Invisible = value
+    End Sub
+End Class
+
+Partial Class MethodService
+    Friend Shared Sub NavigateCondition(ByVal attribute As AttributeDefinition, ByVal value As Boolean)
+        attribute.Invisible = value
+    End Sub
+End Class
+
+Partial Friend Class PcitureDictionary
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal height As Double)
+        text.Height = height
+    End Sub
+End Class
+
+Partial Friend Class ReferenceDesigner
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal mode As TextVerticalMode)
+        text.VerticalMode = mode
+    End Sub
+End Class
+
+Partial Friend Class BitmapService
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal mode As TextHorizontalMode)
+        text.HorizontalMode = mode
+    End Sub
+End Class
+
+Partial Friend Class AddinSerializer
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal point As Point3d)
+        text.AlignmentPoint = point
+    End Sub
+End Class
+
+Partial Friend Class DeploymentFactory
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal rotation As Double)
+        text.Rotation = rotation
+    End Sub
+End Class
+
+Partial Class PathProvider
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal factor As Double)
+        text.WidthFactor = factor
+    End Sub
+End Class
+
+Partial Friend Class PluginDictionary
+    Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal colorIndex As Integer)
+        entity.ColorIndex = colorIndex
+    End Sub
+End Class
+
+Partial Friend Class ControlStream
+    Friend Shared Function NavigateReference(ByVal position As Point3d, ByVal blockId As ObjectId) As BlockReference
+        Return New BlockReference(position, blockId)
+    End Function
+End Class
+
+Partial Friend Class ViewSite
+    Friend Shared Function NavigateCondition(ByVal position As Point3d, ByVal blockId As ObjectId) As BlockReference
+        Return New BlockReference(position, blockId)
+    End Function
+End Class
+
+Partial Friend Class QueueService
+    Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.CurrentSpaceId
+    End Function
+End Class
+
+Partial Friend Class StoreType
+    Friend Shared Function NavigateCondition(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.CurrentSpaceId
+    End Function
+End Class
+
+Partial Friend Class Client
+    Friend Shared Sub NavigateReference(ByRef scale As Scale3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        scale = New Scale3d(x, y, z)
+    End Sub
+End Class
+
+Partial Friend Class Toolbar
+    Friend Shared Sub NavigateReference(ByVal reference As BlockReference, ByVal scale As Scale3d)
+        reference.ScaleFactors = scale
+    End Sub
+End Class
+
+Partial Friend Class ToolbarFactory
+    Friend Shared Sub NavigateCondition(ByVal reference As BlockReference, ByVal scale As Scale3d)
+        reference.ScaleFactors = scale
+    End Sub
+End Class
+
+Partial Friend Class ConnectionDesigner
+    Friend Shared Function NavigateReference() As AttributeReference
+        Return New AttributeReference()
+    End Function
+End Class
+
+Partial Friend Class ActivityHelper
+    Friend Shared Sub NavigateReference(ByVal attribute As AttributeReference, ByVal definition As AttributeDefinition, ByVal transform As Matrix3d)
+        attribute.SetAttributeFromBlock(definition, transform)
+    End Sub
+End Class
+
+Partial Class ComponentEventArgs
+    Friend Shared Sub NavigateCondition(ByVal attribute As AttributeReference, ByVal definition As AttributeDefinition, ByVal transform As Matrix3d)
+        attribute.SetAttributeFromBlock(definition, transform)
+    End Sub
+End Class
+
+Partial Friend Class XmlFileContext
+    Friend Shared Function NavigateReference(ByVal reference As BlockReference) As Matrix3d
+        Return reference.BlockTransform
+    End Function
+End Class
+
+Partial Class DatabaseQueue
+    Friend Shared Function NavigateCondition(ByVal reference As BlockReference) As Matrix3d
+        Return reference.BlockTransform
+    End Function
+End Class
+
+Partial Friend Class PartitionLoader
+    Friend Shared Sub NavigateReference(ByVal text As DBText, ByVal db As Teigha.DatabaseServices.Database)
+        text.AdjustAlignment(db)
+    End Sub
+End Class
+
+Partial Friend Class MethodStream
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal db As Teigha.DatabaseServices.Database)
+        text.AdjustAlignment(db)
+    End Sub
+End Class
+
+Partial Class EmulatorInfo
+    Friend Shared Function NavigateReference(ByVal attributes As AttributeCollection, ByVal attribute As AttributeReference) As ObjectId
+        Return attributes.AppendAttribute(attribute)
+    End Function
+End Class
+
+Partial Friend Class AssemblySerializer
+    Friend Shared Function NavigateCondition(ByVal attributes As AttributeCollection, ByVal attribute As AttributeReference) As ObjectId
+        Return attributes.AppendAttribute(attribute)
+    End Function
+End Class
+
+Partial Friend Class ActivatorToken
+    Friend Shared Sub NavigateReference(ByVal obj As DBObject)
+        obj.DowngradeOpen()
+    End Sub
+End Class
+
+Partial Friend Class ToolboxSite
+    Friend Shared Function NavigateReference(ByVal tr As Transaction) As Teigha.DatabaseServices.TransactionManager
+        Return tr.TransactionManager
+    End Function
+End Class
+
+Partial Friend Class StoreInfo
+    Friend Shared Function NavigateCondition(ByVal tr As Transaction) As Teigha.DatabaseServices.TransactionManager
+        Return tr.TransactionManager
+    End Function
+End Class
+
+Partial Friend Class SymbolAttribute
+    Friend Shared Sub NavigateReference(ByVal tm As Teigha.DatabaseServices.TransactionManager)
+        tm.QueueForGraphicsFlush()
+    End Sub
+End Class
+
+Partial Friend Class DockingPaneDictionary
+    Friend Shared Function NavigateReference(ByVal record As SymbolTableRecord) As String
+        Return record.Name
+    End Function
+End Class
+
+Partial Friend Class EditorType
+    Friend Shared Function NavigateCondition(ByVal record As SymbolTableRecord) As String
+        Return record.Name
+    End Function
+End Class
+
+Partial Friend Class ComponentOptions
+    Friend Shared Function NavigateReference(ByVal id As ObjectId, ByVal mode As OpenMode) As DBObject
+        Return id.GetObject(mode)
+    End Function
+End Class
+
+Partial Friend Class ReferenceScope
+    Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.LayerTableId
+    End Function
+End Class
+
+Partial Class PackageToken
+    Friend Shared Function NavigateCondition(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.LayerTableId
+    End Function
+End Class
+
+Partial Friend Class AddinStream
+    Friend Shared Function NavigateCondition(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.Clayer
+    End Function
+End Class
+
+Partial Friend Class QueueToken
+    Friend Shared Function NavigateReference() As BlockTableRecord
+        Return New BlockTableRecord()
+    End Function
+End Class
+
+Partial Friend Class StoreInvoker
+    Friend Shared Function NavigateCondition() As BlockTableRecord
+        Return New BlockTableRecord()
+    End Function
+End Class
+
+Partial Class DockingPaneEditor
+    Friend Shared Sub NavigateCondition(ByVal record As SymbolTableRecord, ByVal name As String)
+        record.Name = name
+    End Sub
+End Class
+
+Partial Friend Class Stub
+    Friend Shared Sub NavigateCondition(ByVal obj As DBObject)
+        obj.UpgradeOpen()
+    End Sub
+End Class
+
+Partial Class DockingPaneCollection
+    Friend Shared Function NavigateCondition(ByVal table As SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
+        Return table.Add(record)
+    End Function
+End Class
+
+Partial Friend Class SymbolType
+    Friend Shared Function NavigateCondition(ByVal table As SymbolTable, ByVal name As String) As Boolean
+        Return table.Has(name)
+    End Function
+End Class
+
+Partial Friend Class PaneProvider
+    Friend Shared Function NavigateReference(ByVal startPoint As Point3d, ByVal endPoint As Point3d) As Line
+        Return New Line(startPoint, endPoint)
+    End Function
+End Class
+
+Partial Class Package
+    Friend Shared Function NavigateCondition(ByVal startPoint As Point3d, ByVal endPoint As Point3d) As Line
+        Return New Line(startPoint, endPoint)
+    End Function
+End Class
+
+Partial Friend Class StreamResolver
+    Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal color As Teigha.Colors.Color)
+        entity.Color = color
+    End Sub
+    Friend Shared Sub NavigateReference(ByVal record As LayerTableRecord, ByVal color As Teigha.Colors.Color)
+        record.Color = color
+    End Sub
+End Class
+
+Partial Friend Class XmlFileAttribute
+    Friend Shared Function NavigateReference(ByVal method As Teigha.Colors.ColorMethod, ByVal index As Short) As Teigha.Colors.Color
+        Return Teigha.Colors.Color.FromColorIndex(method, index)
+    End Function
+End Class
+
+Partial Friend Class ServerTable
+    Friend Shared Sub NavigateCondition(ByVal db As Teigha.DatabaseServices.Database, ByVal layerId As ObjectId)
+        db.Clayer = layerId
+    End Sub
+End Class
+
+Partial Friend Class AssistantSerializer
+    Friend Shared Sub NavigateCondition(ByVal entity As Entity, ByVal transform As Matrix3d)
+        entity.TransformBy(transform)
+    End Sub
+End Class
+
+Partial Class XmlFileManager
+    Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Partial Class ClientToken
+    Friend Shared Function NavigateReference() As Point3dCollection
+        Return New Point3dCollection()
+    End Function
+End Class
+
+Partial Friend Class RegistrySite
+    Friend Shared Function NavigateReference(ByVal result As PromptPointResult) As PromptStatus
+        Return result.Status
+    End Function
+End Class
+
+Partial Friend Class NetworkAttribute
+    Friend Shared Function NavigateReference(ByVal result As PromptPointResult) As Point3d
+        Return result.Value
+    End Function
+End Class
+
+Partial Friend Class AssistantDesigner
+    Friend Shared Function NavigateReference(ByVal id As ObjectId) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(id)
+    End Function
+End Class
+
+Partial Class ActionOptions
+    Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
+        Return point.X
+    End Function
+End Class
+
+Partial Friend Class ToolboxInfo
+    Friend Shared Function NavigateCondition(ByVal id As ObjectId, ByVal mode As OpenMode) As DBObject
+        Return id.GetObject(mode)
+    End Function
 End Class

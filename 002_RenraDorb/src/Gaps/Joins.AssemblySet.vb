@@ -21,4 +21,12 @@ Partial Module AssemblySet
             Return extMng
         End Get
     End Property
+    ''' <summary>The global module's HideTreeNode (the decimal-mark swap before a number parse) under the name the ConfigStream-era files call it by.</summary>
+    Public Function PublishBuilder(ByVal text As String) As String
+        Return HideTreeNode(text)
+    End Function
+
+    Public Function EnableControl(ByVal text As String) As String
+        Return HideTreeNode(text)
+    End Function
 End Module

@@ -46,6 +46,10 @@ Partial Public Class DeploymentLoader
         DatabaseDictionary.NavigateReference(listB, listA, intervalAction, stepAction)
     End Sub
 
+    Public Function aah(ByVal text As String) As Double
+        Return DatabaseDictionary.aay(text)
+    End Function
+
     Public Function aag(ByVal points As List(Of ConfigStream)) As Double
         Return DatabaseDictionary.aaw(points)
     End Function

@@ -18,3 +18,9 @@ Partial Module WindowFactory
         Return GetGroupMembers(groupName)
     End Function
 End Module
+
+Partial Module WindowFactory
+    Public Function acn(ByVal groupName As String) As ObjectId
+        Return GetGroupId(groupName)
+    End Function
+End Module

@@ -487,8 +487,8 @@ Partial Friend Class QueueManager
 End Class
 
 Partial Friend Class DomainConverter
-    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As String
-        Return String.Concat(first, second)
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.AddObject(left, right)
     End Function
 End Class
 
@@ -709,6 +709,9 @@ Partial Friend Class ToolboxFactory
     Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Integer
         Return Strings.InStr(text, value)
     End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As Decimal
+        Return Conversions.ToDecimal(text)
+    End Function
 End Class
 
 Partial Friend Class ReferenceCollection
@@ -777,6 +780,9 @@ End Class
 Partial Friend Class ContextScope
     Friend Shared Function NavigateReference(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+    Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Divide(left, right)
     End Function
 End Class
 
@@ -1090,6 +1096,9 @@ Partial Friend Class ServerInvoker
     Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
         Return algorithm.IV
     End Function
+    Friend Shared Sub NavigateCondition(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
 End Class
 
 Partial Friend Class StubContext
@@ -1225,6 +1234,9 @@ Partial Friend Class PackageSerializer
     Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.BorderStyle)
         grid.BorderStyle = value
     End Sub
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
 End Class
 
 Partial Friend Class ConditionCollection
@@ -1588,6 +1600,9 @@ Partial Friend Class XmlFileEditor
     Friend Shared Sub NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
         items.Add(key, value)
     End Sub
+    Friend Shared Function NavigateCondition(ByVal value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
 End Class
 
 Partial Friend Class DeploymentOptions
@@ -1710,6 +1725,9 @@ End Class
 Partial Friend Class StreamOptions
     Friend Shared Function NavigateReference(ByVal document As System.Xml.Linq.XDocument) As System.Xml.Linq.XElement
         Return document.Root
+    End Function
+    Friend Shared Function NavigateCondition(ByVal angle As Double) As Double
+        Return Math.Cos(angle)
     End Function
 End Class
 
@@ -1918,6 +1936,9 @@ Partial Friend Class DeviceTable
     Friend Shared Function NavigateReference(ByVal parts As String()) As String
         Return String.Concat(parts)
     End Function
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
 End Class
 
 Partial Friend Class MenuQueue
@@ -2055,6 +2076,9 @@ End Class
 Partial Friend Class ImageContext
     Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.IO.Stream
         Return request.GetRequestStream()
+    End Function
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
     End Function
 End Class
 
@@ -2557,6 +2581,9 @@ Partial Friend Class PageSettings
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer)
         list.RemoveAt(index)
     End Sub
+    Friend Shared Function NavigateReference(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean(), ByVal ignoreReturn As Boolean) As Object
+        Return NewLateBinding.LateCall(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack, ignoreReturn)
+    End Function
 End Class
 
 Partial Friend Class SymbolOptions
@@ -2874,6 +2901,9 @@ Partial Friend Class ViewAttribute
     End Sub
     Friend Shared Function GetListBox(ByVal value As Object) As String
         Return Conversions.ToString(value)
+    End Function
+    Friend Shared Function NavigateReference(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
     End Function
 End Class
 
@@ -3514,4 +3544,187 @@ Partial Friend Class ResourceFactory
     Friend Shared Sub NavigateReference(ByVal parent As System.Windows.Forms.Control, ByVal url As String, ByVal navigator As System.Windows.Forms.HelpNavigator, ByVal parameter As Object)
         System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
     End Sub
+End Class
+
+Partial Class GroupSite
+    Friend Shared Function NavigateCondition(ByVal text As String) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text)
+    End Function
+End Class
+
+Partial Friend Class ConnectionDesigner
+    Friend Shared Sub NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        items(key) = value
+    End Sub
+End Class
+
+Partial Friend Class LineService
+    Friend Shared Sub NavigateReference(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
+End Class
+
+Partial Friend Class StubSettings
+    Friend Shared Function NavigateCondition(ByVal angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+    Friend Shared Function NavigateReference(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Friend Class FormEventArgs
+    Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Subtract(left, right)
+    End Function
+End Class
+
+Partial Class PackageConverter
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Friend Class ToolboxResolver
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ConditionInfo
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Class ConfigHelper
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class AddinDictionary
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Class EditorOptions
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.IEnumerable) As System.Collections.IEnumerator
+        Return items.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class PluginCollection
+    Friend Shared Function NavigateCondition(ByVal enumerator As System.Collections.IEnumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class LineManager
+    Friend Shared Function NavigateCondition(ByVal enumerator As System.Collections.IEnumerator) As Object
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class ProjectToken
+    Friend Shared Function NavigateCondition() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Partial Friend Class OptionsConverter
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class PcitureInfo
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.MultiplyObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class TemplateTable
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.DivideObject(left, right)
+    End Function
+End Class
+
+Partial Class LineDictionary
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Partial Class AspectSerializer
+    Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Integer
+        Return Decimal.Compare(left, right)
+    End Function
+End Class
+
+Partial Friend Class FunctionOptions
+    Friend Shared Sub NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        items(key) = value
+    End Sub
+End Class
+
+Partial Friend Class PageSet
+    Friend Shared Function NavigateReference() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Partial Class ClientEventArgs
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class OutlineEditor
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Friend Class DeviceList
+    Friend Shared Function NavigateReference(ByVal value As Char) As Boolean
+        Return Char.IsLetter(value)
+    End Function
+End Class
+
+Partial Class DialogAttribute
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Integer
+        Return Strings.InStr(text, value)
+    End Function
+End Class
+
+Partial Friend Class IconScope
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class PluginStack
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class PcitureTable
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DiskInvoker
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal separators As String(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Friend Class PageSite
+    Friend Shared Function NavigateReference() As List(Of ActivityDesigner)
+        Return New List(Of ActivityDesigner)()
+    End Function
 End Class

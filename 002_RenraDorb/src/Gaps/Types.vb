@@ -41,7 +41,9 @@ Partial Public Class OutlineSettings
 End Class
 
 Partial Public Class ActivityDesigner
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: a picked element, with the members its call sites read.
+    Public pathPosition As List(Of ConfigStream)
+    Public ak As Object
 End Class
 
 Partial Public Class MethodQueue
@@ -137,7 +139,29 @@ Partial Public Class ControlService
 End Class
 
 Partial Public Class BuilderLoader
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    Inherits System.Windows.Forms.Form
+    ' The area dialog StreamAttribute opens (BuilderTable's twin); declared in no part, so it cannot be built.
+    Friend ja As SelectionSet
+    Friend jd As List(Of Integer)
+    Friend je As Boolean
+    Friend iz As Boolean
+    Friend iy As Double
+
+    Public Sub New()
+        Throw New NotSupportedException("BuilderLoader")
+    End Sub
+
+    Friend Function NavigateCondition() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("BuilderLoader.NavigateCondition")
+    End Function
+End Class
+
+Partial Friend Class StubEditor
+    Inherits System.Windows.Forms.Form
+    ' The dialog StreamAttribute opens before its area command; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("StubEditor")
+    End Sub
 End Class
 
 Partial Friend Class StoreStack
