@@ -115,7 +115,7 @@ Partial Module RegistryContext
 
                     ' The cleaned list is stored on the element's OutlineSettings, so later steps
                     ' read these points, not the raw ones.
-                    ConnectionLoader.NavigateReference(illegibleCount, counter_main).NavigateReference(polyPoints)
+                    ConnectionLoader.NavigateReference(illegibleCount, counter_main).NavigateReference = polyPoints
                     startup_value = startup_value + (PluginProvider.NavigateReference(polyPoints) - DirectorySet.NavigateReference(122724))
 
                     Call FunctionLayout.NavigateReference(BookmarkEventArgs.NavigateReference(localAttributes, counter_main), cur_orientation, cur_network)
@@ -689,8 +689,8 @@ Partial Module RegistryContext
                             ' ee builds the rotated list from the current points and the chosen
                             ' index. The old list is passed back before the rotated one is set.
                             Dim reordered As List(Of ConfigStream) = AddinManager.ee.NavigateReference(points, limit_location)
-                            snap_object.NavigateReference(points)
-                            snap_object.NavigateReference(reordered)
+                            snap_object.NavigateReference = points
+                            snap_object.NavigateReference = reordered
 
                         ElseIf AddinManager.uriDisposed = DirectorySet.NavigateReference(124596) Then
                             For counter_sc = DirectorySet.NavigateReference(124600) To maxlimit_location Step DirectorySet.NavigateReference(124612)
@@ -713,8 +713,8 @@ Partial Module RegistryContext
 
                             points = snap_object.NavigateReference()
                             Dim reordered As List(Of ConfigStream) = AddinManager.ee.NavigateReference(points, limit_location)
-                            snap_object.NavigateReference(points)
-                            snap_object.NavigateReference(reordered)
+                            snap_object.NavigateReference = points
+                            snap_object.NavigateReference = reordered
 
                         ElseIf AddinManager.uriDisposed = DirectorySet.NavigateReference(124624) Then
                             ' The target position comes from the polyline itself. The start is the
@@ -732,8 +732,8 @@ Partial Module RegistryContext
 
                             points = snap_object.NavigateReference()
                             Dim reordered As List(Of ConfigStream) = AddinManager.ee.NavigateReference(points, limit_location)
-                            snap_object.NavigateReference(points)
-                            snap_object.NavigateReference(reordered)
+                            snap_object.NavigateReference = points
+                            snap_object.NavigateReference = reordered
 
                         ElseIf AddinManager.uriDisposed = DirectorySet.NavigateReference(124636) Then
                             ' The user picks the start point. Each pass draws the element's
@@ -831,8 +831,8 @@ Partial Module RegistryContext
 
                             points = snap_object.NavigateReference()
                             Dim reordered As List(Of ConfigStream) = AddinManager.ee.NavigateReference(points, rowNumber)
-                            snap_object.NavigateReference(points)
-                            snap_object.NavigateReference(reordered)
+                            snap_object.NavigateReference = points
+                            snap_object.NavigateReference = reordered
 
                             ' AssemblySerializer is called on the polyline on each prompt pass.
                             ' ActionInvoker is called once, after the loop.
@@ -842,7 +842,7 @@ Partial Module RegistryContext
                         ' Children are ordered with the same rules, and their new order is stored
                         ' back on the parent.
                         If ActivityQueue.NavigateReference(snap_object.NavigateReference()) > DirectorySet.NavigateReference(124948) Then
-                            snap_object.NavigateReference(NavigateReference(snap_object.NavigateReference(), s))
+                            snap_object.NavigateReference = NavigateReference(snap_object.NavigateReference(), s)
                         End If
 
                     End If
@@ -1158,7 +1158,7 @@ Partial Module RegistryContext
             If ActivityQueue.NavigateReference(snap_object.NavigateReference()) > DirectorySet.NavigateReference(125672) Then
                 Dim children As List(Of OutlineSettings) = snap_object.NavigateReference()
                 Call NavigateReference(children, counter, strLayerName, inc_counter, buffer, cur_orientation_32, bidirectionalStatus, bidirectionalStage, neverwinter_network, neverwinter_newnetwork)
-                snap_object.NavigateReference(children)
+                snap_object.NavigateReference = children
             End If
         Next
 

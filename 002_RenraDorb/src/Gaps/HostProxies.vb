@@ -663,7 +663,7 @@ Partial Class ActivatorFactory
     End Function
 End Class
 
-Partial Friend Class DriveLayout
+Partial Class DriveLayout
     Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
         Return point.X
     End Function
@@ -1204,6 +1204,9 @@ Partial Friend Class AssemblySerializer
     Friend Shared Function NavigateCondition(ByVal attributes As AttributeCollection, ByVal attribute As AttributeReference) As ObjectId
         Return attributes.AppendAttribute(attribute)
     End Function
+    Friend Shared Sub NavigateReference(ByVal entity As Entity)
+        entity.Highlight()
+    End Sub
 End Class
 
 Partial Friend Class ActivatorToken
@@ -1381,4 +1384,10 @@ Partial Friend Class ToolboxInfo
     Friend Shared Function NavigateCondition(ByVal id As ObjectId, ByVal mode As OpenMode) As DBObject
         Return id.GetObject(mode)
     End Function
+End Class
+
+Partial Friend Class ActionInvoker
+    Friend Shared Sub NavigateReference(ByVal entity As Entity)
+        entity.Unhighlight()
+    End Sub
 End Class

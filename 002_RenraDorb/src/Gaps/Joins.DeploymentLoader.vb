@@ -50,6 +50,10 @@ Partial Public Class DeploymentLoader
         Return DatabaseDictionary.aay(text)
     End Function
 
+    Public Function NavigateReference(ByVal refItem As ConfigStream, ByVal points As List(Of ConfigStream)) As Integer
+        Return DatabaseDictionary.NavigateReference(refItem, points)
+    End Function
+
     Public Function aag(ByVal points As List(Of ConfigStream)) As Double
         Return DatabaseDictionary.aaw(points)
     End Function

@@ -24,3 +24,9 @@ Partial Module WindowFactory
         Return GetGroupId(groupName)
     End Function
 End Module
+
+Partial Module WindowFactory
+    Public Sub NavigateReference(ByVal groupName As String, ByVal entitiesInList As List(Of ObjectId))
+        MoveToGroup(groupName, entitiesInList)
+    End Sub
+End Module

@@ -43,3 +43,21 @@ Partial Module AssemblySet
         Throw New NotSupportedException("AssemblySet.LoadData")
     End Sub
 End Module
+
+Partial Module AssemblySet
+    Public Sub OrderFile()
+        Throw New NotSupportedException("AssemblySet.OrderFile")
+    End Sub
+
+    Public Sub ReduceSelection()
+        Throw New NotSupportedException("AssemblySet.ReduceSelection")
+    End Sub
+
+    Public Function NavigateReference(ByVal groupBy As String) As List(Of MenuItemDictionary)
+        Throw New NotSupportedException("AssemblySet.NavigateReference")
+    End Function
+
+    Public Sub NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId), ByVal networkId As Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("AssemblySet.NavigateReference")
+    End Sub
+End Module

@@ -5,3 +5,15 @@ Partial Module DatabaseDictionary
         Throw New NotSupportedException("DatabaseDictionary.aax")
     End Function
 End Module
+
+Partial Module DatabaseDictionary
+    Public Function NavigateReference(ByVal points As List(Of ConfigStream), ByVal locator As Long) As Boolean
+        Throw New NotSupportedException("DatabaseDictionary.NavigateReference")
+    End Function
+End Module
+
+Partial Module DatabaseDictionary
+    Public Function NavigateReference(ByVal points As List(Of ConfigStream), ByVal locator As Long, ByVal key As Object) As Boolean
+        Throw New NotSupportedException("DatabaseDictionary.NavigateReference")
+    End Function
+End Module

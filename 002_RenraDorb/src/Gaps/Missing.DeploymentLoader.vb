@@ -11,3 +11,9 @@ Partial Public Class DeploymentLoader
         Throw New NotSupportedException("DeploymentLoader.aag")
     End Function
 End Class
+
+Partial Public Class DeploymentLoader
+    Public Function NavigateReference(ByVal locPt As ConfigStream, ByVal ptLeft As ConfigStream, ByVal points As List(Of ConfigStream), ByVal field As String) As Boolean
+        Throw New NotSupportedException("DeploymentLoader.NavigateReference")
+    End Function
+End Class

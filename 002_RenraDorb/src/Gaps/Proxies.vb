@@ -2581,9 +2581,9 @@ Partial Friend Class PageSettings
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer)
         list.RemoveAt(index)
     End Sub
-    Friend Shared Function NavigateReference(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean(), ByVal ignoreReturn As Boolean) As Object
-        Return NewLateBinding.LateCall(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack, ignoreReturn)
-    End Function
+    Friend Shared Sub NavigateReference(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
 End Class
 
 Partial Friend Class SymbolOptions
@@ -2677,6 +2677,12 @@ Partial Class AddinInvoker
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
         list.Clear()
     End Sub
+End Class
+
+Partial Friend Class ActionSet
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
 End Class
 
 Partial Friend Class PaneLoader
@@ -3726,5 +3732,17 @@ End Class
 Partial Friend Class PageSite
     Friend Shared Function NavigateReference() As List(Of ActivityDesigner)
         Return New List(Of ActivityDesigner)()
+    End Function
+End Class
+
+Partial Friend Class SymbolStream
+    Friend Shared Function NavigateReference(ByVal value As Object) As Object
+        Return Operators.NotObject(value)
+    End Function
+End Class
+
+Partial Class FileCollection
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
     End Function
 End Class

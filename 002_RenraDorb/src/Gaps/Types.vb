@@ -205,6 +205,10 @@ Partial Friend Class PaneDesigner
     Friend Function OrderFile() As System.Windows.Forms.TextBox
         Throw New NotSupportedException("PaneDesigner.OrderFile")
     End Function
+
+    Friend Function NavigateReference() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("PaneDesigner.NavigateReference")
+    End Function
 End Class
 
 Partial Friend Class ConfigHelper
