@@ -37,14 +37,6 @@ Partial Module ToolboxAttribute
 End Module
 
 Partial Module ConditionFactory
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("ConditionFactory.ReduceProject")
-    End Function
-
-    Friend Function SelectAll(ByVal a1 As Object) As Object
-        Throw New NotSupportedException("ConditionFactory.SelectAll")
-    End Function
-
 End Module
 
 Partial Module MenuItemList
@@ -55,30 +47,6 @@ Partial Module MenuItemList
 End Module
 
 Partial Module TemplateProvider
-    Friend Function GetValues(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.GetValues")
-    End Function
-
-    Friend Function GetValues(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.GetValues")
-    End Function
-
-    Friend Function SelectByValue(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.SelectByValue")
-    End Function
-
-    Friend Function SelectByValue(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.SelectByValue")
-    End Function
-
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object) As Object
         Throw New NotSupportedException("TemplateProvider.ReduceProject")
     End Function
@@ -88,10 +56,6 @@ Partial Module TemplateProvider
     End Function
 
     Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.OrderBookmark")
-    End Function
-
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
         Throw New NotSupportedException("TemplateProvider.OrderBookmark")
     End Function
 
@@ -190,10 +154,6 @@ Partial Friend Module OtherVersion
 End Module
 
 Partial Module NodeInfo
-    Friend Function abg(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("NodeInfo.abg")
-    End Function
-
 End Module
 
 Partial Module PathConverter
@@ -234,14 +194,6 @@ Partial Module Builder
 End Module
 
 Partial Module TemplateProvider
-    Friend Function ReduceProject(ByVal a1 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
         Throw New NotSupportedException("TemplateProvider.ReduceProject")
     End Function
