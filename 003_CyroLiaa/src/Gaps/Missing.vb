@@ -51,10 +51,6 @@ Partial Module TemplateProvider
         Throw New NotSupportedException("TemplateProvider.ReduceProject")
     End Function
 
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
     Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
         Throw New NotSupportedException("TemplateProvider.OrderBookmark")
     End Function
@@ -62,20 +58,12 @@ Partial Module TemplateProvider
 End Module
 
 Partial Module AssemblyType
-    Friend Function adk(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("AssemblyType.adk")
-    End Function
-
 End Module
 
 ''' <summary>Functions of another version that the forms call by their plain names.</summary>
 Partial Friend Module OtherVersion
     Friend Function FormatActivator(ByVal a1 As Object, ByVal a2 As Object) As Object
         Throw New NotSupportedException("OtherVersion.FormatActivator")
-    End Function
-
-    Friend Function BitmapHelper(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.BitmapHelper")
     End Function
 
     Friend Function GetAttributesFromFile(ByVal a1 As Object, ByVal a2 As Object) As Object
@@ -194,10 +182,6 @@ Partial Module Builder
 End Module
 
 Partial Module TemplateProvider
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
 End Module
 
 Partial Module StoreSettings
