@@ -6,10 +6,6 @@ Partial Module ToolboxAttribute
         Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
     End Sub
 
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
-        Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
-    End Function
-
     Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object)
         Throw New NotSupportedException("ToolboxAttribute.ReduceProject")
     End Sub
@@ -36,8 +32,6 @@ Partial Module ToolboxAttribute
 
 End Module
 
-Partial Module ConditionFactory
-End Module
 
 Partial Module MenuItemList
     Friend Function SelectObjects(ByVal a1 As Object, ByVal a2 As Object) As Object
@@ -57,21 +51,11 @@ Partial Module TemplateProvider
 
 End Module
 
-Partial Module AssemblyType
-End Module
 
 ''' <summary>Functions of another version that the forms call by their plain names.</summary>
 Partial Friend Module OtherVersion
     Friend Function FormatActivator(ByVal a1 As Object, ByVal a2 As Object) As Object
         Throw New NotSupportedException("OtherVersion.FormatActivator")
-    End Function
-
-    Friend Function GetAttributesFromFile(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetAttributesFromFile")
-    End Function
-
-    Friend Function GetAttributesFromDb(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetAttributesFromDb")
     End Function
 
     Friend Function UCSMatrix(ByVal a1 As Object, ByVal a2 As Object) As Object
@@ -80,10 +64,6 @@ Partial Friend Module OtherVersion
 
     Friend Function SetUcs(ByVal a1 As Object, ByVal a2 As Object) As Object
         Throw New NotSupportedException("OtherVersion.SetUcs")
-    End Function
-
-    Friend Function GetAngle(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetAngle")
     End Function
 
     Friend Function GetWindowPointList(ByVal a1 As Object, ByVal a2 As Object) As Object
@@ -98,9 +78,6 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.UpdateFunction")
     End Function
 
-    Friend Function Params(ByVal a1 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.Params")
-    End Function
 
 
     Friend Function CheckZone(ByVal a1 As Object) As Object
@@ -111,18 +88,6 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.IsAreaLocked")
     End Function
 
-    Friend Function GetParcelBlockIds(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetParcelBlockIds")
-    End Function
-
-    Friend Function GetParcelBlockIds(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetParcelBlockIds")
-    End Function
-
-    Friend Function AreaLayers(ByVal a1 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.AreaLayers")
-    End Function
-
     Friend Function IsAreaRenamed(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
         Throw New NotSupportedException("OtherVersion.IsAreaRenamed")
     End Function
@@ -131,25 +96,9 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.HasParcelAreas")
     End Function
 
-    Friend Function GetParcelValues(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetParcelValues")
-    End Function
-
-    Friend Function GetParcelValues(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetParcelValues")
-    End Function
-
 End Module
 
-Partial Module NodeInfo
-End Module
 
-Partial Module PathConverter
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("PathConverter.ReduceProject")
-    End Function
-
-End Module
 
 Partial Module ConfigEditor
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
@@ -181,8 +130,6 @@ Partial Module Builder
 
 End Module
 
-Partial Module TemplateProvider
-End Module
 
 Partial Module StoreSettings
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object, ByVal a10 As Object, ByVal a11 As Object, ByVal a12 As Object, ByVal a13 As Object, ByVal a14 As Object, ByVal a15 As Object, ByVal a16 As Object) As Object
@@ -219,9 +166,6 @@ Partial Module ServerDictionary
         Throw New NotSupportedException("ServerDictionary.OrderBookmark")
     End Function
 
-    Friend Function OrderBookmark(ByVal a1 As Object) As Object
-        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
-    End Function
 
 End Module
 
@@ -260,11 +204,6 @@ Partial Public Class ComponentEditor
     End Sub
 End Class
 
-Partial Public Class DialogSite
-    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("DialogSite.TypeParcel_SelectedIndexChanged")
-    End Sub
-End Class
 
 Partial Public Class [Function]
     Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -272,11 +211,6 @@ Partial Public Class [Function]
     End Sub
 End Class
 
-Partial Public Class StoreEditor
-    Private Function EditCommand(ByVal group As Object) As Object
-        Throw New NotSupportedException("StoreEditor.EditCommand(group)")
-    End Function
-End Class
 
 Partial Class PageSerializer
     Friend Shared Function ReduceProject(ByVal ids As Object, ByVal points As Object) As Object
@@ -284,17 +218,7 @@ Partial Class PageSerializer
     End Function
 End Class
 
-Partial Class ConditionList
-    Friend Shared Function OrderBookmark(ByVal value As Object, ByVal index As Object) As Object
-        Throw New NotSupportedException("ConditionList.OrderBookmark")
-    End Function
-End Class
 
-Partial Class WindowService
-    Friend Shared Function MoveWindow() As Object
-        Throw New NotSupportedException("WindowService.MoveWindow")
-    End Function
-End Class
 
 Partial Class OptionsDictionary
     Friend Shared ReadOnly Property ai As Double
@@ -310,11 +234,6 @@ Partial Class OptionsDictionary
     End Property
 End Class
 
-Partial Class DockingPaneHelper
-    Friend Shared Function ReduceProject(ByVal value As Object) As Object
-        Throw New NotSupportedException("DockingPaneHelper.ReduceProject")
-    End Function
-End Class
 
 Partial Class MenuItemProviderDatabaseLayout
     Friend Shared Function ReduceProject() As String
@@ -340,9 +259,6 @@ Friend Module LayerTools
         Return AssistantCollection.ReduceProject(layerName)
     End Function
 
-    Friend Function GetLayerObjects(ByVal layerName As String) As Object
-        Throw New NotSupportedException("LayerTools.GetLayerObjects")
-    End Function
 End Module
 
 Partial Module AssemblySettings
@@ -402,15 +318,6 @@ Friend Module BlockHistory
     End Sub
 End Module
 
-Friend Module RegionAnalysis
-    Friend Function GetDrawingRect() As System.Windows.Rect
-        Throw New NotSupportedException("RegionAnalysis.GetDrawingRect")
-    End Function
-
-    Friend Function UserSelectRegionDWG(ByVal editor As Object) As Autodesk.AutoCAD.EditorInput.PromptSelectionResult
-        Throw New NotSupportedException("RegionAnalysis.UserSelectRegionDWG")
-    End Function
-End Module
 
 Partial Module StoreSettings
     Friend Function ReduceProject(ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)) As List(Of BitmapStack)

@@ -1,0 +1,150 @@
+' Members of other versions and proxies that the files call and no file holds, written from their callers with the part's own functions or the host calls they stand for.
+Imports Autodesk.AutoCAD.DatabaseServices
+Imports Autodesk.AutoCAD.EditorInput
+
+Partial Module ToolboxAttribute
+    ''' <summary>
+    ''' The first line of the list whose ends are (x1, y1) and (x2, y2) in either direction, as
+    ''' NodeInfo matches line ends; an empty line when none matches.
+    ''' </summary>
+    Friend Function ReduceProject(ByVal lineList As List(Of ServerSettings), ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As ServerSettings
+        Dim index As Long = NodeInfo.ReduceProject(lineList.ToArray(), x1, y1, x2, y2)
+        If index >= 0 AndAlso index < lineList.Count Then Return lineList(CInt(index))
+        Return New ServerSettings()
+    End Function
+End Module
+
+Partial Class WindowService
+    ''' <summary>The preview polyline the outline jig draws (the same proxy as ReduceProject).</summary>
+    Friend Shared Function MoveWindow() As Polyline
+        Return ReduceProject()
+    End Function
+End Class
+
+Friend Module RegionAnalysis
+    ''' <summary>The drawing area in view (MenuItemList's view rectangle).</summary>
+    Friend Function GetDrawingRect() As System.Windows.Rect
+        Return MenuItemList.ReduceProject()
+    End Function
+
+    ''' <summary>The user's selection of the objects that make the region.</summary>
+    Friend Function UserSelectRegionDWG(ByVal editor As Editor) As PromptSelectionResult
+        Return editor.GetSelection()
+    End Function
+End Module
+
+Partial Friend Module LayerTools
+    ''' <summary>The ids of the objects on the layer; empty when there are none.</summary>
+    Friend Function GetLayerObjects(ByVal layerName As String) As List(Of ObjectId)
+        Dim ids As New List(Of ObjectId)
+        Dim filter As New SelectionFilter(New TypedValue() {New TypedValue(CInt(DxfCode.LayerName), layerName)})
+        Dim result As PromptSelectionResult = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.SelectAll(filter)
+        If result.Status = PromptStatus.OK Then ids.AddRange(result.Value.GetObjectIds())
+        Return ids
+    End Function
+End Module
+
+Partial Friend Module OtherVersion
+    ''' <summary>
+    ''' The angle at (x2, y2) from (x1, y1) round to (x3, y3), in degrees from 0 to 360 (NodeInfo's
+    ''' angle of the three points, turned to degrees).
+    ''' </summary>
+    Friend Function GetAngle(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal x3 As Double, ByVal y3 As Double) As Double
+        Dim angle As Double = NodeInfo.ReduceProject(x1, y1, x2, y2, x3, y3) * 180 / Math.PI
+        If angle < 0 Then angle += 360
+        Return angle
+    End Function
+
+    ''' <summary>The settings slot of the area layers (the part's settings, Builder.fp).</summary>
+    Friend Function AreaLayers(ByVal index As Integer) As Object
+        Return Builder.fp(index)
+    End Function
+
+    ' The parcel lists of the area dialog: TemplateProvider's lists under this version's names.
+    Friend Function GetParcelValues(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
+        Return TemplateProvider.ReduceProject(prefix, groupName)
+    End Function
+
+    Friend Function GetParcelValues(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
+        Return TemplateProvider.ReduceProject(prefix, groupName, includeAll)
+    End Function
+
+    Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of ObjectId)
+        Return TemplateProvider.ReduceProject(prefix, groupName, tableNumber)
+    End Function
+
+    Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of ObjectId)
+        Return TemplateProvider.ReduceProject(prefix, groupName, includeAll, parcelName)
+    End Function
+End Module
+
+Partial Public Class DialogSite
+    ''' <summary>
+    ''' Fills cboNumbers for the chosen category: one entry for the whole category, then its
+    ''' numbers and then its names, in the order CommandButton1_Click maps indices back. With no
+    ''' values and an empty group of the category's text only the clearPoint entry is listed.
+    ''' Category 2 lists the whole-category entry alone.
+    ''' </summary>
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        cboNumbers.Items.Clear()
+        Dim numbers As New List(Of Object)
+        Dim names As New List(Of Object)
+        Select Case TypeParcel.SelectedIndex
+            Case 0 : numbers = Hunting : names = Keys
+            Case 1 : numbers = Monument : names = Editionname
+            Case 2 : numbers = reasonSet
+            Case 3 : numbers = sellerID
+            Case 4 : names = windowHeader
+            Case 5 : names = logo
+            Case 6 : names = profileObject
+        End Select
+        If numbers.Count = 0 And names.Count = 0 And ConditionFactory.acu(TypeParcel.Text) = 0 Then
+            cboNumbers.Items.Add(clearPoint)
+        Else
+            cboNumbers.Items.Add("")
+            If TypeParcel.SelectedIndex <> 2 Then
+                For Each number As Object In numbers
+                    cboNumbers.Items.Add(number.ToString())
+                Next
+                For Each name As Object In names
+                    cboNumbers.Items.Add(name.ToString())
+                Next
+            End If
+        End If
+        cboNumbers.SelectedIndex = 0
+    End Sub
+End Class
+
+Partial Module PathConverter
+    ''' <summary>
+    ''' Turns the outline's vertices to start at the start vertex the numbering pass stored on the
+    ''' object (the index after the name TemplateProvider writes it under); without it the order
+    ''' stays.
+    ''' </summary>
+    Friend Sub ReduceProject(ByRef vertices As List(Of FormSerializer), ByVal id As ObjectId)
+        Dim data As List(Of Object) = FormQueue.ReduceProject(VectorDesigner.ReduceProject(14185), id, Nothing, Nothing)
+        If data.Count > 1 AndAlso vertices.Count > 0 Then
+            vertices = NodeInfo.ReduceProject(vertices, CInt(data(1)))
+        End If
+    End Sub
+End Module
+
+Partial Class ConditionList
+    ''' <summary>value = index, compared late-bound (the point's tag against the line number).</summary>
+    Friend Shared Function OrderBookmark(ByVal value As Object, ByVal index As Object) As Boolean
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(value, index, False)
+    End Function
+End Class
+
+Partial Class DockingPaneHelper
+    Friend Shared Function ReduceProject(ByVal value As Object) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Public Class StoreEditor
+    ''' <summary>The whole category: the outlines of the group (ConditionFactory.SelectAll).</summary>
+    Private Function EditCommand(ByVal group As Object) As List(Of ObjectId)
+        Return ConditionFactory.SelectAll(group)
+    End Function
+End Class
