@@ -46,6 +46,14 @@ Partial Public Class DeploymentLoader
         DatabaseDictionary.NavigateReference(listB, listA, intervalAction, stepAction)
     End Sub
 
+    Public Function aah(ByVal text As String) As Double
+        Return DatabaseDictionary.aay(text)
+    End Function
+
+    Public Function NavigateReference(ByVal refItem As ConfigStream, ByVal points As List(Of ConfigStream)) As Integer
+        Return DatabaseDictionary.NavigateReference(refItem, points)
+    End Function
+
     Public Function aag(ByVal points As List(Of ConfigStream)) As Double
         Return DatabaseDictionary.aaw(points)
     End Function

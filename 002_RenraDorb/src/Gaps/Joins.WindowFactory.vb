@@ -18,3 +18,15 @@ Partial Module WindowFactory
         Return GetGroupMembers(groupName)
     End Function
 End Module
+
+Partial Module WindowFactory
+    Public Function acn(ByVal groupName As String) As ObjectId
+        Return GetGroupId(groupName)
+    End Function
+End Module
+
+Partial Module WindowFactory
+    Public Sub NavigateReference(ByVal groupName As String, ByVal entitiesInList As List(Of ObjectId))
+        MoveToGroup(groupName, entitiesInList)
+    End Sub
+End Module

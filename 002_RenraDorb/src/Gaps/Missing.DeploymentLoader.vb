@@ -5,3 +5,15 @@ Partial Public Class DeploymentLoader
         Throw New NotSupportedException("DeploymentLoader.NavigateReference")
     End Sub
 End Class
+
+Partial Public Class DeploymentLoader
+    Public Function aag() As Integer
+        Throw New NotSupportedException("DeploymentLoader.aag")
+    End Function
+End Class
+
+Partial Public Class DeploymentLoader
+    Public Function NavigateReference(ByVal locPt As ConfigStream, ByVal ptLeft As ConfigStream, ByVal points As List(Of ConfigStream), ByVal field As String) As Boolean
+        Throw New NotSupportedException("DeploymentLoader.NavigateReference")
+    End Function
+End Class

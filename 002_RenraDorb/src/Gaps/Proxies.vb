@@ -6,6 +6,9 @@ Partial Friend Class BuilderCollection
     Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal style As System.Windows.Forms.FormBorderStyle)
+        form.FormBorderStyle = style
+    End Sub
 End Class
 
 Partial Class EmulatorSite
@@ -17,6 +20,9 @@ End Class
 Partial Friend Class NodeConverter
     Friend Shared Function NavigateReference(ByVal value As Object) As String
         Return Conversions.ToString(value)
+    End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As String
+        Return Strings.Trim(text)
     End Function
 End Class
 
@@ -54,6 +60,9 @@ Partial Friend Class TextFileService
     Friend Shared Sub NavigateCondition(ByRef location As System.Drawing.Point, ByVal x As Integer, ByVal y As Integer)
         location = New System.Drawing.Point(x, y)
     End Sub
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
 End Class
 
 Partial Class ActionStream
@@ -91,6 +100,9 @@ End Class
 
 Partial Friend Class CommandAttribute
     Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
+        Return items(index)
+    End Function
+    Friend Shared Function rstn(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
         Return items(index)
     End Function
 End Class
@@ -137,7 +149,7 @@ Partial Class MenuType
     End Function
 End Class
 
-Partial Friend Class SolutionScope
+Partial Class SolutionScope
     Friend Shared Function CloseToolbox(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
@@ -227,6 +239,12 @@ Partial Friend Class ProjectDictionary
     End Sub
 End Class
 
+Partial Friend Class Component
+    Friend Shared Sub NavigateCondition(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Value = value
+    End Sub
+End Class
+
 Partial Friend Class BookmarkEventArgs
     Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -248,6 +266,9 @@ End Class
 Partial Friend Class NetworkSettings
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
+    End Sub
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.ContainerControl, ByVal mode As System.Windows.Forms.AutoScaleMode)
+        control.AutoScaleMode = mode
     End Sub
 End Class
 
@@ -320,7 +341,7 @@ Partial Class DiskCollection
     End Function
 End Class
 
-Partial Friend Class DomainStream
+Partial Class DomainStream
     Friend Shared Function NavigateReference(ByVal text As String) As Integer
         Return Strings.Len(text)
     End Function
@@ -462,11 +483,12 @@ Partial Friend Class QueueManager
     Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
     End Sub
+    Friend Shared ReadOnly pathHeader As QueueManager
 End Class
 
 Partial Friend Class DomainConverter
-    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As String
-        Return String.Concat(first, second)
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.AddObject(left, right)
     End Function
 End Class
 
@@ -536,6 +558,12 @@ Partial Friend Class CommandInvoker
     End Function
 End Class
 
+Partial Friend Class CommandQueue
+    Friend Shared Sub NavigateReference(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
+End Class
+
 Partial Friend Class DatabaseManager
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
         control.Text = text
@@ -591,6 +619,15 @@ Partial Friend Class TemplateFactory
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class DockingPaneService
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
 End Class
 
 Partial Friend Class MemoryQueue
@@ -605,7 +642,7 @@ Partial Friend Class XmlFileScope
     End Function
 End Class
 
-Partial Friend Class ToolbarTable
+Partial Class ToolbarTable
     Friend Shared Function NavigateReference(ByVal name As String) As System.Xml.Linq.XName
         Return System.Xml.Linq.XName.Get(name)
     End Function
@@ -657,6 +694,9 @@ Partial Friend Class StoreSet
     Friend Shared Function NavigateReference(ByVal first As String, ByVal second As String, ByVal third As String) As String
         Return String.Concat(first, second, third)
     End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As Char
+        Return Conversions.ToChar(text)
+    End Function
 End Class
 
 Partial Friend Class DiskHelper
@@ -669,12 +709,18 @@ Partial Friend Class ToolboxFactory
     Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Integer
         Return Strings.InStr(text, value)
     End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As Decimal
+        Return Conversions.ToDecimal(text)
+    End Function
 End Class
 
 Partial Friend Class ReferenceCollection
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
         Return Operators.CompareObjectLess(left, right, textCompare)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal size As System.Drawing.Size)
+        form.ClientSize = size
+    End Sub
 End Class
 
 Partial Friend Class ResourceInvoker
@@ -735,6 +781,15 @@ Partial Friend Class ContextScope
     Friend Shared Function NavigateReference(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
+    Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Divide(left, right)
+    End Function
+End Class
+
+Partial Friend Class DirectoryAttribute
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal mode As System.Windows.Forms.PictureBoxSizeMode)
+        box.SizeMode = mode
+    End Sub
 End Class
 
 Partial Friend Class ToolboxOptions
@@ -771,6 +826,9 @@ Partial Friend Class ViewFactory
     Friend Shared Function NavigateReference(ByVal value As Integer) As String
         Return Conversions.ToString(value)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Enabled = value
+    End Sub
 End Class
 
 Partial Friend Class StoreOptions
@@ -783,6 +841,12 @@ Partial Friend Class DirectoryService
     Friend Shared Function NavigateReference(ByVal value As Integer) As String
         Return Conversions.ToString(value)
     End Function
+End Class
+
+Partial Class OutlineDictionary
+    Friend Shared Sub NavigateCondition(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
 End Class
 
 Partial Class ActionInfo
@@ -836,6 +900,9 @@ End Class
 Partial Friend Class BookmarkSite
     Friend Shared Sub NavigateReference(ByVal items As Object, ByVal index1 As Integer, ByVal index2 As Integer, ByVal value As Object)
         NewLateBinding.LateIndexSet(items, New Object() {index1, index2, value}, Nothing)
+    End Sub
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
     End Sub
 End Class
 
@@ -1029,6 +1096,9 @@ Partial Friend Class ServerInvoker
     Friend Shared Function NavigateReference(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm) As Byte()
         Return algorithm.IV
     End Function
+    Friend Shared Sub NavigateCondition(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
 End Class
 
 Partial Friend Class StubContext
@@ -1125,6 +1195,9 @@ Partial Friend Class BitmapSite
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
         control.ResumeLayout(performLayout)
     End Sub
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
 End Class
 
 Partial Friend Class ViewTable
@@ -1161,6 +1234,9 @@ Partial Friend Class PackageSerializer
     Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.BorderStyle)
         grid.BorderStyle = value
     End Sub
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
+        Return pair.Key
+    End Function
 End Class
 
 Partial Friend Class ConditionCollection
@@ -1293,6 +1369,9 @@ Partial Friend Class ActivatorCollection
     Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal value As Boolean)
         column.Frozen = value
     End Sub
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
 End Class
 
 Partial Friend Class AspectEventArgs
@@ -1301,7 +1380,7 @@ Partial Friend Class AspectEventArgs
     End Sub
 End Class
 
-Partial Friend Class ProcessHelper
+Partial Class ProcessHelper
     Friend Shared Sub NavigateReference(ByVal column As System.Windows.Forms.DataGridViewColumn, ByVal name As String)
         column.Name = name
     End Sub
@@ -1376,6 +1455,9 @@ End Class
 Partial Friend Class ContextStream
     Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
         form.StartPosition = position
+    End Sub
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal index As Integer)
+        control.TabIndex = index
     End Sub
 End Class
 
@@ -1518,6 +1600,15 @@ Partial Friend Class XmlFileEditor
     Friend Shared Sub NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
         items.Add(key, value)
     End Sub
+    Friend Shared Function NavigateCondition(ByVal value As Integer) As Integer
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class DeploymentOptions
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Boolean
+        Return Information.IsNumeric(text)
+    End Function
 End Class
 
 Partial Friend Class MethodList
@@ -1626,11 +1717,17 @@ Partial Friend Class WindowQueue
     Friend Shared Function NavigateReference(ByVal text As String) As System.Xml.Linq.XDocument
         Return System.Xml.Linq.XDocument.Parse(text)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control)
+        control.SuspendLayout()
+    End Sub
 End Class
 
 Partial Friend Class StreamOptions
     Friend Shared Function NavigateReference(ByVal document As System.Xml.Linq.XDocument) As System.Xml.Linq.XElement
         Return document.Root
+    End Function
+    Friend Shared Function NavigateCondition(ByVal angle As Double) As Double
+        Return Math.Cos(angle)
     End Function
 End Class
 
@@ -1686,11 +1783,17 @@ Partial Friend Class DatabaseFactory
     Friend Shared Function NavigateReference(ByVal path As String) As String
         Return System.IO.Path.GetFileName(path)
     End Function
+    Friend Shared Sub NavigateCondition(Of T)(ByVal items As T(), ByVal item As T, ByVal index As Integer)
+        items(index) = item
+    End Sub
 End Class
 
 Partial Friend Class TemplateLoader
     Friend Shared Function NavigateReference(Of T)(ByVal items As IList(Of T), ByVal index As Integer) As T
         Return items(index)
+    End Function
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Contains(item)
     End Function
 End Class
 
@@ -1758,6 +1861,9 @@ Partial Friend Class ActivatorOptions
     Friend Shared Function NavigateReference(ByVal data As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
         Return New System.Security.Cryptography.Pkcs.ContentInfo(data)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal label As System.Windows.Forms.Label, ByVal value As System.Drawing.ContentAlignment)
+        label.TextAlign = value
+    End Sub
 End Class
 
 Partial Friend Class ContextLayout
@@ -1830,6 +1936,9 @@ Partial Friend Class DeviceTable
     Friend Shared Function NavigateReference(ByVal parts As String()) As String
         Return String.Concat(parts)
     End Function
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
 End Class
 
 Partial Friend Class MenuQueue
@@ -1842,6 +1951,12 @@ Partial Class IconCollection
     Friend Shared Sub NavigateReference(Of T)(ByVal items As T(), ByVal item As T, ByVal index As Integer)
         items(index) = item
     End Sub
+End Class
+
+Partial Friend Class DockingPaneOptions
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
 End Class
 
 Partial Friend Class ProjectLoader
@@ -1865,6 +1980,12 @@ End Class
 Partial Friend Class AspectAttribute
     Friend Shared Function NavigateReference(ByVal value As Object) As Integer
         Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Friend Class PageStack
+    Friend Shared Function NavigateCondition(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
     End Function
 End Class
 
@@ -1955,6 +2076,9 @@ End Class
 Partial Friend Class ImageContext
     Friend Shared Function NavigateReference(ByVal request As System.Net.WebRequest) As System.IO.Stream
         Return request.GetRequestStream()
+    End Function
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TValue
+        Return pair.Value
     End Function
 End Class
 
@@ -2196,6 +2320,9 @@ Partial Friend Class ComponentSet
     Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
         Return Decimal.Divide(left, right)
     End Function
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
 End Class
 
 Partial Friend Class ClientInfo
@@ -2321,5 +2448,1301 @@ End Class
 Partial Friend Class ContextEditor
     Friend Shared Function NavigateReference(ByVal value As Double) As Double
         Return Math.Round(value)
+    End Function
+End Class
+
+Partial Friend Class PackageCollection
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class TextFileInvoker
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class ToolbarToken
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Friend Class DeviceHelper
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return text.Substring(start, length)
+    End Function
+End Class
+
+Partial Class OutlineFactory
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Boolean
+        Return Conversions.ToBoolean(value)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeDesigner
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.OrObject(left, right)
+    End Function
+End Class
+
+Partial Class CommandType
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.OrObject(left, right)
+    End Function
+End Class
+
+Partial Class ClientLoader
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class Window
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class SelectionStack
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class TextFileConverter
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal find As String, ByVal replacement As String) As String
+        Return Strings.Replace(text, find, replacement)
+    End Function
+End Class
+
+Partial Class BuilderInfo
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class SelectionCollection
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class OutlineDesigner
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class DockingPaneContext
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Friend Class DeploymentDesigner
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Class MethodInfo
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Class StubOptions
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As Boolean
+        Return control.Enabled
+    End Function
+End Class
+
+Partial Friend Class VectorToken
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class DeviceContext
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class PathLoader
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As String
+        Return String.Concat(first, second)
+    End Function
+End Class
+
+Partial Friend Class PageSettings
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+    Friend Shared Sub NavigateReference(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        NewLateBinding.LateSetComplex(instance, type, memberName, arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+End Class
+
+Partial Friend Class SymbolOptions
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class PaneTable
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal caption As String, ByVal buttons As System.Windows.Forms.MessageBoxButtons, ByVal icon As System.Windows.Forms.MessageBoxIcon) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text, caption, buttons, icon)
+    End Function
+End Class
+
+Partial Class PageToken
+    Friend Shared Function NavigateCondition(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+End Class
+
+Partial Class FunctionHelper
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class ClientStream
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As String
+        Return String.Concat(first, second)
+    End Function
+End Class
+
+Partial Class StreamInvoker
+    Friend Shared Function OrderGroup(ByVal value As Object) As Boolean
+        Return Not Object.ReferenceEquals(value, Nothing)
+    End Function
+    Friend Shared Sub NavigateReference(ByVal text As String)
+        System.Windows.Forms.Clipboard.SetText(text)
+    End Sub
+End Class
+
+Partial Friend Class BuilderHelper
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
+        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class WindowScope
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
+End Class
+
+Partial Friend Class TemplateConverter
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
+        Return Strings.Len(Conversions.ToString(text))
+    End Function
+End Class
+
+Partial Class DiskSettings
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class ContextCollection
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class DeviceStream
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String, ByVal third As String, ByVal fourth As String) As String
+        Return String.Concat(first, second, third, fourth)
+    End Function
+End Class
+
+Partial Class ActionList
+    Friend Shared Function NavigateCondition() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Partial Friend Class EmulatorConverter
+    Friend Shared Function NavigateCondition() As List(Of Object)
+        Return New List(Of Object)()
+    End Function
+End Class
+
+Partial Class AddinInvoker
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ActionSet
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class PaneLoader
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Class MemoryManager
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class OutlineScope
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Friend Class DatabaseToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+    Friend Shared Function NavigateReference() As System.Windows.Forms.PictureBox
+        Return New System.Windows.Forms.PictureBox()
+    End Function
+End Class
+
+Partial Friend Class DirectoryManager
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class DialogType
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Class MenuAttribute
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Friend Class ViewStream
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class TextFileInfo
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class XmlFileHelper
+    Friend Shared Function NavigateCondition(ByVal text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Friend Class ConditionScope
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal length As Integer) As String
+        Return Strings.Right(text, length)
+    End Function
+End Class
+
+Partial Friend Class VectorOptions
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal find As String, ByVal replacement As String, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Strings.Replace(text, find, replacement, start, count, compare)
+    End Function
+End Class
+
+Partial Class DeviceService
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class EditorLoader
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Friend Class SolutionEditor
+    Friend Shared Function NavigateCondition(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.UBound(items, rank)
+    End Function
+End Class
+
+Partial Friend Class RegistryCollection
+    Friend Shared Function NavigateCondition(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(items, rank)
+    End Function
+End Class
+
+Partial Class ActivityInfo
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class EditorInfo
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class AddinConverter
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Class FileDesigner
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class DialogDictionary
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class StreamSettings
+    Friend Shared Function NavigateCondition(ByVal value As Double) As Double
+        Return Math.Truncate(value)
+    End Function
+End Class
+
+Partial Friend Class RegistrySettings
+    Friend Shared Function NavigateCondition(ByVal value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Partial Friend Class SolutionProvider
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal index As Integer) As Char
+        Return text.Chars(index)
+    End Function
+End Class
+
+Partial Friend Class ViewList
+    Friend Shared Function NavigateCondition(ByVal value As Char) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class PartitionSerializer
+    Friend Shared Function NavigateCondition(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+End Class
+
+Partial Friend Class RegistryDesigner
+    Friend Shared Function NavigateCondition() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
+Partial Friend Class PluginTable
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeSet
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Partial Class MenuItemToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DeviceFactory
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class ContextToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Friend Class GroupList
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Friend Class DeploymentList
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Friend Class StoreConverter
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+    Friend Shared Function NavigateReference() As System.Windows.Forms.TextBox
+        Return New System.Windows.Forms.TextBox()
+    End Function
+End Class
+
+Partial Friend Class ViewAttribute
+    Friend Shared Sub NavigateCondition(ByVal list As System.Collections.IList, ByVal item As Object)
+        list.Add(item)
+    End Sub
+    Friend Shared Function GetListBox(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+    Friend Shared Function NavigateReference(ByVal value As Object) As Double
+        Return Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class PageConverter
+    Friend Shared Function NavigateCondition() As List(Of ReferenceDictionary)
+        Return New List(Of ReferenceDictionary)()
+    End Function
+End Class
+
+Partial Friend Class StoreAttribute
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+    Friend Shared Function NavigateReference(ByVal text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
+Partial Friend Class NetworkQueue
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Friend Class TemplateScope
+    Friend Shared Function NavigateCondition() As List(Of FunctionSet)
+        Return New List(Of FunctionSet)()
+    End Function
+End Class
+
+Partial Friend Class DirectoryList
+    Friend Shared Sub NavigateCondition(ByRef value As Date, ByVal year As Integer, ByVal month As Integer, ByVal day As Integer)
+        value = New Date(year, month, day)
+    End Sub
+End Class
+
+Partial Class DockingPaneConverter
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Friend Class ToolbarInvoker
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class ConfigType
+    Friend Shared Function NavigateCondition(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean()) As Object
+        Return NewLateBinding.LateGet(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack)
+    End Function
+End Class
+
+Partial Friend Class FunctionScope
+    Friend Shared Function NavigateCondition(ByVal text As Object) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
+    Friend Shared Function NavigateReference(ByVal y As Double, ByVal x As Double) As Double
+        Return Math.Atan2(y, x)
+    End Function
+End Class
+
+Partial Class LineInfo
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class DatabaseTable
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal find As String, ByVal compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
+    End Function
+End Class
+
+Partial Class EditorDesigner
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.Label
+        Return New System.Windows.Forms.Label()
+    End Function
+End Class
+
+Partial Friend Class PluginSet
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.GroupBox
+        Return New System.Windows.Forms.GroupBox()
+    End Function
+End Class
+
+Partial Friend Class ViewSet
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.Button
+        Return New System.Windows.Forms.Button()
+    End Function
+End Class
+
+Partial Friend Class ServerService
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.LinkLabel
+        Return New System.Windows.Forms.LinkLabel()
+    End Function
+End Class
+
+Partial Friend Class TextFileLayout
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.TextBox
+        Return New System.Windows.Forms.TextBox()
+    End Function
+End Class
+
+Partial Class ConditionType
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.PictureBox
+        Return New System.Windows.Forms.PictureBox()
+    End Function
+End Class
+
+Partial Class MenuContext
+    Friend Shared Sub NavigateCondition(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.BeginInit()
+    End Sub
+End Class
+
+Partial Friend Class ProjectStack
+    Friend Shared Sub NavigateCondition(ByVal component As System.ComponentModel.ISupportInitialize)
+        component.EndInit()
+    End Sub
+End Class
+
+Partial Class DockingPaneScope
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal performLayout As Boolean)
+        control.ResumeLayout(performLayout)
+    End Sub
+End Class
+
+Partial Friend Class TextFileProvider
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control)
+        control.PerformLayout()
+    End Sub
+End Class
+
+Partial Class DeviceResolver
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Friend Class TemplateAttribute
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class StreamEventArgs
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Class MenuScope
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class WindowSettings
+    Friend Shared Sub NavigateCondition(ByVal button As System.Windows.Forms.ButtonBase, ByVal value As Boolean)
+        button.UseVisualStyleBackColor = value
+    End Sub
+End Class
+
+Partial Friend Class ProjectSet
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Friend Class View
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.TextBoxBase, ByVal value As Boolean)
+        box.Multiline = value
+    End Sub
+End Class
+
+Partial Class ClientStack
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.TextBox, ByVal value As System.Windows.Forms.ScrollBars)
+        box.ScrollBars = value
+    End Sub
+End Class
+
+Partial Class ConnectionQueue
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Friend Class SolutionSerializer
+    Friend Shared Sub NavigateCondition(ByRef size As System.Drawing.SizeF, ByVal width As Single, ByVal height As Single)
+        size = New System.Drawing.SizeF(width, height)
+    End Sub
+End Class
+
+Partial Friend Class TemplateManager
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.ContainerControl, ByVal size As System.Drawing.SizeF)
+        control.AutoScaleDimensions = size
+    End Sub
+End Class
+
+Partial Friend Class AspectStream
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MaximizeBox = value
+    End Sub
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Structure MenuItemDictionary
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal position As System.Windows.Forms.FormStartPosition)
+        form.StartPosition = position
+    End Sub
+End Structure
+
+Partial Friend Class MenuDesigner
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.Image = image
+    End Sub
+End Class
+
+Partial Class LineHelper
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.InitialImage = image
+    End Sub
+End Class
+
+Partial Friend Class NodeEventArgs
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Floor(value)
+    End Function
+End Class
+
+Partial Friend Class DomainHelper
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Floor(value)
+    End Function
+End Class
+
+Partial Friend Class PackageHelper
+    Friend Shared Function NavigateReference(ByVal code As Integer) As Char
+        Return Strings.ChrW(code)
+    End Function
+End Class
+
+Partial Friend Class OutlineHelper
+    Friend Shared Function NavigateReference(ByVal value As Double) As Double
+        Return Math.Atan(value)
+    End Function
+End Class
+
+Partial Friend Class ActivatorList
+    Friend Shared Function NavigateReference(ByVal value As Double) As Decimal
+        Return Convert.ToDecimal(value)
+    End Function
+End Class
+
+Partial Friend Class RegistryDictionary
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form)
+        form.Dispose()
+    End Sub
+End Class
+
+Partial Friend Class AspectSettings
+    Friend Shared Sub NavigateCondition(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Maximum = value
+    End Sub
+End Class
+
+Partial Friend Class DriveResolver
+    Friend Shared Sub NavigateCondition(ByVal bar As System.Windows.Forms.ProgressBar, ByVal value As Integer)
+        bar.Minimum = value
+    End Sub
+End Class
+
+Partial Friend Class CommandProvider
+    Friend Shared Sub NavigateCondition()
+        ProjectData.ClearProjectError()
+    End Sub
+End Class
+
+Partial Friend Class DomainAttribute
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As List(Of T)
+        Return list.FindAll(match)
+    End Function
+End Class
+
+Partial Friend Class XmlFileSettings
+    Friend Shared Function NavigateReference(ByVal text As String) As Integer
+        Return Conversions.ToInteger(text)
+    End Function
+End Class
+
+Partial Friend Class AspectHelper
+    Friend Shared Function NavigateReference() As List(Of Double)
+        Return New List(Of Double)()
+    End Function
+End Class
+
+Partial Friend Class MenuManager
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class LineLayout
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Friend Class Drive
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Class StreamToken
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
+        list(index) = item
+    End Sub
+End Class
+
+Partial Friend Class DomainSite
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal replacement As String, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Strings.Replace(text, find, replacement, start, count, compare)
+    End Function
+End Class
+
+Partial Friend Class SolutionDesigner
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Friend Class AssistantInvoker
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ConfigEditor
+    Friend Shared Function NavigateReference(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+End Class
+
+Partial Friend Class FunctionTable
+    Friend Shared Function NavigateReference(ByVal text As String) As Char
+        Return Conversions.ToChar(text)
+    End Function
+End Class
+
+Partial Friend Class ClientConverter
+    Friend Shared Function NavigateReference(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Friend Class TextFileAttribute
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class MenuSite
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Operators.CompareObjectLess(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class TreeNodeContext
+    Friend Shared Function NavigateReference(ByVal items As Array, ByVal rank As Integer) As Integer
+        Return Information.LBound(items, rank)
+    End Function
+End Class
+
+Partial Friend Class PluginContext
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class QueueTable
+    Friend Shared Function NavigateReference(ByVal value As Double) As Integer
+        Return Math.Sign(value)
+    End Function
+End Class
+
+Partial Class NodeContext
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As Char) As Integer
+        Return text.IndexOf(value)
+    End Function
+End Class
+
+Partial Friend Class RegistryConverter
+    Friend Shared Sub NavigateReference(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
+        items(key) = value
+    End Sub
+End Class
+
+Partial Friend Class MenuLoader
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ImageOptions
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class VectorFactory
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal style As System.Globalization.DateTimeStyles, ByRef result As Date) As Boolean
+        Return Date.TryParseExact(text, format, provider, style, result)
+    End Function
+End Class
+
+Partial Friend Class DeploymentSettings
+    Friend Shared Function NavigateReference(ByVal input As String, ByVal pattern As String, ByVal options As System.Text.RegularExpressions.RegexOptions) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(input, pattern, options)
+    End Function
+End Class
+
+Partial Friend Class DeviceEventArgs
+    Friend Shared Sub NavigateReference(ByVal element As System.Xml.XmlElement, ByVal name As String, ByVal value As String)
+        element.SetAttribute(name, value)
+    End Sub
+End Class
+
+Partial Friend Class ResourceConverter
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal replacement As String) As String
+        Return Strings.Replace(text, find, replacement)
+    End Function
+End Class
+
+Partial Friend Class LineEditor
+    Friend Shared Function NavigateReference() As String
+        Return Environment.NewLine
+    End Function
+End Class
+
+Partial Friend Class ConditionSite
+    Friend Shared Function NavigateReference(ByVal box As System.Windows.Forms.CheckBox) As Boolean
+        Return box.Checked
+    End Function
+End Class
+
+Partial Friend Class BookmarkAttribute
+    Friend Shared Function NavigateReference() As System.Windows.Forms.LinkLabel
+        Return New System.Windows.Forms.LinkLabel()
+    End Function
+End Class
+
+Partial Friend Class ToolboxSettings
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.Image = image
+    End Sub
+End Class
+
+Partial Friend Class ComponentResolver
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
+        box.InitialImage = image
+    End Sub
+End Class
+
+Partial Friend Class ActivatorSettings
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.PictureBox, ByVal mode As System.Windows.Forms.PictureBoxSizeMode)
+        box.SizeMode = mode
+    End Sub
+End Class
+
+Partial Friend Class DriveQueue
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal index As Integer)
+        control.TabIndex = index
+    End Sub
+End Class
+
+Partial Friend Class IconStream
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.TextBoxBase, ByVal value As Boolean)
+        box.Multiline = value
+    End Sub
+End Class
+
+Partial Friend Class DirectorySite
+    Friend Shared Sub NavigateReference(ByVal box As System.Windows.Forms.TextBox, ByVal value As System.Windows.Forms.ScrollBars)
+        box.ScrollBars = value
+    End Sub
+End Class
+
+Partial Friend Class EmulatorOptions
+    Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Module WindowEditor
+    Friend Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Module
+
+Partial Friend Class BookmarkList
+    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
+        Return Object.ReferenceEquals(left, right)
+    End Function
+End Class
+
+Partial Friend Class BookmarkSettings
+    Friend Shared Function NavigateReference(ByVal parent As System.Xml.XmlNode, ByVal child As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return parent.AppendChild(child)
+    End Function
+End Class
+
+Partial Friend Class AddinOptions
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument, ByVal name As String, ByVal namespaceUri As String) As System.Xml.XmlElement
+        Return document.CreateElement(name, namespaceUri)
+    End Function
+End Class
+
+Partial Friend Class ContextAttribute
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument, ByVal target As String, ByVal data As String) As System.Xml.XmlProcessingInstruction
+        Return document.CreateProcessingInstruction(target, data)
+    End Function
+End Class
+
+Partial Friend Class ToolbarType
+    Friend Shared Function NavigateReference() As System.Xml.XmlDocument
+        Return New System.Xml.XmlDocument()
+    End Function
+End Class
+
+Partial Friend Class DeviceStack
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal separators As Char(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Friend Class EmulatorTable
+    Friend Shared Function NavigateReference(ByVal fileName As String) As System.Diagnostics.Process
+        Return System.Diagnostics.Process.Start(fileName)
+    End Function
+End Class
+
+Partial Friend Class PartitionSettings
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Friend Class PathCollection
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As Boolean
+        Return items.ContainsKey(key)
+    End Function
+End Class
+
+Partial Friend Class ServerEditor
+    Friend Shared Function NavigateReference() As String
+        Return Environment.MachineName
+    End Function
+End Class
+
+Partial Friend Class ViewConverter
+    Friend Shared Function NavigateReference(ByVal value As Date, ByVal format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Partial Friend Class PcitureConverter
+    Friend Shared Sub NavigateReference()
+        System.Windows.Forms.Clipboard.Clear()
+    End Sub
+End Class
+
+Partial Class ProcessLoader
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
+End Class
+
+Partial Friend Class ActivityAttribute
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Partial Friend Class DirectoryStream
+    Friend Shared Sub NavigateReference(ByVal path As String)
+        System.IO.File.Delete(path)
+    End Sub
+End Class
+
+Partial Friend Class ConditionDesigner
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As System.Drawing.Point
+        Return control.Location
+    End Function
+End Class
+
+Partial Friend Class DiskConverter
+    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
+        Return form.ShowDialog(owner)
+    End Function
+End Class
+
+Partial Friend Class FunctionInvoker
+    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return form.DialogResult
+    End Function
+End Class
+
+Partial Class ProcessLayout
+    Friend Shared Function NavigateReference() As System.Reflection.Assembly
+        Return System.Reflection.Assembly.GetExecutingAssembly()
+    End Function
+End Class
+
+Partial Friend Class TemplateSet
+    Friend Shared Function NavigateReference(ByVal asm As System.Reflection.Assembly) As String
+        Return asm.Location
+    End Function
+End Class
+
+Partial Friend Class TemplateProvider
+    Friend Shared Function NavigateReference(ByVal path As String) As System.IO.FileInfo
+        Return New System.IO.FileInfo(path)
+    End Function
+End Class
+
+Partial Friend Class TemplateList
+    Friend Shared Function NavigateReference(ByVal file As System.IO.FileInfo) As String
+        Return file.DirectoryName
+    End Function
+End Class
+
+Partial Friend Class ResourceFactory
+    Friend Shared Sub NavigateReference(ByVal parent As System.Windows.Forms.Control, ByVal url As String, ByVal navigator As System.Windows.Forms.HelpNavigator, ByVal parameter As Object)
+        System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
+    End Sub
+End Class
+
+Partial Class GroupSite
+    Friend Shared Function NavigateCondition(ByVal text As String) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text)
+    End Function
+End Class
+
+Partial Friend Class ConnectionDesigner
+    Friend Shared Sub NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        items(key) = value
+    End Sub
+End Class
+
+Partial Friend Class LineService
+    Friend Shared Sub NavigateReference(ByVal item As IDisposable)
+        item.Dispose()
+    End Sub
+End Class
+
+Partial Friend Class StubSettings
+    Friend Shared Function NavigateCondition(ByVal angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+    Friend Shared Function NavigateReference(ByVal value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Friend Class FormEventArgs
+    Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
+        Return Decimal.Subtract(left, right)
+    End Function
+End Class
+
+Partial Class PackageConverter
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal item As T)
+        list.Insert(index, item)
+    End Sub
+End Class
+
+Partial Friend Class ToolboxResolver
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class ConditionInfo
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Class ConfigHelper
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class AddinDictionary
+    Friend Shared Function NavigateCondition(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Class EditorOptions
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.IEnumerable) As System.Collections.IEnumerator
+        Return items.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class PluginCollection
+    Friend Shared Function NavigateCondition(ByVal enumerator As System.Collections.IEnumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class LineManager
+    Friend Shared Function NavigateCondition(ByVal enumerator As System.Collections.IEnumerator) As Object
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class ProjectToken
+    Friend Shared Function NavigateCondition() As Dictionary(Of Integer, Object())
+        Return New Dictionary(Of Integer, Object())()
+    End Function
+End Class
+
+Partial Friend Class OptionsConverter
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class PcitureInfo
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.MultiplyObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class TemplateTable
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.DivideObject(left, right)
+    End Function
+End Class
+
+Partial Class LineDictionary
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Decimal
+        Return Conversions.ToDecimal(value)
+    End Function
+End Class
+
+Partial Class AspectSerializer
+    Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Integer
+        Return Decimal.Compare(left, right)
+    End Function
+End Class
+
+Partial Friend Class FunctionOptions
+    Friend Shared Sub NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
+        items(key) = value
+    End Sub
+End Class
+
+Partial Friend Class PageSet
+    Friend Shared Function NavigateReference() As Dictionary(Of String, Object)
+        Return New Dictionary(Of String, Object)()
+    End Function
+End Class
+
+Partial Class ClientEventArgs
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class OutlineEditor
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T) As Boolean
+        Return list.Contains(item)
+    End Function
+End Class
+
+Partial Friend Class DeviceList
+    Friend Shared Function NavigateReference(ByVal value As Char) As Boolean
+        Return Char.IsLetter(value)
+    End Function
+End Class
+
+Partial Class DialogAttribute
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Integer
+        Return Strings.InStr(text, value)
+    End Function
+End Class
+
+Partial Friend Class IconScope
+    Friend Shared Function NavigateReference(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
+Partial Friend Class PluginStack
+    Friend Shared Function NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class PcitureTable
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DiskInvoker
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal separators As String(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Friend Class PageSite
+    Friend Shared Function NavigateReference() As List(Of ActivityDesigner)
+        Return New List(Of ActivityDesigner)()
+    End Function
+End Class
+
+Partial Friend Class SymbolStream
+    Friend Shared Function NavigateReference(ByVal value As Object) As Object
+        Return Operators.NotObject(value)
+    End Function
+End Class
+
+Partial Class FileCollection
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
     End Function
 End Class

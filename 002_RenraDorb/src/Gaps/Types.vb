@@ -9,7 +9,10 @@ Partial Public Class ReferenceSet
 End Class
 
 Partial Public Class ReferenceDictionary
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: a reference line, with the members its call sites read.
+    Public r As Teigha.DatabaseServices.ObjectId
+    Public pathHeader As New AspectContext
+    Public uriLength As New AspectContext
 End Class
 
 Partial Public Class ClientToken
@@ -17,11 +20,13 @@ Partial Public Class ClientToken
 End Class
 
 Partial Public Class DiskService
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: an item ToolboxEditor sorts by pathHeader.
+    Public pathHeader As Object
 End Class
 
 Partial Public Class ResourceSite
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: an item DatabaseDictionary sorts by pathPosition.
+    Public pathPosition As Object
 End Class
 
 Partial Public Class OutlineSettings
@@ -32,14 +37,78 @@ Partial Public Class OutlineSettings
     Public Property NavigateReference As Object = New List(Of ConfigStream)
     Public ModelComponent As New List(Of ConfigStream)
     Public ax As Double
+    Public az As String
 End Class
 
 Partial Public Class ActivityDesigner
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    ' Declared nowhere in the part: a picked element, with the members its call sites read.
+    Public pathPosition As List(Of ConfigStream)
+    Public ak As Object
 End Class
 
 Partial Public Class MethodQueue
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    Inherits System.Windows.Forms.Form
+    ' Declared nowhere in the part: the numbering options the global module reads. Its two flags are
+    ' fields; its controls are held by no file, so reading one throws.
+    Public zi As Boolean
+    Public zj As Boolean
+
+    Public Function HideTreeNode() As System.Windows.Forms.ComboBox
+        Throw New NotSupportedException("MethodQueue.HideTreeNode")
+    End Function
+
+    Public Function DetachCommand() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.DetachCommand")
+    End Function
+
+    Public Function BatchBuildPlugin() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.BatchBuildPlugin")
+    End Function
+
+    Public Function AllocateMenu() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("MethodQueue.AllocateMenu")
+    End Function
+
+    Public Function ClearConnection() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.ClearConnection")
+    End Function
+
+    Public Function JoinAction() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.JoinAction")
+    End Function
+
+    Public Function RemoveProject() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.RemoveProject")
+    End Function
+
+    Public Function UpdateQueue() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.UpdateQueue")
+    End Function
+
+    Public Function CloneQueue() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.CloneQueue")
+    End Function
+
+    Public Function PrintDatabase() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("MethodQueue.PrintDatabase")
+    End Function
+End Class
+
+
+Partial Friend Class EmulatorInfo
+    Inherits System.Windows.Forms.Form
+    ' The report window the global module opens after numbering; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("EmulatorInfo")
+    End Sub
+
+    Friend Function RebuildLine() As System.Windows.Forms.Control
+        Throw New NotSupportedException("EmulatorInfo.RebuildLine")
+    End Function
+
+    Friend Function NavigateCondition() As System.Windows.Forms.Control
+        Throw New NotSupportedException("EmulatorInfo.NavigateCondition")
+    End Function
 End Class
 
 Partial Public Class PcitureTable
@@ -70,7 +139,29 @@ Partial Public Class ControlService
 End Class
 
 Partial Public Class BuilderLoader
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    Inherits System.Windows.Forms.Form
+    ' The area dialog StreamAttribute opens (BuilderTable's twin); declared in no part, so it cannot be built.
+    Friend ja As SelectionSet
+    Friend jd As List(Of Integer)
+    Friend je As Boolean
+    Friend iz As Boolean
+    Friend iy As Double
+
+    Public Sub New()
+        Throw New NotSupportedException("BuilderLoader")
+    End Sub
+
+    Friend Function NavigateCondition() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("BuilderLoader.NavigateCondition")
+    End Function
+End Class
+
+Partial Friend Class StubEditor
+    Inherits System.Windows.Forms.Form
+    ' The dialog StreamAttribute opens before its area command; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("StubEditor")
+    End Sub
 End Class
 
 Partial Friend Class StoreStack
@@ -113,5 +204,29 @@ Partial Friend Class PaneDesigner
 
     Friend Function OrderFile() As System.Windows.Forms.TextBox
         Throw New NotSupportedException("PaneDesigner.OrderFile")
+    End Function
+
+    Friend Function NavigateReference() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("PaneDesigner.NavigateReference")
+    End Function
+End Class
+
+Partial Friend Class ConfigHelper
+    Inherits System.Windows.Forms.Form
+    ' The login dialog of the online activation; declared in no part, so it cannot be built.
+    Public Sub New()
+        Throw New NotSupportedException("ConfigHelper")
+    End Sub
+
+    Friend Function LoadNetwork() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("ConfigHelper.LoadNetwork")
+    End Function
+
+    Friend Function OrderFile() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("ConfigHelper.OrderFile")
+    End Function
+
+    Friend Function ReduceSelection() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("ConfigHelper.ReduceSelection")
     End Function
 End Class
