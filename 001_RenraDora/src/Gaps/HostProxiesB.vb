@@ -153,8 +153,8 @@ Partial Class MemoryQueue
 End Class
 
 Partial Class ContextDesigner
-    Friend Shared Sub FreeView(obj As DBObject)
-        obj.DowngradeOpen()
+    Friend Shared Sub FreeView(value As IDisposable)
+        value.Dispose()
     End Sub
 End Class
 

@@ -2167,7 +2167,7 @@ End Class
 
 Partial Class MenuItem
     Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Object
-        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectLess(a, b, textCompare)
     End Function
 End Class
 

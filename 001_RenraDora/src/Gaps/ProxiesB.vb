@@ -520,7 +520,7 @@ End Class
 
 Partial Class PaneEditor
     Friend Shared Function FreeView(value As Object) As Boolean
-        Return Information.IsNumeric(value)
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToBoolean(value)
     End Function
 End Class
 

@@ -165,3 +165,111 @@ Partial Class AssistantOptions
         form.Close()
     End Sub
 End Class
+
+Partial Class OptionsStream
+    Friend Shared Function FreeView() As Circle
+        Return New Circle()
+    End Function
+End Class
+
+Friend NotInheritable Class EmulatorQueue
+    Friend Shared Sub FreeView(circle As Circle, center As Point3d)
+        circle.Center = center
+    End Sub
+End Class
+
+Partial Class ServerOptions
+    Friend Shared Sub FreeView(circle As Circle, radius As Double)
+        circle.Radius = radius
+    End Sub
+End Class
+
+Partial Class DialogType
+    Friend Shared Sub FreeView(text As DBText, value As String)
+        text.TextString = value
+    End Sub
+End Class
+
+Partial Class MethodDictionary
+    Friend Shared Function FreeView(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class PackageTable
+    Friend Shared Function FreeView(text As String, find As String, replacement As String) As String
+        Return Strings.Replace(text, find, replacement)
+    End Function
+End Class
+
+Partial Class ProjectService
+    Friend Shared Function FreeView(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class AssemblyAttribute
+    Friend Shared Function FreeView(Of T)(list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Class BuilderDictionary
+    Friend Shared Function FreeView() As List(Of String)
+        Return New List(Of String)()
+    End Function
+End Class
+
+Partial Class TreeNodeDesigner
+    Friend Shared Function FreeView(c As Char) As Boolean
+        Return Char.IsDigit(c)
+    End Function
+End Class
+
+Partial Class DialogTable
+    Friend Shared Function FreeView(value As String) As Double
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(value)
+    End Function
+End Class
+
+Partial Class GroupStack
+    Friend Shared Function FreeView(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class VectorStream
+    Friend Shared Function FreeView(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectLess(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class ToolboxManager
+    Friend Shared Function FreeView(a As Object, b As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.AndObject(a, b)
+    End Function
+End Class
+
+Partial Class EditorStack
+    Friend Shared Sub FreeView(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Partial Class ControlList
+    Friend Shared Sub FreeView(Of T)(list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Class ToolboxLoader
+    Friend Shared Function FreeView(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class Registry
+    Friend Shared Function FreeView(value As Integer) As String
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    End Function
+End Class

@@ -57,6 +57,24 @@ Public Structure AssemblyScope
             windowCollection = value
         End Set
     End Property
+    ''' <summary>logSet under the other build's name.</summary>
+    Public Property idList As Double
+        Get
+            Return logSet
+        End Get
+        Set(ByVal value As Double)
+            logSet = value
+        End Set
+    End Property
+    ''' <summary>outputID under the other build's name.</summary>
+    Public Property logHeader As Double
+        Get
+            Return outputID
+        End Get
+        Set(ByVal value As Double)
+            outputID = value
+        End Set
+    End Property
 End Structure
 
 ''' <summary>An element of the arrays BookmarkContext hands on.</summary>
