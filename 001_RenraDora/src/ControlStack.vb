@@ -130,7 +130,8 @@ Public Class ControlStack
             Dim numCelCnt As Int64 = numCol * numRow
             Dim numCnt As Int64 = 0
             Dim cadFile As String = CStr(ContextDictionary.fp(9))
-            Dim fileCheck As Boolean = ReferenceSerializer.FreeView(cadFile, False)
+            ' Block check (blockName, doCreate): ReferenceSerializer declares it as DetachTreeNode; its FreeView(Object, Boolean) reads point lists.
+            Dim fileCheck As Boolean = ReferenceSerializer.DetachTreeNode(cadFile, False)
             Dim rc As DialogResult = MessageBox.Show(NodeEventArgs.FreeView(38631) & ComponentInvoker.uriDisposed & NodeEventArgs.FreeView(38196) & numCelCnt & NodeEventArgs.FreeView(38229), "Grid Scale Factor", _
                                             MessageBoxButtons.OK, MessageBoxIcon.Information)
 

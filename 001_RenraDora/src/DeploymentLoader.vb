@@ -10,7 +10,7 @@ Module DeploymentLoader
     ''' vertices, then applies the start rules and numbers the vertices. It then writes the numbers
     ''' into blocks, can work out areas and lengths, and ends with a summary pane.
     ''' </summary>
-    Friend Sub FreeView(ByVal helper As DatabaseHelper)
+    Friend Sub FreeView(ByVal helper As SymbolService)
         Dim bookmarkLists As List(Of MethodProvider)
         Dim designers As List(Of StubTable)
         Dim queueItems As List(Of AssemblyScope)
@@ -312,7 +312,7 @@ Module DeploymentLoader
                     message = DomainSettings.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(OutlineProvider.FreeView(OutlineProvider.FreeView(OutlineProvider.FreeView(OutlineProvider.FreeView(OutlineProvider.FreeView(numberText, StubList.FreeView(lengthValue)), NodeEventArgs.FreeView(13956)), NodeEventArgs.FreeView(13969)), NodeEventArgs.FreeView(13961)), NodeEventArgs.FreeView(13964)), ComponentInvoker.uriDisposed), message))
                 End If
                 For childIndex As Integer = PackageScope.FreeView(123108) To ProjectTable.FreeView(ContextEditor.FreeView(designers, designerIndex).FreeView()) - PackageScope.FreeView(123112) Step PackageScope.FreeView(123204)
-                    DeploymentAttribute.FreeView(CType(ContextEditor.FreeView(ContextEditor.FreeView(designers, designerIndex).FreeView(), childIndex).uriDisposed, ObjectId), rowKeys, rowValues)
+                    DeploymentAttribute.FreeView(CType(ContextEditor.FreeView(ContextEditor.FreeView(designers, designerIndex).Children, childIndex).uriDisposed, ObjectId), rowKeys, rowValues)
                     If PluginTable.FreeView(ClientEditor.FreeView(rowValues, PackageScope.FreeView(123116)), "", PackageScope.FreeView(123120) <> 0) Then
                         If PluginTable.FreeView(ClientEditor.FreeView(rowValues, PackageScope.FreeView(123124)), PackageScope.FreeView(123128), PackageScope.FreeView(123132) <> 0) Then
                             message = DomainSettings.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(SymbolStack.FreeView(message, ClientEditor.FreeView(rowValues, PackageScope.FreeView(123136))), NodeEventArgs.FreeView(10602)), DomainSettings.FreeView(ClientEditor.FreeView(rowValues, PackageScope.FreeView(123140)))), NodeEventArgs.FreeView(13956)), ChrW(PackageScope.FreeView(123144))), NodeEventArgs.FreeView(13961)), NodeEventArgs.FreeView(13964)))
@@ -532,7 +532,7 @@ Module DeploymentLoader
                 ' level is ByRef and only ever grows. After the call it counts every descent made
                 ' beneath this call, not the current depth.
                 level = level + PackageScope.FreeView(123516)
-                FreeView(designer.FreeView(), bookmarkLists, queueItems, message, counter, totalCount, answer, level, modeName)
+                FreeView(designer.Children, bookmarkLists, queueItems, message, counter, totalCount, answer, level, modeName)
             End If
             FreeView(layerIds, PackageScope.FreeView(123520), bookmarkLists, queueItems, message, totalCount, counter, modeName)
         Next
@@ -880,7 +880,7 @@ Module DeploymentLoader
                         ' Children get the same mode, and the recursion stops at designers without
                         ' children.
                         If ProjectTable.FreeView(designer.FreeView()) > PackageScope.FreeView(124952) Then
-                            designer.FreeView(FreeView(designer.FreeView(), mode))
+                            designer.FreeView(FreeView(designer.Children, mode))
                         End If
                     End If
                 Else
@@ -1190,7 +1190,7 @@ Module DeploymentLoader
             Next
 
             If ProjectTable.FreeView(designer.FreeView()) > PackageScope.FreeView(125676) Then
-                children = designer.FreeView()
+                children = designer.Children
                 FreeView(children, position, message, total, counter, queueItems, fixedNumbers, byLayout, nextNumber, nextLetter)
                 ' The child list is passed ByRef and may be replaced by the recursive call, so it
                 ' is set back on the designer afterwards.

@@ -1,12 +1,14 @@
 ' Types that the files of another build (and the forms nothing opens) use and no file declares.
 
-''' <summary>Settings handed to DeploymentLoader.FreeView.</summary>
-Public Class DatabaseHelper
-End Class
-
-''' <summary>The other build's summary pane.</summary>
+''' <summary>The other build's summary pane: this build's report window (RegistryType) under the other build's member names.</summary>
 Public Class DockingPaneList
-    Inherits System.Windows.Forms.Form
+    Inherits RegistryType
+    Public Function ResolveComponent() As System.Windows.Forms.TextBox
+        Return UncheckView()
+    End Function
+    Public Function FreeView() As System.Windows.Forms.Label
+        Return ReduceProject()
+    End Function
 End Class
 
 ''' <summary>The other build's confirmation window.</summary>

@@ -121,6 +121,12 @@ Partial Class SolutionSettings
     Friend Shared Function FreeView() As List(Of String)
         Return ImageAttribute.ReduceProject()
     End Function
+    Friend Shared Sub FreeView(name As String, ids As List(Of ObjectId))
+        ImageAttribute.ReduceProject(name, ids)
+    End Sub
+    Friend Shared Sub FreeView(name As String, ids As List(Of ObjectId), id As ObjectId)
+        ImageAttribute.ReduceProject(name, ids, id)
+    End Sub
 End Class
 
 Partial Class EditorFactory
@@ -152,6 +158,9 @@ Partial Class OutlineStream
             Return VectorSettings.aj
         End Get
     End Property
+    Friend Shared Sub FreeView(maxX As Double, minX As Double, maxY As Double, minY As Double)
+        VectorSettings.ReduceProject(maxX, minX, maxY, minY)
+    End Sub
 End Class
 
 Partial Class FormProvider
@@ -272,4 +281,181 @@ Partial Class Registry
     Friend Shared Function FreeView(value As Integer) As String
         Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
     End Function
+End Class
+
+Friend NotInheritable Class ConnectionInvoker
+    Friend Shared Function FreeView(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class FormOptions
+    Friend Shared Function FreeView() As Point3dCollection
+        Return New Point3dCollection()
+    End Function
+End Class
+
+Partial Class GroupProvider
+    Friend Shared Function FreeView(box As System.Windows.Forms.ComboBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Class Control
+    Friend Shared Function FreeView(value As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.NotObject(value)
+    End Function
+End Class
+
+Partial Class TreeNodeContext
+    Friend Shared Function FreeView(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class BitmapProvider
+    Friend Shared Function FreeView(a As Object, b As Object, textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(a, b, textCompare)
+    End Function
+End Class
+
+Partial Class AssemblyType
+    Friend Shared Sub FreeView(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Class ConnectionOptions
+    Friend Shared Sub FreeView(form As System.Windows.Forms.Form, text As String)
+        form.Text = text
+    End Sub
+End Class
+
+Partial Class DatabaseSerializer
+    Friend Shared Sub FreeView(form As System.Windows.Forms.Form)
+        form.Show()
+    End Sub
+End Class
+
+Partial Class DockingPaneType
+    Friend Shared Function FreeView(Of T)(list As List(Of T), item As T) As Boolean
+        Return list.Remove(item)
+    End Function
+End Class
+
+Partial Class CommandInvoker
+    Friend Shared Sub FreeView(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+    Friend Shared Sub FreeView(Of T)(list As List(Of T), items As IEnumerable(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
+
+Partial Class ClientHelper
+    Friend Shared Function FreeView(extents As Extents3d) As Point3d
+        Return extents.MinPoint
+    End Function
+End Class
+
+Partial Class ImageDictionary
+    Friend Shared Function FreeView(extents As Extents3d) As Point3d
+        Return extents.MaxPoint
+    End Function
+End Class
+
+Partial Class ClientStack
+    Friend Shared Sub FreeView(entity As Entity)
+        entity.SetDatabaseDefaults()
+    End Sub
+End Class
+
+Partial Class PathHelper
+    Friend Shared Function FreeView(result As PromptResult) As PromptStatus
+        Return result.Status
+    End Function
+End Class
+
+Friend NotInheritable Class StreamHelper
+    Friend Shared Function FreeView(result As PromptPointResult) As Point3d
+        Return result.Value
+    End Function
+End Class
+
+Partial Class PaneList
+    Friend Shared Sub FreeView(entity As Entity)
+        entity.Erase()
+    End Sub
+End Class
+
+Partial Class SymbolEditor
+    Friend Shared Function FreeView(text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
+Partial Class ConditionSettings
+    Friend Shared Function FreeView(text As String) As Integer
+        Return Strings.Len(text)
+    End Function
+End Class
+
+Partial Class PcitureToken
+    Friend Shared Function FreeView(text As String, start As Integer, length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileService
+    Friend Shared Function FreeView(text As String) As String
+        Return text.Trim()
+    End Function
+End Class
+
+Partial Class PcitureLayout
+    Friend Shared Function FreeView(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+End Class
+
+Partial Class ConnectionDesigner
+    Friend Shared Sub FreeView(ids As List(Of ObjectId), count As Integer, points As List(Of AssemblyScope), methods As List(Of MethodProvider), caption As String)
+        OptionsSerializer.ReduceProject(ids, count, points, methods, caption)
+    End Sub
+End Class
+
+Partial Class ConnectionTable
+    Friend Shared Sub DetachTreeNode(ByRef minBound As Double(), ByRef maxBound As Double(), x As Double, y As Double)
+        EditorHelper.OrderBookmark(minBound, maxBound, x, y)
+    End Sub
+End Class
+
+Partial Class IconSet
+    Friend Shared Function FreeView(points As List(Of AssemblyScope), number As Long) As Boolean
+        Return FormInvoker.ReduceProject(points, number)
+    End Function
+    Friend Shared Function FreeView(points As List(Of AssemblyScope), number As Long, level As Integer) As Boolean
+        Return FormInvoker.ReduceProject(points, number, level)
+    End Function
+End Class
+
+Partial Class DiskDictionary
+    Friend Shared Function FreeView(stubs As List(Of StubTable)) As Double
+        Return ActionCollection.ReduceProject(stubs)
+    End Function
+    Friend Shared Function DetachTreeNode(stubs As List(Of StubTable)) As Double
+        Return ActionCollection.OrderBookmark(stubs)
+    End Function
+End Class
+
+Partial Class [Function]
+    Friend Shared Function FreeView(text As String, find As String, compare As CompareMethod) As Integer
+        Return Strings.InStr(text, find, compare)
+    End Function
+End Class
+
+Friend NotInheritable Class PcitureType
+    Friend Shared Sub FreeView(owner As System.Windows.Forms.Form, ids As List(Of ObjectId))
+        DriveContext.ReduceProject(owner, ids)
+    End Sub
 End Class

@@ -94,6 +94,9 @@ Partial Public Class StubTable
     Friend Sub FreeView(ByVal value As List(Of AssemblyScope))
         Points = value
     End Sub
+    Friend Sub FreeView(ByVal value As List(Of StubTable))
+        Children = value
+    End Sub
     Friend Property uriDisposed As Object
         Get
             Return lockInitialized
@@ -171,5 +174,54 @@ End Class
 Partial Class FormDesigner
     Friend Shared Function Insert(ByVal flag As Boolean) As Boolean
         Return DiskCollection.EnableBookmark(flag)
+    End Function
+End Class
+
+' The other build's names for ContextDictionary members.
+Partial Module ContextDictionary
+    Public Sub ResolveComponent()
+        UncheckView()
+    End Sub
+    Public Sub DeleteLine()
+        CloneMemory()
+    End Sub
+    Friend Function FreeView(ByVal groupName As String) As List(Of MethodProvider)
+        Return ReduceProject(groupName)
+    End Function
+    Public Sub FreeView(ByVal ids As List(Of ObjectId), ByVal id As ObjectId)
+        ReduceProject(ids, id)
+    End Sub
+    Public Property uriAvailable As Integer
+        Get
+            Return timerPosition
+        End Get
+        Set(ByVal value As Integer)
+            timerPosition = value
+        End Set
+    End Property
+End Module
+
+' The other build's names for the settings form's controls.
+Partial Public Class SymbolService
+    Friend Function FreeView() As System.Windows.Forms.ComboBox
+        Return ReduceProject()
+    End Function
+    Friend Function NavigateQueue() As System.Windows.Forms.CheckBox
+        Return ChangeReference()
+    End Function
+End Class
+
+' The other build's names for the drawing settings holder declared in OutlineList.
+Partial Public Class FormContext
+    Friend Property fu As List(Of String)
+        Get
+            Return idList
+        End Get
+        Set(ByVal value As List(Of String))
+            idList = value
+        End Set
+    End Property
+    Friend Function acp(ByVal entityId As ObjectId) As List(Of Object)
+        Return ReadData(entityId)
     End Function
 End Class
