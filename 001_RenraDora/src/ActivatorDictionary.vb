@@ -372,7 +372,7 @@ Partial Public Class ActivatorDictionary
             Dim target As AssemblyScope
             Dim answer As System.Windows.Forms.DialogResult
             Dim direction As Double
-            Dim jig As EditorAttribute
+            Dim jig As BitmapSite
             Dim orderList As List(Of AssemblyScope)
             Dim jigLine As Polyline
             Dim jigStatus As PromptStatus
@@ -476,7 +476,7 @@ Partial Public Class ActivatorDictionary
                     ' ends the loop.
                     Do
                         orderList.Reverse()
-                        jig = New EditorAttribute(jigLine, orderList, lineWidth)
+                        jig = New BitmapSite(jigLine, orderList, lineWidth)
                         jigStatus = jig.HideDatabase()
                         If jigStatus <> PromptStatus.Keyword Then
                             Exit Do
@@ -546,7 +546,7 @@ Partial Public Class ActivatorDictionary
             Dim target As AssemblyScope
             Dim answer As System.Windows.Forms.DialogResult
             Dim pl As Polyline
-            Dim jig As EditorAttribute
+            Dim jig As BitmapSite
             Dim jigStatus As PromptStatus
             For i As Integer = 0 To SymbolSet.FreeView().Count - 1
                 px = SymbolSet.FreeView()(i).uriDisposed
@@ -646,7 +646,7 @@ Partial Public Class ActivatorDictionary
                     End Using
                     Using tr3 As Transaction = db.TransactionManager.StartTransaction()
                         pl = CType(tr3.GetObject(pline.ObjectId, OpenMode.ForRead), Polyline)
-                        jig = New EditorAttribute(pl, SymbolSet.FreeView(), 0)
+                        jig = New BitmapSite(pl, SymbolSet.FreeView(), 0)
                         jigStatus = jig.HideDatabase()
                         tr3.Commit()
                     End Using

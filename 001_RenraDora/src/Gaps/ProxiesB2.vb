@@ -458,4 +458,31 @@ Friend NotInheritable Class PcitureType
     Friend Shared Sub FreeView(owner As System.Windows.Forms.Form, ids As List(Of ObjectId))
         DriveContext.ReduceProject(owner, ids)
     End Sub
+    Friend Shared Sub DetachTreeNode(ids As List(Of ObjectId))
+        Throw New NotSupportedException("PcitureType.DetachTreeNode(ids): it is in no file of this part")
+    End Sub
+End Class
+
+Partial Class ProcessResolver
+    Friend Shared Function FreeView(Of T)(list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class RegistryStack
+    Friend Shared Sub FreeView(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Partial Class WindowProvider
+    Friend Shared Function FreeView(value As Double) As Decimal
+        Return Convert.ToDecimal(value)
+    End Function
+End Class
+
+Partial Class WindowHelper
+    Friend Shared Function FreeView(point As AssemblyScope, lineStart As AssemblyScope, lineEnd As AssemblyScope) As Double
+        Return Line.ReduceProject(point, lineStart, lineEnd)
+    End Function
 End Class

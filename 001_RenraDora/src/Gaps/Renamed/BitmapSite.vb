@@ -15,3 +15,10 @@ Partial Friend Class BitmapSite
     End Property
 
 End Class
+
+Partial Friend Class BitmapSite
+    ''' <summary>The drag, as the other build (its EditorAttribute) calls it.</summary>
+    Friend Function HideDatabase() As Autodesk.AutoCAD.EditorInput.PromptStatus
+        Return UnregisterProject()
+    End Function
+End Class
