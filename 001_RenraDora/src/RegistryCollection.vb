@@ -629,7 +629,7 @@ Partial Public Class RegistryCollection
 
         Me.CloseReference(el, x)
 
-        For Each sp_cond As StubTable In x.FreeView()
+        For Each sp_cond As StubTable In x.Children
             If Me._cancelThread Then
                 Return
             End If
@@ -756,7 +756,7 @@ Partial Public Class RegistryCollection
 
             result = temp
         Else
-            Dim dialogResult1 As DialogResult = SolutionScope.FreeView(New EmulatorTable())
+            Dim dialogResult1 As DialogResult = SolutionScope.FreeView(New ViewCollection())
 
             result = ""
         End If

@@ -2911,7 +2911,7 @@ End Class
 
 Friend NotInheritable Class WindowConverter
     Friend Shared Function ReduceProject(cell As System.Windows.Forms.DataGridViewCell) As Integer
-        Return cell.ColumnIndex
+        Return cell.RowIndex
     End Function
 End Class
 

@@ -195,8 +195,8 @@ Partial Class DiskType
 End Class
 
 Partial Class SolutionSettings
-    Friend Shared Function FreeView(path As String) As Boolean
-        Return System.IO.File.Exists(path)
+    Friend Shared Function FreeView(name As String) As Boolean
+        Return ImageAttribute.ReduceProject(name)
     End Function
 End Class
 
@@ -285,14 +285,14 @@ Partial Module LineOptions
 End Module
 
 Partial Class SelectionStream
-    Friend Shared Sub FreeView(element As System.Xml.Linq.XElement, value As Object)
-        element.SetValue(value)
+    Friend Shared Sub FreeView(attribute As System.Xml.Linq.XAttribute, value As Object)
+        attribute.SetValue(value)
     End Sub
 End Class
 
 Partial Class RegistryAttribute
-    Friend Shared Function FreeView(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
-        Return element.Element(name)
+    Friend Shared Function FreeView(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XAttribute
+        Return element.Attribute(name)
     End Function
 End Class
 
@@ -429,9 +429,9 @@ Partial Class ControlList
 End Class
 
 Partial Class MemoryStack
-    Friend Shared Sub FreeView(text As String)
-        System.Windows.Forms.MessageBox.Show(text)
-    End Sub
+    Friend Shared Function FreeView(text As String) As System.Windows.Forms.DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text)
+    End Function
 End Class
 
 Partial Class ActivityLayout

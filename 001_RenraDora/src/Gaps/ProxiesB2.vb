@@ -437,6 +437,9 @@ Partial Class IconSet
     Friend Shared Function FreeView(points As List(Of AssemblyScope), number As Long, level As Integer) As Boolean
         Return FormInvoker.ReduceProject(points, number, level)
     End Function
+    Friend Shared Function HideDatabase(value As Object) As Boolean
+        Return FormInvoker.UnregisterProject(value)
+    End Function
 End Class
 
 Partial Class DiskDictionary
@@ -484,5 +487,287 @@ End Class
 Partial Class WindowHelper
     Friend Shared Function FreeView(point As AssemblyScope, lineStart As AssemblyScope, lineEnd As AssemblyScope) As Double
         Return Line.ReduceProject(point, lineStart, lineEnd)
+    End Function
+End Class
+
+Partial Class FunctionOptions
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Issuer
+    End Function
+End Class
+
+Partial Class DockingPaneHelper
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Subject
+    End Function
+End Class
+
+Partial Class ProjectResolver
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Class ControlConverter
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Partial Class PathTable
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Class ClientEventArgs
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Partial Class RegistryList
+    Friend Shared Sub FreeView(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class Vector
+    Friend Shared Function FreeView(path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
+End Class
+
+Partial Class ReferenceInfo
+    Friend Shared Function FreeView(certificates As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, index As Integer) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return certificates(index)
+    End Function
+End Class
+
+Partial Class AssemblyTable
+    Friend Shared Function FreeView(box As System.Windows.Forms.ListBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Class EditorList
+    Friend Shared Function FreeView() As Guid
+        Return Guid.NewGuid()
+    End Function
+End Class
+
+Partial Class OptionsAttribute
+    Friend Shared Sub FreeView(dialog As System.Windows.Forms.FileDialog, title As String)
+        dialog.Title = title
+    End Sub
+End Class
+
+Partial Class DirectoryEditor
+    Friend Shared Sub FreeView(dialog As System.Windows.Forms.FileDialog, fileName As String)
+        dialog.FileName = fileName
+    End Sub
+End Class
+
+Partial Class GroupManager
+    Friend Shared Function FreeView(dialog As System.Windows.Forms.CommonDialog) As System.Windows.Forms.DialogResult
+        Return dialog.ShowDialog()
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionTable
+    Friend Shared Function FreeView() As Object
+        Return PcitureTable.ReduceProject()
+    End Function
+End Class
+
+Partial Class ActivitySite
+    Friend Shared Function FreeView(content As Object) As System.Xml.Linq.XDocument
+        Return New System.Xml.Linq.XDocument(content)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileSettings
+    Friend Shared Function FreeView(a As String, b As String) As String
+        Return String.Concat(a, b)
+    End Function
+End Class
+
+Partial Class ProcessList
+    Friend Shared Function FreeView(path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Class AssistantToken
+    Friend Shared Function FreeView(Of T)(list As List(Of T), index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class FormResolver
+    Friend Shared Function FreeView(codepage As Integer) As System.Text.Encoding
+        Return System.Text.Encoding.GetEncoding(codepage)
+    End Function
+End Class
+
+Partial Class DeviceTable
+    Friend Shared Function FreeView(encoding As System.Text.Encoding) As Ionic.Zip.ZipFile
+        Return New Ionic.Zip.ZipFile(encoding)
+    End Function
+End Class
+
+Partial Class DeviceToken
+    Friend Shared Function FreeView() As System.Text.Encoding
+        Return System.Text.Encoding.UTF8
+    End Function
+End Class
+
+Partial Class ConnectionStack
+    Friend Shared Function FreeView(document As System.Xml.Linq.XDocument) As String
+        Return document.ToString()
+    End Function
+End Class
+
+Partial Class MethodSite
+    Friend Shared Function FreeView(encoding As System.Text.Encoding, text As String) As Byte()
+        Return encoding.GetBytes(text)
+    End Function
+End Class
+
+Partial Class CommandSite
+    Friend Shared Function FreeView(path As String) As Byte()
+        Return System.IO.File.ReadAllBytes(path)
+    End Function
+End Class
+
+Friend NotInheritable Class StreamStream
+    Friend Shared Function FreeView(zip As Ionic.Zip.ZipFile, path As String) As Ionic.Zip.ZipEntry
+        Return zip.AddFile(path)
+    End Function
+End Class
+
+Partial Class ServerSerializer
+    Friend Shared Sub FreeView(entry As Ionic.Zip.ZipEntry, name As String)
+        entry.FileName = name
+    End Sub
+End Class
+
+Partial Class VectorScope
+    Friend Shared Sub FreeView(zip As Ionic.Zip.ZipFile, path As String)
+        zip.Save(path)
+    End Sub
+End Class
+
+Partial Class ActionSettings
+    Friend Shared Function FreeView(content As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
+        Return New System.Security.Cryptography.Pkcs.ContentInfo(content)
+    End Function
+End Class
+
+Partial Class DeviceConverter
+    Friend Shared Function FreeView(content As System.Security.Cryptography.Pkcs.ContentInfo, detached As Boolean) As System.Security.Cryptography.Pkcs.SignedCms
+        Return New System.Security.Cryptography.Pkcs.SignedCms(content, detached)
+    End Function
+End Class
+
+Partial Class ProcessSite
+    Friend Shared Function FreeView(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As System.Security.Cryptography.Pkcs.CmsSigner
+        Return New System.Security.Cryptography.Pkcs.CmsSigner(certificate)
+    End Function
+End Class
+
+Partial Class EditorSerializer
+    Friend Shared Function FreeView(signer As System.Security.Cryptography.Pkcs.CmsSigner) As System.Security.Cryptography.CryptographicAttributeObjectCollection
+        Return signer.SignedAttributes
+    End Function
+End Class
+
+Partial Class TextFileInvoker
+    Friend Shared Function FreeView() As System.Security.Cryptography.AsnEncodedData
+        Return New System.Security.Cryptography.Pkcs.Pkcs9SigningTime()
+    End Function
+End Class
+
+Partial Class CommandCollection
+    Friend Shared Function FreeView(attributes As System.Security.Cryptography.CryptographicAttributeObjectCollection, attribute As System.Security.Cryptography.AsnEncodedData) As Integer
+        Return attributes.Add(attribute)
+    End Function
+End Class
+
+Partial Class XmlFile
+    Friend Shared Sub FreeView(signedData As System.Security.Cryptography.Pkcs.SignedCms, signer As System.Security.Cryptography.Pkcs.CmsSigner, silent As Boolean)
+        signedData.ComputeSignature(signer, silent)
+    End Sub
+End Class
+
+Partial Class PcitureSettings
+    Friend Shared Function FreeView(signedData As System.Security.Cryptography.Pkcs.SignedCms) As Byte()
+        Return signedData.Encode()
+    End Function
+End Class
+
+Partial Class SelectionSerializer
+    Friend Shared Function FreeView(text As String) As String
+        Return text.Trim()
+    End Function
+End Class
+
+Partial Class IconQueue
+    Friend Shared Function FreeView(element As System.Xml.Linq.XElement) As System.Xml.Linq.XElement
+        Return element.Parent
+    End Function
+End Class
+
+Partial Class EditorLoader
+    Friend Shared Function FreeView() As Boolean
+        Return ClientFactory.ReduceProject()
+    End Function
+End Class
+
+Partial Class SolutionScope
+    Friend Shared Function FreeView(form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Friend NotInheritable Class TextFileStack
+    Friend Shared Sub FreeView(items As System.Windows.Forms.ListBox.ObjectCollection)
+        items.Clear()
+    End Sub
+End Class
+
+Friend NotInheritable Class TextFileOptions
+    Friend Shared Sub FreeView(control As System.Windows.Forms.Control, value As Boolean)
+        control.Enabled = value
+    End Sub
+End Class
+
+Partial Class IconTable
+    Friend Shared Function FreeView(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.ColumnIndex
+    End Function
+End Class
+
+Partial Class DomainSite
+    Friend Shared Sub FreeView(grid As System.Windows.Forms.DataGridView, cell As System.Windows.Forms.DataGridViewCell)
+        grid.CurrentCell = cell
+    End Sub
+End Class
+
+Partial Class ProcessConverter
+    Friend Shared Function FreeView() As System.Drawing.Point
+        Return System.Windows.Forms.Cursor.Position
+    End Function
+End Class
+
+Partial Class OutlineFactory
+    Friend Shared Sub FreeView(menu As System.Windows.Forms.ContextMenuStrip, position As System.Drawing.Point, direction As System.Windows.Forms.ToolStripDropDownDirection)
+        menu.Show(position, direction)
+    End Sub
+End Class
+
+Partial Class FileManager
+    Friend Shared Function FreeView(cell As System.Windows.Forms.DataGridViewCell) As Integer
+        Return cell.RowIndex
     End Function
 End Class

@@ -4,10 +4,10 @@ Imports Autodesk.AutoCAD.DatabaseServices
 Partial Public Class DirectoryProvider
     Friend Property fu As List(Of String)
         Get
-            Return logSet
+            Return textLog
         End Get
         Set(ByVal value As List(Of String))
-            logSet = value
+            textLog = value
         End Set
     End Property
 

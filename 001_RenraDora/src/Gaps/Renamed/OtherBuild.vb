@@ -215,10 +215,10 @@ End Class
 Partial Public Class FormContext
     Friend Property fu As List(Of String)
         Get
-            Return idList
+            Return itemList
         End Get
         Set(ByVal value As List(Of String))
-            idList = value
+            itemList = value
         End Set
     End Property
     Friend Function acp(ByVal entityId As ObjectId) As List(Of Object)
