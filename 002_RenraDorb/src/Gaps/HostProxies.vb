@@ -894,6 +894,12 @@ Partial Class SelectionTable
     End Function
 End Class
 
+Partial Friend Class View
+    Friend Shared Function NavigateReference(ByVal result As Multicad.DatabaseServices.InputResult) As Multicad.DatabaseServices.InputResult.ResultCode
+        Return result.Result
+    End Function
+End Class
+
 Partial Friend Class OutlineQueue
     Friend Shared Sub NavigateCondition(ByVal ex As Exception)
         ProjectData.SetProjectError(ex)
@@ -1243,6 +1249,9 @@ Partial Friend Class EditorType
     Friend Shared Function NavigateCondition(ByVal record As SymbolTableRecord) As String
         Return record.Name
     End Function
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.hresult
+        Return custom.PlaceObject()
+    End Function
 End Class
 
 Partial Friend Class ComponentOptions
@@ -1390,4 +1399,118 @@ Partial Friend Class ActionInvoker
     Friend Shared Sub NavigateReference(ByVal entity As Entity)
         entity.Unhighlight()
     End Sub
+End Class
+
+Partial Friend Class PcitureList
+    Friend Shared Function NavigateReference(ByVal circle As Circle) As Double
+        Return circle.Area
+    End Function
+End Class
+
+Partial Friend Class ComponentQueue
+    Friend Shared Sub NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder)
+        draw.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ContextDictionary
+    Friend Shared Sub NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal color As System.Drawing.Color)
+        draw.Color = color
+    End Sub
+End Class
+
+Partial Friend Class EditorFactory
+    Friend Shared Sub NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal width As Integer)
+        draw.LineWidth = width
+    End Sub
+End Class
+
+Partial Friend Class EditorSet
+    Friend Shared Function NavigateReference(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.X
+    End Function
+End Class
+
+Partial Friend Class ServerHelper
+    Friend Shared Function NavigateReference(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.Y
+    End Function
+End Class
+
+Partial Friend Class NodeHelper
+    Friend Shared Sub NavigateReference(ByRef point As Multicad.Geometry.Point3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        point = New Multicad.Geometry.Point3d(x, y, z)
+    End Sub
+End Class
+
+Partial Friend Class EditorInvoker
+    Friend Shared Function NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal points As Multicad.Geometry.Point3d(), ByVal width As Double) As Boolean
+        Return draw.DrawPolyline(points, width)
+    End Function
+End Class
+
+Partial Friend Class WindowService
+    Friend Shared Function NavigateReference() As Multicad.DatabaseServices.InputJig
+        Return New Multicad.DatabaseServices.InputJig()
+    End Function
+End Class
+
+Partial Friend Class DirectoryProvider
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.DatabaseServices.McEntity
+        Return custom.DbEntity
+    End Function
+End Class
+
+Partial Friend Class FileSite
+    Friend Shared Function NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.AddToCurrentDocument()
+    End Function
+End Class
+
+Partial Friend Class StubType
+    Friend Shared Function NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
+End Class
+
+Partial Friend Class TreeNodeLayout
+    Friend Shared Function NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
+End Class
+
+Partial Friend Class MenuFactory
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Boolean
+        Return custom.TryModify()
+    End Function
+End Class
+
+Partial Friend Class PageResolver
+    Friend Shared Sub NavigateReference(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal id As Multicad.McObjectId)
+        jig.ExcludeObject(id)
+    End Sub
+End Class
+
+Partial Class DiskService
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.McObjectId
+        Return custom.ID
+    End Function
+End Class
+
+Partial Friend Class DiskLoader
+    Friend Shared Function NavigateReference(ByVal first As Multicad.Geometry.Point3d, ByVal second As Multicad.Geometry.Point3d) As Boolean
+        Return Not first.Equals(second)
+    End Function
+End Class
+
+Partial Friend Class BookmarkTable
+    Friend Shared Function NavigateReference(ByVal e As Multicad.DatabaseServices.InputEventArgs) As Multicad.Geometry.Point3d
+        Return e.Point
+    End Function
+End Class
+
+Partial Friend Class ToolbarLayout
+    Friend Shared Function NavigateReference(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal prompt As String) As Multicad.DatabaseServices.InputResult
+        Return jig.GetPoint(prompt)
+    End Function
 End Class

@@ -17,3 +17,9 @@ Partial Public Class DeploymentLoader
         Throw New NotSupportedException("DeploymentLoader.NavigateReference")
     End Function
 End Class
+
+Partial Public Class DeploymentLoader
+    Public Function NavigateReference(ByVal points As List(Of ConfigStream), ByVal count As Integer, ByVal flag As Boolean, ByVal offset As Integer, ByVal leaveGaps As Boolean) As Long
+        Throw New NotSupportedException("DeploymentLoader.NavigateReference")
+    End Function
+End Class

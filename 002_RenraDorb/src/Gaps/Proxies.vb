@@ -3746,3 +3746,33 @@ Partial Class FileCollection
         Return Strings.InStr(text, find, compare)
     End Function
 End Class
+
+Partial Friend Class ServerScope
+    Friend Shared Function NavigateReference(ByVal value As Boolean) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class BitmapStack
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As Boolean
+        Return control.Enabled
+    End Function
+End Class
+
+Partial Class IconTable
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class MethodAttribute
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DirectorySerializer
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
