@@ -184,7 +184,7 @@ Module MethodLoader
             Dim selFilter As SelectionFilter
             Dim promtRes As PromptSelectionResult
             Dim types As TypedValue()
-            Dim SelSet As SelectionSet
+            Dim SelSet As HostMgd.EditorInput.SelectionSet
             Dim objE As Entity
             Dim item As SelectedObject
             Dim filterValue As TypedValue
@@ -231,7 +231,7 @@ Module MethodLoader
             Dim promtSelOption As PromptSelectionOptions
             Dim promtRes As PromptSelectionResult
             Dim dr As DialogResult
-            Dim SelSet As SelectionSet
+            Dim SelSet As HostMgd.EditorInput.SelectionSet
             Dim objE As Entity
             Dim item As SelectedObject
             Dim filterValue As TypedValue
@@ -338,7 +338,7 @@ Module MethodLoader
             Dim promtSelOption As PromptSelectionOptions
             Dim promtRes As PromptSelectionResult
             Dim dr As DialogResult
-            Dim SelSet As SelectionSet
+            Dim SelSet As HostMgd.EditorInput.SelectionSet
             Dim item As SelectedObject
             Dim filterValue As TypedValue
 

@@ -675,6 +675,12 @@ Partial Friend Class ToolbarLoader
     End Function
 End Class
 
+Partial Friend Class DeploymentDesigner
+    Friend Shared Function NavigateReference(ByVal rows As Multicad.Symbols.Tables.McTable.RowsCollection, ByVal index As Integer) As Multicad.Symbols.Tables.McTable.Row
+        Return rows(index)
+    End Function
+End Class
+
 Partial Class FormSettings
     Friend Shared Function NavigateCondition(ByVal table As SymbolTable, ByVal name As String) As ObjectId
         Return table(name)
@@ -757,6 +763,9 @@ Partial Friend Class ImageInfo
     Friend Shared Sub NavigateCondition(ByVal group As Teigha.DatabaseServices.Group, ByVal id As ObjectId)
         group.Append(id)
     End Sub
+    Friend Shared Sub NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity, ByVal layer As String)
+        entity.Layer = layer
+    End Sub
 End Class
 
 Partial Friend Class SymbolLayout
@@ -780,6 +789,9 @@ End Class
 Partial Friend Class PaneSite
     Friend Shared Function NavigateCondition(ByVal ids As ObjectId()) As ObjectIdCollection
         Return New ObjectIdCollection(ids)
+    End Function
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.ColumnsCollection
+        Return table.Columns
     End Function
 End Class
 
@@ -819,6 +831,9 @@ End Class
 Partial Friend Class ToolbarList
     Friend Shared Function NavigateCondition(ByVal result As PromptPointResult) As PromptStatus
         Return result.Status
+    End Function
+    Friend Shared Function NavigateReference(ByVal doc As Multicad.DatabaseServices.McDocument) As Multicad.AplicationServices.NativeView
+        Return doc.ActiveView
     End Function
 End Class
 
@@ -892,6 +907,18 @@ Partial Class SelectionTable
     Friend Shared Function NavigateCondition() As Point3dCollection
         Return New Point3dCollection()
     End Function
+End Class
+
+Partial Friend Class NetworkQueue
+    Friend Shared Function NavigateReference(ByVal columns As Multicad.Symbols.Tables.McTable.ColumnsCollection, ByVal index As Integer, ByVal count As Integer) As Boolean
+        Return columns.AddRange(index, count)
+    End Function
+End Class
+
+Partial Friend Class TemplateScope
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.AllowDuplicates = value
+    End Sub
 End Class
 
 Partial Friend Class View
@@ -1243,6 +1270,9 @@ Partial Friend Class DockingPaneDictionary
     Friend Shared Function NavigateReference(ByVal record As SymbolTableRecord) As String
         Return record.Name
     End Function
+    Friend Shared Function NavigateReference(ByVal layer As LayerTableRecord) As String
+        Return layer.Name
+    End Function
 End Class
 
 Partial Friend Class EditorType
@@ -1459,6 +1489,9 @@ Partial Friend Class DirectoryProvider
     Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.DatabaseServices.McEntity
         Return custom.DbEntity
     End Function
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.DatabaseServices.McEntity
+        Return table.DbEntity
+    End Function
 End Class
 
 Partial Friend Class FileSite
@@ -1512,5 +1545,197 @@ End Class
 Partial Friend Class ToolbarLayout
     Friend Shared Function NavigateReference(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal prompt As String) As Multicad.DatabaseServices.InputResult
         Return jig.GetPoint(prompt)
+    End Function
+End Class
+
+Partial Friend Class BookmarkToken
+    Friend Shared Function NavigateReference() As Multicad.Symbols.Tables.McTable
+        Return New Multicad.Symbols.Tables.McTable()
+    End Function
+End Class
+
+Partial Friend Class PartitionDesigner
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.PagesTable
+        Return table.Pages
+    End Function
+End Class
+
+Partial Friend Class NodeList
+    Friend Shared Function NavigateReference(ByVal pages As Multicad.Symbols.Tables.McTable.PagesTable, ByVal index As Integer, ByVal origin As Multicad.Geometry.Point3d) As Boolean
+        Return pages.SetOriginPage(index, origin)
+    End Function
+End Class
+
+Partial Friend Class DockingPaneInfo
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.Cell
+        Return table.DefaultCell
+    End Function
+End Class
+
+Partial Friend Class ControlOptions
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal height As Double)
+        cell.TextHeight = height
+    End Sub
+End Class
+
+Partial Friend Class MenuResolver
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.HorzFits = CType(value, Multicad.Symbols.Tables.HorizontalFitsEnum)
+    End Sub
+End Class
+
+Partial Class TreeNodeAttribute
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.HorizontalTextAlign = CType(value, Multicad.Geometry.HorizTextAlign)
+    End Sub
+End Class
+
+Partial Friend Class ViewStack
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.VerticalTextAlign = CType(value, Multicad.Geometry.VertTextAlign)
+    End Sub
+End Class
+
+Partial Class DialogManager
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Double)
+        cell.TextIndent = value
+    End Sub
+End Class
+
+Partial Friend Class VectorSerializer
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.RowsCollection
+        Return table.Rows
+    End Function
+End Class
+
+Partial Friend Class ViewDictionary
+    Friend Shared Function NavigateReference(ByVal rows As Multicad.Symbols.Tables.McTable.RowsCollection, ByVal index As Integer, ByVal count As Integer) As Boolean
+        Return rows.AddRange(index, count)
+    End Function
+End Class
+
+Partial Friend Class DatabaseConverter
+    Friend Shared Function NavigateReference(ByVal columns As Multicad.Symbols.Tables.McTable.ColumnsCollection, ByVal index As Integer) As Multicad.Symbols.Tables.McTable.Column
+        Return columns(index)
+    End Function
+End Class
+
+Partial Friend Class SolutionInvoker
+    Friend Shared Sub NavigateReference(ByVal column As Multicad.Symbols.Tables.McTable.Column, ByVal width As Double)
+        column.Width = width
+    End Sub
+End Class
+
+Partial Friend Class ResourceEditor
+    Friend Shared Function NavigateReference(ByVal column As Multicad.Symbols.Tables.McTable.Column) As Double
+        Return column.Width
+    End Function
+End Class
+
+Partial Friend Class AspectManager
+    Friend Shared Sub NavigateReference(ByVal row As Multicad.Symbols.Tables.McTable.Row, ByVal height As Double)
+        row.Height = height
+    End Sub
+End Class
+
+Partial Friend Class EditorDictionary
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable, ByVal range As Rectangle) As Boolean
+        Return table.Merge(range)
+    End Function
+End Class
+
+Partial Friend Class RegistryOptions
+    Friend Shared Function NavigateReference(ByVal row As Multicad.Symbols.Tables.McTable.Row) As Multicad.Symbols.Tables.McTable.Row
+        Return row
+    End Function
+End Class
+
+Partial Friend Class ComponentTable
+    Friend Shared Function NavigateReference(ByVal row As Multicad.Symbols.Tables.McTable.Row, ByVal index As Integer) As Multicad.Symbols.Tables.McTable.Cell
+        Return row.Cells(index)
+    End Function
+End Class
+
+Partial Friend Class ConditionLoader
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Object)
+        cell.Value = value
+    End Sub
+End Class
+
+Partial Friend Class ProcessContext
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.Type = CType(value, Multicad.Symbols.Tables.CellFormatEnum)
+    End Sub
+End Class
+
+Partial Friend Class ToolboxLoader
+    Friend Shared Function NavigateReference() As Color
+        Return Color.Black
+    End Function
+End Class
+
+Partial Friend Class ProcessSerializer
+    Friend Shared Sub NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity, ByVal value As Color)
+        entity.Color = value
+    End Sub
+End Class
+
+Partial Friend Class ConfigConverter
+    Friend Shared Function NavigateReference(ByVal ed As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return ed.GetSelection(filter)
+    End Function
+End Class
+
+Partial Friend Class IconDesigner
+    Friend Shared Function NavigateReference(ByVal entity As Entity, ByVal application As String) As ResultBuffer
+        Return entity.GetXDataForApplication(application)
+    End Function
+End Class
+
+Partial Friend Class ConditionSet
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.AllowSubSelections = value
+    End Sub
+End Class
+
+Partial Friend Class EmulatorToken
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SingleOnly = value
+    End Sub
+End Class
+
+Partial Friend Class DiskEventArgs
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SelectEverythingInAperture = value
+    End Sub
+End Class
+
+Partial Friend Class AssistantTable
+    Friend Shared Function NavigateReference(ByVal ed As Editor) As ViewTableRecord
+        Return ed.GetCurrentView()
+    End Function
+End Class
+
+Partial Friend Class TextFileEditor
+    Friend Shared Function NavigateReference() As Multicad.DatabaseServices.McDocument
+        Return Multicad.DatabaseServices.McDocumentsManager.GetActiveDoc()
+    End Function
+End Class
+
+Partial Class DatabaseEditor
+    Friend Shared Function NavigateReference(ByVal view As Multicad.AplicationServices.NativeView, ByRef target As Multicad.Geometry.Point3d, ByRef position As Multicad.Geometry.Point3d, ByRef upDirection As Multicad.Geometry.Vector3d, ByRef isPerspective As Boolean, ByRef lensLength As Double) As Boolean
+        Return view.GetCamera(target, position, upDirection, isPerspective, lensLength)
+    End Function
+End Class
+
+Partial Friend Class ConfigTable
+    Friend Shared Function NavigateReference(ByVal view As ViewTableRecord) As Double
+        Return view.Height
+    End Function
+End Class
+
+Partial Friend Class XmlFile
+    Friend Shared Function NavigateReference(ByVal view As ViewTableRecord) As Double
+        Return view.Width
     End Function
 End Class

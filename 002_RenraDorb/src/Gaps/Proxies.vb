@@ -3776,3 +3776,27 @@ Partial Friend Class DirectorySerializer
         Return items.ToArray()
     End Function
 End Class
+
+Partial Friend Class SolutionStream
+    Friend Shared Sub NavigateReference(ByRef rect As Rectangle, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer)
+        rect = New Rectangle(x, y, width, height)
+    End Sub
+End Class
+
+Partial Friend Class ControlStack
+    Friend Shared Function NavigateReference(ByVal data As String(,), ByVal column As Integer, ByVal row As Integer) As String
+        Return data(column, row)
+    End Function
+End Class
+
+Partial Friend Class ActivityToken
+    Friend Shared Sub NavigateReference(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
+    End Sub
+End Class
+
+Partial Friend Class XmlFileLayout
+    Friend Shared Sub NavigateReference(ByRef rect As System.Windows.Rect, ByVal first As System.Windows.Point, ByVal second As System.Windows.Point)
+        rect = New System.Windows.Rect(first, second)
+    End Sub
+End Class
