@@ -1,0 +1,167 @@
+' Rules of 002_RenraDorb's code that needs no constants table: the point structure, the plane
+' geometry of the area command, and the file-signing form's list and button rules.
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RenraDor.b
+Imports Xunit
+
+Namespace Part002
+    Public Class Rules
+        Private Shared ReadOnly Plugin As Assembly = GetType(DeviceSite).Assembly
+        Private Const Any As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+        Private Shared Function P(x As Double, y As Double) As ConfigStream
+            Return New ConfigStream With {.pathPosition = x, .uriCache = y}
+        End Function
+
+        Private Shared Function CallModule(typeName As String, name As String, types As Type(), ParamArray args As Object()) As Object
+            Dim m = Plugin.GetType(typeName, True).GetMethod(name, Any, Nothing, types, Nothing)
+            Assert.NotNull(m)
+            Return m.Invoke(Nothing, args)
+        End Function
+
+        Private Shared ReadOnly Four As Type() = {GetType(ConfigStream), GetType(ConfigStream), GetType(ConfigStream), GetType(ConfigStream)}
+        Private Shared ReadOnly Three As Type() = {GetType(ConfigStream), GetType(ConfigStream), GetType(ConfigStream)}
+
+        <Fact>
+        Public Sub TheDoubleConstructorFloorsBothCoordinates()
+            Dim a As New ConfigStream(2.7, -2.3)
+            Assert.Equal(2.0, a.pathPosition)
+            Assert.Equal(-3.0, a.uriCache)
+            Dim b As New ConfigStream(4, -5)
+            Assert.Equal(4.0, b.pathPosition)
+            Assert.Equal(-5.0, b.uriCache)
+        End Sub
+
+        <Fact>
+        Public Sub TheCopyConstructorCopiesOnlyTheTwoCoordinates()
+            Dim source = P(1.5, 2.5)
+            source.syncObjectHeader = 7
+            source.j = "name"
+            Dim copy As New ConfigStream(source)
+            Assert.Equal(1.5, copy.pathPosition)
+            Assert.Equal(2.5, copy.uriCache)
+            Assert.Equal(0.0, copy.syncObjectHeader)
+            Assert.Null(copy.j)
+        End Sub
+
+        <Fact>
+        Public Sub TheDeterminantIsCrossWise()
+            Assert.Equal(-2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "NavigateReference", {GetType(Double), GetType(Double), GetType(Double), GetType(Double)}, 1.0, 2.0, 3.0, 4.0)))
+        End Sub
+
+        <Fact>
+        Public Sub TheGapBetweenParallelSegmentsDependsOnTheirDirection()
+            ' Same direction: the normals agree and the gap is 0 - (-2).
+            Assert.Equal(2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(1, 0), P(0, 2), P(1, 2))), 12)
+            ' The second segment reversed flips its normal, and with it the sign.
+            Assert.Equal(-2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(1, 0), P(1, 2), P(0, 2))), 12)
+            ' The measure does not depend on the length of the segments.
+            Assert.Equal(2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(5, 0), P(0, 2), P(0.5, 2))), 12)
+        End Sub
+
+        <Fact>
+        Public Sub TheDistanceToALineIsMeasuredToItsExtension()
+            Assert.Equal(5.0, CDbl(CallModule("RenraDor.b.PathSerializer", "NavigateReference", Three, P(3, 5), P(0, 0), P(1, 0))), 12)
+            ' Beyond the end of the segment and below it: still the perpendicular offset, without sign.
+            Assert.Equal(4.0, CDbl(CallModule("RenraDor.b.PathSerializer", "NavigateReference", Three, P(10, -4), P(0, 0), P(1, 0))), 12)
+            ' A slanted line: (0,2) lies sqrt(2) from the line y = x.
+            Assert.Equal(Math.Sqrt(2), CDbl(CallModule("RenraDor.b.PathSerializer", "NavigateReference", Three, P(0, 2), P(0, 0), P(3, 3))), 12)
+        End Sub
+
+        <Fact>
+        Public Sub TheVectorRunsFromTheFirstPointToTheSecond()
+            Dim v = CType(CallModule("RenraDor.b.DatabaseDictionary", "NavigateReference", {GetType(ConfigStream), GetType(ConfigStream)}, P(1, 2), P(4, -2)), ConfigStream)
+            Assert.Equal(3.0, v.pathPosition)
+            Assert.Equal(-4.0, v.uriCache)
+        End Sub
+    End Class
+
+    ''' <summary>The file-signing form (Rumb_EncryptData): the buttons follow the two lists.</summary>
+    Public Class SigningForm
+        Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+        Private Shared Function Control(Of T)(form As Form, name As String) As T
+            Return CType(form.GetType().GetProperty(name, Any).GetValue(form), T)
+        End Function
+
+        Private Shared Sub Handler(form As Form, name As String)
+            Dim m = form.GetType().GetMethod(name, Any)
+            If m.GetParameters().Length = 0 Then
+                m.Invoke(form, Nothing)
+            Else
+                m.Invoke(form, {form, EventArgs.Empty})
+            End If
+        End Sub
+
+        <Fact>
+        Public Sub SigningNeedsAFileAndACertificate()
+            Using form As New ClientSite()
+                Dim files = Control(Of ListBox)(form, "ListFiles")
+                Dim certificates = Control(Of ListBox)(form, "ListSertificates")
+                Dim sign = Control(Of Button)(form, "ButNext")
+                Dim deleteAll = Control(Of Button)(form, "ButDeleteAll")
+                Dim delete = Control(Of Button)(form, "ButDelete")
+                certificates.Items.Clear()
+
+                files.Items.Add("a.pdf")
+                Handler(form, "CheckButtons")
+                Assert.True(deleteAll.Enabled)
+                Assert.True(delete.Enabled)
+                Assert.False(sign.Enabled)
+
+                certificates.Items.Add("certificate")
+                Handler(form, "CheckButtons")
+                Assert.True(sign.Enabled)
+
+                files.Items.Clear()
+                Handler(form, "CheckButtons")
+                Assert.False(sign.Enabled)
+                Assert.False(deleteAll.Enabled)
+                Assert.False(delete.Enabled)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub DeleteRemovesOnlyTheSelectedFileAndClearRemovesAll()
+            Using form As New ClientSite()
+                Dim files = Control(Of ListBox)(form, "ListFiles")
+                Dim deleteAll = Control(Of Button)(form, "ButDeleteAll")
+                files.Items.AddRange({"a.pdf", "b.pdf", "c.pdf"})
+                files.SelectedIndex = -1
+                Handler(form, "ButDelete_Click")
+                Assert.Equal(3, files.Items.Count)
+
+                files.SelectedIndex = 1
+                Handler(form, "ButDelete_Click")
+                Assert.Equal({"a.pdf", "c.pdf"}, files.Items.Cast(Of String)().ToArray())
+                Assert.True(deleteAll.Enabled)
+
+                Handler(form, "ButDeleteAll_Click")
+                Assert.Empty(files.Items)
+                Assert.False(deleteAll.Enabled)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub TheCaptionSaysWhatTheEmulatorButtonDoesNext()
+            Using form As New ClientSite()
+                Dim button = Control(Of Button)(form, "button1")
+                Dim certificates = Control(Of ListBox)(form, "ListSertificates")
+                Assert.Equal("Очистка емулятора", button.Text)
+                certificates.Items.Add("certificate")
+                ' Clearing empties the collection; the list is rebuilt from it.
+                Handler(form, "button1_Click")
+                Assert.Equal("Показать сертификаты", button.Text)
+                Assert.Empty(certificates.Items)
+
+                ' A caption that is neither text runs neither branch; the list is still rebuilt.
+                button.Text = "?"
+                certificates.Items.Add("stale")
+                Handler(form, "button1_Click")
+                Assert.Equal("?", button.Text)
+                Assert.Empty(certificates.Items)
+            End Using
+        End Sub
+    End Class
+End Namespace
