@@ -92,7 +92,7 @@ Public Class DiskLayout
             Dim selres As PromptSelectionResult
             selres = acaddoc.Editor.SelectAll()
             If selres.Status = PromptStatus.OK Then
-                Dim selSet As SelectionSet
+                Dim selSet As HostMgd.EditorInput.SelectionSet
                 selSet = selres.Value
 
                 ' Entities are only read, so the transaction is never committed.

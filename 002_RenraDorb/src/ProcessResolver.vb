@@ -7,7 +7,7 @@ Module ProcessResolver
     ''' Returns one selection set for each object in UtilityTable. Each set is tagged with that
     ''' object and a value derived from StringArray.
     ''' </summary>
-    Friend Function NavigateCondition(ByVal UtilityTable As ClientTable, ByVal tag As ModaeTable) As List(Of SelectionSet)
+    Friend Function NavigateCondition(ByVal UtilityTable As System.Collections.Generic.List(Of Teigha.DatabaseServices.ObjectId), ByVal tag As ModaeTable) As List(Of SelectionSet)
         Dim ObjectArray As Long
         Dim ContextCounter As Long
         Dim QueueFactory As List(Of SelectionSet) = PartitionStack.NavigateCondition()

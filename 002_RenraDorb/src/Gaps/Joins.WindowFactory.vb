@@ -30,3 +30,10 @@ Partial Module WindowFactory
         MoveToGroup(groupName, entitiesInList)
     End Sub
 End Module
+
+Partial Module WindowFactory
+    ' DockingPaneTable fills its group list from a parameterless call: the group names GetGroupNames gives.
+    Public Function NavigateReference() As List(Of String)
+        Return GetGroupNames()
+    End Function
+End Module

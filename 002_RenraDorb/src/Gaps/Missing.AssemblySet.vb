@@ -61,3 +61,12 @@ Partial Module AssemblySet
         Throw New NotSupportedException("AssemblySet.NavigateReference")
     End Sub
 End Module
+
+Partial Module AssemblySet
+    ' MenuItemQueue's connection record (its first element names the layer).
+    Public ReadOnly Property ExConnection As Object
+        Get
+            Throw New NotSupportedException("AssemblySet.ExConnection")
+        End Get
+    End Property
+End Module

@@ -13,3 +13,16 @@ Partial Friend Class PageLayout
         Throw New NotSupportedException("PageLayout.SearchServer")
     End Function
 End Class
+
+' MenuItemQueue's data-path check, which no file of any part holds.
+Partial Friend Class PageLayout
+    Friend Shared Function CheckDataPath() As Boolean
+        Throw New NotSupportedException("PageLayout.CheckDataPath")
+    End Function
+
+    Friend Shared ReadOnly Property DataPath As String
+        Get
+            Throw New NotSupportedException("PageLayout.DataPath")
+        End Get
+    End Property
+End Class

@@ -11,3 +11,9 @@ Partial Module WindowFactory
         Throw New NotSupportedException("WindowFactory.SelectAll")
     End Function
 End Module
+
+Partial Module WindowFactory
+    Public Function NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId), ByVal extra As Object) As Object
+        Throw New NotSupportedException("WindowFactory.NavigateReference(ids, extra)")
+    End Function
+End Module

@@ -1285,6 +1285,9 @@ Partial Friend Class StreamManager
     Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewSelectionMode)
         grid.SelectionMode = value
     End Sub
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
+    End Function
 End Class
 
 Partial Friend Class OptionsScope
@@ -2230,6 +2233,12 @@ Partial Friend Class ConfigProvider
     Friend Shared Function NavigateReference(ByVal value As Object) As Decimal
         Return Conversions.ToDecimal(value)
     End Function
+End Class
+
+Partial Friend Class SolutionFactory
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
 
 Partial Friend Class ResourceHelper
@@ -3558,6 +3567,12 @@ Partial Class GroupSite
     End Function
 End Class
 
+Partial Friend Class ViewSite
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Partial Friend Class ConnectionDesigner
     Friend Shared Sub NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
         items(key) = value
@@ -3799,4 +3814,88 @@ Partial Friend Class XmlFileLayout
     Friend Shared Sub NavigateReference(ByRef rect As System.Windows.Rect, ByVal first As System.Windows.Point, ByVal second As System.Windows.Point)
         rect = New System.Windows.Rect(first, second)
     End Sub
+End Class
+
+Partial Friend Class ToolboxHelper
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal handler As EventHandler)
+        AddHandler form.Load, handler
+    End Sub
+End Class
+
+Partial Friend Class DeviceConverter
+    Friend Shared Function NavigateCondition() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Class IconStack
+    Friend Shared Function NavigateCondition(ByVal path As String, ByVal encoding As System.Text.Encoding) As System.IO.StreamReader
+        Return New System.IO.StreamReader(path, encoding)
+    End Function
+End Class
+
+Partial Class MemoryToken
+    Friend Shared Function NavigateCondition(ByVal reader As System.IO.StreamReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
+Partial Friend Class PcitureLoader
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
+Partial Friend Class AssistantList
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form)
+        form.Activate()
+    End Sub
+End Class
+
+Partial Class Config
+    Friend Shared Function NavigateReference() As List(Of String)
+        Return New List(Of String)()
+    End Function
+End Class
+
+Partial Friend Class PartitionEditor
+    Friend Shared Function NavigateReference(ByVal ch As Char) As Boolean
+        Return Char.IsLetter(ch)
+    End Function
+End Class
+
+Partial Friend Class ReferenceSite
+    Friend Shared Function NavigateReference(ByVal list As List(Of String)) As String()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Friend Class ProjectFactory
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Friend Class FileInfo
+    Friend Shared Function NavigateReference(ByVal text As String) As Double
+        Return Conversions.ToDouble(text)
+    End Function
+End Class
+
+Partial Friend Class TextFileHelper
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Friend Class ProjectStream
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Partial Class PluginEditor
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
 End Class

@@ -44,6 +44,7 @@ Partial Public Class ActivityDesigner
     ' Declared nowhere in the part: a picked element, with the members its call sites read.
     Public pathPosition As List(Of ConfigStream)
     Public ak As Object
+    Public al As String
 End Class
 
 Partial Public Class MethodQueue
