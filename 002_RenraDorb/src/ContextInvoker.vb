@@ -150,7 +150,7 @@ Friend Class ContextInvoker
             Dim psr As PromptSelectionResult = s.Editor.GetSelection()
             If psr.Status = PromptStatus.OK Then
 
-                Dim ss As SelectionSet = psr.Value
+                Dim ss As HostMgd.EditorInput.SelectionSet = psr.Value
                 Dim count As Integer = ss.Count
 
                 Using objtr As Teigha.DatabaseServices.Transaction = s.TransactionManager.StartTransaction()

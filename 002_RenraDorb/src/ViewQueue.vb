@@ -104,7 +104,7 @@ Public Class ViewQueue
             If sel.Status = PromptStatus.OK Then
 
                 'Обходим коллекцию элементов
-                Dim selSet As SelectionSet = sel.Value
+                Dim selSet As HostMgd.EditorInput.SelectionSet = sel.Value
                 Using trans As Transaction = MyDocument.TransactionManager.StartTransaction()
 
                     For i As Integer = 0 To selSet.Count - 1

@@ -37,3 +37,10 @@ Partial Module WindowFactory
         Return GetGroupNames()
     End Function
 End Module
+
+Partial Module WindowFactory
+    ' ClientOptions hands its collected outline ids on once, where its twin reader (PageTable) calls BitmapTable's group builder.
+    Public Sub NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId))
+        BitmapTable.NavigateCondition(ids)
+    End Sub
+End Module

@@ -5,3 +5,10 @@ Partial Public Class ComponentCollection
         Throw New NotSupportedException("ComponentCollection.NavigateReference")
     End Function
 End Class
+
+Partial Public Class ComponentCollection
+    ' ClientOptions' CSV reader hands its records over as PartitionContext; the reader the class holds takes ServerSite records.
+    Public Sub NavigateReference(ByRef Position As Long, ByRef Values() As PartitionContext, ByVal fName As String, ByVal Count As Integer)
+        Throw New NotSupportedException("ComponentCollection.NavigateReference(PartitionContext())")
+    End Sub
+End Class

@@ -2050,6 +2050,9 @@ Partial Friend Class MemorySettings
     Friend Shared Function NavigateReference(ByVal url As String) As System.Net.WebRequest
         Return System.Net.WebRequest.Create(url)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.ListControl, ByVal value As Boolean)
+        box.FormattingEnabled = value
+    End Sub
 End Class
 
 Partial Friend Class ProcessList
@@ -2452,6 +2455,9 @@ Partial Friend Class MemoryStream
     Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
         Return pair.Key
     End Function
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
 
 Partial Friend Class ContextEditor
@@ -2826,6 +2832,9 @@ End Class
 Partial Friend Class StreamSettings
     Friend Shared Function NavigateCondition(ByVal value As Double) As Double
         Return Math.Truncate(value)
+    End Function
+    Friend Shared Function NavigateReference(ByVal reader As System.IO.StreamReader) As String
+        Return reader.ReadLine()
     End Function
 End Class
 
@@ -3792,6 +3801,12 @@ Partial Friend Class DirectorySerializer
     End Function
 End Class
 
+Partial Friend Class StubType
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.ComboBox
+        Return New System.Windows.Forms.ComboBox()
+    End Function
+End Class
+
 Partial Friend Class SolutionStream
     Friend Shared Sub NavigateReference(ByRef rect As Rectangle, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer)
         rect = New Rectangle(x, y, width, height)
@@ -3898,4 +3913,106 @@ Partial Class PluginEditor
     Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T)
         Return New List(Of T)(list)
     End Function
+End Class
+
+Partial Class ConfigInvoker
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.CheckBox
+        Return New System.Windows.Forms.CheckBox()
+    End Function
+End Class
+
+Partial Class PaneCollection
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.ComboBox, ByVal style As System.Windows.Forms.ComboBoxStyle)
+        box.DropDownStyle = style
+    End Sub
+End Class
+
+Partial Friend Class SelectionInvoker
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Friend Class GroupFactory
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MinimizeBox = value
+    End Sub
+End Class
+
+Partial Class PaneEventArgs
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.ShowInTaskbar = value
+    End Sub
+End Class
+
+Partial Friend Class ContextLoader
+    Friend Shared Function NavigateReference() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
+    End Function
+End Class
+
+Partial Friend Class OutlineOptions
+    Friend Shared Function NavigateReference() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Friend Class GroupSerializer
+    Friend Shared Function NavigateReference(ByVal path As String, ByVal encoding As System.Text.Encoding) As System.IO.StreamReader
+        Return New System.IO.StreamReader(path, encoding)
+    End Function
+End Class
+
+Partial Friend Class NodeStack
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
+Partial Friend Class AddinFactory
+    Friend Shared Function NavigateReference(ByVal first As System.Windows.Rect, ByVal second As System.Windows.Rect) As Boolean
+        Return first = second
+    End Function
+End Class
+
+Partial Friend Class Selection
+    Friend Shared Function NavigateReference(ByVal area As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return area.Contains(point)
+    End Function
+End Class
+
+Partial Friend Class EditorEventArgs
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ToolbarManager
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class PcitureDesigner
+    Friend Shared Function NavigateCondition(ByVal first As System.Windows.Rect, ByVal second As System.Windows.Rect) As Boolean
+        Return first = second
+    End Function
+End Class
+
+Partial Class ActionFactory
+    Friend Shared Function NavigateCondition(ByVal area As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return area.Contains(point)
+    End Function
+End Class
+
+Partial Friend Class TreeNode
+    Friend Shared Sub NavigateCondition(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
+    End Sub
+End Class
+
+Partial Class IconService
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
