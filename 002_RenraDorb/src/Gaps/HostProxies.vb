@@ -667,11 +667,20 @@ Partial Class DriveLayout
     Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
         Return point.X
     End Function
+    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form) As EditorUserInteraction
+        Return HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(CType(form, System.Windows.Forms.Control))
+    End Function
 End Class
 
 Partial Friend Class ToolbarLoader
     Friend Shared Function NavigateCondition(ByVal line As Polyline) As Boolean
         Return line.Closed
+    End Function
+End Class
+
+Partial Friend Class DeploymentDesigner
+    Friend Shared Function NavigateReference(ByVal rows As Multicad.Symbols.Tables.McTable.RowsCollection, ByVal index As Integer) As Multicad.Symbols.Tables.McTable.Row
+        Return rows(index)
     End Function
 End Class
 
@@ -757,6 +766,9 @@ Partial Friend Class ImageInfo
     Friend Shared Sub NavigateCondition(ByVal group As Teigha.DatabaseServices.Group, ByVal id As ObjectId)
         group.Append(id)
     End Sub
+    Friend Shared Sub NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity, ByVal layer As String)
+        entity.Layer = layer
+    End Sub
 End Class
 
 Partial Friend Class SymbolLayout
@@ -780,6 +792,9 @@ End Class
 Partial Friend Class PaneSite
     Friend Shared Function NavigateCondition(ByVal ids As ObjectId()) As ObjectIdCollection
         Return New ObjectIdCollection(ids)
+    End Function
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.ColumnsCollection
+        Return table.Columns
     End Function
 End Class
 
@@ -819,6 +834,9 @@ End Class
 Partial Friend Class ToolbarList
     Friend Shared Function NavigateCondition(ByVal result As PromptPointResult) As PromptStatus
         Return result.Status
+    End Function
+    Friend Shared Function NavigateReference(ByVal doc As Multicad.DatabaseServices.McDocument) As Multicad.AplicationServices.NativeView
+        Return doc.ActiveView
     End Function
 End Class
 
@@ -891,6 +909,24 @@ End Class
 Partial Class SelectionTable
     Friend Shared Function NavigateCondition() As Point3dCollection
         Return New Point3dCollection()
+    End Function
+End Class
+
+Partial Friend Class NetworkQueue
+    Friend Shared Function NavigateReference(ByVal columns As Multicad.Symbols.Tables.McTable.ColumnsCollection, ByVal index As Integer, ByVal count As Integer) As Boolean
+        Return columns.AddRange(index, count)
+    End Function
+End Class
+
+Partial Friend Class TemplateScope
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.AllowDuplicates = value
+    End Sub
+End Class
+
+Partial Friend Class View
+    Friend Shared Function NavigateReference(ByVal result As Multicad.DatabaseServices.InputResult) As Multicad.DatabaseServices.InputResult.ResultCode
+        Return result.Result
     End Function
 End Class
 
@@ -1237,11 +1273,17 @@ Partial Friend Class DockingPaneDictionary
     Friend Shared Function NavigateReference(ByVal record As SymbolTableRecord) As String
         Return record.Name
     End Function
+    Friend Shared Function NavigateReference(ByVal layer As LayerTableRecord) As String
+        Return layer.Name
+    End Function
 End Class
 
 Partial Friend Class EditorType
     Friend Shared Function NavigateCondition(ByVal record As SymbolTableRecord) As String
         Return record.Name
+    End Function
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.hresult
+        Return custom.PlaceObject()
     End Function
 End Class
 
@@ -1390,4 +1432,313 @@ Partial Friend Class ActionInvoker
     Friend Shared Sub NavigateReference(ByVal entity As Entity)
         entity.Unhighlight()
     End Sub
+End Class
+
+Partial Friend Class PcitureList
+    Friend Shared Function NavigateReference(ByVal circle As Circle) As Double
+        Return circle.Area
+    End Function
+End Class
+
+Partial Friend Class ComponentQueue
+    Friend Shared Sub NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder)
+        draw.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ContextDictionary
+    Friend Shared Sub NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal color As System.Drawing.Color)
+        draw.Color = color
+    End Sub
+End Class
+
+Partial Friend Class EditorFactory
+    Friend Shared Sub NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal width As Integer)
+        draw.LineWidth = width
+    End Sub
+End Class
+
+Partial Friend Class EditorSet
+    Friend Shared Function NavigateReference(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.X
+    End Function
+End Class
+
+Partial Friend Class ServerHelper
+    Friend Shared Function NavigateReference(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.Y
+    End Function
+End Class
+
+Partial Friend Class NodeHelper
+    Friend Shared Sub NavigateReference(ByRef point As Multicad.Geometry.Point3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        point = New Multicad.Geometry.Point3d(x, y, z)
+    End Sub
+End Class
+
+Partial Friend Class EditorInvoker
+    Friend Shared Function NavigateReference(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal points As Multicad.Geometry.Point3d(), ByVal width As Double) As Boolean
+        Return draw.DrawPolyline(points, width)
+    End Function
+End Class
+
+Partial Friend Class WindowService
+    Friend Shared Function NavigateReference() As Multicad.DatabaseServices.InputJig
+        Return New Multicad.DatabaseServices.InputJig()
+    End Function
+End Class
+
+Partial Friend Class DirectoryProvider
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.DatabaseServices.McEntity
+        Return custom.DbEntity
+    End Function
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.DatabaseServices.McEntity
+        Return table.DbEntity
+    End Function
+End Class
+
+Partial Friend Class FileSite
+    Friend Shared Function NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.AddToCurrentDocument()
+    End Function
+End Class
+
+Partial Friend Class StubType
+    Friend Shared Function NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
+End Class
+
+Partial Friend Class TreeNodeLayout
+    Friend Shared Function NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
+End Class
+
+Partial Friend Class MenuFactory
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Boolean
+        Return custom.TryModify()
+    End Function
+End Class
+
+Partial Friend Class PageResolver
+    Friend Shared Sub NavigateReference(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal id As Multicad.McObjectId)
+        jig.ExcludeObject(id)
+    End Sub
+End Class
+
+Partial Class DiskService
+    Friend Shared Function NavigateReference(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.McObjectId
+        Return custom.ID
+    End Function
+End Class
+
+Partial Friend Class DiskLoader
+    Friend Shared Function NavigateReference(ByVal first As Multicad.Geometry.Point3d, ByVal second As Multicad.Geometry.Point3d) As Boolean
+        Return Not first.Equals(second)
+    End Function
+End Class
+
+Partial Friend Class BookmarkTable
+    Friend Shared Function NavigateReference(ByVal e As Multicad.DatabaseServices.InputEventArgs) As Multicad.Geometry.Point3d
+        Return e.Point
+    End Function
+End Class
+
+Partial Friend Class ToolbarLayout
+    Friend Shared Function NavigateReference(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal prompt As String) As Multicad.DatabaseServices.InputResult
+        Return jig.GetPoint(prompt)
+    End Function
+End Class
+
+Partial Friend Class BookmarkToken
+    Friend Shared Function NavigateReference() As Multicad.Symbols.Tables.McTable
+        Return New Multicad.Symbols.Tables.McTable()
+    End Function
+End Class
+
+Partial Friend Class PartitionDesigner
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.PagesTable
+        Return table.Pages
+    End Function
+End Class
+
+Partial Friend Class NodeList
+    Friend Shared Function NavigateReference(ByVal pages As Multicad.Symbols.Tables.McTable.PagesTable, ByVal index As Integer, ByVal origin As Multicad.Geometry.Point3d) As Boolean
+        Return pages.SetOriginPage(index, origin)
+    End Function
+End Class
+
+Partial Friend Class DockingPaneInfo
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.Cell
+        Return table.DefaultCell
+    End Function
+End Class
+
+Partial Friend Class ControlOptions
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal height As Double)
+        cell.TextHeight = height
+    End Sub
+End Class
+
+Partial Friend Class MenuResolver
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.HorzFits = CType(value, Multicad.Symbols.Tables.HorizontalFitsEnum)
+    End Sub
+End Class
+
+Partial Class TreeNodeAttribute
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.HorizontalTextAlign = CType(value, Multicad.Geometry.HorizTextAlign)
+    End Sub
+End Class
+
+Partial Friend Class ViewStack
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.VerticalTextAlign = CType(value, Multicad.Geometry.VertTextAlign)
+    End Sub
+End Class
+
+Partial Class DialogManager
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Double)
+        cell.TextIndent = value
+    End Sub
+End Class
+
+Partial Friend Class VectorSerializer
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable) As Multicad.Symbols.Tables.McTable.RowsCollection
+        Return table.Rows
+    End Function
+End Class
+
+Partial Friend Class ViewDictionary
+    Friend Shared Function NavigateReference(ByVal rows As Multicad.Symbols.Tables.McTable.RowsCollection, ByVal index As Integer, ByVal count As Integer) As Boolean
+        Return rows.AddRange(index, count)
+    End Function
+End Class
+
+Partial Friend Class DatabaseConverter
+    Friend Shared Function NavigateReference(ByVal columns As Multicad.Symbols.Tables.McTable.ColumnsCollection, ByVal index As Integer) As Multicad.Symbols.Tables.McTable.Column
+        Return columns(index)
+    End Function
+End Class
+
+Partial Friend Class SolutionInvoker
+    Friend Shared Sub NavigateReference(ByVal column As Multicad.Symbols.Tables.McTable.Column, ByVal width As Double)
+        column.Width = width
+    End Sub
+End Class
+
+Partial Friend Class ResourceEditor
+    Friend Shared Function NavigateReference(ByVal column As Multicad.Symbols.Tables.McTable.Column) As Double
+        Return column.Width
+    End Function
+End Class
+
+Partial Friend Class AspectManager
+    Friend Shared Sub NavigateReference(ByVal row As Multicad.Symbols.Tables.McTable.Row, ByVal height As Double)
+        row.Height = height
+    End Sub
+End Class
+
+Partial Friend Class EditorDictionary
+    Friend Shared Function NavigateReference(ByVal table As Multicad.Symbols.Tables.McTable, ByVal range As Rectangle) As Boolean
+        Return table.Merge(range)
+    End Function
+End Class
+
+Partial Friend Class RegistryOptions
+    Friend Shared Function NavigateReference(ByVal row As Multicad.Symbols.Tables.McTable.Row) As Multicad.Symbols.Tables.McTable.Row
+        Return row
+    End Function
+End Class
+
+Partial Friend Class ComponentTable
+    Friend Shared Function NavigateReference(ByVal row As Multicad.Symbols.Tables.McTable.Row, ByVal index As Integer) As Multicad.Symbols.Tables.McTable.Cell
+        Return row.Cells(index)
+    End Function
+End Class
+
+Partial Friend Class ConditionLoader
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Object)
+        cell.Value = value
+    End Sub
+End Class
+
+Partial Friend Class ProcessContext
+    Friend Shared Sub NavigateReference(ByVal cell As Multicad.Symbols.Tables.McTable.Cell, ByVal value As Integer)
+        cell.Type = CType(value, Multicad.Symbols.Tables.CellFormatEnum)
+    End Sub
+End Class
+
+Partial Friend Class ToolboxLoader
+    Friend Shared Function NavigateReference() As Color
+        Return Color.Black
+    End Function
+End Class
+
+Partial Friend Class ProcessSerializer
+    Friend Shared Sub NavigateReference(ByVal entity As Multicad.DatabaseServices.McEntity, ByVal value As Color)
+        entity.Color = value
+    End Sub
+End Class
+
+Partial Friend Class ConfigConverter
+    Friend Shared Function NavigateReference(ByVal ed As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
+        Return ed.GetSelection(filter)
+    End Function
+End Class
+
+Partial Friend Class IconDesigner
+    Friend Shared Function NavigateReference(ByVal entity As Entity, ByVal application As String) As ResultBuffer
+        Return entity.GetXDataForApplication(application)
+    End Function
+End Class
+
+Partial Friend Class ConditionSet
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.AllowSubSelections = value
+    End Sub
+End Class
+
+Partial Friend Class EmulatorToken
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SingleOnly = value
+    End Sub
+End Class
+
+Partial Friend Class DiskEventArgs
+    Friend Shared Sub NavigateReference(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
+        options.SelectEverythingInAperture = value
+    End Sub
+End Class
+
+Partial Friend Class AssistantTable
+    Friend Shared Function NavigateReference(ByVal ed As Editor) As ViewTableRecord
+        Return ed.GetCurrentView()
+    End Function
+End Class
+
+Partial Friend Class TextFileEditor
+    Friend Shared Function NavigateReference() As Multicad.DatabaseServices.McDocument
+        Return Multicad.DatabaseServices.McDocumentsManager.GetActiveDoc()
+    End Function
+End Class
+
+Partial Class DatabaseEditor
+    Friend Shared Function NavigateReference(ByVal view As Multicad.AplicationServices.NativeView, ByRef target As Multicad.Geometry.Point3d, ByRef position As Multicad.Geometry.Point3d, ByRef upDirection As Multicad.Geometry.Vector3d, ByRef isPerspective As Boolean, ByRef lensLength As Double) As Boolean
+        Return view.GetCamera(target, position, upDirection, isPerspective, lensLength)
+    End Function
+End Class
+
+Partial Friend Class ConfigTable
+    Friend Shared Function NavigateReference(ByVal view As ViewTableRecord) As Double
+        Return view.Height
+    End Function
+End Class
+
+Partial Friend Class XmlFile
+    Friend Shared Function NavigateReference(ByVal view As ViewTableRecord) As Double
+        Return view.Width
+    End Function
 End Class
