@@ -626,8 +626,8 @@ Partial Module Builder
 						position(SolutionSite.ReduceProject(64544)) = AssistantEventArgs.ReduceProject(tagPoints, j).windowCollection
 						position(SolutionSite.ReduceProject(64548)) = SolutionSite.aaa(64552)
 						tagIndex = SolutionSite.ReduceProject(64560)
-						If ConfigEditor.ReduceProject(position, points, foundId, tagName, tagIndex) Then
-							matchTotal = matchTotal + ConfigEditor.ReduceProject(position, points, foundId, tagName, tagIndex)
+						If ConfigEditor.FindBlockAtPoint(position, points, foundId, tagName, tagIndex) Then
+							matchTotal = matchTotal + ConfigEditor.UpdateBlockAttributes(position, points, foundId, tagName, tagIndex)
 						End If
 					Next
 					If CommandEventArgs.ReduceProject(settings.UnregisterProject()) <> SolutionSite.ReduceProject(64568) Then

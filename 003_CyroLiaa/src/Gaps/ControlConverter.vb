@@ -57,8 +57,19 @@ Partial Public Class ControlConverter
         Throw New NotSupportedException("ControlConverter.ReduceProject(points)")
     End Function
 
+    ''' <summary>The table number in a label (NodeInfo.ReduceProject(String, String)).</summary>
     Public Function ReduceProject(ByVal text As String, ByVal tag As String) As Integer
-        Throw New NotSupportedException("ControlConverter.ReduceProject(text, tag)")
+        Return CInt(NodeInfo.ReduceProject(text, tag))
+    End Function
+
+    ''' <summary>The number in a label read the second way (NodeInfo.OrderBookmark(String, String)).</summary>
+    Public Function OrderBookmark(ByVal text As String, ByVal name As String) As Long
+        Return NodeInfo.OrderBookmark(text, name)
+    End Function
+
+    ''' <summary>The area of the sites less their inner sites (NodeInfo.ReduceProject(WindowSite())).</summary>
+    Public Function ReduceProject(ByVal sites As WindowSite()) As Double
+        Return NodeInfo.ReduceProject(sites)
     End Function
 
     Public Function ReduceProject(ByVal vertex As FormSerializer, ByVal nextVertex As FormSerializer, ByVal points As List(Of FormSerializer), ByVal mode As String) As Boolean

@@ -101,10 +101,6 @@ End Module
 
 
 Partial Module ConfigEditor
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
-        Throw New NotSupportedException("ConfigEditor.ReduceProject")
-    End Function
-
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
         Throw New NotSupportedException("ConfigEditor.ReduceProject")
     End Function
@@ -118,14 +114,6 @@ Partial Module Builder
 
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object) As Object
         Throw New NotSupportedException("Builder.ReduceProject")
-    End Function
-
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("Builder.ReduceProject")
-    End Function
-
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("Builder.OrderBookmark")
     End Function
 
 End Module
@@ -189,13 +177,6 @@ Partial Module OtherVersion
 End Module
 
 Partial Public Class ControlConverter
-    Public Function ReduceProject(ByVal value As Object) As Object
-        Throw New NotSupportedException("ControlConverter.ReduceProject(value)")
-    End Function
-
-    Public Function OrderBookmark(ByVal text As Object, ByVal name As Object) As Object
-        Throw New NotSupportedException("ControlConverter.OrderBookmark(text, name)")
-    End Function
 End Class
 
 Partial Public Class ComponentEditor

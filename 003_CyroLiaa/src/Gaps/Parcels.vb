@@ -328,6 +328,69 @@ Partial Module NodeInfo
         End If
     End Function
 
+    ''' <summary>
+    ''' The number in a label read the second way: the tail after the last 8408, 8414 or 10531
+    ''' marker (the marker kept), with prefix taken out, is read from its start; digits join and
+    ''' 10531 markers are passed over, any other character ends the number. Returns that number plus
+    ''' 1, or 1 when the tail starts with no digit.
+    ''' </summary>
+    Function OrderBookmark(ByVal label As String, ByVal prefix As String) As Long
+        If Not Builder.fo Then
+            DialogList.ReduceProject()
+        End If
+
+        If Builder.fo Then
+            Dim tail As String = ""
+            Dim rest As String = label
+            While rest <> ""
+                Dim character As String = Right(rest, 1)
+                tail = character & tail
+                rest = Left(rest, Len(rest) - 1)
+                If character = VectorDesigner.ReduceProject(8408) Or character = VectorDesigner.ReduceProject(8414) Or character = VectorDesigner.ReduceProject(10531) Then Exit While
+            End While
+            tail = Replace(tail, prefix, "")
+            Dim digits As String = ""
+            For Each character As Char In tail
+                If Char.IsDigit(character) Then
+                    digits &= character
+                ElseIf CStr(character) <> VectorDesigner.ReduceProject(10531) Then
+                    Exit For
+                End If
+            Next
+            If digits = "" Then Return 1
+            Return CLng(digits) + 1
+        Else
+            ContextManager.ReduceProject(New ToolboxSite())
+            Return -1
+        End If
+    End Function
+
+    ''' <summary>
+    ''' The area of the sites less the area of their inner sites: NodeInfo's total over the list,
+    ''' minus the total over each site's children.
+    ''' </summary>
+    Function ReduceProject(ByVal sites As WindowSite()) As Double
+        If Not Builder.fo Then
+            DialogList.ReduceProject()
+        End If
+
+        If Builder.fo Then
+            Dim list As New List(Of WindowSite)(sites)
+            Dim total As Double = ReduceProject(list)
+            Dim inner As Double = 0
+            For Each site As WindowSite In list
+                Try
+                    If site.ChildList.Count <> 0 Then inner += ReduceProject(site.ChildList)
+                Catch ex As System.Exception
+                End Try
+            Next
+            Return total - inner
+        Else
+            ContextManager.ReduceProject(New ToolboxSite())
+            Return -1
+        End If
+    End Function
+
     ''' <summary>The index of the point of x at c's place (Builder.fe), or -1.</summary>
     Friend Function abg(ByVal x As List(Of FormSerializer), ByVal c As FormSerializer) As Long
         Return Builder.fe.OrderBookmark(x, c)

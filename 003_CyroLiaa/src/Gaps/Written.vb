@@ -148,3 +148,45 @@ Partial Public Class StoreEditor
         Return ConditionFactory.SelectAll(group)
     End Function
 End Class
+
+Partial Module Builder
+    ''' <summary>
+    ''' Erases the point blocks of the list that stand at the target's place (within 0.00001) and,
+    ''' with checkNumber, carry no plain number; each erased point gets the erased mark (13360) as
+    ''' its number and is moved to -10000, -10000.
+    ''' </summary>
+    Friend Sub ReduceProject(ByVal target As FormSerializer, ByRef points As List(Of FormSerializer), ByVal checkNumber As Boolean)
+        ErasePoints(points, checkNumber, Function(vertex As FormSerializer) Math.Abs(vertex.lockInitialized - target.lockInitialized) < 0.00001 And Math.Abs(vertex.windowCollection - target.windowCollection) < 0.00001)
+    End Sub
+
+    ''' <summary>Erases the point blocks of the whole list in the same way.</summary>
+    Friend Sub OrderBookmark(ByRef points As List(Of FormSerializer), ByVal checkNumber As Boolean)
+        ErasePoints(points, checkNumber, Function(vertex As FormSerializer) True)
+    End Sub
+
+    Private Sub ErasePoints(ByRef points As List(Of FormSerializer), ByVal checkNumber As Boolean, ByVal atPlace As Func(Of FormSerializer, Boolean))
+        If points.Count = 0 Then Exit Sub
+        Dim db As Database = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
+        Using trans As Transaction = db.TransactionManager.StartTransaction()
+            For k As Integer = 0 To points.Count - 1
+                Try
+                    Dim vertex As FormSerializer = points(k)
+                    Dim numberValue As Double = 0
+                    If checkNumber Then numberValue = fe.ReduceProject(vertex.au)
+                    If atPlace(vertex) And numberValue = 0 AndAlso TypeOf vertex.ar Is ObjectId AndAlso Not CType(vertex.ar, ObjectId).IsNull Then
+                        Dim ent As Entity = CType(trans.GetObject(CType(vertex.ar, ObjectId), OpenMode.ForWrite, True), Entity)
+                        If Not ent.IsErased Then
+                            ent.Erase()
+                            vertex.au = VectorDesigner.ReduceProject(13360)
+                            vertex.lockInitialized = -10000
+                            vertex.windowCollection = -10000
+                            points(k) = vertex
+                        End If
+                    End If
+                Catch ex As System.Exception
+                End Try
+            Next
+            trans.Commit()
+        End Using
+    End Sub
+End Module
