@@ -208,12 +208,12 @@ Module PackageToken
                         Dim branch As New WindowSite
 
                         QueueContext.ReduceProject(branch.ReduceProject(), AssistantEventArgs.ReduceProject(segment, MenuItemTable.ReduceProject(segment) - SolutionSite.ReduceProject(114908)))
-                        ' Past matchIndex, each point that passes OrderBookmark against the two ends is
+                        ' Past matchIndex, each point that passes PointAndVectorAreCollinear against the two ends is
                         ' tagged and closes the current branch. inSegment flips at each such
                         ' point, so points alternate between the segment and the branches.
                         For q As Integer = matchIndex + SolutionSite.ReduceProject(114912) To MenuItemTable.ReduceProject(links) - SolutionSite.ReduceProject(114916) Step SolutionSite.ReduceProject(114928)
                             Dim nextPoint As FormSerializer = AssistantEventArgs.ReduceProject(links, q)
-                            If AssemblyType.OrderBookmark(nextPoint, current, other) Then
+                            If AssemblyType.PointAndVectorAreCollinear(nextPoint, current, other) Then
                                 nextPoint.aw = SolutionSite.ReduceProject(114920)
                                 If inSegment Then QueueContext.ReduceProject(segment, nextPoint)
                                 QueueContext.ReduceProject(branch.ReduceProject(), nextPoint)
@@ -1529,7 +1529,7 @@ Module PackageToken
                 RegistryOptionsDatabaseLayout.ReduceProject(links, firstHit + SolutionSite.ReduceProject(116924), endIndex - firstHit - SolutionSite.ReduceProject(116928))
 
                 Dim split As Boolean = CByte(SolutionSite.ReduceProject(116932)) <> 0
-                ' The inner loop keeps cutting further stretches on line i that pass OrderBookmark
+                ' The inner loop keeps cutting further stretches on line i that pass PointAndVectorAreCollinear
                 ' against the last pair. Any such cut marks the piece as split.
                 Do
                     Dim foundStart As Boolean = CByte(SolutionSite.ReduceProject(116936)) <> 0
@@ -1537,7 +1537,7 @@ Module PackageToken
                         For m As Integer = SolutionSite.ReduceProject(116940) To MenuItemTable.ReduceProject(links) - SolutionSite.ReduceProject(116944) Step SolutionSite.ReduceProject(116956)
                             Dim candidate As FormSerializer = AssistantEventArgs.ReduceProject(links, m)
                             If AssistantAttribute.ReduceProject(candidate.aw, i, SolutionSite.ReduceProject(116948) <> 0) Then
-                                If AssemblyType.OrderBookmark(candidate, follower, current) Then
+                                If AssemblyType.PointAndVectorAreCollinear(candidate, follower, current) Then
                                     If Not foundStart Then
                                         firstHit = m
                                         foundStart = CByte(SolutionSite.ReduceProject(116952)) <> 0

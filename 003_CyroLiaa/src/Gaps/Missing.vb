@@ -58,18 +58,6 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.FormatActivator")
     End Function
 
-    Friend Function UCSMatrix(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.UCSMatrix")
-    End Function
-
-    Friend Function SetUcs(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.SetUcs")
-    End Function
-
-    Friend Function GetWindowPointList(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetWindowPointList")
-    End Function
-
     Friend Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
         Throw New NotSupportedException("OtherVersion.UpdateFunction")
     End Function

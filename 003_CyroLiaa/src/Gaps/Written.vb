@@ -46,13 +46,29 @@ End Module
 
 Partial Friend Module OtherVersion
     ''' <summary>
-    ''' The angle at (x2, y2) from (x1, y1) round to (x3, y3), in degrees from 0 to 360 (NodeInfo's
-    ''' angle of the three points, turned to degrees).
+    ''' The angle at (x2, y2) turning clockwise from (x1, y1) to (x3, y3), in degrees from 0 to 360:
+    ''' NodeInfo's signed angle of the three points, turned to degrees. Below 180 exactly where the
+    ''' same walk in 004's contour form finds that angle negative and reverses the outline.
     ''' </summary>
     Friend Function GetAngle(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal x3 As Double, ByVal y3 As Double) As Double
-        Dim angle As Double = NodeInfo.ReduceProject(x1, y1, x2, y2, x3, y3) * 180 / Math.PI
+        Dim angle As Double = -NodeInfo.ReduceProject(x1, y1, x2, y2, x3, y3) * 180 / Math.PI
         If angle < 0 Then angle += 360
         Return angle
+    End Function
+
+    ' The contour form's helpers under this version's names (the same lines of 004's contour form
+    ' call FuncForGroup.RemoveObjects, WindowLayout.BatchBuildCommand and DatabaseQueue's group
+    ' points): the last preview outline is erased, the new one drawn, the group's point blocks read.
+    Friend Function UCSMatrix(ByVal list As List(Of ObjectId), ByVal id As ObjectId) As Object
+        Return ConditionFactory.ReduceProject(list, id)
+    End Function
+
+    Friend Function SetUcs(ByVal connector As MethodLayout, ByVal commit As Boolean) As ObjectId
+        Return AssemblyType.ReduceProject(connector, commit)
+    End Function
+
+    Friend Function GetWindowPointList(ByVal groupName As Object, ByVal useAlternate As Boolean) As List(Of FormSerializer)
+        Return PageToken.ReduceProject(groupName, useAlternate)
     End Function
 
     ''' <summary>The settings slot of the area layers (the part's settings, Builder.fp).</summary>
