@@ -75,7 +75,7 @@ Partial Public Class DockingPaneSite
                     minPoint(0) = BoxB.Center(0) - BoxB.Radius
                     minPoint(1) = BoxB.Center(1) - BoxB.Radius
                 Else
-                    blockInstances = BitmapHelper(qd, "", True, 0)
+                    blockInstances = MenuInfo.ReduceProject(qd, "", True, 0)
                     Dim stCount As Long 'Statistics of total correlated blocks
 
                     Dim ntIndex As Long
@@ -146,7 +146,7 @@ Partial Public Class DockingPaneSite
         tbBoxPos = New List(Of Integer)
         ssBoxPos = New List(Of Object)
         'Search all the catalogs and parts from block definition
-        Dim totalRows As List(Of Object) = FormQueue(59, blockId, tbBoxPos, ssBoxPos)
+        Dim totalRows As List(Of Object) = FormQueue.ReduceProject(59, blockId, tbBoxPos, ssBoxPos)
         Dim numRec As Integer
         numRec = tbBoxPos.Count - 1
 

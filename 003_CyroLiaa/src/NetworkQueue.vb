@@ -129,7 +129,7 @@ Public Class NetworkQueue
 
             BlockName = CStr(Builder.fp(SolutionSite.ReduceProject(130964)))
 
-            Dim blockFound As Boolean = PageToken.ReduceProject(BlockName, SolutionSite.ReduceProject(130968) <> 0)
+            Dim blockFound As Boolean = PageToken.OrderBookmark(BlockName, SolutionSite.ReduceProject(130968) <> 0)
 
             ' The user confirms the block count before any layer, progress or insert work starts.
             result = MessageBox.Show(VectorDesigner.ReduceProject(38575) & MenuInfo.lockInitialized & VectorDesigner.ReduceProject(38140) & BlockCount & VectorDesigner.ReduceProject(38173), VectorDesigner.ReduceProject(21192), CType(SolutionSite.ReduceProject(130972), MessageBoxButtons), CType(SolutionSite.ReduceProject(130976), MessageBoxIcon))
