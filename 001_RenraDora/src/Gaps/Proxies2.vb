@@ -1152,8 +1152,8 @@ Friend NotInheritable Class SymbolEditor
 End Class
 
 Partial Class FunctionList
-    Friend Shared Sub ReduceProject(document As System.Xml.XmlDocument, node As System.Xml.XmlNode)
-        document.AppendChild(node)
+    Friend Shared Sub ReduceProject(parent As System.Xml.XmlNode, node As System.Xml.XmlNode)
+        parent.AppendChild(node)
     End Sub
 End Class
 
@@ -2342,5 +2342,617 @@ End Class
 Friend NotInheritable Class StubType
     Friend Shared Function ReduceProject(value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class PackageList
+    Friend Shared Function ReduceProject() As System.Windows.Forms.LinkLabel
+        Return New System.Windows.Forms.LinkLabel()
+    End Function
+End Class
+
+Partial Class EmulatorFactory
+    Friend Shared Function ReduceProject() As System.Windows.Forms.PictureBox
+        Return New System.Windows.Forms.PictureBox()
+    End Function
+End Class
+
+Friend NotInheritable Class Vector
+    Friend Shared Sub ReduceProject(control As System.ComponentModel.ISupportInitialize)
+        control.BeginInit()
+    End Sub
+End Class
+
+Partial Class LineQueue
+    Friend Shared Sub ReduceProject(control As System.ComponentModel.ISupportInitialize)
+        control.EndInit()
+    End Sub
+End Class
+
+Partial Class NodeEditor
+    Friend Shared Sub ReduceProject(label As System.Windows.Forms.Label, alignment As System.Drawing.ContentAlignment)
+        label.TextAlign = alignment
+    End Sub
+End Class
+
+Friend NotInheritable Class Config
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Partial Class PaneInfo
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, text As String)
+        control.Text = text
+    End Sub
+End Class
+
+Partial Class PageSet
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, value As Boolean)
+        box.ReadOnly = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionAttribute
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, length As Integer)
+        box.MaxLength = length
+    End Sub
+End Class
+
+Friend NotInheritable Class ActionResolver
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.PictureBox, image As System.Drawing.Image)
+        box.Image = image
+    End Sub
+End Class
+
+Friend NotInheritable Class ServerHelper
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.PictureBox, mode As System.Windows.Forms.PictureBoxSizeMode)
+        box.SizeMode = mode
+    End Sub
+End Class
+
+Friend NotInheritable Class ToolboxLoader
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, index As Integer)
+        control.TabIndex = index
+    End Sub
+End Class
+
+Friend NotInheritable Class WindowStream
+    Friend Shared Sub ReduceProject(control As System.Windows.Forms.Control, value As Boolean)
+        control.TabStop = value
+    End Sub
+End Class
+
+Friend NotInheritable Class ActivityConverter
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As System.Drawing.Point
+        Return control.Location
+    End Function
+End Class
+
+Partial Class DockingPaneDictionary
+    Friend Shared Function ReduceProject(assembly As System.Reflection.Assembly) As String
+        Return assembly.Location
+    End Function
+End Class
+
+Friend NotInheritable Class ActivityList
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Friend NotInheritable Class AspectConverter
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
+End Class
+
+Partial Class PartitionLayout
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Friend NotInheritable Class StreamSet
+    Friend Shared Sub ReduceProject(parent As System.Windows.Forms.Control, url As String, navigator As System.Windows.Forms.HelpNavigator, parameter As Object)
+        System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
+    End Sub
+End Class
+
+Partial Class ProcessOptions
+    Friend Shared Sub ReduceProject(fileName As String)
+        System.Diagnostics.Process.Start(fileName)
+    End Sub
+End Class
+
+Friend NotInheritable Class ComponentInfo
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Class FunctionConverter
+    Friend Shared Function ReduceProject() As System.Xml.XmlDocument
+        Return New System.Xml.XmlDocument()
+    End Function
+End Class
+
+Friend NotInheritable Class AssistantDesigner
+    Friend Shared Function ReduceProject(document As System.Xml.XmlDocument, target As String, data As String) As System.Xml.XmlProcessingInstruction
+        Return document.CreateProcessingInstruction(target, data)
+    End Function
+End Class
+
+Partial Class ProjectHelper
+    Friend Shared Function ReduceProject() As String
+        Return Environment.MachineName
+    End Function
+End Class
+
+Partial Class ProjectSettings
+    Friend Shared Function ReduceProject(value As DateTime, format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorProvider
+    Friend Shared Sub ReduceProject()
+        System.Windows.Forms.Clipboard.Clear()
+    End Sub
+End Class
+
+Partial Class MethodService
+    Friend Shared Sub ReduceProject(text As String)
+        System.Windows.Forms.Clipboard.SetText(text)
+    End Sub
+End Class
+
+Partial Class FunctionSet
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
+End Class
+
+Partial Class NodeConverter
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
+End Class
+
+Partial Class Disk
+    Friend Shared Function ReduceProject(path As String) As Boolean
+        Return System.IO.Directory.Exists(path)
+    End Function
+End Class
+
+Partial Class MethodInvoker
+    Friend Shared Sub ReduceProject(path As String)
+        System.IO.Directory.CreateDirectory(path)
+    End Sub
+End Class
+
+Friend NotInheritable Class BookmarkSerializer
+    Friend Shared Function ReduceProject(path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
+End Class
+
+Partial Class Editor
+    Friend Shared Sub ReduceProject(path As String)
+        System.IO.File.Delete(path)
+    End Sub
+End Class
+
+Friend NotInheritable Class AddinInfo
+    Friend Shared Function ReduceProject(form As System.Windows.Forms.Form, owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
+        Return form.ShowDialog(owner)
+    End Function
+End Class
+
+Friend NotInheritable Class StreamOptions
+    Friend Shared Function ReduceProject(form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return form.DialogResult
+    End Function
+End Class
+
+Partial Class LineStack
+    Friend Shared Function ReduceProject(Of TKey, TValue)(dictionary As Dictionary(Of TKey, TValue), key As TKey) As Boolean
+        Return dictionary.ContainsKey(key)
+    End Function
+End Class
+
+Partial Class FileSet
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
+        list.Sort()
+    End Sub
+End Class
+
+Friend NotInheritable Class ViewLayout
+    Friend Shared Sub ReduceProject(form As System.Windows.Forms.Form, height As Integer)
+        form.Height = height
+    End Sub
+End Class
+
+Partial Class OptionsDesigner
+    Friend Shared Function ReduceProject() As EventArgs
+        Return EventArgs.Empty
+    End Function
+End Class
+
+Partial Class DiskResolver
+    Friend Shared Function ReduceProject() As Exception
+        Return New Exception()
+    End Function
+End Class
+
+Friend NotInheritable Class StreamContext
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.TextBoxBase) As Integer
+        Return box.SelectionStart
+    End Function
+End Class
+
+Friend NotInheritable Class StubSerializer
+    Friend Shared Function ReduceProject(text As String, start As Integer, count As Integer) As String
+        Return text.Remove(start, count)
+    End Function
+End Class
+
+Friend NotInheritable Class Control
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, start As Integer)
+        box.SelectionStart = start
+    End Sub
+End Class
+
+Partial Class NetworkSettings
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.TextBoxBase, length As Integer)
+        box.SelectionLength = length
+    End Sub
+End Class
+
+Friend NotInheritable Class ConnectionScope
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
+Friend NotInheritable Class ConditionSet
+    Friend Shared Function ReduceProject(text As String, start As Integer) As String
+        Return Strings.Mid(text, start)
+    End Function
+End Class
+
+Partial Class DriveStack
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As Integer
+        Return collection.Count
+    End Function
+End Class
+
+Partial Class EditorInfo
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, findType As System.Security.Cryptography.X509Certificates.X509FindType, value As Object, validOnly As Boolean) As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return collection.Find(findType, value, validOnly)
+    End Function
+End Class
+
+Partial Class PcitureInfo
+    Friend Shared Function ReduceProject() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
+        Return New System.Security.Cryptography.X509Certificates.X509Certificate2Collection()
+    End Function
+End Class
+
+Friend NotInheritable Class BuilderDictionary
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection) As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator
+        Return collection.GetEnumerator()
+    End Function
+End Class
+
+Partial Class PcitureOptions
+    Friend Shared Function ReduceProject(enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class ImageFactory
+    Friend Shared Function ReduceProject(enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return enumerator.Current
+    End Function
+End Class
+
+Friend NotInheritable Class ControlStream
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Boolean
+        Return certificate.HasPrivateKey
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileTable
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As Integer
+        Return collection.Add(certificate)
+    End Function
+End Class
+
+Partial Class EmulatorStream
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Class ReferenceLayout
+    Friend Shared Function ReduceProject(value As Double, format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Partial Class MemoryLoader
+    Friend Shared Function ReduceProject(Of T)(array As T(,), i As Integer, j As Integer) As T
+        Return array(i, j)
+    End Function
+End Class
+
+Partial Class DeviceSite
+    Friend Shared Sub ReduceProject(ByRef rect As System.Windows.Rect, a As System.Windows.Point, b As System.Windows.Point)
+        rect = New System.Windows.Rect(a, b)
+    End Sub
+End Class
+
+Partial Class PathType
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Subject
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorEditor
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As String
+        Return certificate.Issuer
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkDesigner
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Class PackageEventArgs
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Partial Class PcitureContext
+    Friend Shared Function ReduceProject(value As DateTime) As String
+        Return value.ToShortDateString()
+    End Function
+End Class
+
+Partial Class ReferenceStream
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.ListBox) As System.Windows.Forms.ListBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Class FunctionCollection
+    Friend Shared Function ReduceProject(items As System.Windows.Forms.ListBox.ObjectCollection, item As Object) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Class DriveSet
+    Friend Shared Sub ReduceProject(box As System.Windows.Forms.ListBox, index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Friend NotInheritable Class PluginSettings
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class MenuContext
+    Friend Shared Function ReduceProject(collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection, index As Integer) As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Return collection(index)
+    End Function
+End Class
+
+Friend NotInheritable Class ClientService
+    Friend Shared Function ReduceProject(box As System.Windows.Forms.ListBox) As Integer
+        Return box.SelectedIndex
+    End Function
+End Class
+
+Partial Class MenuItemFactory
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotAfter
+    End Function
+End Class
+
+Friend NotInheritable Class ActivatorInfo
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
+        Return certificate.NotBefore
+    End Function
+End Class
+
+Partial Class OptionsSet
+    Friend Shared Sub ReduceProject(dialog As System.Windows.Forms.FileDialog, fileName As String)
+        dialog.FileName = fileName
+    End Sub
+End Class
+
+Partial Class DomainStream
+    Friend Shared Function ReduceProject(dialog As System.Windows.Forms.CommonDialog) As System.Windows.Forms.DialogResult
+        Return dialog.ShowDialog()
+    End Function
+End Class
+
+Friend NotInheritable Class ServerDesigner
+    Friend Shared Function ReduceProject(path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Friend NotInheritable Class WindowOptions
+    Friend Shared Function ReduceProject(dialog As System.Windows.Forms.FileDialog) As String
+        Return dialog.FileName
+    End Function
+End Class
+
+Partial Class GroupDesigner
+    Friend Shared Function ReduceProject(codepage As Integer) As System.Text.Encoding
+        Return System.Text.Encoding.GetEncoding(codepage)
+    End Function
+End Class
+
+Partial Class AssemblyStream
+    Friend Shared Function ReduceProject(encoding As System.Text.Encoding) As Ionic.Zip.ZipFile
+        Return New Ionic.Zip.ZipFile(encoding)
+    End Function
+End Class
+
+Partial Class OptionsEditor
+    Friend Shared Function ReduceProject(document As System.Xml.Linq.XDocument) As String
+        Return document.ToString()
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapSettings
+    Friend Shared Function ReduceProject(path As String) As Byte()
+        Return System.IO.File.ReadAllBytes(path)
+    End Function
+End Class
+
+Partial Class DomainSettings
+    Friend Shared Function ReduceProject(zip As Ionic.Zip.ZipFile, path As String) As Ionic.Zip.ZipEntry
+        Return zip.AddFile(path)
+    End Function
+End Class
+
+Friend NotInheritable Class BitmapConverter
+    Friend Shared Sub ReduceProject(entry As Ionic.Zip.ZipEntry, name As String)
+        entry.FileName = name
+    End Sub
+End Class
+
+Partial Class EditorContext
+    Friend Shared Sub ReduceProject(zip As Ionic.Zip.ZipFile, path As String)
+        zip.Save(path)
+    End Sub
+End Class
+
+Partial Class File
+    Friend Shared Function ReduceProject(content As Byte()) As System.Security.Cryptography.Pkcs.ContentInfo
+        Return New System.Security.Cryptography.Pkcs.ContentInfo(content)
+    End Function
+End Class
+
+Partial Class PcitureManager
+    Friend Shared Function ReduceProject(content As System.Security.Cryptography.Pkcs.ContentInfo, detached As Boolean) As System.Security.Cryptography.Pkcs.SignedCms
+        Return New System.Security.Cryptography.Pkcs.SignedCms(content, detached)
+    End Function
+End Class
+
+Friend NotInheritable Class XmlFileOptions
+    Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As System.Security.Cryptography.Pkcs.CmsSigner
+        Return New System.Security.Cryptography.Pkcs.CmsSigner(certificate)
+    End Function
+End Class
+
+Partial Class DomainOptions
+    Friend Shared Function ReduceProject(signer As System.Security.Cryptography.Pkcs.CmsSigner) As System.Security.Cryptography.CryptographicAttributeObjectCollection
+        Return signer.SignedAttributes
+    End Function
+End Class
+
+Partial Class IconQueue
+    Friend Shared Function ReduceProject() As System.Security.Cryptography.Pkcs.Pkcs9SigningTime
+        Return New System.Security.Cryptography.Pkcs.Pkcs9SigningTime()
+    End Function
+End Class
+
+Friend NotInheritable Class VectorStream
+    Friend Shared Function ReduceProject(attributes As System.Security.Cryptography.CryptographicAttributeObjectCollection, attribute As System.Security.Cryptography.AsnEncodedData) As Integer
+        Return attributes.Add(attribute)
+    End Function
+End Class
+
+Friend NotInheritable Class ConfigSite
+    Friend Shared Sub ReduceProject(cms As System.Security.Cryptography.Pkcs.SignedCms, signer As System.Security.Cryptography.Pkcs.CmsSigner, silent As Boolean)
+        cms.ComputeSignature(signer, silent)
+    End Sub
+End Class
+
+Partial Class EmulatorStack
+    Friend Shared Function ReduceProject(cms As System.Security.Cryptography.Pkcs.SignedCms) As Byte()
+        Return cms.Encode()
+    End Function
+End Class
+
+Friend NotInheritable Class SolutionEventArgs
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement) As System.Xml.Linq.XElement
+        Return element.Parent
+    End Function
+End Class
+
+Friend NotInheritable Class ActivitySet
+    Friend Shared Function ReduceProject(control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Friend NotInheritable Class StubEventArgs
+    Friend Shared Sub ReduceProject(items As System.Windows.Forms.ListBox.ObjectCollection)
+        items.Clear()
+    End Sub
+End Class
+
+Partial Class DirectoryStack
+    Friend Shared Function ReduceProject(grid As System.Windows.Forms.DataGridView) As System.Windows.Forms.DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+End Class
+
+Friend NotInheritable Class WindowConverter
+    Friend Shared Function ReduceProject(cell As System.Windows.Forms.DataGridViewCell) As Integer
+        Return cell.ColumnIndex
+    End Function
+End Class
+
+Partial Class MenuItemManager
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As System.Windows.Forms.MouseButtons
+        Return e.Button
+    End Function
+End Class
+
+Friend NotInheritable Class BookmarkFactory
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.RowIndex
+    End Function
+End Class
+
+Partial Class MenuItemDesigner
+    Friend Shared Function ReduceProject(e As System.Windows.Forms.DataGridViewCellMouseEventArgs) As Integer
+        Return e.ColumnIndex
+    End Function
+End Class
+
+Friend NotInheritable Class SymbolSerializer
+    Friend Shared Sub ReduceProject(grid As System.Windows.Forms.DataGridView, cell As System.Windows.Forms.DataGridViewCell)
+        grid.CurrentCell = cell
+    End Sub
+End Class
+
+Partial Class PluginStream
+    Friend Shared Function ReduceProject() As System.Drawing.Point
+        Return System.Windows.Forms.Cursor.Position
+    End Function
+End Class
+
+Partial Class FileService
+    Friend Shared Sub ReduceProject(menu As System.Windows.Forms.ToolStripDropDown, position As System.Drawing.Point, direction As System.Windows.Forms.ToolStripDropDownDirection)
+        menu.Show(position, direction)
+    End Sub
+End Class
+
+Partial Class DeviceType
+    Friend Shared Function ReduceProject(content As Object) As System.Xml.Linq.XDocument
+        Return New System.Xml.Linq.XDocument(content)
     End Function
 End Class

@@ -17,6 +17,46 @@ Public Structure AssemblyScope
     Public az As Boolean
     Public logSet As Double
     Public outputID As Double
+    ''' <summary>The position of the point in its outline, as another version of AssistantManager numbers it.</summary>
+    Public Index As Integer
+    ''' <summary>The X coordinate under the other version's name.</summary>
+    Public Property X As Double
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As Double)
+            lockInitialized = value
+        End Set
+    End Property
+    ''' <summary>The X coordinate under the other build's name.</summary>
+    Public Property uriDisposed As Double
+        Get
+            Return lockInitialized
+        End Get
+        Set(ByVal value As Double)
+            lockInitialized = value
+        End Set
+    End Property
+    ''' <summary>The Y coordinate under the other build's name.</summary>
+    Public Property uriLength As Double
+        Get
+            Return windowCollection
+        End Get
+        Set(ByVal value As Double)
+            windowCollection = value
+        End Set
+    End Property
+    ''' <summary>A value the other build's files keep with the point.</summary>
+    Public userDataCache As Double
+    ''' <summary>The Y coordinate under the other version's name.</summary>
+    Public Property Y As Double
+        Get
+            Return windowCollection
+        End Get
+        Set(ByVal value As Double)
+            windowCollection = value
+        End Set
+    End Property
 End Structure
 
 ''' <summary>An element of the arrays BookmarkContext hands on.</summary>
@@ -72,8 +112,9 @@ Public Class PageList
     Private ReadOnly password As New System.Windows.Forms.TextBox With {.Top = 40, .Left = 12, .Width = 240, .UseSystemPasswordChar = True}
     Private ReadOnly ok As New System.Windows.Forms.Button With {.Top = 70, .Left = 96, .Text = "OK", .DialogResult = System.Windows.Forms.DialogResult.OK}
     Private ReadOnly cancel As New System.Windows.Forms.Button With {.Top = 70, .Left = 177, .Text = "Cancel", .DialogResult = System.Windows.Forms.DialogResult.Cancel}
+    Private ReadOnly remember As New System.Windows.Forms.CheckBox With {.Top = 70, .Left = 12, .Width = 80}
     Public Sub New()
-        Controls.AddRange(New System.Windows.Forms.Control() {login, password, ok, cancel})
+        Controls.AddRange(New System.Windows.Forms.Control() {login, password, ok, cancel, remember})
         AcceptButton = ok
         CancelButton = cancel
     End Sub
@@ -82,6 +123,9 @@ Public Class PageList
     End Function
     Public Function UncheckView() As System.Windows.Forms.TextBox
         Return password
+    End Function
+    Public Function FormatGroup() As System.Windows.Forms.CheckBox
+        Return remember
     End Function
 End Class
 
