@@ -134,14 +134,6 @@ Partial Module PageDesigner
 End Module
 
 Partial Module ServerDictionary
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
-        Throw New NotSupportedException("ServerDictionary.ReduceProject")
-    End Function
-
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
-    End Function
-
 
 End Module
 
