@@ -474,7 +474,7 @@ Partial Module Builder
 					' is the progress total for the numbering pass.
 					totalSteps = totalSteps + (MenuItemTable.ReduceProject(vertexList) - SolutionSite.ReduceProject(64288))
 					FormQueue.ReduceProject(XmlFile.ReduceProject(ids, i), codes, values)
-					FormQueue.ReduceProject(XmlFile.ReduceProject(ids, i), codes, values)
+					FormQueue.WriteXData(XmlFile.ReduceProject(ids, i), codes, values)
 					ComponentHelper.ReduceProject(tr)
 				End Using
 			Next
@@ -825,7 +825,7 @@ Partial Module Builder
 				' The new text is built from suffix, the number, string 8414 and the group's
 				' member count, then written back by the next line.
 				ResourceLoader.ReduceProject(values, SolutionSite.ReduceProject(64972), AddinHelper.ReduceProject(suffix, MethodOptions.ReduceProject(number), VectorDesigner.ReduceProject(8414), ActivityScope.ReduceProject(ConnectionEditor.ReduceProject(ids))))
-				FormQueue.ReduceProject(id, codes, values)
+				FormQueue.WriteXData(id, codes, values)
 			End If
 		Next
 	End Sub
@@ -1379,7 +1379,7 @@ Partial Module Builder
 							Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
 							ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(66400))
 							Drive.ReduceProject(values, CObj(startIndex))
-							FormQueue.ReduceProject(DatabaseProvider.ReduceProject(pline), codes, values)
+							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, startIndex)
 							site.ReduceProject(siteVertices)
@@ -1401,7 +1401,7 @@ Partial Module Builder
 							Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
 							ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(66428))
 							Drive.ReduceProject(values, CObj(startIndex))
-							FormQueue.ReduceProject(DatabaseProvider.ReduceProject(pline), codes, values)
+							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, startIndex)
 							site.ReduceProject(siteVertices)
@@ -1421,7 +1421,7 @@ Partial Module Builder
 							Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
 							ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(66440))
 							Drive.ReduceProject(values, CObj(startIndex))
-							FormQueue.ReduceProject(DatabaseProvider.ReduceProject(pline), codes, values)
+							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, startIndex)
 							site.ReduceProject(siteVertices)
@@ -1506,7 +1506,7 @@ Partial Module Builder
 							Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
 							ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(66752))
 							Drive.ReduceProject(values, CObj(pickedIndex))
-							FormQueue.ReduceProject(DatabaseProvider.ReduceProject(pline), codes, values)
+							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, pickedIndex)
 							site.ReduceProject(siteVertices)
@@ -1551,7 +1551,7 @@ Partial Module Builder
 					Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
 					ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(66784))
 					Drive.ReduceProject(values, CObj(SolutionSite.ReduceProject(66788)))
-					FormQueue.ReduceProject(DatabaseProvider.ReduceProject(ent), codes, values)
+					FormQueue.WriteXData(DatabaseProvider.ReduceProject(ent), codes, values)
 				End If
 				ComponentHelper.ReduceProject(tr)
 			End Using

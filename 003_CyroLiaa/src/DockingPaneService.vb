@@ -234,7 +234,7 @@ Module DockingPaneService
                         ConditionFactory.ReduceProject(strGroup, Nothing, objObjID)
                     End If
                     FormQueue.ReduceProject(objObjID, groupLayers, groupTitles)
-                    FormQueue.ReduceProject(objObjID, groupLayers, groupTitles)
+                    FormQueue.WriteXData(objObjID, groupLayers, groupTitles)
                     If ConnectionEditor.ReduceProject(allGID) <> SolutionSite.ReduceProject(71368) Then
                         If AssistantAttribute.ReduceProject(strGroup, Builder.fp(SolutionSite.ReduceProject(71380)), SolutionSite.ReduceProject(71384) <> 0) Then
                             Dim document As Autodesk.AutoCAD.ApplicationServices.Document = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
@@ -288,7 +288,7 @@ Module DockingPaneService
                     ClientScope.ReduceProject(groupLayers, SolutionSite.ReduceProject(71420))
                     Drive.ReduceProject(groupTitles, SolutionSite.ReduceProject(71424))
 
-                    FormQueue.ReduceProject(objObjID, groupLayers, groupTitles)
+                    FormQueue.WriteXData(objObjID, groupLayers, groupTitles)
 
                     ' Records the group so the step after the loop can act on all groups built.
                     BuilderTable.ReduceProject(groupResolutions, objObjID)

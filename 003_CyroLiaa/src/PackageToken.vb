@@ -1398,7 +1398,7 @@ Module PackageToken
                         End If
                         outline.cm = VectorDesigner.ReduceProject(223)
                         Dim updatedId As ObjectId = DirectCast(outline.lockInitialized, ObjectId)
-                        FormQueue.ReduceProject(updatedId, properties, values)
+                        FormQueue.WriteXData(updatedId, properties, values)
                         ' A label is applied to one outline only, the first in list order that
                         ' contains its point.
                         Exit For

@@ -370,7 +370,7 @@ Partial Module ServerDictionary
                         ResourceLoader.ReduceProject(buff3, SolutionSite.ReduceProject(68692), upper)
                         ResourceLoader.ReduceProject(buff3, SolutionSite.ReduceProject(68696), lower)
                     End If
-                    FormQueue.ReduceProject(Line1.lockInitialized, buff3Int, buff3)
+                    FormQueue.WriteXData(Line1.lockInitialized, buff3Int, buff3)
                 Else
                     ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68700), NodeSerializer.ReduceProject(space, path))
                     ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68704), NodeSerializer.ReduceProject(space, path))
@@ -381,7 +381,7 @@ Partial Module ServerDictionary
                         ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68724), upper)
                         ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68728), lower)
                     End If
-                    FormQueue.ReduceProject(Line1.lockInitialized, buff1Int, buff1)
+                    FormQueue.WriteXData(Line1.lockInitialized, buff1Int, buff1)
                 End If
             ElseIf AspectStack.ReduceProject(buff3) > SolutionSite.ReduceProject(68732) Then
 
@@ -401,7 +401,7 @@ Partial Module ServerDictionary
                     ResourceLoader.ReduceProject(buff3, SolutionSite.ReduceProject(68800), upper)
                     ResourceLoader.ReduceProject(buff3, SolutionSite.ReduceProject(68804), lower)
                 End If
-                FormQueue.ReduceProject(Line1.lockInitialized, buff3Int, buff3)
+                FormQueue.WriteXData(Line1.lockInitialized, buff3Int, buff3)
             Else
 
                 ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68808), NodeSerializer.ReduceProject(space, path))
@@ -414,7 +414,7 @@ Partial Module ServerDictionary
                     ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68832), upper)
                     ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68836), lower)
                 End If
-                FormQueue.ReduceProject(Line1.lockInitialized, buff1Int, buff1)
+                FormQueue.WriteXData(Line1.lockInitialized, buff1Int, buff1)
             End If
             ' Children run with sortBy shifted by a fixed step and with this element's path as
             ' functionString. They use that text whenever their sortBy fails the test at 29.
@@ -463,7 +463,7 @@ Partial Module ServerDictionary
             ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68872), ClientLayout.ReduceProject(parts))
             ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68900), LineStream.ReduceProject(timerElements, long1).cm)
 
-            FormQueue.ReduceProject(LineStream.ReduceProject(timerElements, long1).lockInitialized, buff1Int, buff1)
+            FormQueue.WriteXData(LineStream.ReduceProject(timerElements, long1).lockInitialized, buff1Int, buff1)
 
             ' Unlike the other walkers in this module, this one does not store the child list back
             ' after the recursive call.
@@ -562,7 +562,7 @@ Partial Module ServerDictionary
                 ResourceLoader.ReduceProject(buff4, SolutionSite.ReduceProject(69088), nodeFilter)
             End If
 
-            FormQueue.ReduceProject(timerElements1.lockInitialized, buff4Int, buff4)
+            FormQueue.WriteXData(timerElements1.lockInitialized, buff4Int, buff4)
             If PluginInvoker.ReduceProject(timerElements1.ChildList) > SolutionSite.ReduceProject(69092) Then
                 ' depth is stepped before every descent and never lowered.
                 depth += SolutionSite.ReduceProject(69096)

@@ -1590,7 +1590,7 @@ Module StoreSettings
         values(values.Length - SolutionSite.ReduceProject(102156)) = VectorDesigner.ReduceProject(14185)
         codes(codes.Length - SolutionSite.ReduceProject(102160)) = SolutionSite.ReduceProject(102164)
         values(values.Length - SolutionSite.ReduceProject(102168)) = SolutionSite.ReduceProject(102172)
-        FormQueue.ReduceProject(blockId, codes.ToList(), values.ToList())
+        FormQueue.WriteXData(blockId, codes.ToList(), values.ToList())
         ' ReDim Preserve keeps the elements up to the new size. Any slot not assigned below
         ' keeps whatever the first write left there.
         ReDim Preserve values(SolutionSite.ReduceProject(102176) - 1)
@@ -1701,7 +1701,7 @@ Module StoreSettings
             TextFileQueue.lockInitialized.ReduceProject(blockId, lines)
         End If
         ' The full set is written last, after the extra lines.
-        FormQueue.ReduceProject(blockId, codes.ToList(), values.ToList())
+        FormQueue.WriteXData(blockId, codes.ToList(), values.ToList())
     End Sub
 
     ''' <summary>

@@ -123,7 +123,7 @@ Partial Module TemplateProvider
                     ' reused later as the progress maximum for the numbering and area passes.
                     total = total + (MenuItemTable.ReduceProject(vertexList) - SolutionSite.ReduceProject(122712))
                     FormQueue.ReduceProject(XmlFile.ReduceProject(ids, level), codes, values)
-                    FormQueue.ReduceProject(XmlFile.ReduceProject(ids, level), codes, values)
+                    FormQueue.WriteXData(XmlFile.ReduceProject(ids, level), codes, values)
                     ComponentHelper.ReduceProject(trans)
                 End Using
             Next level
@@ -722,7 +722,7 @@ Partial Module TemplateProvider
                             Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124580))
                             Drive.ReduceProject(values, selectedIndex)
-                            FormQueue.ReduceProject(DatabaseProvider.ReduceProject(line), codes, values)
+                            FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
                             site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124584) Then
                             ' Ties keep the earlier vertex here as well, because only a
@@ -741,7 +741,7 @@ Partial Module TemplateProvider
                             Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124608))
                             Drive.ReduceProject(values, selectedIndex)
-                            FormQueue.ReduceProject(DatabaseProvider.ReduceProject(line), codes, values)
+                            FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
                             site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124612) Then
                             ' The bounds are read once for each corner. best is a synthetic
@@ -758,7 +758,7 @@ Partial Module TemplateProvider
                             Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124620))
                             Drive.ReduceProject(values, selectedIndex)
-                            FormQueue.ReduceProject(DatabaseProvider.ReduceProject(line), codes, values)
+                            FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
                             site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124624) Then
                             ' Only a pick whose status matches the tested value can leave this
@@ -846,7 +846,7 @@ Partial Module TemplateProvider
                             ' ended. That index is both stored on the polyline and used to
                             ' reorder the site's vertices.
                             Drive.ReduceProject(values, picked)
-                            FormQueue.ReduceProject(DatabaseProvider.ReduceProject(line), codes, values)
+                            FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
                             site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), picked))
                             DirectorySettings.ReduceProject(line)
                         End If
@@ -863,7 +863,7 @@ Partial Module TemplateProvider
                     Drive.ReduceProject(values, VectorDesigner.ReduceProject(14185))
                     ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124944))
                     Drive.ReduceProject(values, SolutionSite.ReduceProject(124948))
-                    FormQueue.ReduceProject(DatabaseProvider.ReduceProject(ent), codes, values)
+                    FormQueue.WriteXData(DatabaseProvider.ReduceProject(ent), codes, values)
                 End If
                 ComponentHelper.ReduceProject(trans)
             End Using
@@ -1354,7 +1354,7 @@ Partial Module TemplateProvider
                 ResourceLoader.ReduceProject(values, SolutionSite.ReduceProject(126860), total)
             End If
             ' values is written back to the entity on every pass, whether it changed or not.
-            FormQueue.ReduceProject(CType(site.lockInitialized, ObjectId), codes, values)
+            FormQueue.WriteXData(CType(site.lockInitialized, ObjectId), codes, values)
         Next i
     End Sub
 

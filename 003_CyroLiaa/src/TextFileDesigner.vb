@@ -802,7 +802,7 @@ Module TextFileDesigner
 
 				' Runs once per object, after all its vertices have been added to the two
 				' lists.
-				FormQueue.ReduceProject(XmlFile.ReduceProject(Properties, i), FieldNames, Dirs)
+				FormQueue.WriteXData(XmlFile.ReduceProject(Properties, i), FieldNames, Dirs)
 			Next i
 
 			ComponentHelper.ReduceProject(Transaction)
