@@ -207,10 +207,11 @@ Public Partial Structure ServerSettings
 End Structure
 
 
+''' <summary>The settings of another version by index: the part's one settings array (Builder.fp).</summary>
 Friend Module GlobalData
     Friend ReadOnly Property LayerList(ByVal index As Integer) As Object
         Get
-            Throw New NotSupportedException("GlobalData.LayerList")
+            Return Builder.fp(index)
         End Get
     End Property
 End Module
@@ -237,17 +238,10 @@ Partial Module AssemblySettings
 End Module
 
 Partial Public Class PartitionEditor
-    Private Function NavigateLine(ByVal fileName As String, ByVal folder As String) As List(Of Object)
-        Throw New NotSupportedException("PartitionEditor.NavigateLine(file, folder)")
-    End Function
-
     Private Sub DetachPage(ByVal sender As Object, ByVal e As EventArgs)
         Throw New NotSupportedException("PartitionEditor.DetachPage")
     End Sub
 
-    Private Function SelectObjects(ByVal ids As Object) As Object
-        Throw New NotSupportedException("PartitionEditor.SelectObjects")
-    End Function
 End Class
 
 Namespace Global.World
@@ -259,9 +253,10 @@ Namespace Global.World
         Friend CurrentParam As Object
         Friend NumberHint As String = ""
 
+        ''' <summary>The settings entry of that index (the part's one settings array, Builder.fp).</summary>
         Friend ReadOnly Property Params(ByVal index As Integer) As Object
             Get
-                Throw New NotSupportedException("World.Params")
+                Return Global.CyroLia.a.Builder.fp(index)
             End Get
         End Property
     End Module

@@ -206,3 +206,21 @@ Partial Module Builder
         End Using
     End Sub
 End Module
+
+Partial Public Class PartitionEditor
+    ''' <summary>
+    ''' The table numbers that the labels of the group carry after the prefix, sorted (TemplateProvider's
+    ''' list), with one number past the last added as the bound of the list the form offers, as the
+    ''' same list of 004's numbering form ends.
+    ''' </summary>
+    Private Function NavigateLine(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
+        Dim numbers As List(Of Object) = TemplateProvider.ReduceProject(prefix, groupName)
+        If numbers.Count <> 0 Then numbers.Add(CLng(numbers(numbers.Count - 1)) + 1)
+        Return numbers
+    End Function
+
+    ''' <summary>The user's pick of objects (MenuItemList's picker, which 004's same button calls).</summary>
+    Private Sub SelectObjects(ByRef ids As List(Of ObjectId))
+        MenuItemList.OrderBookmark(ids)
+    End Sub
+End Class
