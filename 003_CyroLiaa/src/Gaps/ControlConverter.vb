@@ -49,12 +49,46 @@ Partial Public Class ControlConverter
         Return points.Exists(Function(p) p.au = CStr(number))
     End Function
 
+    ''' <summary>
+    ''' The corner the user picks for the sort: the corner form (OutlineDictionary, the twin of 004's
+    ''' frmSortingXY that the same helper opens there) is shown and its code returned.
+    ''' </summary>
     Public Function aao() As Integer
-        Throw New NotSupportedException("ControlConverter.aao")
+        Dim form As New OutlineDictionary
+        DeploymentEventArgs.ReduceProject(form)
+        Return form.cr
     End Function
 
+    ''' <summary>
+    ''' The smallest free number among the points whose label is no plain number, other than the
+    ''' erased mark (13360): each such label gives its digits (aaq); the first number from 1 up that
+    ''' none gives is returned, else the highest plus 1. Without the licence flag the not-licensed
+    ''' dialog shows and -1 is returned.
+    ''' </summary>
     Public Function ReduceProject(ByVal points As List(Of FormSerializer)) As Integer
-        Throw New NotSupportedException("ControlConverter.ReduceProject(points)")
+        If Not Builder.fo Then
+            DialogList.ReduceProject()
+        End If
+        If Builder.fo Then
+            Dim used As New List(Of Integer)
+            Dim maxNumber As Integer = 0
+            For Each point As FormSerializer In points
+                Try
+                    If ReduceProject(point.au) = 0 And point.au <> VectorDesigner.ReduceProject(13360) Then
+                        Dim number As Integer = aaq(point.au)
+                        used.Add(number)
+                        If number > maxNumber Then maxNumber = number
+                    End If
+                Catch ex As System.Exception
+                End Try
+            Next
+            For i As Integer = 1 To maxNumber
+                If Not used.Contains(i) Then Return i
+            Next
+            Return maxNumber + 1
+        End If
+        ContextManager.ReduceProject(New ToolboxSite())
+        Return -1
     End Function
 
     ''' <summary>The table number in a label (NodeInfo.ReduceProject(String, String)).</summary>
@@ -80,8 +114,9 @@ Partial Public Class ControlConverter
         Throw New NotSupportedException("ControlConverter.ReduceProject(points, color, renumbered, start, flag)")
     End Function
 
+    ''' <summary>Sorts the points by their distances, both arrays together (NodeInfo's paired quicksort).</summary>
     Public Sub ReduceProject(ByVal distances As Double(), ByVal points As FormSerializer(), ByVal first As Long, ByVal last As Long)
-        Throw New NotSupportedException("ControlConverter.ReduceProject(distances, points, first, last)")
+        NodeInfo.ReduceProject(distances, points, first, last)
     End Sub
 
     Public Sub ReduceProject(ByVal offsets As List(Of Double), ByRef points As FormSerializer(), ByRef distances As Double(), ByVal distance As Double, ByVal startPoint As FormSerializer, ByVal nextPoint As FormSerializer)

@@ -167,9 +167,6 @@ End Class
 
 
 Partial Public Class [Function]
-    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("Function.TypeParcel_SelectedIndexChanged")
-    End Sub
 End Class
 
 

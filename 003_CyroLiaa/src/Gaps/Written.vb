@@ -224,3 +224,37 @@ Partial Public Class PartitionEditor
         MenuItemList.OrderBookmark(ids)
     End Sub
 End Class
+
+Partial Public Class [Function]
+    ''' <summary>
+    ''' Fills cboNumbers for the chosen area type, in the order Button1_Click maps indices back:
+    ''' the entry for the whole type, then the type's numbers (shown after its block name), then its
+    ''' names. Type 3 lists the whole-type entry alone; a type with no values lists one empty entry.
+    ''' The same filler of 004's twin form (frmDeclareDigitLn) fills its list this way.
+    ''' </summary>
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        cboNumbers.Items.Clear()
+        Dim numbers As New List(Of Object)
+        Dim names As New List(Of Object)
+        Dim prefix As String = ""
+        Select Case TypeParcel.SelectedIndex
+            Case 0 : numbers = type1Numbers : names = type1Texts : prefix = "AS-ARP-Area-S"
+            Case 1 : numbers = type2Numbers : names = type2Texts : prefix = "ARP-Area-M"
+            Case 2 : numbers = type3Numbers : prefix = "ARP-Area-U"
+            Case 3 : numbers = type4Numbers : prefix = "ARP-Area-P"
+            Case 4 : names = type5Texts
+        End Select
+        cboNumbers.Items.Add("")
+        If numbers.Count <> 0 Or names.Count <> 0 Then
+            If TypeParcel.SelectedIndex <> 2 Then
+                For Each number As Object In numbers
+                    cboNumbers.Items.Add(prefix & number.ToString())
+                Next
+                For Each name As Object In names
+                    cboNumbers.Items.Add(name.ToString())
+                Next
+            End If
+        End If
+        cboNumbers.SelectedIndex = 0
+    End Sub
+End Class
