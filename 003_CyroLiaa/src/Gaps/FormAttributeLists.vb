@@ -56,7 +56,7 @@ Partial Public Class FormAttribute
             Catch ex As System.Exception
             End Try
         Next
-        items.Sort(Function(first As ActivatorOptions, second As ActivatorOptions) String.CompareOrdinal(TemplateProvider.OrderBookmark(CStr(first.Number)), TemplateProvider.OrderBookmark(CStr(second.Number))))
+        items.Sort(Function(first As ActivatorOptions, second As ActivatorOptions) TemplateProvider.OrderBookmark(CStr(first.Number)).CompareTo(TemplateProvider.OrderBookmark(CStr(second.Number))))
         Return items
     End Function
 

@@ -86,7 +86,7 @@ Partial Module TemplateProvider
             Catch ex As System.Exception
             End Try
         Next
-        names.Sort(Function(first As Object, second As Object) String.CompareOrdinal(OrderBookmark(CStr(first)), OrderBookmark(CStr(second))))
+        names.Sort(Function(first As Object, second As Object) OrderBookmark(CStr(first)).CompareTo(OrderBookmark(CStr(second))))
         Return names
     End Function
 
