@@ -30,3 +30,17 @@ Partial Module WindowFactory
         MoveToGroup(groupName, entitiesInList)
     End Sub
 End Module
+
+Partial Module WindowFactory
+    ' DockingPaneTable fills its group list from a parameterless call: the group names GetGroupNames gives.
+    Public Function NavigateReference() As List(Of String)
+        Return GetGroupNames()
+    End Function
+End Module
+
+Partial Module WindowFactory
+    ' ClientOptions hands its collected outline ids on once, where its twin reader (PageTable) calls BitmapTable's group builder.
+    Public Sub NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId))
+        BitmapTable.NavigateCondition(ids)
+    End Sub
+End Module

@@ -1285,6 +1285,9 @@ Partial Friend Class StreamManager
     Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewSelectionMode)
         grid.SelectionMode = value
     End Sub
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
+    End Function
 End Class
 
 Partial Friend Class OptionsScope
@@ -2047,6 +2050,9 @@ Partial Friend Class MemorySettings
     Friend Shared Function NavigateReference(ByVal url As String) As System.Net.WebRequest
         Return System.Net.WebRequest.Create(url)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.ListControl, ByVal value As Boolean)
+        box.FormattingEnabled = value
+    End Sub
 End Class
 
 Partial Friend Class ProcessList
@@ -2230,6 +2236,12 @@ Partial Friend Class ConfigProvider
     Friend Shared Function NavigateReference(ByVal value As Object) As Decimal
         Return Conversions.ToDecimal(value)
     End Function
+End Class
+
+Partial Friend Class SolutionFactory
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
 
 Partial Friend Class ResourceHelper
@@ -2443,6 +2455,9 @@ Partial Friend Class MemoryStream
     Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal pair As KeyValuePair(Of TKey, TValue)) As TKey
         Return pair.Key
     End Function
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
 
 Partial Friend Class ContextEditor
@@ -2817,6 +2832,9 @@ End Class
 Partial Friend Class StreamSettings
     Friend Shared Function NavigateCondition(ByVal value As Double) As Double
         Return Math.Truncate(value)
+    End Function
+    Friend Shared Function NavigateReference(ByVal reader As System.IO.StreamReader) As String
+        Return reader.ReadLine()
     End Function
 End Class
 
@@ -3558,6 +3576,12 @@ Partial Class GroupSite
     End Function
 End Class
 
+Partial Friend Class ViewSite
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
+        list.RemoveAt(index)
+    End Sub
+End Class
+
 Partial Friend Class ConnectionDesigner
     Friend Shared Sub NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey, ByVal value As TValue)
         items(key) = value
@@ -3745,4 +3769,250 @@ Partial Class FileCollection
     Friend Shared Function NavigateReference(ByVal text As String, ByVal find As String, ByVal compare As CompareMethod) As Integer
         Return Strings.InStr(text, find, compare)
     End Function
+End Class
+
+Partial Friend Class ServerScope
+    Friend Shared Function NavigateReference(ByVal value As Boolean) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class BitmapStack
+    Friend Shared Function NavigateReference(ByVal control As System.Windows.Forms.Control) As Boolean
+        Return control.Enabled
+    End Function
+End Class
+
+Partial Class IconTable
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class MethodAttribute
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class DirectorySerializer
+    Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class StubType
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.ComboBox
+        Return New System.Windows.Forms.ComboBox()
+    End Function
+End Class
+
+Partial Friend Class SolutionStream
+    Friend Shared Sub NavigateReference(ByRef rect As Rectangle, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer)
+        rect = New Rectangle(x, y, width, height)
+    End Sub
+End Class
+
+Partial Friend Class ControlStack
+    Friend Shared Function NavigateReference(ByVal data As String(,), ByVal column As Integer, ByVal row As Integer) As String
+        Return data(column, row)
+    End Function
+End Class
+
+Partial Friend Class ActivityToken
+    Friend Shared Sub NavigateReference(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
+    End Sub
+End Class
+
+Partial Friend Class XmlFileLayout
+    Friend Shared Sub NavigateReference(ByRef rect As System.Windows.Rect, ByVal first As System.Windows.Point, ByVal second As System.Windows.Point)
+        rect = New System.Windows.Rect(first, second)
+    End Sub
+End Class
+
+Partial Friend Class ToolboxHelper
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal handler As EventHandler)
+        AddHandler form.Load, handler
+    End Sub
+End Class
+
+Partial Friend Class DeviceConverter
+    Friend Shared Function NavigateCondition() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Class IconStack
+    Friend Shared Function NavigateCondition(ByVal path As String, ByVal encoding As System.Text.Encoding) As System.IO.StreamReader
+        Return New System.IO.StreamReader(path, encoding)
+    End Function
+End Class
+
+Partial Class MemoryToken
+    Friend Shared Function NavigateCondition(ByVal reader As System.IO.StreamReader) As String
+        Return reader.ReadLine()
+    End Function
+End Class
+
+Partial Friend Class PcitureLoader
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
+Partial Friend Class AssistantList
+    Friend Shared Sub NavigateReference(ByVal form As System.Windows.Forms.Form)
+        form.Activate()
+    End Sub
+End Class
+
+Partial Class Config
+    Friend Shared Function NavigateReference() As List(Of String)
+        Return New List(Of String)()
+    End Function
+End Class
+
+Partial Friend Class PartitionEditor
+    Friend Shared Function NavigateReference(ByVal ch As Char) As Boolean
+        Return Char.IsLetter(ch)
+    End Function
+End Class
+
+Partial Friend Class ReferenceSite
+    Friend Shared Function NavigateReference(ByVal list As List(Of String)) As String()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Friend Class ProjectFactory
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As T()
+        Return list.ToArray()
+    End Function
+End Class
+
+Partial Friend Class FileInfo
+    Friend Shared Function NavigateReference(ByVal text As String) As Double
+        Return Conversions.ToDouble(text)
+    End Function
+End Class
+
+Partial Friend Class TextFileHelper
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Friend Class ProjectStream
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal value As T)
+        list(index) = value
+    End Sub
+End Class
+
+Partial Class PluginEditor
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T)
+        Return New List(Of T)(list)
+    End Function
+End Class
+
+Partial Class ConfigInvoker
+    Friend Shared Function NavigateCondition() As System.Windows.Forms.CheckBox
+        Return New System.Windows.Forms.CheckBox()
+    End Function
+End Class
+
+Partial Class PaneCollection
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.ComboBox, ByVal style As System.Windows.Forms.ComboBoxStyle)
+        box.DropDownStyle = style
+    End Sub
+End Class
+
+Partial Friend Class SelectionInvoker
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.AutoSize = value
+    End Sub
+End Class
+
+Partial Friend Class GroupFactory
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.MinimizeBox = value
+    End Sub
+End Class
+
+Partial Class PaneEventArgs
+    Friend Shared Sub NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal value As Boolean)
+        form.ShowInTaskbar = value
+    End Sub
+End Class
+
+Partial Friend Class ContextLoader
+    Friend Shared Function NavigateReference() As System.Windows.Forms.OpenFileDialog
+        Return New System.Windows.Forms.OpenFileDialog()
+    End Function
+End Class
+
+Partial Friend Class OutlineOptions
+    Friend Shared Function NavigateReference() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Friend Class GroupSerializer
+    Friend Shared Function NavigateReference(ByVal path As String, ByVal encoding As System.Text.Encoding) As System.IO.StreamReader
+        Return New System.IO.StreamReader(path, encoding)
+    End Function
+End Class
+
+Partial Friend Class NodeStack
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal delimiter As String, ByVal limit As Integer, ByVal compare As CompareMethod) As String()
+        Return Strings.Split(text, delimiter, limit, compare)
+    End Function
+End Class
+
+Partial Friend Class AddinFactory
+    Friend Shared Function NavigateReference(ByVal first As System.Windows.Rect, ByVal second As System.Windows.Rect) As Boolean
+        Return first = second
+    End Function
+End Class
+
+Partial Friend Class Selection
+    Friend Shared Function NavigateReference(ByVal area As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return area.Contains(point)
+    End Function
+End Class
+
+Partial Friend Class EditorEventArgs
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class ToolbarManager
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Class PcitureDesigner
+    Friend Shared Function NavigateCondition(ByVal first As System.Windows.Rect, ByVal second As System.Windows.Rect) As Boolean
+        Return first = second
+    End Function
+End Class
+
+Partial Class ActionFactory
+    Friend Shared Function NavigateCondition(ByVal area As System.Windows.Rect, ByVal point As System.Windows.Point) As Boolean
+        Return area.Contains(point)
+    End Function
+End Class
+
+Partial Friend Class TreeNode
+    Friend Shared Sub NavigateCondition(ByRef point As System.Windows.Point, ByVal x As Double, ByVal y As Double)
+        point = New System.Windows.Point(x, y)
+    End Sub
+End Class
+
+Partial Class IconService
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
 End Class
