@@ -147,6 +147,15 @@ Public Class PageList
     End Function
 End Class
 
-''' <summary>The line file held by CasoMain.</summary>
+''' <summary>The progress window CasoMain holds: its caption is the file name, CloneMemory gives its bar, ve is the flag CasoMain reads back.</summary>
 Public Class ContextLayout
+    Inherits System.Windows.Forms.Form
+    Public ve As Boolean
+    Private ReadOnly bar As New System.Windows.Forms.ProgressBar With {.Dock = System.Windows.Forms.DockStyle.Fill}
+    Public Sub New()
+        Controls.Add(bar)
+    End Sub
+    Public Function CloneMemory() As System.Windows.Forms.ProgressBar
+        Return bar
+    End Function
 End Class
