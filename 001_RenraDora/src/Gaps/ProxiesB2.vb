@@ -461,9 +461,6 @@ Friend NotInheritable Class PcitureType
     Friend Shared Sub FreeView(owner As System.Windows.Forms.Form, ids As List(Of ObjectId))
         DriveContext.ReduceProject(owner, ids)
     End Sub
-    Friend Shared Sub DetachTreeNode(ids As List(Of ObjectId))
-        Throw New NotSupportedException("PcitureType.DetachTreeNode(ids): it is in no file of this part")
-    End Sub
 End Class
 
 Partial Class ProcessResolver
