@@ -895,7 +895,7 @@ End Class
 
 Partial Class FormDesigner
     Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Decimal
-        Return Decimal.Multiply(a, b)
+        Return Decimal.Divide(a, b)
     End Function
 End Class
 

@@ -412,7 +412,7 @@ End Class
 
 Partial Class XmlFileConverter
     Friend Shared Sub FreeView(Of T)(list As List(Of T))
-        list.Reverse()
+        list.Clear()
     End Sub
 End Class
 
@@ -496,7 +496,7 @@ End Class
 
 Partial Class AddinLayout
     Friend Shared Function FreeView(a As Decimal, b As Decimal) As Decimal
-        Return Decimal.Add(a, b)
+        Return Decimal.Subtract(a, b)
     End Function
 End Class
 
@@ -604,7 +604,7 @@ End Class
 
 Partial Class PaneSettings
     Friend Shared Function FreeView(value As Double) As Double
-        Return Math.Abs(value)
+        Return Math.Round(value)
     End Function
 End Class
 
@@ -808,7 +808,7 @@ End Class
 
 Partial Class PluginTable
     Friend Shared Function FreeView(a As Object, b As Object, textCompare As Boolean) As Boolean
-        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectNotEqual(a, b, textCompare)
     End Function
 End Class
 
