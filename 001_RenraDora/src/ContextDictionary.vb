@@ -654,7 +654,8 @@ Module ContextDictionary
                         coords(DriveQueue.ReduceProject(64540)) = DriveQueue.aaa(64544)
                         mode = DriveQueue.ReduceProject(64552)
                         If QueueScope.ReduceProject(coords, points, foundId, foundText, mode) Then
-                            totalFound = totalFound + QueueScope.ReduceProject(coords, points, foundId, foundText, mode)
+                            ' The count comes from QueueScope's Integer member, which the build named like the test above; see Gaps/Renamed/QueueScope.vb.
+                            totalFound = totalFound + QueueScope.OrderBookmark(coords, points, foundId, foundText, mode)
                         End If
                     Next
                     If LineEventArgs.ReduceProject(token.UnregisterProject()) <> DriveQueue.ReduceProject(64560) Then

@@ -3,14 +3,6 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module QueueScope
 
-    Public Function ReduceProject(ByRef coords As Double(), ByRef points As List(Of AssemblyScope), ByRef foundId As ObjectId, ByRef foundText As String, ByVal mode As Integer) As Boolean
-        Throw New NotSupportedException("QueueScope.ReduceProject(coords, points, ...): its body is in no file of this part")
-    End Function
-
-End Module
-
-Partial Module QueueScope
-
     Public Sub ReduceProject(ByVal ids As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal selected As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId), ByVal first As Integer, ByVal second As Integer)
         Throw New NotSupportedException("QueueScope.ReduceProject(ids, selected, first, second): its body is in no file of this part")
     End Sub
