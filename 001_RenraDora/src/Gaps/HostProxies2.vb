@@ -163,7 +163,7 @@ End Class
 
 Partial Class GroupResolver
     Friend Shared Sub ReduceProject(entity As Entity)
-        entity.Erase()
+        entity.Unhighlight()
     End Sub
 End Class
 
@@ -445,7 +445,7 @@ End Class
 
 Partial Class ProcessManager
     Friend Shared Sub ReduceProject(entity As Entity)
-        entity.SetDatabaseDefaults()
+        entity.Highlight()
     End Sub
 End Class
 
@@ -516,8 +516,8 @@ Friend NotInheritable Class ControlQueue
 End Class
 
 Friend NotInheritable Class TreeNodeOptions
-    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, command As String)
-        editor.Command(command)
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, message As String)
+        editor.WriteMessage(message)
     End Sub
 End Class
 

@@ -100,8 +100,8 @@ Partial Class PcitureStream
 End Class
 
 Partial Class AssemblyDesigner
-    Friend Shared Sub FreeView(editor As Autodesk.AutoCAD.EditorInput.Editor, command As Object)
-        editor.Command(command)
+    Friend Shared Sub FreeView(editor As Autodesk.AutoCAD.EditorInput.Editor, message As Object)
+        editor.WriteMessage(CStr(message))
     End Sub
 End Class
 
@@ -366,7 +366,7 @@ End Class
 
 Partial Class ClientStack
     Friend Shared Sub FreeView(entity As Entity)
-        entity.SetDatabaseDefaults()
+        entity.Highlight()
     End Sub
 End Class
 
@@ -384,7 +384,7 @@ End Class
 
 Partial Class PaneList
     Friend Shared Sub FreeView(entity As Entity)
-        entity.Erase()
+        entity.Unhighlight()
     End Sub
 End Class
 
@@ -457,7 +457,7 @@ Partial Class [Function]
     End Function
 End Class
 
-Friend NotInheritable Class PcitureType
+Partial Class PcitureType
     Friend Shared Sub FreeView(owner As System.Windows.Forms.Form, ids As List(Of ObjectId))
         DriveContext.ReduceProject(owner, ids)
     End Sub
