@@ -1542,8 +1542,8 @@ Friend NotInheritable Class BuilderStream
 End Class
 
 Friend NotInheritable Class DatabaseToken
-    Friend Shared Function ReduceProject(value As Double) As Decimal
-        Return Convert.ToDecimal(value)
+    Friend Shared Function ReduceProject(value As Decimal) As Decimal
+        Return Decimal.Round(value)
     End Function
 End Class
 

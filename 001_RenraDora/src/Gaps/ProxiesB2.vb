@@ -476,8 +476,8 @@ Partial Class RegistryStack
 End Class
 
 Partial Class WindowProvider
-    Friend Shared Function FreeView(value As Double) As Decimal
-        Return Convert.ToDecimal(value)
+    Friend Shared Function FreeView(value As Decimal) As Decimal
+        Return Decimal.Round(value)
     End Function
 End Class
 
