@@ -253,7 +253,7 @@ End Class
 
 Friend NotInheritable Class SolutionSerializer
     Friend Shared Function ReduceProject(a As ObjectId, b As ObjectId) As Boolean
-        Return a = b
+        Return a <> b
     End Function
 End Class
 

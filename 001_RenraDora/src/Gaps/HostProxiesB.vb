@@ -430,7 +430,7 @@ End Class
 
 Partial Class PluginHelper
     Friend Shared Function FreeView(a As ObjectId, b As ObjectId) As Boolean
-        Return a = b
+        Return a <> b
     End Function
 End Class
 
