@@ -675,14 +675,14 @@ Partial Class MenuItemCollection
 End Class
 
 Friend NotInheritable Class XmlFileDictionary
-    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
-        Return element.Element(name)
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XAttribute
+        Return element.Attribute(name)
     End Function
 End Class
 
 Friend NotInheritable Class ClientHelper
-    Friend Shared Sub ReduceProject(element As System.Xml.Linq.XElement, value As Object)
-        element.SetValue(value)
+    Friend Shared Sub ReduceProject(attribute As System.Xml.Linq.XAttribute, value As Object)
+        attribute.SetValue(value)
     End Sub
 End Class
 
@@ -2761,13 +2761,13 @@ End Class
 
 Partial Class MenuItemFactory
     Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
-        Return certificate.NotAfter
+        Return certificate.NotBefore
     End Function
 End Class
 
 Friend NotInheritable Class ActivatorInfo
     Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
-        Return certificate.NotBefore
+        Return certificate.NotAfter
     End Function
 End Class
 
