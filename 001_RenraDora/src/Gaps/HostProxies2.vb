@@ -745,7 +745,7 @@ End Class
 
 Friend NotInheritable Class SymbolStack
     Friend Shared Sub ReduceProject(table As DrawOrderTable, ids As ObjectIdCollection)
-        table.MoveToBottom(ids)
+        table.MoveToTop(ids)
     End Sub
 End Class
 
