@@ -2155,7 +2155,7 @@ End Class
 
 Friend NotInheritable Class SolutionQueue
     Friend Shared Function ReduceProject(c As Char) As Boolean
-        Return Char.IsDigit(c)
+        Return Char.IsWhiteSpace(c)
     End Function
 End Class
 

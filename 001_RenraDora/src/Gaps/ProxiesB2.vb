@@ -231,7 +231,7 @@ End Class
 
 Partial Class TreeNodeDesigner
     Friend Shared Function FreeView(c As Char) As Boolean
-        Return Char.IsDigit(c)
+        Return Char.IsWhiteSpace(c)
     End Function
 End Class
 
