@@ -1140,8 +1140,8 @@ Partial Class OptionsHelper
 End Class
 
 Partial Class DiskInfo
-    Friend Shared Function ReduceProject(value As Object) As String
-        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
     End Function
 End Class
 
@@ -1531,7 +1531,7 @@ End Class
 
 Partial Class ImageResolver
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
-        list.Sort()
+        list.Reverse()
     End Sub
 End Class
 

@@ -471,7 +471,7 @@ End Class
 
 Partial Class RegistryStack
     Friend Shared Sub FreeView(Of T)(list As List(Of T))
-        list.Sort()
+        list.Reverse()
     End Sub
 End Class
 
