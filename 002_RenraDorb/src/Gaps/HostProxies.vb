@@ -984,6 +984,12 @@ Partial Friend Class WindowContext
     End Function
 End Class
 
+Partial Friend Class DeviceEventArgs
+    Friend Shared Function NavigateCondition(ByVal ex As Exception) As String
+        Return ex.Message
+    End Function
+End Class
+
 Partial Friend Class ReferenceTable
     Friend Shared Function NavigateReference(ByVal dictionary As DBDictionary, ByVal name As String) As Boolean
         Return dictionary.Contains(name)

@@ -7,3 +7,14 @@ Partial Friend Class ClientEventArgs
         Return Directory.NavigateReference()
     End Function
 End Class
+
+Partial Friend Class ClientEventArgs
+    ''' <summary>ConditionContext's two licence-file checks, where PartitionAttribute (its twin) calls Directory's.</summary>
+    Friend Shared Function HideTreeNode() As Boolean
+        Return Directory.PublishBuilder()
+    End Function
+
+    Friend Shared Function SearchServer() As Boolean
+        Return Directory.CloseToolbox()
+    End Function
+End Class

@@ -17,3 +17,15 @@ Partial Class OptionsStream
         Return System.IO.Directory.CreateDirectory(path)
     End Function
 End Class
+
+Partial Class FormInfo
+    Friend Shared Function NavigateCondition(ByVal path As String) As Boolean
+        Return System.IO.Directory.Exists(path)
+    End Function
+End Class
+
+Partial Class SymbolContext
+    Friend Shared Function NavigateCondition(ByVal path As String) As System.IO.DirectoryInfo
+        Return System.IO.Directory.CreateDirectory(path)
+    End Function
+End Class

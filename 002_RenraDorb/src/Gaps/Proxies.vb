@@ -387,6 +387,9 @@ Partial Friend Class QueueOptions
     Friend Shared Function NavigateReference(ByVal value As Object) As String
         Return Conversions.ToString(value)
     End Function
+    Friend Shared Function NavigateCondition(ByVal path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
 End Class
 
 Partial Class ActionCollection
@@ -479,7 +482,7 @@ Partial Friend Class DatabaseResolver
     End Sub
 End Class
 
-Partial Friend Class QueueManager
+Partial Class QueueManager
     Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
     End Sub
@@ -745,6 +748,9 @@ Partial Friend Class DockingPaneSite
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
         Return Operators.CompareObjectEqual(left, right, textCompare)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal request As System.Net.WebRequest, ByVal method As String)
+        request.Method = method
+    End Sub
 End Class
 
 Partial Friend Class XmlFileType
@@ -865,6 +871,9 @@ Partial Friend Class DriveAttribute
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
         control.Enabled = value
     End Sub
+    Friend Shared Function NavigateCondition() As String
+        Return Environment.NewLine
+    End Function
 End Class
 
 Partial Friend Class ActivityProvider
@@ -1060,6 +1069,9 @@ Partial Class TemplateHelper
     Friend Shared Function NavigateReference(ByVal stream As System.IO.MemoryStream) As Byte()
         Return stream.ToArray()
     End Function
+    Friend Shared Sub NavigateCondition(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
+        items.Add(key, value)
+    End Sub
 End Class
 
 Partial Friend Class FunctionSerializer
@@ -1300,6 +1312,9 @@ Partial Friend Class NetworkContext
     Friend Shared Sub NavigateReference(ByVal items As System.Windows.Forms.ToolStripItemCollection, ByVal values As System.Windows.Forms.ToolStripItem())
         items.AddRange(values)
     End Sub
+    Friend Shared Function NavigateCondition(ByVal path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
 End Class
 
 Partial Friend Class ResourceTable
@@ -1312,6 +1327,9 @@ Partial Friend Class FileSet
     Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal size As System.Drawing.Size)
         item.Size = size
     End Sub
+    Friend Shared Function NavigateCondition() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
 End Class
 
 Partial Friend Class ImageConverter
@@ -1834,6 +1852,9 @@ Partial Friend Class CommandHelper
     Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal entryName As String, ByVal content As Byte()) As Ionic.Zip.ZipEntry
         Return zip.AddEntry(entryName, content)
     End Function
+    Friend Shared Function NavigateCondition(ByVal document As System.Xml.XmlDocument, ByVal target As String, ByVal data As String) As System.Xml.XmlProcessingInstruction
+        Return document.CreateProcessingInstruction(target, data)
+    End Function
 End Class
 
 Partial Friend Class NetworkManager
@@ -1896,6 +1917,9 @@ End Class
 Partial Friend Class PageScope
     Friend Shared Function NavigateReference(ByVal items As System.Security.Cryptography.CryptographicAttributeObjectCollection, ByVal item As System.Security.Cryptography.AsnEncodedData) As Integer
         Return items.Add(item)
+    End Function
+    Friend Shared Function NavigateCondition() As Guid
+        Return Guid.NewGuid()
     End Function
 End Class
 
@@ -2013,6 +2037,12 @@ End Class
 Partial Friend Class ActivatorAttribute
     Friend Shared Function NavigateReference(ByVal list As System.Collections.ICollection) As Integer
         Return list.Count
+    End Function
+End Class
+
+Partial Friend Class AspectResolver
+    Friend Shared Function NavigateCondition(ByVal file As System.IO.FileInfo) As String
+        Return file.DirectoryName
     End Function
 End Class
 
@@ -2146,6 +2176,9 @@ Partial Friend Class LineStream
     Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
         Return list.FindIndex(match)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal element As System.Xml.XmlElement, ByVal name As String, ByVal value As String)
+        element.SetAttribute(name, value)
+    End Sub
 End Class
 
 Partial Friend Class ContextHelper
@@ -2244,6 +2277,12 @@ Partial Friend Class SolutionFactory
     End Sub
 End Class
 
+Partial Friend Class MenuService
+    Friend Shared Sub NavigateCondition(ByVal path As String)
+        System.IO.File.Delete(path)
+    End Sub
+End Class
+
 Partial Friend Class ResourceHelper
     Friend Shared Function NavigateReference(ByVal angle As Double) As Double
         Return Math.Cos(angle)
@@ -2314,6 +2353,9 @@ Partial Friend Class TextFileStream
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
         list.RemoveRange(index, count)
     End Sub
+    Friend Shared Function NavigateCondition(ByVal path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
 End Class
 
 Partial Friend Class PathDictionary
@@ -2325,6 +2367,9 @@ End Class
 Partial Friend Class DeviceProvider
     Friend Shared Function NavigateReference(ByVal value As Decimal) As Long
         Return Decimal.ToInt64(value)
+    End Function
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As Boolean
+        Return items.ContainsKey(key)
     End Function
 End Class
 
@@ -3346,6 +3391,9 @@ Partial Friend Class VectorFactory
     Friend Shared Function NavigateReference(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal style As System.Globalization.DateTimeStyles, ByRef result As Date) As Boolean
         Return Date.TryParseExact(text, format, provider, style, result)
     End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As String
+        Return System.Web.HttpUtility.UrlEncode(text)
+    End Function
 End Class
 
 Partial Friend Class DeploymentSettings
@@ -3592,6 +3640,12 @@ Partial Friend Class LineService
     Friend Shared Sub NavigateReference(ByVal item As IDisposable)
         item.Dispose()
     End Sub
+End Class
+
+Partial Friend Class SymbolAttribute
+    Friend Shared Function NavigateCondition(ByVal path As String) As System.IO.FileInfo
+        Return New System.IO.FileInfo(path)
+    End Function
 End Class
 
 Partial Friend Class StubSettings
@@ -3985,6 +4039,9 @@ Partial Friend Class EditorEventArgs
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
         list.Clear()
     End Sub
+    Friend Shared Function NavigateCondition(ByVal parent As System.Xml.XmlNode, ByVal child As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return parent.AppendChild(child)
+    End Function
 End Class
 
 Partial Friend Class ToolbarManager
@@ -4015,4 +4072,232 @@ Partial Class IconService
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
         list.Clear()
     End Sub
+End Class
+
+Partial Class AssistantToken
+    Friend Shared Function NavigateCondition(ByVal document As System.Xml.XmlDocument, ByVal name As String, ByVal namespaceUri As String) As System.Xml.XmlElement
+        Return document.CreateElement(name, namespaceUri)
+    End Function
+End Class
+
+Partial Class CommandSet
+    Friend Shared Function NavigateCondition(ByVal items As Dictionary(Of String, String), ByVal key As String) As String
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class Plugin
+    Friend Shared Function NavigateCondition() As Date
+        Return DateTime.Now
+    End Function
+End Class
+
+Partial Class LineSite
+    Friend Shared Function NavigateCondition() As System.Xml.XmlDocument
+        Return New System.Xml.XmlDocument()
+    End Function
+End Class
+
+Partial Friend Class XmlFileConverter
+    Friend Shared Function NavigateCondition() As String
+        Return Environment.MachineName
+    End Function
+End Class
+
+Partial Class IconManager
+    Friend Shared Function NavigateCondition(ByVal value As Date, ByVal format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Partial Class Node
+    Friend Shared Function NavigateCondition(ByVal document As System.Xml.XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
+Partial Class DriveFactory
+    Friend Shared Function NavigateCondition(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class PageList
+    Friend Shared Function NavigateCondition(ByVal path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Friend Class OptionsService
+    Friend Shared Sub NavigateCondition()
+        System.Windows.Forms.Clipboard.Clear()
+    End Sub
+End Class
+
+Partial Friend Class DockingPaneLoader
+    Friend Shared Sub NavigateCondition(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        System.IO.File.WriteAllText(path, text, encoding)
+    End Sub
+End Class
+
+Partial Class PartitionCollection
+    Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return form.DialogResult
+    End Function
+End Class
+
+Partial Class OutlineSettings
+    Friend Shared Function NavigateCondition() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
+    End Function
+End Class
+
+Partial Friend Class Solution
+    Friend Shared Sub NavigateCondition(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
+End Class
+
+Partial Friend Class StoreLayout
+    Friend Shared Function NavigateCondition(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Partial Class MethodContext
+    Friend Shared Sub NavigateCondition(ByVal request As System.Net.WebRequest, ByVal contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Partial Friend Class PathSite
+    Friend Shared Sub NavigateCondition(ByVal writer As System.IO.TextWriter, ByVal text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
+Partial Friend Class ServerFactory
+    Friend Shared Function NavigateCondition(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
+    End Function
+End Class
+
+Partial Class FileLayout
+    Friend Shared Function NavigateCondition(ByVal response As System.Net.WebResponse) As System.IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
+Partial Friend Class ViewSettings
+    Friend Shared Function NavigateCondition(ByVal stream As System.IO.Stream) As System.IO.StreamReader
+        Return New System.IO.StreamReader(stream)
+    End Function
+End Class
+
+Partial Friend Class TextFileContext
+    Friend Shared Function NavigateCondition(ByVal reader As System.IO.TextReader) As String
+        Return reader.ReadToEnd()
+    End Function
+End Class
+
+Partial Friend Class ConnectionSet
+    Friend Shared Function NavigateCondition(ByVal value As Date) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class SelectionLayout
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
+End Class
+
+Partial Friend Class StubLayout
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As System.Drawing.Point
+        Return control.Location
+    End Function
+End Class
+
+Partial Friend Class PageContext
+    Friend Shared Function NavigateCondition(ByVal text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
+Partial Friend Class DockingPaneType
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal separators As Char(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Class Icon
+    Friend Shared Function NavigateCondition() As System.Reflection.Assembly
+        Return System.Reflection.Assembly.GetExecutingAssembly()
+    End Function
+End Class
+
+Partial Class OptionsInvoker
+    Friend Shared Function NavigateCondition(ByVal asm As System.Reflection.Assembly) As String
+        Return asm.Location
+    End Function
+End Class
+
+Partial Class DriveConverter
+    Friend Shared Sub NavigateCondition(ByVal parent As System.Windows.Forms.Control, ByVal url As String, ByVal navigator As System.Windows.Forms.HelpNavigator, ByVal parameter As Object)
+        System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
+    End Sub
+End Class
+
+Partial Class EditorStack
+    Friend Shared Function NavigateCondition(ByVal fileName As String) As System.Diagnostics.Process
+        Return System.Diagnostics.Process.Start(fileName)
+    End Function
+End Class
+
+Partial Class MenuItemStream
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Module WindowFactory
+    Friend Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Module
+
+Partial Class PageDesigner
+    Friend Shared Sub NavigateCondition(ByVal text As String)
+        System.Windows.Forms.Clipboard.SetText(text)
+    End Sub
+End Class
+
+Partial Friend Class PartitionHelper
+    Friend Shared Function NavigateCondition() As System.Text.Encoding
+        Return System.Text.Encoding.UTF8
+    End Function
+End Class
+
+Partial Class Dialog
+    Friend Shared Function NavigateCondition(ByVal url As String) As System.Net.WebRequest
+        Return System.Net.WebRequest.Create(url)
+    End Function
+End Class
+
+Partial Class AssistantSite
+    Friend Shared Function NavigateCondition(ByVal request As System.Net.WebRequest) As System.IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
+Partial Friend Class SymbolSet
+    Friend Shared Function NavigateCondition(ByVal stream As System.IO.Stream) As System.IO.StreamWriter
+        Return New System.IO.StreamWriter(stream)
+    End Function
+End Class
+
+Partial Class ComponentInfo
+    Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
+        Return form.ShowDialog(owner)
+    End Function
 End Class
