@@ -127,6 +127,9 @@ Partial Friend Class FunctionAttribute
     Friend Shared Sub NavigateReference(ByRef point As Point3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
         point = New Point3d(x, y, z)
     End Sub
+    Friend Shared Sub NavigateCondition(ByRef point As Multicad.Geometry.Point3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        point = New Multicad.Geometry.Point3d(x, y, z)
+    End Sub
 End Class
 
 Partial Class DeploymentEventArgs
@@ -309,6 +312,12 @@ Partial Module BuilderContext
     End Sub
 End Module
 
+Partial Friend Class AssemblyService
+    Friend Shared Sub NavigateCondition(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal id As Multicad.McObjectId)
+        jig.ExcludeObject(id)
+    End Sub
+End Class
+
 Partial Friend Class FunctionEventArgs
     Friend Shared Function NavigateReference(ByVal ex As Exception) As String
         Return ex.Message
@@ -363,6 +372,12 @@ Partial Friend Class ActivityLayout
     End Function
 End Class
 
+Partial Friend Class DialogStream
+    Friend Shared Function NavigateCondition(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
+End Class
+
 Partial Friend Class FormSerializer
     Friend Shared Sub NavigateCondition()
         System.Windows.Forms.Application.DoEvents()
@@ -379,6 +394,12 @@ Partial Friend Class GroupResolver
     Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal height As Double)
         text.Height = height
     End Sub
+End Class
+
+Partial Friend Class PackageResolver
+    Friend Shared Function NavigateCondition(ByVal e As Multicad.DatabaseServices.InputEventArgs) As Multicad.Geometry.Point3d
+        Return e.Point
+    End Function
 End Class
 
 Partial Friend Class DeploymentAttribute
@@ -643,6 +664,18 @@ Partial Friend Class MenuService
     Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal transform As Matrix3d)
         entity.TransformBy(transform)
     End Sub
+End Class
+
+Partial Friend Class PathDictionary
+    Friend Shared Function NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal points As Multicad.Geometry.Point3d(), ByVal width As Double) As Boolean
+        Return draw.DrawPolyline(points, width)
+    End Function
+End Class
+
+Partial Friend Class StubDictionary
+    Friend Shared Function NavigateCondition(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
 End Class
 
 Partial Friend Class DockingPaneManager
@@ -976,6 +1009,9 @@ Partial Friend Class PackageStream
     Friend Shared Function NavigateReference() As RegAppTableRecord
         Return New RegAppTableRecord()
     End Function
+    Friend Shared Sub NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal width As Integer)
+        draw.LineWidth = width
+    End Sub
 End Class
 
 Partial Friend Class WindowContext
@@ -1746,5 +1782,77 @@ End Class
 Partial Friend Class XmlFile
     Friend Shared Function NavigateReference(ByVal view As ViewTableRecord) As Double
         Return view.Width
+    End Function
+End Class
+
+Partial Friend Class ActivityToken
+    Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.DatabaseServices.McEntity
+        Return custom.DbEntity
+    End Function
+End Class
+
+Partial Class DockingPaneDesigner
+    Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.McObjectId
+        Return custom.ID
+    End Function
+End Class
+
+Partial Class DomainDesigner
+    Friend Shared Function NavigateCondition(ByVal first As Multicad.Geometry.Point3d, ByVal second As Multicad.Geometry.Point3d) As Boolean
+        Return Not first.Equals(second)
+    End Function
+End Class
+
+Partial Class EmulatorManager
+    Friend Shared Function NavigateCondition(ByVal result As Multicad.DatabaseServices.InputResult) As Multicad.DatabaseServices.InputResult.ResultCode
+        Return result.Result
+    End Function
+End Class
+
+Partial Friend Class StreamLoader
+    Friend Shared Sub NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder)
+        draw.Clear()
+    End Sub
+End Class
+
+Partial Friend Class TextFileSite
+    Friend Shared Sub NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal color As System.Drawing.Color)
+        draw.Color = color
+    End Sub
+End Class
+
+Partial Friend Class Store
+    Friend Shared Function NavigateCondition(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.X
+    End Function
+End Class
+
+Partial Class ToolbarResolver
+    Friend Shared Function NavigateCondition(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.Y
+    End Function
+End Class
+
+Partial Friend Class WindowDesigner
+    Friend Shared Function NavigateCondition() As Multicad.DatabaseServices.InputJig
+        Return New Multicad.DatabaseServices.InputJig()
+    End Function
+End Class
+
+Partial Class DirectoryCollection
+    Friend Shared Function NavigateCondition(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.AddToCurrentDocument()
+    End Function
+End Class
+
+Partial Friend Class ProjectManager
+    Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Boolean
+        Return custom.TryModify()
+    End Function
+End Class
+
+Partial Class DatabaseLayout
+    Friend Shared Function NavigateCondition(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal prompt As String) As Multicad.DatabaseServices.InputResult
+        Return jig.GetPoint(prompt)
     End Function
 End Class

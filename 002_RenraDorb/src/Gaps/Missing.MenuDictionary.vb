@@ -5,3 +5,10 @@ Partial Friend Class MenuDictionary
         Throw New NotSupportedException("MenuDictionary.NavigateReference")
     End Function
 End Class
+
+' StoreStream's spelling of the same colour.
+Partial Friend Class WindowSerializer
+    Friend Shared Function NavigateCondition() As System.Drawing.Color
+        Throw New NotSupportedException("WindowSerializer.NavigateCondition")
+    End Function
+End Class

@@ -3193,6 +3193,9 @@ Partial Friend Class MenuDesigner
     Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
         box.Image = image
     End Sub
+    Friend Shared Function NavigateReference(ByVal value As Double, ByVal format As String) As String
+        Return Strings.Format(value, format)
+    End Function
 End Class
 
 Partial Class LineHelper
@@ -3645,6 +3648,12 @@ End Class
 Partial Friend Class SymbolAttribute
     Friend Shared Function NavigateCondition(ByVal path As String) As System.IO.FileInfo
         Return New System.IO.FileInfo(path)
+    End Function
+End Class
+
+Partial Friend Class ReferenceScope
+    Friend Shared Function NavigateCondition(ByVal value As Object, ByVal format As String) As String
+        Return Strings.Format(value, format)
     End Function
 End Class
 
@@ -4299,5 +4308,47 @@ End Class
 Partial Class ComponentInfo
     Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
         Return form.ShowDialog(owner)
+    End Function
+End Class
+
+Partial Friend Class TemplateToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class StreamType
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class PageEditor
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class TreeNodeProvider
+    Friend Shared Function NavigateCondition(ByVal color As Integer) As Integer
+        Return Information.QBColor(color)
+    End Function
+End Class
+
+Partial Friend Class StoreContext
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class MenuCollection
+    Friend Shared Function NavigateCondition(ByVal handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Friend Class ViewContext
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.SubtractObject(left, right)
     End Function
 End Class
