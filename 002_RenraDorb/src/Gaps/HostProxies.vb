@@ -573,7 +573,7 @@ Partial Class MenuItemInfo
     End Function
 End Class
 
-Partial Friend Class SymbolManager
+Partial Class SymbolManager
     Friend Shared Sub NavigateReference(ByVal text As MText, ByVal location As Point3d)
         text.Location = location
     End Sub
@@ -1854,5 +1854,11 @@ End Class
 Partial Class DatabaseLayout
     Friend Shared Function NavigateCondition(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal prompt As String) As Multicad.DatabaseServices.InputResult
         Return jig.GetPoint(prompt)
+    End Function
+End Class
+
+Partial Friend Class GroupStack
+    Friend Shared Function DeleteStub(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return HostMgd.ApplicationServices.Application.ShowModalDialog(form)
     End Function
 End Class

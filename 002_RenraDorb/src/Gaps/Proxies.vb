@@ -1875,7 +1875,7 @@ Partial Friend Class BitmapOptions
     End Sub
 End Class
 
-Partial Friend Class SolutionDictionary
+Partial Class SolutionDictionary
     Friend Shared Sub NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal path As String)
         zip.Save(path)
     End Sub
@@ -3202,6 +3202,9 @@ Partial Class LineHelper
     Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
         box.InitialImage = image
     End Sub
+    Friend Shared Function DeleteStub() As System.Text.Encoding
+        Return System.Text.Encoding.ASCII
+    End Function
 End Class
 
 Partial Friend Class NodeEventArgs
@@ -4351,4 +4354,58 @@ Partial Friend Class ViewContext
     Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
         Return Operators.SubtractObject(left, right)
     End Function
+End Class
+
+Partial Friend Class PluginScope
+    Friend Shared Function DeleteStub(ByVal angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+End Class
+
+Partial Friend Class TemplateEditor
+    Friend Shared Function DeleteStub(ByVal angle As Double) As Double
+        Return Math.Cos(angle)
+    End Function
+End Class
+
+Partial Class DeploymentInfo
+    Friend Shared Function DeleteStub(ByVal value As Double) As Double
+        Return Math.Sqrt(value)
+    End Function
+End Class
+
+Partial Class ConfigQueue
+    Friend Shared Function DeleteStub(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
+End Class
+
+Partial Friend Class AssemblyDesigner
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal size As Integer)
+        algorithm.KeySize = size
+    End Sub
+End Class
+
+Partial Class Builder
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal size As Integer)
+        algorithm.BlockSize = size
+    End Sub
+End Class
+
+Partial Class ToolbarStream
+    Friend Shared Function DeleteStub(ByVal encoding As System.Text.Encoding, ByVal text As String) As Byte()
+        Return encoding.GetBytes(text)
+    End Function
+End Class
+
+Partial Class LineSet
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte())
+        algorithm.Key = key
+    End Sub
+End Class
+
+Partial Class CommandStream
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal mode As System.Security.Cryptography.CipherMode)
+        algorithm.Mode = mode
+    End Sub
 End Class
