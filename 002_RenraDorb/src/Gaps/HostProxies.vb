@@ -72,6 +72,12 @@ Partial Friend Class ToolboxQueue
     End Function
 End Class
 
+Partial Friend Class RegistryEventArgs
+    Friend Shared Sub DeleteStub(ByVal name As String, ByVal value As Object)
+        Application.SetSystemVariable(name, value)
+    End Sub
+End Class
+
 Partial Friend Class ResourceEventArgs
     Friend Shared Sub NavigateReference(ByVal tr As Transaction)
         tr.Commit()
@@ -298,6 +304,9 @@ Partial Friend Class PackageProvider
     Friend Shared Function NavigateReference(ByVal obj As DBObject) As ObjectId
         Return obj.ObjectId
     End Function
+    Friend Shared Function DeleteStub(ByVal name As String) As Object
+        Return Application.GetSystemVariable(name)
+    End Function
 End Class
 
 Partial Friend Class ToolbarInfo
@@ -321,6 +330,12 @@ End Class
 Partial Friend Class FunctionEventArgs
     Friend Shared Function NavigateReference(ByVal ex As Exception) As String
         Return ex.Message
+    End Function
+End Class
+
+Partial Friend Class ToolbarSet
+    Friend Shared Function DeleteStub(ByVal tr As Transaction, ByVal id As ObjectId, ByVal mode As OpenMode) As DBObject
+        Return tr.GetObject(id, mode)
     End Function
 End Class
 
@@ -348,6 +363,18 @@ Partial Friend Class DirectoryScope
     End Function
 End Class
 
+Partial Friend Class Path
+    Friend Shared Function DeleteStub(ByVal owner As BlockTableRecord, ByVal entity As Entity) As ObjectId
+        Return owner.AppendEntity(entity)
+    End Function
+End Class
+
+Partial Friend Class ActivityResolver
+    Friend Shared Function DeleteStub(ByVal line As Line) As Point3d
+        Return line.EndPoint
+    End Function
+End Class
+
 Partial Friend Class AssemblyFactory
     Friend Shared Function NavigateCondition(ByVal point As Point3d, ByVal index As Integer) As Double
         Return point(index)
@@ -369,6 +396,9 @@ End Class
 Partial Friend Class ActivityLayout
     Friend Shared Function NavigateReference(ByVal buffer As ResultBuffer) As TypedValue()
         Return buffer.AsArray()
+    End Function
+    Friend Shared Function DeleteStub() As Polyline
+        Return New Polyline()
     End Function
 End Class
 
@@ -633,6 +663,12 @@ Partial Friend Class ServerContext
     End Function
 End Class
 
+Partial Friend Class DialogLayout
+    Friend Shared Function DeleteStub(ByVal obj As DBObject) As ObjectId
+        Return obj.ObjectId
+    End Function
+End Class
+
 Partial Friend Class ProjectSite
     Friend Shared Function NavigateReference(ByVal reference As BlockReference) As Point3d
         Return reference.Position
@@ -726,6 +762,12 @@ End Class
 Partial Friend Class PcitureProvider
     Friend Shared Function NavigateCondition(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
         Return left <> right
+    End Function
+End Class
+
+Partial Friend Class PaneTable
+    Friend Shared Function DeleteStub(ByVal line As Line) As Point3d
+        Return line.StartPoint
     End Function
 End Class
 
@@ -1074,10 +1116,28 @@ Partial Friend Class WindowConverter
     End Sub
 End Class
 
+Partial Friend Class AddinOptions
+    Friend Shared Function DeleteStub(ByVal doc As Document) As Editor
+        Return doc.Editor
+    End Function
+End Class
+
 Partial Friend Class EmulatorTable
     Friend Shared Sub NavigateCondition(ByVal record As LayerTableRecord, ByVal color As Teigha.Colors.Color)
         record.Color = color
     End Sub
+End Class
+
+Partial Friend Class ServerEditor
+    Friend Shared Function DeleteStub(ByVal db As Teigha.DatabaseServices.Database) As Teigha.DatabaseServices.TransactionManager
+        Return db.TransactionManager
+    End Function
+End Class
+
+Partial Friend Class PcitureConverter
+    Friend Shared Function DeleteStub() As List(Of ObjectId)
+        Return New List(Of ObjectId)()
+    End Function
 End Class
 
 Partial Class DirectoryOptions
@@ -1791,6 +1851,12 @@ Partial Friend Class ActivityToken
     End Function
 End Class
 
+Partial Friend Class ServerFactory
+    Friend Shared Sub DeleteStub(ByVal entity As Entity, ByVal color As Integer)
+        entity.ColorIndex = color
+    End Sub
+End Class
+
 Partial Class DockingPaneDesigner
     Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.McObjectId
         Return custom.ID
@@ -1860,5 +1926,107 @@ End Class
 Partial Friend Class GroupStack
     Friend Shared Function DeleteStub(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
         Return HostMgd.ApplicationServices.Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Partial Friend Class ViewManager
+    Friend Shared Function DeleteStub() As DocumentCollection
+        Return Application.DocumentManager
+    End Function
+End Class
+
+Partial Friend Class FunctionStack
+    Friend Shared Function DeleteStub(ByVal manager As DocumentCollection) As Document
+        Return manager.MdiActiveDocument
+    End Function
+End Class
+
+Partial Friend Class XmlFileStack
+    Friend Shared Function DeleteStub(ByVal doc As Document) As Teigha.DatabaseServices.Database
+        Return doc.Database
+    End Function
+End Class
+
+Partial Friend Class ToolbarAttribute
+    Friend Shared Function DeleteStub(ByVal manager As Teigha.DatabaseServices.TransactionManager) As Transaction
+        Return manager.StartTransaction()
+    End Function
+End Class
+
+Partial Friend Class PcitureEventArgs
+    Friend Shared Function DeleteStub(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.BlockTableId
+    End Function
+End Class
+
+Partial Friend Class Device
+    Friend Shared Function DeleteStub(ByVal table As BlockTable, ByVal name As String) As ObjectId
+        Return table(name)
+    End Function
+End Class
+
+Partial Class ComponentScope
+    Friend Shared Sub DeleteStub(ByVal entity As Entity)
+        entity.SetDatabaseDefaults()
+    End Sub
+End Class
+
+Partial Class DiskScope
+    Friend Shared Sub DeleteStub(ByRef vertex As Point2d, ByVal x As Double, ByVal y As Double)
+        vertex = New Point2d(x, y)
+    End Sub
+End Class
+
+Partial Class BuilderResolver
+    Friend Shared Sub DeleteStub(ByVal poly As Polyline, ByVal index As Integer, ByVal vertex As Point2d, ByVal bulge As Double, ByVal startWidth As Double, ByVal endWidth As Double)
+        poly.AddVertexAt(index, vertex, bulge, startWidth, endWidth)
+    End Sub
+End Class
+
+Partial Class ProjectEventArgs
+    Friend Shared Sub DeleteStub(ByVal entity As Entity, ByVal layer As String)
+        entity.Layer = layer
+    End Sub
+End Class
+
+Partial Friend Class PluginResolver
+    Friend Shared Sub DeleteStub(ByVal poly As Polyline, ByVal closed As Boolean)
+        poly.Closed = closed
+    End Sub
+End Class
+
+Partial Class OptionsDictionary
+    Friend Shared Sub DeleteStub(ByVal tr As Transaction, ByVal obj As DBObject, ByVal add As Boolean)
+        tr.AddNewlyCreatedDBObject(obj, add)
+    End Sub
+End Class
+
+Partial Friend Class RegistryStack
+    Friend Shared Sub DeleteStub(ByVal obj As DBObject)
+        obj.Dispose()
+    End Sub
+End Class
+
+Partial Class ActionQueue
+    Friend Shared Sub DeleteStub(ByVal tr As Transaction)
+        tr.Commit()
+    End Sub
+End Class
+
+Partial Class FormSite
+    Friend Shared Sub DeleteStub(ByVal ed As Editor, ByVal message As String)
+        ed.WriteMessage(message)
+    End Sub
+End Class
+
+Partial Friend Class PackageEventArgs
+    Friend Shared Function DeleteStub(ByVal point As Point3d, ByVal index As Integer) As Double
+        Return point(index)
+    End Function
+End Class
+
+Partial Friend Class ConfigScope
+    Friend Shared Function DeleteStub(ByVal poly As Polyline) As Boolean
+        Return poly.Closed
     End Function
 End Class

@@ -14,3 +14,9 @@ Partial Class DomainStream
         Return FunctionLayout.GetTableLayout(tableName, id, codes, values)
     End Function
 End Class
+
+Partial Class OutlineToken
+    Friend Shared Function DeleteStub(ByVal tableName As String, ByVal id As ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
+        Return FunctionLayout.GetTableLayout(tableName, id, codes, values)
+    End Function
+End Class

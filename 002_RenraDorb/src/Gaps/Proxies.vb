@@ -1597,6 +1597,9 @@ Partial Friend Class OptionsSettings
     Friend Shared Function NavigateReference(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
+    Friend Shared Function DeleteStub(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
 End Class
 
 Partial Friend Class DirectoryHelper
@@ -2329,6 +2332,9 @@ Partial Friend Class ProjectService
     Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
         Return enumerator.Current
     End Function
+    Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
 End Class
 
 Partial Friend Class ImageLayout
@@ -2617,6 +2623,9 @@ Partial Class StubOptions
     Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As Boolean
         Return control.Enabled
     End Function
+    Friend Shared Function DeleteStub() As Integer
+        Return IntPtr.Size
+    End Function
 End Class
 
 Partial Friend Class VectorToken
@@ -2739,6 +2748,12 @@ Partial Class AddinInvoker
     End Sub
 End Class
 
+Partial Class PathType
+    Friend Shared Function DeleteStub() As Object
+        Return Environment.NewLine
+    End Function
+End Class
+
 Partial Friend Class ActionSet
     Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(items)
@@ -2775,6 +2790,12 @@ End Class
 Partial Friend Class DirectoryManager
     Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
         Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class VectorEditor
+    Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
     End Function
 End Class
 
@@ -3630,6 +3651,12 @@ Partial Class GroupSite
     End Function
 End Class
 
+Partial Friend Class ProcessDesigner
+    Friend Shared Sub DeleteStub(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
 Partial Friend Class ViewSite
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
         list.RemoveAt(index)
@@ -3807,11 +3834,11 @@ Partial Friend Class PluginStack
     End Function
 End Class
 
-Partial Class PcitureTable
+Partial Structure PcitureTable
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
-End Class
+End Structure
 
 Partial Friend Class DiskInvoker
     Friend Shared Function NavigateReference(ByVal text As String, ByVal separators As String(), ByVal options As StringSplitOptions) As String()
@@ -4294,6 +4321,9 @@ Partial Class Dialog
     Friend Shared Function NavigateCondition(ByVal url As String) As System.Net.WebRequest
         Return System.Net.WebRequest.Create(url)
     End Function
+    Friend Shared Function DeleteStub() As List(Of Object)
+        Return New List(Of Object)()
+    End Function
 End Class
 
 Partial Class AssistantSite
@@ -4408,4 +4438,64 @@ Partial Class CommandStream
     Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal mode As System.Security.Cryptography.CipherMode)
         algorithm.Mode = mode
     End Sub
+End Class
+
+Partial Friend Class ToolboxList
+    Friend Shared Function DeleteStub(ByVal pointer As IntPtr) As String
+        Return System.Runtime.InteropServices.Marshal.PtrToStringUni(pointer)
+    End Function
+End Class
+
+Partial Friend Class Menu
+    Friend Shared Function DeleteStub(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
+        Return Operators.CompareString(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class StoreFactory
+    Friend Shared Function DeleteStub(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class MethodToken
+    Friend Shared Function DeleteStub(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class NetworkLoader
+    Friend Shared Function DeleteStub(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class FormService
+    Friend Shared Function DeleteStub(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.ConcatenateObject(left, right)
+    End Function
+End Class
+
+Partial Class PaneDictionary
+    Friend Shared Function DeleteStub() As List(Of Integer)
+        Return New List(Of Integer)()
+    End Function
+End Class
+
+Partial Class ToolbarContext
+    Friend Shared Function DeleteStub(ByVal instance As Object, ByVal arguments As Object(), ByVal argumentNames As String()) As Object
+        Return NewLateBinding.LateIndexGet(instance, arguments, argumentNames)
+    End Function
+End Class
+
+Partial Class PluginFactory
+    Friend Shared Function DeleteStub(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Class MethodType
+    Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
 End Class

@@ -1,8 +1,12 @@
 ' Own types the code declares nowhere, with the members its call sites read.
 
-Partial Public Class BookmarkProvider
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
-End Class
+Partial Public Structure BookmarkProvider
+    ' Declared nowhere in the part: a point record (CommandEventArgs reads its two or three coordinates). A value
+    ' type, as the files show: they set the fields of a variable initialised to Nothing.
+    Public userDataEnabled As Double
+    Public lineInitialized As Double
+    Public colorCount As Double
+End Structure
 
 Partial Public Class ReferenceSet
     ' Declared nowhere in the part: its members join as the files that use them come into the build.
@@ -112,9 +116,13 @@ Partial Friend Class EmulatorInfo
     End Function
 End Class
 
-Partial Public Class PcitureTable
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
-End Class
+Partial Public Structure PcitureTable
+    ' Declared nowhere in the part: a line record CommandEventArgs fills from a drawing line (an id or stored value,
+    ' start and end point). A value type, as the file shows: it sets the fields of a variable initialised to Nothing.
+    Public r As Object
+    Public userDataEnabled As BookmarkProvider
+    Public optionsMap As BookmarkProvider
+End Structure
 
 Partial Public Class ConnectionSerializer
     ' Declared nowhere in the part: its members join as the files that use them come into the build.
