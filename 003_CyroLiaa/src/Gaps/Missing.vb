@@ -1,5 +1,7 @@
 ' Members that the files call and that no file of this version holds (functions of another version, or
-' overloads that are missing): each throws NotSupportedException naming itself. The README lists them.
+' overloads that are missing) and whose work neither the callers nor 004's twins tell: each throws
+' NotSupportedException naming itself; the README lists them. The settings of other versions (GlobalData,
+' World) read the part's settings array.
 
 Partial Module ToolboxAttribute
     Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object)
@@ -58,18 +60,6 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.FormatActivator")
     End Function
 
-    Friend Function UCSMatrix(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.UCSMatrix")
-    End Function
-
-    Friend Function SetUcs(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.SetUcs")
-    End Function
-
-    Friend Function GetWindowPointList(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.GetWindowPointList")
-    End Function
-
     Friend Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
         Throw New NotSupportedException("OtherVersion.UpdateFunction")
     End Function
@@ -101,10 +91,6 @@ End Module
 
 
 Partial Module ConfigEditor
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
-        Throw New NotSupportedException("ConfigEditor.ReduceProject")
-    End Function
-
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
         Throw New NotSupportedException("ConfigEditor.ReduceProject")
     End Function
@@ -118,14 +104,6 @@ Partial Module Builder
 
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object) As Object
         Throw New NotSupportedException("Builder.ReduceProject")
-    End Function
-
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("Builder.ReduceProject")
-    End Function
-
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("Builder.OrderBookmark")
     End Function
 
 End Module
@@ -158,14 +136,6 @@ Partial Module PageDesigner
 End Module
 
 Partial Module ServerDictionary
-    Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
-        Throw New NotSupportedException("ServerDictionary.ReduceProject")
-    End Function
-
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("ServerDictionary.OrderBookmark")
-    End Function
-
 
 End Module
 
@@ -189,13 +159,6 @@ Partial Module OtherVersion
 End Module
 
 Partial Public Class ControlConverter
-    Public Function ReduceProject(ByVal value As Object) As Object
-        Throw New NotSupportedException("ControlConverter.ReduceProject(value)")
-    End Function
-
-    Public Function OrderBookmark(ByVal text As Object, ByVal name As Object) As Object
-        Throw New NotSupportedException("ControlConverter.OrderBookmark(text, name)")
-    End Function
 End Class
 
 Partial Public Class ComponentEditor
@@ -206,9 +169,6 @@ End Class
 
 
 Partial Public Class [Function]
-    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("Function.TypeParcel_SelectedIndexChanged")
-    End Sub
 End Class
 
 
@@ -246,10 +206,11 @@ Public Partial Structure ServerSettings
 End Structure
 
 
+''' <summary>The settings of another version by index: the part's one settings array (Builder.fp).</summary>
 Friend Module GlobalData
     Friend ReadOnly Property LayerList(ByVal index As Integer) As Object
         Get
-            Throw New NotSupportedException("GlobalData.LayerList")
+            Return Builder.fp(index)
         End Get
     End Property
 End Module
@@ -276,17 +237,10 @@ Partial Module AssemblySettings
 End Module
 
 Partial Public Class PartitionEditor
-    Private Function NavigateLine(ByVal fileName As String, ByVal folder As String) As List(Of Object)
-        Throw New NotSupportedException("PartitionEditor.NavigateLine(file, folder)")
-    End Function
-
     Private Sub DetachPage(ByVal sender As Object, ByVal e As EventArgs)
         Throw New NotSupportedException("PartitionEditor.DetachPage")
     End Sub
 
-    Private Function SelectObjects(ByVal ids As Object) As Object
-        Throw New NotSupportedException("PartitionEditor.SelectObjects")
-    End Function
 End Class
 
 Namespace Global.World
@@ -298,9 +252,10 @@ Namespace Global.World
         Friend CurrentParam As Object
         Friend NumberHint As String = ""
 
+        ''' <summary>The settings entry of that index (the part's one settings array, Builder.fp).</summary>
         Friend ReadOnly Property Params(ByVal index As Integer) As Object
             Get
-                Throw New NotSupportedException("World.Params")
+                Return Global.CyroLia.a.Builder.fp(index)
             End Get
         End Property
     End Module

@@ -46,13 +46,29 @@ End Module
 
 Partial Friend Module OtherVersion
     ''' <summary>
-    ''' The angle at (x2, y2) from (x1, y1) round to (x3, y3), in degrees from 0 to 360 (NodeInfo's
-    ''' angle of the three points, turned to degrees).
+    ''' The angle at (x2, y2) turning clockwise from (x1, y1) to (x3, y3), in degrees from 0 to 360:
+    ''' NodeInfo's signed angle of the three points, turned to degrees. Below 180 exactly where the
+    ''' same walk in 004's contour form finds that angle negative and reverses the outline.
     ''' </summary>
     Friend Function GetAngle(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal x3 As Double, ByVal y3 As Double) As Double
-        Dim angle As Double = NodeInfo.ReduceProject(x1, y1, x2, y2, x3, y3) * 180 / Math.PI
+        Dim angle As Double = -NodeInfo.ReduceProject(x1, y1, x2, y2, x3, y3) * 180 / Math.PI
         If angle < 0 Then angle += 360
         Return angle
+    End Function
+
+    ' The contour form's helpers under this version's names (the same lines of 004's contour form
+    ' call FuncForGroup.RemoveObjects, WindowLayout.BatchBuildCommand and DatabaseQueue's group
+    ' points): the last preview outline is erased, the new one drawn, the group's point blocks read.
+    Friend Function UCSMatrix(ByVal list As List(Of ObjectId), ByVal id As ObjectId) As Object
+        Return ConditionFactory.ReduceProject(list, id)
+    End Function
+
+    Friend Function SetUcs(ByVal connector As MethodLayout, ByVal commit As Boolean) As ObjectId
+        Return AssemblyType.ReduceProject(connector, commit)
+    End Function
+
+    Friend Function GetWindowPointList(ByVal groupName As Object, ByVal useAlternate As Boolean) As List(Of FormSerializer)
+        Return PageToken.ReduceProject(groupName, useAlternate)
     End Function
 
     ''' <summary>The settings slot of the area layers (the part's settings, Builder.fp).</summary>
@@ -147,4 +163,98 @@ Partial Public Class StoreEditor
     Private Function EditCommand(ByVal group As Object) As List(Of ObjectId)
         Return ConditionFactory.SelectAll(group)
     End Function
+End Class
+
+Partial Module Builder
+    ''' <summary>
+    ''' Erases the point blocks of the list that stand at the target's place (within 0.00001) and,
+    ''' with checkNumber, carry no plain number; each erased point gets the erased mark (13360) as
+    ''' its number and is moved to -10000, -10000.
+    ''' </summary>
+    Friend Sub ReduceProject(ByVal target As FormSerializer, ByRef points As List(Of FormSerializer), ByVal checkNumber As Boolean)
+        ErasePoints(points, checkNumber, Function(vertex As FormSerializer) Math.Abs(vertex.lockInitialized - target.lockInitialized) < 0.00001 And Math.Abs(vertex.windowCollection - target.windowCollection) < 0.00001)
+    End Sub
+
+    ''' <summary>Erases the point blocks of the whole list in the same way.</summary>
+    Friend Sub OrderBookmark(ByRef points As List(Of FormSerializer), ByVal checkNumber As Boolean)
+        ErasePoints(points, checkNumber, Function(vertex As FormSerializer) True)
+    End Sub
+
+    Private Sub ErasePoints(ByRef points As List(Of FormSerializer), ByVal checkNumber As Boolean, ByVal atPlace As Func(Of FormSerializer, Boolean))
+        If points.Count = 0 Then Exit Sub
+        Dim db As Database = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
+        Using trans As Transaction = db.TransactionManager.StartTransaction()
+            For k As Integer = 0 To points.Count - 1
+                Try
+                    Dim vertex As FormSerializer = points(k)
+                    Dim numberValue As Double = 0
+                    If checkNumber Then numberValue = fe.ReduceProject(vertex.au)
+                    If atPlace(vertex) And numberValue = 0 AndAlso TypeOf vertex.ar Is ObjectId AndAlso Not CType(vertex.ar, ObjectId).IsNull Then
+                        Dim ent As Entity = CType(trans.GetObject(CType(vertex.ar, ObjectId), OpenMode.ForWrite, True), Entity)
+                        If Not ent.IsErased Then
+                            ent.Erase()
+                            vertex.au = VectorDesigner.ReduceProject(13360)
+                            vertex.lockInitialized = -10000
+                            vertex.windowCollection = -10000
+                            points(k) = vertex
+                        End If
+                    End If
+                Catch ex As System.Exception
+                End Try
+            Next
+            trans.Commit()
+        End Using
+    End Sub
+End Module
+
+Partial Public Class PartitionEditor
+    ''' <summary>
+    ''' The table numbers that the labels of the group carry after the prefix, sorted (TemplateProvider's
+    ''' list), with one number past the last added as the bound of the list the form offers, as the
+    ''' same list of 004's numbering form ends.
+    ''' </summary>
+    Private Function NavigateLine(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
+        Dim numbers As List(Of Object) = TemplateProvider.ReduceProject(prefix, groupName)
+        If numbers.Count <> 0 Then numbers.Add(CLng(numbers(numbers.Count - 1)) + 1)
+        Return numbers
+    End Function
+
+    ''' <summary>The user's pick of objects (MenuItemList's picker, which 004's same button calls).</summary>
+    Private Sub SelectObjects(ByRef ids As List(Of ObjectId))
+        MenuItemList.OrderBookmark(ids)
+    End Sub
+End Class
+
+Partial Public Class [Function]
+    ''' <summary>
+    ''' Fills cboNumbers for the chosen area type, in the order Button1_Click maps indices back:
+    ''' the entry for the whole type, then the type's numbers (shown after its block name), then its
+    ''' names. Type 3 lists the whole-type entry alone; a type with no values lists one empty entry.
+    ''' The same filler of 004's twin form (frmDeclareDigitLn) fills its list this way.
+    ''' </summary>
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        cboNumbers.Items.Clear()
+        Dim numbers As New List(Of Object)
+        Dim names As New List(Of Object)
+        Dim prefix As String = ""
+        Select Case TypeParcel.SelectedIndex
+            Case 0 : numbers = type1Numbers : names = type1Texts : prefix = "AS-ARP-Area-S"
+            Case 1 : numbers = type2Numbers : names = type2Texts : prefix = "ARP-Area-M"
+            Case 2 : numbers = type3Numbers : prefix = "ARP-Area-U"
+            Case 3 : numbers = type4Numbers : prefix = "ARP-Area-P"
+            Case 4 : names = type5Texts
+        End Select
+        cboNumbers.Items.Add("")
+        If numbers.Count <> 0 Or names.Count <> 0 Then
+            If TypeParcel.SelectedIndex <> 2 Then
+                For Each number As Object In numbers
+                    cboNumbers.Items.Add(prefix & number.ToString())
+                Next
+                For Each name As Object In names
+                    cboNumbers.Items.Add(name.ToString())
+                Next
+            End If
+        End If
+        cboNumbers.SelectedIndex = 0
+    End Sub
 End Class
