@@ -72,6 +72,12 @@ Partial Friend Class ToolboxQueue
     End Function
 End Class
 
+Partial Friend Class RegistryEventArgs
+    Friend Shared Sub DeleteStub(ByVal name As String, ByVal value As Object)
+        Application.SetSystemVariable(name, value)
+    End Sub
+End Class
+
 Partial Friend Class ResourceEventArgs
     Friend Shared Sub NavigateReference(ByVal tr As Transaction)
         tr.Commit()
@@ -126,6 +132,9 @@ End Class
 Partial Friend Class FunctionAttribute
     Friend Shared Sub NavigateReference(ByRef point As Point3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
         point = New Point3d(x, y, z)
+    End Sub
+    Friend Shared Sub NavigateCondition(ByRef point As Multicad.Geometry.Point3d, ByVal x As Double, ByVal y As Double, ByVal z As Double)
+        point = New Multicad.Geometry.Point3d(x, y, z)
     End Sub
 End Class
 
@@ -295,6 +304,9 @@ Partial Friend Class PackageProvider
     Friend Shared Function NavigateReference(ByVal obj As DBObject) As ObjectId
         Return obj.ObjectId
     End Function
+    Friend Shared Function DeleteStub(ByVal name As String) As Object
+        Return Application.GetSystemVariable(name)
+    End Function
 End Class
 
 Partial Friend Class ToolbarInfo
@@ -309,9 +321,21 @@ Partial Module BuilderContext
     End Sub
 End Module
 
+Partial Friend Class AssemblyService
+    Friend Shared Sub NavigateCondition(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal id As Multicad.McObjectId)
+        jig.ExcludeObject(id)
+    End Sub
+End Class
+
 Partial Friend Class FunctionEventArgs
     Friend Shared Function NavigateReference(ByVal ex As Exception) As String
         Return ex.Message
+    End Function
+End Class
+
+Partial Friend Class ToolbarSet
+    Friend Shared Function DeleteStub(ByVal tr As Transaction, ByVal id As ObjectId, ByVal mode As OpenMode) As DBObject
+        Return tr.GetObject(id, mode)
     End Function
 End Class
 
@@ -339,6 +363,18 @@ Partial Friend Class DirectoryScope
     End Function
 End Class
 
+Partial Friend Class Path
+    Friend Shared Function DeleteStub(ByVal owner As BlockTableRecord, ByVal entity As Entity) As ObjectId
+        Return owner.AppendEntity(entity)
+    End Function
+End Class
+
+Partial Friend Class ActivityResolver
+    Friend Shared Function DeleteStub(ByVal line As Line) As Point3d
+        Return line.EndPoint
+    End Function
+End Class
+
 Partial Friend Class AssemblyFactory
     Friend Shared Function NavigateCondition(ByVal point As Point3d, ByVal index As Integer) As Double
         Return point(index)
@@ -361,6 +397,15 @@ Partial Friend Class ActivityLayout
     Friend Shared Function NavigateReference(ByVal buffer As ResultBuffer) As TypedValue()
         Return buffer.AsArray()
     End Function
+    Friend Shared Function DeleteStub() As Polyline
+        Return New Polyline()
+    End Function
+End Class
+
+Partial Friend Class DialogStream
+    Friend Shared Function NavigateCondition(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
 End Class
 
 Partial Friend Class FormSerializer
@@ -379,6 +424,12 @@ Partial Friend Class GroupResolver
     Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal height As Double)
         text.Height = height
     End Sub
+End Class
+
+Partial Friend Class PackageResolver
+    Friend Shared Function NavigateCondition(ByVal e As Multicad.DatabaseServices.InputEventArgs) As Multicad.Geometry.Point3d
+        Return e.Point
+    End Function
 End Class
 
 Partial Friend Class DeploymentAttribute
@@ -552,7 +603,7 @@ Partial Class MenuItemInfo
     End Function
 End Class
 
-Partial Friend Class SymbolManager
+Partial Class SymbolManager
     Friend Shared Sub NavigateReference(ByVal text As MText, ByVal location As Point3d)
         text.Location = location
     End Sub
@@ -612,6 +663,12 @@ Partial Friend Class ServerContext
     End Function
 End Class
 
+Partial Friend Class DialogLayout
+    Friend Shared Function DeleteStub(ByVal obj As DBObject) As ObjectId
+        Return obj.ObjectId
+    End Function
+End Class
+
 Partial Friend Class ProjectSite
     Friend Shared Function NavigateReference(ByVal reference As BlockReference) As Point3d
         Return reference.Position
@@ -643,6 +700,18 @@ Partial Friend Class MenuService
     Friend Shared Sub NavigateReference(ByVal entity As Entity, ByVal transform As Matrix3d)
         entity.TransformBy(transform)
     End Sub
+End Class
+
+Partial Friend Class PathDictionary
+    Friend Shared Function NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal points As Multicad.Geometry.Point3d(), ByVal width As Double) As Boolean
+        Return draw.DrawPolyline(points, width)
+    End Function
+End Class
+
+Partial Friend Class StubDictionary
+    Friend Shared Function NavigateCondition(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.Update()
+    End Function
 End Class
 
 Partial Friend Class DockingPaneManager
@@ -693,6 +762,12 @@ End Class
 Partial Friend Class PcitureProvider
     Friend Shared Function NavigateCondition(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
         Return left <> right
+    End Function
+End Class
+
+Partial Friend Class PaneTable
+    Friend Shared Function DeleteStub(ByVal line As Line) As Point3d
+        Return line.StartPoint
     End Function
 End Class
 
@@ -976,11 +1051,20 @@ Partial Friend Class PackageStream
     Friend Shared Function NavigateReference() As RegAppTableRecord
         Return New RegAppTableRecord()
     End Function
+    Friend Shared Sub NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal width As Integer)
+        draw.LineWidth = width
+    End Sub
 End Class
 
 Partial Friend Class WindowContext
     Friend Shared Function NavigateReference(ByVal table As SymbolTable, ByVal record As SymbolTableRecord) As ObjectId
         Return table.Add(record)
+    End Function
+End Class
+
+Partial Friend Class DeviceEventArgs
+    Friend Shared Function NavigateCondition(ByVal ex As Exception) As String
+        Return ex.Message
     End Function
 End Class
 
@@ -1032,10 +1116,28 @@ Partial Friend Class WindowConverter
     End Sub
 End Class
 
+Partial Friend Class AddinOptions
+    Friend Shared Function DeleteStub(ByVal doc As Document) As Editor
+        Return doc.Editor
+    End Function
+End Class
+
 Partial Friend Class EmulatorTable
     Friend Shared Sub NavigateCondition(ByVal record As LayerTableRecord, ByVal color As Teigha.Colors.Color)
         record.Color = color
     End Sub
+End Class
+
+Partial Friend Class ServerEditor
+    Friend Shared Function DeleteStub(ByVal db As Teigha.DatabaseServices.Database) As Teigha.DatabaseServices.TransactionManager
+        Return db.TransactionManager
+    End Function
+End Class
+
+Partial Friend Class PcitureConverter
+    Friend Shared Function DeleteStub() As List(Of ObjectId)
+        Return New List(Of ObjectId)()
+    End Function
 End Class
 
 Partial Class DirectoryOptions
@@ -1740,5 +1842,191 @@ End Class
 Partial Friend Class XmlFile
     Friend Shared Function NavigateReference(ByVal view As ViewTableRecord) As Double
         Return view.Width
+    End Function
+End Class
+
+Partial Friend Class ActivityToken
+    Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.DatabaseServices.McEntity
+        Return custom.DbEntity
+    End Function
+End Class
+
+Partial Friend Class ServerFactory
+    Friend Shared Sub DeleteStub(ByVal entity As Entity, ByVal color As Integer)
+        entity.ColorIndex = color
+    End Sub
+End Class
+
+Partial Class DockingPaneDesigner
+    Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Multicad.McObjectId
+        Return custom.ID
+    End Function
+End Class
+
+Partial Class DomainDesigner
+    Friend Shared Function NavigateCondition(ByVal first As Multicad.Geometry.Point3d, ByVal second As Multicad.Geometry.Point3d) As Boolean
+        Return Not first.Equals(second)
+    End Function
+End Class
+
+Partial Class EmulatorManager
+    Friend Shared Function NavigateCondition(ByVal result As Multicad.DatabaseServices.InputResult) As Multicad.DatabaseServices.InputResult.ResultCode
+        Return result.Result
+    End Function
+End Class
+
+Partial Friend Class StreamLoader
+    Friend Shared Sub NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder)
+        draw.Clear()
+    End Sub
+End Class
+
+Partial Friend Class TextFileSite
+    Friend Shared Sub NavigateCondition(ByVal draw As Multicad.CustomObjectBase.GeometryBuilder, ByVal color As System.Drawing.Color)
+        draw.Color = color
+    End Sub
+End Class
+
+Partial Friend Class Store
+    Friend Shared Function NavigateCondition(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.X
+    End Function
+End Class
+
+Partial Class ToolbarResolver
+    Friend Shared Function NavigateCondition(ByVal point As Multicad.Geometry.Point3d) As Double
+        Return point.Y
+    End Function
+End Class
+
+Partial Friend Class WindowDesigner
+    Friend Shared Function NavigateCondition() As Multicad.DatabaseServices.InputJig
+        Return New Multicad.DatabaseServices.InputJig()
+    End Function
+End Class
+
+Partial Class DirectoryCollection
+    Friend Shared Function NavigateCondition(ByVal entity As Multicad.DatabaseServices.McEntity) As Boolean
+        Return entity.AddToCurrentDocument()
+    End Function
+End Class
+
+Partial Friend Class ProjectManager
+    Friend Shared Function NavigateCondition(ByVal custom As Multicad.CustomObjectBase.McCustomBase) As Boolean
+        Return custom.TryModify()
+    End Function
+End Class
+
+Partial Class DatabaseLayout
+    Friend Shared Function NavigateCondition(ByVal jig As Multicad.DatabaseServices.InputJig, ByVal prompt As String) As Multicad.DatabaseServices.InputResult
+        Return jig.GetPoint(prompt)
+    End Function
+End Class
+
+Partial Friend Class GroupStack
+    Friend Shared Function DeleteStub(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return HostMgd.ApplicationServices.Application.ShowModalDialog(form)
+    End Function
+End Class
+
+Partial Friend Class ViewManager
+    Friend Shared Function DeleteStub() As DocumentCollection
+        Return Application.DocumentManager
+    End Function
+End Class
+
+Partial Friend Class FunctionStack
+    Friend Shared Function DeleteStub(ByVal manager As DocumentCollection) As Document
+        Return manager.MdiActiveDocument
+    End Function
+End Class
+
+Partial Friend Class XmlFileStack
+    Friend Shared Function DeleteStub(ByVal doc As Document) As Teigha.DatabaseServices.Database
+        Return doc.Database
+    End Function
+End Class
+
+Partial Friend Class ToolbarAttribute
+    Friend Shared Function DeleteStub(ByVal manager As Teigha.DatabaseServices.TransactionManager) As Transaction
+        Return manager.StartTransaction()
+    End Function
+End Class
+
+Partial Friend Class PcitureEventArgs
+    Friend Shared Function DeleteStub(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
+        Return db.BlockTableId
+    End Function
+End Class
+
+Partial Friend Class Device
+    Friend Shared Function DeleteStub(ByVal table As BlockTable, ByVal name As String) As ObjectId
+        Return table(name)
+    End Function
+End Class
+
+Partial Class ComponentScope
+    Friend Shared Sub DeleteStub(ByVal entity As Entity)
+        entity.SetDatabaseDefaults()
+    End Sub
+End Class
+
+Partial Class DiskScope
+    Friend Shared Sub DeleteStub(ByRef vertex As Point2d, ByVal x As Double, ByVal y As Double)
+        vertex = New Point2d(x, y)
+    End Sub
+End Class
+
+Partial Class BuilderResolver
+    Friend Shared Sub DeleteStub(ByVal poly As Polyline, ByVal index As Integer, ByVal vertex As Point2d, ByVal bulge As Double, ByVal startWidth As Double, ByVal endWidth As Double)
+        poly.AddVertexAt(index, vertex, bulge, startWidth, endWidth)
+    End Sub
+End Class
+
+Partial Class ProjectEventArgs
+    Friend Shared Sub DeleteStub(ByVal entity As Entity, ByVal layer As String)
+        entity.Layer = layer
+    End Sub
+End Class
+
+Partial Friend Class PluginResolver
+    Friend Shared Sub DeleteStub(ByVal poly As Polyline, ByVal closed As Boolean)
+        poly.Closed = closed
+    End Sub
+End Class
+
+Partial Class OptionsDictionary
+    Friend Shared Sub DeleteStub(ByVal tr As Transaction, ByVal obj As DBObject, ByVal add As Boolean)
+        tr.AddNewlyCreatedDBObject(obj, add)
+    End Sub
+End Class
+
+Partial Friend Class RegistryStack
+    Friend Shared Sub DeleteStub(ByVal obj As DBObject)
+        obj.Dispose()
+    End Sub
+End Class
+
+Partial Class ActionQueue
+    Friend Shared Sub DeleteStub(ByVal tr As Transaction)
+        tr.Commit()
+    End Sub
+End Class
+
+Partial Class FormSite
+    Friend Shared Sub DeleteStub(ByVal ed As Editor, ByVal message As String)
+        ed.WriteMessage(message)
+    End Sub
+End Class
+
+Partial Friend Class PackageEventArgs
+    Friend Shared Function DeleteStub(ByVal point As Point3d, ByVal index As Integer) As Double
+        Return point(index)
+    End Function
+End Class
+
+Partial Friend Class ConfigScope
+    Friend Shared Function DeleteStub(ByVal poly As Polyline) As Boolean
+        Return poly.Closed
     End Function
 End Class

@@ -387,6 +387,9 @@ Partial Friend Class QueueOptions
     Friend Shared Function NavigateReference(ByVal value As Object) As String
         Return Conversions.ToString(value)
     End Function
+    Friend Shared Function NavigateCondition(ByVal path As String) As String
+        Return System.IO.Path.GetFullPath(path)
+    End Function
 End Class
 
 Partial Class ActionCollection
@@ -479,7 +482,7 @@ Partial Friend Class DatabaseResolver
     End Sub
 End Class
 
-Partial Friend Class QueueManager
+Partial Class QueueManager
     Friend Shared Sub NavigateReference(Of T)(ByVal list As IList(Of T), ByVal index As Integer, ByVal item As T)
         list(index) = item
     End Sub
@@ -745,6 +748,9 @@ Partial Friend Class DockingPaneSite
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
         Return Operators.CompareObjectEqual(left, right, textCompare)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal request As System.Net.WebRequest, ByVal method As String)
+        request.Method = method
+    End Sub
 End Class
 
 Partial Friend Class XmlFileType
@@ -865,6 +871,9 @@ Partial Friend Class DriveAttribute
     Friend Shared Sub NavigateReference(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
         control.Enabled = value
     End Sub
+    Friend Shared Function NavigateCondition() As String
+        Return Environment.NewLine
+    End Function
 End Class
 
 Partial Friend Class ActivityProvider
@@ -1060,6 +1069,9 @@ Partial Class TemplateHelper
     Friend Shared Function NavigateReference(ByVal stream As System.IO.MemoryStream) As Byte()
         Return stream.ToArray()
     End Function
+    Friend Shared Sub NavigateCondition(ByVal items As Dictionary(Of String, String), ByVal key As String, ByVal value As String)
+        items.Add(key, value)
+    End Sub
 End Class
 
 Partial Friend Class FunctionSerializer
@@ -1300,6 +1312,9 @@ Partial Friend Class NetworkContext
     Friend Shared Sub NavigateReference(ByVal items As System.Windows.Forms.ToolStripItemCollection, ByVal values As System.Windows.Forms.ToolStripItem())
         items.AddRange(values)
     End Sub
+    Friend Shared Function NavigateCondition(ByVal path As String) As Boolean
+        Return System.IO.File.Exists(path)
+    End Function
 End Class
 
 Partial Friend Class ResourceTable
@@ -1312,6 +1327,9 @@ Partial Friend Class FileSet
     Friend Shared Sub NavigateReference(ByVal item As System.Windows.Forms.ToolStripItem, ByVal size As System.Drawing.Size)
         item.Size = size
     End Sub
+    Friend Shared Function NavigateCondition() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String)()
+    End Function
 End Class
 
 Partial Friend Class ImageConverter
@@ -1579,6 +1597,9 @@ Partial Friend Class OptionsSettings
     Friend Shared Function NavigateReference(ByVal value As Object) As Object
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
+    Friend Shared Function DeleteStub(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
 End Class
 
 Partial Friend Class DirectoryHelper
@@ -1834,6 +1855,9 @@ Partial Friend Class CommandHelper
     Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal entryName As String, ByVal content As Byte()) As Ionic.Zip.ZipEntry
         Return zip.AddEntry(entryName, content)
     End Function
+    Friend Shared Function NavigateCondition(ByVal document As System.Xml.XmlDocument, ByVal target As String, ByVal data As String) As System.Xml.XmlProcessingInstruction
+        Return document.CreateProcessingInstruction(target, data)
+    End Function
 End Class
 
 Partial Friend Class NetworkManager
@@ -1854,7 +1878,7 @@ Partial Friend Class BitmapOptions
     End Sub
 End Class
 
-Partial Friend Class SolutionDictionary
+Partial Class SolutionDictionary
     Friend Shared Sub NavigateReference(ByVal zip As Ionic.Zip.ZipFile, ByVal path As String)
         zip.Save(path)
     End Sub
@@ -1896,6 +1920,9 @@ End Class
 Partial Friend Class PageScope
     Friend Shared Function NavigateReference(ByVal items As System.Security.Cryptography.CryptographicAttributeObjectCollection, ByVal item As System.Security.Cryptography.AsnEncodedData) As Integer
         Return items.Add(item)
+    End Function
+    Friend Shared Function NavigateCondition() As Guid
+        Return Guid.NewGuid()
     End Function
 End Class
 
@@ -2013,6 +2040,12 @@ End Class
 Partial Friend Class ActivatorAttribute
     Friend Shared Function NavigateReference(ByVal list As System.Collections.ICollection) As Integer
         Return list.Count
+    End Function
+End Class
+
+Partial Friend Class AspectResolver
+    Friend Shared Function NavigateCondition(ByVal file As System.IO.FileInfo) As String
+        Return file.DirectoryName
     End Function
 End Class
 
@@ -2146,6 +2179,9 @@ Partial Friend Class LineStream
     Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T), ByVal match As Predicate(Of T)) As Integer
         Return list.FindIndex(match)
     End Function
+    Friend Shared Sub NavigateCondition(ByVal element As System.Xml.XmlElement, ByVal name As String, ByVal value As String)
+        element.SetAttribute(name, value)
+    End Sub
 End Class
 
 Partial Friend Class ContextHelper
@@ -2244,6 +2280,12 @@ Partial Friend Class SolutionFactory
     End Sub
 End Class
 
+Partial Friend Class MenuService
+    Friend Shared Sub NavigateCondition(ByVal path As String)
+        System.IO.File.Delete(path)
+    End Sub
+End Class
+
 Partial Friend Class ResourceHelper
     Friend Shared Function NavigateReference(ByVal angle As Double) As Double
         Return Math.Cos(angle)
@@ -2290,6 +2332,9 @@ Partial Friend Class ProjectService
     Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
         Return enumerator.Current
     End Function
+    Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
 End Class
 
 Partial Friend Class ImageLayout
@@ -2314,6 +2359,9 @@ Partial Friend Class TextFileStream
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
         list.RemoveRange(index, count)
     End Sub
+    Friend Shared Function NavigateCondition(ByVal path As String) As String
+        Return System.IO.Path.GetDirectoryName(path)
+    End Function
 End Class
 
 Partial Friend Class PathDictionary
@@ -2325,6 +2373,9 @@ End Class
 Partial Friend Class DeviceProvider
     Friend Shared Function NavigateReference(ByVal value As Decimal) As Long
         Return Decimal.ToInt64(value)
+    End Function
+    Friend Shared Function NavigateCondition(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As Boolean
+        Return items.ContainsKey(key)
     End Function
 End Class
 
@@ -2572,6 +2623,9 @@ Partial Class StubOptions
     Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As Boolean
         Return control.Enabled
     End Function
+    Friend Shared Function DeleteStub() As Integer
+        Return IntPtr.Size
+    End Function
 End Class
 
 Partial Friend Class VectorToken
@@ -2694,6 +2748,12 @@ Partial Class AddinInvoker
     End Sub
 End Class
 
+Partial Class PathType
+    Friend Shared Function DeleteStub() As Object
+        Return Environment.NewLine
+    End Function
+End Class
+
 Partial Friend Class ActionSet
     Friend Shared Function NavigateReference(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(items)
@@ -2730,6 +2790,12 @@ End Class
 Partial Friend Class DirectoryManager
     Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
         Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class VectorEditor
+    Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
     End Function
 End Class
 
@@ -3148,12 +3214,18 @@ Partial Friend Class MenuDesigner
     Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
         box.Image = image
     End Sub
+    Friend Shared Function NavigateReference(ByVal value As Double, ByVal format As String) As String
+        Return Strings.Format(value, format)
+    End Function
 End Class
 
 Partial Class LineHelper
     Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.PictureBox, ByVal image As System.Drawing.Image)
         box.InitialImage = image
     End Sub
+    Friend Shared Function DeleteStub() As System.Text.Encoding
+        Return System.Text.Encoding.ASCII
+    End Function
 End Class
 
 Partial Friend Class NodeEventArgs
@@ -3345,6 +3417,9 @@ End Class
 Partial Friend Class VectorFactory
     Friend Shared Function NavigateReference(ByVal text As String, ByVal format As String, ByVal provider As IFormatProvider, ByVal style As System.Globalization.DateTimeStyles, ByRef result As Date) As Boolean
         Return Date.TryParseExact(text, format, provider, style, result)
+    End Function
+    Friend Shared Function NavigateCondition(ByVal text As String) As String
+        Return System.Web.HttpUtility.UrlEncode(text)
     End Function
 End Class
 
@@ -3576,6 +3651,12 @@ Partial Class GroupSite
     End Function
 End Class
 
+Partial Friend Class ProcessDesigner
+    Friend Shared Sub DeleteStub(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
 Partial Friend Class ViewSite
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal index As Integer)
         list.RemoveAt(index)
@@ -3592,6 +3673,18 @@ Partial Friend Class LineService
     Friend Shared Sub NavigateReference(ByVal item As IDisposable)
         item.Dispose()
     End Sub
+End Class
+
+Partial Friend Class SymbolAttribute
+    Friend Shared Function NavigateCondition(ByVal path As String) As System.IO.FileInfo
+        Return New System.IO.FileInfo(path)
+    End Function
+End Class
+
+Partial Friend Class ReferenceScope
+    Friend Shared Function NavigateCondition(ByVal value As Object, ByVal format As String) As String
+        Return Strings.Format(value, format)
+    End Function
 End Class
 
 Partial Friend Class StubSettings
@@ -3741,11 +3834,11 @@ Partial Friend Class PluginStack
     End Function
 End Class
 
-Partial Class PcitureTable
+Partial Structure PcitureTable
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
         list.Add(item)
     End Sub
-End Class
+End Structure
 
 Partial Friend Class DiskInvoker
     Friend Shared Function NavigateReference(ByVal text As String, ByVal separators As String(), ByVal options As StringSplitOptions) As String()
@@ -3985,6 +4078,9 @@ Partial Friend Class EditorEventArgs
     Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T))
         list.Clear()
     End Sub
+    Friend Shared Function NavigateCondition(ByVal parent As System.Xml.XmlNode, ByVal child As System.Xml.XmlNode) As System.Xml.XmlNode
+        Return parent.AppendChild(child)
+    End Function
 End Class
 
 Partial Friend Class ToolbarManager
@@ -4015,4 +4111,391 @@ Partial Class IconService
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
         list.Clear()
     End Sub
+End Class
+
+Partial Class AssistantToken
+    Friend Shared Function NavigateCondition(ByVal document As System.Xml.XmlDocument, ByVal name As String, ByVal namespaceUri As String) As System.Xml.XmlElement
+        Return document.CreateElement(name, namespaceUri)
+    End Function
+End Class
+
+Partial Class CommandSet
+    Friend Shared Function NavigateCondition(ByVal items As Dictionary(Of String, String), ByVal key As String) As String
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class Plugin
+    Friend Shared Function NavigateCondition() As Date
+        Return DateTime.Now
+    End Function
+End Class
+
+Partial Class LineSite
+    Friend Shared Function NavigateCondition() As System.Xml.XmlDocument
+        Return New System.Xml.XmlDocument()
+    End Function
+End Class
+
+Partial Friend Class XmlFileConverter
+    Friend Shared Function NavigateCondition() As String
+        Return Environment.MachineName
+    End Function
+End Class
+
+Partial Class IconManager
+    Friend Shared Function NavigateCondition(ByVal value As Date, ByVal format As String) As String
+        Return value.ToString(format)
+    End Function
+End Class
+
+Partial Class Node
+    Friend Shared Function NavigateCondition(ByVal document As System.Xml.XmlDocument) As String
+        Return document.OuterXml
+    End Function
+End Class
+
+Partial Class DriveFactory
+    Friend Shared Function NavigateCondition(ByVal name As String) As String
+        Return Environment.GetEnvironmentVariable(name)
+    End Function
+End Class
+
+Partial Class PageList
+    Friend Shared Function NavigateCondition(ByVal path As String) As String
+        Return System.IO.Path.GetFileName(path)
+    End Function
+End Class
+
+Partial Friend Class OptionsService
+    Friend Shared Sub NavigateCondition()
+        System.Windows.Forms.Clipboard.Clear()
+    End Sub
+End Class
+
+Partial Friend Class DockingPaneLoader
+    Friend Shared Sub NavigateCondition(ByVal path As String, ByVal text As String, ByVal encoding As System.Text.Encoding)
+        System.IO.File.WriteAllText(path, text, encoding)
+    End Sub
+End Class
+
+Partial Class PartitionCollection
+    Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
+        Return form.DialogResult
+    End Function
+End Class
+
+Partial Class OutlineSettings
+    Friend Shared Function NavigateCondition() As System.Web.Script.Serialization.JavaScriptSerializer
+        Return New System.Web.Script.Serialization.JavaScriptSerializer()
+    End Function
+End Class
+
+Partial Friend Class Solution
+    Friend Shared Sub NavigateCondition(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal length As Integer)
+        serializer.MaxJsonLength = length
+    End Sub
+End Class
+
+Partial Friend Class StoreLayout
+    Friend Shared Function NavigateCondition(ByVal serializer As System.Web.Script.Serialization.JavaScriptSerializer, ByVal value As Object) As String
+        Return serializer.Serialize(value)
+    End Function
+End Class
+
+Partial Class MethodContext
+    Friend Shared Sub NavigateCondition(ByVal request As System.Net.WebRequest, ByVal contentType As String)
+        request.ContentType = contentType
+    End Sub
+End Class
+
+Partial Friend Class PathSite
+    Friend Shared Sub NavigateCondition(ByVal writer As System.IO.TextWriter, ByVal text As String)
+        writer.Write(text)
+    End Sub
+End Class
+
+Partial Friend Class ServerFactory
+    Friend Shared Function NavigateCondition(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
+        Return request.GetResponse()
+    End Function
+End Class
+
+Partial Class FileLayout
+    Friend Shared Function NavigateCondition(ByVal response As System.Net.WebResponse) As System.IO.Stream
+        Return response.GetResponseStream()
+    End Function
+End Class
+
+Partial Friend Class ViewSettings
+    Friend Shared Function NavigateCondition(ByVal stream As System.IO.Stream) As System.IO.StreamReader
+        Return New System.IO.StreamReader(stream)
+    End Function
+End Class
+
+Partial Friend Class TextFileContext
+    Friend Shared Function NavigateCondition(ByVal reader As System.IO.TextReader) As String
+        Return reader.ReadToEnd()
+    End Function
+End Class
+
+Partial Friend Class ConnectionSet
+    Friend Shared Function NavigateCondition(ByVal value As Date) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Friend Class SelectionLayout
+    Friend Shared Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Visible = value
+    End Sub
+End Class
+
+Partial Friend Class StubLayout
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As System.Drawing.Point
+        Return control.Location
+    End Function
+End Class
+
+Partial Friend Class PageContext
+    Friend Shared Function NavigateCondition(ByVal text As String) As Char()
+        Return text.ToCharArray()
+    End Function
+End Class
+
+Partial Friend Class DockingPaneType
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal separators As Char(), ByVal options As StringSplitOptions) As String()
+        Return text.Split(separators, options)
+    End Function
+End Class
+
+Partial Class Icon
+    Friend Shared Function NavigateCondition() As System.Reflection.Assembly
+        Return System.Reflection.Assembly.GetExecutingAssembly()
+    End Function
+End Class
+
+Partial Class OptionsInvoker
+    Friend Shared Function NavigateCondition(ByVal asm As System.Reflection.Assembly) As String
+        Return asm.Location
+    End Function
+End Class
+
+Partial Class DriveConverter
+    Friend Shared Sub NavigateCondition(ByVal parent As System.Windows.Forms.Control, ByVal url As String, ByVal navigator As System.Windows.Forms.HelpNavigator, ByVal parameter As Object)
+        System.Windows.Forms.Help.ShowHelp(parent, url, navigator, parameter)
+    End Sub
+End Class
+
+Partial Class EditorStack
+    Friend Shared Function NavigateCondition(ByVal fileName As String) As System.Diagnostics.Process
+        Return System.Diagnostics.Process.Start(fileName)
+    End Function
+End Class
+
+Partial Class MenuItemStream
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
+End Class
+
+Partial Module WindowFactory
+    Friend Sub NavigateCondition(ByVal control As System.Windows.Forms.Control, ByVal text As String)
+        control.Text = text
+    End Sub
+End Module
+
+Partial Class PageDesigner
+    Friend Shared Sub NavigateCondition(ByVal text As String)
+        System.Windows.Forms.Clipboard.SetText(text)
+    End Sub
+End Class
+
+Partial Friend Class PartitionHelper
+    Friend Shared Function NavigateCondition() As System.Text.Encoding
+        Return System.Text.Encoding.UTF8
+    End Function
+End Class
+
+Partial Class Dialog
+    Friend Shared Function NavigateCondition(ByVal url As String) As System.Net.WebRequest
+        Return System.Net.WebRequest.Create(url)
+    End Function
+    Friend Shared Function DeleteStub() As List(Of Object)
+        Return New List(Of Object)()
+    End Function
+End Class
+
+Partial Class AssistantSite
+    Friend Shared Function NavigateCondition(ByVal request As System.Net.WebRequest) As System.IO.Stream
+        Return request.GetRequestStream()
+    End Function
+End Class
+
+Partial Friend Class SymbolSet
+    Friend Shared Function NavigateCondition(ByVal stream As System.IO.Stream) As System.IO.StreamWriter
+        Return New System.IO.StreamWriter(stream)
+    End Function
+End Class
+
+Partial Class ComponentInfo
+    Friend Shared Function NavigateCondition(ByVal form As System.Windows.Forms.Form, ByVal owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
+        Return form.ShowDialog(owner)
+    End Function
+End Class
+
+Partial Friend Class TemplateToken
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Clear()
+    End Sub
+End Class
+
+Partial Friend Class StreamType
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Class PageEditor
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As T()
+        Return items.ToArray()
+    End Function
+End Class
+
+Partial Friend Class TreeNodeProvider
+    Friend Shared Function NavigateCondition(ByVal color As Integer) As Integer
+        Return Information.QBColor(color)
+    End Function
+End Class
+
+Partial Friend Class StoreContext
+    Friend Shared Function NavigateCondition(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class MenuCollection
+    Friend Shared Function NavigateCondition(ByVal handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+End Class
+
+Partial Friend Class ViewContext
+    Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.SubtractObject(left, right)
+    End Function
+End Class
+
+Partial Friend Class PluginScope
+    Friend Shared Function DeleteStub(ByVal angle As Double) As Double
+        Return Math.Sin(angle)
+    End Function
+End Class
+
+Partial Friend Class TemplateEditor
+    Friend Shared Function DeleteStub(ByVal angle As Double) As Double
+        Return Math.Cos(angle)
+    End Function
+End Class
+
+Partial Class DeploymentInfo
+    Friend Shared Function DeleteStub(ByVal value As Double) As Double
+        Return Math.Sqrt(value)
+    End Function
+End Class
+
+Partial Class ConfigQueue
+    Friend Shared Function DeleteStub(ByVal text As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(text, start, length)
+    End Function
+End Class
+
+Partial Friend Class AssemblyDesigner
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal size As Integer)
+        algorithm.KeySize = size
+    End Sub
+End Class
+
+Partial Class Builder
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal size As Integer)
+        algorithm.BlockSize = size
+    End Sub
+End Class
+
+Partial Class ToolbarStream
+    Friend Shared Function DeleteStub(ByVal encoding As System.Text.Encoding, ByVal text As String) As Byte()
+        Return encoding.GetBytes(text)
+    End Function
+End Class
+
+Partial Class LineSet
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal key As Byte())
+        algorithm.Key = key
+    End Sub
+End Class
+
+Partial Class CommandStream
+    Friend Shared Sub DeleteStub(ByVal algorithm As System.Security.Cryptography.SymmetricAlgorithm, ByVal mode As System.Security.Cryptography.CipherMode)
+        algorithm.Mode = mode
+    End Sub
+End Class
+
+Partial Friend Class ToolboxList
+    Friend Shared Function DeleteStub(ByVal pointer As IntPtr) As String
+        Return System.Runtime.InteropServices.Marshal.PtrToStringUni(pointer)
+    End Function
+End Class
+
+Partial Friend Class Menu
+    Friend Shared Function DeleteStub(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
+        Return Operators.CompareString(left, right, textCompare)
+    End Function
+End Class
+
+Partial Friend Class StoreFactory
+    Friend Shared Function DeleteStub(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+End Class
+
+Partial Class MethodToken
+    Friend Shared Function DeleteStub(ByVal value As Object) As Integer
+        Return Conversions.ToInteger(value)
+    End Function
+End Class
+
+Partial Class NetworkLoader
+    Friend Shared Function DeleteStub(ByVal value As Object) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
+Partial Class FormService
+    Friend Shared Function DeleteStub(ByVal left As Object, ByVal right As Object) As Object
+        Return Operators.ConcatenateObject(left, right)
+    End Function
+End Class
+
+Partial Class PaneDictionary
+    Friend Shared Function DeleteStub() As List(Of Integer)
+        Return New List(Of Integer)()
+    End Function
+End Class
+
+Partial Class ToolbarContext
+    Friend Shared Function DeleteStub(ByVal instance As Object, ByVal arguments As Object(), ByVal argumentNames As String()) As Object
+        Return NewLateBinding.LateIndexGet(instance, arguments, argumentNames)
+    End Function
+End Class
+
+Partial Class PluginFactory
+    Friend Shared Function DeleteStub(ByVal list As System.Collections.ICollection) As Integer
+        Return list.Count
+    End Function
+End Class
+
+Partial Class MethodType
+    Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
 End Class
