@@ -47,10 +47,6 @@ Partial Module TemplateProvider
         Throw New NotSupportedException("TemplateProvider.ReduceProject")
     End Function
 
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.OrderBookmark")
-    End Function
-
 End Module
 
 

@@ -271,6 +271,25 @@ Partial Module TemplateProvider
         Return -1
     End Function
 
+    ''' <summary>
+    ''' The index of the first point of the list within 0.05 of the point's origin (logSet and
+    ''' outputID, the coordinates PageToken reads from the point block's attributes), or -1.
+    ''' Without the licence flag the not-licensed dialog shows and -1 is returned.
+    ''' </summary>
+    Friend Function OrderBookmark(ByVal points As List(Of FormSerializer), ByVal point As FormSerializer) As Long
+        If Not Builder.fo Then
+            DialogList.ReduceProject()
+        End If
+        If Builder.fo Then
+            For i As Integer = 0 To points.Count - 1
+                If Math.Abs(point.logSet - points(i).lockInitialized) < 0.05 And Math.Abs(point.outputID - points(i).windowCollection) < 0.05 Then Return i
+            Next
+            Return -1
+        End If
+        ContextManager.ReduceProject(New ToolboxSite())
+        Return -1
+    End Function
+
     ' The same four lists under the names the parcel dialog of another version calls them by.
     Friend Function GetValues(ByVal prefix As String, ByVal groupName As Object) As List(Of Object)
         Return ReduceProject(prefix, CStr(groupName))
