@@ -144,9 +144,9 @@ Partial Module OtherVersion
 End Module
 
 Partial Module OtherVersion
-    ''' <summary>The layer helper of another version: AssistantCollection makes sure the layer exists.</summary>
+    ''' <summary>Makes sure the named group of the outlines exists (ConditionFactory), as the same line of 004's contour form does with FuncForGroup.IsGroup.</summary>
     Friend Function CreateLayer(ByVal layerName As String) As Boolean
-        Return AssistantCollection.ReduceProject(layerName)
+        Return ConditionFactory.ReduceProject(layerName)
     End Function
 
     Friend Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
