@@ -32,14 +32,17 @@ Public Class Bitmap
     End Sub
 End Class
 
-''' <summary>Builder.ff: no module of this version has its shape.</summary>
+''' <summary>
+''' Builder.ff: the path helpers of TemplateDesigner, whose two String functions are its twins' (004's
+''' ClassFuncOpen hands its one call on to AspectDesigner, TemplateDesigner's twin, the same way).
+''' </summary>
 Partial Public Class EditorEditor
     Public Function ReduceProject(ByVal value As String) As String
-        Throw New NotSupportedException("EditorEditor.ReduceProject(value)")
+        Return TemplateDesigner.ReduceProject(value)
     End Function
 
     Public Function ReduceProject(ByVal value As String, ByVal mode As Integer) As String
-        Throw New NotSupportedException("EditorEditor.ReduceProject(value, mode)")
+        Return TemplateDesigner.ReduceProject(value, mode)
     End Function
 End Class
 
