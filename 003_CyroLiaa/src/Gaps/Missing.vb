@@ -1,7 +1,7 @@
 ' Members that the files call and that no file of this version holds (functions of another version, or
 ' overloads that are missing) and whose work neither the callers nor 004's twins tell: each throws
 ' NotSupportedException naming itself; the README lists them. The settings of other versions (GlobalData,
-' World) read the part's settings array.
+' World) read the part's settings array; OtherVersion.CreateLayer and LayerTools.CreateLayer hand on.
 
 Partial Module ToolboxAttribute
     Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object)
@@ -45,10 +45,6 @@ End Module
 Partial Module TemplateProvider
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object) As Object
         Throw New NotSupportedException("TemplateProvider.ReduceProject")
-    End Function
-
-    Friend Function OrderBookmark(ByVal a1 As Object, ByVal a2 As Object) As Object
-        Throw New NotSupportedException("TemplateProvider.OrderBookmark")
     End Function
 
 End Module
@@ -148,9 +144,9 @@ Partial Module OtherVersion
 End Module
 
 Partial Module OtherVersion
-    ''' <summary>The layer helper of another version: AssistantCollection makes sure the layer exists.</summary>
+    ''' <summary>Makes sure the named group of the outlines exists (ConditionFactory), as the same line of 004's contour form does with FuncForGroup.IsGroup.</summary>
     Friend Function CreateLayer(ByVal layerName As String) As Boolean
-        Return AssistantCollection.ReduceProject(layerName)
+        Return ConditionFactory.ReduceProject(layerName)
     End Function
 
     Friend Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
