@@ -405,8 +405,8 @@ Partial Class PathHelper
 End Class
 
 Friend NotInheritable Class BookmarkService
-    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, factor As Double)
-        attribute.WidthFactor = factor
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
     End Sub
 End Class
 
@@ -876,8 +876,8 @@ Partial Class GroupSettings
 End Class
 
 Friend NotInheritable Class ActivatorHelper
-    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
-        attribute.Rotation = rotation
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, factor As Double)
+        attribute.WidthFactor = factor
     End Sub
 End Class
 
