@@ -238,7 +238,7 @@ End Class
 
 Partial Class BookmarkResolver
     Friend Shared Function FreeView(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
-        Return db.Clayer
+        Return db.CurrentSpaceId
     End Function
 End Class
 
