@@ -448,7 +448,7 @@ End Class
 
 Partial Class ActivityDesigner
     Friend Shared Function FreeView(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
-        Return db.CurrentSpaceId
+        Return db.Clayer
     End Function
 End Class
 

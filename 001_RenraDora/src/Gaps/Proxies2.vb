@@ -2143,7 +2143,7 @@ End Class
 
 Partial Class IconContext
     Friend Shared Function ReduceProject(text As String, find As String) As Integer
-        Return Strings.InStr(text, find)
+        Return text.IndexOf(find)
     End Function
 End Class
 
@@ -2617,7 +2617,7 @@ End Class
 
 Friend NotInheritable Class ConditionSet
     Friend Shared Function ReduceProject(text As String, start As Integer) As String
-        Return Strings.Mid(text, start)
+        Return text.Substring(start)
     End Function
 End Class
 

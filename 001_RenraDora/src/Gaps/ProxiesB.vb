@@ -274,13 +274,13 @@ End Class
 
 Partial Class CommandDictionary
     Friend Shared Function FreeView(text As String, start As Integer, length As Integer) As String
-        Return Strings.Mid(text, start, length)
+        Return text.Substring(start, length)
     End Function
 End Class
 
 Partial Module LineOptions
     Friend Function FreeView(text As String, find As String) As Integer
-        Return Strings.InStr(text, find)
+        Return text.IndexOf(find)
     End Function
 End Module
 
@@ -909,8 +909,8 @@ Partial Class SolutionSerializer
 End Class
 
 Partial Class EditorInvoker
-    Friend Shared Function FreeView(text As String, length As Integer) As String
-        Return Strings.Left(text, length)
+    Friend Shared Function FreeView(text As String, start As Integer) As String
+        Return text.Substring(start)
     End Function
 End Class
 
@@ -1000,7 +1000,7 @@ End Class
 
 Partial Class ActivatorEditor
     Friend Shared Function FreeView(text As String, find As String) As Integer
-        Return Strings.InStr(text, find)
+        Return text.IndexOf(find)
     End Function
 End Class
 
