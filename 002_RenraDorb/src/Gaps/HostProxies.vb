@@ -196,6 +196,9 @@ Partial Friend Class BitmapLoader
     Friend Shared Function NavigateCondition() As DocumentCollection
         Return Application.DocumentManager
     End Function
+    Friend Shared Function NavigateReference() As Dictionary(Of String, List(Of ObjectId))
+        Return New Dictionary(Of String, List(Of ObjectId))()
+    End Function
 End Class
 
 Partial Class PartitionScope
@@ -1353,6 +1356,12 @@ Partial Friend Class ActivatorToken
     End Sub
 End Class
 
+Partial Friend Class LineService
+    Friend Shared Sub NavigateReference(ByVal obj As DBObject)
+        obj.Dispose()
+    End Sub
+End Class
+
 Partial Friend Class ToolboxSite
     Friend Shared Function NavigateReference(ByVal tr As Transaction) As Teigha.DatabaseServices.TransactionManager
         Return tr.TransactionManager
@@ -2028,5 +2037,11 @@ End Class
 Partial Friend Class ConfigScope
     Friend Shared Function DeleteStub(ByVal poly As Polyline) As Boolean
         Return poly.Closed
+    End Function
+End Class
+
+Partial Friend Class ConfigDesigner
+    Friend Shared Function NavigateReference(ByVal attributes As AttributeCollection) As System.Collections.IEnumerator
+        Return attributes.GetEnumerator()
     End Function
 End Class

@@ -12,3 +12,39 @@ Partial Module ConfigList
         Throw New NotSupportedException("ConfigList.NavigateReference(block insertion)")
     End Function
 End Module
+
+Partial Module ConfigList
+    ' The sheet import's own helpers that turn layout ids into loaders, collect their names and create the
+    ' blocks for one name or number; no file of any part holds them.
+    Friend Function NavigateReference(ByVal layoutIds As List(Of Teigha.DatabaseServices.ObjectId)) As List(Of FormLoader)
+        Throw New NotSupportedException("ConfigList.NavigateReference(layout ids)")
+    End Function
+
+    Friend Function CloseToolbox(ByVal layoutIds As List(Of Teigha.DatabaseServices.ObjectId)) As List(Of FormLoader)
+        Throw New NotSupportedException("ConfigList.CloseToolbox(layout ids)")
+    End Function
+
+    Friend Function NavigateReference(ByVal blockName As String, ByVal loaders As List(Of FormLoader)) As List(Of Object)
+        Throw New NotSupportedException("ConfigList.NavigateReference(numbers)")
+    End Function
+
+    Friend Function CloseToolbox(ByVal blockName As String, ByVal loaders As List(Of FormLoader)) As List(Of Object)
+        Throw New NotSupportedException("ConfigList.CloseToolbox(names)")
+    End Function
+
+    Friend Function PublishBuilder(ByVal blockName As String, ByVal loaders As List(Of FormLoader)) As List(Of Object)
+        Throw New NotSupportedException("ConfigList.PublishBuilder(names)")
+    End Function
+
+    Friend Function NavigateReference(ByVal blockName As String, ByVal loaders As List(Of FormLoader), ByVal number As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("ConfigList.NavigateReference(blocks by number)")
+    End Function
+
+    Friend Function EnableControl(ByVal blockName As String, ByVal loaders As List(Of FormLoader), ByVal name As String) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("ConfigList.EnableControl")
+    End Function
+
+    Friend Function PublishBuilder(ByVal blockName As String, ByVal loaders As List(Of FormLoader), ByVal name As String) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("ConfigList.PublishBuilder(blocks by name)")
+    End Function
+End Module

@@ -111,6 +111,9 @@ Partial Friend Class Assistant
     Friend Shared Function NavigateCondition(ByVal list As System.Collections.ICollection) As Integer
         Return list.Count
     End Function
+    Friend Shared Function NavigateReference(ByVal type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
+    End Function
 End Class
 
 Partial Friend Class Connection
@@ -2626,6 +2629,9 @@ Partial Class StubOptions
     Friend Shared Function DeleteStub() As Integer
         Return IntPtr.Size
     End Function
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal position As Long)
+        stream.Position = position
+    End Sub
 End Class
 
 Partial Friend Class VectorToken
@@ -2793,6 +2799,12 @@ Partial Friend Class DirectoryManager
     End Function
 End Class
 
+Partial Friend Class BitmapDesigner
+    Friend Shared Function NavigateReference(ByVal attribute As System.Xml.XmlAttribute) As String
+        Return attribute.Value
+    End Function
+End Class
+
 Partial Friend Class VectorEditor
     Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -2803,6 +2815,12 @@ Partial Friend Class DialogType
     Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(items)
     End Function
+End Class
+
+Partial Friend Class RegistryLayout
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
 End Class
 
 Partial Class MenuAttribute
@@ -2833,6 +2851,9 @@ Partial Friend Class ConditionScope
     Friend Shared Function NavigateCondition(ByVal text As String, ByVal length As Integer) As String
         Return Strings.Right(text, length)
     End Function
+    Friend Shared Function NavigateReference(ByVal nodes As System.Xml.XmlNodeList) As Integer
+        Return nodes.Count
+    End Function
 End Class
 
 Partial Friend Class VectorOptions
@@ -2862,6 +2883,9 @@ End Class
 Partial Friend Class RegistryCollection
     Friend Shared Function NavigateCondition(ByVal items As Array, ByVal rank As Integer) As Integer
         Return Information.LBound(items, rank)
+    End Function
+    Friend Shared Function NavigateReference(ByVal encoding As System.Text.Encoding, ByVal bytes As Byte()) As String
+        Return encoding.GetString(bytes)
     End Function
 End Class
 
@@ -3096,6 +3120,9 @@ End Class
 Partial Friend Class TextFileLayout
     Friend Shared Function NavigateCondition() As System.Windows.Forms.TextBox
         Return New System.Windows.Forms.TextBox()
+    End Function
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.Name
     End Function
 End Class
 
@@ -4362,6 +4389,12 @@ Partial Class PageEditor
     End Function
 End Class
 
+Partial Friend Class WindowDesigner
+    Friend Shared Function NavigateReference(ByVal value As Double) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
 Partial Friend Class TreeNodeProvider
     Friend Shared Function NavigateCondition(ByVal color As Integer) As Integer
         Return Information.QBColor(color)
@@ -4446,6 +4479,12 @@ Partial Friend Class ToolboxList
     End Function
 End Class
 
+Partial Friend Class FunctionStack
+    Friend Shared Function NavigateReference(ByVal entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
+    End Function
+End Class
+
 Partial Friend Class Menu
     Friend Shared Function DeleteStub(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
         Return Operators.CompareString(left, right, textCompare)
@@ -4497,5 +4536,245 @@ End Class
 Partial Class MethodType
     Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
+    End Function
+End Class
+
+Partial Friend Class PackageEventArgs
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode, ByVal name As String) As System.Xml.XmlAttribute
+        Return node.Attributes(name)
+    End Function
+End Class
+
+Partial Friend Class VectorResolver
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode, ByVal xpath As String) As System.Xml.XmlNodeList
+        Return node.SelectNodes(xpath)
+    End Function
+End Class
+
+Partial Friend Class ResourceContext
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class WindowStack
+    Friend Shared Function NavigateReference(ByVal nodes As System.Xml.XmlNodeList) As System.Collections.IEnumerator
+        Return nodes.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class SelectionAttribute
+    Friend Shared Function NavigateReference(ByVal enumerator As System.Collections.IEnumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class DeploymentResolver
+    Friend Shared Function NavigateReference(ByVal enumerator As System.Collections.IEnumerator) As Object
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class FormAttribute
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class EmulatorDesigner
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class TemplateLayout
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class SymbolScope
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class FormList
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class DirectoryLoader
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class EditorSite
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As System.Xml.XmlDocument
+        Return node.OwnerDocument
+    End Function
+End Class
+
+Partial Friend Class Resource
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument) As System.Xml.XmlElement
+        Return document.DocumentElement
+    End Function
+End Class
+
+Partial Friend Class Memory
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Class
+
+Partial Friend Class ProcessManager
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class VectorProvider
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As System.Xml.XmlAttributeCollection
+        Return node.Attributes
+    End Function
+End Class
+
+Partial Class Network
+    Friend Shared Function NavigateReference(ByVal attributes As System.Xml.XmlAttributeCollection, ByVal name As String) As System.Xml.XmlAttribute
+        Return attributes(name)
+    End Function
+End Class
+
+Partial Friend Class StubStack
+    Friend Shared Function NavigateReference(ByVal attribute As System.Xml.XmlAttribute) As String
+        Return attribute.Value
+    End Function
+End Class
+
+Partial Friend Class MethodFactory
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Partial Friend Class ToolboxStream
+    Friend Shared Function NavigateReference(ByVal value As Object) As Long
+        Return Conversions.ToLong(value)
+    End Function
+End Class
+
+Partial Friend Class EditorCollection
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class VectorLayout
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class MemoryDesigner
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Class PcitureType
+    Friend Shared Function NavigateReference() As System.Text.Encoding
+        Return System.Text.Encoding.Unicode
+    End Function
+End Class
+
+Partial Class TreeNodeFactory
+    Friend Shared Sub NavigateReference(ByVal source As Array, ByVal sourceOffset As Integer, ByVal destination As Array, ByVal destinationOffset As Integer, ByVal count As Integer)
+        Buffer.BlockCopy(source, sourceOffset, destination, destinationOffset, count)
+    End Sub
+End Class
+
+Partial Friend Class MemoryService
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As Ionic.Zip.ZipInputStream
+        Return New Ionic.Zip.ZipInputStream(stream)
+    End Function
+End Class
+
+Partial Friend Class ConnectionCollection
+    Friend Shared Function NavigateReference() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Friend Class SolutionSet
+    Friend Shared Sub NavigateReference(ByVal zip As Ionic.Zip.ZipInputStream, ByVal encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
+    End Sub
+End Class
+
+Partial Friend Class GroupLayout
+    Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipInputStream) As Ionic.Zip.ZipEntry
+        Return zip.GetNextEntry()
+    End Function
+End Class
+
+Partial Friend Class VectorService
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetExtension(path)
+    End Function
+End Class
+
+Partial Friend Class IconLayout
+    Friend Shared Function NavigateReference(ByVal path As String) As System.IO.FileStream
+        Return System.IO.File.Create(path)
+    End Function
+End Class
+
+Partial Friend Class ImageCollection
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer) As Integer
+        Return stream.Read(buffer, offset, count)
+    End Function
+End Class
+
+Partial Class TextFileStack
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Partial Friend Class DatabaseProvider
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class ControlType
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class DriveDictionary
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class ToolbarHelper
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Cursor
+        Return System.Windows.Forms.Cursors.WaitCursor
+    End Function
+End Class
+
+Partial Friend Class BitmapContext
+    Friend Shared Sub NavigateReference(ByVal cursor As System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = cursor
+    End Sub
+End Class
+
+Partial Friend Class DatabaseOptions
+    Friend Shared Function NavigateReference() As List(Of System.Xml.XmlNode)
+        Return New List(Of System.Xml.XmlNode)()
     End Function
 End Class
