@@ -1603,6 +1603,9 @@ Partial Friend Class OptionsSettings
     Friend Shared Function DeleteStub(ByVal list As System.Collections.ICollection) As Integer
         Return list.Count
     End Function
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
+    End Function
 End Class
 
 Partial Friend Class DirectoryHelper
@@ -4776,5 +4779,41 @@ End Class
 Partial Friend Class DatabaseOptions
     Friend Shared Function NavigateReference() As List(Of System.Xml.XmlNode)
         Return New List(Of System.Xml.XmlNode)()
+    End Function
+End Class
+
+Partial Class Group
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.ComboBox) As System.Windows.Forms.ComboBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Friend Class QueueLoader
+    Friend Shared Function NavigateCondition(ByVal items As System.Windows.Forms.ComboBox.ObjectCollection, ByVal item As Object) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Class ControlSerializer
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.ListControl, ByVal index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Friend Class ResourceCollection
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal totalWidth As Integer, ByVal paddingChar As Char) As String
+        Return text.PadLeft(totalWidth, paddingChar)
+    End Function
+End Class
+
+Partial Friend Class TemplateStream
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.CheckBox, ByVal value As Boolean)
+        box.Checked = value
+    End Sub
+End Class
+
+Partial Class FileOptions
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As Integer
+        Return String.Compare(first, second)
     End Function
 End Class
