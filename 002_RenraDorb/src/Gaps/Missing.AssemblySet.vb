@@ -70,3 +70,10 @@ Partial Module AssemblySet
         End Get
     End Property
 End Module
+
+Partial Module AssemblySet
+    ' DomainQueue's licence reload after the activation dialog.
+    Public Sub OpenContext()
+        Throw New NotSupportedException("AssemblySet.OpenContext")
+    End Sub
+End Module

@@ -11,3 +11,9 @@ Partial Public Module BitmapTable
         Throw New NotSupportedException("BitmapTable.GetLayerObjects")
     End Function
 End Module
+
+Partial Public Module BitmapTable
+    Friend Function SelectOnLayer(ByVal layerName As String) As List(Of ObjectId)
+        Throw New NotSupportedException("BitmapTable.SelectOnLayer")
+    End Function
+End Module

@@ -39,7 +39,7 @@ Partial Module RegistryContext
 End Module
 
 Partial Module RegistryContext
-    Private Function NavigateReference(ByVal layerName As String, ByVal settingName As Object, Optional ByVal flag As Boolean = False) As List(Of Object)
+    Friend Function NavigateReference(ByVal layerName As String, ByVal settingName As Object, Optional ByVal flag As Boolean = False) As List(Of Object)
         Throw New NotSupportedException("RegistryContext.NavigateReference")
     End Function
 End Module
@@ -47,5 +47,16 @@ End Module
 Partial Module RegistryContext
     Private Function NavigateReference(ByVal layerName As String, ByVal collection As List(Of OutlineSettings), ByVal name As String) As List(Of OutlineSettings)
         Throw New NotSupportedException("RegistryContext.NavigateReference")
+    End Function
+End Module
+
+Partial Module RegistryContext
+    ' PartitionType's lookups of the blocks for one activity (by item, or by flag and item).
+    Friend Function NavigateReference(ByVal blockName As String, ByVal settingName As Object, ByVal item As Object) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("RegistryContext.NavigateReference(blocks by item)")
+    End Function
+
+    Friend Function NavigateReference(ByVal blockName As String, ByVal settingName As Object, ByVal flag As Boolean, ByVal item As Object) As List(Of Teigha.DatabaseServices.ObjectId)
+        Throw New NotSupportedException("RegistryContext.NavigateReference(blocks by flag and item)")
     End Function
 End Module
