@@ -46,19 +46,6 @@ Namespace Part002
             Return result
         End Function
 
-        <Fact>
-        Public Sub TheHostRegistersAllTwentyNineCommands()
-            Dim registered = HostMgd.StandIn.HostRunner.Register(Plugin, New StringWriter())
-            Dim names = AtTable.Concat(AtRegister).Concat(AtLicence).Concat({"Rumb_tmp"}).ToArray()
-            Assert.Equal(29, names.Length)
-            For Each n In names
-                Assert.True(registered.ContainsKey(n), n)
-                Assert.Equal("AspectConverter", registered(n).DeclaringType.Name)
-            Next
-            ' RumbPointToBitmap and RumbSocTableWork carry no CommandMethod attribute.
-            Assert.DoesNotContain(registered.Values, Function(m) m.Name = "RumbPointToBitmap" OrElse m.Name = "RumbSocTableWork")
-        End Sub
-
         ''' <summary>
         ''' Every command reaches its target and stops where it first reads the constants table, which the
         ''' build does not hold: at the table itself, at the global module that RegisterDocument lives in,

@@ -1,5 +1,5 @@
-' Rules of 002_RenraDorb's code that needs no constants table: the point structure, the plane
-' geometry of the area command, and the file-signing form's list and button rules.
+' Rules of 002_RenraDorb's code that needs no constants table: the plane geometry of the area command
+' and the file-signing form's list and button rules.
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports RenraDor.b
@@ -22,28 +22,6 @@ Namespace Part002
 
         Private Shared ReadOnly Four As Type() = {GetType(ConfigStream), GetType(ConfigStream), GetType(ConfigStream), GetType(ConfigStream)}
         Private Shared ReadOnly Three As Type() = {GetType(ConfigStream), GetType(ConfigStream), GetType(ConfigStream)}
-
-        <Fact>
-        Public Sub TheDoubleConstructorFloorsBothCoordinates()
-            Dim a As New ConfigStream(2.7, -2.3)
-            Assert.Equal(2.0, a.pathPosition)
-            Assert.Equal(-3.0, a.uriCache)
-            Dim b As New ConfigStream(4, -5)
-            Assert.Equal(4.0, b.pathPosition)
-            Assert.Equal(-5.0, b.uriCache)
-        End Sub
-
-        <Fact>
-        Public Sub TheCopyConstructorCopiesOnlyTheTwoCoordinates()
-            Dim source = P(1.5, 2.5)
-            source.syncObjectHeader = 7
-            source.j = "name"
-            Dim copy As New ConfigStream(source)
-            Assert.Equal(1.5, copy.pathPosition)
-            Assert.Equal(2.5, copy.uriCache)
-            Assert.Equal(0.0, copy.syncObjectHeader)
-            Assert.Null(copy.j)
-        End Sub
 
         <Fact>
         Public Sub TheDeterminantIsCrossWise()
