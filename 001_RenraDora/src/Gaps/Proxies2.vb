@@ -895,7 +895,7 @@ End Class
 
 Partial Class FormDesigner
     Friend Shared Function ReduceProject(a As Decimal, b As Decimal) As Decimal
-        Return Decimal.Multiply(a, b)
+        Return Decimal.Divide(a, b)
     End Function
 End Class
 
@@ -2911,7 +2911,7 @@ End Class
 
 Friend NotInheritable Class WindowConverter
     Friend Shared Function ReduceProject(cell As System.Windows.Forms.DataGridViewCell) As Integer
-        Return cell.ColumnIndex
+        Return cell.RowIndex
     End Function
 End Class
 
