@@ -310,7 +310,7 @@ End Class
 
 Partial Friend Class BuilderOptions
     Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Subtract(left, right)
+        Return Decimal.Add(left, right)
     End Function
 End Class
 
@@ -791,7 +791,7 @@ Partial Friend Class ContextScope
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
     Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Divide(left, right)
+        Return Decimal.Add(left, right)
     End Function
 End Class
 
@@ -1281,6 +1281,9 @@ End Class
 Partial Friend Class NetworkHelper
     Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewHeaderBorderStyle)
         grid.RowHeadersBorderStyle = value
+    End Sub
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
     End Sub
 End Class
 
@@ -2155,6 +2158,9 @@ Partial Friend Class ConditionStream
     Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As System.IO.StreamReader
         Return New System.IO.StreamReader(stream)
     End Function
+    Friend Shared Function NavigateCondition(ByVal value As Decimal) As Long
+        Return Decimal.ToInt64(value)
+    End Function
 End Class
 
 Partial Friend Class NetworkSerializer
@@ -2753,7 +2759,7 @@ End Class
 
 Partial Class AddinInvoker
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
-        list.Clear()
+        list.Reverse()
     End Sub
 End Class
 
@@ -2872,8 +2878,8 @@ Partial Class DeviceService
 End Class
 
 Partial Friend Class EditorLoader
-    Friend Shared Function NavigateCondition(ByVal value As Object) As Boolean
-        Return Information.IsNumeric(value)
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
     End Function
 End Class
 
@@ -2924,7 +2930,7 @@ End Class
 
 Partial Friend Class StreamSettings
     Friend Shared Function NavigateCondition(ByVal value As Double) As Double
-        Return Math.Truncate(value)
+        Return Math.Atan(value)
     End Function
     Friend Shared Function NavigateReference(ByVal reader As System.IO.StreamReader) As String
         Return reader.ReadLine()
@@ -3621,6 +3627,12 @@ Partial Friend Class ActivityAttribute
     End Function
 End Class
 
+Partial Class ClientDesigner
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
 Partial Friend Class DirectoryStream
     Friend Shared Sub NavigateReference(ByVal path As String)
         System.IO.File.Delete(path)
@@ -3728,7 +3740,7 @@ End Class
 
 Partial Friend Class FormEventArgs
     Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Subtract(left, right)
+        Return Decimal.Divide(left, right)
     End Function
 End Class
 
@@ -4816,4 +4828,52 @@ Partial Class FileOptions
     Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As Integer
         Return String.Compare(first, second)
     End Function
+End Class
+
+Partial Class ControlTable
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class GroupHelper
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T) As Integer
+        Return list.IndexOf(item)
+    End Function
+End Class
+
+Partial Friend Class Pane
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class ResourceScope
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class OptionsType
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Class PaneSerializer
+    Friend Shared Function NavigateCondition(ByVal value As Decimal) As Decimal
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class SolutionAttribute
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class QueueResolver
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal comparison As Comparison(Of T))
+        list.Sort(comparison)
+    End Sub
 End Class

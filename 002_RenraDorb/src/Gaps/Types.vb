@@ -129,7 +129,35 @@ Partial Public Class ConnectionSerializer
 End Class
 
 Partial Public Class TreeNodeAttribute
-    ' Declared nowhere in the part: its members join as the files that use them come into the build.
+    Inherits System.Windows.Forms.Form
+    ' The options dialog AssistantLayout opens (StoreStack in its twin AssistantManager, with the same fields and
+    ' controls); declared in no part, so it cannot be built.
+    Friend ia As List(Of Integer)
+    Friend hz As SelectionSet
+
+    Public Sub New()
+        Throw New NotSupportedException("TreeNodeAttribute")
+    End Sub
+
+    Friend Function SelectPartition() As System.Windows.Forms.ComboBox
+        Throw New NotSupportedException("TreeNodeAttribute.SelectPartition")
+    End Function
+
+    Friend Function BuildStore() As System.Windows.Forms.CheckBox
+        Throw New NotSupportedException("TreeNodeAttribute.BuildStore")
+    End Function
+
+    Friend Function HideEditor() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("TreeNodeAttribute.HideEditor")
+    End Function
+
+    Friend Function SaveTreeNode() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("TreeNodeAttribute.SaveTreeNode")
+    End Function
+
+    Friend Function SelectDomain() As System.Windows.Forms.TextBox
+        Throw New NotSupportedException("TreeNodeAttribute.SelectDomain")
+    End Function
 End Class
 
 Partial Public Class IconCollection

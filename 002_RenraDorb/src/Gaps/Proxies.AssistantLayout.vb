@@ -1,0 +1,13 @@
+' Proxies over the part's own types declared in AssistantLayout.vb (they join the build with that file).
+Imports Teigha.DatabaseServices
+Imports Teigha.Geometry
+Imports HostMgd.EditorInput
+Imports HostMgd.ApplicationServices
+
+Imports Microsoft.VisualBasic.CompilerServices
+
+Partial Friend Class LineSerializer
+    Friend Shared Function NavigateCondition() As List(Of AssistantLayout.AssemblyLayout)
+        Return New List(Of AssistantLayout.AssemblyLayout)()
+    End Function
+End Class
