@@ -111,6 +111,9 @@ Partial Friend Class Assistant
     Friend Shared Function NavigateCondition(ByVal list As System.Collections.ICollection) As Integer
         Return list.Count
     End Function
+    Friend Shared Function NavigateReference(ByVal type As Type) As Integer
+        Return System.Runtime.InteropServices.Marshal.SizeOf(type)
+    End Function
 End Class
 
 Partial Friend Class Connection
@@ -307,7 +310,7 @@ End Class
 
 Partial Friend Class BuilderOptions
     Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Subtract(left, right)
+        Return Decimal.Add(left, right)
     End Function
 End Class
 
@@ -788,7 +791,7 @@ Partial Friend Class ContextScope
         Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
     Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Divide(left, right)
+        Return Decimal.Add(left, right)
     End Function
 End Class
 
@@ -1279,6 +1282,9 @@ Partial Friend Class NetworkHelper
     Friend Shared Sub NavigateReference(ByVal grid As System.Windows.Forms.DataGridView, ByVal value As System.Windows.Forms.DataGridViewHeaderBorderStyle)
         grid.RowHeadersBorderStyle = value
     End Sub
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
 End Class
 
 Partial Friend Class VectorEventArgs
@@ -1599,6 +1605,9 @@ Partial Friend Class OptionsSettings
     End Function
     Friend Shared Function DeleteStub(ByVal list As System.Collections.ICollection) As Integer
         Return list.Count
+    End Function
+    Friend Shared Function NavigateCondition(ByVal control As System.Windows.Forms.Control) As String
+        Return control.Text
     End Function
 End Class
 
@@ -2149,6 +2158,9 @@ Partial Friend Class ConditionStream
     Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As System.IO.StreamReader
         Return New System.IO.StreamReader(stream)
     End Function
+    Friend Shared Function NavigateCondition(ByVal value As Decimal) As Long
+        Return Decimal.ToInt64(value)
+    End Function
 End Class
 
 Partial Friend Class NetworkSerializer
@@ -2626,6 +2638,9 @@ Partial Class StubOptions
     Friend Shared Function DeleteStub() As Integer
         Return IntPtr.Size
     End Function
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal position As Long)
+        stream.Position = position
+    End Sub
 End Class
 
 Partial Friend Class VectorToken
@@ -2744,7 +2759,7 @@ End Class
 
 Partial Class AddinInvoker
     Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
-        list.Clear()
+        list.Reverse()
     End Sub
 End Class
 
@@ -2793,6 +2808,12 @@ Partial Friend Class DirectoryManager
     End Function
 End Class
 
+Partial Friend Class BitmapDesigner
+    Friend Shared Function NavigateReference(ByVal attribute As System.Xml.XmlAttribute) As String
+        Return attribute.Value
+    End Function
+End Class
+
 Partial Friend Class VectorEditor
     Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
@@ -2803,6 +2824,12 @@ Partial Friend Class DialogType
     Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
         Return New List(Of T)(items)
     End Function
+End Class
+
+Partial Friend Class RegistryLayout
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
 End Class
 
 Partial Class MenuAttribute
@@ -2833,6 +2860,9 @@ Partial Friend Class ConditionScope
     Friend Shared Function NavigateCondition(ByVal text As String, ByVal length As Integer) As String
         Return Strings.Right(text, length)
     End Function
+    Friend Shared Function NavigateReference(ByVal nodes As System.Xml.XmlNodeList) As Integer
+        Return nodes.Count
+    End Function
 End Class
 
 Partial Friend Class VectorOptions
@@ -2848,8 +2878,8 @@ Partial Class DeviceService
 End Class
 
 Partial Friend Class EditorLoader
-    Friend Shared Function NavigateCondition(ByVal value As Object) As Boolean
-        Return Information.IsNumeric(value)
+    Friend Shared Function NavigateCondition(ByVal value As Object) As String
+        Return Conversions.ToString(value)
     End Function
 End Class
 
@@ -2862,6 +2892,9 @@ End Class
 Partial Friend Class RegistryCollection
     Friend Shared Function NavigateCondition(ByVal items As Array, ByVal rank As Integer) As Integer
         Return Information.LBound(items, rank)
+    End Function
+    Friend Shared Function NavigateReference(ByVal encoding As System.Text.Encoding, ByVal bytes As Byte()) As String
+        Return encoding.GetString(bytes)
     End Function
 End Class
 
@@ -2897,7 +2930,7 @@ End Class
 
 Partial Friend Class StreamSettings
     Friend Shared Function NavigateCondition(ByVal value As Double) As Double
-        Return Math.Truncate(value)
+        Return Math.Atan(value)
     End Function
     Friend Shared Function NavigateReference(ByVal reader As System.IO.StreamReader) As String
         Return reader.ReadLine()
@@ -3096,6 +3129,9 @@ End Class
 Partial Friend Class TextFileLayout
     Friend Shared Function NavigateCondition() As System.Windows.Forms.TextBox
         Return New System.Windows.Forms.TextBox()
+    End Function
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.Name
     End Function
 End Class
 
@@ -3591,6 +3627,12 @@ Partial Friend Class ActivityAttribute
     End Function
 End Class
 
+Partial Class ClientDesigner
+    Friend Shared Function NavigateCondition(ByVal items As System.Collections.ICollection) As Integer
+        Return items.Count
+    End Function
+End Class
+
 Partial Friend Class DirectoryStream
     Friend Shared Sub NavigateReference(ByVal path As String)
         System.IO.File.Delete(path)
@@ -3698,7 +3740,7 @@ End Class
 
 Partial Friend Class FormEventArgs
     Friend Shared Function NavigateCondition(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Subtract(left, right)
+        Return Decimal.Divide(left, right)
     End Function
 End Class
 
@@ -4362,6 +4404,12 @@ Partial Class PageEditor
     End Function
 End Class
 
+Partial Friend Class WindowDesigner
+    Friend Shared Function NavigateReference(ByVal value As Double) As String
+        Return Conversions.ToString(value)
+    End Function
+End Class
+
 Partial Friend Class TreeNodeProvider
     Friend Shared Function NavigateCondition(ByVal color As Integer) As Integer
         Return Information.QBColor(color)
@@ -4446,6 +4494,12 @@ Partial Friend Class ToolboxList
     End Function
 End Class
 
+Partial Friend Class FunctionStack
+    Friend Shared Function NavigateReference(ByVal entry As Ionic.Zip.ZipEntry) As String
+        Return entry.FileName
+    End Function
+End Class
+
 Partial Friend Class Menu
     Friend Shared Function DeleteStub(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
         Return Operators.CompareString(left, right, textCompare)
@@ -4498,4 +4552,328 @@ Partial Class MethodType
     Friend Shared Function DeleteStub(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
         Return list(index)
     End Function
+End Class
+
+Partial Friend Class PackageEventArgs
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode, ByVal name As String) As System.Xml.XmlAttribute
+        Return node.Attributes(name)
+    End Function
+End Class
+
+Partial Friend Class VectorResolver
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode, ByVal xpath As String) As System.Xml.XmlNodeList
+        Return node.SelectNodes(xpath)
+    End Function
+End Class
+
+Partial Friend Class ResourceContext
+    Friend Shared Sub NavigateReference(Of T)(ByVal list As List(Of T), ByVal item As T)
+        list.Add(item)
+    End Sub
+End Class
+
+Partial Friend Class WindowStack
+    Friend Shared Function NavigateReference(ByVal nodes As System.Xml.XmlNodeList) As System.Collections.IEnumerator
+        Return nodes.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class SelectionAttribute
+    Friend Shared Function NavigateReference(ByVal enumerator As System.Collections.IEnumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Class DeploymentResolver
+    Friend Shared Function NavigateReference(ByVal enumerator As System.Collections.IEnumerator) As Object
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class FormAttribute
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class EmulatorDesigner
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class TemplateLayout
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class SymbolScope
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class FormList
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class DirectoryLoader
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class EditorSite
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As System.Xml.XmlDocument
+        Return node.OwnerDocument
+    End Function
+End Class
+
+Partial Friend Class Resource
+    Friend Shared Function NavigateReference(ByVal document As System.Xml.XmlDocument) As System.Xml.XmlElement
+        Return document.DocumentElement
+    End Function
+End Class
+
+Partial Friend Class Memory
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.Name
+    End Function
+End Class
+
+Partial Friend Class ProcessManager
+    Friend Shared Function NavigateReference(Of TKey, TValue)(ByVal items As Dictionary(Of TKey, TValue), ByVal key As TKey) As TValue
+        Return items(key)
+    End Function
+End Class
+
+Partial Friend Class VectorProvider
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As System.Xml.XmlAttributeCollection
+        Return node.Attributes
+    End Function
+End Class
+
+Partial Class Network
+    Friend Shared Function NavigateReference(ByVal attributes As System.Xml.XmlAttributeCollection, ByVal name As String) As System.Xml.XmlAttribute
+        Return attributes(name)
+    End Function
+End Class
+
+Partial Friend Class StubStack
+    Friend Shared Function NavigateReference(ByVal attribute As System.Xml.XmlAttribute) As String
+        Return attribute.Value
+    End Function
+End Class
+
+Partial Friend Class MethodFactory
+    Friend Shared Function NavigateReference(ByVal node As System.Xml.XmlNode) As String
+        Return node.InnerText
+    End Function
+End Class
+
+Partial Friend Class ToolboxStream
+    Friend Shared Function NavigateReference(ByVal value As Object) As Long
+        Return Conversions.ToLong(value)
+    End Function
+End Class
+
+Partial Friend Class EditorCollection
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class VectorLayout
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class MemoryDesigner
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Class PcitureType
+    Friend Shared Function NavigateReference() As System.Text.Encoding
+        Return System.Text.Encoding.Unicode
+    End Function
+End Class
+
+Partial Class TreeNodeFactory
+    Friend Shared Sub NavigateReference(ByVal source As Array, ByVal sourceOffset As Integer, ByVal destination As Array, ByVal destinationOffset As Integer, ByVal count As Integer)
+        Buffer.BlockCopy(source, sourceOffset, destination, destinationOffset, count)
+    End Sub
+End Class
+
+Partial Friend Class MemoryService
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream) As Ionic.Zip.ZipInputStream
+        Return New Ionic.Zip.ZipInputStream(stream)
+    End Function
+End Class
+
+Partial Friend Class ConnectionCollection
+    Friend Shared Function NavigateReference() As System.Text.Encoding
+        Return System.Text.Encoding.Default
+    End Function
+End Class
+
+Partial Friend Class SolutionSet
+    Friend Shared Sub NavigateReference(ByVal zip As Ionic.Zip.ZipInputStream, ByVal encoding As System.Text.Encoding)
+        zip.ProvisionalAlternateEncoding = encoding
+    End Sub
+End Class
+
+Partial Friend Class GroupLayout
+    Friend Shared Function NavigateReference(ByVal zip As Ionic.Zip.ZipInputStream) As Ionic.Zip.ZipEntry
+        Return zip.GetNextEntry()
+    End Function
+End Class
+
+Partial Friend Class VectorService
+    Friend Shared Function NavigateReference(ByVal path As String) As String
+        Return System.IO.Path.GetExtension(path)
+    End Function
+End Class
+
+Partial Friend Class IconLayout
+    Friend Shared Function NavigateReference(ByVal path As String) As System.IO.FileStream
+        Return System.IO.File.Create(path)
+    End Function
+End Class
+
+Partial Friend Class ImageCollection
+    Friend Shared Function NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer) As Integer
+        Return stream.Read(buffer, offset, count)
+    End Function
+End Class
+
+Partial Class TextFileStack
+    Friend Shared Sub NavigateReference(ByVal stream As System.IO.Stream, ByVal buffer As Byte(), ByVal offset As Integer, ByVal count As Integer)
+        stream.Write(buffer, offset, count)
+    End Sub
+End Class
+
+Partial Friend Class DatabaseProvider
+    Friend Shared Function NavigateReference(Of T)(ByVal list As List(Of T)) As List(Of T).Enumerator
+        Return list.GetEnumerator()
+    End Function
+End Class
+
+Partial Friend Class ControlType
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As Boolean
+        Return enumerator.MoveNext()
+    End Function
+End Class
+
+Partial Friend Class DriveDictionary
+    Friend Shared Function NavigateReference(Of T)(ByRef enumerator As List(Of T).Enumerator) As T
+        Return enumerator.Current
+    End Function
+End Class
+
+Partial Friend Class ToolbarHelper
+    Friend Shared Function NavigateReference() As System.Windows.Forms.Cursor
+        Return System.Windows.Forms.Cursors.WaitCursor
+    End Function
+End Class
+
+Partial Friend Class BitmapContext
+    Friend Shared Sub NavigateReference(ByVal cursor As System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = cursor
+    End Sub
+End Class
+
+Partial Friend Class DatabaseOptions
+    Friend Shared Function NavigateReference() As List(Of System.Xml.XmlNode)
+        Return New List(Of System.Xml.XmlNode)()
+    End Function
+End Class
+
+Partial Class Group
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.ComboBox) As System.Windows.Forms.ComboBox.ObjectCollection
+        Return box.Items
+    End Function
+End Class
+
+Partial Friend Class QueueLoader
+    Friend Shared Function NavigateCondition(ByVal items As System.Windows.Forms.ComboBox.ObjectCollection, ByVal item As Object) As Integer
+        Return items.Add(item)
+    End Function
+End Class
+
+Partial Class ControlSerializer
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.ListControl, ByVal index As Integer)
+        box.SelectedIndex = index
+    End Sub
+End Class
+
+Partial Friend Class ResourceCollection
+    Friend Shared Function NavigateCondition(ByVal text As String, ByVal totalWidth As Integer, ByVal paddingChar As Char) As String
+        Return text.PadLeft(totalWidth, paddingChar)
+    End Function
+End Class
+
+Partial Friend Class TemplateStream
+    Friend Shared Sub NavigateCondition(ByVal box As System.Windows.Forms.CheckBox, ByVal value As Boolean)
+        box.Checked = value
+    End Sub
+End Class
+
+Partial Class FileOptions
+    Friend Shared Function NavigateCondition(ByVal first As String, ByVal second As String) As Integer
+        Return String.Compare(first, second)
+    End Function
+End Class
+
+Partial Class ControlTable
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As IList(Of T), ByVal index As Integer) As T
+        Return list(index)
+    End Function
+End Class
+
+Partial Class GroupHelper
+    Friend Shared Function NavigateCondition(Of T)(ByVal list As List(Of T), ByVal item As T) As Integer
+        Return list.IndexOf(item)
+    End Function
+End Class
+
+Partial Friend Class Pane
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class ResourceScope
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal index As Integer, ByVal count As Integer)
+        list.RemoveRange(index, count)
+    End Sub
+End Class
+
+Partial Friend Class OptionsType
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T))
+        list.Reverse()
+    End Sub
+End Class
+
+Partial Class PaneSerializer
+    Friend Shared Function NavigateCondition(ByVal value As Decimal) As Decimal
+        Return Math.Abs(value)
+    End Function
+End Class
+
+Partial Friend Class SolutionAttribute
+    Friend Shared Function NavigateCondition(Of T)(ByVal items As IEnumerable(Of T)) As List(Of T)
+        Return New List(Of T)(items)
+    End Function
+End Class
+
+Partial Friend Class QueueResolver
+    Friend Shared Sub NavigateCondition(Of T)(ByVal list As List(Of T), ByVal comparison As Comparison(Of T))
+        list.Sort(comparison)
+    End Sub
 End Class
