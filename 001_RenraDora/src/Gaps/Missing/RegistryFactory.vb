@@ -3,18 +3,6 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module RegistryFactory
 
-    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal table As StubTable) As List(Of MenuItemSerializer)
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, table): its body is in no file of this part")
-    End Function
-
-    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal vertex As AssemblyScope) As List(Of MenuItemSerializer)
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, vertex): its body is in no file of this part")
-    End Function
-
-    Friend Function ReduceProject(ByVal points As List(Of AssemblyScope)) As Integer
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(points): its body is in no file of this part")
-    End Function
-
 End Module
 
 Partial Module RegistryFactory
