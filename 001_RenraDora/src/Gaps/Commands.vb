@@ -1,5 +1,6 @@
 ' Targets of ProcessService commands whose handler is in no file of this part under the name
-' called, nor under another name. Each stops with NotSupportedException naming its command.
+' called: each stops with NotSupportedException naming its command, except the grid command,
+' whose form is in the part under another name.
 
 ''' <summary>The attribute and lot-data commands; their handlers are in no file of this part.</summary>
 Friend Module QueueScope
@@ -43,8 +44,19 @@ Partial Module DeploymentSerializer
         Throw New NotSupportedException("Quaberia_QuaberiaOrderMap")
     End Sub
 
+    ''' <summary>
+    ''' The point-lattice command: after the licence check, shows the rectangular grid form. Its
+    ''' readable twin (part 004, MenuHelper.ExitDialog) shows frmGridRect, whose form in this part
+    ''' is ControlStack (the other build's copy, same controls cboGridScaleDrw and txtGridCell).
+    ''' </summary>
     Public Sub DisposeAspect()
-        Throw New NotSupportedException("Quaberia_QuaberiaGridRect")
+        If ContextDictionary.fe.ReduceProject() = False Then
+            Dim loginPrompt As DialogResult = AspectProvider.ReduceProject(ContextDictionary.fe.aan())
+            Exit Sub
+        End If
+        On Error GoTo ErrExit
+        Dim result As DialogResult = AspectProvider.ReduceProject(New ControlStack())
+ErrExit:
     End Sub
 End Module
 
