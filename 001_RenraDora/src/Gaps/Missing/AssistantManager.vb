@@ -17,7 +17,7 @@ Partial Public Class AssistantManager
 
     Private ReadOnly Property appSettings As Object()
         Get
-            Throw New NotSupportedException("AssistantManager.appSettings: they are in no file of this part")
+            Return CType(ContextDictionary.fp, Object())
         End Get
     End Property
 
@@ -53,28 +53,28 @@ Partial Public Class AssistantManager
         Return DomainSerializer.ReduceProject(applicationName, id, codes, values)
     End Function
 
-    Private Sub EraseObjects(ByVal ids As List(Of ObjectId), ByVal keep As ObjectId)
-        Throw New NotSupportedException("AssistantManager.EraseObjects: it is in no file of this part")
+    Private Sub EraseObjects(ByVal ids As List(Of ObjectId), ByVal id As ObjectId)
+        ImageAttribute.ReduceProject(ids, id)
     End Sub
 
     Private Sub SelectBorders(ByVal ids As List(Of ObjectId))
-        Throw New NotSupportedException("AssistantManager.SelectBorders: it is in no file of this part")
+        DriveContext.OrderBookmark(ids)
     End Sub
 
     Private Function CollectBorders(ByVal owner As System.Windows.Forms.Form) As List(Of ObjectId)
-        Throw New NotSupportedException("AssistantManager.CollectBorders: it is in no file of this part")
+        Return SymbolType.ReduceProject(CType(owner, AssistantManager))
     End Function
 
     Private Sub CheckSetting(ByVal name As String)
-        Throw New NotSupportedException("AssistantManager.CheckSetting: it is in no file of this part")
+        Dim exists As Boolean = ImageAttribute.ReduceProject(name)
     End Sub
 
     Private Sub ReloadSettings()
-        Throw New NotSupportedException("AssistantManager.ReloadSettings: it is in no file of this part")
+        ContextDictionary.acm()
     End Sub
 
     Private Function CrossProduct(ByVal x1 As Double, ByVal y1 As Double, ByVal centreX As Double, ByVal centreY As Double, ByVal x2 As Double, ByVal y2 As Double) As Double
-        Throw New NotSupportedException("AssistantManager.CrossProduct: it is in no file of this part")
+        Return FormInvoker.ReduceProject(x1, y1, centreX, centreY, x2, y2)
     End Function
 
 End Class

@@ -3,8 +3,16 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module EditorHelper
 
+    ''' <summary>
+    ''' Widens the box minBound..maxBound (x at index 0, y at 1) to take in (x, y). The readable
+    ''' twins (part 004, frmContourParcelUpdate and StubProvider) call it with the min and max
+    ''' arrays whose bounds they then zoom to.
+    ''' </summary>
     Public Sub OrderBookmark(ByRef minBound As Double(), ByRef maxBound As Double(), ByVal x As Double, ByVal y As Double)
-        Throw New NotSupportedException("EditorHelper.OrderBookmark(minBound, maxBound, x, y): its body is in no file of this part")
+        If x < minBound(0) Then minBound(0) = x
+        If y < minBound(1) Then minBound(1) = y
+        If x > maxBound(0) Then maxBound(0) = x
+        If y > maxBound(1) Then maxBound(1) = y
     End Sub
 
 End Module

@@ -3,9 +3,9 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Class PcitureType
 
-    ''' <summary>Fills ids with the picked outlines (ActivatorDictionary; AssistantManager's SelectBorders in this build, also in no file).</summary>
+    ''' <summary>Fills ids with the picked outlines (ActivatorDictionary; ConfigContext calls DriveContext.OrderBookmark at the same place).</summary>
     Friend Shared Sub DetachTreeNode(ByVal ids As List(Of ObjectId))
-        Throw New NotSupportedException("PcitureType.DetachTreeNode(ids): it is in no file of this part")
+        DriveContext.OrderBookmark(ids)
     End Sub
 
 End Class
