@@ -2956,3 +2956,10 @@ Partial Class DeviceType
         Return New System.Xml.Linq.XDocument(content)
     End Function
 End Class
+
+Partial Class ProcessTable
+    ''' <summary>Appends the items of a list (ContextDictionary's neighbour lists; AddRange in the readable twin).</summary>
+    Friend Shared Sub ReduceProject(Of T)(list As List(Of T), items As List(Of T))
+        list.AddRange(items)
+    End Sub
+End Class
