@@ -1,9 +1,10 @@
-' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
 
 Partial Class ActivityResolver
 
+    ''' <summary>The members of the group named by setting: the whole-group entry of each category (frmSelObjProperty's GetGroupSSet in part 004).</summary>
     Private Function EditCommand(ByVal setting As Object) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
-        Throw New NotSupportedException("ActivityResolver.EditCommand(setting): its body is in no file of this part")
+        Return ImageAttribute.acv(CStr(setting))
     End Function
 
 End Class

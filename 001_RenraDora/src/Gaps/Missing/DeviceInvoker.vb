@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 ''' <summary>
@@ -31,7 +31,7 @@ Partial Public Class DeviceInvoker
     End Property
 
     Private Function SelectAllEntities(ByVal filter As Object) As List(Of ObjectId)
-        Throw New NotSupportedException("DeviceInvoker.SelectAllEntities: it is in no file of this part")
+        Return ImageAttribute.acv(CStr(filter))
     End Function
 
     Private Function SelectEntities(ByVal kind As String, ByVal filter As Object, ByVal value As Object, Optional ByVal text As String = "") As List(Of ObjectId)
@@ -39,7 +39,7 @@ Partial Public Class DeviceInvoker
     End Function
 
     Private Sub PickEntities(ByVal owner As System.Windows.Forms.Form, ByRef ids As List(Of ObjectId))
-        Throw New NotSupportedException("DeviceInvoker.PickEntities: it is in no file of this part")
+        DriveContext.ReduceProject(owner, ids)
     End Sub
 
     Private Function GetEntityValues(ByVal kind As String, ByVal filter As Object, Optional ByVal countOnly As Boolean = False) As List(Of Object)
