@@ -8,3 +8,16 @@ Partial Class ActivityResolver
     End Function
 
 End Class
+
+Partial Class ActivityResolver
+
+    ''' <summary>
+    ''' The TypeParcel handler that New attaches. Without this member the name bound to the
+    ''' command Sub ProcessService.QuoteDialog; the list it fills (frmSelObjProperty's category
+    ''' handler in part 004) reads texts that are in no file of this part.
+    ''' </summary>
+    Private Sub QuoteDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("ActivityResolver.QuoteDialog: the TypeParcel handler is in no file of this part")
+    End Sub
+
+End Class
