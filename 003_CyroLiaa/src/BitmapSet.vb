@@ -138,7 +138,7 @@ Public Class BitmapSet
 
         Dim currentValue As Object = _currentValue
         ' A System.Math method, chosen by name at runtime, is invoked late-bound on the
-        ' quotient of numerator and denominator. Its result becomes the scale factor applied
+        ' difference of numerator and denominator. Its result becomes the scale factor applied
         ' to the current value.
         Dim mathType As Type = ImageContext.ReduceProject(GetType(Math).TypeHandle)
         Dim methodName As String = VectorDesigner.ReduceProject(4996)

@@ -857,7 +857,7 @@ End Class
 
 Friend Class DialogService
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
-        Return Operators.OrObject(left, right)
+        Return Operators.AndObject(left, right)
     End Function
 End Class
 
@@ -2159,7 +2159,7 @@ End Class
 
 Partial Class StubFactory
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
-        Return Operators.DivideObject(left, right)
+        Return Operators.SubtractObject(left, right)
     End Function
 End Class
 

@@ -934,7 +934,7 @@ End Class
 
 Partial Class TemplateEditor
     Friend Shared Function ReduceProject(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
-        Return left = right
+        Return left <> right
     End Function
 End Class
 
