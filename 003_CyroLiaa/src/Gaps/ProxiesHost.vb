@@ -60,8 +60,8 @@ Friend Class ActivityManager
 End Class
 
 Friend Class ActivityService
-    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
-        obj.Erase()
+    Friend Shared Sub ReduceProject(ByVal obj As Group)
+        obj.SetAnonymous()
     End Sub
 End Class
 
@@ -399,8 +399,8 @@ Friend Class DirectorySerializer
 End Class
 
 Friend Class DirectorySettings
-    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
-        obj.DowngradeOpen()
+    Friend Shared Sub ReduceProject(ByVal obj As Entity)
+        obj.Unhighlight()
     End Sub
 End Class
 
@@ -687,8 +687,8 @@ Friend Class PackageEditor
 End Class
 
 Friend Class PackageResolver
-    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
-        obj.UpgradeOpen()
+    Friend Shared Sub ReduceProject(ByVal obj As Entity)
+        obj.Highlight()
     End Sub
 End Class
 
