@@ -258,8 +258,8 @@ Friend Class ConfigInfo
 End Class
 
 Friend Class ConnectionList
-    Friend Shared Function ReduceProject(ByVal obj As DBObject) As Boolean
-        Return obj.IsErased
+    Friend Shared Function ReduceProject(ByVal obj As Group) As Boolean
+        Return obj.IsAnonymous
     End Function
 End Class
 
@@ -382,7 +382,7 @@ End Class
 
 Friend Class DirectoryLoader
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
-        Return SymbolUtilityServices.GetBlockModelSpaceId(db)
+        Return db.CurrentSpaceId
     End Function
 End Class
 
