@@ -632,9 +632,9 @@ Friend Module PageToken
                     XmlFileList.ReduceProject(attDef, textHeight)
                     SolutionResolver.ReduceProject(attDef, basePoint)
                     SymbolToken.ReduceProject(attDef, VectorDesigner.ReduceProject(21273))
-                    ' The width factor is a SolutionSite constant times TreeNodeService of
+                    ' The rotation (held in widthFactor) is a SolutionSite constant times TreeNodeService of
                     ' another constant. The second field recomputes it from its own pair,
-                    ' while the footer and panel fields never set a width factor.
+                    ' while the footer and panel fields never set a rotation.
                     widthFactor = SolutionSite.aaa(93832) * TreeNodeService.ReduceProject(SolutionSite.aaa(93840))
                     DeviceOptions.ReduceProject(textPoint, XmlFileStream.ReduceProject(basePoint) + SolutionSite.aaa(93848), ConditionTable.ReduceProject(basePoint) - SolutionSite.aaa(93856), ResourceDesigner.ReduceProject(basePoint))
                     PcitureType.ReduceProject(attDef, CType(SolutionSite.ReduceProject(93864), TextVerticalMode))

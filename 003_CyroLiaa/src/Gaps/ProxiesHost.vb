@@ -1050,8 +1050,8 @@ Friend Class WindowAttribute
 End Class
 
 Friend Class WindowLayout
-    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal widthFactor As Double)
-        text.WidthFactor = widthFactor
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal scale As Double)
+        entity.LinetypeScale = scale
     End Sub
 End Class
 
