@@ -17,7 +17,7 @@ End Class
 
 Friend Class ActionHelperDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 
@@ -2267,7 +2267,7 @@ End Class
 
 Partial Class TemplateTable
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 

@@ -832,7 +832,7 @@ End Class
 
 Partial Class ResourceManager
     Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal value As Boolean)
-        record.IsFrozen = value
+        record.IsLocked = value
     End Sub
 End Class
 
