@@ -217,7 +217,7 @@ End Class
 
 Friend Class ComponentLoader
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
-        Return editor.SelectAll(filter)
+        Return editor.GetSelection(filter)
     End Function
 End Class
 
@@ -622,7 +622,7 @@ End Class
 
 Friend Class NetworkConverter
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
-        Return editor.GetSelection(filter)
+        Return editor.SelectAll(filter)
     End Function
 End Class
 
