@@ -652,7 +652,7 @@ End Class
 
 Friend Class OptionsManager
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.SingleOnly = value
+        options.AllowDuplicates = value
     End Sub
 End Class
 
@@ -985,7 +985,7 @@ End Class
 
 Friend Class ToolbarInfo
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.RejectObjectsOnLockedLayers = value
+        options.SelectEverythingInAperture = value
     End Sub
 End Class
 
@@ -997,7 +997,7 @@ End Class
 
 Friend Class ToolboxDictionary
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.SinglePickInSpace = value
+        options.AllowSubSelections = value
     End Sub
 End Class
 
@@ -1045,7 +1045,7 @@ End Class
 
 Friend Class WindowAttribute
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.AllowDuplicates = value
+        options.SingleOnly = value
     End Sub
 End Class
 
