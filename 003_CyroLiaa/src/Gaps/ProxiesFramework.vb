@@ -1259,7 +1259,7 @@ End Class
 
 Friend Class LineContextDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Integer, ByVal right As Integer) As Integer
-        Return Math.Max(left, right)
+        Return Math.Min(left, right)
     End Function
 End Class
 
