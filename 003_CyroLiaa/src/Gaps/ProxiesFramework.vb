@@ -1367,7 +1367,7 @@ End Class
 
 Friend Class NetworkDatabaseLayout
     Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
-        Return Decimal.Round(value)
+        Return Math.Abs(value)
     End Function
 End Class
 
