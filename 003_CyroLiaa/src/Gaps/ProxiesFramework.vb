@@ -275,7 +275,7 @@ End Class
 
 Friend Class AssistantEditor
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
-        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
+        Return Operators.ConditionalCompareObjectGreaterEqual(left, right, textCompare)
     End Function
 End Class
 
@@ -2417,7 +2417,7 @@ End Class
 
 Friend Class ViewAttribute
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
-        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
+        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
     End Function
 End Class
 
