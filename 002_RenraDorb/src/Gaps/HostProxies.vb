@@ -662,7 +662,7 @@ End Class
 
 Partial Friend Class ServerContext
     Friend Shared Function NavigateReference(ByVal db As Teigha.DatabaseServices.Database) As ObjectId
-        Return db.CurrentSpaceId
+        Return db.Clayer
     End Function
 End Class
 
@@ -1240,8 +1240,8 @@ Partial Friend Class DeploymentFactory
 End Class
 
 Partial Class PathProvider
-    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal factor As Double)
-        text.WidthFactor = factor
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal rotation As Double)
+        text.Rotation = rotation
     End Sub
 End Class
 
@@ -1529,7 +1529,7 @@ End Class
 
 Partial Class ActionOptions
     Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
-        Return point.X
+        Return point.Z
     End Function
 End Class
 

@@ -6,7 +6,7 @@ Imports HostMgd.ApplicationServices
 
 Imports Microsoft.VisualBasic.CompilerServices
 
-Partial Friend Class LineSerializer
+Partial Class LineSerializer
     Friend Shared Function NavigateCondition() As List(Of AssistantLayout.AssemblyLayout)
         Return New List(Of AssistantLayout.AssemblyLayout)()
     End Function

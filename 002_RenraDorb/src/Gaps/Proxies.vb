@@ -128,7 +128,7 @@ Partial Friend Class ReferenceOptions
     End Function
 End Class
 
-Partial Friend Class LineSerializer
+Partial Class LineSerializer
     Friend Shared Function NavigateReference(ByVal value As Decimal) As Double
         Return Convert.ToDouble(value)
     End Function
@@ -2711,7 +2711,7 @@ End Class
 
 Partial Friend Class BuilderHelper
     Friend Shared Function NavigateCondition(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
-        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
+        Return Operators.ConditionalCompareObjectNotEqual(left, right, textCompare)
     End Function
 End Class
 
