@@ -1,0 +1,47 @@
+' WindowLayout is a third copy of the selection dialog (PartitionType, DomainQueue), with its helpers on named
+' classes. They join what DomainQueue calls at the same places: the layer names are the global module's
+' layerNames, EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids), PickObjects
+' is MethodLoader's PickEntities, LayerTools' layer check and selection are BitmapTable's (which throw). The
+' category handler is declared nowhere; it throws.
+
+Partial Friend Class Config
+    Friend Shared ReadOnly Property Values As String()
+        Get
+            Return AssemblySet.layerNames
+        End Get
+    End Property
+End Class
+
+Friend Class EntityTools
+    Friend Shared Function Collect(ByVal layerName As String, ByVal color As String, Optional ByVal flag As Boolean = False) As List(Of Object)
+        Return RegistryContext.QueryDataTable(layerName, color, flag)
+    End Function
+
+    Friend Shared Function Collect(ByVal layerName As String, ByVal color As String, ByVal item As Object) As List(Of Teigha.DatabaseServices.ObjectId)
+        Return RegistryContext.SelectPolyline(layerName, color, item)
+    End Function
+
+    Friend Shared Function Collect(ByVal layerName As String, ByVal color As String, ByVal flag As Boolean, ByVal item As Object) As List(Of Teigha.DatabaseServices.ObjectId)
+        Return RegistryContext.SelectPolyline(layerName, color, flag, CStr(item))
+    End Function
+End Class
+
+Friend Class LayerTools
+    Friend Shared Function CheckLayer(ByVal layerName As String) As Boolean
+        Return BitmapTable.CheckLayer(layerName)
+    End Function
+
+    Friend Shared Function SelectOnLayer(ByVal layerName As String) As List(Of Teigha.DatabaseServices.ObjectId)
+        Return BitmapTable.SelectOnLayer(layerName)
+    End Function
+End Class
+
+Partial Public Class WindowLayout
+    Private Sub PickObjects(ByVal dialog As System.Windows.Forms.Form, ByVal ids As List(Of Teigha.DatabaseServices.ObjectId))
+        MethodLoader.PickEntities(dialog, ids)
+    End Sub
+
+    Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("WindowLayout.TypeParcel_SelectedIndexChanged")
+    End Sub
+End Class
