@@ -1,0 +1,79 @@
+' What FunctionConverter (a grid-block form of another version) calls and no file of any part holds: its host
+' helpers (drawing check, product name, caption, grid settings, layer and block loading, block insertion), the
+' open-drawing dialog and the BlockPoint record. The editor interaction and the progress meter join what the
+' part's other forms call for them (DriveLayout, DiskFactory); the rest throws NotSupportedException naming itself.
+
+Partial Public Class FunctionConverter
+    Private Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
+        Return DriveLayout.NavigateReference(form)
+    End Function
+
+    Private ReadOnly Property ProgressCancelled As Boolean
+        Get
+            Return CBool(DiskFactory.ez)
+        End Get
+    End Property
+
+    Private Sub ProgressStart(ByVal caption As String, ByVal minimum As Integer, ByVal maximum As Long)
+        DiskFactory.NavigateReference(caption, minimum, maximum)
+    End Sub
+
+    Private Sub ProgressUpdate(ByVal caption As String, ByVal minimum As Integer, ByVal maximum As Long, ByVal value As Long)
+        DiskFactory.NavigateReference(caption, minimum, maximum, value)
+    End Sub
+
+    Private Sub ProgressEnd()
+        DiskFactory.NavigateReference()
+    End Sub
+
+    Private Function ExecOK() As Boolean
+        Throw New NotSupportedException("FunctionConverter.ExecOK")
+    End Function
+
+    Private ReadOnly Property CadProductName As String
+        Get
+            Throw New NotSupportedException("FunctionConverter.CadProductName")
+        End Get
+    End Property
+
+    Private ReadOnly Property AcCaption As String
+        Get
+            Throw New NotSupportedException("FunctionConverter.AcCaption")
+        End Get
+    End Property
+
+    Private ReadOnly Property GridSettings As Object()
+        Get
+            Throw New NotSupportedException("FunctionConverter.GridSettings")
+        End Get
+    End Property
+
+    Private Function CreateLayer(ByVal layerName As String, ByVal flag As Boolean) As Boolean
+        Throw New NotSupportedException("FunctionConverter.CreateLayer")
+    End Function
+
+    Private Function LoadBlock(ByVal blockName As String) As Boolean
+        Throw New NotSupportedException("FunctionConverter.LoadBlock")
+    End Function
+
+    Private Function InsertBlock(ByVal layerName As String, ByVal position As BlockPoint, ByVal blockName As String, ByVal rotation As Double, ByVal xText As String, ByVal yText As String, ByVal text As String, ByVal scale As Integer) As Teigha.DatabaseServices.ObjectId
+        Throw New NotSupportedException("FunctionConverter.InsertBlock")
+    End Function
+
+    Private Sub txtGridCell_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("FunctionConverter.txtGridCell_TextChanged")
+    End Sub
+End Class
+
+Friend Structure BlockPoint
+    Friend X As Double
+    Friend Y As Double
+End Structure
+
+Friend Class frmOpenDrawing
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Throw New NotSupportedException("frmOpenDrawing")
+    End Sub
+End Class
