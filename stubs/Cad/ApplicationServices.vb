@@ -53,12 +53,9 @@ Namespace HostMgd.ApplicationServices
             Return v
         End Function
 
-#If ACAD Then
-        ' (the nanoCAD-style build has this overload in Part002.vb)
         Public Shared Function ShowModalDialog(formToShow As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
             Return formToShow.ShowDialog()
         End Function
-#End If
         Public Shared Function ShowModalDialog(owner As System.Windows.Forms.IWin32Window, formToShow As System.Windows.Forms.Form) As System.Windows.Forms.DialogResult
             Return formToShow.ShowDialog(owner)
         End Function

@@ -160,6 +160,11 @@ Namespace Teigha.DatabaseServices
         Public Function ToArray() As ObjectId()
             Return Items.ToArray()
         End Function
+        ''' <summary>Adds the id and returns its index, as the host's collection does.</summary>
+        Public Shadows Function Add(value As ObjectId) As Integer
+            MyBase.Add(value)
+            Return Count - 1
+        End Function
     End Class
 
     Partial Public Class DBObjectCollection

@@ -763,6 +763,11 @@ Namespace Teigha.Geometry
         Public Function ToArray() As Point3d()
             Return Items.ToArray()
         End Function
+        ''' <summary>Adds the point and returns its index, as the host's collection does.</summary>
+        Public Shadows Function Add(value As Point3d) As Integer
+            MyBase.Add(value)
+            Return Count - 1
+        End Function
     End Class
 
     Partial Public Class Point2dCollection

@@ -23,13 +23,4 @@ Namespace Autodesk.AutoCAD.Runtime
         End Sub
     End Class
 End Namespace
-Namespace Autodesk.AutoCAD.DatabaseServices
-    Partial Public Class ObjectIdCollection
-        ''' <summary>Adds the id and returns its index, as the host's collection does.</summary>
-        Public Shadows Function Add(value As ObjectId) As Integer
-            MyBase.Add(value)
-            Return Count - 1
-        End Function
-    End Class
-End Namespace
 #End If

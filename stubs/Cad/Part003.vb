@@ -10,13 +10,4 @@ Namespace Autodesk.AutoCAD.DatabaseServices
         End Function
     End Class
 End Namespace
-Namespace Autodesk.AutoCAD.Geometry
-    Partial Public Class Point3dCollection
-        ''' <summary>Adds the point and returns its index, as the host's collection does.</summary>
-        Public Shadows Function Add(value As Point3d) As Integer
-            MyBase.Add(value)
-            Return Count - 1
-        End Function
-    End Class
-End Namespace
 #End If
