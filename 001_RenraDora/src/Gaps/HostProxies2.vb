@@ -163,7 +163,7 @@ End Class
 
 Partial Class GroupResolver
     Friend Shared Sub ReduceProject(entity As Entity)
-        entity.Erase()
+        entity.Unhighlight()
     End Sub
 End Class
 
@@ -253,7 +253,7 @@ End Class
 
 Friend NotInheritable Class SolutionSerializer
     Friend Shared Function ReduceProject(a As ObjectId, b As ObjectId) As Boolean
-        Return a = b
+        Return a <> b
     End Function
 End Class
 
@@ -445,7 +445,7 @@ End Class
 
 Partial Class ProcessManager
     Friend Shared Sub ReduceProject(entity As Entity)
-        entity.SetDatabaseDefaults()
+        entity.Highlight()
     End Sub
 End Class
 
@@ -516,8 +516,8 @@ Friend NotInheritable Class ControlQueue
 End Class
 
 Friend NotInheritable Class TreeNodeOptions
-    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, command As String)
-        editor.Command(command)
+    Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor, message As String)
+        editor.WriteMessage(message)
     End Sub
 End Class
 
@@ -745,7 +745,7 @@ End Class
 
 Friend NotInheritable Class SymbolStack
     Friend Shared Sub ReduceProject(table As DrawOrderTable, ids As ObjectIdCollection)
-        table.MoveToBottom(ids)
+        table.MoveToTop(ids)
     End Sub
 End Class
 
@@ -876,8 +876,8 @@ Partial Class GroupSettings
 End Class
 
 Friend NotInheritable Class ActivatorHelper
-    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
-        attribute.Rotation = rotation
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, factor As Double)
+        attribute.WidthFactor = factor
     End Sub
 End Class
 

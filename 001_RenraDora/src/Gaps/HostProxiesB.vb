@@ -238,7 +238,7 @@ End Class
 
 Partial Class BookmarkResolver
     Friend Shared Function FreeView(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
-        Return db.Clayer
+        Return db.CurrentSpaceId
     End Function
 End Class
 
@@ -430,7 +430,7 @@ End Class
 
 Partial Class PluginHelper
     Friend Shared Function FreeView(a As ObjectId, b As ObjectId) As Boolean
-        Return a = b
+        Return a <> b
     End Function
 End Class
 
@@ -448,7 +448,7 @@ End Class
 
 Partial Class ActivityDesigner
     Friend Shared Function FreeView(db As Autodesk.AutoCAD.DatabaseServices.Database) As ObjectId
-        Return db.CurrentSpaceId
+        Return db.Clayer
     End Function
 End Class
 

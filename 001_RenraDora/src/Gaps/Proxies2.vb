@@ -675,14 +675,14 @@ Partial Class MenuItemCollection
 End Class
 
 Friend NotInheritable Class XmlFileDictionary
-    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XElement
-        Return element.Element(name)
+    Friend Shared Function ReduceProject(element As System.Xml.Linq.XElement, name As System.Xml.Linq.XName) As System.Xml.Linq.XAttribute
+        Return element.Attribute(name)
     End Function
 End Class
 
 Friend NotInheritable Class ClientHelper
-    Friend Shared Sub ReduceProject(element As System.Xml.Linq.XElement, value As Object)
-        element.SetValue(value)
+    Friend Shared Sub ReduceProject(attribute As System.Xml.Linq.XAttribute, value As Object)
+        attribute.SetValue(value)
     End Sub
 End Class
 
@@ -1140,8 +1140,8 @@ Partial Class OptionsHelper
 End Class
 
 Partial Class DiskInfo
-    Friend Shared Function ReduceProject(value As Object) As String
-        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToString(value)
+    Friend Shared Function ReduceProject(value As Object) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(value)
     End Function
 End Class
 
@@ -1531,7 +1531,7 @@ End Class
 
 Partial Class ImageResolver
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
-        list.Sort()
+        list.Reverse()
     End Sub
 End Class
 
@@ -1542,8 +1542,8 @@ Friend NotInheritable Class BuilderStream
 End Class
 
 Friend NotInheritable Class DatabaseToken
-    Friend Shared Function ReduceProject(value As Double) As Decimal
-        Return Convert.ToDecimal(value)
+    Friend Shared Function ReduceProject(value As Decimal) As Decimal
+        Return Decimal.Round(value)
     End Function
 End Class
 
@@ -2143,7 +2143,7 @@ End Class
 
 Partial Class IconContext
     Friend Shared Function ReduceProject(text As String, find As String) As Integer
-        Return Strings.InStr(text, find)
+        Return text.IndexOf(find)
     End Function
 End Class
 
@@ -2155,7 +2155,7 @@ End Class
 
 Friend NotInheritable Class SolutionQueue
     Friend Shared Function ReduceProject(c As Char) As Boolean
-        Return Char.IsDigit(c)
+        Return Char.IsWhiteSpace(c)
     End Function
 End Class
 
@@ -2617,7 +2617,7 @@ End Class
 
 Friend NotInheritable Class ConditionSet
     Friend Shared Function ReduceProject(text As String, start As Integer) As String
-        Return Strings.Mid(text, start)
+        Return text.Substring(start)
     End Function
 End Class
 
@@ -2761,13 +2761,13 @@ End Class
 
 Partial Class MenuItemFactory
     Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
-        Return certificate.NotAfter
+        Return certificate.NotBefore
     End Function
 End Class
 
 Friend NotInheritable Class ActivatorInfo
     Friend Shared Function ReduceProject(certificate As System.Security.Cryptography.X509Certificates.X509Certificate2) As DateTime
-        Return certificate.NotBefore
+        Return certificate.NotAfter
     End Function
 End Class
 

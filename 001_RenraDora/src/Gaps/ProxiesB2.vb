@@ -100,8 +100,8 @@ Partial Class PcitureStream
 End Class
 
 Partial Class AssemblyDesigner
-    Friend Shared Sub FreeView(editor As Autodesk.AutoCAD.EditorInput.Editor, command As Object)
-        editor.Command(command)
+    Friend Shared Sub FreeView(editor As Autodesk.AutoCAD.EditorInput.Editor, message As Object)
+        editor.WriteMessage(CStr(message))
     End Sub
 End Class
 
@@ -231,7 +231,7 @@ End Class
 
 Partial Class TreeNodeDesigner
     Friend Shared Function FreeView(c As Char) As Boolean
-        Return Char.IsDigit(c)
+        Return Char.IsWhiteSpace(c)
     End Function
 End Class
 
@@ -366,7 +366,7 @@ End Class
 
 Partial Class ClientStack
     Friend Shared Sub FreeView(entity As Entity)
-        entity.SetDatabaseDefaults()
+        entity.Highlight()
     End Sub
 End Class
 
@@ -384,7 +384,7 @@ End Class
 
 Partial Class PaneList
     Friend Shared Sub FreeView(entity As Entity)
-        entity.Erase()
+        entity.Unhighlight()
     End Sub
 End Class
 
@@ -457,7 +457,7 @@ Partial Class [Function]
     End Function
 End Class
 
-Friend NotInheritable Class PcitureType
+Partial Class PcitureType
     Friend Shared Sub FreeView(owner As System.Windows.Forms.Form, ids As List(Of ObjectId))
         DriveContext.ReduceProject(owner, ids)
     End Sub
@@ -471,13 +471,13 @@ End Class
 
 Partial Class RegistryStack
     Friend Shared Sub FreeView(Of T)(list As List(Of T))
-        list.Sort()
+        list.Reverse()
     End Sub
 End Class
 
 Partial Class WindowProvider
-    Friend Shared Function FreeView(value As Double) As Decimal
-        Return Convert.ToDecimal(value)
+    Friend Shared Function FreeView(value As Decimal) As Decimal
+        Return Decimal.Round(value)
     End Function
 End Class
 
