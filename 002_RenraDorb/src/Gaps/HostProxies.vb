@@ -1014,7 +1014,7 @@ Partial Friend Class OutlineQueue
     End Sub
 End Class
 
-Partial Friend Class CadUtils
+Partial Class CadUtils
     Friend Shared Function RegisterEventHandler(ByVal form As System.Windows.Forms.Control) As EditorUserInteraction
         Return Application.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(form)
     End Function

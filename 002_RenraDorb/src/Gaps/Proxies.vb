@@ -706,8 +706,8 @@ Partial Friend Class StoreSet
 End Class
 
 Partial Friend Class DiskHelper
-    Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
-        Return Operators.ConditionalCompareObjectEqual(left, right, False)
+    Friend Shared Function NavigateReference(ByVal text As String, ByVal value As String) As Boolean
+        Return text.Contains(value)
     End Function
 End Class
 
