@@ -967,7 +967,7 @@ Partial Class Toolbar
         Return definition.Tag
     End Function
     Friend Shared Function ReduceProject(ByVal reference As AttributeReference) As String
-        Return reference.Tag
+        Return reference.TextString
     End Function
 End Class
 
