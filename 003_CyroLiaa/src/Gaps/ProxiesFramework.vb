@@ -17,7 +17,7 @@ End Class
 
 Friend Class ActionHelperDatabaseLayout
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 
@@ -275,7 +275,7 @@ End Class
 
 Friend Class AssistantEditor
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
-        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
+        Return Operators.ConditionalCompareObjectGreaterEqual(left, right, textCompare)
     End Function
 End Class
 
@@ -857,7 +857,7 @@ End Class
 
 Friend Class DialogService
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
-        Return Operators.OrObject(left, right)
+        Return Operators.AndObject(left, right)
     End Function
 End Class
 
@@ -1259,7 +1259,7 @@ End Class
 
 Friend Class LineContextDatabaseLayout
     Friend Shared Function ReduceProject(ByVal left As Integer, ByVal right As Integer) As Integer
-        Return Math.Max(left, right)
+        Return Math.Min(left, right)
     End Function
 End Class
 
@@ -1367,7 +1367,7 @@ End Class
 
 Friend Class NetworkDatabaseLayout
     Friend Shared Function ReduceProject(ByVal value As Decimal) As Decimal
-        Return Decimal.Round(value)
+        Return Math.Abs(value)
     End Function
 End Class
 
@@ -2159,7 +2159,7 @@ End Class
 
 Partial Class StubFactory
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object) As Object
-        Return Operators.DivideObject(left, right)
+        Return Operators.SubtractObject(left, right)
     End Function
 End Class
 
@@ -2267,7 +2267,7 @@ End Class
 
 Partial Class TemplateTable
     Friend Shared Sub ReduceProject(Of T)(ByVal list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 
@@ -2417,7 +2417,7 @@ End Class
 
 Friend Class ViewAttribute
     Friend Shared Function ReduceProject(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Boolean
-        Return Operators.ConditionalCompareObjectEqual(left, right, textCompare)
+        Return Operators.ConditionalCompareObjectGreater(left, right, textCompare)
     End Function
 End Class
 

@@ -60,8 +60,8 @@ Friend Class ActivityManager
 End Class
 
 Friend Class ActivityService
-    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
-        obj.Erase()
+    Friend Shared Sub ReduceProject(ByVal obj As Group)
+        obj.SetAnonymous()
     End Sub
 End Class
 
@@ -217,7 +217,7 @@ End Class
 
 Friend Class ComponentLoader
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
-        Return editor.SelectAll(filter)
+        Return editor.GetSelection(filter)
     End Function
 End Class
 
@@ -258,8 +258,8 @@ Friend Class ConfigInfo
 End Class
 
 Friend Class ConnectionList
-    Friend Shared Function ReduceProject(ByVal obj As DBObject) As Boolean
-        Return obj.IsErased
+    Friend Shared Function ReduceProject(ByVal obj As Group) As Boolean
+        Return obj.IsAnonymous
     End Function
 End Class
 
@@ -382,7 +382,7 @@ End Class
 
 Friend Class DirectoryLoader
     Friend Shared Function ReduceProject(ByVal db As Database) As ObjectId
-        Return SymbolUtilityServices.GetBlockModelSpaceId(db)
+        Return db.CurrentSpaceId
     End Function
 End Class
 
@@ -399,8 +399,8 @@ Friend Class DirectorySerializer
 End Class
 
 Friend Class DirectorySettings
-    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
-        obj.DowngradeOpen()
+    Friend Shared Sub ReduceProject(ByVal obj As Entity)
+        obj.Unhighlight()
     End Sub
 End Class
 
@@ -622,7 +622,7 @@ End Class
 
 Friend Class NetworkConverter
     Friend Shared Function ReduceProject(ByVal editor As Editor, ByVal filter As SelectionFilter) As PromptSelectionResult
-        Return editor.GetSelection(filter)
+        Return editor.SelectAll(filter)
     End Function
 End Class
 
@@ -652,7 +652,7 @@ End Class
 
 Friend Class OptionsManager
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.SingleOnly = value
+        options.AllowDuplicates = value
     End Sub
 End Class
 
@@ -687,8 +687,8 @@ Friend Class PackageEditor
 End Class
 
 Friend Class PackageResolver
-    Friend Shared Sub ReduceProject(ByVal obj As DBObject)
-        obj.UpgradeOpen()
+    Friend Shared Sub ReduceProject(ByVal obj As Entity)
+        obj.Highlight()
     End Sub
 End Class
 
@@ -832,7 +832,7 @@ End Class
 
 Partial Class ResourceManager
     Friend Shared Sub ReduceProject(ByVal record As LayerTableRecord, ByVal value As Boolean)
-        record.IsFrozen = value
+        record.IsLocked = value
     End Sub
 End Class
 
@@ -934,7 +934,7 @@ End Class
 
 Partial Class TemplateEditor
     Friend Shared Function ReduceProject(ByVal left As ObjectId, ByVal right As ObjectId) As Boolean
-        Return left = right
+        Return left <> right
     End Function
 End Class
 
@@ -967,7 +967,7 @@ Partial Class Toolbar
         Return definition.Tag
     End Function
     Friend Shared Function ReduceProject(ByVal reference As AttributeReference) As String
-        Return reference.Tag
+        Return reference.TextString
     End Function
 End Class
 
@@ -985,7 +985,7 @@ End Class
 
 Friend Class ToolbarInfo
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.RejectObjectsOnLockedLayers = value
+        options.SelectEverythingInAperture = value
     End Sub
 End Class
 
@@ -997,7 +997,7 @@ End Class
 
 Friend Class ToolboxDictionary
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.SinglePickInSpace = value
+        options.AllowSubSelections = value
     End Sub
 End Class
 
@@ -1045,13 +1045,13 @@ End Class
 
 Friend Class WindowAttribute
     Friend Shared Sub ReduceProject(ByVal options As PromptSelectionOptions, ByVal value As Boolean)
-        options.AllowDuplicates = value
+        options.SingleOnly = value
     End Sub
 End Class
 
 Friend Class WindowLayout
-    Friend Shared Sub ReduceProject(ByVal text As DBText, ByVal widthFactor As Double)
-        text.WidthFactor = widthFactor
+    Friend Shared Sub ReduceProject(ByVal entity As Entity, ByVal scale As Double)
+        entity.LinetypeScale = scale
     End Sub
 End Class
 
