@@ -3,8 +3,34 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module ActionCollection
 
+    ''' <summary>
+    ''' Empties the label, area and two further slots (7, 12, 21, 24) of each outline's stored
+    ''' data, and of its children's, when the new-data or existing-data option of token is
+    ''' chosen (ImageService.UncheckAspect in part 004; rbtNewXdata and rbtExistXdata are the
+    ''' names its designer keeps). A failing step is skipped.
+    ''' </summary>
     Public Sub OrderBookmark(ByVal stubs As List(Of StubTable), ByVal token As SolutionToken)
-        Throw New NotSupportedException("ActionCollection.OrderBookmark(stubs, token): its body is in no file of this part")
+        On Error Resume Next
+        Dim index As Integer
+        Dim stub As StubTable
+        Dim values As List(Of Object)
+        Dim codes As List(Of Integer)
+        If token.ChangeReference().Checked Or token.LoadMethod().Checked Then
+            For index = 0 To stubs.Count - 1
+                stub = stubs(index)
+                codes = New List(Of Integer)
+                values = New List(Of Object)
+                DomainSerializer.ReduceProject(CType(stub.lockInitialized, ObjectId), codes, values)
+                If values.Count > 2 Then
+                    values(7) = ""
+                    values(12) = 0
+                    values(21) = ""
+                    values(24) = ""
+                End If
+                DomainSerializer.OrderBookmark(CType(stub.lockInitialized, ObjectId), codes, values)
+                If stub.Children.Count > 0 Then OrderBookmark(stub.Children, token)
+            Next
+        End If
     End Sub
 
     Public Sub ReduceProject(ByVal count As Integer, ByVal number As Long, ByVal label As String, ByVal token As SolutionToken)
