@@ -3,9 +3,10 @@
 ''' <summary>Another program's add-in module that ActivityDictionary reads the classifier area from.</summary>
 Friend NotInheritable Class Connect
     Friend NotInheritable Class mainModul
+        ''' <summary>The visible area of the current view: the readable twin (004 frmMegPlanParameter) takes FileHelper's view rectangle in the same branch.</summary>
         Friend Shared ReadOnly Property getClassifierArea As System.Windows.Rect
             Get
-                Throw New NotSupportedException("Connect.mainModul.getClassifierArea: it is in no file of this part")
+                Return DriveContext.ReduceProject()
             End Get
         End Property
     End Class
