@@ -2953,7 +2953,7 @@ End Class
 
 Partial Class DeviceType
     Friend Shared Function ReduceProject(content As Object) As System.Xml.Linq.XDocument
-        Return New System.Xml.Linq.XDocument(content)
+        Return System.Xml.Linq.XDocument.Parse(CStr(content))
     End Function
 End Class
 

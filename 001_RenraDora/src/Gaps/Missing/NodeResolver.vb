@@ -13,7 +13,12 @@ Partial Public Class NodeResolver
 End Class
 
 Partial Class PcitureTable
+    ''' <summary>
+    ''' The XML template the export starts from: the resource string XmlCreate, which the readable
+    ''' twin (004 frmSaveXml) parses at the same step. The build holds no resource file, so the
+    ''' read fails at run time.
+    ''' </summary>
     Friend Shared Function ReduceProject() As Object
-        Throw New NotSupportedException("PcitureTable.ReduceProject: what the XML document starts from is in no file of this part")
+        Return ServerEventArgs.XmlCreate
     End Function
 End Class
