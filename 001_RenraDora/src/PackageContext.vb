@@ -138,7 +138,7 @@ Public Class PackageContext
 
 
     ''' <summary>
-    ''' Draws the bar for the current-over-total ratio, multiplied by UncheckView.
+    ''' Draws the bar for UncheckView divided by a Math result of current minus total.
     ''' </summary>
     Public Sub OrderBookmark()
         Dim drawResult, scaledValue, product As Object
@@ -159,7 +159,7 @@ Public Class PackageContext
         arguments(DriveQueue.ReduceProject(4784)) = NetworkType.ReduceProject(current, total)
         Dim ratio As Object
         ' When this check fails, the same Math method is invoked again through reflection to get
-        ' the ratio. Otherwise a fixed value is used.
+        ' the divisor. Otherwise a fixed value is used.
         If Not DockingPaneLayout.ReduceProject(Activity.ReduceProject(Nothing, mathType, methodName, arguments, Nothing, Nothing, Nothing), DriveQueue.ReduceProject(4788), DriveQueue.ReduceProject(4792) <> 0) Then
             Dim retryType As Type = PaneTable.ReduceProject(GetType(Math).TypeHandle)
             Dim retryName As String = OutlineProvider.ReduceProject(4987)

@@ -685,7 +685,7 @@ Module ReferenceSerializer
                     ActivityEventArgs.FreeView(acat1, CType(PackageScope.FreeView(93880), TextVerticalMode))
                     PathOptions.FreeView(acat1, CType(PackageScope.FreeView(93884), TextHorizontalMode))
                     BookmarkFactory.FreeView(acat1, TxtPos)
-                    ' Only the first two definitions get a width factor. The third and fourth keep
+                    ' Only the first two definitions get a rotation. The third and fourth keep
                     ' their defaults.
                     DockingPaneSerializer.FreeView(acat1, WFac)
                     ' The position is set again after the alignment modes and BookmarkFactory. The

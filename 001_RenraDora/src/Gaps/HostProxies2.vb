@@ -405,8 +405,8 @@ Partial Class PathHelper
 End Class
 
 Friend NotInheritable Class BookmarkService
-    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
-        attribute.Rotation = rotation
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, scale As Double)
+        attribute.LinetypeScale = scale
     End Sub
 End Class
 
@@ -457,7 +457,7 @@ End Class
 
 Friend NotInheritable Class TemplateLoader
     Friend Shared Sub ReduceProject(record As LayerTableRecord, value As Boolean)
-        record.IsOff = value
+        record.IsLocked = value
     End Sub
 End Class
 
@@ -715,7 +715,7 @@ End Class
 
 Partial Class FunctionSerializer
     Friend Shared Sub ReduceProject(editor As Autodesk.AutoCAD.EditorInput.Editor)
-        editor.UpdateScreen()
+        editor.Regen()
     End Sub
 End Class
 
@@ -763,7 +763,7 @@ End Class
 
 Friend NotInheritable Class TreeNodeStack
     Friend Shared Sub ReduceProject(entity As Entity)
-        entity.Draw()
+        entity.DowngradeOpen()
     End Sub
 End Class
 
@@ -876,8 +876,8 @@ Partial Class GroupSettings
 End Class
 
 Friend NotInheritable Class ActivatorHelper
-    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, factor As Double)
-        attribute.WidthFactor = factor
+    Friend Shared Sub ReduceProject(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
     End Sub
 End Class
 
@@ -1123,25 +1123,25 @@ End Class
 
 Friend NotInheritable Class TreeNodeTable
     Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
-        options.SingleOnly = value
+        options.AllowDuplicates = value
     End Sub
 End Class
 
 Friend NotInheritable Class DeploymentInfo
     Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
-        options.SinglePickInSpace = value
+        options.AllowSubSelections = value
     End Sub
 End Class
 
 Friend NotInheritable Class AspectHelper
     Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
-        options.AllowDuplicates = value
+        options.SingleOnly = value
     End Sub
 End Class
 
 Friend NotInheritable Class AspectCollection
     Friend Shared Sub ReduceProject(options As PromptSelectionOptions, value As Boolean)
-        options.RejectObjectsOnLockedLayers = value
+        options.SelectEverythingInAperture = value
     End Sub
 End Class
 

@@ -333,8 +333,8 @@ Partial Class FunctionScope
 End Class
 
 Partial Class PageDesigner
-    Friend Shared Sub FreeView(attribute As AttributeDefinition, rotation As Double)
-        attribute.Rotation = rotation
+    Friend Shared Sub FreeView(attribute As AttributeDefinition, scale As Double)
+        attribute.LinetypeScale = scale
     End Sub
 End Class
 
@@ -477,8 +477,8 @@ Partial Class PluginStream
 End Class
 
 Partial Class DockingPaneSerializer
-    Friend Shared Sub FreeView(attribute As AttributeDefinition, factor As Double)
-        attribute.WidthFactor = factor
+    Friend Shared Sub FreeView(attribute As AttributeDefinition, rotation As Double)
+        attribute.Rotation = rotation
     End Sub
 End Class
 

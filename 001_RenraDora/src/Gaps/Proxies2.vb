@@ -1501,7 +1501,7 @@ End Class
 
 Friend NotInheritable Class SymbolEventArgs
     Friend Shared Function ReduceProject() As System.Text.Encoding
-        Return System.Text.Encoding.Unicode
+        Return System.Text.Encoding.Default
     End Function
 End Class
 
@@ -1543,7 +1543,7 @@ End Class
 
 Friend NotInheritable Class DatabaseToken
     Friend Shared Function ReduceProject(value As Decimal) As Decimal
-        Return Decimal.Round(value)
+        Return Math.Abs(value)
     End Function
 End Class
 
@@ -1573,7 +1573,7 @@ End Class
 
 Partial Class NetworkType
     Friend Shared Function ReduceProject(a As Object, b As Object) As Object
-        Return Microsoft.VisualBasic.CompilerServices.Operators.DivideObject(a, b)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.SubtractObject(a, b)
     End Function
 End Class
 
@@ -1807,7 +1807,7 @@ End Class
 
 Partial Class MemoryDictionary
     Friend Shared Function ReduceProject(a As Object, b As Object) As Object
-        Return Microsoft.VisualBasic.CompilerServices.Operators.MultiplyObject(a, b)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.DivideObject(a, b)
     End Function
 End Class
 
@@ -1915,7 +1915,7 @@ End Class
 
 Friend NotInheritable Class TreeNodeEventArgs
     Friend Shared Function ReduceProject(a As Integer, b As Integer) As Integer
-        Return Math.Max(a, b)
+        Return Math.Min(a, b)
     End Function
 End Class
 
@@ -1927,7 +1927,7 @@ End Class
 
 Partial Class ImageScope
     Friend Shared Sub ReduceProject(Of T)(list As List(Of T))
-        list.Sort()
+        list.Clear()
     End Sub
 End Class
 
@@ -1945,13 +1945,13 @@ End Class
 
 Friend NotInheritable Class ActionProvider
     Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
-        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectGreater(a, b, textCompare)
     End Function
 End Class
 
 Friend NotInheritable Class ClientTable
     Friend Shared Function ReduceProject(a As Object, b As Object, textCompare As Boolean) As Boolean
-        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+        Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectGreaterEqual(a, b, textCompare)
     End Function
 End Class
 

@@ -994,7 +994,7 @@ End Class
 
 Partial Class ToolboxSite
     Friend Shared Function FreeView(value As Double) As Double
-        Return Math.Tan(value)
+        Return Math.Atan(value)
     End Function
 End Class
 

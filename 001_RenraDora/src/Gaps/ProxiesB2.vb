@@ -477,7 +477,7 @@ End Class
 
 Partial Class WindowProvider
     Friend Shared Function FreeView(value As Decimal) As Decimal
-        Return Decimal.Round(value)
+        Return Math.Abs(value)
     End Function
 End Class
 
