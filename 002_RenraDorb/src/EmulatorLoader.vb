@@ -672,7 +672,7 @@ Module EmulatorLoader
                     BuilderSettings.NavigateCondition(acTrans, acAttDef, ConditionFactory.NavigateCondition(89612) <> 0)
                     '==============================
                     acAttDef = ContextQueue.NavigateCondition()
-                    ' The third and fourth definitions get no PathProvider width call, unlike the
+                    ' The third and fourth definitions get no PathProvider rotation call, unlike the
                     ' first two.
                     DirectoryOptions.NavigateCondition(acAttDef)
                     DeploymentEventArgs.NavigateCondition(textPt, DriveLayout.NavigateCondition(basePt) - ConditionFactory.zw(89616), FileHelper.NavigateCondition(basePt) - ConditionFactory.zw(89624), ActionOptions.NavigateCondition(basePt))

@@ -424,8 +424,8 @@ Partial Friend Class ResourceSettings
 End Class
 
 Partial Friend Class GroupResolver
-    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal height As Double)
-        text.Height = height
+    Friend Shared Sub NavigateCondition(ByVal text As DBText, ByVal scale As Double)
+        text.LinetypeScale = scale
     End Sub
 End Class
 
@@ -863,7 +863,7 @@ End Class
 
 Partial Class ComponentLayout
     Friend Shared Sub NavigateCondition(ByVal table As DrawOrderTable, ByVal ids As ObjectIdCollection)
-        table.MoveToBottom(ids)
+        table.MoveToTop(ids)
     End Sub
 End Class
 

@@ -304,7 +304,7 @@ End Class
 
 Partial Friend Class OutlineContext
     Friend Shared Function NavigateReference(ByVal left As Decimal, ByVal right As Decimal) As Decimal
-        Return Decimal.Add(left, right)
+        Return Decimal.Subtract(left, right)
     End Function
 End Class
 
@@ -2000,7 +2000,7 @@ End Class
 
 Partial Friend Class ProjectLoader
     Friend Shared Function NavigateReference(ByVal left As Object, ByVal right As Object) As Boolean
-        Return Object.Equals(left, right)
+        Return Not Object.Equals(left, right)
     End Function
 End Class
 
@@ -3854,7 +3854,7 @@ End Class
 
 Partial Friend Class DeviceList
     Friend Shared Function NavigateReference(ByVal value As Char) As Boolean
-        Return Char.IsLetter(value)
+        Return Char.IsNumber(value)
     End Function
 End Class
 
