@@ -9,7 +9,7 @@ Imports Autodesk.AutoCAD.Geometry
 
 Partial Class NodeQueue
     Friend Shared Sub FreeView(record As LayerTableRecord, value As Boolean)
-        record.IsOff = value
+        record.IsLocked = value
     End Sub
 End Class
 
