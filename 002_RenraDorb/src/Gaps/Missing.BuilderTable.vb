@@ -5,10 +5,6 @@ Partial Class BuilderTable
         Throw New NotSupportedException("BuilderTable.CheckString")
     End Function
 
-    Private Function HandleClassType(ByVal id As Teigha.DatabaseServices.ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of ConfigStream)
-        Throw New NotSupportedException("BuilderTable.HandleClassType")
-    End Function
-
     Private Sub ReorderCircles(ByVal circles As List(Of ConfigStream))
         Throw New NotSupportedException("BuilderTable.ReorderCircles")
     End Sub
@@ -16,10 +12,6 @@ Partial Class BuilderTable
     Private Function EraseEntities(ByVal ids As Object, ByVal id As Teigha.DatabaseServices.ObjectId) As Object
         Throw New NotSupportedException("BuilderTable.EraseEntities")
     End Function
-
-    Private Sub ZoomWindow(ByVal right As Double, ByVal left As Double, ByVal top As Double, ByVal bottom As Double)
-        Throw New NotSupportedException("BuilderTable.ZoomWindow")
-    End Sub
 
     Private Function DrawPreview(ByVal table As BuilderTable, ByVal show As Boolean) As Teigha.DatabaseServices.ObjectId
         Throw New NotSupportedException("BuilderTable.DrawPreview")
