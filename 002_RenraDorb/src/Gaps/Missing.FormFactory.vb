@@ -30,21 +30,3 @@ Partial Friend Class FormFactory
     End Sub
 End Class
 
-' NodeFactory's lookups of a category's numbers and of the blocks for one number or name.
-Partial Friend Class FormFactory
-    Friend Shared Function NavigateCondition(ByVal blockName As String, ByVal layerName As String) As List(Of Object)
-        Throw New NotSupportedException("FormFactory.NavigateCondition(category)")
-    End Function
-
-    Friend Shared Function NavigateCondition(ByVal blockName As String, ByVal layerName As String, ByVal flag As Boolean) As List(Of Object)
-        Throw New NotSupportedException("FormFactory.NavigateCondition(category, flag)")
-    End Function
-
-    Friend Shared Function NavigateCondition(ByVal blockName As String, ByVal layerName As String, ByVal number As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
-        Throw New NotSupportedException("FormFactory.NavigateCondition(blocks by number)")
-    End Function
-
-    Friend Shared Function NavigateCondition(ByVal blockName As String, ByVal layerName As String, ByVal byName As Boolean, ByVal name As String) As List(Of Teigha.DatabaseServices.ObjectId)
-        Throw New NotSupportedException("FormFactory.NavigateCondition(blocks by name)")
-    End Function
-End Class
