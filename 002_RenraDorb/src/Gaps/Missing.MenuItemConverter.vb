@@ -6,8 +6,9 @@ Partial Module MenuItemConverter
     End Sub
 End Module
 
+' AssemblySet's spelling of the module's one Sub on a name: after NavigateCondition has made sure the layer is there, it is made current.
 Partial Module MenuItemConverter
     Friend Sub acq(ByVal textStyle As String)
-        Throw New NotSupportedException("MenuItemConverter.acq")
+        SetNotOpen(textStyle)
     End Sub
 End Module
