@@ -13,3 +13,10 @@ Partial Class BuilderTable
         Return DatabaseDictionary.NavigateReference(x1, y1, centerX, centerY, x2, y2)
     End Function
 End Class
+
+' CheckString is BitmapTable's find-or-create of a group by name (004's twin form calls FuncForGroup.IsGroup on the same setting at this point).
+Partial Class BuilderTable
+    Private Function CheckString(ByVal name As String) As Boolean
+        Return BitmapTable.NavigateCondition(name)
+    End Function
+End Class

@@ -172,3 +172,30 @@ Partial Module DirectoryInvoker
         Return True
     End Function
 End Module
+
+Partial Module WindowFactory
+    ''' <summary>
+    ''' Erases the listed entities and the one given in extra (004's FuncForGroup.RemoveObjects):
+    ''' null and already erased ids are passed over; the result is always Nothing.
+    ''' </summary>
+    Public Function NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId), ByVal extra As Object) As Object
+        Dim db As Teigha.DatabaseServices.Database = Application.DocumentManager.MdiActiveDocument.Database
+        Using tr As Transaction = db.TransactionManager.StartTransaction()
+            If ids Is Nothing Then ids = New List(Of ObjectId)
+            If extra IsNot Nothing AndAlso Not CType(extra, ObjectId).IsNull Then ids.Add(CType(extra, ObjectId))
+            For Each id As ObjectId In ids
+                If id.IsNull Then Continue For
+                Dim ent As Entity = TryCast(tr.GetObject(id, OpenMode.ForWrite, True), Entity)
+                If ent IsNot Nothing AndAlso Not ent.IsErased Then ent.Erase()
+            Next
+            tr.Commit()
+        End Using
+        Return Nothing
+    End Function
+End Module
+
+Partial Class BuilderTable
+    Private Function EraseEntities(ByVal ids As Object, ByVal id As Teigha.DatabaseServices.ObjectId) As Object
+        Return WindowFactory.NavigateReference(CType(ids, List(Of ObjectId)), id)
+    End Function
+End Class
