@@ -1,62 +1,8 @@
-' The part's lookups of a group's parcels by the table name in their XData (numbers, names, ids by number or by name) and the number reader they rest on; no file of this part holds them, and 004's DiskScope and ViewStack hold the same routines over the same string table. Callers: RegistryContext's and FormFactory's spellings (PartitionType, NodeFactory, WindowSet).
+' The part's lookups of a group's parcels by the table name in their XData (numbers, names, ids by number or by name); no file of this part holds them, and 004's DiskScope holds the same routines over the same string table. Callers: RegistryContext's and FormFactory's spellings (PartitionType, NodeFactory, WindowSet).
 Imports Teigha.DatabaseServices
 Imports HostMgd.ApplicationServices
 
 Partial Module RegistryContext
-    ''' <summary>
-    ''' The number after the label's tail: the tail runs back to the last of the two markers
-    ''' (strings 3768 and 3774), prefix is taken out, leading non-digits are skipped and the first
-    ''' run of digits plus 1 is returned; no digits give 1. Without a licence the licence dialog is
-    ''' shown and -1 returned.
-    ''' </summary>
-    Friend Function GetNumbTable(ByVal label As String, ByVal prefix As String) As Long
-        If Not AddinManager.eo Then
-            Dim checkResult As Boolean = Directory.NavigateReference()
-        End If
-        If AddinManager.eo Then
-            On Error Resume Next
-            Dim ch As Object = ""
-            Dim tail As String = ""
-            Dim go As Boolean = True
-            Dim text As String = label
-            While go = True
-                ch = Right(text, 1)
-                If ch = DeviceSite.NavigateReference(3768) Or ch = DeviceSite.NavigateReference(3774) Then
-                    tail = ch + tail
-                    go = False
-                Else
-                    tail = ch + tail
-                End If
-                text = Left(text, Len(text) - 1)
-                If text = "" Then Exit While
-            End While
-            go = True
-            text = Replace(tail, prefix, "")
-            tail = ""
-            Dim leading As Boolean = True
-            While go = True
-                ch = Left(text, 1)
-                If IsNumeric(ch) Then
-                    tail = tail + ch
-                    leading = False
-                Else
-                    If leading = False Then
-                        go = False
-                    End If
-                End If
-                text = Right(text, Len(text) - 1)
-                If text = "" Then go = False
-            End While
-            If tail = "" Then
-                GetNumbTable = 1
-            Else
-                GetNumbTable = CLng(tail) + 1
-            End If
-        Else
-            Dim answer As DialogResult = ProjectLayout.NavigateReference(New PartitionAttribute())
-            Return -1
-        End If
-    End Function
 
     ''' <summary>The XData values the part keeps on a parcel (application string 5611), by field index.</summary>
     Private Function ParcelFields(ByVal id As ObjectId) As List(Of Object)
@@ -72,11 +18,11 @@ Partial Module RegistryContext
         Return text.Substring(0, pos)
     End Function
 
-    ''' <summary>Field 7 cut at the last string 3101, read as a table number (GetNumbTable less 1).</summary>
+    ''' <summary>Field 7 cut at the last string 3101, read as a table number (ToolboxEditor's number after the label, less 1).</summary>
     Private Function TableNumber(ByVal text As String, ByVal tableName As String) As Long
         Dim pos As Integer = text.LastIndexOf(DeviceSite.NavigateReference(3101))
         If pos = -1 Then pos = text.Length
-        Return GetNumbTable(text.Substring(0, pos), tableName) - 1
+        Return ToolboxEditor.NavigateCondition(text.Substring(0, pos), tableName) - 1
     End Function
 
     ''' <summary>The sorted distinct table numbers of the group's members whose field 7 holds tableName.</summary>
