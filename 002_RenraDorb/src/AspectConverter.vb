@@ -13,7 +13,7 @@ Public Module AspectConverter
         DiskFactory.is3d = If(DirectorySet.getIntItem(0) = 0, False, True)
         DatabaseStack.oldDrawing = DirectorySet.getIntItem(4) = 0
 
-        Dim re As Windows.Forms.DialogResult = DomainResolver.ShowForm(New RegisterForm)
+        Dim re As Windows.Forms.DialogResult = DomainResolver.ShowForm(New ConditionContext)
 
     End Sub
 
@@ -24,7 +24,7 @@ Public Module AspectConverter
         DiskFactory.is3d = If(DirectorySet.getIntItem(8) = 0, False, True)
         DatabaseStack.oldDrawing = DirectorySet.getIntItem(12) = 0
 
-        Dim re As Windows.Forms.DialogResult = DomainResolver.ShowForm(New MainForm)
+        Dim re As Windows.Forms.DialogResult = DomainResolver.ShowForm(New XmlFileDictionary)
 
     End Sub
 

@@ -92,17 +92,3 @@ Partial Friend Class WindowStream
         Throw New NotSupportedException("Rumb_tmp_2")
     End Sub
 End Class
-
-Partial Friend Class RegisterForm
-    Inherits System.Windows.Forms.Form
-    Public Sub New()
-        Throw New NotSupportedException("Rumb_reg")
-    End Sub
-End Class
-
-Partial Friend Class MainForm
-    Inherits System.Windows.Forms.Form
-    Public Sub New()
-        Throw New NotSupportedException("Rumb_param")
-    End Sub
-End Class
