@@ -12,7 +12,8 @@ Partial Module AssemblySet
     Public en As Date
     Public er As ObjectId
     Public et As List(Of ObjectId)
-    Public ep As String()
+    ''' <summary>The 101 settings slots DatabaseStack loads and saves.</summary>
+    Public ep As String() = New String(100) {}
     Public layerNames As String()
     Public ParamNames As String()
     Public ColorKeys As String()

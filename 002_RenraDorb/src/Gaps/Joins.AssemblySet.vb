@@ -30,3 +30,10 @@ Partial Module AssemblySet
         Return HideTreeNode(text)
     End Function
 End Module
+
+Partial Module AssemblySet
+    ' ClientHelper's spelling of the settings save (004's frmCleanParametr ends with it).
+    Public Sub Refresh()
+        DatabaseStack.SaveSettings()
+    End Sub
+End Module

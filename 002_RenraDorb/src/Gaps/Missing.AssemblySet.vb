@@ -1,12 +1,6 @@
 ' AssemblySet's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
 
 Partial Module AssemblySet
-    Public Sub Refresh()
-        Throw New NotSupportedException("AssemblySet.Refresh")
-    End Sub
-End Module
-
-Partial Module AssemblySet
     Public Sub EnableControl()
         Throw New NotSupportedException("AssemblySet.EnableControl")
     End Sub
