@@ -16,7 +16,6 @@ Partial Module AssemblySet
     Public ep As String() = New String(100) {}
     Public layerNames As String()
     Public ParamNames As String()
-    Public ColorKeys As String()
     Public uriDisposed As Integer
     Public container As Integer
 
@@ -33,3 +32,11 @@ Partial Module AssemblySet
     End Sub
 End Module
 
+Partial Module AssemblySet
+    ''' <summary>WindowSet's spelling of the settings slots (004's frmSelObjTable reads GroupSettings.GroupNames, its alias of the same slots, at these places).</summary>
+    Public ReadOnly Property ColorKeys As String()
+        Get
+            Return ep
+        End Get
+    End Property
+End Module
