@@ -1,5 +1,5 @@
 ' Command targets that AspectTable calls and that no file of this version holds, under the name called or any other:
-' each throws NotSupportedException naming its command.
+' each throws NotSupportedException naming its command, but the grid command, whose form is here.
 
 Partial Module StoreSettings
     Public Sub ReduceProject()
@@ -54,8 +54,15 @@ Partial Module PathConverter
         Throw New NotSupportedException("Rumb_RumbOrderMap")
     End Sub
 
+    ''' <summary>
+    ''' The point-lattice command: shows the rectangular grid form. Its readable twin (part 004,
+    ''' MenuHelper.ExitDialog) shows frmGridRect, whose form in this part is NetworkQueue (same
+    ''' controls cboGridScaleDrw and txtGridCell); the command has run the licence check before.
+    ''' </summary>
     Public Sub DisposeAspect()
-        Throw New NotSupportedException("Rumb_RumbGridRect")
+        On Error GoTo ErrExit
+        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New NetworkQueue())
+ErrExit:
     End Sub
 End Module
 
