@@ -9,9 +9,6 @@ Partial Module AssemblySet
         Throw New NotSupportedException("AssemblySet.NavigateReference")
     End Sub
 
-    Public Sub acb()
-        Throw New NotSupportedException("AssemblySet.acb")
-    End Sub
 End Module
 
 Partial Module AssemblySet
