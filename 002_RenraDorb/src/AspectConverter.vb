@@ -86,7 +86,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        PluginQueue.NavigateReference()
+        PluginQueue.ChangeEditor()
 
     End Sub
 
@@ -207,7 +207,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        PluginQueue.ReduceSelection()
+        PluginQueue.NavigateReference()
 
     End Sub
 
@@ -220,7 +220,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        PluginQueue.ActivateDocument()
+        PluginQueue.ReduceSelection()
 
     End Sub
 

@@ -25,8 +25,8 @@ Partial Module PluginQueue
     Friend Sub BuildStream()
         Throw New NotSupportedException("Rumb_Reverse")
     End Sub
-    Friend Sub ActivateDocument()
-        Throw New NotSupportedException("RumbPointToBitmap")
+    Friend Sub ChangeEditor()
+        Throw New NotSupportedException("Rumb_Predobr")
     End Sub
 End Module
 
