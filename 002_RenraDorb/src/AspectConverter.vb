@@ -156,7 +156,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        OptionsResolver.CloseToolbox()
+        OptionsResolver.OpenForm()
 
     End Sub
 
@@ -166,7 +166,7 @@ Public Module AspectConverter
         Dim bv = DatabaseStack.RegisterDocument()
         If Not RegistryQueue.IsValid() Then Return
 
-        OptionsResolver.CreateMenu()
+        OptionsResolver.CloseToolbox()
 
     End Sub
 

@@ -31,8 +31,8 @@ Partial Module PluginQueue
 End Module
 
 Partial Module OptionsResolver
-    Friend Sub CreateMenu()
-        Throw New NotSupportedException("Rumb_RumbDrwLotData")
+    Friend Sub OpenForm()
+        Throw New NotSupportedException("Rumb_RumbDrwNumb")
     End Sub
     Friend Sub ChangeEditor()
         Throw New NotSupportedException("Rumb_RumbOrderMap")
