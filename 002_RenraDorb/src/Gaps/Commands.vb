@@ -1,4 +1,4 @@
-' What the 29 commands call and the part lacks: the licence gate, two flags, the dialog call, and targets that exist in no part (they throw NotSupportedException naming the command).
+' What the 29 commands call and the part lacks: the licence gate, two flags, the dialog call, Rumb_RumbGridRect's opening of its dialog, and targets whose job is in no Sub of this part (they throw NotSupportedException naming the command).
 
 Partial Friend Class RegistryQueue
     Friend Shared pathPosition As Boolean
@@ -37,8 +37,19 @@ Partial Module OptionsResolver
     Friend Sub ChangeEditor()
         Throw New NotSupportedException("Rumb_RumbOrderMap")
     End Sub
+    ''' <summary>
+    ''' Rumb_RumbGridRect: behind the licence check, the point-lattice dialog FunctionConverter
+    ''' (004's MenuHelper.ExitDialog opens frmGridRect, whose controls and handlers it has); an
+    ''' error in the dialog ends the command quietly, as in the twin.
+    ''' </summary>
     Friend Sub BuildStream()
-        Throw New NotSupportedException("Rumb_RumbGridRect")
+        If Not AddinManager.ee.NavigateReference() Then
+            DomainResolver.NavigateReference(AddinManager.ee.aae())
+            Exit Sub
+        End If
+        On Error GoTo ErrExit
+        DomainResolver.NavigateReference(New FunctionConverter())
+ErrExit:
     End Sub
 End Module
 
