@@ -13,35 +13,3 @@ Partial Public Class LineInfo
         Throw New NotSupportedException("LineInfo.DetermineBlockInformation")
     End Function
 End Class
-
-Partial Public Class LineInfo
-    ' FormContext reads these options of the dialog through getters no file of any part holds; which
-    ' of the dialog's controls each one is cannot be told from the call sites.
-    Friend Function DeployMemory() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("LineInfo.DeployMemory")
-    End Function
-
-    Friend Function RemoveActivity() As System.Windows.Forms.TextBox
-        Throw New NotSupportedException("LineInfo.RemoveActivity")
-    End Function
-
-    Friend Function LoadEditor() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("LineInfo.LoadEditor")
-    End Function
-
-    Friend Function PublishBuilder() As System.Windows.Forms.ComboBox
-        Throw New NotSupportedException("LineInfo.PublishBuilder")
-    End Function
-
-    Friend Function CleanMenuItem() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("LineInfo.CleanMenuItem")
-    End Function
-
-    Friend Function ListStream() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("LineInfo.ListStream")
-    End Function
-
-    Friend Function OrderFile() As System.Windows.Forms.ComboBox
-        Throw New NotSupportedException("LineInfo.OrderFile")
-    End Function
-End Class
