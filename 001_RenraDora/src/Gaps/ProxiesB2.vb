@@ -9,7 +9,7 @@ Imports Autodesk.AutoCAD.Geometry
 
 Partial Class NodeQueue
     Friend Shared Sub FreeView(record As LayerTableRecord, value As Boolean)
-        record.IsOff = value
+        record.IsLocked = value
     End Sub
 End Class
 
@@ -477,7 +477,7 @@ End Class
 
 Partial Class WindowProvider
     Friend Shared Function FreeView(value As Decimal) As Decimal
-        Return Decimal.Round(value)
+        Return Math.Abs(value)
     End Function
 End Class
 

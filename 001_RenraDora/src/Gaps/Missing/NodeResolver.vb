@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
 
 Partial Public Class NodeResolver
 
@@ -13,7 +13,12 @@ Partial Public Class NodeResolver
 End Class
 
 Partial Class PcitureTable
+    ''' <summary>
+    ''' The XML template the export starts from: the resource string XmlCreate, which the readable
+    ''' twin (004 frmSaveXml) parses at the same step. The build holds no resource file, so the
+    ''' read fails at run time.
+    ''' </summary>
     Friend Shared Function ReduceProject() As Object
-        Throw New NotSupportedException("PcitureTable.ReduceProject: what the XML document starts from is in no file of this part")
+        Return ServerEventArgs.XmlCreate
     End Function
 End Class

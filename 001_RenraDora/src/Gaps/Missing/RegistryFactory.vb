@@ -1,19 +1,7 @@
-' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module RegistryFactory
-
-    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal table As StubTable) As List(Of MenuItemSerializer)
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, table): its body is in no file of this part")
-    End Function
-
-    Friend Function ReduceProject(ByVal items As List(Of MenuItemSerializer), ByVal vertex As AssemblyScope) As List(Of MenuItemSerializer)
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(items, vertex): its body is in no file of this part")
-    End Function
-
-    Friend Function ReduceProject(ByVal points As List(Of AssemblyScope)) As Integer
-        Throw New NotSupportedException("RegistryFactory.ReduceProject(points): its body is in no file of this part")
-    End Function
 
 End Module
 

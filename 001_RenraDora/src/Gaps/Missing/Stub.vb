@@ -1,10 +1,31 @@
-' Members that the files call and that no file of this part declares, under the name called or any other: each stops with NotSupportedException naming itself.
+' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Public Class Stub
 
+    ''' <summary>
+    ''' Sets hasError when the zone box holds nothing but the character
+    ''' OutlineProvider.ReduceProject(1) strips (frmCalcLB.CheckZoneEmpty in part 004; the
+    ''' registration window strips the same text with the same call), or when reading it fails.
+    ''' It only ever sets the flag.
+    ''' </summary>
     Private Sub EditCommand(ByRef hasError As Boolean)
-        Throw New NotSupportedException("Stub.EditCommand(hasError): its body is in no file of this part")
+        On Error GoTo L0
+        If txtZone42.Text.Replace(OutlineProvider.ReduceProject(1), "") = "" Then
+            hasError = True
+        End If
+        Exit Sub
+L0:
+        hasError = True
+    End Sub
+
+    ''' <summary>
+    ''' The txtZone42 handler that New attaches. Without this member the name bound to the
+    ''' command Sub ProcessService.QuoteDialog; the zone check's messages are in no file of this
+    ''' part.
+    ''' </summary>
+    Private Sub QuoteDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("Stub.QuoteDialog: the txtZone42 handler is in no file of this part")
     End Sub
 
 End Class
