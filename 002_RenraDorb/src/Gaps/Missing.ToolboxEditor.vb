@@ -218,7 +218,107 @@ L0:
         Return Math.Sqrt((pt.pathHeader - a.pathHeader - t / vv * vx) ^ 2 + (pt.messageEnabled - a.messageEnabled - t / vv * vy) ^ 2)
     End Function
 
+    ''' <summary>
+    ''' Adds to Val (field first, record second) one summary record per name key of field 7: a
+    ''' marker (strings 8752, 8761, 8768, 8777) and its number, or the text from the last string
+    ''' 3768 cut at the first end marker (3774, 5897, 3101); fields 13, 14, 16 and 21 are worked out
+    ''' from the matching records (004's ViewStack). Val comes back grown; the result stays Nothing
+    ''' there, as in the twin.
+    ''' </summary>
     Friend Function NavigateCondition(ByRef Val(,) As String) As String(,)
-        Throw New NotSupportedException("ToolboxEditor.NavigateCondition")
+        If Not AssemblySet.eo Then
+            Dim licensed As Boolean = ClientEventArgs.NavigateCondition()
+        End If
+        If AssemblySet.eo Then
+            Dim r As Long
+            Dim DU As Double
+            Dim k As Long
+            Dim key, output As String
+            Dim grown(,), summary() As String
+            Dim z, idPosition As Integer
+            Dim keys As Object() = Nothing
+            For r = 0 To UBound(Val, 2)
+                key = ""
+                output = ""
+                For Each marker As Integer In New Integer() {8752, 8761, 8768, 8777}
+                    If InStr(Val(7, r), DeviceSite.NavigateReference(marker)) <> 0 Then
+                        output = DeviceSite.NavigateReference(marker)
+                        key = output & CStr(NavigateCondition(Val(7, r), output) - 1)
+                        Exit For
+                    End If
+                Next
+                If output = "" Then
+                    If Val(7, r).Contains(DeviceSite.NavigateReference(3768)) Then
+                        z = Val(7, r).LastIndexOf(DeviceSite.NavigateReference(3768))
+                        key = Val(7, r).Substring(z, Val(7, r).Length - z)
+                    Else
+                        key = Val(7, r)
+                    End If
+                    idPosition = key.IndexOf(DeviceSite.NavigateReference(3774))
+                    If idPosition = -1 Then idPosition = key.IndexOf(DeviceSite.NavigateReference(5897))
+                    If idPosition = -1 Then idPosition = key.IndexOf(DeviceSite.NavigateReference(3101))
+                    If idPosition = -1 Then idPosition = key.Length
+                    key = key.Substring(0, idPosition)
+                End If
+                If key <> "" Then
+                    If NavigateCondition(keys, key) = False Then
+                        On Error Resume Next
+                        If UBound(keys) = -1 Then
+                            ReDim keys(0)
+                        Else
+                            ReDim Preserve keys(UBound(keys) + 1)
+                        End If
+                        keys(UBound(keys)) = key
+                    End If
+                End If
+            Next
+            On Error Resume Next
+            grown = Val
+            If UBound(keys) <> -1 Then
+                For k = 0 To UBound(keys)
+                    r = 0
+                    DU = 0
+                    ReDim summary(UBound(Val))
+                    If UBound(Val) <> -1 Then
+                        For r = r To UBound(Val, 2)
+                            If InStr(Val(7, r), CStr(keys(k))) <> 0 Then
+                                If Val(7, r) = CStr(keys(k)) Or (InStr(Val(7, r), DeviceSite.NavigateReference(8784)) <> 0 And InStr(Val(7, r), DeviceSite.NavigateReference(3101)) = 0) Then
+                                    For idPosition = 0 To UBound(summary)
+                                        summary(idPosition) = Val(idPosition, r)
+                                    Next
+                                End If
+                                If InStr(Val(7, r), DeviceSite.NavigateReference(8791)) Or InStr(Val(7, r), CStr(keys(k)) & DeviceSite.NavigateReference(3101)) Or Val(7, r) = CStr(keys(k)) Then
+                                    If Val(7, r) = CStr(keys(k)) Then DU = DU + CDbl(Val(13, r))
+                                Else
+                                    DU = DU + CDbl(Val(13, r))
+                                End If
+                            End If
+                        Next
+                    End If
+                    If summary(0) <> "" Then
+                        summary(12) = summary(20)
+                        If InStr(Val(7, r), DeviceSite.NavigateReference(8752)) = 0 Then summary(21) = CStr(keys(k))
+                        summary(13) = CStr(DU)
+                        summary(14) = CStr(CDbl(summary(20)) - DU)
+                        summary(16) = CStr(Math.Round(3.5 * CDbl(AssemblySet.HideTreeNode(summary(15))) * Math.Sqrt(CDbl(AssemblySet.HideTreeNode(CStr(DU)))), 0))
+                        summary(21) = Left(summary(21), InStr(summary(21), DeviceSite.NavigateReference(5897)) - 1)
+                        If UBound(grown) = -1 Then
+                            ReDim grown(UBound(summary), 0)
+                        Else
+                            ReDim Preserve grown(UBound(grown), UBound(grown, 2) + 1)
+                        End If
+                        For idPosition = 0 To UBound(summary)
+                            grown(idPosition, UBound(grown, 2)) = summary(idPosition)
+                        Next
+                    End If
+                Next
+            End If
+            If grown Is Nothing Then grown = Val
+            Val = grown
+        Else
+            Dim licenseAnswer As System.Windows.Forms.DialogResult = LineFactory.NavigateCondition(New ConditionContext())
+            Val = Nothing
+            Return Nothing
+        End If
     End Function
 End Module
