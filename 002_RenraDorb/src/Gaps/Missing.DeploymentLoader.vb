@@ -56,8 +56,11 @@ L0:
 End Class
 
 Partial Public Class DeploymentLoader
+    ''' <summary>The ordering chosen in the sorting dialog (MemoryTable, 004's frmSortingXY), shown modal.</summary>
     Public Function aag() As Integer
-        Throw New NotSupportedException("DeploymentLoader.aag")
+        Dim frm As New MemoryTable
+        DomainResolver.ShowForm(frm)
+        Return frm.SelectedAction
     End Function
 End Class
 
