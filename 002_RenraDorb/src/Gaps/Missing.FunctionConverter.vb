@@ -1,7 +1,7 @@
 ' What FunctionConverter (a grid-block form of another version) calls and no file of any part holds: its host
-' helpers (drawing check, product name, caption, grid settings, layer and block loading, block insertion), the
+' helpers (product name, caption, grid settings, block loading, block insertion), the
 ' open-drawing dialog and the BlockPoint record. The editor interaction and the progress meter join what the
-' part's other forms call for them (DriveLayout, DiskFactory); the rest throws NotSupportedException naming itself.
+' part's other forms call for them (DriveLayout, DiskFactory), the layer helper ActionTable's; the rest throws NotSupportedException naming itself.
 
 Partial Public Class FunctionConverter
     Private Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
@@ -26,8 +26,9 @@ Partial Public Class FunctionConverter
         DiskFactory.NavigateReference()
     End Sub
 
+    ' A drawing is open in the host.
     Private Function ExecOK() As Boolean
-        Throw New NotSupportedException("FunctionConverter.ExecOK")
+        Return HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument IsNot Nothing
     End Function
 
     Private ReadOnly Property CadProductName As String
@@ -48,8 +49,9 @@ Partial Public Class FunctionConverter
         End Get
     End Property
 
+    ' The part's layer helper (ActionTable.TableExists): switches the layer on or creates it; True when it existed.
     Private Function CreateLayer(ByVal layerName As String, ByVal flag As Boolean) As Boolean
-        Throw New NotSupportedException("FunctionConverter.CreateLayer")
+        Return ActionTable.TableExists(layerName)
     End Function
 
     Private Function LoadBlock(ByVal blockName As String) As Boolean
