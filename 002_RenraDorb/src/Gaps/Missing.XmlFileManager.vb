@@ -25,7 +25,7 @@ Partial Public Class XmlFileManager
 
     ''' <summary>
     ''' Fills cboNumbers for the chosen category: Title when it has no groups, else the all-groups
-    ''' entry (string 36324), then its numbers behind the category's marker (strings 8761, 8768,
+    ''' entry (string 36404: the twin's 36324, as WindowSet's 36171..36431 are the twin's 36091..36351), then its numbers behind the category's marker (strings 8761, 8768,
     ''' 8777) and its names; selecting item 0 runs cboNumbers' handler.
     ''' </summary>
     Private Sub ToggleStream(ByVal sender As Object, ByVal e As EventArgs)
@@ -36,7 +36,7 @@ Partial Public Class XmlFileManager
             If Type1List.Count = 0 And Type1SubList.Count = 0 Then
                 cboNumbers.Items.Add(Title)
             Else
-                cboNumbers.Items.Add(DeviceSite.NavigateReference(36324))
+                cboNumbers.Items.Add(DeviceSite.NavigateReference(36404))
                 For i = 0 To Type1List.Count - 1
                     cboNumbers.Items.Add(DeviceSite.NavigateReference(8761) + Type1List(i).ToString)
                 Next
@@ -49,7 +49,7 @@ Partial Public Class XmlFileManager
             If Type2List.Count = 0 And Type2SubList.Count = 0 Then
                 cboNumbers.Items.Add(Title)
             Else
-                cboNumbers.Items.Add(DeviceSite.NavigateReference(36324))
+                cboNumbers.Items.Add(DeviceSite.NavigateReference(36404))
                 For i = 0 To Type2List.Count - 1
                     cboNumbers.Items.Add(DeviceSite.NavigateReference(8768) + Type2List(i).ToString)
                 Next
@@ -62,14 +62,14 @@ Partial Public Class XmlFileManager
             If Type3List.Count = 0 Then
                 cboNumbers.Items.Add(Title)
             Else
-                cboNumbers.Items.Add(DeviceSite.NavigateReference(36324))
+                cboNumbers.Items.Add(DeviceSite.NavigateReference(36404))
             End If
         ElseIf TypeParcel.SelectedIndex = 3 Then
             On Error Resume Next
             If Type4List.Count = 0 Then
                 cboNumbers.Items.Add(Title)
             Else
-                cboNumbers.Items.Add(DeviceSite.NavigateReference(36324))
+                cboNumbers.Items.Add(DeviceSite.NavigateReference(36404))
                 For i = 0 To Type4List.Count - 1
                     cboNumbers.Items.Add(DeviceSite.NavigateReference(8777) + Type4List(i).ToString)
                 Next
@@ -79,7 +79,7 @@ Partial Public Class XmlFileManager
             If Type5List.Count = 0 Then
                 cboNumbers.Items.Add(Title)
             Else
-                cboNumbers.Items.Add(DeviceSite.NavigateReference(36324))
+                cboNumbers.Items.Add(DeviceSite.NavigateReference(36404))
                 For i = 0 To Type5List.Count - 1
                     cboNumbers.Items.Add(DeviceSite.NavigateReference(8761) + Type5List(i).ToString)
                 Next
