@@ -1,4 +1,4 @@
-' AssemblySet's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' AssemblySet's members that the files call and no file of any part holds: the point-block erasing written from 004's NetworkToken (its twin); the rest each throws NotSupportedException naming itself.
 
 Partial Module AssemblySet
     Public Sub EnableControl()
@@ -12,12 +12,46 @@ Partial Module AssemblySet
 End Module
 
 Partial Module AssemblySet
+    ''' <summary>
+    ''' Erases the point block of each point within 0.00001 of pt (with flag, only of points whose
+    ''' number reads 0); an erased point stays in the list with number string 8726 at -10000,
+    ''' -10000 (004's NetworkToken).
+    ''' </summary>
     Public Sub NavigateCondition(ByVal pt As AspectContext, ByRef points As List(Of AspectContext), ByVal flag As Boolean)
-        Throw New NotSupportedException("AssemblySet.NavigateCondition")
+        ErasePoints(points, flag, pt, True)
     End Sub
 
+    ''' <summary>The same for every point of the list.</summary>
     Public Sub SearchServer(ByRef points As List(Of AspectContext), ByVal flag As Boolean)
-        Throw New NotSupportedException("AssemblySet.SearchServer")
+        ErasePoints(points, flag, Nothing, False)
+    End Sub
+
+    Private Sub ErasePoints(ByRef points As List(Of AspectContext), ByVal flag As Boolean, ByVal pt As AspectContext, ByVal atPoint As Boolean)
+        On Error Resume Next
+        If points.Count = 0 Then Exit Sub
+        Dim vertex As AspectContext
+        Dim numberValue As Object
+        Dim ent As Teigha.DatabaseServices.Entity
+        Dim db As Teigha.DatabaseServices.Database = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
+        Using trans As Teigha.DatabaseServices.Transaction = db.TransactionManager.StartTransaction()
+            For k As Integer = 0 To points.Count - 1
+                vertex = points(k)
+                numberValue = If(flag, ToolboxEditor.aaz(vertex.j), 0)
+                If (Not atPoint OrElse (Math.Abs(vertex.pathHeader - pt.pathHeader) < 0.00001 And Math.Abs(vertex.messageEnabled - pt.messageEnabled) < 0.00001)) And numberValue = 0 Then
+                    If CType(vertex.l, Teigha.DatabaseServices.ObjectId) <> Teigha.DatabaseServices.ObjectId.Null Then
+                        ent = trans.GetObject(vertex.l, Teigha.DatabaseServices.OpenMode.ForWrite, True)
+                        If ent.IsErased = False Then
+                            ent.Erase()
+                            vertex.j = DeviceSite.NavigateReference(8726)
+                            vertex.pathHeader = -10000
+                            vertex.messageEnabled = -10000
+                            points(k) = vertex
+                        End If
+                    End If
+                End If
+            Next
+            trans.Commit()
+        End Using
     End Sub
 
     Private Function NavigateCondition(ByVal others As List(Of FunctionSet), ByVal fset As FunctionSet) As List(Of FunctionSet)

@@ -1,4 +1,4 @@
-' DatabaseDictionary's and OutlineSettings' members that no file of any part holds: each throws NotSupportedException naming itself.
+' DatabaseDictionary's member that no file of any part holds, written from 004's ViewStack over ConfigStream points (type g, number j).
 
 Partial Module DatabaseDictionary
     ''' <summary>True when a point's label digits equal locator and its type (field g) equals key (004's ViewStack).</summary>

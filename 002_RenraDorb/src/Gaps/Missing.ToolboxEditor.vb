@@ -1,4 +1,4 @@
-' DeploymentLoader hands these on to ToolboxEditor; 004's ViewStack holds them, but they rest on point fields (x0/y0, Type, ParentObject) and settings slots whose places in this part are not known: each throws NotSupportedException naming itself.
+' DeploymentLoader hands these on to ToolboxEditor; written from 004's ViewStack (the same module), with AspectContext for its MyPoint3d (same field order: x pathHeader, y messageEnabled, x0 line, y0 lockSet, type g, parent h, object l, number j) and the settings slots AssemblySet.ep for its cq.
 
 Partial Module ToolboxEditor
 
