@@ -390,7 +390,7 @@ Partial Module AssemblySet
     ''' cancel check returns at once without the summary, and nothing done by earlier transactions
     ''' is undone.
     ''' </summary>
-    Public Sub NavigateCondition(ByVal ids As List(Of ObjectId), ByVal opts As MethodQueue)
+    Public Sub NavigateCondition(ByVal ids As List(Of ObjectId), ByVal opts As LineInfo)
 
         Dim foundId As ObjectId
         Dim ptCount, hitCount As Long
@@ -1066,7 +1066,7 @@ Partial Module AssemblySet
     ''' children, recurses into the children, and finally runs the segment routine again with
     ''' another mode.
     ''' </summary>
-    Public Sub NavigateCondition(ByVal sets As List(Of SelectionSet), ByRef refLines As List(Of ReferenceDictionary), ByVal points As List(Of AspectContext), ByVal text As String, ByRef stage As Long, ByVal total As Long, ByVal answer As System.Windows.Forms.DialogResult, ByRef depth As Long, ByVal modeName As String, ByVal opts As MethodQueue)
+    Public Sub NavigateCondition(ByVal sets As List(Of SelectionSet), ByRef refLines As List(Of ReferenceDictionary), ByVal points As List(Of AspectContext), ByVal text As String, ByRef stage As Long, ByVal total As Long, ByVal answer As System.Windows.Forms.DialogResult, ByRef depth As Long, ByVal modeName As String, ByVal opts As LineInfo)
 
         Dim ids, layerIds As List(Of ObjectId)
         Dim layerName As String
@@ -1171,7 +1171,7 @@ Partial Module AssemblySet
     ''' and collects the unique ids for draw order and BitmapTable. Circles are only recoloured. All
     ''' the work runs in one transaction.
     ''' </summary>
-    Public Sub NavigateCondition(ByVal ids As List(Of ObjectId), ByVal mode As Integer, ByRef refLines As List(Of ReferenceDictionary), ByVal points As List(Of AspectContext), ByVal text As String, ByRef total As Long, ByVal stage As Long, ByVal modeName As String, ByVal opts As MethodQueue)
+    Public Sub NavigateCondition(ByVal ids As List(Of ObjectId), ByVal mode As Integer, ByRef refLines As List(Of ReferenceDictionary), ByVal points As List(Of AspectContext), ByVal text As String, ByRef total As Long, ByVal stage As Long, ByVal modeName As String, ByVal opts As LineInfo)
 
         Dim layerName As String
         Dim values As List(Of Object)
@@ -1337,7 +1337,7 @@ Partial Module AssemblySet
     ''' Each FunctionSet is read by index, its pathHeader list is passed to ViewAttribute with its
     ''' ak id, and it is then stored back by index through DatabaseToken.
     ''' </summary>
-    Private Sub NavigateCondition(ByVal funcSets As List(Of FunctionSet), ByVal sets As List(Of SelectionSet), ByVal points As List(Of AspectContext), ByVal opts As MethodQueue, Optional ByRef level As Integer = 1)
+    Private Sub NavigateCondition(ByVal funcSets As List(Of FunctionSet), ByVal sets As List(Of SelectionSet), ByVal points As List(Of AspectContext), ByVal opts As LineInfo, Optional ByRef level As Integer = 1)
 
         Dim i As Integer
         Dim pts As List(Of AspectContext)
@@ -1511,7 +1511,7 @@ Partial Module AssemblySet
     ''' deployLoader finds for a point built from the extents, or a point picked by the user. The
     ''' chosen index is stored on the entity, and children are handled by recursion.
     ''' </summary>
-    Public Function NavigateCondition(ByVal sets As List(Of SelectionSet), ByVal opts As MethodQueue) As List(Of SelectionSet)
+    Public Function NavigateCondition(ByVal sets As List(Of SelectionSet), ByVal opts As LineInfo) As List(Of SelectionSet)
 
         Dim dists As Double()
         Dim i, minIdx, k, lastIdx, lastVert As Integer
@@ -1891,7 +1891,7 @@ Partial Module AssemblySet
     ''' each set's az string. nextNumber and nextTag are ByRef and carry the sequence into child
     ''' sets. When they still hold the value tested below, a start is derived from points.
     ''' </summary>
-    Public Sub NavigateCondition(ByRef sets As List(Of SelectionSet), ByVal suffix As String, ByRef counter As Integer, ByVal text As String, ByVal total As Long, ByRef stage As Long, ByRef points As List(Of AspectContext), ByVal opts As MethodQueue, Optional ByRef nextNumber As Integer = -1, Optional ByRef nextTag As Integer = -1)
+    Public Sub NavigateCondition(ByRef sets As List(Of SelectionSet), ByVal suffix As String, ByRef counter As Integer, ByVal text As String, ByVal total As Long, ByRef stage As Long, ByRef points As List(Of AspectContext), ByVal opts As LineInfo, Optional ByRef nextNumber As Integer = -1, Optional ByRef nextTag As Integer = -1)
 
         Dim allFuncs As List(Of FunctionSet) = Nothing
         Dim setFuncs As List(Of FunctionSet) = Nothing
@@ -2240,7 +2240,7 @@ Partial Module AssemblySet
     ''' its label entity at once through EmulatorLoader. The ids created for a set are passed to
     ''' BitmapTable before its children are numbered.
     ''' </summary>
-    Public Sub SearchServer(ByRef sets As List(Of SelectionSet), ByVal suffix As String, ByRef counter As Integer, ByVal text As String, ByVal total As Long, ByRef stage As Long, ByRef points As List(Of AspectContext), ByVal opts As MethodQueue)
+    Public Sub SearchServer(ByRef sets As List(Of SelectionSet), ByVal suffix As String, ByRef counter As Integer, ByVal text As String, ByVal total As Long, ByRef stage As Long, ByRef points As List(Of AspectContext), ByVal opts As LineInfo)
 
         Dim layerName As String
         Dim i, k, baseMode As Integer

@@ -5,8 +5,9 @@ Partial Module AssemblySet
         Throw New NotSupportedException("AssemblySet.EnableControl")
     End Sub
 
+    ' Rumb_digit's run over the picked outlines with the numbering dialog's options: the main run (004's NetworkToken takes frmTabOrder there).
     Public Sub NavigateReference(ByVal ids As List(Of Teigha.DatabaseServices.ObjectId), ByVal dialog As LineInfo)
-        Throw New NotSupportedException("AssemblySet.NavigateReference")
+        NavigateCondition(ids, dialog)
     End Sub
 
 End Module
@@ -58,7 +59,7 @@ Partial Module AssemblySet
         Throw New NotSupportedException("AssemblySet.NavigateCondition")
     End Function
 
-    Private Function NavigateCondition(ByVal cur As Object, ByVal nxt As Object, ByVal kind As Integer, ByVal values As Object, ByVal refLines As List(Of ReferenceDictionary), ByVal modeName As String, ByVal opts As MethodQueue) As Teigha.DatabaseServices.ObjectId
+    Private Function NavigateCondition(ByVal cur As Object, ByVal nxt As Object, ByVal kind As Integer, ByVal values As Object, ByVal refLines As List(Of ReferenceDictionary), ByVal modeName As String, ByVal opts As LineInfo) As Teigha.DatabaseServices.ObjectId
         Throw New NotSupportedException("AssemblySet.NavigateCondition")
     End Function
 End Module

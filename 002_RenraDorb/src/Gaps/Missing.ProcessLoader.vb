@@ -1,7 +1,7 @@
 ' ProcessLoader's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
 
 Partial Friend Class ProcessLoader
-    Friend Shared Sub NavigateCondition(ByVal sets As Object, ByVal stage As Object, ByVal text As String, ByVal opts As MethodQueue)
+    Friend Shared Sub NavigateCondition(ByVal sets As Object, ByVal stage As Object, ByVal text As String, ByVal opts As LineInfo)
         Throw New NotSupportedException("ProcessLoader.NavigateCondition")
     End Sub
 
@@ -9,7 +9,7 @@ Partial Friend Class ProcessLoader
         Throw New NotSupportedException("ProcessLoader.NavigateCondition")
     End Sub
 
-    Friend Shared Sub NavigateCondition(ByVal sets As Object, ByVal opts As MethodQueue)
+    Friend Shared Sub NavigateCondition(ByVal sets As Object, ByVal opts As LineInfo)
         Throw New NotSupportedException("ProcessLoader.NavigateCondition")
     End Sub
 End Class

@@ -2623,6 +2623,10 @@ Partial Friend Class DeploymentDesigner
     Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.CheckBox) As Boolean
         Return box.Checked
     End Function
+
+    Friend Shared Function NavigateCondition(ByVal box As System.Windows.Forms.RadioButton) As Boolean
+        Return box.Checked
+    End Function
 End Class
 
 Partial Class MethodInfo

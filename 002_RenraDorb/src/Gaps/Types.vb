@@ -51,54 +51,6 @@ Partial Public Class ActivityDesigner
     Public al As String
 End Class
 
-Partial Public Class MethodQueue
-    Inherits System.Windows.Forms.Form
-    ' Declared nowhere in the part: the numbering options the global module reads. Its two flags are
-    ' fields; its controls are held by no file, so reading one throws.
-    Public zi As Boolean
-    Public zj As Boolean
-
-    Public Function HideTreeNode() As System.Windows.Forms.ComboBox
-        Throw New NotSupportedException("MethodQueue.HideTreeNode")
-    End Function
-
-    Public Function DetachCommand() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.DetachCommand")
-    End Function
-
-    Public Function BatchBuildPlugin() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.BatchBuildPlugin")
-    End Function
-
-    Public Function AllocateMenu() As System.Windows.Forms.TextBox
-        Throw New NotSupportedException("MethodQueue.AllocateMenu")
-    End Function
-
-    Public Function ClearConnection() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.ClearConnection")
-    End Function
-
-    Public Function JoinAction() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.JoinAction")
-    End Function
-
-    Public Function RemoveProject() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.RemoveProject")
-    End Function
-
-    Public Function UpdateQueue() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.UpdateQueue")
-    End Function
-
-    Public Function CloneQueue() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.CloneQueue")
-    End Function
-
-    Public Function PrintDatabase() As System.Windows.Forms.CheckBox
-        Throw New NotSupportedException("MethodQueue.PrintDatabase")
-    End Function
-End Class
-
 
 Partial Friend Class EmulatorInfo
     Inherits System.Windows.Forms.Form
