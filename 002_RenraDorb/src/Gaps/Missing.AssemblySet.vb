@@ -1,8 +1,9 @@
 ' AssemblySet's members that the files call and no file of any part holds: the point-block erasing written from 004's NetworkToken (its twin); the rest each throws NotSupportedException naming itself.
 
 Partial Module AssemblySet
+    ' Rumb_digit's sorting choice for a selection of more than one outline (004's ServerService calls NetworkToken.ExitDialog there): PublishConnection.
     Public Sub EnableControl()
-        Throw New NotSupportedException("AssemblySet.EnableControl")
+        PublishConnection()
     End Sub
 
     ' Rumb_digit's run over the picked outlines with the numbering dialog's options: the main run (004's NetworkToken takes frmTabOrder there).
@@ -65,8 +66,9 @@ Partial Module AssemblySet
 End Module
 
 Partial Module AssemblySet
+    ' The settings load WindowSet runs before it reads the slots (004's frmSelObjTable: GroupSettings.LoadSettings, the settings module's load).
     Public Sub LoadData()
-        Throw New NotSupportedException("AssemblySet.LoadData")
+        Dim loaded As Boolean = DatabaseStack.NavigateReference()
     End Sub
 End Module
 
