@@ -3,8 +3,8 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Class IconTable
 
-    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal handler As System.Windows.Forms.MethodInvoker)
-        Throw New NotSupportedException("IconTable.ReduceProject(form, handler): what it does with the form is in no file of this part")
+    Friend Shared Sub ReduceProject(ByVal form As System.Windows.Forms.Form, ByVal handler As EventHandler)
+        AddHandler form.Load, handler
     End Sub
 
 End Class
