@@ -299,15 +299,3 @@ Partial Module StoreSettings
         Throw New NotSupportedException("StoreSettings.DisposeAspect(prefix, items, group)")
     End Function
 End Module
-
-Friend Class TreeNodeSerializer
-    Friend Shared Function ReduceProject() As Object
-        Throw New NotSupportedException("TreeNodeSerializer.ReduceProject")
-    End Function
-End Class
-
-Friend Class DeviceInfo
-    Friend Shared Sub ReduceProject(ByVal value As Object)
-        Throw New NotSupportedException("DeviceInfo.ReduceProject")
-    End Sub
-End Class

@@ -2540,3 +2540,16 @@ Friend Class XmlFileType
         location = New System.Drawing.Point(x, y)
     End Sub
 End Class
+
+' The XML import's first line sets the wait cursor (as 002's twin ConfigList does with ToolbarHelper/BitmapContext).
+Friend Class TreeNodeSerializer
+    Friend Shared Function ReduceProject() As System.Windows.Forms.Cursor
+        Return System.Windows.Forms.Cursors.WaitCursor
+    End Function
+End Class
+
+Friend Class DeviceInfo
+    Friend Shared Sub ReduceProject(ByVal cursor As System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = cursor
+    End Sub
+End Class
