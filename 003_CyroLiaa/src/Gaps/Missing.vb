@@ -1,7 +1,7 @@
 ' Members that the files call and that no file of this version holds (functions of another version, or
 ' overloads that are missing) and whose work neither the callers nor 004's twins tell: each throws
 ' NotSupportedException naming itself; the README lists them. The settings of other versions (GlobalData,
-' World) read the part's settings array; OtherVersion.CreateLayer and LayerTools.CreateLayer hand on.
+' World) read the part's settings array; OtherVersion.CreateLayer and LayerTools.CreateLayer hand on; Builder.ReduceProject(matches, match) is written from 004's twin NetworkToken.FindTouchingParcels.
 
 Partial Module ToolboxAttribute
     Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object)
@@ -94,8 +94,32 @@ Partial Module ConfigEditor
 End Module
 
 Partial Module Builder
+    ''' <summary>
+    ''' The outlines of matches that share a vertex with match, each once: a vertex of match
+    ''' (logSet, outputID) lies within 0.05 of the other's (lockInitialized, windowCollection) on
+    ''' both axes, as 004's twin NetworkToken.FindTouchingParcels tests x0/y0 against x/y. Without
+    ''' the licence flag the check runs; still without it the registration form shows and Nothing
+    ''' is returned.
+    ''' </summary>
     Friend Function ReduceProject(ByVal matches As List(Of FileProvider), ByVal match As FileProvider) As List(Of FileProvider)
-        Throw New NotSupportedException("Builder.ReduceProject(matches, match)")
+        If Not fo Then DialogList.ReduceProject()
+        If fo Then
+            Dim found As New List(Of FileProvider)
+            For Each vertex As FormSerializer In match.lockInitialized
+                For Each candidate As FileProvider In matches
+                    For Each other As FormSerializer In candidate.lockInitialized
+                        If Math.Abs(vertex.logSet - other.lockInitialized) < 0.05 And Math.Abs(vertex.outputID - other.windowCollection) < 0.05 Then
+                            Dim id As Object = candidate.bo
+                            If Not found.Exists(Function(f) Object.Equals(f.bo, id)) Then found.Add(candidate)
+                            Exit For
+                        End If
+                    Next
+                Next
+            Next
+            Return found
+        End If
+        ContextManager.ReduceProject(New ToolboxSite())
+        Return Nothing
     End Function
 
     Friend Function ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object) As Object
