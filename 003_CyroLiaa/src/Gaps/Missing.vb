@@ -200,16 +200,17 @@ End Class
 
 
 
+' OptionsDictionary is the other version's AcadInfo (StartInteraction, AcadVer, AcadSubVer in that order): ai and aj are the host's version numbers.
 Partial Class OptionsDictionary
     Friend Shared ReadOnly Property ai As Double
         Get
-            Throw New NotSupportedException("OptionsDictionary.ai")
+            Return AcadInfo.AcadVer
         End Get
     End Property
 
     Friend Shared ReadOnly Property aj As Double
         Get
-            Throw New NotSupportedException("OptionsDictionary.aj")
+            Return AcadInfo.AcadSubVer
         End Get
     End Property
 End Class
