@@ -56,13 +56,20 @@ Partial Friend Module OtherVersion
         Throw New NotSupportedException("OtherVersion.FormatActivator")
     End Function
 
-    Friend Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.UpdateFunction")
+End Module
+
+''' <summary>The grid form's bound helper and zone check (004's frmGridGeo GetGridCorner, txtGridZone42_TextChanged): the first needs a coordinate transform, the second message texts, that this version lacks.</summary>
+Partial Public Class NetworkProvider
+    Private Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
+        Throw New NotSupportedException("NetworkProvider.UpdateFunction(bounds)")
     End Function
 
-    Friend Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
-        Throw New NotSupportedException("OtherVersion.UpdateFunction")
-    End Function
+    Private Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
+        Throw New NotSupportedException("NetworkProvider.UpdateFunction(zone check)")
+    End Sub
+End Class
+
+Partial Friend Module OtherVersion
 
 
 
@@ -172,10 +179,6 @@ Partial Module OtherVersion
     Friend Function CreateLayer(ByVal layerName As String) As Boolean
         Return ConditionFactory.ReduceProject(layerName)
     End Function
-
-    Friend Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("OtherVersion.UpdateFunction")
-    End Sub
 End Module
 
 Partial Public Class ControlConverter

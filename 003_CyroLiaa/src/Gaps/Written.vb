@@ -258,3 +258,40 @@ Partial Public Class [Function]
         cboNumbers.SelectedIndex = 0
     End Sub
 End Class
+
+Partial Public Class NetworkProvider
+    ''' <summary>
+    ''' The grid steps from the degree, minute and second fields, as 004's twin frmGridGeo.ReadGridStep
+    ''' reads them: hasError is set (never reset) when a field fails to parse (the field takes the
+    ''' focus), on minutes or seconds of 60 or more, on a zero step or one above 90 (latitude) or 180
+    ''' (longitude), or on an empty zone.
+    ''' </summary>
+    Private Sub UpdateFunction(ByRef stepLng As Double, ByRef stepLat As Double, ByRef hasError As Boolean)
+        On Error GoTo EDIT1
+        Dim latDeg As Double = Convert.ToInt32(txtGridLat1.Text)
+        On Error GoTo EDIT2 : Dim lngDeg As Double = Convert.ToInt32(txtGridLng1.Text)
+        On Error GoTo EDIT3 : Dim latMin As Double = Convert.ToInt32(txtGridLat2.Text)
+        On Error GoTo EDIT4 : Dim lngMin As Double = Convert.ToInt32(txtGridLng2.Text)
+        On Error GoTo EDIT5 : Dim latSec As Double = Convert.ToDouble(txtGridLat3.Text)
+        On Error GoTo EDIT6 : Dim lngSec As Double = Convert.ToDouble(txtGridLng3.Text)
+        stepLat = latDeg + (latMin / 60) + (latSec / 3600)
+        stepLng = lngDeg + (lngMin / 60) + (lngSec / 3600)
+        If latSec >= 60 Or lngSec >= 60 Or latMin >= 60 Or lngMin >= 60 Then hasError = True
+        If stepLat > 90 Or stepLat = 0 Then hasError = True
+        If stepLng > 180 Or stepLng = 0 Then hasError = True
+        If txtGridZone42.Text = "" Then hasError = True
+        Exit Sub
+EDIT1:
+        txtGridLat1.Focus() : hasError = True : Exit Sub
+EDIT2:
+        txtGridLng1.Focus() : hasError = True : Exit Sub
+EDIT3:
+        txtGridLat2.Focus() : hasError = True : Exit Sub
+EDIT4:
+        txtGridLng2.Focus() : hasError = True : Exit Sub
+EDIT5:
+        txtGridLat3.Focus() : hasError = True : Exit Sub
+EDIT6:
+        txtGridLng3.Focus() : hasError = True
+    End Sub
+End Class
