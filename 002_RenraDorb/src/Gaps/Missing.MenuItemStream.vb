@@ -1,7 +1,7 @@
-' MenuItemStream's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' MenuItemStream's member that the files call and no file of any part holds: moving the block reference to the point (004's ServerService sets Position there).
 
 Partial Friend Class MenuItemStream
     Friend Shared Sub NavigateReference(ByVal reference As Teigha.DatabaseServices.BlockReference, ByVal block As Object)
-        Throw New NotSupportedException("MenuItemStream.NavigateReference")
+        reference.Position = CType(block, Teigha.Geometry.Point3d)
     End Sub
 End Class
