@@ -56,8 +56,39 @@ Partial Module AssemblySet
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The outlines of others that share a vertex with fset: one of fset's vertices whose
+    ''' (line, lockSet) lies within 0.05 of a vertex of theirs on both axes; each once, by its
+    ''' object ak (004's NetworkToken FindTouchingParcels).
+    ''' </summary>
     Private Function NavigateCondition(ByVal others As List(Of FunctionSet), ByVal fset As FunctionSet) As List(Of FunctionSet)
-        Throw New NotSupportedException("AssemblySet.NavigateCondition")
+        If Not eo Then
+            ClientEventArgs.NavigateCondition()
+        End If
+        If eo Then
+            Dim found As New List(Of FunctionSet)
+            Dim foundIds As New List(Of Object)
+            On Error Resume Next
+            If others.Count <> 0 Then
+                For Each vertex As AspectContext In fset.pathHeader
+                    For Each candidate As FunctionSet In others
+                        For Each candidatePoint As AspectContext In candidate.pathHeader
+                            If Math.Abs(vertex.line - candidatePoint.pathHeader) < 0.05 And Math.Abs(vertex.lockSet - candidatePoint.messageEnabled) < 0.05 Then
+                                If Not foundIds.Contains(candidate.ak) Then
+                                    found.Add(candidate)
+                                    foundIds.Add(candidate.ak)
+                                End If
+                                Exit For
+                            End If
+                        Next
+                    Next
+                Next
+            End If
+            Return found
+        Else
+            Dim licenseAnswer As System.Windows.Forms.DialogResult = LineFactory.NavigateCondition(New ConditionContext())
+            Return Nothing
+        End If
     End Function
 
     Private Function NavigateCondition(ByVal cur As Object, ByVal nxt As Object, ByVal kind As Integer, ByVal values As Object, ByVal refLines As List(Of ReferenceDictionary), ByVal modeName As String, ByVal opts As LineInfo) As Teigha.DatabaseServices.ObjectId
