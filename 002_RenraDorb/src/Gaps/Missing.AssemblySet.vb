@@ -40,8 +40,8 @@ Partial Module AssemblySet
                 vertex = points(k)
                 numberValue = If(flag, ToolboxEditor.aaz(vertex.j), 0)
                 If (Not atPoint OrElse (Math.Abs(vertex.pathHeader - pt.pathHeader) < 0.00001 And Math.Abs(vertex.messageEnabled - pt.messageEnabled) < 0.00001)) And numberValue = 0 Then
-                    If CType(vertex.l, Teigha.DatabaseServices.ObjectId) <> Teigha.DatabaseServices.ObjectId.Null Then
-                        ent = trans.GetObject(vertex.l, Teigha.DatabaseServices.OpenMode.ForWrite, True)
+                    If CType(vertex.h, Teigha.DatabaseServices.ObjectId) <> Teigha.DatabaseServices.ObjectId.Null Then
+                        ent = trans.GetObject(vertex.h, Teigha.DatabaseServices.OpenMode.ForWrite, True)
                         If ent.IsErased = False Then
                             ent.Erase()
                             vertex.j = DeviceSite.NavigateReference(8726)
@@ -58,7 +58,7 @@ Partial Module AssemblySet
 
     ''' <summary>
     ''' The outlines of others that share a vertex with fset: one of fset's vertices whose
-    ''' (line, lockSet) lies within 0.05 of a vertex of theirs on both axes; each once, by its
+    ''' (uriLength, line: its x0, y0) lies within 0.05 of a vertex of theirs on both axes; each once, by its
     ''' object ak (004's NetworkToken FindTouchingParcels).
     ''' </summary>
     Private Function NavigateCondition(ByVal others As List(Of FunctionSet), ByVal fset As FunctionSet) As List(Of FunctionSet)
@@ -73,7 +73,7 @@ Partial Module AssemblySet
                 For Each vertex As AspectContext In fset.pathHeader
                     For Each candidate As FunctionSet In others
                         For Each candidatePoint As AspectContext In candidate.pathHeader
-                            If Math.Abs(vertex.line - candidatePoint.pathHeader) < 0.05 And Math.Abs(vertex.lockSet - candidatePoint.messageEnabled) < 0.05 Then
+                            If Math.Abs(vertex.uriLength - candidatePoint.pathHeader) < 0.05 And Math.Abs(vertex.line - candidatePoint.messageEnabled) < 0.05 Then
                                 If Not foundIds.Contains(candidate.ak) Then
                                     found.Add(candidate)
                                     foundIds.Add(candidate.ak)

@@ -1,5 +1,5 @@
 ' DeploymentLoader's members that the files call and no file of any part holds: its ConfigStream routines written from
-' 004's ViewStack (x pathPosition, y uriCache, x0 containerSet, y0 syncObjectHeader, type g, object l, number j), as
+' 004's ViewStack (x pathPosition, y uriCache, x0 variableToken, y0 containerSet, type g, object h, number j: the fields WindowEditor converts to AspectContext's), as
 ' ToolboxEditor's AspectContext copies are.
 
 Partial Public Class DeploymentLoader
@@ -67,8 +67,8 @@ End Class
 Partial Public Class DeploymentLoader
     ''' <summary>
     ''' False when an end of the segment lies within 0.00001 of a point whose label is not a plain
-    ''' number, or (unless field is settings slot 52) of a point whose non-zero (containerSet,
-    ''' syncObjectHeader) equals neither end; an empty list gives False; otherwise True.
+    ''' number, or (unless field is settings slot 52) of a point whose non-zero (variableToken,
+    ''' containerSet) equals neither end; an empty list gives False; otherwise True.
     ''' </summary>
     Public Function NavigateReference(ByVal locPt As ConfigStream, ByVal ptLeft As ConfigStream, ByVal points As List(Of ConfigStream), ByVal field As String) As Boolean
         If Not AssemblySet.eo Then
@@ -82,9 +82,9 @@ Partial Public Class DeploymentLoader
                         Or (Math.Abs(ptLeft.pathPosition - p.pathPosition) < 0.00001 And Math.Abs(ptLeft.uriCache - p.uriCache) < 0.00001) Then
                     If ToolboxEditor.aaz(p.j) = 0 Then Return False
                     If field <> AssemblySet.ep(52) Then
-                        If p.containerSet <> 0 Or p.syncObjectHeader <> 0 Then
-                            If (locPt.pathPosition - p.containerSet <> 0 Or locPt.uriCache - p.syncObjectHeader <> 0) And _
-                               (ptLeft.pathPosition - p.containerSet <> 0 Or ptLeft.uriCache - p.syncObjectHeader <> 0) Then Return False
+                        If p.variableToken <> 0 Or p.containerSet <> 0 Then
+                            If (locPt.pathPosition - p.variableToken <> 0 Or locPt.uriCache - p.containerSet <> 0) And _
+                               (ptLeft.pathPosition - p.variableToken <> 0 Or ptLeft.uriCache - p.containerSet <> 0) Then Return False
                         End If
                     End If
                 End If
@@ -148,7 +148,7 @@ Partial Public Class DeploymentLoader
                 currentNumber = NumberIndex(sameTypePoints, firstNumber)
                 If currentNumber <> -1 Then
                     foundPoint = sameTypePoints(currentNumber)
-                    DirectoryInvoker.NavigateReference(CType(foundPoint.l, Teigha.DatabaseServices.ObjectId), newNumber)
+                    DirectoryInvoker.NavigateReference(CType(foundPoint.h, Teigha.DatabaseServices.ObjectId), newNumber)
                     foundPoint.j = CStr(newNumber)
                     points(sameTypeIndexes(currentNumber)) = foundPoint
                 End If

@@ -1,4 +1,4 @@
-' DeploymentLoader hands these on to ToolboxEditor; written from 004's ViewStack (the same module), with AspectContext for its MyPoint3d (same field order: x pathHeader, y messageEnabled, x0 line, y0 lockSet, type g, parent h, object l, number j) and the settings slots AssemblySet.ep for its cq.
+' DeploymentLoader hands these on to ToolboxEditor; written from 004's ViewStack (the same module), with AspectContext for its MyPoint3d (as 002's own readers fill it: x pathHeader, y messageEnabled, x0 uriLength and y0 line from tags 13919/13924, type g, object h, parent l, number j, renamed n, modified p) and the settings slots AssemblySet.ep for its cq.
 
 Partial Module ToolboxEditor
 
@@ -52,7 +52,7 @@ Partial Module ToolboxEditor
                 currentNumber = NumberIndex(sameTypePoints, firstNumber)
                 If currentNumber <> -1 Then
                     foundPoint = sameTypePoints(currentNumber)
-                    DirectoryInvoker.NavigateReference(CType(foundPoint.l, Teigha.DatabaseServices.ObjectId), newNumber)
+                    DirectoryInvoker.NavigateReference(CType(foundPoint.h, Teigha.DatabaseServices.ObjectId), newNumber)
                     foundPoint.j = CStr(newNumber)
                     arrExclusions(sameTypeIndexes(currentNumber)) = foundPoint
                 End If
@@ -72,7 +72,7 @@ Partial Module ToolboxEditor
 
     ''' <summary>
     ''' False when an end of the segment lies within 0.00001 of a point whose label is not a plain
-    ''' number, or (unless field is settings slot 52) of a point whose non-zero (line, lockSet)
+    ''' number, or (unless field is settings slot 52) of a point whose non-zero (uriLength, line)
     ''' equals neither end; an empty list gives False; otherwise True (004's ViewStack).
     ''' </summary>
     Friend Function NavigateCondition(ByVal locPt As AspectContext, ByVal ptLeft As AspectContext, ByVal arrExclusions As System.Collections.Generic.List(Of AspectContext), ByVal field As String) As Boolean
@@ -87,9 +87,9 @@ Partial Module ToolboxEditor
                         Or (Math.Abs(ptLeft.pathHeader - p.pathHeader) < 0.00001 And Math.Abs(ptLeft.messageEnabled - p.messageEnabled) < 0.00001) Then
                     If aaz(p.j) = 0 Then Return False
                     If field <> AssemblySet.ep(52) Then
-                        If p.line <> 0 Or p.lockSet <> 0 Then
-                            If (locPt.pathHeader - p.line <> 0 Or locPt.messageEnabled - p.lockSet <> 0) And _
-                               (ptLeft.pathHeader - p.line <> 0 Or ptLeft.messageEnabled - p.lockSet <> 0) Then Return False
+                        If p.uriLength <> 0 Or p.line <> 0 Then
+                            If (locPt.pathHeader - p.uriLength <> 0 Or locPt.messageEnabled - p.line <> 0) And _
+                               (ptLeft.pathHeader - p.uriLength <> 0 Or ptLeft.messageEnabled - p.line <> 0) Then Return False
                         End If
                     End If
                 End If
@@ -103,7 +103,7 @@ Partial Module ToolboxEditor
 
     ''' <summary>
     ''' The first index whose x and y each lie within the tolerance in settings slot 54 of the point
-    ''' and whose h text matches the point's; -1 for none (004's ViewStack).
+    ''' and whose l text (the parent) matches the point's; -1 for none (004's ViewStack).
     ''' </summary>
     Friend Function SearchServer(ByVal arr As System.Collections.Generic.List(Of AspectContext), ByVal locPt As AspectContext) As Long
         If Not AssemblySet.eo Then
@@ -114,7 +114,7 @@ Partial Module ToolboxEditor
             On Error Resume Next
             For z As Integer = 0 To arr.Count - 1
                 If Math.Abs(locPt.pathHeader - arr(z).pathHeader) < tolerance And Math.Abs(locPt.messageEnabled - arr(z).messageEnabled) < tolerance And _
-                    arr(z).h.ToString = locPt.h.ToString Then Return z
+                    arr(z).l.ToString = locPt.l.ToString Then Return z
             Next
             Return -1
         Else
