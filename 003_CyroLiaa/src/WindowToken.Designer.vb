@@ -138,6 +138,7 @@ Partial Class WindowToken
         Me.ListSertificates.Name = "ListSertificates"
         Me.ListSertificates.Size = New System.Drawing.Size(1, 1)
         Me.ListSertificates.TabIndex = 0
+        Me.ListSertificates.TabStop = False
         '
         'button1
         '
