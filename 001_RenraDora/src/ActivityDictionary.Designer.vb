@@ -112,8 +112,8 @@ Partial Class ActivityDictionary
         Me.GroupBox1.Controls.Add(Me.rbtMegPlanSkvozn)
         Me.GroupBox1.Controls.Add(Me.rbtKP)
         Me.GroupBox1.Controls.Add(Me.rbtMegPlan)
-        Me.GroupBox1.Controls.Add(Me.chkSpecRelated)
-        Me.GroupBox1.Controls.Add(Me.chkWithOld)
+        Me.Controls.Add(Me.chkSpecRelated)
+        Me.Controls.Add(Me.chkWithOld)
         Me.GroupBox1.Location = New System.Drawing.Point(3, 185)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(225, 94)
@@ -165,11 +165,11 @@ Partial Class ActivityDictionary
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.Panel1)
         Me.GroupBox2.Controls.Add(Me.chkCreateKD)
         Me.GroupBox2.Controls.Add(Me.chkCreateOZ)
         Me.GroupBox2.Controls.Add(Me.chkCreateOks)
         Me.GroupBox2.Controls.Add(Me.chkCreateParcel)
+        Me.GroupBox2.Controls.Add(Me.Panel1)
         Me.GroupBox2.Location = New System.Drawing.Point(11, 466)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(215, 126)
