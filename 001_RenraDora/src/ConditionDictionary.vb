@@ -42,12 +42,13 @@ Friend Module ConditionDictionary
     End Function
 
     ''' <summary>
-    ''' There is no Try block here, so errors propagate to the caller, unlike the string function
+    ''' There is no Catch here, so errors propagate to the caller, unlike the string function
     ''' above.
     ''' </summary>
     Friend Function ReduceProject() As X509Certificate2Collection
         Dim certificates As X509Certificate2Collection
         Dim store As X509Store = ConfigAttribute.ReduceProject(DriveQueue.ReduceProject(128400), DriveQueue.ReduceProject(128404))
+        Try
 
         MenuItemEditor.ReduceProject(store, DriveQueue.ReduceProject(128408))
 
@@ -77,5 +78,8 @@ Friend Module ConditionDictionary
         End While
 
         Return selected
+        Finally
+            store.Close()
+        End Try
     End Function
 End Module
