@@ -547,6 +547,7 @@ Module ConditionLayout
                 ' the method part way through the loop.
                 CommandResolver.FreeView(PartitionToken.FreeView(NodeEventArgs.FreeView(20909), OptionsList.FreeView(k + PackageScope.FreeView(90372)), NodeEventArgs.FreeView(17085), Registry.FreeView(ResourceInfo.FreeView(ids))), PackageScope.FreeView(90376), CLng(ResourceInfo.FreeView(ids)), k)
                 If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(90380) <> 0, PackageScope.FreeView(90384) <> 0) Then
+                    CommandResolver.FreeView()
                     Return Nothing
                 End If
             End If
@@ -561,7 +562,7 @@ Module ConditionLayout
                 ' can be shorter than ids.
                 If FormHelper.FreeView(ClientEditor.FreeView(values, PackageScope.FreeView(90392)), PackageScope.FreeView(90396), PackageScope.FreeView(90400) <> 0) Then Continue For
                 If GroupHelper.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(90404))), NodeEventArgs.FreeView(5375)) Then
-                    owner = PartitionAttribute.FreeView(ids, CInt(ownerIndex))
+                    owner = PartitionAttribute.FreeView(ids, CInt(k))
                 Else
                     owner = BookmarkService.FreeView()
                 End If
@@ -610,7 +611,7 @@ Module ConditionLayout
             End If
             DeploymentSite.FreeView(layouts, layout)
         Next
-        ' This call runs only when the loop finishes; both early returns leave it out.
+        ' This call runs when the loop finishes; the cancel inside the loop closes the progress itself.
         CommandResolver.FreeView()
         Return layouts
     End Function
