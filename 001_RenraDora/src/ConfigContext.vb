@@ -496,7 +496,7 @@ Partial Public Class ConfigContext
                             Exit Do
                         End If
                         addVertex = DriveQueue.ReduceProject(106968) <> 0
-                    ElseIf Not ((AssemblyInvoker.ReduceProject(picked, DriveQueue.ReduceProject(106972)) = DriveQueue.ReduceProject(106976) And regionIndex = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(106980)) OrElse (AssemblyInvoker.ReduceProject(picked, PcitureLoader.ReduceProject(picked) - DriveQueue.ReduceProject(106984)) = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(106988) And regionIndex = DriveQueue.ReduceProject(106992)) OrElse (PackageProvider.ReduceProject(picked, DriveQueue.ReduceProject(106996)) And regionIndex = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(107000))) Then
+                    ElseIf Not ((AssemblyInvoker.ReduceProject(picked, PcitureLoader.ReduceProject(picked) - DriveQueue.ReduceProject(106984)) = DriveQueue.ReduceProject(106976) And regionIndex = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(106980)) OrElse (AssemblyInvoker.ReduceProject(picked, PcitureLoader.ReduceProject(picked) - DriveQueue.ReduceProject(106984)) = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(106988) And regionIndex = DriveQueue.ReduceProject(106992))) Then
                         If EditorOptions.ReduceProject(AssemblyInvoker.ReduceProject(picked, PcitureLoader.ReduceProject(picked) - DriveQueue.ReduceProject(107004)) - regionIndex) <> DriveQueue.ReduceProject(107008) Then
                             Dim answer As DialogResult = PartitionSettings.ReduceProject(ResourceOptions.ReduceProject(AddinLayout.ReduceProject(OutlineProvider.ReduceProject(28368), DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(348)))), OutlineProvider.ReduceProject(28183), CType(DriveQueue.ReduceProject(107012), MessageBoxButtons), CType(DriveQueue.ReduceProject(107016), MessageBoxIcon))
                             If answer <> DriveQueue.ReduceProject(107020) Then
@@ -599,10 +599,10 @@ Partial Public Class ConfigContext
                 ' any other sender recomputes txtXmlArea. CommandButton2_Click passes TextBox1
                 ' on purpose, so it takes the second path.
                 If sender Is txtXmlArea Then
-                    If FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)) Then
+                    If FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)) AndAlso TemplateSerializer.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(txtXmlArea))) <> 0 Then
                         ' The \ operator is integer division. Both operands are made whole
                         ' first and the remainder is dropped, so 1000 \ 12 gives 83. A divisor
-                        ' that becomes zero throws DivideByZeroException.
+                        ' that becomes zero writes nothing.
                         Dim count As Integer = CInt(CLng(StubOptions.ReduceProject(length)) \ TemplateSerializer.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(txtXmlArea))))
                         ActionQueue.ReduceProject(TextBox1, PluginSerializer.ReduceProject(count))
                     End If
@@ -710,9 +710,11 @@ Partial Public Class ConfigContext
                     DiskSettings.ReduceProject(tr, areaText, DriveQueue.ReduceProject(107268) <> 0)
                     ToolbarSerializer.ReduceProject(newIds, StubQueue.ReduceProject(areaText))
                 Next
+                RegistryAttribute.ReduceProject(tr)
             Catch ex As Exception
+                newIds.Clear()
+                MessageBox.Show(ex.Message)
             End Try
-            RegistryAttribute.ReduceProject(tr)
         End Using
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
             pointOptions = TreeNodeInvoker.ReduceProject(ResourceOptions.ReduceProject(DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(28597))))
