@@ -558,12 +558,13 @@ Module ContextDictionary
             ' LineLoader.fz is checked before each long stage. A match returns from the whole
             ' sub without a report.
             If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64388) <> 0), DriveQueue.ReduceProject(64392) <> 0) Then
+                LineLoader.ReduceProject()
                 Return
             End If
             LineLoader.ReduceProject(message, DriveQueue.ReduceProject(64396), total)
             stage = DriveQueue.ReduceProject(64400)
-            ' Any exception raised while numbering is caught and dropped here. The line
-            ' building, cleanup and report below still run on whatever was numbered by then.
+            ' Any exception raised while numbering is caught here. Its message is shown and the
+            ' run stops before the line building, cleanup and report below.
             Try
                 ' token.OrderStream() chooses between two paths. One renumbers through the
                 ' ten-argument overload and then walks points again; the other is
@@ -583,6 +584,7 @@ Module ContextDictionary
                         point = ImageService.ReduceProject(points, j)
                         LineLoader.ReduceProject(message, DriveQueue.ReduceProject(64420), CLng(MenuItemResolver.ReduceProject(points)), CLng(j))
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64424) <> 0), DriveQueue.ReduceProject(64428) <> 0) Then
+                            LineLoader.ReduceProject()
                             Return
                         End If
                         If point.ay And (If(DeviceLoader.ReduceProject(point.au, point.av, DriveQueue.ReduceProject(64432) <> 0) = DriveQueue.ReduceProject(64436), 1, 0) = DriveQueue.ReduceProject(64440)) Then
@@ -618,6 +620,9 @@ Module ContextDictionary
                     OrderBookmark(tables, prefix, counter, message, total, stage, points, token)
                 End If
             Catch ex As Exception
+                LineLoader.ReduceProject()
+                System.Windows.Forms.MessageBox.Show(ex.Message)
+                Return
             End Try
             stage = DriveQueue.ReduceProject(64464)
             message = OutlineProvider.ReduceProject(13810)
@@ -660,6 +665,7 @@ Module ContextDictionary
                     Next
                     If LineEventArgs.ReduceProject(token.UnregisterProject()) <> DriveQueue.ReduceProject(64560) Then
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64564) <> 0), DriveQueue.ReduceProject(64568) <> 0) Then
+                            LineLoader.ReduceProject()
                             Return
                         End If
                         LineLoader.ReduceProject(message, DriveQueue.ReduceProject(64572), total)
@@ -671,6 +677,7 @@ Module ContextDictionary
                 ElseIf LineEventArgs.ReduceProject(token.UnregisterProject()) <> DriveQueue.ReduceProject(64584) Then
                     If RegistryDictionary.ReduceProject(token.BuildSelection()) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64588) Then
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64592) <> 0), DriveQueue.ReduceProject(64596) <> 0) Then
+                            LineLoader.ReduceProject()
                             Return
                         End If
                         LineLoader.ReduceProject(message, DriveQueue.ReduceProject(64600), total)
@@ -678,6 +685,7 @@ Module ContextDictionary
                         ReduceProject(tables, lineItems, points, message, stage, total, CType(DriveQueue.ReduceProject(64604), System.Windows.Forms.DialogResult), levelValue, layerName, token)
                     Else
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64612) <> 0), DriveQueue.ReduceProject(64616) <> 0) Then
+                            LineLoader.ReduceProject()
                             Return
                         End If
                         LineLoader.ReduceProject(message, DriveQueue.ReduceProject(64620), total)
@@ -692,6 +700,7 @@ Module ContextDictionary
                     End If
                 End If
                 If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64648) <> 0), DriveQueue.ReduceProject(64652) <> 0) Then
+                    LineLoader.ReduceProject()
                     Return
                 End If
                 LineLoader.ReduceProject(message, DriveQueue.ReduceProject(64656), total)
@@ -1522,9 +1531,9 @@ Module ContextDictionary
                                 promptArgs = New Object(DriveQueue.ReduceProject(66712) - 1) {}
                                 promptArgs(DriveQueue.ReduceProject(66716)) = DialogQueue.ReduceProject(OutlineProvider.ReduceProject(14207), TemplateScope.lockInitialized)
                                 pointResult = DirectCast(Activity.ReduceProject(ed, Nothing, OutlineProvider.ReduceProject(14305), promptArgs, Nothing, Nothing, Nothing), PromptPointResult)
-                                ' The loop ends only when a pick maps to a vertex or the
-                                ' answer differs from the retry value. Any other prompt status
-                                ' goes straight to the next round.
+                                ' The loop ends when a pick maps to a vertex or the answer
+                                ' differs from the retry value. Any other prompt status, such
+                                ' as a cancelled prompt, ends it with no vertex chosen.
                                 If CInt(ProcessResolver.ReduceProject(pointResult)) = DriveQueue.ReduceProject(66720) Then
                                     pickedPoint = BookmarkAttribute.ReduceProject(pointResult)
                                     picked = New AssemblyScope
@@ -1538,6 +1547,9 @@ Module ContextDictionary
                                     If CInt(answer) <> DriveQueue.ReduceProject(66736) Then
                                         Exit Do
                                     End If
+                                Else
+                                    startIndex = DriveQueue.ReduceProject(66724)
+                                    Exit Do
                                 End If
                             Loop
                             FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66740))
@@ -1799,8 +1811,8 @@ Module ContextDictionary
                         vertexItems = RegistryFactory.ReduceProject(tableItems, vertex)
                         For m = DriveQueue.ReduceProject(67280) To MenuSettings.ReduceProject(vertexItems) - DriveQueue.ReduceProject(67284) Step DriveQueue.ReduceProject(67360)
                             menuItem = AddinStack.ReduceProject(vertexItems, m)
-                            For counter = DriveQueue.ReduceProject(67288) To MenuItemResolver.ReduceProject(menuItem.lockInitialized) - DriveQueue.ReduceProject(67292) Step DriveQueue.ReduceProject(67356)
-                                itemPoint = ImageService.ReduceProject(menuItem.lockInitialized, counter)
+                            For itemVertex As Integer = DriveQueue.ReduceProject(67288) To MenuItemResolver.ReduceProject(menuItem.lockInitialized) - DriveQueue.ReduceProject(67292) Step DriveQueue.ReduceProject(67356)
+                                itemPoint = ImageService.ReduceProject(menuItem.lockInitialized, itemVertex)
                                 itemIndex = CInt(fe.OrderBookmark(points, itemPoint))
                                 If itemIndex <> DriveQueue.ReduceProject(67296) Then
                                     itemExisting = ImageService.ReduceProject(points, itemIndex)
@@ -1812,7 +1824,7 @@ Module ContextDictionary
                                         ' FormInvoker.ReduceProject checks points for it, and
                                         ' RegistryFactory is called with that number first.
                                         If FormInvoker.ReduceProject(points, CLng(textNumber)) Then
-                                            RegistryFactory.ReduceProject(points, textNumber, CLng(level))
+                                            RegistryFactory.ReduceProject(points, level, textNumber)
                                         End If
                                         itemExisting.au = TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(7747), PluginSerializer.ReduceProject(textNumber))
                                         textNumber = textNumber + DriveQueue.ReduceProject(67308)
@@ -1893,7 +1905,7 @@ Module ContextDictionary
                         End If
                         If FormInvoker.abh(updated.au) = DriveQueue.aaa(67444) Then
                             If FormInvoker.ReduceProject(points, CLng(textNumber)) Then
-                                RegistryFactory.ReduceProject(points, textNumber, CLng(level))
+                                RegistryFactory.ReduceProject(points, level, textNumber)
                             End If
                             updated.au = TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(7747), PluginSerializer.ReduceProject(textNumber))
                             textNumber = textNumber + DriveQueue.ReduceProject(67452)
@@ -1917,7 +1929,7 @@ Module ContextDictionary
                     newProps = FormLayout.ReduceProject()
                     If fs Then
                         If FormInvoker.ReduceProject(points, CLng(textNumber)) Then
-                            RegistryFactory.ReduceProject(points, textNumber, CLng(level))
+                            RegistryFactory.ReduceProject(points, level, textNumber)
                         End If
                         vertex.au = TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(7747), PluginSerializer.ReduceProject(textNumber))
                         LineType.ReduceProject(newProps, OutlineProvider.ReduceProject(13744), CObj(level))
@@ -2073,9 +2085,9 @@ Module ContextDictionary
                         found = ImageService.ReduceProject(points, index)
                         table.cg = NetworkContext.ReduceProject(layerName, OutlineProvider.ReduceProject(5794), PcitureCollection.ReduceProject(CType(found.ar, ObjectId)))
                     End If
-                    ' The first and last numbers are taken only while both still hold their
-                    ' start values.
-                    If firstNumber = DriveQueue.ReduceProject(67764) And lastNumber = DriveQueue.ReduceProject(67768) Then
+                    ' The first and the last number are each taken only while that one still holds
+                    ' its start value.
+                    If firstNumber = DriveQueue.ReduceProject(67764) Or lastNumber = DriveQueue.ReduceProject(67768) Then
                         existing = ImageService.ReduceProject(points, index)
                         If firstNumber = DriveQueue.ReduceProject(67772) And (If(FormInvoker.abh(existing.au) = DriveQueue.aaa(67776), 1, 0) = DriveQueue.ReduceProject(67784)) Then
                             firstNumber = MenuItemSettings.ReduceProject(existing.au)
