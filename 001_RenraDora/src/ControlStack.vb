@@ -108,9 +108,11 @@ Public Class ControlStack
             Dim cadDb As Autodesk.AutoCAD.DatabaseServices.Database = cadDoc.Database
 
             Dim UserPtIn1 As PromptPointResult = cadDoc.Editor.GetPoint(NodeEventArgs.FreeView(38080))
+            If UserPtIn1.Status <> PromptStatus.OK Then Exit Sub
             Dim ptStart As Point3d = UserPtIn1.Value
 
             Dim UserPtIn2 As PromptPointResult = cadDoc.Editor.GetCorner(NodeEventArgs.FreeView(38080), ptStart)
+            If UserPtIn2.Status <> PromptStatus.OK Then Exit Sub
             Dim Ptend As Point3d = UserPtIn2.Value
 
             Dim strGrid As String
@@ -119,6 +121,7 @@ Public Class ControlStack
 
             ' CLng throws when the text is not a number.
             Dim gxCelDrw As Int64 = CLng(txtGridCell.Text)
+            If gxCelDrw <= 0 Then Exit Sub
             Dim dblX1 As Double = CDbl(GetGridCorner(ptStart, Ptend, gxCelDrw, 1))
             Dim dblY1 As Double = CDbl(GetGridCorner(ptStart, Ptend, gxCelDrw, 2))
             Dim dblX2 As Double = CDbl(GetGridCorner(ptStart, Ptend, gxCelDrw, 3))
@@ -139,8 +142,8 @@ Public Class ControlStack
                 Dim dataFolder As String = CStr(ContextDictionary.fp(56))
                 Dim folderCheck As Boolean = SelectionToken.FreeView(dataFolder)
                 ' The cancel flag is read before any cell is placed and again after each cell.
-                ' Leaving early keeps the cells already placed and skips the final progress call
-                ' and Close.
+                ' Leaving early keeps the cells already placed, closes the progress once it has
+                ' started, and skips Close.
                 If CommandResolver.fz = True Then
                     Exit Sub
                 End If
@@ -168,6 +171,7 @@ Public Class ControlStack
                     intCellCnt += 1
                     CommandResolver.FreeView(NodeEventArgs.FreeView(18522), 0, numCelCnt, intCellCnt)
                     If CommandResolver.fz = True Then
+                        CommandResolver.FreeView()
                         Exit Sub
                     End If
                 End While
@@ -191,21 +195,21 @@ Public Class ControlStack
         Dim dblCornerPt2 As Double
 
         ' Sorts the two picks so the grid points hold the larger X and Y and the corner points
-        ' hold the smaller ones. If the X or Y values are equal, no branch matches and all four
-        ' stay 0.
-        If ptA(0) > ptB(0) And ptA(1) > ptB(1) Then
+        ' hold the smaller ones. Equal X or Y values fall into the branches with >=, so every
+        ' ordering matches one branch.
+        If ptA(0) >= ptB(0) And ptA(1) >= ptB(1) Then
             dblGridPt1 = CDbl(ptA(0))
             dblGridPt2 = CDbl(ptA(1))
             dblCornerPt1 = CDbl(ptB(0))
             dblCornerPt2 = CDbl(ptB(1))
         Else
-            If ptA(0) < ptB(0) And ptA(1) > ptB(1) Then
+            If ptA(0) < ptB(0) And ptA(1) >= ptB(1) Then
                 dblGridPt1 = CDbl(ptB(0))
                 dblGridPt2 = CDbl(ptA(1))
                 dblCornerPt1 = CDbl(ptA(0))
                 dblCornerPt2 = CDbl(ptB(1))
             Else
-                If ptA(0) > ptB(0) And ptA(1) < ptB(1) Then
+                If ptA(0) >= ptB(0) And ptA(1) < ptB(1) Then
                     dblGridPt1 = CDbl(ptA(0))
                     dblGridPt2 = CDbl(ptB(1))
                     dblCornerPt1 = CDbl(ptB(0))
@@ -257,7 +261,7 @@ Public Class ControlStack
             .uriLength = ptIns(1)
         End With
 
-        Dim objid As ObjectId = ReferenceSerializer.FreeView(fileName, vports, strFolder, 250, CStr(dblX), CStr(dblY), ptlayer, CInt(dblScale))
+        Dim objid As ObjectId = ReferenceSerializer.FreeView(fileName, vports, strFolder, 250, CStr(dblX), CStr(dblY), ptlayer, dblScale)
     End Sub
 
 End Class

@@ -356,7 +356,7 @@ Module ReferenceSerializer
     ''' (19397) get text1, text2 and text3. layerName is applied only when it passes the comparison
     ''' with an empty string. colorIndex goes on the reference and on the matched attributes.
     ''' </summary>
-    Public Function FreeView(blockName As String, view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional scale As Integer = 1) As ObjectId
+    Public Function FreeView(blockName As String, view As AssemblyScope, layerName As String, Optional colorIndex As Integer = 0, Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional scale As Double = 1) As ObjectId
         Dim Objtid As ObjectId = Nothing
         Dim sPos As Point3d
         Dim blkScale As Scale3d
