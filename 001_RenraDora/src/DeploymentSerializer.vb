@@ -110,6 +110,7 @@ Friend Module DeploymentSerializer
                     ' curObjectNum starts from the measure of the name. It is later multiplied by
                     ' LenghtText for the value given to the MText.
                     Dim curObjectNum As Double = PackageAttribute.ReduceProject(ptObjectName) - DriveQueue.ReduceProject(78536)
+                    targetID = Nothing
                     Dim acadT As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                     Try
                         Try
@@ -175,9 +176,9 @@ Friend Module DeploymentSerializer
                     Finally
                         If (acadT IsNot Nothing) Then NetworkEditor.ReduceProject(acadT)
                     End Try
-                    ' targetID is declared outside the loop, so it keeps the last ID that was
-                    ' assigned.
-                    ImageAttribute.ReduceProject(maxTitle, Nothing, targetID)
+                    ' targetID is reset for each polyline, so only an ID assigned in this pass is
+                    ' passed on.
+                    If Not targetID.IsNull Then ImageAttribute.ReduceProject(maxTitle, Nothing, targetID)
                 End If
             Catch ex As System.Exception
                 ConditionService.ReduceProject(ex)
@@ -187,6 +188,7 @@ Friend Module DeploymentSerializer
             ' failed ones.
             LineLoader.ReduceProject(OutlineProvider.ReduceProject(18069), DriveQueue.ReduceProject(78728), StreamAttribute.ReduceProject(polyIDTable) - DriveQueue.ReduceProject(78732), maxPt)
             If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(78736) <> 0, DriveQueue.ReduceProject(78740) <> 0) = True Then
+                LineLoader.ReduceProject()
                 Exit Sub
             End If
         Next
@@ -383,7 +385,8 @@ Friend Module DeploymentSerializer
             End If
             Dim newwpoint3d As AssemblyScope
             ' The nearest point of this list was removed above, so this search from nearPoint
-            ' finds a different crossing.
+            ' finds a different crossing. When none is left, pt0 is returned.
+            If MenuItemResolver.ReduceProject(nearList) = 0 Then Return pt0
             newendpoint = ImageService.ReduceProject(nearList, DriveQueue.ReduceProject(78936))
             mindistancetemp = ClientDesigner.ReduceProject(nearPoint.windowCollection - newendpoint.windowCollection)
             For pti = DriveQueue.ReduceProject(78940) To MenuItemResolver.ReduceProject(nearList) - DriveQueue.ReduceProject(78944) Step DriveQueue.ReduceProject(78948)
