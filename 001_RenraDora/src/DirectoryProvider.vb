@@ -139,15 +139,15 @@ Public Class DirectoryProvider
     End Sub
 
     ''' <summary>
-    ''' Replaces all three records. The number of settings written follows the length of the
-    ''' settings record already in the drawing, not the dictionary's count.
+    ''' Replaces all three records. The number of settings written follows the dictionary's count,
+    ''' so every setting is written back.
     ''' </summary>
     Public Sub WriteProvider()
         Dim xBuf As ResultBuffer = LineOptions.ReduceProject(OutlineProvider.ReduceProject(14779), OutlineProvider.ReduceProject(14800))
         Dim xBuf_out As ResultBuffer = DomainInvoker.ReduceProject()
         Dim i As Integer
         Dim value As TypedValue
-        For i = DriveQueue.ReduceProject(70472) To ProcessScope.ReduceProject(xBuf).Length - DriveQueue.ReduceProject(70476) Step DriveQueue.ReduceProject(70484)
+        For i = DriveQueue.ReduceProject(70472) To SolutionStream.ReduceProject(lockInitialized) - DriveQueue.ReduceProject(70476) Step DriveQueue.ReduceProject(70484)
             ReferenceStack.ReduceProject(value, DriveQueue.ReduceProject(70480), NetworkSite.ReduceProject(lockInitialized, DatabaseInfo.ReduceProject(lockInitialized.ElementAt(i))))
             StreamScope.ReduceProject(xBuf_out, value)
         Next
@@ -202,15 +202,15 @@ Public Class DirectoryProvider
             Dim _entity_notes As Entity = CType(LineInfo.ReduceProject(acadTrans, entityId, CType(DriveQueue.ReduceProject(70520), OpenMode)), Entity)
             Dim _val As ResultBuffer = DomainInvoker.ReduceProject()
             Dim value As TypedValue
-            ' A value that fails to convert ends the loop silently, but the buffer built so far is
-            ' still written and the transaction committed.
+            ' A value that fails to convert raises the error, so nothing is written and the
+            ' transaction is not committed.
             Try
                 For i = DriveQueue.ReduceProject(70524) To PcitureLoader.ReduceProject(_lst_key) - DriveQueue.ReduceProject(70528) Step DriveQueue.ReduceProject(70532)
                     ReferenceStack.ReduceProject(value, AssemblyInvoker.ReduceProject(_lst_key, i), ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(values, i)))
                     StreamScope.ReduceProject(_val, value)
                 Next
             Catch _e As Exception
-
+                Throw
             End Try
             CommandQueue.ReduceProject(_entity_notes, _val)
             RegistryAttribute.ReduceProject(acadTrans)
