@@ -151,9 +151,9 @@ Module DomainSerializer
             xobj = DirectCast(LineInfo.ReduceProject(Tran, o, CType(DriveQueue.ReduceProject(95488), OpenMode)), Entity)
             nob = DomainInvoker.ReduceProject()
             Try
-                ' Any exception in this loop ends it silently. Entries added before the exception
-                ' are still attached to the entity, so a y shorter than x writes a truncated list
-                ' instead of failing.
+                ' Any exception in this loop is passed on. Nothing is attached to the entity and
+                ' the transaction is not committed, so a y shorter than x fails instead of writing
+                ' a truncated list.
                 For i As Integer = DriveQueue.ReduceProject(95492) To PcitureLoader.ReduceProject(x) - DriveQueue.ReduceProject(95496) Step DriveQueue.ReduceProject(95564)
                     ' Nothing, and values that the two comparisons below treat as blank, get a
                     ' default chosen by the type code x(i).
@@ -197,6 +197,7 @@ Module DomainSerializer
                     StreamScope.ReduceProject(nob, values)
                 Next
             Catch ex As System.Exception
+                Throw
             End Try
             CommandQueue.ReduceProject(xobj, nob)
             RegistryAttribute.ReduceProject(Tran)
