@@ -359,6 +359,7 @@ Partial Module EditorHelper
         ElseIf PackageAttribute.ReduceProject(parts(DriveQueue.ReduceProject(100444))) < DriveQueue.ReduceProject(100448) Then
             parts(DriveQueue.ReduceProject(100452)) = ControlOptions.ReduceProject(parts(DriveQueue.ReduceProject(100456)), DriveQueue.ReduceProject(100460), ChrW(DriveQueue.ReduceProject(100464)))
         End If
+        If parts.Length = 1 Then Return text
         If PackageAttribute.ReduceProject(parts(DriveQueue.ReduceProject(100468))) > DriveQueue.ReduceProject(100472) Then
             parts(DriveQueue.ReduceProject(100476)) = NetworkManager.ReduceProject(parts(DriveQueue.ReduceProject(100480)), DriveQueue.ReduceProject(100484), DriveQueue.ReduceProject(100488))
         ElseIf PackageAttribute.ReduceProject(parts(DriveQueue.ReduceProject(100492))) < DriveQueue.ReduceProject(100496) Then
@@ -804,8 +805,8 @@ Partial Module EditorHelper
             End If
             ' Each level's text goes in front of what was gathered below it, so the result
             ' reads from the outermost ancestor inward. For example, a child value A and a
-            ' parent value B give BA.
-            address = TreeNodeList.ReduceProject(DatabaseEditor.ReduceProject(XmlFileEditor.ReduceProject(ImageInvoker.ReduceProject(node), OutlineProvider.ReduceProject(26285))), address)
+            ' parent value B give BA, each part ending in the separator.
+            address = TreeNodeList.ReduceProject(value, address)
             ' Recursion stops when the address reaches the required number of separators, or
             ' when it reaches the root.
             If NodeDesigner.ReduceProject(ReduceProject(address, ChrW(DriveQueue.ReduceProject(101588)))) >= DriveQueue.aaa(101592) Then Exit Sub
@@ -1061,7 +1062,7 @@ Partial Module EditorHelper
                     ' minNumber and maxNumber are each assigned only while they still hold
                     ' their starting value. Later points do not change them.
                     If minNumber = DriveQueue.ReduceProject(102004) And If(FormInvoker.abh(numberText) = DriveQueue.aaa(102008), 1, 0) = DriveQueue.ReduceProject(102016) Then minNumber = TemplateSerializer.ReduceProject(numberText)
-                    If maxNumber = DriveQueue.ReduceProject(102020) And FormInvoker.abh(numberText) = DriveQueue.aaa(102024) Then maxNumber = FormInvoker.ReduceProject(numberText)
+                    If maxNumber = DriveQueue.ReduceProject(102020) And FormInvoker.abh(numberText) = DriveQueue.aaa(102024) Then maxNumber = TemplateSerializer.ReduceProject(numberText)
                     ' With storeCoordinates set, the point's own coordinates replace any lastX
                     ' and lastY passed in from an inner pair.
                     If storeCoordinates Then
