@@ -650,6 +650,7 @@ Module EmulatorProvider
                 ' Results already built are discarded on cancel.
                 LineLoader.ReduceProject(AssemblySet.ReduceProject(OutlineProvider.ReduceProject(20829), DatabaseOptions.ReduceProject(layoutId1 + DriveQueue.ReduceProject(90348)), OutlineProvider.ReduceProject(17005), FormTable.ReduceProject(StreamAttribute.ReduceProject(fileSet1))), DriveQueue.ReduceProject(90352), CLng(StreamAttribute.ReduceProject(fileSet1)), layoutId1)
                 If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(90356) <> 0, DriveQueue.ReduceProject(90360) <> 0) Then
+                    LineLoader.ReduceProject()
                     Return Nothing
                 End If
             End If
@@ -670,7 +671,7 @@ Module EmulatorProvider
                 End If
 
                 If StoreStream.ReduceProject(ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(import, DriveQueue.ReduceProject(90380))), OutlineProvider.ReduceProject(5295)) Then
-                    layoutGraphic = BitmapLoader.ReduceProject(fileSet1, CInt(count))
+                    layoutGraphic = BitmapLoader.ReduceProject(fileSet1, CInt(layoutId1))
                 Else
                     layoutGraphic = WindowEditor.ReduceProject()
                 End If
