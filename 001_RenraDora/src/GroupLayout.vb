@@ -11,6 +11,7 @@ Module GroupLayout
         Dim bbx As Long
         Dim ttx As Long
         For uix As Long = ude To StreamAttribute.ReduceProject(o) - DriveQueue.ReduceProject(150040) Step DriveQueue.ReduceProject(150084)
+            s = BitmapLoader.ReduceProject(o, CInt(uix))
             ' DATA, Addd, abc and i are created fresh for each object, so entries from one
             ' object never carry over to the next.
             Dim DATA As List(Of Object) = MemoryAttribute.ReduceProject()
