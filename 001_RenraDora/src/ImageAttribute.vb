@@ -14,8 +14,8 @@ Public Module ImageAttribute
     ''' <param name="o">工程名称</param>
     ''' <returns></returns>
     Public Function ReduceProject(ByVal o As String) As Boolean
-        ' False only when the check below fails. Both other paths return True, so True does not
-        ' tell a new group from one that already existed.
+        ' False when the check below fails or the name cannot be added. Both other paths return
+        ' True, so True does not tell a new group from one that already existed.
         Dim result As Boolean = False
         Dim doc As Document = autocad.DocumentManager.MdiActiveDocument
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
@@ -42,9 +42,9 @@ Public Module ImageAttribute
                 Try
                     groupId = groupdict.SetAt(o, group)
                     trAction.AddNewlyCreatedDBObject(group, True)
+                    result = True
                 Catch ex As Exception
                 End Try
-                result = True
             End If
 
             groupdict.Dispose()
@@ -60,7 +60,7 @@ Public Module ImageAttribute
     ''' </summary>
     ''' <param name="o">实体集合</param>
     Public Sub ReduceProject(ByVal o As List(Of ObjectId))
-        If o.Count > 0 Then
+        If o IsNot Nothing AndAlso o.Count > 0 Then
             Dim result As Boolean = False
             Dim ids As New List(Of ObjectId)
             If o IsNot Nothing Then
@@ -131,7 +131,7 @@ Public Module ImageAttribute
 
                 Dim group As Group = CType(trAction.GetObject(item.Value, OpenMode.ForWrite), Group)
                 If group.IsAnonymous Then
-                    For Each id As ObjectId In o
+                    For Each id As ObjectId In ids
 
                         Dim ent As Entity = CType(trAction.GetObject(id, OpenMode.ForRead), Entity)
 
@@ -197,6 +197,7 @@ Public Module ImageAttribute
                     groupId = groupdict.SetAt(o, group)
                     trAction.AddNewlyCreatedDBObject(group, True)
                 Catch ex As Exception
+                    Throw
                 End Try
                 group.Dispose()
                 group = Nothing
@@ -313,6 +314,7 @@ Public Module ImageAttribute
             End Using
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
