@@ -118,8 +118,10 @@ Module Line
         e2 /= normE
         e3 /= normE
         ' No absolute value is taken, so the sign follows the normals. When the segments are
-        ' drawn in opposite directions, their normals point opposite ways and d3 - e3 is not
-        ' the gap.
+        ' drawn in opposite directions, e3 is negated so that both equations share one normal.
+        If d1 * e1 + d2 * e2 < 0 Then
+            e3 = -e3
+        End If
         Return d3 - e3
     End Function
 
@@ -337,12 +339,13 @@ Module Line
             Exit Sub
         End If
 
-        Dim inputForm As New Form()
-        ' ApplyFormPoints runs only for one dialog result, with commit taken from a fixed
-        ' value.
-        If CInt(AspectProvider.ReduceProject(inputForm)) = DriveQueue.ReduceProject(117380) Then
-            ApplyFormPoints(inputForm, DriveQueue.ReduceProject(117384) <> 0)
-        End If
+        Using inputForm As New Form()
+            ' ApplyFormPoints runs only for one dialog result, with commit taken from a fixed
+            ' value.
+            If CInt(AspectProvider.ReduceProject(inputForm)) = DriveQueue.ReduceProject(117380) Then
+                ApplyFormPoints(inputForm, DriveQueue.ReduceProject(117384) <> 0)
+            End If
+        End Using
     End Sub
 
     ''' <summary>
@@ -626,12 +629,12 @@ Module Line
                 ' Two attribute tags are looked for; each gets one component of the block
                 ' position, picked by the index passed to DriveResolver.
                 If DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attribute), OutlineProvider.ReduceProject(14110), DriveQueue.ReduceProject(117864) <> 0) = DriveQueue.ReduceProject(117868) Then
-                    position = BookmarkManager.ReduceProject(block)
+                    position = newPosition
                     coordinate = DriveResolver.ReduceProject(position, DriveQueue.ReduceProject(117872))
                     TemplateContext.ReduceProject(attribute, BitmapProvider.ReduceProject(coordinate))
                 End If
                 If DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attribute), OutlineProvider.ReduceProject(14113), DriveQueue.ReduceProject(117876) <> 0) = DriveQueue.ReduceProject(117880) Then
-                    position = BookmarkManager.ReduceProject(block)
+                    position = newPosition
                     coordinate = DriveResolver.ReduceProject(position, DriveQueue.ReduceProject(117884))
                     TemplateContext.ReduceProject(attribute, BitmapProvider.ReduceProject(coordinate))
                 End If
@@ -742,13 +745,15 @@ Module Line
         offsetBase = CDec(p2.windowCollection + (p1.lockInitialized - p2.lockInitialized) * ActivityAttribute.ReduceProject(sinEnd) / ActivityAttribute.ReduceProject(cosEnd) - p1.windowCollection)
         offsetFactor = DomainStack.ReduceProject(FormDesigner.ReduceProject(ConditionScope.ReduceProject(cosStart, sinEnd), cosEnd), sinStart)
         stopSearch = (DriveQueue.ReduceProject(118028) And &HFF) <> 0
+        Dim baseOffset As Decimal = offsetBase
+        Dim baseFactor As Decimal = offsetFactor
         ' The loop ends when stopSearch is set or when the probe point along angleCut fails
         ' the outline test. Otherwise angleCut is shifted and factor is recomputed on the next
         ' pass.
         Do
             factor = FormDesigner.ReduceProject(cosEnd, DomainStack.ReduceProject(ConditionScope.ReduceProject(cosEnd, sinCut), ConditionScope.ReduceProject(cosCut, sinEnd)))
-            offsetBase = ConditionScope.ReduceProject(offsetBase, factor)
-            offsetFactor = ConditionScope.ReduceProject(offsetFactor, factor)
+            offsetBase = ConditionScope.ReduceProject(baseOffset, factor)
+            offsetFactor = ConditionScope.ReduceProject(baseFactor, factor)
             If stopSearch Then
                 Exit Do
             End If
