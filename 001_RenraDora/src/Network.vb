@@ -90,6 +90,14 @@ Partial Public Class Network
                 Exit Sub
             End If
 
+            Try
+                Dim intZoneCheck As Integer = CInt(txtGridZone42.Text)
+            Catch exZone As System.Exception
+                txtGridZone42.Focus()
+                MessageBox.Show(GetLocalizeReference("MSGGRIDERR"), GetLocalizeReference("MSGTITLE"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
+
             strBlock = CStr(GridFiles(0))
 
             Dim blnImported As Boolean = ImportBlock(strBlock, False)
@@ -101,9 +109,11 @@ Partial Public Class Network
             Dim ptSetStartRs As PromptPointResult
 
             resP = curDoc.Editor.GetPoint("Module File name Bottom left")
+            If resP.Status <> PromptStatus.OK Then Exit Sub
             ptFirst = resP.Value
 
             ptSetStartRs = curDoc.Editor.GetCorner("Module File name Bottom left", ptFirst)
+            If ptSetStartRs.Status <> PromptStatus.OK Then Exit Sub
             ptSecond = ptSetStartRs.Value
 
             ' Selector 1 to 4 picks which bound is returned. Here they are taken as max X, max Y,
@@ -169,9 +179,10 @@ Partial Public Class Network
 
                     ShowProgress("Layer Plate", 0, lngTotal, lngDone)
 
-                    ' Cancelling leaves without CloseProgress or Me.Close. The Finally block still
-                    ' disposes ed.
+                    ' Cancelling closes the progress and leaves without Me.Close. The Finally block
+                    ' still disposes ed.
                     If ProgressCancel = True Then
+                        CloseProgress()
                         Exit Sub
                     End If
                 End While
@@ -198,8 +209,8 @@ Partial Public Class Network
         Dim intZone As Integer
         Dim TemArray(6) As Double
 
-        ' The zone is parsed again for every block. Non-numeric text throws here before anything
-        ' is inserted.
+        ' The zone is parsed again for every block. It was checked as a whole number before the
+        ' run started.
         intZone = CInt(txtGridZone42.Text)
 
         TemArray(1) = fn.SetImageScale(dblY, dblX, intZone)
