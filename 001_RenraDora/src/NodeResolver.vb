@@ -108,6 +108,7 @@ Partial Public Class NodeResolver
             Catch ex As System.Exception
                 RegistryContext.ReduceProject(CheckBox1, DriveQueue.ReduceProject(148864))
             End Try
+            Store.Close()
         Catch ex As System.Exception
             Dim resultErr As DialogResult = PathAttribute.ReduceProject(PluginHelper.ReduceProject(ex))
         End Try
@@ -414,8 +415,9 @@ Partial Public Class NodeResolver
                     ContextDictionary.acm()
 
                     ' myColumn ends as the data of the first id that passes IsColumnValid. If none
-                    ' passes, it keeps the last id's data. If EntityIds is empty, it still holds
-                    ' the previous entry's data, because it is declared outside both loops.
+                    ' passes, it keeps the last id's data. If EntityIds is empty, the export stops
+                    ' with a message.
+                    myColumn = Nothing
                     For Each idFile As ObjectId In ff2.EntityIds
                         myColumn = ProcessStack.lockInitialized.acp(idFile)
 
@@ -423,6 +425,10 @@ Partial Public Class NodeResolver
                             Exit For
                         End If
                     Next
+                    If myColumn Is Nothing Then
+                        Dim resultCol As DialogResult = PathAttribute.ReduceProject(OutlineProvider.ReduceProject(56401))
+                        Exit Sub
+                    End If
 
                     Dim fileElement As XElement = MethodAttribute.ReduceProject(fAvotQueue)
                     Dim ShortName As String = ProcessStack.ReduceProject(ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(myColumn, DriveQueue.ReduceProject(149648))))
@@ -743,6 +749,7 @@ Partial Public Class NodeResolver
                 Dim Store As X509Store = ConfigAttribute.ReduceProject(DriveQueue.ReduceProject(149896), DriveQueue.ReduceProject(149900))
                 MenuItemEditor.ReduceProject(Store, DriveQueue.ReduceProject(149904))
                 Me.certificates = TemplateCollection.ReduceProject(Store)
+                Store.Close()
 
                 SolutionService.ReduceProject(Button2, jjj)
             End If
@@ -782,7 +789,7 @@ Partial Public Class NodeResolver
         End If
     End Sub
     Private Sub dataGridView1_CellMouseClick(ByVal o As Object, ByVal x As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dataGridView1.CellMouseClick
-        If MenuItemManager.ReduceProject(x) = DriveQueue.ReduceProject(149920) And If(BookmarkFactory.ReduceProject(x) < DriveQueue.ReduceProject(149924), 1, 0) = DriveQueue.ReduceProject(149928) Then
+        If MenuItemManager.ReduceProject(x) = DriveQueue.ReduceProject(149920) And If(BookmarkFactory.ReduceProject(x) < DriveQueue.ReduceProject(149924), 1, 0) = DriveQueue.ReduceProject(149928) AndAlso MenuItemDesigner.ReduceProject(x) >= 0 Then
             SymbolSerializer.ReduceProject(dataGridView1, BookmarkHelper.ReduceProject(MenuSerializer.ReduceProject(NodeProvider.ReduceProject(StoreProvider.ReduceProject(dataGridView1), BookmarkFactory.ReduceProject(x))), MenuItemDesigner.ReduceProject(x)))
             FileService.ReduceProject(contextMenuStripFiles, PluginStream.ReduceProject(), DriveQueue.ReduceProject(149932))
         End If
