@@ -165,8 +165,8 @@ Module OptionsSerializer
                     Dim tmpspl As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), id, fz, labz)
                     Dim mscl2 As AssemblyScope
                     If TypeOf en Is Polyline Then
-                        ' A polyline rebuilds mscl from its own points. A circle instead appends
-                        ' one entry, built from three of its values, to mscl.
+                        ' A polyline rebuilds mscl from its own points. A circle instead makes
+                        ' mscl one entry, built from three of its values.
                         mscl = TemplateScope.ReduceProject(id, "", DriveQueue.ReduceProject(72880) <> 0, noip)
                     Else
                         Dim enc As Circle = en
@@ -175,6 +175,7 @@ Module OptionsSerializer
                         ' pairing.
                         TemplateHelper.ReduceProject(enc)
                         mscl2 = New AssemblyScope With {.lockInitialized = QueueSet.ReduceProject(DiskProvider.ReduceProject(enc)), .windowCollection = MethodDictionary.ReduceProject(DiskProvider.ReduceProject(enc)), .urlInstance = PcitureToken.ReduceProject(DiskProvider.ReduceProject(enc))}
+                        mscl = SelectionDictionary.ReduceProject()
                         DatabaseManager.ReduceProject(mscl, mscl2)
                         Dim spjn As Double() = New Double(DriveQueue.ReduceProject(72884) - 1) {}
                         ' Each of the three values is scaled separately with the same noip before
@@ -350,6 +351,7 @@ Module OptionsSerializer
                         TemplateHelper.ReduceProject(enc)
 
                         mscl2 = New AssemblyScope With {.lockInitialized = QueueSet.ReduceProject(DiskProvider.ReduceProject(enc)), .windowCollection = MethodDictionary.ReduceProject(DiskProvider.ReduceProject(enc)), .urlInstance = PcitureToken.ReduceProject(DiskProvider.ReduceProject(enc))}
+                        mscl = SelectionDictionary.ReduceProject()
                         DatabaseManager.ReduceProject(mscl, mscl2)
                         Dim spjn As Double() = New Double(DriveQueue.ReduceProject(73056) - 1) {}
                         spjn(DriveQueue.ReduceProject(73060)) = DirectoryFactory.ReduceProject(mscl2.lockInitialized, noip)
