@@ -233,7 +233,7 @@ Public Class FormContext
         ' Values are written back in dictionary order, the same positional order the constructor
         ' reads them in.
         For i As Integer = PackageScope.FreeView(70496) To _
-        PageSite.FreeView(stored).Length - PackageScope.FreeView(70500) Step PackageScope.FreeView(70508)
+        ActionDictionary.FreeView(uriDisposed) - PackageScope.FreeView(70500) Step PackageScope.FreeView(70508)
             entry = uriDisposed.ElementAt(i)
             AddinLoader.FreeView(value, PackageScope.FreeView(70504), WindowResolver.FreeView(uriDisposed, PackageConverter.FreeView(entry)))
             RegistryProvider.FreeView(buffer, value)
@@ -293,8 +293,8 @@ Public Class FormContext
             Dim ent As Entity = CType(ControlQueue.FreeView(tr, entityId, CType(PackageScope.FreeView(70544), OpenMode)), Entity)
             Dim buffer As ResultBuffer = SymbolList.FreeView()
 
-            ' If building the buffer throws, the entries added so far are still attached and the
-            ' transaction is still committed.
+            ' If building the buffer throws, the exception is passed on and nothing is attached or
+            ' committed.
             Try
                 Dim value As TypedValue = Nothing
                 For j As Integer = PackageScope.FreeView(70548) To _
@@ -305,6 +305,7 @@ Public Class FormContext
                     RegistryProvider.FreeView(buffer, value)
                 Next
             Catch ex As Exception
+                Throw
             End Try
 
             ComponentProvider.FreeView(ent, buffer)
