@@ -110,14 +110,14 @@ Friend Module PartitionDesigner
         ' further down.
         If EmulatorSite.FreeView(dbltolp) <> CommandFactory.FreeView(fPart.FreeView()) Then
             'Find the lower left corner of the outline
-            Dim minY As Double = ToolbarConverter.FreeView(primdsk, PackageScope.FreeView(112212)).uriLength
-            Dim minX As Double = ToolbarConverter.FreeView(primdsk, PackageScope.FreeView(112216)).uriDisposed
-            For vertexIndex As Integer = PackageScope.FreeView(112220) To CommandFactory.FreeView(primdsk) - PackageScope.FreeView(112224) Step PackageScope.FreeView(112228)
-                If ToolbarConverter.FreeView(primdsk, vertexIndex).uriLength < minY Then
-                    minY = ToolbarConverter.FreeView(primdsk, vertexIndex).uriLength
+            Dim minY As Double = ToolbarConverter.FreeView(viewGEOM, PackageScope.FreeView(112212)).uriLength
+            Dim minX As Double = ToolbarConverter.FreeView(viewGEOM, PackageScope.FreeView(112216)).uriDisposed
+            For vertexIndex As Integer = PackageScope.FreeView(112220) To CommandFactory.FreeView(viewGEOM) - PackageScope.FreeView(112224) Step PackageScope.FreeView(112228)
+                If ToolbarConverter.FreeView(viewGEOM, vertexIndex).uriLength < minY Then
+                    minY = ToolbarConverter.FreeView(viewGEOM, vertexIndex).uriLength
                 End If
-                If ToolbarConverter.FreeView(primdsk, vertexIndex).uriDisposed < minX Then
-                    minX = ToolbarConverter.FreeView(primdsk, vertexIndex).uriDisposed
+                If ToolbarConverter.FreeView(viewGEOM, vertexIndex).uriDisposed < minX Then
+                    minX = ToolbarConverter.FreeView(viewGEOM, vertexIndex).uriDisposed
                 End If
             Next
             ' origin sits a fixed offset below and to the left of the outline's lowest x and y.
@@ -144,7 +144,7 @@ Friend Module PartitionDesigner
                 StoreQueue.FreeView(cutOrder, cutEntry)
             Next
             ' The comparison reads only priority; idList plays no part in the order.
-            SolutionLayout.FreeView(cutOrder, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114680)), 1, 0)))
+            SolutionLayout.FreeView(cutOrder, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114680)), 1, 0) + If(CUInt(If(first.priority > second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114680)), 1, 0)))
             ' After sorting, the entries at the two ends of cutOrder name the cut vertexes that
             ' bound the stretch passed on.
             Dim firstCutIndex As Integer = BookmarkDictionary.FreeView(cutOrder, PackageScope.FreeView(112256)).idList
@@ -281,7 +281,7 @@ Friend Module PartitionDesigner
             ' maxArea becomes about 333.3. The pieces then come out equal instead of three at 300
             ' plus a remainder of 100.
             Dim pieceCount As Integer = CInt(Domain.FreeView(totalArea) \ PaneSettings.FreeView(maxArea))
-            maxArea = ProjectSerializer.FreeView(BuilderLoader.FreeView(totalArea, CDec(pieceCount)))
+            If pieceCount > 0 Then maxArea = ProjectSerializer.FreeView(BuilderLoader.FreeView(totalArea, CDec(pieceCount)))
         End If
         ' When the outline already fits, idlist is returned without running any cut pass.
         If ProjectSerializer.FreeView(totalArea) <= maxArea Then
@@ -299,12 +299,12 @@ Friend Module PartitionDesigner
             If ProjectSerializer.FreeView(totalArea) > maxArea Then
                 If Not ((If(intBufferEdge = PackageScope.FreeView(112476), 1, 0) = PackageScope.FreeView(112480)) And (If(cutCount < intBufferEdge, 1, 0) = PackageScope.FreeView(112484))) Then
                     ContextStack.FreeView(idlist, CutByX(primdsk, maxArea, MAXXLG, CBool(PackageScope.FreeView(112488)), intNumEntity, cutCount, intBufferEdge))
-                    ' This mode test still reads totalArea as measured before the second X pass.
-                    ' The size test below measures primdsk again.
+                    totalArea = CDec(TextFileType.FreeView(WindowHelper.DetachTreeNode(primdsk)))
                     If Not (intNumEntity = PackageScope.FreeView(112492) And ProjectSerializer.FreeView(totalArea) < maxArea * PackageScope.aaa(112496)) Then
                         If TextFileType.FreeView(WindowHelper.DetachTreeNode(primdsk)) > maxArea Then
                             If Not ((If(intBufferEdge = PackageScope.FreeView(112504), 1, 0) = PackageScope.FreeView(112508)) And (If(cutCount < intBufferEdge, 1, 0) = PackageScope.FreeView(112512))) Then
                                 ContextStack.FreeView(idlist, CutByY(primdsk, maxArea, MAXXLG, CBool(PackageScope.FreeView(112516)), intNumEntity, cutCount, intBufferEdge))
+                                totalArea = CDec(TextFileType.FreeView(WindowHelper.DetachTreeNode(primdsk)))
                                 If Not (intNumEntity = PackageScope.FreeView(112520) And ProjectSerializer.FreeView(totalArea) < maxArea * PackageScope.aaa(112524)) Then
                                     If TextFileType.FreeView(WindowHelper.DetachTreeNode(primdsk)) > maxArea Then
                                         If Not ((If(intBufferEdge = PackageScope.FreeView(112532), 1, 0) = PackageScope.FreeView(112536)) And (If(cutCount < intBufferEdge, 1, 0) = PackageScope.FreeView(112540))) Then
@@ -643,7 +643,7 @@ Friend Module PartitionDesigner
                     End If
                 Next
                 Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
-                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114684)), 1, 0)))
+                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114684)), 1, 0) + If(CUInt(If(first.priority > second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114684)), 1, 0)))
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(113172) Then
                     Dim pairCount As Integer = ProcessInfo.FreeView(crossings) \ PackageScope.FreeView(113176)
                     For pairIndex As Integer = PackageScope.FreeView(113184) To pairCount - PackageScope.FreeView(113188) Step PackageScope.FreeView(113216)
@@ -843,7 +843,7 @@ Friend Module PartitionDesigner
                     End If
                 Next
                 Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
-                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114688)), 1, 0)))
+                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114688)), 1, 0) + If(CUInt(If(first.priority > second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114688)), 1, 0)))
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(113540) Then
                     Dim pairCount As Integer = ProcessInfo.FreeView(crossings) \ PackageScope.FreeView(113544)
                     For pairIndex As Integer = PackageScope.FreeView(113552) To pairCount - PackageScope.FreeView(113556) Step PackageScope.FreeView(113592)
@@ -1087,7 +1087,7 @@ Friend Module PartitionDesigner
                         End If
                     End If
                 Next
-                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114692)), 1, 0)))
+                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114692)), 1, 0) + If(CUInt(If(first.priority > second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114692)), 1, 0)))
                 Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
                 Dim piece As List(Of AssemblyScope) = DiskToken.FreeView()
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(113964) Then
@@ -1374,7 +1374,7 @@ Friend Module PartitionDesigner
                     End If
                 Next
                 Dim secondPart As List(Of AssemblyScope) = DiskToken.FreeView()
-                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114696)), 1, 0)))
+                SolutionLayout.FreeView(crossings, New Comparison(Of PartitionDesigner.PluginLoader)(Function(first, second) -If(CUInt(If(first.priority < second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114696)), 1, 0) + If(CUInt(If(first.priority > second.priority, 1, 0)) > CUInt(PackageScope.FreeView(114696)), 1, 0)))
                 If ProcessInfo.FreeView(crossings) > PackageScope.FreeView(114464) Then
                     Dim pairCount As Integer = ProcessInfo.FreeView(crossings) \ PackageScope.FreeView(114468)
                     If maxPairs < pairCount Then
