@@ -357,6 +357,7 @@ Module PcitureCollection
                 If DeviceLoader.ReduceProject(AssemblyHelper.ReduceProject(blockDef), blockName, DriveQueue.ReduceProject(93492) <> 0) = DriveQueue.ReduceProject(93496) Then
                     Exit For
                 End If
+                blockDef = Nothing
             Next
             ProcessSerializer.ReduceProject(insertPoint, position.lockInitialized, position.windowCollection, position.urlInstance)
             blockRef = ClientSerializer.ReduceProject(insertPoint, StubQueue.ReduceProject(blockDef))
@@ -466,6 +467,7 @@ Module PcitureCollection
                 If DeviceLoader.ReduceProject(AssemblyHelper.ReduceProject(blockDef), blockName, DriveQueue.ReduceProject(93576) <> 0) = DriveQueue.ReduceProject(93580) Then
                     Exit For
                 End If
+                blockDef = Nothing
             Next
             ProcessSerializer.ReduceProject(insertPoint, position.lockInitialized, position.windowCollection, position.urlInstance)
             blockRef = ClientSerializer.ReduceProject(insertPoint, StubQueue.ReduceProject(blockDef))
@@ -705,7 +707,9 @@ Module PcitureCollection
                 End If
                 RegistryAttribute.ReduceProject(tr)
             End Using
-            ImageSerializer.ReduceProject(db, savedLayerId)
+            If SolutionSerializer.ReduceProject(savedLayerId, WindowEditor.ReduceProject()) Then
+                ImageSerializer.ReduceProject(db, savedLayerId)
+            End If
         End If
         Return result
     End Function
@@ -745,13 +749,13 @@ Module PcitureCollection
                         If DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18503), DriveQueue.ReduceProject(94012) <> 0) = DriveQueue.ReduceProject(94016) Then
                             item.au = AddinManager.ReduceProject(attRef)
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18506), DriveQueue.ReduceProject(94020) <> 0) = DriveQueue.ReduceProject(94024) Then
-                            If Not useAlternateTag Then
+                            If Not useAlternateTag AndAlso AddinManager.ReduceProject(attRef) <> "" Then
                                 item.aq = MenuScope.ReduceProject(AddinManager.ReduceProject(attRef))
                             End If
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(15213), DriveQueue.ReduceProject(94028) <> 0) = DriveQueue.ReduceProject(94032) Then
                             item.aw = AddinManager.ReduceProject(attRef)
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18950), DriveQueue.ReduceProject(94036) <> 0) = DriveQueue.ReduceProject(94040) Then
-                            If useAlternateTag Then
+                            If useAlternateTag AndAlso AddinManager.ReduceProject(attRef) <> "" Then
                                 item.aq = MenuScope.ReduceProject(AddinManager.ReduceProject(attRef))
                             End If
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18531), DriveQueue.ReduceProject(94044) <> 0) = DriveQueue.ReduceProject(94048) Then
@@ -826,13 +830,13 @@ Module PcitureCollection
                         If DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18503), DriveQueue.ReduceProject(94088) <> 0) = DriveQueue.ReduceProject(94092) Then
                             item.au = AddinManager.ReduceProject(attRef)
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18506), DriveQueue.ReduceProject(94096) <> 0) = DriveQueue.ReduceProject(94100) Then
-                            If Not useAlternateTag Then
+                            If Not useAlternateTag AndAlso AddinManager.ReduceProject(attRef) <> "" Then
                                 item.aq = MenuScope.ReduceProject(AddinManager.ReduceProject(attRef))
                             End If
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(15213), DriveQueue.ReduceProject(94104) <> 0) = DriveQueue.ReduceProject(94108) Then
                             item.aw = AddinManager.ReduceProject(attRef)
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18950), DriveQueue.ReduceProject(94112) <> 0) = DriveQueue.ReduceProject(94116) Then
-                            If useAlternateTag Then
+                            If useAlternateTag AndAlso AddinManager.ReduceProject(attRef) <> "" Then
                                 item.aq = MenuScope.ReduceProject(AddinManager.ReduceProject(attRef))
                             End If
                         ElseIf DeviceLoader.ReduceProject(DatabaseDictionary.ReduceProject(attRef), OutlineProvider.ReduceProject(18531), DriveQueue.ReduceProject(94120) <> 0) = DriveQueue.ReduceProject(94124) Then
