@@ -271,6 +271,7 @@ Friend Module PluginSite
                 ' The group state is reset so the next record starts a fresh outline.
                 hasInside = DriveQueue.ReduceProject(71420) <> 0
                 ClientSite.ReduceProject(group.ReduceProject())
+                insertedIds.Clear()
                 groupCount = DriveQueue.ReduceProject(71424)
                 useAlt = DriveQueue.ReduceProject(71428) <> 0
             End If
