@@ -369,15 +369,15 @@ Module ReferenceSerializer
             Dim acBlkRef As BlockReference
             Dim acBlkTblRec As BlockTableRecord = Nothing
 
-            ' The search does not report a miss. If no name matches, the loop ends with
-            ' acBlkTblRec on the last record it opened, and the reference is built from that
-            ' record. blockName must name an existing definition.
+            ' The search does not report a miss. If no name matches, acBlkTblRec is Nothing
+            ' and the insert fails before a reference is added. blockName must name an existing definition.
             For Each ObtId As ObjectId In acBlkTbl
                 acBlkTblRec = ControlQueue.FreeView(t, ObtId, CType(PackageScope.FreeView(93512), OpenMode))
 
                 If BitmapResolver.FreeView(LineLayout.FreeView(acBlkTblRec), blockName, PackageScope.FreeView(93516) <> 0) = PackageScope.FreeView(93520) Then
                     Exit For
                 End If
+                acBlkTblRec = Nothing
             Next
 
             ' The group readers fill uriDisposed and uriLength from an existing block's position.
@@ -474,6 +474,7 @@ Module ReferenceSerializer
                 If BitmapResolver.FreeView(LineLayout.FreeView(acBlkTblRec), blockName, PackageScope.FreeView(93600) <> 0) = PackageScope.FreeView(93604) Then
                     Exit For
                 End If
+                acBlkTblRec = Nothing
             Next
 
             FunctionDesigner.FreeView(sPos, view.uriDisposed, view.uriLength, view.userDataCache)
@@ -749,7 +750,9 @@ Module ReferenceSerializer
                 DiskInfo.FreeView(t)
             End Using
 
-            DriveInvoker.FreeView(db, RimFunI)
+            If doCreate Then
+                DriveInvoker.FreeView(db, RimFunI)
+            End If
         End If
 
         Return result
@@ -793,13 +796,13 @@ Module ReferenceSerializer
                         If BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18583), PackageScope.FreeView(94036) <> 0) = PackageScope.FreeView(94040) Then
                             LineAO.au = DirectoryDesigner.FreeView(Ar)
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18586), PackageScope.FreeView(94044) <> 0) = PackageScope.FreeView(94048) Then
-                            If Not altNumber Then
+                            If Not altNumber AndAlso DirectoryDesigner.FreeView(Ar) <> "" Then
                                 LineAO.aq = SelectionCollection.FreeView(DirectoryDesigner.FreeView(Ar))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(15293), PackageScope.FreeView(94052) <> 0) = PackageScope.FreeView(94056) Then
                             LineAO.aw = DirectoryDesigner.FreeView(Ar)
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(19030), PackageScope.FreeView(94060) <> 0) = PackageScope.FreeView(94064) Then
-                            If altNumber Then
+                            If altNumber AndAlso DirectoryDesigner.FreeView(Ar) <> "" Then
                                 LineAO.aq = SelectionCollection.FreeView(DirectoryDesigner.FreeView(Ar))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18611), PackageScope.FreeView(94068) <> 0) = PackageScope.FreeView(94072) Then
@@ -880,13 +883,13 @@ Module ReferenceSerializer
                         If BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18583), PackageScope.FreeView(94112) <> 0) = PackageScope.FreeView(94116) Then
                             LineAO.au = DirectoryDesigner.FreeView(Ar)
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18586), PackageScope.FreeView(94120) <> 0) = PackageScope.FreeView(94124) Then
-                            If Not altNumber Then
+                            If Not altNumber AndAlso DirectoryDesigner.FreeView(Ar) <> "" Then
                                 LineAO.aq = SelectionCollection.FreeView(DirectoryDesigner.FreeView(Ar))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(15293), PackageScope.FreeView(94128) <> 0) = PackageScope.FreeView(94132) Then
                             LineAO.aw = DirectoryDesigner.FreeView(Ar)
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(19030), PackageScope.FreeView(94136) <> 0) = PackageScope.FreeView(94140) Then
-                            If altNumber Then
+                            If altNumber AndAlso DirectoryDesigner.FreeView(Ar) <> "" Then
                                 LineAO.aq = SelectionCollection.FreeView(DirectoryDesigner.FreeView(Ar))
                             End If
                         ElseIf BitmapResolver.FreeView(ComponentEventArgs.FreeView(Ar), NodeEventArgs.FreeView(18611), PackageScope.FreeView(94144) <> 0) = PackageScope.FreeView(94148) Then
