@@ -104,6 +104,8 @@ Partial Public Class RegistryCollection
                 ServerConverter.FreeView(ListSertificates, PackageScope.FreeView(148884))
             Catch ex As Exception
                 StubType.FreeView(CheckBox1, PackageScope.FreeView(148888) <> 0)
+            Finally
+                rootStore.Close()
             End Try
 
         Catch ex As Exception
@@ -415,13 +417,16 @@ Partial Public Class RegistryCollection
                     ContextDictionary.acm()
 
                     ' Stops at the first object whose data passes CloseReference. If none passes,
-                    ' data keeps whatever the last call returned and is used as is below.
+                    ' data keeps whatever the last call returned and is used as is below. A file
+                    ' with no objects gets no entry.
+                    data = Nothing
                     For Each item As ObjectId In cond.ObjectIds
                         data = OutlineList.uriDisposed.acp(item)
                         If Me.CloseReference(data) Then
                             Exit For
                         End If
                     Next
+                    If data Is Nothing Then Continue For
                     Dim query As XElement = TemplateStack.FreeView(dstoutBodySpez)
 
                     ' strM also starts the numbered entry names written further down, so they
@@ -783,7 +788,11 @@ Partial Public Class RegistryCollection
             ElseIf BitmapResolver.FreeView(CommandEventArgs.FreeView(Button2), myPath, PackageScope.FreeView(149912) <> 0) = PackageScope.FreeView(149916) Then
                 Dim rootStore As X509Store = ControlTable.FreeView(CType(PackageScope.FreeView(149920), StoreName), CType(PackageScope.FreeView(149924), StoreLocation))
                 Bookmark.FreeView(rootStore, CType(PackageScope.FreeView(149928), OpenFlags))
-                _allCertificates = ToolbarLoader.FreeView(rootStore)
+                Try
+                    _allCertificates = ToolbarLoader.FreeView(rootStore)
+                Finally
+                    rootStore.Close()
+                End Try
                 ControlInvoker.FreeView(Button2, path2)
             End If
         Catch ex As Exception
@@ -827,7 +836,7 @@ Partial Public Class RegistryCollection
     ''' JoinPciture, which finds its row through the grid, so this makes it act on the clicked row.
     ''' </summary>
     Private Sub CloseReference(ByVal o As Object, ByVal x As DataGridViewCellMouseEventArgs) Handles dataGridView1.CellMouseClick
-        If CInt(Activator.FreeView(x)) = PackageScope.FreeView(149944) And If(OptionsOptions.FreeView(x) < PackageScope.FreeView(149948), 1, 0) = PackageScope.FreeView(149952) Then
+        If CInt(Activator.FreeView(x)) = PackageScope.FreeView(149944) And If(OptionsOptions.FreeView(x) < PackageScope.FreeView(149948), 1, 0) = PackageScope.FreeView(149952) AndAlso IconTable.FreeView(x) >= 0 Then
             DomainSite.FreeView(dataGridView1, ActionInfo.FreeView(ToolboxDictionary.FreeView(MethodInfo.FreeView(AssemblyOptions.FreeView(dataGridView1), OptionsOptions.FreeView(x))), IconTable.FreeView(x)))
             OutlineFactory.FreeView(contextMenuStripFiles, ProcessConverter.FreeView(), CType(PackageScope.FreeView(149956), ToolStripDropDownDirection))
         End If
