@@ -158,6 +158,7 @@ Partial Module RegistryFactory
                                                 CType(DriveQueue.ReduceProject(122740), System.Windows.Forms.MessageBoxButtons), _
                                                 CType(DriveQueue.ReduceProject(122744), System.Windows.Forms.MessageBoxIcon))
                 PartitionOptions.ReduceProject()
+                LineLoader.ReduceProject()
                 Exit Sub
             End Try
 
@@ -179,13 +180,14 @@ Partial Module RegistryFactory
             ' returns immediately, and whatever was already written to the drawing stays
             ' there.
             If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(122776) <> 0, DriveQueue.ReduceProject(122780) <> 0) Then
+                LineLoader.ReduceProject()
                 Exit Sub
             End If
             LineLoader.ReduceProject(caption, DriveQueue.ReduceProject(122784), progressMax)
             progressPos = DriveQueue.ReduceProject(122788)
             Try
                 drawnSegs = SelectionDictionary.ReduceProject()
-                ' labelIndex and progressPos are variables and get updated values back. The
+                ' progressPos gets its updated value back; labelIndex keeps its start value. The
                 ' two optional counters are given DriveQueue results, so their final values
                 ' are thrown away after numbering.
                 ReduceProject(allRooms, labelIndex, caption, progressMax, progressPos, segList, o.ko, (If(RegistryDictionary.ReduceProject(o.ChangeReference()), 1, 0)) = DriveQueue.ReduceProject(122792), DriveQueue.ReduceProject(122796), DriveQueue.ReduceProject(122800))
@@ -197,6 +199,7 @@ Partial Module RegistryFactory
                     seg = ImageService.ReduceProject(segList, i)
                     LineLoader.ReduceProject(caption, DriveQueue.ReduceProject(122816), CLng(MenuItemResolver.ReduceProject(segList)), CLng(i))
                     If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(122820) <> 0, DriveQueue.ReduceProject(122824) <> 0) Then
+                        LineLoader.ReduceProject()
                         Exit Sub
                     End If
                     ' A block is touched only when ay is set and the DeviceLoader test on au
@@ -236,6 +239,9 @@ Partial Module RegistryFactory
             Catch exc As Exception
                 ConditionService.ReduceProject(exc)
                 PartitionOptions.ReduceProject()
+                LineLoader.ReduceProject()
+                PathAttribute.ReduceProject(PluginHelper.ReduceProject(exc))
+                Exit Sub
             End Try
             caption = OutlineProvider.ReduceProject(36388)
             progressPos = DriveQueue.ReduceProject(122860)
@@ -258,6 +264,7 @@ Partial Module RegistryFactory
                     parts = ComponentEventArgs.ReduceProject(cvempty, separators, CType(DriveQueue.ReduceProject(122896), StringSplitOptions))
                     If MethodConverter.ReduceProject(parts(DriveQueue.ReduceProject(122900))) Then
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(122904) <> 0, DriveQueue.ReduceProject(122908) <> 0) Then
+                            LineLoader.ReduceProject()
                             Exit Sub
                         End If
                         ' A function result is passed for the ByRef depth, so VB hands over a
@@ -266,11 +273,13 @@ Partial Module RegistryFactory
                         ReduceProject(roomList, methodList, segList, caption, progressPos, progressMax, CType(DriveQueue.ReduceProject(122912), System.Windows.Forms.DialogResult), DriveQueue.ReduceProject(122916), modeText)
                     ElseIf MethodConverter.ReduceProject(parts(DriveQueue.ReduceProject(122920))) Then
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(122924) <> 0, DriveQueue.ReduceProject(122928) <> 0) Then
+                            LineLoader.ReduceProject()
                             Exit Sub
                         End If
                         ReduceProject(roomList, methodList, segList, caption, progressPos, progressMax, CType(DriveQueue.ReduceProject(122932), System.Windows.Forms.DialogResult), DriveQueue.ReduceProject(122936), modeText)
                     Else
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(122940) <> 0, DriveQueue.ReduceProject(122944) <> 0) Then
+                            LineLoader.ReduceProject()
                             Exit Sub
                         End If
                         ReduceProject(roomList, methodList, segList, caption, progressPos, progressMax, CType(DriveQueue.ReduceProject(122948), System.Windows.Forms.DialogResult), DriveQueue.ReduceProject(122952), modeText)
@@ -278,6 +287,7 @@ Partial Module RegistryFactory
                 Next
             Else
                 If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(122956) <> 0, DriveQueue.ReduceProject(122960) <> 0) Then
+                    LineLoader.ReduceProject()
                     Exit Sub
                 End If
                 LineLoader.ReduceProject(caption, DriveQueue.ReduceProject(122964), progressMax)
@@ -844,8 +854,8 @@ Partial Module RegistryFactory
                                 args = New Object(DriveQueue.ReduceProject(124892) - 1) {}
                                 args(DriveQueue.ReduceProject(124896)) = DialogQueue.ReduceProject(OutlineProvider.ReduceProject(14207), TemplateScope.lockInitialized)
                                 pointResult = CType(Activity.ReduceProject(ed, Nothing, OutlineProvider.ReduceProject(14305), args, Nothing, Nothing, Nothing), PromptPointResult)
-                                ' Only a prompt result with the expected status can end the
-                                ' loop. Any other status repeats the zoom and the prompt.
+                                ' A prompt result with the expected status leads to the pick
+                                ' below. Any other status ends the loop as a declined retry.
                                 If CInt(ProcessResolver.ReduceProject(pointResult)) = DriveQueue.ReduceProject(124900) Then
                                     pickPoint = BookmarkAttribute.ReduceProject(pointResult)
                                     pickSeg = Nothing
@@ -865,6 +875,9 @@ Partial Module RegistryFactory
                                     If CInt(answer) <> DriveQueue.ReduceProject(124916) Then
                                         Exit Do
                                     End If
+                                Else
+                                    pickIndex = DriveQueue.ReduceProject(124904)
+                                    Exit Do
                                 End If
                             Loop
                             FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124920))
@@ -1049,12 +1062,10 @@ Partial Module RegistryFactory
                         templateMatches = ReduceProject(matches, seg)
                         For t = DriveQueue.ReduceProject(125476) To MenuSettings.ReduceProject(templateMatches) - DriveQueue.ReduceProject(125480) Step DriveQueue.ReduceProject(125544)
                             template = AddinStack.ReduceProject(templateMatches, t)
-                            ' index is the ByRef parameter, not a local, so this loop counter
-                            ' writes straight back into the caller's variable. At the top
-                            ' level that variable is labelIndex, and it is later shown in the
-                            ' summary message.
-                            For index = DriveQueue.ReduceProject(125484) To MenuItemResolver.ReduceProject(template.lockInitialized) - DriveQueue.ReduceProject(125488) Step DriveQueue.ReduceProject(125540)
-                                templateSeg = ImageService.ReduceProject(template.lockInitialized, index)
+                            ' templateVertex is a local, so the ByRef index parameter is left
+                            ' as the caller passed it.
+                            For templateVertex As Integer = DriveQueue.ReduceProject(125484) To MenuItemResolver.ReduceProject(template.lockInitialized) - DriveQueue.ReduceProject(125488) Step DriveQueue.ReduceProject(125540)
+                                templateSeg = ImageService.ReduceProject(template.lockInitialized, templateVertex)
                                 templateIndex = CInt(ContextDictionary.fe.OrderBookmark(segments, templateSeg))
                                 If templateIndex <> DriveQueue.ReduceProject(125492) Then
                                     existing = ImageService.ReduceProject(segments, templateIndex)
@@ -1111,7 +1122,7 @@ Partial Module RegistryFactory
                             ' Existing entries are moved up before this one takes prefixedNo.
                             ' This only happens when FormInvoker reports the number as already
                             ' in use.
-                            ReduceProject(segments, CInt(prefixedNo), CLng(kind))
+                            ReduceProject(segments, kind, prefixedNo)
                         End If
                         seg.au = TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(7747), FunctionFactory.ReduceProject(prefixedNo))
                         prefixedNo = prefixedNo + DriveQueue.ReduceProject(125552)
@@ -1155,7 +1166,7 @@ Partial Module RegistryFactory
                     ' series, even if this room is not special.
                     If FormInvoker.abh(existingSeg.au) = DriveQueue.aaa(125596) Then
                         If FormInvoker.ReduceProject(segments, prefixedNo) Then
-                            ReduceProject(segments, CInt(prefixedNo), CLng(kind))
+                            ReduceProject(segments, kind, prefixedNo)
                         End If
                         existingSeg.au = TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(7747), FunctionFactory.ReduceProject(prefixedNo))
                         prefixedNo = prefixedNo + DriveQueue.ReduceProject(125604)
