@@ -118,14 +118,14 @@ Friend Module RegistryOptions
         ' points. With every point picked, the outline is used whole and no corners are
         ' trimmed.
         If PcitureLoader.ReduceProject(indexes) <> MenuItemResolver.ReduceProject(region.ReduceProject()) Then
-            Dim minY As Double = ImageService.ReduceProject(outline, DriveQueue.ReduceProject(112188)).windowCollection
-            Dim minX As Double = ImageService.ReduceProject(outline, DriveQueue.ReduceProject(112192)).lockInitialized
-            For i As Integer = DriveQueue.ReduceProject(112196) To MenuItemResolver.ReduceProject(outline) - DriveQueue.ReduceProject(112200) Step DriveQueue.ReduceProject(112204)
-                If ImageService.ReduceProject(outline, i).windowCollection < minY Then
-                    minY = ImageService.ReduceProject(outline, i).windowCollection
+            Dim minY As Double = ImageService.ReduceProject(points, DriveQueue.ReduceProject(112188)).windowCollection
+            Dim minX As Double = ImageService.ReduceProject(points, DriveQueue.ReduceProject(112192)).lockInitialized
+            For i As Integer = DriveQueue.ReduceProject(112196) To MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(112200) Step DriveQueue.ReduceProject(112204)
+                If ImageService.ReduceProject(points, i).windowCollection < minY Then
+                    minY = ImageService.ReduceProject(points, i).windowCollection
                 End If
-                If ImageService.ReduceProject(outline, i).lockInitialized < minX Then
-                    minX = ImageService.ReduceProject(outline, i).lockInitialized
+                If ImageService.ReduceProject(points, i).lockInitialized < minX Then
+                    minX = ImageService.ReduceProject(points, i).lockInitialized
                 End If
             Next
             Dim origin As New AssemblyScope
@@ -148,7 +148,7 @@ Friend Module RegistryOptions
                 item.distance = distance
                 ToolbarService.ReduceProject(distances, item)
             Next
-            BitmapEventArgs.ReduceProject(distances, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114656)))))
+            BitmapEventArgs.ReduceProject(distances, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114656))) - CInt(CUInt(If(itemA.distance > itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114656)))))
             ' nearIndex and farIndex are the picked corners whose cut lines lie nearest to and
             ' farthest from origin.
             Dim nearIndex As Integer = DeploymentEditor.ReduceProject(distances, DriveQueue.ReduceProject(112232)).Index
@@ -279,7 +279,9 @@ Friend Module RegistryOptions
         ' 300 = 3 pieces, so each parcel gets 333.33.
         If mode = DriveQueue.ReduceProject(112428) Then
             Dim pieces As Integer = CInt(BuilderStream.ReduceProject(area) \ StubOptions.ReduceProject(targetArea))
-            targetArea = ActivityAttribute.ReduceProject(FormDesigner.ReduceProject(area, CDec(pieces)))
+            If pieces > 0 Then
+                targetArea = ActivityAttribute.ReduceProject(FormDesigner.ReduceProject(area, CDec(pieces)))
+            End If
         End If
         ' No cutting when the outline is not larger than one parcel.
         If ActivityAttribute.ReduceProject(area) <= targetArea Then
@@ -298,11 +300,13 @@ Friend Module RegistryOptions
             AndAlso ActivityAttribute.ReduceProject(area) > targetArea _
             AndAlso Not ((If(parts = DriveQueue.ReduceProject(112452), 1, 0) = DriveQueue.ReduceProject(112456)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(112460))) Then
             PluginStack.ReduceProject(result, ReduceProject(outline, targetArea, angle, DriveQueue.ReduceProject(112464) <> 0, mode, passes, parts))
+            area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
             If Not (mode = DriveQueue.ReduceProject(112468) And ActivityAttribute.ReduceProject(area) < targetArea * DriveQueue.aaa(112472)) _
                 AndAlso ClientDesigner.ReduceProject(Line.OrderBookmark(outline)) > targetArea _
                 AndAlso Not ((If(parts = DriveQueue.ReduceProject(112480), 1, 0) = DriveQueue.ReduceProject(112484)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(112488))) Then
                 ' From the third round on, the cut moves along Y instead of X.
                 PluginStack.ReduceProject(result, OrderBookmark(outline, targetArea, angle, DriveQueue.ReduceProject(112492) <> 0, mode, passes, parts))
+                area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
                 If Not (mode = DriveQueue.ReduceProject(112496) And ActivityAttribute.ReduceProject(area) < targetArea * DriveQueue.aaa(112500)) _
                     AndAlso ClientDesigner.ReduceProject(Line.OrderBookmark(outline)) > targetArea _
                     AndAlso Not ((If(parts = DriveQueue.ReduceProject(112508), 1, 0) = DriveQueue.ReduceProject(112512)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(112516))) Then
@@ -650,7 +654,7 @@ Friend Module RegistryOptions
                     End If
                 Next
                 Dim secondPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
-                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114660)))))
+                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114660))) - CInt(CUInt(If(itemA.distance > itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114660)))))
                 If PartitionInfo.ReduceProject(crossings) > DriveQueue.ReduceProject(113148) Then
                     Dim pairCount As Integer = PartitionInfo.ReduceProject(crossings) \ DriveQueue.ReduceProject(113152)
                     Dim pairStart As Integer = DriveQueue.ReduceProject(113156)
@@ -872,7 +876,7 @@ Friend Module RegistryOptions
                     End If
                 Next
                 Dim secondPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
-                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114664)))))
+                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114664))) - CInt(CUInt(If(itemA.distance > itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114664)))))
                 If PartitionInfo.ReduceProject(crossings) > DriveQueue.ReduceProject(113516) Then
                     Dim pairCount As Integer = PartitionInfo.ReduceProject(crossings) \ DriveQueue.ReduceProject(113520)
                     Dim pairStart As Integer = DriveQueue.ReduceProject(113524)
@@ -1147,7 +1151,7 @@ Friend Module RegistryOptions
                         End If
                     End If
                 Next
-                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114668)))))
+                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114668))) - CInt(CUInt(If(itemA.distance > itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114668)))))
                 Dim secondPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 Dim combined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 ' Crossings are taken as pairs in sorted order. Each pair bounds one stretch
@@ -1465,7 +1469,7 @@ Friend Module RegistryOptions
                     End If
                 Next
                 Dim secondPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
-                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114672)))))
+                BitmapEventArgs.ReduceProject(crossings, New Comparison(Of QueueOptions)(Function(itemA, itemB) CInt(CUInt(If(itemA.distance < itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114672))) - CInt(CUInt(If(itemA.distance > itemB.distance, 1, 0)) > CUInt(DriveQueue.ReduceProject(114672)))))
                 If PartitionInfo.ReduceProject(crossings) > DriveQueue.ReduceProject(114440) Then
                     Dim pairCount As Integer = PartitionInfo.ReduceProject(crossings) \ DriveQueue.ReduceProject(114444)
                     Dim pairStart As Integer = DriveQueue.ReduceProject(114448)
