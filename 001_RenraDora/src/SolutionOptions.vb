@@ -115,14 +115,24 @@ Public Class SolutionOptions
             db = doc.Database
 
             Dim firstResult As PromptPointResult = doc.Editor.GetPoint("请指定栅格范围角点：")
+            If firstResult.Status <> PromptStatus.OK Then
+                Exit Sub
+            End If
             startPt = firstResult.Value
             Dim secondResult As PromptPointResult = doc.Editor.GetCorner("请指定栅格范围角点：", startPt)
+            If secondResult.Status <> PromptStatus.OK Then
+                Exit Sub
+            End If
             endPt = secondResult.Value
             scaleText = cboGridScaleDrw.Text
-            ' This is the same 1000 / scale factor as the default spacing. DrawGridCell rounds it
-            ' with CInt.
+            ' This is the same 1000 / scale factor as the default spacing.
             unitScale = 1000 / GetScale(scaleText)
-            spacing = CLng(txtGridCell.Text)
+            Dim spacingValue As Double
+            If Not Double.TryParse(txtGridCell.Text, spacingValue) OrElse CLng(spacingValue) = 0 Then
+                MessageBox.Show("栅格间距无效。", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+            spacing = CLng(spacingValue)
             maxX = CDbl(GetGridCorner(startPt, endPt, spacing, 1))
             maxY = CDbl(GetGridCorner(startPt, endPt, spacing, 2))
             minX = CDbl(GetGridCorner(startPt, endPt, spacing, 3))
@@ -169,6 +179,7 @@ Public Class SolutionOptions
                     drawn = drawn + 1
                     ProgressModule.ShowProgress("正在生成栅格...", 0, total, drawn)
                     If ProgressModule.Stopped = True Then
+                        ProgressModule.CloseProgress()
                         Exit Sub
                     End If
                 Loop
@@ -196,18 +207,19 @@ Public Class SolutionOptions
     Private Function GetGridCorner(ByVal pt1 As Object, ByVal pt2 As Object, ByVal spacing As Long, ByVal kind As Integer) As Object
         Dim maxX, maxY, minX, minY As Double
         Dim kd As Object = 0
-        ' If both corners share an X or a Y, no branch matches and all four bounds stay 0.
-        If pt1(0) > pt2(0) And pt1(1) > pt2(1) Then
+        ' Corners that share an X or a Y fall into the branches with >=, so every ordering
+        ' matches one branch.
+        If pt1(0) >= pt2(0) And pt1(1) >= pt2(1) Then
             maxX = CDbl(pt1(0))
             maxY = CDbl(pt1(1))
             minX = CDbl(pt2(0))
             minY = CDbl(pt2(1))
-        ElseIf pt1(0) < pt2(0) And pt1(1) > pt2(1) Then
+        ElseIf pt1(0) < pt2(0) And pt1(1) >= pt2(1) Then
             maxX = CDbl(pt2(0))
             maxY = CDbl(pt1(1))
             minX = CDbl(pt1(0))
             minY = CDbl(pt2(1))
-        ElseIf pt1(0) > pt2(0) And pt1(1) < pt2(1) Then
+        ElseIf pt1(0) >= pt2(0) And pt1(1) < pt2(1) Then
             maxX = CDbl(pt1(0))
             maxY = CDbl(pt2(1))
             minX = CDbl(pt2(0))
@@ -257,7 +269,7 @@ Public Class SolutionOptions
         End With
         ' The marker is labelled with its own X and Y as text; fx comes from the third
         ' configuration value.
-        Dim id As ObjectId = BlockModule.InsertBlock(blockName, para, net, 0, CStr(pa), CStr(pb), fx, CInt(pc))
+        Dim id As ObjectId = BlockModule.InsertBlock(blockName, para, net, 0, CStr(pa), CStr(pb), fx, pc)
     End Sub
 #End Region
 End Class

@@ -24,7 +24,7 @@ Friend Module BlockModule
     Friend Function CreateLayer(ByVal layerName As String) As Boolean
         Return SelectionToken.FreeView(layerName)
     End Function
-    Friend Function InsertBlock(ByVal blockName As String, ByVal position As GridPoint, ByVal layerName As String, ByVal colorIndex As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal scale As Integer) As ObjectId
+    Friend Function InsertBlock(ByVal blockName As String, ByVal position As GridPoint, ByVal layerName As String, ByVal colorIndex As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal scale As Double) As ObjectId
         Return ReferenceSerializer.FreeView(blockName, New AssemblyScope With {.X = position.X, .Y = position.Y}, layerName, colorIndex, text1, text2, text3, scale)
     End Function
 End Module
