@@ -54,6 +54,7 @@ Partial Public Class SolutionToken
         If Me.Manual.Checked Then
             Me.GroupBox1.Enabled = True
             ContextDictionary.timerPosition = 0
+            Me.Automatic.Enabled = True
         Else
             Me.GroupBox1.Enabled = False
             If Me.RadioButton1.Checked Then
@@ -254,9 +255,9 @@ Partial Public Class SolutionToken
     End Sub
 
     Private Sub UnregisterStub(ByVal o As Object, ByVal x As EventArgs) Handles chkAllWithoutN.CheckedChanged
-        ' DeleteMethod also sets txtNumbers.Enabled; whichever checkbox changed last decides.
+        ' DeleteMethod also sets txtNumbers.Enabled; here it stays off while chkNumber is unchecked.
         Me.chkNumber.Enabled = Me.chkAllWithoutN.Checked
-        Me.txtNumbers.Enabled = Me.chkAllWithoutN.Checked
+        Me.txtNumbers.Enabled = Me.chkAllWithoutN.Checked AndAlso Me.chkNumber.Checked
     End Sub
 
     Private Sub AttachForm(ByVal o As Object, ByVal x As EventArgs) Handles Button3.Click
