@@ -136,10 +136,10 @@ Module SymbolType
                     ToolbarService.ReduceProject(toolBarBitmaps, qo)
                 End If
             Next
-            ' CInt(True) is -1 in Visual Basic, so this comparison returns -1 when lhs.jd is
-            ' smaller and 0 otherwise; it never returns a positive value. The same comparison is
-            ' used at 334, 434, 745, 1013, 1323, 1434 and 1514.
-            BitmapEventArgs.ReduceProject(toolBarBitmaps, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+            ' This comparison returns a negative value when lhs.jd is smaller, zero when equal and
+            ' a positive value otherwise, so entries are sorted by increasing jd. The same
+            ' comparison is used at 334, 434, 745, 1013, 1323, 1434 and 1514.
+            BitmapEventArgs.ReduceProject(toolBarBitmaps, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
             If PartitionInfo.ReduceProject(toolBarBitmaps) <> DriveQueue.ReduceProject(114760) Then
                 Dim toolSet As List(Of RegistryOptions.OutlineHelper) = MemoryScope.ReduceProject()
 
@@ -399,7 +399,7 @@ Module SymbolType
             ToolbarService.ReduceProject(distances, qo)
         Next
 
-        BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+        BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
         Dim nearest As Integer = DeploymentEditor.ReduceProject(distances, DriveQueue.ReduceProject(115120)).je
         Dim farthest As Integer = DeploymentEditor.ReduceProject(distances, PartitionInfo.ReduceProject(distances) - DriveQueue.ReduceProject(115124)).je
         Dim startPos As Integer = PaneConverter.ReduceProject(corners, nearest)
@@ -466,7 +466,10 @@ Module SymbolType
         Dim sinC As Decimal = CDec(ResourceResolver.ReduceProject(ActivityAttribute.ReduceProject(angleC)))
         ' lineCount is the whole number of spacings in the rounded orientation, because integer
         ' division truncates: if the rounded values are 104 and 10, lineCount is 10. A spacing
-        ' that rounds to zero makes this Long division throw DivideByZeroException.
+        ' that rounds to zero ends the command without building paths.
+        If CLng(StubOptions.ReduceProject(spacing)) = 0 Then
+            Return tabulation
+        End If
         Dim lineCount As Integer = CInt(CLng(StubOptions.ReduceProject(ClientDesigner.ReduceProject(orientation))) \ CLng(StubOptions.ReduceProject(spacing)))
         ' span is never shorter than the box diagonal, which is at most width plus height. A 30 by
         ' 40 box has a diagonal of 50 and a span of 70, so a guide of this length that starts
@@ -527,7 +530,7 @@ Module SymbolType
                 End If
             Next
 
-            BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+            BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
             DatabaseManager.ReduceProject(crossings, segStart)
             For Each found As RegistryOptions.QueueOptions In distances
                 DatabaseManager.ReduceProject(crossings, found.lockInitialized)
@@ -641,7 +644,7 @@ Module SymbolType
                 ' conversions on each side: 95 and 20 give 4. A targetLength that rounds to zero
                 ' makes this division throw DivideByZeroException.
                 Dim factor As Integer = CInt(BuilderStream.ReduceProject(length) \ CLng(StubOptions.ReduceProject(targetLength)))
-                targetLength = ActivityAttribute.ReduceProject(FormDesigner.ReduceProject(length, CDec(factor)))
+                If factor > 0 Then targetLength = ActivityAttribute.ReduceProject(FormDesigner.ReduceProject(length, CDec(factor)))
             End If
             ' A group no longer than targetLength is left as it is and creates nothing.
             If ActivityAttribute.ReduceProject(length) <= targetLength Then
@@ -869,7 +872,7 @@ Module SymbolType
                 End If
             Next
 
-            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
             Dim tailPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
             Dim joined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
 
@@ -1163,7 +1166,7 @@ Module SymbolType
             Next
 
             Dim tailPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
-            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
 
             If PartitionInfo.ReduceProject(hits) > DriveQueue.ReduceProject(116396) Then
                 Dim pairs As Integer = PartitionInfo.ReduceProject(hits) \ DriveQueue.ReduceProject(116400)
@@ -1502,7 +1505,7 @@ Module SymbolType
                     ToolbarService.ReduceProject(inside, list)
                 End If
             Next
-            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
 
             For i = DriveQueue.ReduceProject(116840) To PartitionInfo.ReduceProject(inside) - DriveQueue.ReduceProject(116844) Step DriveQueue.ReduceProject(116848)
                 Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).je)
@@ -1628,7 +1631,7 @@ Module SymbolType
                             ToolbarService.ReduceProject(branches, qo)
                         End If
                     Next
-                    BitmapEventArgs.ReduceProject(branches, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+                    BitmapEventArgs.ReduceProject(branches, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
 
                     Dim lowest As Integer = MenuItemResolver.ReduceProject(InfoPal)
                     Dim subList As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
@@ -1717,7 +1720,7 @@ Module SymbolType
                     ToolbarService.ReduceProject(inside, list)
                 End If
             Next
-            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) CInt(lhs.jd < rhs.jd)))
+            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
 
             For i = DriveQueue.ReduceProject(117100) To PartitionInfo.ReduceProject(inside) - DriveQueue.ReduceProject(117104) Step DriveQueue.ReduceProject(117108)
                 Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).je)
