@@ -86,14 +86,23 @@ Partial Public Class TemplateDictionary
                 Exit Sub
             End If
 
+            Try
+                Dim ZoneCheck As Integer = CInt(txtGridZone42.Text)
+            Catch exZone As System.Exception
+                Dim ZoneResult As System.Windows.Forms.DialogResult = MessageBox.Show("Please check the grid values.", "Input Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End Try
+
             BlockName = CStr(PublicVariables.GridSettings(0))
             Dim BlockLoaded As Boolean = BlockUtility.LoadBlock(BlockName, True)
 
             Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
             Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
             Dim FirstCorner As PromptPointResult = doc.Editor.GetPoint("Pick a corner of the grid area: ")
+            If FirstCorner.Status <> PromptStatus.OK Then Exit Sub
             InsertPosition = FirstCorner.Value
             Dim SecondCorner As PromptPointResult = doc.Editor.GetCorner("Pick a corner of the grid area: ", InsertPosition)
+            If SecondCorner.Status <> PromptStatus.OK Then Exit Sub
             RightPosition = SecondCorner.Value
 
 
@@ -143,9 +152,10 @@ Partial Public Class TemplateDictionary
                     InsertGridBlock(InsertLeft, InsertBottom, BlockScale, BlockName, Textlayer)
                     InsertCount = InsertCount + 1
                     ProgressMeter.Update("Inserting grid sheets...", 0, Total, InsertCount)
-                    ' On cancel, sheets already inserted stay in the drawing, and Finish and Close
-                    ' are skipped.
+                    ' On cancel, sheets already inserted stay in the drawing, Finish still runs and
+                    ' Close is skipped.
                     If ProgressMeter.Cancelled = True Then
+                        ProgressMeter.Finish()
                         Exit Sub
                     End If
                 End While
@@ -176,7 +186,7 @@ Partial Public Class TemplateDictionary
         Dim BlkParas(4) As Double
         Dim LayPos As Integer
 
-        ' CInt throws on empty or non-numeric zone text, so a bad zone stops the whole run.
+        ' The zone text was checked as a whole number before the run started.
         LayPos = CInt(txtGridZone42.Text)
         BlkParas(0) = PublicVariables.GridConverter.GetX(InsertBottom, InsertLeft, LayPos)
         BlkParas(1) = PublicVariables.GridConverter.GetY(InsertBottom, InsertLeft, LayPos)
