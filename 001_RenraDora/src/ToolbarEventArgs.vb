@@ -35,7 +35,7 @@ Module ToolbarEventArgs
 
             ' These adjustments bring the result back into range using multiples of _a_, the same
             ' unit the directions are built from.
-            If _XYZ_ < DriveQueue.aaa(5500) Then _XYZ_ = DriveQueue.aaa(5508) * _a_ - _XYZ_
+            If _XYZ_ < DriveQueue.aaa(5500) Then _XYZ_ = DriveQueue.aaa(5508) * _a_ + _XYZ_
             If _XYZ_ > DriveQueue.aaa(5516) * _a_ Then _XYZ_ -= DriveQueue.aaa(5524) * _a_
 
             result = _XYZ_
