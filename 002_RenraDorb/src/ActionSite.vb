@@ -137,8 +137,9 @@ Module ActionSite
         Dim lngLast As Long
         For i = DirectorySet.NavigateReference(83312) To Server.NavigateReference(lstHandle) - DirectorySet.NavigateReference(83316) Step DirectorySet.NavigateReference(83436)
             Dim vResult As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstHandle, CInt(i)), intIndex, vDataArr)
-            ' strBlockLine is not cleared per entity, so when none of the four markers is found it
-            ' keeps the marker of an earlier entity, or stays empty for the first one.
+            ' strBlockLine is cleared per entity, so when none of the four markers is found it
+            ' stays empty.
+            strBlockLine = ""
             If DiskHelper.NavigateReference(SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(vDataArr, DirectorySet.NavigateReference(83320))), DeviceSite.NavigateReference(8752)) Then
                 strBlockLine = DeviceSite.NavigateReference(8752)
             ElseIf DiskHelper.NavigateReference(SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(vDataArr, DirectorySet.NavigateReference(83324))), DeviceSite.NavigateReference(8768)) Then
@@ -240,6 +241,7 @@ Module ActionSite
         Dim lstfun As List(Of ConfigStream) = DeviceLoader.NavigateReference()
         lstfun = DatabaseStack.NavigateReference(ObjArr, "", DirectorySet.NavigateReference(83648) <> 0, DirectorySet.NavigateReference(83652))
         nCount = PluginProvider.NavigateReference(lstfun)
+        If nCount = 0 Then Exit Sub
         nUpper = nCount * DirectorySet.NavigateReference(83660) - DirectorySet.NavigateReference(83664)
         ReDim dObjHash(nUpper)
         For k = DirectorySet.NavigateReference(83680) To nCount - DirectorySet.NavigateReference(83684) Step DirectorySet.NavigateReference(83700)
