@@ -27,6 +27,7 @@ Friend Module ActivatorSet
     ''' </summary>
     Public Sub NavigateCondition(ByVal caption As String, ByVal maximum As Integer, ByVal minimum As Long, ByVal value As Long)
         FunctionHelper.NavigateCondition(viewer, caption)
+        AspectSettings.NavigateCondition(viewer.ShowPath(), maximum)
         DriveResolver.NavigateCondition(viewer.ShowPath(), CInt(minimum))
         ' If setting value throws, the exception goes to OutlineQueue and minimum is shown
         ' instead, so the run continues.
