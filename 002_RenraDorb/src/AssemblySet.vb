@@ -653,9 +653,8 @@ Partial Module AssemblySet
             ActivatorSet.NavigateCondition(text, ConditionFactory.NavigateCondition(60084), total)
             stage = ConditionFactory.NavigateCondition(60088)
 
-            ' The Catch is empty. An exception anywhere in numbering ends that stage quietly, and
-            ' the routine continues to the output stages with whatever points were numbered so
-            ' far.
+            ' An exception anywhere in numbering closes the progress display, is shown in a
+            ' message box and ends the routine before the output stages.
             Try
                 If MethodInfo.NavigateCondition(opts.JoinAction()) Then
                     firstNumber = ConditionFactory.NavigateCondition(60092)
@@ -712,6 +711,9 @@ Partial Module AssemblySet
                     SearchServer(sets, prefix, number, text, total, stage, points, opts)
                 End If
             Catch ex As Exception
+                ActivatorSet.NavigateCondition()
+                System.Windows.Forms.MessageBox.Show(ex.Message)
+                Return
             End Try
 
             stage = ConditionFactory.NavigateCondition(60152)
@@ -1706,10 +1708,9 @@ Partial Module AssemblySet
                                 args = New Object(ConditionFactory.NavigateCondition(62400) - 1) {}
                                 args(ConditionFactory.NavigateCondition(62404)) = DomainConverter.NavigateCondition(TreeNodeSerializer.NavigateCondition(9582), PageLayout.pathHeader)
                                 ppr = CType(ConfigType.NavigateCondition(ed, Nothing, TreeNodeSerializer.NavigateCondition(9680), args, Nothing, Nothing, Nothing), HostMgd.EditorInput.PromptPointResult)
-                                ' Both ways out of the loop sit inside this status test. If the
-                                ' point prompt returns any other status, neither exit is reached
-                                ' and the loop goes round again: ClientService and DriveCollection
-                                ' run and the message box is shown once more.
+                                ' Both ways out through a picked point sit inside this status test.
+                                ' If the point prompt returns any other status, the loop ends
+                                ' without a matched vertex.
                                 If CInt(ToolbarList.NavigateCondition(ppr)) = ConditionFactory.NavigateCondition(62408) Then
                                     picked = FunctionDesigner.NavigateCondition(ppr)
                                     pickedPt = New AspectContext()
@@ -1725,10 +1726,14 @@ Partial Module AssemblySet
                                     If CInt(answer) <> ConditionFactory.NavigateCondition(62424) Then
                                         Exit Do
                                     End If
+                                Else
+                                    startIdx = ConditionFactory.NavigateCondition(62412)
+                                    Exit Do
                                 End If
                             Loop
-                            ' If the loop ended through the question rather than a matched vertex,
-                            ' startIdx still holds the value the Exit Do test rejected. That value
+                            ' If the loop ended through the question or a cancelled prompt rather
+                            ' than a matched vertex, startIdx holds the value the Exit Do test
+                            ' rejects. That value
                             ' is what gets stored here and handed to deployLoader for the
                             ' reordering below.
                             MemoryLayout.NavigateCondition(codes, ConditionFactory.NavigateCondition(62428))
@@ -1912,6 +1917,7 @@ Partial Module AssemblySet
         Dim fset As FunctionSet
         Dim fpt As AspectContext
         Dim fidx As Integer
+        Dim fc As Integer
         Dim fexisting As AspectContext
         Dim fdata As Dictionary(Of String, Object)
         Dim found As AspectContext
@@ -2028,8 +2034,8 @@ Partial Module AssemblySet
                         funcs = FormFactory.NavigateCondition(setFuncs, pt)
                         For f = ConditionFactory.NavigateCondition(62968) To PaneLoader.NavigateCondition(funcs) - ConditionFactory.NavigateCondition(62972) Step ConditionFactory.NavigateCondition(63048)
                             fset = MemoryManager.NavigateCondition(funcs, f)
-                            For counter = ConditionFactory.NavigateCondition(62976) To Assistant.NavigateCondition(fset.pathHeader) - ConditionFactory.NavigateCondition(62980) Step ConditionFactory.NavigateCondition(63044)
-                                fpt = QueueCollection.NavigateCondition(fset.pathHeader, counter)
+                            For fc = ConditionFactory.NavigateCondition(62976) To Assistant.NavigateCondition(fset.pathHeader) - ConditionFactory.NavigateCondition(62980) Step ConditionFactory.NavigateCondition(63044)
+                                fpt = QueueCollection.NavigateCondition(fset.pathHeader, fc)
                                 fidx = CInt(deployLoader.SearchServer(points, fpt))
                                 If fidx <> ConditionFactory.NavigateCondition(62984) Then
                                     fexisting = QueueCollection.NavigateCondition(points, fidx)
@@ -2318,9 +2324,9 @@ Partial Module AssemblySet
                         ' throwing.
                         item.az = FormCollection.NavigateCondition(numLayer, TreeNodeSerializer.NavigateCondition(1142), EmulatorLoader.NavigateCondition(CType(found.h, ObjectId)))
                     End If
-                    ' The first number and tag are taken only while both are still unset. Once
-                    ' either is set, later existing points are not examined for them.
-                    If firstNum = ConditionFactory.NavigateCondition(63452) And firstTag = ConditionFactory.NavigateCondition(63456) Then
+                    ' The first number and the first tag are each taken only while that one is
+                    ' still unset.
+                    If firstNum = ConditionFactory.NavigateCondition(63452) Or firstTag = ConditionFactory.NavigateCondition(63456) Then
                         prev = QueueCollection.NavigateCondition(points, idx)
                         If firstNum = ConditionFactory.NavigateCondition(63460) And If(ToolboxEditor.aaz(prev.j) = ConditionFactory.zw(63464), 1, 0) = ConditionFactory.NavigateCondition(63472) Then
                             firstNum = FunctionScope.NavigateCondition(prev.j)
