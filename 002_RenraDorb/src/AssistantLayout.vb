@@ -23,7 +23,9 @@ Module AssistantLayout
                                                     ClientStream.NavigateCondition(ClientStream.NavigateCondition( _
                                                                 TreeNodeSerializer.NavigateCondition(10626), PageLayout.pathHeader), TreeNodeSerializer.NavigateCondition(10339))), _
                                                 TreeNodeSerializer.NavigateCondition(9280), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    XmlFileManager.NavigateCondition(New StubEditor())
+                    Using editor As New StubEditor()
+                        XmlFileManager.NavigateCondition(editor)
+                    End Using
                 Else
                     Return
                 End If
@@ -106,17 +108,17 @@ Module AssistantLayout
         ' Clipping runs only when indices does not cover the whole selection. Otherwise route is
         ' the full outline walk built below.
         If ToolboxResolver.NavigateCondition(indices) <> Assistant.NavigateCondition(selection.Points) Then
-            Dim pt = QueueCollection.NavigateCondition(route, 1)
+            Dim pt = QueueCollection.NavigateCondition(points, 1)
             minY = pt.messageEnabled
-            pt = QueueCollection.NavigateCondition(route, 0)
+            pt = QueueCollection.NavigateCondition(points, 0)
             minX = pt.pathHeader '用于X线的定位
-            For i As Integer = 1 To Assistant.NavigateCondition(route) - 1
-                pt = QueueCollection.NavigateCondition(route, i)
+            For i As Integer = 1 To Assistant.NavigateCondition(points) - 1
+                pt = QueueCollection.NavigateCondition(points, i)
                 If pt.messageEnabled < minY Then
-                    minY = QueueCollection.NavigateCondition(route, i).messageEnabled
+                    minY = QueueCollection.NavigateCondition(points, i).messageEnabled
                 End If
-                If QueueCollection.NavigateCondition(route, i).pathHeader < minX Then
-                    minX = QueueCollection.NavigateCondition(route, i).pathHeader
+                If QueueCollection.NavigateCondition(points, i).pathHeader < minX Then
+                    minX = QueueCollection.NavigateCondition(points, i).pathHeader
                 End If
             Next
             ' corner is placed just outside the bottom-left of the found minimum: minX 0 and minY
@@ -140,7 +142,7 @@ Module AssistantLayout
                 item.jf = distance
                 NetworkHelper.NavigateCondition(ranking, item)
             Next
-            QueueResolver.NavigateCondition(ranking, Function(p As AssemblyLayout, q As AssemblyLayout) CInt(p.jf < q.jf))
+            QueueResolver.NavigateCondition(ranking, Function(p As AssemblyLayout, q As AssemblyLayout) p.jf.CompareTo(q.jf))
 
             ' After sorting, the first and last entries give the selected indices whose probes
             ' rank lowest and highest.
@@ -161,7 +163,7 @@ Module AssistantLayout
                 ResourceScope.NavigateCondition(indices, endPos, ToolboxResolver.NavigateCondition(indices) - endPos)
             Else
                 startPos = GroupHelper.NavigateCondition(indices, lastIndex)
-                ResourceScope.NavigateCondition(indices, 1, startPos)
+                ResourceScope.NavigateCondition(indices, 0, startPos)
                 endPos = GroupHelper.NavigateCondition(indices, firstIndex) + 1
                 lastIndex = ToolboxResolver.NavigateCondition(indices)
                 ResourceScope.NavigateCondition(indices, endPos, ToolboxResolver.NavigateCondition(indices) - endPos)
@@ -270,12 +272,14 @@ Module AssistantLayout
 
         ' total is the length of the route that the passes will cut.
         Dim total As Decimal = FileSettings.NavigateCondition(StreamAttribute.SearchServer(route))
-        If mode = 0 Then
+        If mode = 0 And Fix(ActivityContext.NavigateCondition(spacing)) >= 1 Then
             ' In mode 0 spacing is spread evenly over the route, and the fractional part of
             ' spacing is dropped before dividing. For example, total 10500 and spacing 3000 give
             ' 10500 \ 3000 = 3 pieces and a new spacing of 3500.
             Dim pieces As Integer = CInt(ConditionStream.NavigateCondition(total) \ CLng(Fix(ActivityContext.NavigateCondition(spacing))))
-            spacing = MethodResolver.NavigateCondition(FormEventArgs.NavigateCondition(total, CDec(pieces)))
+            If pieces > 0 Then
+                spacing = MethodResolver.NavigateCondition(FormEventArgs.NavigateCondition(total, CDec(pieces)))
+            End If
         End If
         ' A route no longer than one piece is not cut, and the empty list is returned.
         If MethodResolver.NavigateCondition(total) <= spacing Then
@@ -295,11 +299,13 @@ Module AssistantLayout
         ElseIf (limit = 2) = True And (placed < limit) = True Then
         Else
             SymbolOptions.NavigateCondition(result, NavigateCondition(route, spacing, angle, 1, mode, placed, limit))
+            total = FileSettings.NavigateCondition(StreamAttribute.SearchServer(route))
             If mode = 2 And MethodResolver.NavigateCondition(total) < spacing * 1.5 Then
             ElseIf FileSettings.NavigateCondition(StreamAttribute.SearchServer(route)) <= spacing Then
             ElseIf (limit = 2) = True And (placed < limit) = True Then
             Else
                 SymbolOptions.NavigateCondition(result, SearchServer(route, spacing, angle, 0, mode, placed, limit))
+                total = FileSettings.NavigateCondition(StreamAttribute.SearchServer(route))
                 If mode = 2 And MethodResolver.NavigateCondition(total) < spacing * 1.5 Then
                 ElseIf FileSettings.NavigateCondition(StreamAttribute.SearchServer(route)) <= spacing Then
                 ElseIf (limit = 2) = True And (placed < limit) = True Then
@@ -602,7 +608,7 @@ Module AssistantLayout
                     End If
                 Next
                 Dim lower As List(Of AspectContext) = ClientList.NavigateCondition()
-                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) CInt(p.jf < q.jf))
+                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) p.jf.CompareTo(q.jf))
                 If ClientDesigner.NavigateCondition(pairs) > ConditionFactory.NavigateCondition(113168) Then
                     Dim pairCount As Integer = ClientDesigner.NavigateCondition(pairs) \ ConditionFactory.NavigateCondition(113172)
                     For pairIndex As Integer = ConditionFactory.NavigateCondition(113180) To pairCount - ConditionFactory.NavigateCondition(113184) Step ConditionFactory.NavigateCondition(113212)
@@ -810,7 +816,7 @@ Module AssistantLayout
                     End If
                 Next
                 Dim lower As List(Of AspectContext) = ClientList.NavigateCondition()
-                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) CInt(p.jf < q.jf))
+                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) p.jf.CompareTo(q.jf))
                 If ClientDesigner.NavigateCondition(pairs) > ConditionFactory.NavigateCondition(113536) Then
                     Dim pairCount As Integer = ClientDesigner.NavigateCondition(pairs) \ ConditionFactory.NavigateCondition(113540)
                     For pairIndex As Integer = ConditionFactory.NavigateCondition(113548) To pairCount - ConditionFactory.NavigateCondition(113552) Step ConditionFactory.NavigateCondition(113588)
@@ -1079,9 +1085,8 @@ Module AssistantLayout
                         End If
                     End If
                 Next
-                ' CInt(True) is -1 in VB, so this comparer gives -1 when p.jf < q.jf and 0
-                ' otherwise.
-                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) CInt(p.jf < q.jf))
+                ' This comparer orders crossings by jf, smallest first.
+                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) p.jf.CompareTo(q.jf))
                 Dim lower As List(Of AspectContext) = ClientList.NavigateCondition()
                 Dim merged As List(Of AspectContext) = ClientList.NavigateCondition()
                 If ClientDesigner.NavigateCondition(pairs) > ConditionFactory.NavigateCondition(113960) Then
@@ -1411,7 +1416,7 @@ Module AssistantLayout
                     End If
                 Next
                 Dim lower As List(Of AspectContext) = ClientList.NavigateCondition()
-                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) CInt(p.jf < q.jf))
+                QueueResolver.NavigateCondition(pairs, Function(p As AssemblyLayout, q As AssemblyLayout) p.jf.CompareTo(q.jf))
                 If ClientDesigner.NavigateCondition(pairs) > ConditionFactory.NavigateCondition(114460) Then
                     Dim pairCount As Integer = ClientDesigner.NavigateCondition(pairs) \ ConditionFactory.NavigateCondition(114464)
                     If maxPairs < pairCount Then
