@@ -42,7 +42,9 @@ Friend Module AssistantManager
         End If
         ' A failure while asking is logged, and the command carries on to the second check
         ' below, which decides whether it can still run.
-        DomainResolver.NavigateReference(New XmlFileDictionary())
+        Using indexDialog As New XmlFileDictionary()
+          DomainResolver.NavigateReference(indexDialog)
+        End Using
       Catch ex As Exception
         ResourceLoader.NavigateReference(ex)
         RegistryLoader.NavigateReference()
@@ -131,18 +133,18 @@ Friend Module AssistantManager
 
     ' This block runs only when not every outline point was selected.
     If ActivityProvider.NavigateReference(li) <> PluginProvider.NavigateReference(opts.NavigateReference()) Then
-      Dim minY As Double = BuilderCollection.NavigateReference(shrinkImage, DirectorySet.NavigateReference(112208)).uriCache
-      Dim minX As Double = BuilderCollection.NavigateReference(shrinkImage, DirectorySet.NavigateReference(112212)).pathPosition
-      For i As Integer = DirectorySet.NavigateReference(112216) To PluginProvider.NavigateReference(shrinkImage) - DirectorySet.NavigateReference(112220) Step DirectorySet.NavigateReference(112224)
-        If BuilderCollection.NavigateReference(shrinkImage, i).uriCache < minY Then
-          minY = BuilderCollection.NavigateReference(shrinkImage, i).uriCache
+      Dim minY As Double = BuilderCollection.NavigateReference(il, DirectorySet.NavigateReference(112208)).uriCache
+      Dim minX As Double = BuilderCollection.NavigateReference(il, DirectorySet.NavigateReference(112212)).pathPosition
+      For i As Integer = DirectorySet.NavigateReference(112216) To PluginProvider.NavigateReference(il) - DirectorySet.NavigateReference(112220) Step DirectorySet.NavigateReference(112224)
+        If BuilderCollection.NavigateReference(il, i).uriCache < minY Then
+          minY = BuilderCollection.NavigateReference(il, i).uriCache
         End If
-        If BuilderCollection.NavigateReference(shrinkImage, i).pathPosition < minX Then
-          minX = BuilderCollection.NavigateReference(shrinkImage, i).pathPosition
+        If BuilderCollection.NavigateReference(il, i).pathPosition < minX Then
+          minX = BuilderCollection.NavigateReference(il, i).pathPosition
         End If
       Next
 
-      ' basePoint is set off from the smallest x and y found in shrinkImage by looked-up
+      ' basePoint is set off from the smallest x and y found in il by looked-up
       ' amounts, giving all selected points a common reference.
       Dim basePoint As New ConfigStream
       basePoint.pathPosition = minX - DirectorySet.zv(112228)
@@ -308,7 +310,9 @@ Friend Module AssistantManager
       ' piece count and the target is spread evenly over it. For example, a total of 1000 with a
       ' target of 300 gives n = 3 and a new target of about 333.33.
       Dim n As Integer = CInt(DeviceProvider.NavigateReference(total) \ CLng(ActionInfo.NavigateReference(dLength)))
-      dLength = LineSerializer.NavigateReference(ComponentSet.NavigateReference(total, New Decimal(n)))
+      If n > 0 Then
+        dLength = LineSerializer.NavigateReference(ComponentSet.NavigateReference(total, New Decimal(n)))
+      End If
     End If
     ' Nothing is cut or drawn when the outline is already no longer than the target, and the
     ' list is returned empty.
@@ -330,11 +334,12 @@ Friend Module AssistantManager
     If mode = DirectorySet.NavigateReference(112460) And LineSerializer.NavigateReference(total) < dLength * DirectorySet.zv(112464) Then
     ElseIf Not (LineSerializer.NavigateReference(total) <= dLength OrElse (If(cnt = DirectorySet.NavigateReference(112472), 1, 0) = DirectorySet.NavigateReference(112476) And If(doneCount < cnt, 1, 0) = DirectorySet.NavigateReference(112480))) Then
       ActivatorConverter.NavigateReference(id, NavigateReference(shrinkImage, dLength, dLenHalf, DirectorySet.NavigateReference(112484) <> 0, mode, doneCount, cnt))
-      ' total is not measured again before this test. The mode clause therefore still compares
-      ' the length from before the second pass, while the second clause measures shrinkImage
-      ' anew.
+      total = New Decimal(PathOptions.NavigateReference(PathSerializer.CloseToolbox(shrinkImage)))
+      ' total is measured again before this test, so the mode clause compares the length left
+      ' after the second pass, as the second clause does.
       If Not ((mode = DirectorySet.NavigateReference(112488) And LineSerializer.NavigateReference(total) < dLength * DirectorySet.zv(112492)) OrElse PathOptions.NavigateReference(PathSerializer.CloseToolbox(shrinkImage)) <= dLength OrElse (If(cnt = DirectorySet.NavigateReference(112500), 1, 0) = DirectorySet.NavigateReference(112504) And If(doneCount < cnt, 1, 0) = DirectorySet.NavigateReference(112508))) Then
         ActivatorConverter.NavigateReference(id, CloseToolbox(shrinkImage, dLength, dLenHalf, DirectorySet.NavigateReference(112512) <> 0, mode, doneCount, cnt))
+        total = New Decimal(PathOptions.NavigateReference(PathSerializer.CloseToolbox(shrinkImage)))
         If Not ((mode = DirectorySet.NavigateReference(112516) And LineSerializer.NavigateReference(total) < dLength * DirectorySet.zv(112520)) OrElse PathOptions.NavigateReference(PathSerializer.CloseToolbox(shrinkImage)) <= dLength OrElse (If(cnt = DirectorySet.NavigateReference(112528), 1, 0) = DirectorySet.NavigateReference(112532) And If(doneCount < cnt, 1, 0) = DirectorySet.NavigateReference(112536))) Then
           ActivatorConverter.NavigateReference(id, CloseToolbox(shrinkImage, dLength, dLenHalf, DirectorySet.NavigateReference(112540) <> 0, mode, doneCount, cnt))
         End If
@@ -1714,31 +1719,28 @@ Friend Module AssistantManager
   End Function
 
   Private Function NavigateReference(ByVal il_1 As PcitureHelper, ByVal il_2 As PcitureHelper) As Integer
-    ' CInt of a Boolean is -1 for True and 0 for False in Visual Basic, so this comparison only
-    ' ever returns -1 or 0, never a positive value. The And with &HFFFFFFFFL widens the
-    ' looked-up value to Long and keeps its low 32 bits, so a negative Integer becomes a large
-    ' positive Long before the compare.
-    Return CInt(If(il_1.arcGap < il_2.arcGap, 1L, 0L) > (DirectorySet.NavigateReference(114676) And &HFFFFFFFFL))
+    ' Orders by arcGap ascending, returning a negative, zero or positive value.
+    Return il_1.arcGap.CompareTo(il_2.arcGap)
   End Function
 
   Private Function CloseToolbox(ByVal il_1 As PcitureHelper, ByVal il_2 As PcitureHelper) As Integer
-    ' Same result range as the other comparisons here: -1 or 0, decided only by arcGap.
-    Return CInt(If(il_1.arcGap < il_2.arcGap, 1L, 0L) > (DirectorySet.NavigateReference(114680) And &HFFFFFFFFL))
+    ' Same ordering as the other comparisons here, decided only by arcGap.
+    Return il_1.arcGap.CompareTo(il_2.arcGap)
   End Function
 
   Private Function PublishBuilder(ByVal il_1 As PcitureHelper, ByVal il_2 As PcitureHelper) As Integer
-    ' Same result range as the other comparisons here: -1 or 0, decided only by arcGap.
-    Return CInt(If(il_1.arcGap < il_2.arcGap, 1L, 0L) > (DirectorySet.NavigateReference(114684) And &HFFFFFFFFL))
+    ' Same ordering as the other comparisons here, decided only by arcGap.
+    Return il_1.arcGap.CompareTo(il_2.arcGap)
   End Function
 
   Private Function EnableControl(ByVal il_1 As PcitureHelper, ByVal il_2 As PcitureHelper) As Integer
-    ' Same result range as the other comparisons here: -1 or 0, decided only by arcGap.
-    Return CInt(If(il_1.arcGap < il_2.arcGap, 1L, 0L) > (DirectorySet.NavigateReference(114688) And &HFFFFFFFFL))
+    ' Same ordering as the other comparisons here, decided only by arcGap.
+    Return il_1.arcGap.CompareTo(il_2.arcGap)
   End Function
 
   Private Function ReduceSelection(ByVal il_1 As PcitureHelper, ByVal il_2 As PcitureHelper) As Integer
-    ' Same result range as the other comparisons here: -1 or 0, decided only by arcGap.
-    Return CInt(If(il_1.arcGap < il_2.arcGap, 1L, 0L) > (DirectorySet.NavigateReference(114692) And &HFFFFFFFFL))
+    ' Same ordering as the other comparisons here, decided only by arcGap.
+    Return il_1.arcGap.CompareTo(il_2.arcGap)
   End Function
 
 End Module
