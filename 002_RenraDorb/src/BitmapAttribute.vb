@@ -73,11 +73,11 @@ Partial Public Class BitmapAttribute
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
         For Each row As DataGridViewRow In dataGridView1.Rows
             Dim chk As DataGridViewCheckBoxCell = CType(row.Cells(0), DataGridViewCheckBoxCell)
-            ' Every row is set to the opposite of the current flag. The flag flips only when there
-            ' is more than one row, so with one row every click writes the same value.
+            ' Every row is set to the opposite of the current flag. The flag flips whenever the
+            ' grid has rows, so each click reverses the previous one.
             chk.Value = (_settingsSheet = False)
         Next row
-        If dataGridView1.Rows.Count > 1 Then
+        If dataGridView1.Rows.Count > 0 Then
             _settingsSheet = (_settingsSheet = False)
             If Not _settingsSheet Then
                 btnSelect.Text = EditorSerializer.GetString(55754)
@@ -138,6 +138,8 @@ Partial Public Class BitmapAttribute
                 ListSertificates.SelectedIndex = 0
             Catch exList As Exception
                 CheckBox1.Checked = False
+            Finally
+                store.Close()
             End Try
         Catch ex As Teigha.Runtime.Exception
             Dim errorResult As DialogResult = MessageBox.Show(ex.Message)
@@ -334,6 +336,10 @@ Partial Public Class BitmapAttribute
                 signFiles = True
                 ' The list box and _chainFiles are filled in the same order, so the list's
                 ' SelectedIndex addresses the same certificate here.
+                If ListSertificates.SelectedIndex < 0 Then
+                    Dim certResult As DialogResult = MessageBox.Show(EditorSerializer.GetString(37453), EditorSerializer.GetString(37530), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return
+                End If
                 cert = _chainFiles(ListSertificates.SelectedIndex)
                 ' Each failed check only asks the user. Answering Yes keeps signing with this
                 ' certificate.
@@ -746,6 +752,7 @@ Partial Public Class BitmapAttribute
                 ' The store order must keep matching the list box order, because the export
                 ' indexes _chainFiles by the list's selection.
                 _chainFiles = store.Certificates
+                store.Close()
                 Button2.Text = closeText
             End If
         Catch ex As Teigha.Runtime.Exception
@@ -784,7 +791,7 @@ Partial Public Class BitmapAttribute
     End Sub
 
     Private Sub dataGridView1_CellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dataGridView1.CellMouseDown
-        If e.Button = MouseButtons.Right And (e.RowIndex < 0) = False Then
+        If e.Button = MouseButtons.Right And (e.RowIndex < 0) = False And (e.ColumnIndex < 0) = False Then
             ' Making the clicked cell current lets the menu command act on the row under the
             ' mouse.
             dataGridView1.CurrentCell = dataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
