@@ -57,8 +57,8 @@ Public Module BitmapTable
                 'Это требует модификации БД надо повысить уровень доступа
                 gd.UpgradeOpen()
 
-                ' A Teigha exception from SetAt or AddNewlyCreatedDBObject is caught here, and res
-                ' is still set to True.
+                ' A Teigha exception from SetAt or AddNewlyCreatedDBObject is caught here, and the
+                ' function returns False.
                 Try
 
                     'Собираемся добавить  новый объект в словарь
@@ -68,6 +68,7 @@ Public Module BitmapTable
                     tr1.AddNewlyCreatedDBObject(g, True)
 
                 Catch ex As Teigha.Runtime.Exception
+                    Return False
                 End Try
 
                 'Есть такой! (была создана по этому условию)
@@ -90,7 +91,7 @@ Public Module BitmapTable
         Dim ent As Entity
 
         ' An empty list creates no group and writes nothing.
-        If a.Count > 0 Then
+        If a IsNot Nothing AndAlso a.Count > 0 Then
 
             Dim res As Boolean = False
 
@@ -180,7 +181,7 @@ Public Module BitmapTable
 
                 If gs.IsWriteEnabled Then
 
-                    For Each i As ObjectId In a
+                    For Each i As ObjectId In lines
 
                         ent = CType(tr1.GetObject(i, OpenMode.ForRead), Entity)
 
