@@ -138,12 +138,14 @@ Partial Public Class BuilderTable
             isSplit = False
         Else
             Dim j As Integer
+            Dim gapSeen As Boolean = False
             ' Sorted indices must step by one. A gap is allowed only when it wraps from the last
             ' circle back to 0. With 6 circles, {0, 1, 5} counts as one range and {0, 2, 3} counts
             ' as split.
             For j = 1 To segmentIndices.Count - 1
                 If Math.Abs(segmentIndices(j - 1) - segmentIndices(j)) <> 1 Then
-                    If segmentIndices(0) = 0 And segmentIndices(j) = outline.NavigateReference().Count - 1 Then
+                    If Not gapSeen And segmentIndices(0) = 0 And segmentIndices(segmentIndices.Count - 1) = outline.NavigateReference().Count - 1 Then
+                        gapSeen = True
                     Else
                         isSplit = True
                         Exit For
@@ -175,8 +177,8 @@ Partial Public Class BuilderTable
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' PickSegment fills the indices. A single index is discarded the same as none, while an
-        ' empty result leaves the labels as they were.
+        ' PickSegment fills the indices. A single index is discarded the same as none, and both
+        ' reset the labels.
         segmentIndices.Clear()
         Dim picked As Integer = PickSegment()
         If segmentIndices.Count > 0 Then
@@ -193,6 +195,10 @@ Partial Public Class BuilderTable
                 Label2.Text = "XMLID"
                 CommandButton5.Enabled = False
             End If
+        Else
+            Label5.Text = ""
+            Label2.Text = "XMLID"
+            CommandButton5.Enabled = False
         End If
         Me.Activate()
     End Sub
@@ -264,6 +270,9 @@ Partial Public Class BuilderTable
             Dim dr As System.Windows.Forms.DialogResult = MessageBox.Show( _
                 "Please pick lines Right End", "ALERT", MessageBoxButtons.OKCancel, _
                 MessageBoxIcon.Warning)
+            If dr <> System.Windows.Forms.DialogResult.OK Then
+                Return -1
+            End If
 
             Using trans As Transaction = db.TransactionManager.StartTransaction()
                 Dim ObjEnt As Entity = CType(trans.GetObject(CType(outline.pathPosition, ObjectId), OpenMode.ForWrite), Entity)
@@ -451,8 +460,8 @@ Partial Public Class BuilderTable
                         prompt, "ALERT", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
                 Do
-                    ' A non-OK prompt result prompts again. The only ways out are a valid pick or
-                    ' Cancel on an error box.
+                    ' A non-OK prompt result returns -1. Otherwise the only ways out are a valid
+                    ' pick or Cancel on an error box.
                     Dim ptFirst As PromptPointResult = CType(ed.GetPoint(DatabaseStack.pathPosition & prompt), PromptPointResult)
                     If ptFirst.Status = PromptStatus.OK Then
                         Dim Point_Diff As Point3d = ptFirst.Value
@@ -497,6 +506,9 @@ Partial Public Class BuilderTable
                             pointIndex = -1
                             Exit Do
                         End If
+                    Else
+                        pointIndex = -1
+                        Exit Do
                     End If
                 Loop
                 ObjEnt.Unhighlight()
