@@ -367,7 +367,7 @@ Partial Class ClientHelper
         Me.chkNewSmegZUElement.Name = "chkNewSmegZUElement"
         Me.chkNewSmegZUElement.Size = New System.Drawing.Size(131, 17)
         Me.chkNewSmegZUElement.TabIndex = 23
-        Me.chkNewSmegZUElement.Text = "P_NEW_SMEG_ZU"
+        Me.chkNewSmegZUElement.Text = "P_NEW_SMEG_ZU_ELEMENT"
         Me.chkNewSmegZUElement.UseVisualStyleBackColor = True
         '
         'chkNewSmegZUGroup
@@ -377,7 +377,7 @@ Partial Class ClientHelper
         Me.chkNewSmegZUGroup.Name = "chkNewSmegZUGroup"
         Me.chkNewSmegZUGroup.Size = New System.Drawing.Size(179, 17)
         Me.chkNewSmegZUGroup.TabIndex = 22
-        Me.chkNewSmegZUGroup.Text = "P_NEW_SMEG_ZU_ELEMENT"
+        Me.chkNewSmegZUGroup.Text = "P_NEW_SMEG_ZU"
         Me.chkNewSmegZUGroup.UseVisualStyleBackColor = True
         '
         'ClientHelper
