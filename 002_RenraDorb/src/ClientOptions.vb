@@ -293,7 +293,7 @@ Module ClientOptions
                     FunctionLayout.NavigateReference(outlineId, numbers, objects)
                     FunctionLayout.NavigateReference(outlineId, numbers, objects)
 
-                    ' Each block placed so far gets the outline's id written into its first
+                    ' Each block placed in this group gets the outline's id written into its first
                     ' attribute whose tag matches. Only the first match per block is written,
                     ' because of the Exit For below.
                     If Server.NavigateReference(insertedIds) <> DirectorySet.NavigateReference(67048) Then
@@ -353,6 +353,7 @@ Module ClientOptions
                 ' points and a fresh color choice.
                 inArea = (DirectorySet.NavigateReference(67108) And &HFF) <> 0
                 AddinLayout.NavigateReference(pending.NavigateReference())
+                insertedIds.Clear()
                 state = DirectorySet.NavigateReference(67112)
                 useDefault = (DirectorySet.NavigateReference(67116) And &HFF) <> 0
 
