@@ -72,7 +72,7 @@ Partial Class ClientSite
         Me.groupBox1.Controls.Add(Me.ListFiles)
         Me.groupBox1.Location = New System.Drawing.Point(8, 240)
         Me.groupBox1.Name = "groupBox1"
-        Me.groupBox1.Size = New System.Drawing.Size(380, 7)
+        Me.groupBox1.Size = New System.Drawing.Size(380, 361)
         Me.groupBox1.TabIndex = 4
         Me.groupBox1.TabStop = False
         Me.groupBox1.Text = "Файлы для подписи"
@@ -168,7 +168,7 @@ Partial Class ClientSite
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(5.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(514, 306)
+        Me.ClientSize = New System.Drawing.Size(514, 609)
         Me.Controls.Add(Me.button2)
         Me.Controls.Add(Me.ButNext)
         Me.Controls.Add(Me.groupBox1)
