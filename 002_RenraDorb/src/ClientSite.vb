@@ -23,6 +23,8 @@ Public Class ClientSite
 
             Catch ei As Exception
                 System.Windows.Forms.MessageBox.Show("Не удалось прочитать сертификаты", "4 - Ошибка шифропровайдера", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                store.Close()
             End Try
 
         Catch ex As Exception
@@ -109,6 +111,7 @@ Public Class ClientSite
                 Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 store.Open(OpenFlags.ReadOnly)
                 certificates = store.Certificates
+                store.Close()
                 Me.button1.Text = clearText
             End If
         Catch ex As Exception
@@ -140,11 +143,11 @@ Public Class ClientSite
             Try
                 Application.DoEvents()
                 Dim data As Byte() = System.IO.File.ReadAllBytes(CStr(Me.ListFiles.Items(index)))
-                Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
-                store.Open(OpenFlags.ReadOnly)
                 ' ListSertificates is always filled in the same order as certificates, so the
                 ' selected row index is also the index into the collection.
                 Dim thumbprint As String = certificates(Me.ListSertificates.SelectedIndex).Thumbprint
+                Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
+                store.Open(OpenFlags.ReadOnly)
                 ' The certificate is looked up again by thumbprint in a freshly opened store. If
                 ' nothing matches, found(0) throws and the file is handled as a failure.
                 Dim found As X509Certificate2Collection = store.Certificates.Find(X509FindType.FindByThumbprint, thumbprint, False)
