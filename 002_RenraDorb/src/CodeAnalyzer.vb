@@ -108,7 +108,7 @@ Friend Class DatabaseContext
                 If pc > 3 Then ilgen.Emit(OpCodes.Ldarg_3)
                 If pc > 4 Then
                     For k As Integer = 4 To pc - 1
-                        ilgen.Emit(OpCodes.Ldarg_S, k)
+                        ilgen.Emit(OpCodes.Ldarg_S, CByte(k))
                     Next
                 End If
                 'volani konstruktoru a naplneni nove tridy udaji
