@@ -1282,8 +1282,8 @@ Partial Module ConfigList
             If AscW(ToolbarSerializer.NavigateReference(nodeName, DomainStream.NavigateReference(nodeName) - DirectorySet.NavigateReference(97268))) <> DirectorySet.NavigateReference(97272) Then
                 nodeName = MenuType.NavigateReference(nodeName, DeviceSite.NavigateReference(3768))
             End If
-            ' Recomputes the name from the attribute instead of using nodeName.
-            path = MenuType.NavigateReference(BitmapDesigner.NavigateReference(Network.NavigateReference(VectorProvider.NavigateReference(node), DeviceSite.NavigateReference(21704))), path)
+            ' Puts nodeName, ending in the separator, in front of path.
+            path = MenuType.NavigateReference(nodeName, path)
             ' The walk stops once path holds at least the threshold count of the character.
             If FileInfo.NavigateReference(NavigateReference(path, ChrW(DirectorySet.NavigateReference(97276)))) >= DirectorySet.zv(97280) Then
                 Return
