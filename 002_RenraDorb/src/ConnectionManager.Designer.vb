@@ -135,7 +135,7 @@ Partial Class ConnectionManager
         '
         'btnAbutOwnClose
         '
-        Me.btnAbutOwnClose.Location = New System.Drawing.Point(80, 716)
+        Me.btnAbutOwnClose.Location = New System.Drawing.Point(520, 216)
         Me.btnAbutOwnClose.Name = "btnAbutOwnClose"
         Me.btnAbutOwnClose.Size = New System.Drawing.Size(15, 15)
         Me.btnAbutOwnClose.TabIndex = 1
@@ -144,7 +144,7 @@ Partial Class ConnectionManager
         '
         'btnAbutOwnOK
         '
-        Me.btnAbutOwnOK.Location = New System.Drawing.Point(80, 743)
+        Me.btnAbutOwnOK.Location = New System.Drawing.Point(520, 243)
         Me.btnAbutOwnOK.Name = "btnAbutOwnOK"
         Me.btnAbutOwnOK.Size = New System.Drawing.Size(15, 15)
         Me.btnAbutOwnOK.TabIndex = 1
