@@ -23,7 +23,9 @@ Public Class ConnectionManager
                   "A ddymunwch chi barhau i gofrestru mynegai?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
-            Call New XmlFileDictionary().ShowDialog()
+            Using IndexDialog As New XmlFileDictionary()
+                IndexDialog.ShowDialog()
+            End Using
         End If
         ' Checked again because the dialog may close without an index being chosen; with none, the
         ' form stays open with an empty category list.
