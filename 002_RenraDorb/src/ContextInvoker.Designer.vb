@@ -130,7 +130,7 @@ Partial Class ContextInvoker
         Me.chkRenameBlock.AutoSize = True
         Me.chkRenameBlock.Checked = True
         Me.chkRenameBlock.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkRenameBlock.Location = New System.Drawing.Point(21, 269)
+        Me.chkRenameBlock.Location = New System.Drawing.Point(21, 10)
         Me.chkRenameBlock.Name = "chkRenameBlock"
         Me.chkRenameBlock.Size = New System.Drawing.Size(96, 16)
         Me.chkRenameBlock.TabIndex = 236
@@ -142,7 +142,7 @@ Partial Class ContextInvoker
         Me.chkCraeteBlock.AutoSize = True
         Me.chkCraeteBlock.Checked = True
         Me.chkCraeteBlock.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkCraeteBlock.Location = New System.Drawing.Point(130, 268)
+        Me.chkCraeteBlock.Location = New System.Drawing.Point(130, 10)
         Me.chkCraeteBlock.Name = "chkCraeteBlock"
         Me.chkCraeteBlock.Size = New System.Drawing.Size(96, 16)
         Me.chkCraeteBlock.TabIndex = 235
