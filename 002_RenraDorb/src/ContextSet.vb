@@ -86,7 +86,9 @@ Friend Module ContextSet
             OptionsResolver.NavigateReference(symbolData, BookmarkEventArgs.NavigateReference(editor, CInt(startDefine)))
             temp.pathPosition = symbolData
 
-            temp.al = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(objectContainer, DirectorySet.NavigateReference(86828)))
+            If File.NavigateReference(objectContainer) > DirectorySet.NavigateReference(86828) Then
+                temp.al = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(objectContainer, DirectorySet.NavigateReference(86828)))
+            End If
             temp.ak = BookmarkEventArgs.NavigateReference(editor, CInt(startDefine))
 
             PcitureTable.NavigateReference(result, temp)
