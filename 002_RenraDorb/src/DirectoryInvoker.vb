@@ -376,7 +376,11 @@ Module DirectoryInvoker
                 If EmulatorSite.NavigateReference(DockingPaneDictionary.NavigateReference(blkDef), blkName, DirectorySet.NavigateReference(89180) <> 0) = DirectorySet.NavigateReference(89184) Then
                     Exit For
                 End If
+                blkDef = Nothing
             Next
+            If blkDef Is Nothing Then
+                Return resultId
+            End If
 
             ' Create the block reference
             FunctionAttribute.NavigateReference(insertPt, values.pathPosition, values.uriCache, values.syncObjectHeader)
@@ -483,7 +487,11 @@ Module DirectoryInvoker
                 If EmulatorSite.NavigateReference(DockingPaneDictionary.NavigateReference(blkDef), blkName, DirectorySet.NavigateReference(89264) <> 0) = DirectorySet.NavigateReference(89268) Then
                     Exit For
                 End If
+                blkDef = Nothing
             Next
+            If blkDef Is Nothing Then
+                Return resultId
+            End If
 
             ' Create the block reference
             FunctionAttribute.NavigateReference(insertPt, values.pathPosition, values.uriCache, values.syncObjectHeader)
@@ -589,6 +597,7 @@ Module DirectoryInvoker
                 End If
                 confirmDialog = New XmlFileDictionary()
                 Dim dlgAnswer As System.Windows.Forms.DialogResult = DomainResolver.NavigateReference(confirmDialog)
+                confirmDialog.Dispose()
             End If
             ' DatabaseStack is asked again after the dialogs. The routine goes on only when
             ' this second call returns True, whatever the first call returned.
@@ -746,7 +755,9 @@ Module DirectoryInvoker
             End Using
 
             ' Restore the previous current layer
-            PageManager.NavigateReference(db, previousLayerId)
+            If createBlock Then
+                PageManager.NavigateReference(db, previousLayerId)
+            End If
         End If
         Return result
     End Function
@@ -794,7 +805,7 @@ Module DirectoryInvoker
                         If EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(attRef), DeviceSite.NavigateReference(13891), DirectorySet.NavigateReference(89700) <> 0) = DirectorySet.NavigateReference(89704) Then
                             meta.j = SelectionEventArgs.NavigateReference(attRef)
                         ElseIf EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(attRef), DeviceSite.NavigateReference(13894), DirectorySet.NavigateReference(89708) <> 0) = DirectorySet.NavigateReference(89712) Then
-                            If Not altCode Then
+                            If Not altCode AndAlso SelectionEventArgs.NavigateReference(attRef) <> "" Then
                                 meta.g = TemplateInvoker.NavigateReference(SelectionEventArgs.NavigateReference(attRef))
                             End If
                         ElseIf EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(attRef), DeviceSite.NavigateReference(10601), DirectorySet.NavigateReference(89716) <> 0) = DirectorySet.NavigateReference(89720) Then
@@ -883,7 +894,7 @@ Module DirectoryInvoker
                         If EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(attRef), DeviceSite.NavigateReference(13891), DirectorySet.NavigateReference(89776) <> 0) = DirectorySet.NavigateReference(89780) Then
                             meta.j = SelectionEventArgs.NavigateReference(attRef)
                         ElseIf EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(attRef), DeviceSite.NavigateReference(13894), DirectorySet.NavigateReference(89784) <> 0) = DirectorySet.NavigateReference(89788) Then
-                            If Not altCode Then
+                            If Not altCode AndAlso SelectionEventArgs.NavigateReference(attRef) <> "" Then
                                 meta.g = TemplateInvoker.NavigateReference(SelectionEventArgs.NavigateReference(attRef))
                             End If
                         ElseIf EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(attRef), DeviceSite.NavigateReference(10601), DirectorySet.NavigateReference(89792) <> 0) = DirectorySet.NavigateReference(89796) Then
@@ -977,6 +988,9 @@ Module DirectoryInvoker
                 LineService.NavigateReference(blkDef)
                 blkDef = Nothing
             Next
+            If blkDef Is Nothing Then
+                Return resultId
+            End If
 
             ' Create the block reference
             FunctionAttribute.NavigateReference(insertPt, values.pathPosition, values.uriCache, values.syncObjectHeader)
