@@ -56,6 +56,7 @@ Public Class DiskLayout
     End Sub
 
     Private Sub disable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbRegion.SelectedIndexChanged
+        diskFrame = New System.Windows.Rect
         If cmbRegion.SelectedIndex = 1 Or cmbRegion.SelectedIndex = 2 Then
             Me.btnRegion.Visible = True
             If cmbRegion.SelectedIndex = 2 Then
@@ -102,7 +103,12 @@ Public Class DiskLayout
                     For i As Integer = 0 To selSet.Count - 1
 
                         acEnt = DirectCast(acTrans.GetObject(selSet(i).ObjectId, OpenMode.ForRead), Entity)
-                        Dim ext As Extents3d = acEnt.GeometricExtents
+                        Dim ext As Extents3d
+                        Try
+                            ext = acEnt.GeometricExtents
+                        Catch ex As Teigha.Runtime.Exception
+                            Continue For
+                        End Try
                         ' The first entity's extents replace the starting values, and later ones
                         ' only widen the box. Example: (0,0)-(10,5) and (-3,2)-(8,12) give
                         ' (-3,0)-(10,12).
