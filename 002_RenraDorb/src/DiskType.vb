@@ -21,8 +21,10 @@ Public Class DiskType
     Private nCy As Long
     Private nLastValue As Long
     Private nMappingModeFile As Long
+    Private nWndFile As Long
 
     Private Declare Function GetDC Lib "user32" (ByVal hWnd As Long) As Long
+    Private Declare Function ReleaseDC Lib "user32" (ByVal hWnd As Long, ByVal hDC As Long) As Long
     Private Declare Function Rectangle Lib "gdi32" (ByVal HDC As Long, ByVal X1 As Long, ByVal Y1 As Long, _
                                                     ByVal X2 As Long, ByVal Y2 As Long) As Long
     Private Declare Function SaveDC Lib "gdi32" (ByVal hDC As Long) As Long
@@ -31,9 +33,9 @@ Public Class DiskType
     Private Declare Function SelectObject Lib "gdi32" (ByVal hDC As Long, ByVal hObject As Long) As Long
     Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As Long) As Long
     Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As Long) As Long
-    Private Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Long, ByVal lpRect As RECT) As Long
+    Private Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Long, ByRef lpRect As RECT) As Long
     Private Declare Function DrawText Lib "user32" Alias "DrawTextA" (ByVal hDC As Long, ByVal lpStr As String, ByVal nCount As Long, _
-                                           ByVal lpRect As RECT, ByVal wFormat As Long) As Long
+                                           ByRef lpRect As RECT, ByVal wFormat As Long) As Long
     Private Declare Function TextOut Lib "gdi32" Alias "TextOutA" (ByVal hDC As Long, ByVal nXStart As Long, ByVal nYStart As Long, ByVal lpString As String, ByVal cbString As Long) As Long
     Private Declare Function SetBkMode Lib "gdi32" (ByVal hDC As Long, ByVal nBkMode As Long) As Long
     Private Declare Function SetTextColor Lib "gdi32" (ByVal hDC As Long, ByVal crColor As Long) As Long
@@ -88,6 +90,13 @@ Public Class DiskType
         Dim hBrush1, hBrush2, hDC, hWndPicture, nOldMode, nResult As Long
         Dim pt1, pt2, pt3, pt4 As Object
         Dim s As String = TreeNodeSerializer.NavigateCondition(277)
+        If nDCFile <> 0 Then
+            RestoreDC(nDCFile, nMappingModeFile)
+            ReleaseDC(nWndFile, nDCFile)
+            DeleteObject(nHDC1)
+            DeleteObject(nHDC2)
+            nDCFile = 0
+        End If
         hWndPicture = FindWindow(s, ConditionFactory.NavigateCondition(404))
         nResult = GetWindowRect(hWndPicture, rc)
         hDC = GetDC(hWndPicture)
@@ -98,6 +107,11 @@ Public Class DiskType
 
         hBrush1 = CreateSolidBrush(TreeNodeProvider.NavigateCondition(ConditionFactory.NavigateCondition(408)))
         hBrush2 = CreateSolidBrush(TreeNodeProvider.NavigateCondition(ConditionFactory.NavigateCondition(412)))
+        nWndFile = hWndPicture
+        nDCFile = hDC
+        nMappingModeFile = nOldMode
+        nHDC1 = hBrush1
+        nHDC2 = hBrush2
 
         ' pt4 is a fraction of the window height and pt3 of the width less another
         ' ConditionFactory value; they become rcTemp's top and left.
@@ -169,9 +183,9 @@ Public Class DiskType
     ''' DrawText fill and read; reordering breaks them.
     ''' </summary>
     Private Structure RECT
-        Public Left As Long
-        Public Top As Long
-        Public Right As Long
-        Public Bottom As Long
+        Public Left As Integer
+        Public Top As Integer
+        Public Right As Integer
+        Public Bottom As Integer
     End Structure
 End Class
