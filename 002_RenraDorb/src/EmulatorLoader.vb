@@ -339,15 +339,18 @@ Module EmulatorLoader
             Dim acBlkTblRec1 As BlockTableRecord = Nothing
 
             ' Stops at the first record whose name TemplateQueue reports as matching. If none
-            ' matches, acBlkTblRec1 is left holding the last record visited, and the reference
-            ' below is made from that record. It stays Nothing only when the table has no records
-            ' at all.
+            ' matches, acBlkTblRec1 is Nothing after the loop, nothing is inserted and the
+            ' default id is returned.
             For Each acObjId As ObjectId In acBlkTbl
                 acBlkTblRec1 = TextFileQueue.NavigateCondition(acTrans, acObjId, ConditionFactory.NavigateCondition(89176))
                 If TemplateQueue.NavigateCondition(EditorType.NavigateCondition(acBlkTblRec1), blockName, ConditionFactory.NavigateCondition(89180) <> 0) = ConditionFactory.NavigateCondition(89184) Then
                     Exit For
                 End If
+                acBlkTblRec1 = Nothing
             Next
+            If acBlkTblRec1 Is Nothing Then
+                Return acIdBlkRef
+            End If
 
             ' Uses coord_.pathHeader, messageEnabled and lockSet as the three coordinates.
             ' Contexts filled by the group readers below leave lockSet unset.
@@ -448,14 +451,18 @@ Module EmulatorLoader
             Dim oBlkRef As BlockReference
             Dim acBlkTblRec1 As BlockTableRecord = Nothing
 
-            ' As in the overload above, a miss leaves acBlkTblRec1 on the last record visited
-            ' rather than Nothing.
+            ' As in the overload above, a miss leaves acBlkTblRec1 as Nothing, and the default
+            ' id is returned.
             For Each acObjId As ObjectId In acBlkTbl
                 acBlkTblRec1 = TextFileQueue.NavigateCondition(acTrans, acObjId, ConditionFactory.NavigateCondition(89260))
                 If TemplateQueue.NavigateCondition(EditorType.NavigateCondition(acBlkTblRec1), blockName, ConditionFactory.NavigateCondition(89264) <> 0) = ConditionFactory.NavigateCondition(89268) Then
                     Exit For
                 End If
+                acBlkTblRec1 = Nothing
             Next
+            If acBlkTblRec1 Is Nothing Then
+                Return acIdBlkRef
+            End If
 
             DeploymentEventArgs.NavigateCondition(pt, coord_.pathHeader, coord_.messageEnabled, coord_.lockSet)
             oBlkRef = ViewSite.NavigateCondition(pt, PathDesigner.NavigateCondition(acBlkTblRec1))
@@ -555,7 +562,9 @@ Module EmulatorLoader
                     Return result
                 End If
                 dlgForm = New StubEditor()
-                Dim dlgRes As DialogResult = XmlFileManager.NavigateCondition(dlgForm)
+                Using dlgForm
+                    Dim dlgRes As DialogResult = XmlFileManager.NavigateCondition(dlgForm)
+                End Using
             End If
 
             ' Checked again after the dialog, because the dialog is the only step between the two
@@ -703,7 +712,9 @@ Module EmulatorLoader
                 DriveSerializer.NavigateCondition(acTrans)
             End Using
 
-            ServerTable.NavigateCondition(db, tId1)
+            If createBlock Then
+                ServerTable.NavigateCondition(db, tId1)
+            End If
         End If
 
         Return result
@@ -911,8 +922,8 @@ Module EmulatorLoader
             Dim acBlkTblRec1 As BlockTableRecord = Nothing
 
             ' Each non-matching record is passed to ServerInvoker and the variable is cleared. If
-            ' no name matches, acBlkTblRec1 is Nothing after the loop, unlike the overloads above,
-            ' which keep the last record visited.
+            ' no name matches, acBlkTblRec1 is Nothing after the loop, nothing is inserted and the
+            ' default id is returned, as in the overloads above.
             For Each acObjId As ObjectId In acBlkTbl
                 acBlkTblRec1 = TextFileQueue.NavigateCondition(acTrans, acObjId, ConditionFactory.NavigateCondition(89844))
 
@@ -923,6 +934,9 @@ Module EmulatorLoader
 
                 acBlkTblRec1 = Nothing
             Next
+            If acBlkTblRec1 Is Nothing Then
+                Return acIdBlkRef
+            End If
 
             DeploymentEventArgs.NavigateCondition(pt, coord_.pathHeader, coord_.messageEnabled, coord_.lockSet)
 
