@@ -441,9 +441,10 @@ Partial Module FormContext
         Dim startIndex As Long = DirectorySet.NavigateReference(64592)
         Dim character As String
         For index = startIndex To ActivityQueue.NavigateReference(items) - DirectorySet.NavigateReference(64596) Step DirectorySet.NavigateReference(64780)
-            ' head, tail and both flags are reset for every item.
+            ' head, tail, separator and both flags are reset for every item.
             headText = ""
             tailText = ""
+            separatorText = ""
             hasMarker = DirectorySet.NavigateReference(64600) <> 0
             hasSeparator = DirectorySet.NavigateReference(64604) <> 0
             current = ConnectionLoader.NavigateReference(items, CInt(index))
@@ -770,7 +771,7 @@ Partial Module FormContext
                             secondSetArgs(DirectorySet.NavigateReference(65840)) = ProcessOptions.NavigateReference(secondArgs(DirectorySet.NavigateReference(65844)))
                             PageSettings.NavigateReference(secondOwner, Nothing, secondSetName, secondSetArgs, Nothing, Nothing, DirectorySet.NavigateReference(65848) <> 0, DirectorySet.NavigateReference(65852) <> 0)
                         End If
-                        total = ContextHelper.NavigateReference(TreeNodeCollection.NavigateReference(firstValue, secondValue))
+                        total = ContextHelper.NavigateReference(RegistryEventArgs.NavigateReference(total, TreeNodeCollection.NavigateReference(firstValue, secondValue)))
                     Else
                         total = ContextHelper.NavigateReference(RegistryEventArgs.NavigateReference(total, ImageSet.NavigateReference(polylineObject, Nothing, DeviceSite.NavigateReference(1145), New Object(DirectorySet.NavigateReference(65856) - 1) {}, Nothing, Nothing, Nothing)))
                     End If
