@@ -256,6 +256,9 @@ Partial Public Class FormInvoker
 
             Dim result As DialogResult
             result = MessageBox.Show("Pick the points of the slope in order.", "Slope", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+            If result <> System.Windows.Forms.DialogResult.OK Then
+                Return nx
+            End If
 
             Using bb3 As Transaction = wz.TransactionManager.StartTransaction()
                 Dim qr As Entity = CType(bb3.GetObject(CType(outline.pathPosition, ObjectId), OpenMode.ForRead), Entity)
@@ -423,6 +426,10 @@ Partial Public Class FormInvoker
 
             Dim result As DialogResult
             result = MessageBox.Show("Pick the points of the slope in order.", "Slope", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+            If result <> System.Windows.Forms.DialogResult.OK Then
+                gh.Dispose()
+                Return nx
+            End If
 
             Using bb3 As Transaction = wz.TransactionManager.StartTransaction()
                 Dim qr3 As BlockTable = CType(bb3.GetObject(wz.BlockTableId, OpenMode.ForRead), BlockTable)
@@ -464,9 +471,8 @@ Partial Public Class FormInvoker
                             Exit While
                         End If
                         accept = False
-                    ElseIf Not ((bb.Item(0) = 0 And nx = outline.ModelComponent.Count - 1) OrElse _
-                            (bb.Item(bb.Count - 1) = outline.ModelComponent.Count - 1 And nx = 0) OrElse _
-                            (bb.Contains(0) And nx = outline.ModelComponent.Count - 1)) _
+                    ElseIf Not ((bb.Item(bb.Count - 1) = 0 And nx = outline.ModelComponent.Count - 1) OrElse _
+                            (bb.Item(bb.Count - 1) = outline.ModelComponent.Count - 1 And nx = 0)) _
                             AndAlso Math.Abs(bb.Item(bb.Count - 1) - nx) <> 1 Then
                         Dim answer As DialogResult = MessageBox.Show(CStr("The point is not next to the previous one." & (DatabaseStack.pathPosition & "Try again?")), "Slope", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If answer <> System.Windows.Forms.DialogResult.Yes Then
@@ -577,8 +583,11 @@ Partial Public Class FormInvoker
                         ' CLng rounds the area to a whole number and \ is integer division, so the
                         ' result is whole. An area of 125.6 rounds to 126, and a divisor of 5
                         ' gives 25.
-                        Dim an As Integer = CInt(CLng(ao) \ CLng(AddinManager.EnableControl(txtXmlArea.Text)))
-                        TextBox1.Text = CStr(an)
+                        Dim dv As Long = CLng(AddinManager.EnableControl(txtXmlArea.Text))
+                        If dv <> 0 Then
+                            Dim an As Integer = CInt(CLng(ao) \ dv)
+                            TextBox1.Text = CStr(an)
+                        End If
                     End If
                 ElseIf Not CheckBox1.Checked Then
                     If IsNumeric(TextBox1.Text) Then
@@ -722,8 +731,8 @@ Partial Public Class FormInvoker
 #Region "Polyline jig"
 
     ''' <summary>
-    ''' Jig for a polyline whose first vertex stays at (-0.5, -0.5) while the trailing vertex
-    ''' follows the cursor.
+    ''' Jig for a polyline whose first vertex stays at the picked start point while the trailing
+    ''' vertex follows the cursor.
     ''' </summary>
     Private Class PolylineJig
         Inherits EntityJig
@@ -739,12 +748,12 @@ Partial Public Class FormInvoker
         End Sub
 
         ''' <summary>
-        ''' Vertex 0 is reset and the last vertex follows the cursor, so only the trailing vertex
-        ''' moves.
+        ''' Vertex 0 is kept at the start point and the last vertex follows the cursor, so only the
+        ''' trailing vertex moves.
         ''' </summary>
         Protected Overrides Function Update() As Boolean
             Dim cl As Polyline = CType(Me.Entity, Polyline)
-            cl.SetPointAt(0, New Point2d(-0.5, -0.5))
+            If points.Count > 0 Then cl.SetPointAt(0, New Point2d(points.Item(0).X, points.Item(0).Y))
             cl.SetPointAt(cl.NumberOfVertices - 1, New Point2d(currentPoint.X, currentPoint.Y))
             Return True
         End Function
