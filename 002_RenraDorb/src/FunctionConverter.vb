@@ -26,8 +26,8 @@ Partial Public Class FunctionConverter
         cboGridScaleDrw.Items.Add("HLT")
         cboGridScaleDrw.Items.Add("HLV")
         cboGridScaleDrw.Items.Add("HT")
-        cboGridScaleDrw.Text = "CBN3"
         txtGridCell.Text = ""
+        cboGridScaleDrw.Text = "CBN3"
         AddHandler txtGridCell.TextChanged, AddressOf txtGridCell_TextChanged
     End Sub
 
@@ -107,16 +107,23 @@ Partial Public Class FunctionConverter
             prins = ed.Database
 
             Dim result As PromptPointResult = ed.Editor.GetPoint(vbLf & "Insert Corner Point")
+            If result.Status <> PromptStatus.OK Then Return
             point1 = result.Value
             Dim result2 As PromptPointResult = ed.Editor.GetCorner(vbLf & "Insert Corner Point", point1)
+            If result2.Status <> PromptStatus.OK Then Return
             point2 = result2.Value
 
             sModel = cboGridScaleDrw.Text
             ' The block scale is the inverse of the ratio, so CBN3 gives 100.
             blkScale = 1 / Me.GetSize(sModel)
-            ' The text must convert to a whole number. Non-numeric text throws here, and fractions
-            ' are rounded.
-            cellSize = CLng(txtGridCell.Text)
+            ' The text must convert to a non-zero whole number. Non-numeric text is rejected, and
+            ' fractions are rounded.
+            Dim cellValue As Double
+            If Not Double.TryParse(txtGridCell.Text, cellValue) OrElse Not (Math.Abs(cellValue) < Long.MaxValue) OrElse CLng(cellValue) = 0 Then
+                MessageBox.Show("Grid cell size must be a non-zero whole number.", AcCaption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Return
+            End If
+            cellSize = CLng(cellValue)
             xMax = CDbl(Me.GetGridBound(point1, point2, cellSize, 1))
             yMax = CDbl(Me.GetGridBound(point1, point2, cellSize, 2))
             xMin = CDbl(Me.GetGridBound(point1, point2, cellSize, 3))
@@ -172,26 +179,26 @@ Partial Public Class FunctionConverter
         Dim bLeft, bRight, bBottom, bTop As Double
         Dim bound As Object = 0
 
-        If doc(0) > value(0) And doc(1) > value(1) Then
+        If doc(0) >= value(0) And doc(1) >= value(1) Then
             bLeft = CDbl(doc(0))
             bRight = CDbl(doc(1))
             bBottom = CDbl(value(0))
             bTop = CDbl(value(1))
         Else
-            If doc(0) < value(0) And doc(1) > value(1) Then
+            If doc(0) < value(0) And doc(1) >= value(1) Then
                 bLeft = CDbl(value(0))
                 bRight = CDbl(doc(1))
                 bBottom = CDbl(doc(0))
                 bTop = CDbl(value(1))
             Else
-                If doc(0) > value(0) And doc(1) < value(1) Then
+                If doc(0) >= value(0) And doc(1) < value(1) Then
                     bLeft = CDbl(doc(0))
                     bRight = CDbl(value(1))
                     bBottom = CDbl(value(0))
                     bTop = CDbl(doc(1))
                 Else
-                    ' If the points share an X or a Y, no branch matches and all four values stay
-                    ' 0.
+                    ' Points that share an X or a Y are handled by the branches above, so every
+                    ' ordering matches one branch.
                     If doc(0) < value(0) And doc(1) < value(1) Then
                         bLeft = CDbl(value(0))
                         bRight = CDbl(value(1))
