@@ -35,8 +35,13 @@ Module FunctionLayout
                 ' 26-entry buffer gives i = 1, 3, ... 23, which is 12 values.
                 For i As Integer = 1 To set_data.AsArray.Count - 2 Step 2
                     returnHeaders.Add(set_data(i).Value)
-                    ' Each value taken must convert with CInt, or the call throws.
-                    returnIndex.Add(CInt(set_data(i).Value))
+                    ' A value that does not convert to a number gives an index of 0.
+                    Dim number As Double
+                    If Double.TryParse(CStr(set_data(i).Value), number) AndAlso number >= Integer.MinValue AndAlso number <= Integer.MaxValue Then
+                        returnIndex.Add(CInt(number))
+                    Else
+                        returnIndex.Add(0)
+                    End If
                 Next
             End If
             transact.Commit()
@@ -60,7 +65,7 @@ Module FunctionLayout
     Public Sub GetTableLayout(ByVal setId As ObjectId,
                               ByRef GXDataIndex As List(Of Integer),
                               ByRef getXDataHeaders As List(Of Object))
-        Dim returnHeaders As New List(Of String)
+        Dim returnHeaders As New List(Of Object)
         Dim returnIndex As New List(Of Integer)
         Dim i As Integer
 
@@ -73,11 +78,11 @@ Module FunctionLayout
             Dim set_data As ResultBuffer = item.GetXDataForApplication(DeviceSite.NavigateReference(5611))
             'Enumerate these guys.
             If Not set_data Is Nothing Then
-                ' Same stepping as above. Reaching 26 values needs a buffer of 53 or 54 entries;
-                ' fewer values give the blank layout below.
-                For i = 1 To set_data.AsArray.Count - 2 Step 2
-                    returnHeaders.Add(CStr(set_data(i).Value))
-                    returnIndex.Add(CInt(set_data(i).Value))
+                ' Takes every entry; a buffer without exactly 26 entries gives the blank layout
+                ' below.
+                For i = 0 To set_data.AsArray.Count - 1
+                    returnHeaders.Add(set_data(i).Value)
+                    returnIndex.Add(set_data(i).TypeCode)
                 Next
             End If
             transact.Commit()
@@ -201,10 +206,10 @@ Module FunctionLayout
                     set_data.Add(New TypedValue(xHeaders(i), value))
                 Next
             Catch ex As Exception
+                Return
             End Try
 
-            ' Any exception in the loop ends it early; the entries added before it are still
-            ' assigned here.
+            ' Any exception in the loop ends the Sub, so nothing is assigned or committed.
             item.XData = set_data
             transact.Commit()
         End Using 'transact
