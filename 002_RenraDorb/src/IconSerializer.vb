@@ -426,6 +426,7 @@ Module IconSerializer
             ' Text is added in document order, so the order of the source nodes is the order
             ' of the description.
             For Each node1 In nodes2
+                If node1.FirstChild Is Nothing Then Continue For
                 childName = node1.FirstChild.Name
                 Select Case childName
                     Case ""
