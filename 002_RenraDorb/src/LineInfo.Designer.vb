@@ -85,7 +85,6 @@ Partial Class LineInfo
         '
         'Frame2
         '
-        Me.Frame2.Controls.Add(Me.Button3)
         Me.Frame2.Controls.Add(Me.chkWithoutNumer)
         Me.Frame2.Controls.Add(Me.cboNumbers)
         Me.Frame2.Controls.Add(Me.rbtNoDelXdata)
@@ -171,7 +170,6 @@ Partial Class LineInfo
         '
         'Frame4
         '
-        Me.Frame4.Controls.Add(Me.Frame1)
         Me.Frame4.Controls.Add(Me.Frame3)
         Me.Frame4.Location = New System.Drawing.Point(0, 80)
         Me.Frame4.Name = "Frame4"
@@ -410,6 +408,7 @@ Partial Class LineInfo
         Me.Panel1.Controls.Add(Me.TypeParcel)
         Me.Panel1.Controls.Add(Me.Frame2)
         Me.Panel1.Controls.Add(Me.Frame4)
+        Me.Panel1.Controls.Add(Me.Frame1)
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(200, 303)
@@ -432,6 +431,7 @@ Partial Class LineInfo
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Button3)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.MaximizeBox = False
         Me.MinimizeBox = False
