@@ -23,7 +23,9 @@ Public Class MenuItemQueue
             If errRes <> DialogResult.Yes Then
                 Exit Sub
             End If
-            Dim editForm As DialogResult = (New StubEditor).ShowDialog()
+            Using editor As New StubEditor
+                Dim editForm As DialogResult = editor.ShowDialog()
+            End Using
         End If
 
         ' Checked again because the settings window may close without fixing the path. Exiting
