@@ -51,7 +51,9 @@ Module OptionsResolver
             If opt <> DirectorySet.NavigateReference(74064) Then
                 Exit Sub
             End If
-            Dim settingsResult As DialogResult = DomainResolver.NavigateReference(New XmlFileDictionary)
+            Using indexDialog As New XmlFileDictionary()
+                Dim settingsResult As DialogResult = DomainResolver.NavigateReference(indexDialog)
+            End Using
         End If
         ' Checked again because the settings form can close without completing setup.
         If Not DatabaseStack.NavigateReference() Then Exit Sub
@@ -144,6 +146,7 @@ Module OptionsResolver
                     ' distDir is kept in unscaled text units. It is multiplied by textScale
                     ' only when set as the width.
                     distDir = DomainStream.NavigateReference(unit) - DirectorySet.NavigateReference(74224)
+                    textId = ObjectId.Null
                     objTran = AspectSet.NavigateReference(Component.NavigateReference(cdb))
                     Try
                         Try
@@ -223,7 +226,7 @@ Module OptionsResolver
                         ' Teigha error.
                         If Not objTran Is Nothing Then CommandQueue.NavigateReference(objTran)
                     End Try
-                    WindowFactory.NavigateReference(isoLayer, Nothing, textId)
+                    If Not textId.IsNull Then WindowFactory.NavigateReference(isoLayer, Nothing, textId)
                 End If
             Catch ex As Teigha.Runtime.Exception
             End Try
@@ -438,7 +441,8 @@ Module OptionsResolver
             currList = DeviceLoader.NavigateReference()
             ' Picks the side whose nearest crossing is closer to basePoint in y. On a tie the
             ' lower list is used.
-            If PathOptions.NavigateReference(vLineOnPrev.uriCache - basePoint.uriCache) < PathOptions.NavigateReference(vLineOnNext.uriCache - basePoint.uriCache) Then
+            If PluginProvider.NavigateReference(lstPrev) > DirectorySet.NavigateReference(74580) AndAlso
+               PathOptions.NavigateReference(vLineOnPrev.uriCache - basePoint.uriCache) < PathOptions.NavigateReference(vLineOnNext.uriCache - basePoint.uriCache) Then
                 vLine = vLineOnPrev
                 currList = lstPrev
             Else
