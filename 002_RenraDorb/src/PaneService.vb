@@ -317,7 +317,7 @@ Module PaneService
         End If
         If AddinManager.eo Then
             Dim multiplier As Integer
-            ' Only the sign is kept here. It is applied to the whole part alone, so minutes,
+            ' Only the sign is kept here. It is applied to the printed result alone, so minutes,
             ' seconds and the decimal fraction are always built from the unsigned angle.
             If value < DirectorySet.zv(47884) Then
                 multiplier = DirectorySet.NavigateReference(47892)
@@ -327,9 +327,9 @@ Module PaneService
 
             Dim angle = PathOptions.NavigateReference(value)
 
-            ' Removes a whole number of multiples in one step. CLng rounds to the nearest integer,
-            ' with halves going to even, before the integer division.
-            If angle >= DirectorySet.zv(47900) Then angle -= DirectorySet.NavigateReference(47908) * (CLng(angle) \ DirectorySet.NavigateReference(47912))
+            ' Removes a whole number of multiples in one step. Fix truncates toward zero before
+            ' the integer division.
+            If angle >= DirectorySet.zv(47900) Then angle -= DirectorySet.NavigateReference(47908) * (CLng(Fix(angle)) \ DirectorySet.NavigateReference(47912))
 
             Dim whole As Integer = DomainHelper.NavigateReference(angle)
             Dim fraction = angle - whole
@@ -365,14 +365,14 @@ Module PaneService
 
             Select Case kind - DirectorySet.NavigateReference(48052)
                 Case 0
-                    result = NavigateReference(multiplier * whole + fraction, precision) & EditorProvider.NavigateReference(PackageHelper.NavigateReference(DirectorySet.NavigateReference(48056)))
+                    result = NavigateReference(multiplier * (whole + fraction), precision) & EditorProvider.NavigateReference(PackageHelper.NavigateReference(DirectorySet.NavigateReference(48056)))
                     Exit Select
                 Case 1
-                    result = QueueOptions.NavigateReference(multiplier * whole) & EditorProvider.NavigateReference(PackageHelper.NavigateReference(DirectorySet.NavigateReference(48060))) & _
+                    result = If(multiplier < 0, "-", "") & QueueOptions.NavigateReference(whole) & EditorProvider.NavigateReference(PackageHelper.NavigateReference(DirectorySet.NavigateReference(48060))) & _
                         NavigateReference(minutes + minuteRest, precision) & DeviceSite.NavigateReference(3555)
                     Exit Select
                 Case 2
-                    result = QueueOptions.NavigateReference(multiplier * whole) & EditorProvider.NavigateReference(PackageHelper.NavigateReference(DirectorySet.NavigateReference(48076))) & _
+                    result = If(multiplier < 0, "-", "") & QueueOptions.NavigateReference(whole) & EditorProvider.NavigateReference(PackageHelper.NavigateReference(DirectorySet.NavigateReference(48076))) & _
                         QueueOptions.NavigateReference(minutes) & DeviceSite.NavigateReference(3555) & _
                         NavigateReference(seconds + secondRest, precision) & DeviceSite.NavigateReference(2612)
                     Exit Select
