@@ -58,8 +58,8 @@ Module PathSerializer
     ''' <summary>
     ''' Gap between two lines. After dividing by the length of (a, b), c is the signed offset of
     ''' each line along its unit normal. For (0,0)-(1,0) and (0,2)-(1,2) it returns 0 - (-2) = 2.
-    ''' The value is a gap only when both segments point the same way, because opposite directions
-    ''' flip one normal. Each segment needs two distinct ends, since its coefficients are divided by
+    ''' When the segments point opposite ways, c2 is negated so that both lines share one normal.
+    ''' Each segment needs two distinct ends, since its coefficients are divided by
     ''' a length computed from a and b.
     ''' </summary>
     Friend Function CloseToolbox(start1 As ConfigStream, end1 As ConfigStream, start2 As ConfigStream, end2 As ConfigStream) As Double
@@ -74,6 +74,9 @@ Module PathSerializer
             len2 As Double = ResourceDictionary.NavigateReference(a2 * a2 + b2 * b2),
             c2 As Double = -(a2 * start2.pathPosition + b2 * start2.uriCache)
         a2 /= len2 : b2 /= len2 : c2 /= len2
+        If a1 * a2 + b1 * b2 < 0 Then
+            c2 = -c2
+        End If
 
         Return c1 - c2
     End Function
@@ -224,7 +227,9 @@ Module PathSerializer
                                       DeviceSite.NavigateReference(9280),
                                       CType(DirectorySet.NavigateReference(117388), MessageBoxButtons), CType(DirectorySet.NavigateReference(117392), MessageBoxIcon)))
                 If answer = DirectorySet.NavigateReference(117396) Then
-                    DomainResolver.NavigateReference(New XmlFileDictionary())
+                    Using indexDialog As New XmlFileDictionary()
+                        DomainResolver.NavigateReference(indexDialog)
+                    End Using
                 Else
                     Return
                 End If
@@ -522,8 +527,8 @@ Module PathSerializer
                 Dim label As AttributeReference = DirectCast(TreeNodeResolver.NavigateReference(tr, attributeId, CType(DirectorySet.NavigateReference(117880), OpenMode)), AttributeReference)
                 ' Only attributes whose DriveInvoker value compares against one of the two
                 ' DeviceSite strings get new text; others are left untouched.
-                If EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(label), DeviceSite.NavigateReference(9485), DirectorySet.NavigateReference(117884) <> 0) = DirectorySet.NavigateReference(117888) Then DockingPaneList.NavigateReference(label, CommandInvoker.NavigateReference(NetworkCollection.NavigateReference(ProjectSite.NavigateReference(marker), DirectorySet.NavigateReference(117892))))
-                If EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(label), DeviceSite.NavigateReference(9488), DirectorySet.NavigateReference(117896) <> 0) = DirectorySet.NavigateReference(117900) Then DockingPaneList.NavigateReference(label, CommandInvoker.NavigateReference(NetworkCollection.NavigateReference(ProjectSite.NavigateReference(marker), DirectorySet.NavigateReference(117904))))
+                If EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(label), DeviceSite.NavigateReference(9485), DirectorySet.NavigateReference(117884) <> 0) = DirectorySet.NavigateReference(117888) Then DockingPaneList.NavigateReference(label, CommandInvoker.NavigateReference(NetworkCollection.NavigateReference(target, DirectorySet.NavigateReference(117892))))
+                If EmulatorSite.NavigateReference(DriveInvoker.NavigateReference(label), DeviceSite.NavigateReference(9488), DirectorySet.NavigateReference(117896) <> 0) = DirectorySet.NavigateReference(117900) Then DockingPaneList.NavigateReference(label, CommandInvoker.NavigateReference(NetworkCollection.NavigateReference(target, DirectorySet.NavigateReference(117904))))
             Next
             Dim displacement As Matrix3d = PathEditor.NavigateReference(FileHelper.NavigateReference(target, ProjectSite.NavigateReference(marker)))
             MenuService.NavigateReference(marker, displacement)
@@ -623,16 +628,18 @@ Module PathSerializer
         ' * height, which the search evaluates at each trial height.
         Dim offsetBase As Decimal = CDec(endPoint.uriCache + (startPoint.pathPosition - endPoint.pathPosition) * LineSerializer.NavigateReference(endSin) / LineSerializer.NavigateReference(endCos) - startPoint.uriCache)
         Dim offsetFactor As Decimal = OutlineContext.NavigateReference(ComponentSet.NavigateReference(MenuItemEventArgs.NavigateReference(startCos, endSin), endCos), startSin)
+        Dim rawBase As Decimal = offsetBase, rawFactor As Decimal = offsetFactor
         Dim projected As Boolean = DirectorySet.NavigateReference(118048) <> 0
 
-        ' Each pass rescales both terms by scale, built from endCos and the base direction.
+        ' Each pass sets both terms to their unscaled values times scale, built from endCos and
+        ' the base direction.
         ' projected, set at the end of a pass, ends the loop on the next pass right after that
         ' rescale. A failing boundary probe ends it at once; otherwise baseAngle moves to the
         ' other branch before the next pass.
         Do
             Dim scale As Decimal = ComponentSet.NavigateReference(endCos, OutlineContext.NavigateReference(MenuItemEventArgs.NavigateReference(endCos, baseSin), MenuItemEventArgs.NavigateReference(baseCos, endSin)))
-            offsetBase = MenuItemEventArgs.NavigateReference(offsetBase, scale)
-            offsetFactor = MenuItemEventArgs.NavigateReference(offsetFactor, scale)
+            offsetBase = MenuItemEventArgs.NavigateReference(rawBase, scale)
+            offsetFactor = MenuItemEventArgs.NavigateReference(rawFactor, scale)
             If projected Then
                 Exit Do
             End If
