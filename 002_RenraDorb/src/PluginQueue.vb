@@ -57,7 +57,9 @@ Module PluginQueue
             Try
                 Select Case PluginEventArgs.NavigateReference(NodeConverter.NavigateReference(DockingPaneHelper.NavigateReference(DockingPaneHelper.NavigateReference(DeviceSite.NavigateReference(10626), DatabaseStack.pathPosition), DeviceSite.NavigateReference(10339))), DeviceSite.NavigateReference(9280), DirectorySet.NavigateReference(67180), DirectorySet.NavigateReference(67184))
                     Case DirectorySet.NavigateReference(67188)
-                        DomainResolver.NavigateReference(New XmlFileDictionary())
+                        Using indexDialog As New XmlFileDictionary()
+                            DomainResolver.NavigateReference(indexDialog)
+                        End Using
                     Case Else
                         Exit Sub
                 End Select
@@ -140,7 +142,9 @@ Module PluginQueue
             Try
                 Select Case PluginEventArgs.NavigateReference(NodeConverter.NavigateReference(DockingPaneHelper.NavigateReference(DockingPaneHelper.NavigateReference(DeviceSite.NavigateReference(10626), DatabaseStack.pathPosition), DeviceSite.NavigateReference(10339))), DeviceSite.NavigateReference(9280), DirectorySet.NavigateReference(67204), DirectorySet.NavigateReference(67208))
                     Case DirectorySet.NavigateReference(67212)
-                        DomainResolver.NavigateReference(New XmlFileDictionary())
+                        Using indexDialog As New XmlFileDictionary()
+                            DomainResolver.NavigateReference(indexDialog)
+                        End Using
                     Case Else
                         Exit Sub
                 End Select
@@ -272,6 +276,7 @@ Module PluginQueue
                         oFreePoint.pathPosition = ControlHelper.NavigateReference(ClientList.NavigateReference(oCircFree))
                         oFreePoint.uriCache = ImageScope.NavigateReference(ClientList.NavigateReference(oCircFree))
                         oFreePoint.syncObjectHeader = DomainSettings.NavigateReference(ClientList.NavigateReference(oCircFree))
+                        oWorkPointArray = DeviceLoader.NavigateReference
                         Connection.NavigateReference(oWorkPointArray, oFreePoint)
                         ReDim dVector(DirectorySet.NavigateReference(68572) - 1) ' Symbol-Point
                         dVector(DirectorySet.NavigateReference(68576)) = ConnectionType.NavigateReference(oFreePoint.pathPosition, nIndex)
@@ -499,6 +504,7 @@ Module PluginQueue
                         oFreePoint.pathPosition = ControlHelper.NavigateReference(ClientList.NavigateReference(oCircFree))
                         oFreePoint.uriCache = ImageScope.NavigateReference(ClientList.NavigateReference(oCircFree))
                         oFreePoint.syncObjectHeader = DomainSettings.NavigateReference(ClientList.NavigateReference(oCircFree))
+                        oWorkPointArray = DeviceLoader.NavigateReference
                         Connection.NavigateReference(oWorkPointArray, oFreePoint)
                         ReDim dVector(DirectorySet.NavigateReference(68744) - 1) ' Symbol-Point
                         dVector(DirectorySet.NavigateReference(68748)) = ConnectionType.NavigateReference(oFreePoint.pathPosition, nIndex)
@@ -825,7 +831,9 @@ Module PluginQueue
             Try
                 Select Case PluginEventArgs.NavigateReference(NodeConverter.NavigateReference(DockingPaneHelper.NavigateReference(DockingPaneHelper.NavigateReference(DeviceSite.NavigateReference(10626), DatabaseStack.pathPosition), DeviceSite.NavigateReference(10339))), DeviceSite.NavigateReference(9280), DirectorySet.NavigateReference(69920), DirectorySet.NavigateReference(69924))
                     Case DirectorySet.NavigateReference(69928)
-                        DomainResolver.NavigateReference(New XmlFileDictionary)
+                        Using indexDialog As New XmlFileDictionary()
+                            DomainResolver.NavigateReference(indexDialog)
+                        End Using
                     Case Else
                         Exit Sub
                 End Select
