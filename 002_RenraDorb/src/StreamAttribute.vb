@@ -78,9 +78,9 @@ Friend Module StreamAttribute
 	End Function
 
 	''' <summary>
-	''' Both line equations are scaled by length1 and length2 before c1 - c2 is taken. The
-	''' direction of each segment fixes the sign of its coefficients, so reversing one segment
-	''' changes the result.
+	''' Both line equations are scaled by length1 and length2 before c1 - c2 is taken. When the
+	''' segments run in opposite directions, c2 is negated so that both equations share one
+	''' normal.
 	''' </summary>
 	Friend Function SearchServer(ByVal startA As AspectContext, ByVal endA As AspectContext, ByVal startB As AspectContext, ByVal endB As AspectContext) As Double
 		Dim a1 As Double
@@ -114,6 +114,9 @@ Friend Module StreamAttribute
 		a2 = a2 / length2
 		b2 = b2 / length2
 		c2 = c2 / length2
+		If a1 * a2 + b1 * b2 < 0 Then
+			c2 = -c2
+		End If
 		Return c1 - c2
 	End Function
 
@@ -244,9 +247,10 @@ Friend Module StreamAttribute
 		If FileSettings.NavigateCondition(sideEndA) < ConditionFactory.zw(117296) Then
 			sideEndA = ConditionFactory.zw(117304)
 		End If
-		' A positive product means both ends of that segment lie on one side of the other
-		' line, and both segments are tested before rejecting.
-		If sideStartA * sideEndA > ConditionFactory.zw(117312) And sideStartB * sideEndB > ConditionFactory.zw(117320) Then
+		' A positive product means both ends of A lie on one side of line B, so no point of
+		' segment A is on that line and the pair is rejected. B is a cut line through its
+		' start and is not bounded by its end.
+		If sideStartA * sideEndA > ConditionFactory.zw(117312) Then
 			Return ConditionFactory.NavigateCondition(117328) <> 0
 		End If
 		If sideEndB = ConditionFactory.zw(117332) And If(sideEndA = ConditionFactory.zw(117340), 1, 0) = ConditionFactory.NavigateCondition(117348) Then '共线--判定将重复的线不加入到交点
@@ -315,7 +319,9 @@ Friend Module StreamAttribute
 			Try
 				Dim answer As Integer = CInt(PaneTable.NavigateCondition(Emulator.NavigateCondition(ClientStream.NavigateCondition(ClientStream.NavigateCondition(TreeNodeSerializer.NavigateCondition(10626), PageLayout.pathHeader), TreeNodeSerializer.NavigateCondition(10339))), TreeNodeSerializer.NavigateCondition(9280), CType(ConditionFactory.NavigateCondition(117388), MessageBoxButtons), CType(ConditionFactory.NavigateCondition(117392), MessageBoxIcon)))
 				If answer = ConditionFactory.NavigateCondition(117396) Then
-					Dim result As DialogResult = XmlFileManager.NavigateCondition(New StubEditor())
+					Using editor As New StubEditor()
+						Dim result As DialogResult = XmlFileManager.NavigateCondition(editor)
+					End Using
 				Else
 					Return
 				End If
@@ -652,15 +658,15 @@ Friend Module StreamAttribute
 					attId = CType(LineManager.NavigateCondition(attEnumerator), ObjectId)
 					attRef = CType(TextFileQueue.NavigateCondition(tr, attId, CType(ConditionFactory.NavigateCondition(117880), OpenMode)), AttributeReference)
 					Dim value As Double
-					' The attribute text comes from the block position read here, before the
-					' displacement at the end of this method is applied.
+					' The attribute text comes from targetPoint, the position the block is
+					' moved to by the displacement at the end of this method.
 					If TemplateQueue.NavigateCondition(DomainType.NavigateCondition(attRef), TreeNodeSerializer.NavigateCondition(9485), ConditionFactory.NavigateCondition(117884) <> 0) = ConditionFactory.NavigateCondition(117888) Then
-						blockPosition = NodeManager.NavigateCondition(blockRef)
+						blockPosition = targetPoint
 						value = AssemblyFactory.NavigateCondition(blockPosition, ConditionFactory.NavigateCondition(117892))
 						DirectoryToken.NavigateCondition(attRef, OutlineDesigner.NavigateCondition(value))
 					End If
 					If TemplateQueue.NavigateCondition(DomainType.NavigateCondition(attRef), TreeNodeSerializer.NavigateCondition(9488), ConditionFactory.NavigateCondition(117896) <> 0) = ConditionFactory.NavigateCondition(117900) Then
-						blockPosition = NodeManager.NavigateCondition(blockRef)
+						blockPosition = targetPoint
 						value = AssemblyFactory.NavigateCondition(blockPosition, ConditionFactory.NavigateCondition(117904))
 						DirectoryToken.NavigateCondition(attRef, OutlineDesigner.NavigateCondition(value))
 					End If
@@ -817,15 +823,17 @@ Friend Module StreamAttribute
 		' is not finite, and New Decimal raises an OverflowException.
 		baseLength = New Decimal(endPoint.messageEnabled + (startPoint.pathHeader - endPoint.pathHeader) * MethodResolver.NavigateCondition(endSin) / MethodResolver.NavigateCondition(endCos) - startPoint.messageEnabled)
 		lengthFactor = ContextScope.NavigateCondition(FormEventArgs.NavigateCondition(ActionCollection.NavigateCondition(startCos, endSin), endCos), startSin)
+		Dim rawBaseLength As Decimal = baseLength
+		Dim rawLengthFactor As Decimal = lengthFactor
 		adjusted = (ConditionFactory.NavigateCondition(118048) And &HFF) <> 0
-		' Every pass multiplies baseLength and lengthFactor by the current correction, so the
-		' factors accumulate. The loop stops when adjusted is set or when the probe point
+		' Every pass sets baseLength and lengthFactor to their uncorrected values times the
+		' current correction. The loop stops when adjusted is set or when the probe point
 		' along middleAngle fails the boundary test. Otherwise it shifts middleAngle and
 		' recomputes its cosine and sine before the next pass.
 		Do
 			correction = FormEventArgs.NavigateCondition(endCos, ContextScope.NavigateCondition(ActionCollection.NavigateCondition(endCos, middleSin), ActionCollection.NavigateCondition(middleCos, endSin)))
-			baseLength = ActionCollection.NavigateCondition(baseLength, correction)
-			lengthFactor = ActionCollection.NavigateCondition(lengthFactor, correction)
+			baseLength = ActionCollection.NavigateCondition(rawBaseLength, correction)
+			lengthFactor = ActionCollection.NavigateCondition(rawLengthFactor, correction)
 			If adjusted Then
 				Exit Do
 			End If
