@@ -209,6 +209,9 @@ Friend Module StubSerializer
                         s = CommandEditor.NavigateReference(QueueOptions.NavigateReference(minutes), DeviceSite.NavigateReference(3555), QueueOptions.NavigateReference(seconds), DeviceSite.NavigateReference(2612))
                     End If
             End Select
+            If degrees = 0 And a < DirectorySet.zv(44932) And o - DirectorySet.NavigateReference(45004) >= 0 And o - DirectorySet.NavigateReference(45004) <= 2 Then
+                s = "-" & s
+            End If
         Else
             answer = ProjectLayout.NavigateReference(New PartitionAttribute())
             s = QueueOptions.NavigateReference(DirectorySet.NavigateReference(45276))
