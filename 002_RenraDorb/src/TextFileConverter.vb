@@ -92,7 +92,9 @@ Partial Public Class TextFileConverter
             If Not (IsBitmapExporterInstalled()) Then
                 result = System.Windows.Forms.MessageBox.Show("This function needs " & gAppTitle & " to be installed. Do you want to install it now?", "Warning", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question)
                 If result = System.Windows.Forms.DialogResult.Yes Then
-                    Dim dlgResult As System.Windows.Forms.DialogResult = New XmlFileDictionary().ShowDialog()
+                    Using installDialog As New XmlFileDictionary()
+                        Dim dlgResult As System.Windows.Forms.DialogResult = installDialog.ShowDialog()
+                    End Using
                 Else
                     Exit Sub
                 End If
@@ -121,8 +123,10 @@ Partial Public Class TextFileConverter
             doc = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
             db = doc.Database
             ppr1 = doc.Editor.GetPoint("Pick a corner of the grid area: ")
+            If ppr1.Status <> PromptStatus.OK Then Exit Sub
             pt1 = ppr1.Value
             ppr2 = doc.Editor.GetCorner("Pick a corner of the grid area: ", pt1)
+            If ppr2.Status <> PromptStatus.OK Then Exit Sub
             pt2 = ppr2.Value
 
             ' Selectors 1 to 4 return x, y, x2, y2. The column and row counts expect x above x2
@@ -216,7 +220,7 @@ Partial Public Class TextFileConverter
         Dim cellPT As GridPoint
         cellPT.X = ed(0)
         cellPT.Y = ed(1)
-        Dim cellID As ObjectId = CreateGridCell(drwName, cellPT, drwID, 5, strLng1, strLng2, strLat, strZone, 0)
+        Dim cellID As ObjectId = CreateGridCell(drwName, cellPT, drwID, 5 * angle, strLng1, strLng2, strLat, strZone, 0)
 
     End Sub
 
