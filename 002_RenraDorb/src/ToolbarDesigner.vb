@@ -53,6 +53,7 @@ Partial Public Class ToolbarDesigner
         Dim str As String = ""
         strCatAtr = cboGroupAtr.Text
         Dim dblBtm As Double
+        Dim dblHt As Double
         Dim exitTxtZone20 As Long = 0
         selColl = New List(Of ObjectId)
         selColl = RegistryHelper.GetGroupBlockIds(strCatAtr)
@@ -67,6 +68,12 @@ Partial Public Class ToolbarDesigner
 
         Using edBox As EditorUserInteraction = FunctionContext.StartUserInteraction(Me)
             If DeviceInvoker.CancelRequested = True Then
+                Exit Sub
+            End If
+            If Not Double.TryParse(txtZone42.Text, dblHt) Then
+                Dim frmMsgBox2 As Boolean = txtZone42.Focus()
+                Dim rMsgBox2 As DialogResult = MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Me.Activate()
                 Exit Sub
             End If
             ' The progress range runs from 0 to the number of ids in the group.
@@ -116,18 +123,18 @@ Partial Public Class ToolbarDesigner
                                 Dim frmMsgBox1 As Boolean = txtZone42.Focus()
                                 Dim rMsgBox1 As DialogResult = MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 Me.Activate()
+                                DeviceInvoker.ProgressEnd()
                                 Exit Sub
                             End If
 
-                            ' CDbl uses the current culture and throws InvalidCastException when
-                            ' the text is empty or not a number, so the height typed in txtZone42
-                            ' must parse in that culture.
+                            ' The height typed in txtZone42 was parsed in the current culture
+                            ' into dblHt before the progress display started.
                             str = txtZone42.Text
                             '***************************************************
                             'CALCULE RESULTAT HAUTEUR DE TEXTE
                             '*********************************
-                            dblGrdHt = SolutionDictionary.Engine.CalculateGridHeight(maxY, minY, CDbl(str))
-                            dblBtm = SolutionDictionary.Engine.CalculateBottom(maxY, minY, CDbl(str))
+                            dblGrdHt = SolutionDictionary.Engine.CalculateGridHeight(maxY, minY, dblHt)
+                            dblBtm = SolutionDictionary.Engine.CalculateBottom(maxY, minY, dblHt)
                             numrScale = "" & str
 
                             ac = CType(br.AttributeCollection, AttributeCollection)
@@ -155,6 +162,7 @@ Partial Public Class ToolbarDesigner
                             exitTxtZone20 = exitTxtZone20 + 1
                             DeviceInvoker.ProgressStep("", 0, selColl.Count, exitTxtZone20)
                             If DeviceInvoker.CancelRequested = True Then
+                                DeviceInvoker.ProgressEnd()
                                 Exit Sub
                             End If
                         End If
