@@ -91,7 +91,9 @@ Partial Public Class ToolbarStream
             Try
                 answer = CInt(PluginEventArgs.NavigateReference(NodeConverter.NavigateReference(DockingPaneHelper.NavigateReference(DockingPaneHelper.NavigateReference(DeviceSite.NavigateReference(10626), DatabaseStack.pathPosition), DeviceSite.NavigateReference(10339))), DeviceSite.NavigateReference(9280), CType(DirectorySet.NavigateReference(148844), MessageBoxButtons), CType(DirectorySet.NavigateReference(148848), MessageBoxIcon)))
                 If answer = DirectorySet.NavigateReference(148852) Then
-                    Dim registerResult As DialogResult = DomainResolver.NavigateReference(New XmlFileDictionary())
+                    Using registerDialog As New XmlFileDictionary()
+                        Dim registerResult As DialogResult = DomainResolver.NavigateReference(registerDialog)
+                    End Using
                 Else
                     AssemblyProvider.NavigateReference(Me)
                 End If
@@ -131,6 +133,8 @@ Partial Public Class ToolbarStream
                 FileTable.NavigateReference(Me.ListSertificates, DirectorySet.NavigateReference(148880))
             Catch ex As System.Exception
                 ViewProvider.NavigateReference(Me.CheckBox1, DirectorySet.NavigateReference(148884) <> 0)
+            Finally
+                store.Close()
             End Try
 
         Catch ex As Teigha.Runtime.Exception
@@ -456,10 +460,16 @@ Partial Public Class ToolbarStream
 
                         ' Stops at the first id whose values pass CheckParameters, so later ids of
                         ' the item are not read.
+                        values = Nothing
                         For Each id As ObjectId In item.EntityIds
                             values = ActivityFactory.pathPosition.acg(id)
                             If CheckParameters(values) Then Exit For
+                            values = Nothing
                         Next
+                        If values Is Nothing Then
+                            PaneInvoker.NavigateReference(DeviceSite.NavigateReference(56579))
+                            Return
+                        End If
 
                         Dim objectElement As XElement = ConditionEventArgs.NavigateReference(objectTemplate)
                         Dim objectName As String = ActivityFactory.NavigateReference(SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(values, DirectorySet.NavigateReference(149668))))
@@ -530,6 +540,10 @@ Partial Public Class ToolbarStream
                             FunctionService.NavigateReference(outlineTemplate)
                         Else
                             FunctionService.NavigateReference(outlinesElement)
+                            If ActivityQueue.NavigateReference(outlineList) = 0 Then
+                                PaneInvoker.NavigateReference(DeviceSite.NavigateReference(56579))
+                                Return
+                            End If
                             WriteOutline(outlineElement, ConnectionLoader.NavigateReference(outlineList, DirectorySet.NavigateReference(149744)), drawingPath)
                             If bBreak Then Return
                         End If
@@ -770,6 +784,7 @@ Partial Public Class ToolbarStream
                 Dim store As X509Store = ProcessProvider.NavigateReference(CType(DirectorySet.NavigateReference(149916), StoreName), CType(DirectorySet.NavigateReference(149920), StoreLocation))
                 FormStream.NavigateReference(store, CType(DirectorySet.NavigateReference(149924), OpenFlags))
                 cert = ResourceQueue.NavigateReference(store)
+                store.Close()
                 DatabaseManager.NavigateReference(Me.Button2, systemStore)
             End If
         Catch ex As Teigha.Runtime.Exception
