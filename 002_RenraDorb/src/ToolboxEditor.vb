@@ -41,7 +41,7 @@ Partial Module ToolboxEditor
                         maxPoint = current
                         maxIndex = i
                     End If
-                    If current.pathHeader < maxPoint.pathHeader Then
+                    If current.pathHeader < minPoint.pathHeader Then
                         minPoint = current
                         minIndex = i
                     End If
