@@ -30,7 +30,7 @@ Module TreeNodeStream
             ' Results below the lower bound are shifted up, and results above the upper bound are
             ' shifted down, each by a multiple of RectAngle.
             If TaV < DirectorySet.zv(1188) Then
-                TaV = DirectorySet.zv(1196) * RectAngle - TaV
+                TaV += DirectorySet.zv(1196) * RectAngle
             End If
             If TaV > DirectorySet.zv(1204) * RectAngle Then
                 TaV -= DirectorySet.zv(1212) * RectAngle
