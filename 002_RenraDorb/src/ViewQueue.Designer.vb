@@ -167,7 +167,7 @@ Partial Class ViewQueue
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.Panel1)
         Me.GroupBox2.Controls.Add(Me.chkCreateKD)
         Me.GroupBox2.Controls.Add(Me.chkCreateOZ)
         Me.GroupBox2.Controls.Add(Me.chkCreateOks)
@@ -192,7 +192,7 @@ Partial Class ViewQueue
         'chkRenameBlock
         '
         Me.chkRenameBlock.AutoSize = True
-        Me.chkRenameBlock.Location = New System.Drawing.Point(6, 67)
+        Me.chkRenameBlock.Location = New System.Drawing.Point(6, 6)
         Me.chkRenameBlock.Name = "chkRenameBlock"
         Me.chkRenameBlock.Size = New System.Drawing.Size(329, 17)
         Me.chkRenameBlock.TabIndex = 0
@@ -202,7 +202,7 @@ Partial Class ViewQueue
         'chkCraeteBlock
         '
         Me.chkCraeteBlock.AutoSize = True
-        Me.chkCraeteBlock.Location = New System.Drawing.Point(6, 88)
+        Me.chkCraeteBlock.Location = New System.Drawing.Point(6, 27)
         Me.chkCraeteBlock.Name = "chkCraeteBlock"
         Me.chkCraeteBlock.Size = New System.Drawing.Size(132, 17)
         Me.chkCraeteBlock.TabIndex = 3
@@ -214,7 +214,7 @@ Partial Class ViewQueue
         Me.chkCreateKD.AutoSize = True
         Me.chkCreateKD.Checked = True
         Me.chkCreateKD.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkCreateKD.Location = New System.Drawing.Point(6, 19)
+        Me.chkCreateKD.Location = New System.Drawing.Point(6, 88)
         Me.chkCreateKD.Name = "chkCreateKD"
         Me.chkCreateKD.Size = New System.Drawing.Size(142, 17)
         Me.chkCreateKD.TabIndex = 2
