@@ -66,7 +66,7 @@ Public Class ViewQueue
         previewRegion = Nothing
     End Sub
     Private Sub DisconnectStream(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRegion.SelectedIndexChanged
-
+        previewRegion = Nothing
         If cmbRegion.SelectedIndex = 1 Or cmbRegion.SelectedIndex = 2 Then
             btnRegion.Enabled = True
             If cmbRegion.SelectedIndex = 1 Then btnRegion.Text = userText.poseok
@@ -97,7 +97,7 @@ Public Class ViewQueue
         BottomP = Double.MaxValue
         TopP = Double.MinValue
 
-        If cmbRegion.SelectedIndex = 0 Then
+        If cmbRegion.SelectedIndex = 2 Then
 
             Dim sel As HostMgd.EditorInput.PromptSelectionResult = MyDocument.Editor.SelectAll()
 
@@ -110,7 +110,12 @@ Public Class ViewQueue
                     For i As Integer = 0 To selSet.Count - 1
                         Dim id As ObjectId = selSet(i).ObjectId
                         Dim ent As Entity = trans.GetObject(id, OpenMode.ForRead)
-                        Dim Spatial As Teigha.DatabaseServices.Extents3d = ent.GeometricExtents
+                        Dim Spatial As Teigha.DatabaseServices.Extents3d
+                        Try
+                            Spatial = ent.GeometricExtents
+                        Catch ex As Teigha.Runtime.Exception
+                            Continue For
+                        End Try
                         If i = 0 Then
                             LeftP = Spatial.MinPoint.X
                             RightP = Spatial.MaxPoint.X
