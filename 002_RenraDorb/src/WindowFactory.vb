@@ -4,8 +4,9 @@ Imports Teigha.DatabaseServices
 Public Module WindowFactory
 
     ''' <summary>
-    ''' Returns True whenever the group already exists or a new one was requested. It returns
-    ''' False only when the ShowConfig check fails, and in that case nothing is written.
+    ''' Returns True whenever the group already exists or a new one was added. It returns False
+    ''' when the ShowConfig check fails or the new name cannot be added, and then nothing is
+    ''' written.
     ''' </summary>
     Public Function AddGroup(ByVal groupName As String) As Boolean
         Dim mQuaberiaResult As Boolean = False
@@ -36,6 +37,7 @@ Public Module WindowFactory
                     ' commits or aborts it together with the dictionary entry.
                     myTrans.AddNewlyCreatedDBObject(mGroup, True)
                 Catch ex As Teigha.Runtime.Exception
+                    Return False
                 End Try
                 mQuaberiaResult = True
             End If
@@ -73,10 +75,16 @@ Public Module WindowFactory
                 ' Add new group to group dictionary
                 doLayDict.UpgradeOpen()
                 Try
-                    ' The group is keyed "Group" only to insert it and is then marked
-                    ' anonymous. RemoveFromGroups looks only at anonymous groups, so those are
-                    ' the groups it later empties and erases.
-                    Dim groupID As ObjectId = doLayDict.SetAt("Group", mGroup)
+                    ' The group is keyed under an unused "Group"-based key only to insert it
+                    ' and is then marked anonymous. RemoveFromGroups looks only at anonymous
+                    ' groups, so those are the groups it later empties and erases.
+                    Dim tempKey As String = "Group"
+                    Dim keySuffix As Integer = 0
+                    While doLayDict.Contains(tempKey)
+                        keySuffix += 1
+                        tempKey = "Group" & keySuffix
+                    End While
+                    Dim groupID As ObjectId = doLayDict.SetAt(tempKey, mGroup)
                     myTrans.AddNewlyCreatedDBObject(mGroup, True)
                 Catch ex As Teigha.Runtime.Exception
                 End Try
@@ -126,7 +134,7 @@ Public Module WindowFactory
                 ' may change below.
                 Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(skey.Value, OpenMode.ForWrite), Teigha.DatabaseServices.Group)
                 If doGroup.IsAnonymous Then
-                    For Each groupMember As ObjectId In groupNames
+                    For Each groupMember As ObjectId In cacheItemList
                         Dim member As Entity = CType(myTrans.GetObject(groupMember, OpenMode.ForRead), Entity)
                         ' Erased entities are skipped, and they are still disposed after the
                         ' check.
@@ -177,6 +185,8 @@ Public Module WindowFactory
                     Dim groupID As ObjectId = doLayDict.SetAt(groupName, newGroup)
                     myTrans.AddNewlyCreatedDBObject(newGroup, True)
                 Catch ex As Teigha.Runtime.Exception
+                    newGroup.Dispose()
+                    Return
                 End Try
                 newGroup.Dispose()
                 newGroup = Nothing
