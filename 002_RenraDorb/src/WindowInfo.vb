@@ -108,6 +108,7 @@ Partial Friend Class WindowInfo
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbRegion.SelectedIndexChanged
+        myRegion = New System.Windows.Rect()
         If cmbRegion.SelectedIndex = 1 Or cmbRegion.SelectedIndex = 2 Then
             btnRegion.Visible = True
             If cmbRegion.SelectedIndex = 2 Then
@@ -141,7 +142,12 @@ Partial Friend Class WindowInfo
                     For i As Integer = 0 To selset.Count - 1
                         Dim id As Teigha.DatabaseServices.ObjectId = selset(i).ObjectId
                         Dim ent As Teigha.DatabaseServices.Entity = tr.GetObject(id, Teigha.DatabaseServices.OpenMode.ForRead)
-                        Dim entExt As Teigha.DatabaseServices.Extents3d = ent.GeometricExtents
+                        Dim entExt As Teigha.DatabaseServices.Extents3d
+                        Try
+                            entExt = ent.GeometricExtents
+                        Catch ex As Teigha.Runtime.Exception
+                            Continue For
+                        End Try
                         If i = 0 Then
                             minX = entExt.MinPoint.X
                             maxX = entExt.MaxPoint.X
