@@ -128,6 +128,9 @@ Partial Public Class WindowLayout
         If cboNumbers.SelectedItem = rosext Then
             Return
         End If
+        If cboNumbers.SelectedIndex < 0 Then
+            Return
+        End If
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
                 Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(0)))
