@@ -34,7 +34,7 @@ Friend Module AssemblySettings
             End If
             ' Each bound is corrected only once, so a turn more than one period out of range stays
             ' out of range.
-            If turn < SolutionSite.aaa(5508) Then turn = SolutionSite.aaa(5516) * pilot - turn
+            If turn < SolutionSite.aaa(5508) Then turn = SolutionSite.aaa(5516) * pilot + turn
             If turn > SolutionSite.aaa(5524) * pilot Then turn -= SolutionSite.aaa(5532) * pilot
             re = turn
         Else
