@@ -524,12 +524,12 @@ Module AssemblyType
                 ' Labels whose tag matches one of two fixed strings each receive one coordinate of
                 ' the block's position.
                 If DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(14119), SolutionSite.ReduceProject(117872) <> 0) = SolutionSite.ReduceProject(117876) Then
-                    blockPosition = ActionDesigner.ReduceProject(blkRef)
+                    blockPosition = center
                     coordinate = ActivityTable.ReduceProject(blockPosition, SolutionSite.ReduceProject(117880))
                     BuilderProvider.ReduceProject(attRef, SelectionProvider.ReduceProject(coordinate))
                 End If
                 If DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(14122), SolutionSite.ReduceProject(117884) <> 0) = SolutionSite.ReduceProject(117888) Then
-                    blockPosition = ActionDesigner.ReduceProject(blkRef)
+                    blockPosition = center
                     coordinate = ActivityTable.ReduceProject(blockPosition, SolutionSite.ReduceProject(117892))
                     BuilderProvider.ReduceProject(attRef, SelectionProvider.ReduceProject(coordinate))
                 End If
@@ -648,6 +648,8 @@ Module AssemblyType
         ' So lengthA + lengthB * distance is the gap after the move.
         Dim lengthB As Decimal = DeviceInvokerDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(SolutionOptionsDatabaseLayout.ReduceProject(cos1, sin2), cos2), sin1)
         Dim adjusted As Boolean = (SolutionSite.ReduceProject(118036) And &HFF) <> 0
+        Dim baseLengthA As Decimal = lengthA
+        Dim baseLengthB As Decimal = lengthB
         ' A probe along angle3 at the scaled length decides whether angle3 is turned and the
         ' scaling repeated. The loop ends once adjusted is set, or when fe returns False for the
         ' probe.
@@ -655,8 +657,8 @@ Module AssemblyType
             ' scale is cos2 / sin(angle3 - angle2) written out. Multiplying by it turns a vertical
             ' gap into the length along angle3 that ends exactly on the angle2 line.
             Dim scale As Decimal = TextFileProvider.ReduceProject(cos2, DeviceInvokerDatabaseLayout.ReduceProject(SolutionOptionsDatabaseLayout.ReduceProject(cos2, sin3), SolutionOptionsDatabaseLayout.ReduceProject(cos3, sin2)))
-            lengthA = SolutionOptionsDatabaseLayout.ReduceProject(lengthA, scale)
-            lengthB = SolutionOptionsDatabaseLayout.ReduceProject(lengthB, scale)
+            lengthA = SolutionOptionsDatabaseLayout.ReduceProject(baseLengthA, scale)
+            lengthB = SolutionOptionsDatabaseLayout.ReduceProject(baseLengthB, scale)
             If adjusted Then
                 Exit Do
             End If
