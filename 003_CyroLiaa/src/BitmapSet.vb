@@ -32,7 +32,7 @@ Public Class BitmapSet
     Private Declare Function SelectObject Lib "gdi32" (ByVal hdc As Long, ByVal hObject As Long) As Long
     Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As Long) As Long
     Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As Long) As Long
-    Private Declare Function GetWindowRect Lib "user32" (ByVal hwnd As Long, ByVal lpRect As RECT) As Long
+    Private Declare Function GetWindowRect Lib "user32" (ByVal hwnd As Long, ByRef lpRect As RECT) As Long
     Private Declare Function DrawText Lib "user32" Alias "DrawTextA" (ByVal hdc As Long, ByVal lpStr As String, ByVal nCount As Long, ByVal lpRect As RECT, ByVal wFormat As Long) As Long
     Private Declare Function TextOut Lib "gdi32" Alias "TextOutA" (ByVal hdc As Long, ByVal x As Long, ByVal y As Long, ByVal lpString As String, ByVal nCount As Long) As Long
     Private Declare Function SetBkMode Lib "gdi32" (ByVal hdc As Long, ByVal nBkMode As Long) As Long
@@ -103,6 +103,11 @@ Public Class BitmapSet
         savedState = SaveDC(hdc)
         fillBrush = CreateSolidBrush(AspectSite.ReduceProject(SolutionSite.ReduceProject(4728)))
         backBrush = CreateSolidBrush(AspectSite.ReduceProject(SolutionSite.ReduceProject(4732)))
+        _windowHandle = hwnd
+        _deviceContext = hdc
+        _savedState = savedState
+        _fillBrush = fillBrush
+        _backBrush = backBrush
         ' The text origin is a fraction of the window size. Width is reduced by a fixed offset
         ' before dividing, so the text block sits inside the window.
         textTop = (_windowRect.Bottom - _windowRect.Top) / SolutionSite.aaa(4736)
@@ -197,10 +202,10 @@ Public Class BitmapSet
     ''' Field order matches the Win32 RECT layout: left, top, right, bottom.
     ''' </summary>
     Private Structure RECT
-        Public Left As Long
-        Public Top As Long
-        Public Right As Long
-        Public Bottom As Long
+        Public Left As Integer
+        Public Top As Integer
+        Public Right As Integer
+        Public Bottom As Integer
     End Structure
 
 End Class
