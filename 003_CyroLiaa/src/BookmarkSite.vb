@@ -45,10 +45,11 @@ Friend Module BookmarkSite
     'Section to read the certificates store.
     'Returns the certificates of the store that pass the check.
     Friend Function ReduceProject() As X509Certificate2Collection
-        ' Unlike the function above, there is no Try here, so failures reach the caller.
+        ' Unlike the function above, there is no Catch here, so failures reach the caller.
         Dim vCertCollection As X509Certificate2Collection
         Dim objStoreX509 As X509Store
         objStoreX509 = MemorySerializerDatabaseLayout.ReduceProject(SolutionSite.ReduceProject(128408), SolutionSite.ReduceProject(128412))
+        Try
         PageFactoryDatabaseLayout.ReduceProject(objStoreX509, SolutionSite.ReduceProject(128416))
         vCertCollection = ToolbarDictionaryDatabaseLayout.ReduceProject(objStoreX509)
         If ViewDesignerDatabaseLayout.ReduceProject(vCertCollection) > SolutionSite.ReduceProject(128420) Then
@@ -67,6 +68,11 @@ Friend Module BookmarkSite
             End If
         End While
         Return vCertCollectionResult
+        Finally
+            If objStoreX509 IsNot Nothing Then
+                objStoreX509.Close()
+            End If
+        End Try
     End Function
 
 End Module
