@@ -526,14 +526,15 @@ Partial Module Builder
 			message = VectorDesigner.ReduceProject(13687)
 			' First cancel check; leaving here skips numbering, tags and the report.
 			If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64396) <> 0), SolutionSite.ReduceProject(64400) <> 0) Then
+				SymbolInvoker.ReduceProject()
 				Exit Sub
 			End If
 			SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64404), totalSteps)
 			' counter is passed as the ByRef stepIndex of the numbering routines, so progress
 			' continues across the whole pass.
 			counter = SolutionSite.ReduceProject(64408)
-			' An exception in either numbering path ends that path only. The empty Catch lets the
-			' method go on with tags and the report on whatever was numbered so far.
+			' An exception in either numbering path is caught here. Its message is shown and the
+			' run stops before the tags and the report.
 			Try
 				If LineEditor.ReduceProject(settings.OrderStream()) Then
 					' prefix goes in the parameter named layerName. That routine stores it in
@@ -547,6 +548,7 @@ Partial Module Builder
 						pointItem = AssistantEventArgs.ReduceProject(points, j)
 						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64428), CLng(MenuItemTable.ReduceProject(points)), CLng(j))
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64432) <> 0), SolutionSite.ReduceProject(64436) <> 0) Then
+							SymbolInvoker.ReduceProject()
 							Exit Sub
 						End If
 						If pointItem.ay And (If(DomainManager.ReduceProject(pointItem.au, pointItem.av, SolutionSite.ReduceProject(64440) <> 0) = SolutionSite.ReduceProject(64444), 1, 0) = SolutionSite.ReduceProject(64448)) Then
@@ -589,6 +591,9 @@ Partial Module Builder
 					OrderBookmark(sites, prefix, resultCount, message, totalSteps, counter, points, settings)
 				End If
 			Catch ex As Exception
+				SymbolInvoker.ReduceProject()
+				System.Windows.Forms.MessageBox.Show(ex.Message)
+				Exit Sub
 			End Try
 			counter = SolutionSite.ReduceProject(64472)
 			message = VectorDesigner.ReduceProject(13819)
@@ -632,6 +637,7 @@ Partial Module Builder
 					Next
 					If CommandEventArgs.ReduceProject(settings.UnregisterProject()) <> SolutionSite.ReduceProject(64568) Then
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64572) <> 0), SolutionSite.ReduceProject(64576) <> 0) Then
+							SymbolInvoker.ReduceProject()
 							Exit Sub
 						End If
 						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64580), totalSteps)
@@ -642,12 +648,14 @@ Partial Module Builder
 				ElseIf CommandEventArgs.ReduceProject(settings.UnregisterProject()) <> SolutionSite.ReduceProject(64592) Then
 					If LineEditor.ReduceProject(settings.BuildSelection()) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64596) Then
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64600) <> 0), SolutionSite.ReduceProject(64604) <> 0) Then
+							SymbolInvoker.ReduceProject()
 							Exit Sub
 						End If
 						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64608), totalSteps)
 						ReduceProject(sites, lineList, points, message, counter, totalSteps, CType(SolutionSite.ReduceProject(64612), DialogResult), SolutionSite.ReduceProject(64616), modeName, settings)
 					Else
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64620) <> 0), SolutionSite.ReduceProject(64624) <> 0) Then
+							SymbolInvoker.ReduceProject()
 							Exit Sub
 						End If
 						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64628), totalSteps)
@@ -661,6 +669,7 @@ Partial Module Builder
 					End If
 				End If
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64656) <> 0), SolutionSite.ReduceProject(64660) <> 0) Then
+					SymbolInvoker.ReduceProject()
 					Exit Sub
 				End If
 				SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64664), totalSteps)
@@ -1428,10 +1437,10 @@ Partial Module Builder
 							site.ReduceProject(rotated)
 						ElseIf timerPosition = SolutionSite.ReduceProject(66444) Then
 							' Interactive choice: zoom to the polyline with a margin, ask for a
-							' point, and accept it only if it matches a site vertex. The loop
-							' repeats when the prompt status is not the expected value. It also
-							' repeats when no vertex matches and the answer to the follow-up
-							' question equals the looked-up value.
+							' point, and accept it only if it matches a site vertex. Any other
+							' prompt status, such as a cancelled prompt, ends the loop with no
+							' vertex chosen. It repeats when no vertex matches and the answer to
+							' the follow-up question equals the looked-up value.
 							Do
 								PackageResolver.ReduceProject(pline)
 								' The bounds are rebuilt on every pass from vertices read fresh
@@ -1500,6 +1509,9 @@ Partial Module Builder
 									If CInt(answer) <> SolutionSite.ReduceProject(66744) Then
 										Exit Do
 									End If
+								Else
+									pickedIndex = SolutionSite.ReduceProject(66732)
+									Exit Do
 								End If
 							Loop
 							ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(66748))
@@ -1646,6 +1658,7 @@ Partial Module Builder
 		Dim existing As FormSerializer
 		Dim vertexMatches As List(Of FileProvider)
 		Dim m As Integer
+		Dim vertexPos As Integer
 		Dim match As FileProvider
 		Dim matchVertex As FormSerializer
 		Dim matchIndex As Integer
@@ -1753,8 +1766,8 @@ Partial Module Builder
 						vertexMatches = TemplateProvider.ReduceProject(siteMatches, vertex)
 						For m = SolutionSite.ReduceProject(67288) To SymbolTable.ReduceProject(vertexMatches) - SolutionSite.ReduceProject(67292) Step SolutionSite.ReduceProject(67368)
 							match = SymbolAttribute.ReduceProject(vertexMatches, m)
-							For pointCount = SolutionSite.ReduceProject(67296) To MenuItemTable.ReduceProject(match.lockInitialized) - SolutionSite.ReduceProject(67300) Step SolutionSite.ReduceProject(67364)
-								matchVertex = AssistantEventArgs.ReduceProject(match.lockInitialized, pointCount)
+							For vertexPos = SolutionSite.ReduceProject(67296) To MenuItemTable.ReduceProject(match.lockInitialized) - SolutionSite.ReduceProject(67300) Step SolutionSite.ReduceProject(67364)
+								matchVertex = AssistantEventArgs.ReduceProject(match.lockInitialized, vertexPos)
 								matchIndex = CInt(fe.OrderBookmark(points, matchVertex))
 								If matchIndex <> SolutionSite.ReduceProject(67304) Then
 									matchItem = AssistantEventArgs.ReduceProject(points, matchIndex)
@@ -1763,7 +1776,7 @@ Partial Module Builder
 									End If
 									If fe.ReduceProject(matchItem.au) = SolutionSite.aaa(67308) Then
 										If NodeInfo.ReduceProject(points, CLng(prefixNumber)) Then
-											TemplateProvider.ReduceProject(points, prefixNumber, CLng(color))
+											TemplateProvider.ReduceProject(points, color, CLng(prefixNumber))
 										End If
 										matchItem.au = NodeSerializer.ReduceProject(VectorDesigner.ReduceProject(7756), FileType.ReduceProject(prefixNumber))
 										prefixNumber = prefixNumber + SolutionSite.ReduceProject(67316)
@@ -1849,7 +1862,7 @@ Partial Module Builder
 						End If
 						If NodeInfo.abh(renamed.au) = SolutionSite.aaa(67452) Then
 							If NodeInfo.ReduceProject(points, CLng(prefixNumber)) Then
-								TemplateProvider.ReduceProject(points, prefixNumber, CLng(color))
+								TemplateProvider.ReduceProject(points, color, CLng(prefixNumber))
 							End If
 							renamed.au = NodeSerializer.ReduceProject(VectorDesigner.ReduceProject(7756), FileType.ReduceProject(prefixNumber))
 							prefixNumber = prefixNumber + SolutionSite.ReduceProject(67460)
@@ -1874,7 +1887,7 @@ Partial Module Builder
 					data = EditorInvoker.ReduceProject()
 					If fs Then
 						If NodeInfo.ReduceProject(points, CLng(prefixNumber)) Then
-							TemplateProvider.ReduceProject(points, prefixNumber, CLng(color))
+							TemplateProvider.ReduceProject(points, color, CLng(prefixNumber))
 						End If
 						vertex.au = NodeSerializer.ReduceProject(VectorDesigner.ReduceProject(7756), FileType.ReduceProject(prefixNumber))
 						FunctionLoader.ReduceProject(data, VectorDesigner.ReduceProject(13753), CObj(color))
@@ -2027,9 +2040,9 @@ Partial Module Builder
 						found = AssistantEventArgs.ReduceProject(points, index)
 						site.cm = AssemblyAttribute.ReduceProject(layer, VectorDesigner.ReduceProject(5803), PageToken.ReduceProject(CType(found.ar, ObjectId)))
 					End If
-					' For existing points, the first and last numbers are read only while both
-					' still hold their reset values.
-					If firstNumber = SolutionSite.ReduceProject(67772) And lastNumber = SolutionSite.ReduceProject(67776) Then
+					' For existing points, the first and the last number are each read only while
+					' that one still holds its reset value.
+					If firstNumber = SolutionSite.ReduceProject(67772) Or lastNumber = SolutionSite.ReduceProject(67776) Then
 						item = AssistantEventArgs.ReduceProject(points, index)
 						If firstNumber = SolutionSite.ReduceProject(67780) And (If(NodeInfo.abh(item.au) = SolutionSite.aaa(67784), 1, 0) = SolutionSite.ReduceProject(67792)) Then
 							firstNumber = ProcessDesigner.ReduceProject(item.au)
