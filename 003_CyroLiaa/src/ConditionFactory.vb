@@ -30,7 +30,7 @@ Public Module ConditionFactory
             If Not OptionsInfo.EnableBookmark(ActivityDesigner.lockInitialized) Then Return False
             Dim BookMark As DBDictionary = DirectCast(trans.GetObject(db.GroupDictionaryId, OpenMode.ForWrite), DBDictionary)
             ' An existing name is left untouched and reported as False, so True means the name was
-            ' absent when checked.
+            ' absent when checked and has been added.
             If BookMark.Contains(Name) Then
                 lock_status = False
             Else
@@ -41,9 +41,9 @@ Public Module ConditionFactory
                     ' The new group must be registered with the transaction after SetAt so it is
                     ' committed with the dictionary change.
                     trans.AddNewlyCreatedDBObject(grp, True)
+                    lock_status = True
                 Catch ex As System.Exception
                 End Try
-                lock_status = True
             End If
             BookMark.Dispose()
             BookMark = Nothing
@@ -54,7 +54,7 @@ Public Module ConditionFactory
 
     Public Sub ReduceProject(ByVal objectIds As List(Of ObjectId))
         ' An empty list does nothing; no group is created.
-        If objectIds.Count > 0 Then
+        If objectIds IsNot Nothing AndAlso objectIds.Count > 0 Then
             Dim lock_status As Boolean = False
             Dim current_list As New List(Of ObjectId)
             If objectIds IsNot Nothing Then
@@ -113,7 +113,7 @@ Public Module ConditionFactory
             For Each entry As DBDictionaryEntry In BookMark
                 Dim grp As Group = DirectCast(trans.GetObject(entry.Value, OpenMode.ForWrite), Group)
                 If ConnectionList.ReduceProject(grp) Then
-                    For Each obj_id As ObjectId In objectIds
+                    For Each obj_id As ObjectId In current_list
                         Dim ent As Entity = DirectCast(trans.GetObject(obj_id, OpenMode.ForRead), Entity)
                         ' And evaluates both sides, so EditorService.ReduceProject runs for every
                         ' entity, even ones not in this group.
@@ -159,6 +159,7 @@ Public Module ConditionFactory
                     Dim id As ObjectId = BookMark.SetAt(name, grp)
                     trans.AddNewlyCreatedDBObject(grp, True)
                 Catch ex As System.Exception
+                    Throw
                 End Try
                 grp.Dispose()
                 grp = Nothing
@@ -246,6 +247,7 @@ Public Module ConditionFactory
                 If BookMark.Contains(name) Then
                     Dim book As Group = DirectCast(trans.GetObject(CType(BookMark(name), ObjectId), OpenMode.ForWrite), Group)
                     For Each obj_id As ObjectId In objectIds
+                        If Not obj_id.IsValid OrElse obj_id.IsErased Then Continue For
                         Dim entity_a As Entity = DirectCast(trans.GetObject(obj_id, OpenMode.ForRead), Entity)
                         ' Objects already in the group are not appended again.
                         If Not book.Has(entity_a) Then
