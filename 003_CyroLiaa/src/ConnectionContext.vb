@@ -471,9 +471,8 @@ Public Class ConnectionContext
                         ' The empty branches accept wrap-around between the last and first vertex;
                         ' every other step must move to an adjacent index. With 6 vertices, 0 then
                         ' 5 is accepted and 2 then 4 is refused.
-                        If picked(0) = 0 And index = placeForm.ReduceProject().Count - 1 Then
+                        If picked(picked.Count - 1) = 0 And index = placeForm.ReduceProject().Count - 1 Then
                         ElseIf picked(picked.Count - 1) = placeForm.ReduceProject().Count - 1 And index = 0 Then
-                        ElseIf picked.Contains(0) And index = placeForm.ReduceProject().Count - 1 Then
                         ElseIf Math.Abs(picked(picked.Count - 1) - index) <> 1 Then
                             answer3 = MessageBox.Show(CStr("" & (MenuInfo.lockInitialized & "")), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                             If answer3 <> DialogResult.Yes Then
@@ -574,7 +573,7 @@ Public Class ConnectionContext
             End If
             If distanceVertex > 0.0 Then
                 If sender Is txtXmlArea Then
-                    If IsNumeric(txtXmlArea.Text) = True Then
+                    If IsNumeric(txtXmlArea.Text) = True AndAlso CLng(Builder.DisposeAspect(txtXmlArea.Text)) <> 0 Then
                         ' A size entry gives the part count by integer division after both values
                         ' are rounded by CLng. For example, an area of 1000.6 and a size of 300
                         ' give 1001 \ 300 = 3.
@@ -672,9 +671,11 @@ Public Class ConnectionContext
                     transaction.AddNewlyCreatedDBObject(Mtext, True)
                     textIds.Add(Mtext.ObjectId)
                 Next
+                transaction.Commit()
             Catch ex As Exception
+                textIds.Clear()
+                MessageBox.Show(ex.Message)
             End Try
-            transaction.Commit()
         End Using
         Using ui As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
             ppo = New PromptPointOptions(CStr(MenuInfo.lockInitialized & ""))
@@ -730,7 +731,9 @@ Public Class ConnectionContext
 
         Protected Overrides Function Update() As Boolean
             Dim pline As Polyline = DirectCast(MyBase.Entity, Polyline)
-            pline.SetPointAt(1, New Point2d(0, 0))
+            For pointIndex As Integer = 0 To pointCollection.Count - 1
+                pline.SetPointAt(pointIndex, New Point2d(pointCollection(pointIndex).X, pointCollection(pointIndex).Y))
+            Next
             pline.SetPointAt(pline.NumberOfVertices - 1, New Point2d(MyLastPoint.X, MyLastPoint.Y))
             Return Not MyLastPoint.Equals(Nothing)
         End Function
