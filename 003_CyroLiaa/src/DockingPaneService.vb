@@ -296,6 +296,7 @@ Module DockingPaneService
                 ' Resets the run state so the next entry starts a new run.
                 zoneResult = SolutionSite.ReduceProject(71428) <> 0
                 ViewConverter.ReduceProject(lastFunctionCall.ReduceProject())
+                allGID.Clear()
 
                 availableStatus = SolutionSite.ReduceProject(71432)
                 disableGroups = SolutionSite.ReduceProject(71436) <> 0
