@@ -276,9 +276,9 @@ Partial Public Class DockingPaneSite
             dtg.Rows.Remove(dtgr)
         Next
 
-        ' Numbering restarts at 0 here, so after a delete the first remaining row shows "0".
+        ' Numbering restarts at 1 here, so after a delete the first remaining row shows "1".
         Dim iter As Integer
-        iter = 0
+        iter = 1
         For Each dtgr In dtg.Rows
             dtgr.Cells(0).Value = iter.ToString
             iter = iter + 1
