@@ -498,7 +498,7 @@ Public Class EmulatorSettings
                             Exit While
                         End If
                         accepted = False
-                    ElseIf Not ((picked(0) = 0 And index = site.ReduceProject().Count - 1) OrElse (picked(picked.Count - 1) = site.ReduceProject().Count - 1 And index = 0) OrElse (picked.Contains(0) And index = site.ReduceProject().Count - 1)) Then
+                    ElseIf Not ((picked(picked.Count - 1) = 0 And index = site.ReduceProject().Count - 1) OrElse (picked(picked.Count - 1) = site.ReduceProject().Count - 1 And index = 0)) Then
                         If Math.Abs(picked(picked.Count - 1) - index) <> 1 Then
                             gapAnswer = MessageBox.Show(CStr("This vertex is not next to the previous one." & (MenuInfo.lockInitialized & "Do you want to go on?")), "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                             If gapAnswer <> System.Windows.Forms.DialogResult.Yes Then
@@ -592,8 +592,11 @@ Public Class EmulatorSettings
                     If IsNumeric(txtXmlArea.Text) Then
                         ' The area is rounded to Long before integer division. For example, area
                         ' 1050.7 and spacing 100 give 1051 \ 100 = 10 parts.
-                        Dim count As Integer = CInt(CLng(area) \ CLng(Builder.DisposeAspect(txtXmlArea.Text)))
-                        TextBox1.Text = count.ToString()
+                        Dim divisor As Long = CLng(Builder.DisposeAspect(txtXmlArea.Text))
+                        If divisor <> 0 Then
+                            Dim count As Integer = CInt(CLng(area) \ divisor)
+                            TextBox1.Text = count.ToString()
+                        End If
                     End If
                 ElseIf Not CheckBox1.Checked Then
                     If IsNumeric(TextBox1.Text) Then
@@ -657,8 +660,8 @@ Public Class EmulatorSettings
         bounds = MenuItemList.ReduceProject()
         labelIds = New List(Of ObjectId)
         Using tr As Transaction = db.TransactionManager.StartTransaction()
-            ' An exception stops labelling the remaining parts, but the labels already made are
-            ' still committed below.
+            ' An exception stops labelling the remaining parts. Its message is shown and nothing
+            ' is committed.
             Try
                 outline = CType(tr.GetObject(CType(site.lockInitialized, ObjectId), OpenMode.ForRead), Polyline)
                 Dim top As Double = outline.GeometricExtents.MaxPoint.Y
@@ -688,9 +691,11 @@ Public Class EmulatorSettings
                     tr.AddNewlyCreatedDBObject(label, True)
                     labelIds.Add(label.ObjectId)
                 Next
+                tr.Commit()
             Catch ex As Exception
+                labelIds.Clear()
+                MessageBox.Show(ex.Message)
             End Try
-            tr.Commit()
         End Using
         Using interaction As EditorUserInteraction = OptionsDictionary.ReduceProject(Me)
             opts = New PromptPointOptions(CStr(MenuInfo.lockInitialized & "Press Enter to continue: "))
