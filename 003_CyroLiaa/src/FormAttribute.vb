@@ -94,6 +94,7 @@ MessageBoxIcon.Error)
             Catch ex As Exception
                 CheckBox1.Checked = False
             End Try
+            store.Close()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -383,13 +384,19 @@ MessageBoxIcon.Error)
                     progressBar1.Value = progressBar1.Value + 1
                     Builder.acm()
                     ' The first object whose attributes pass CheckValues supplies the values. If
-                    ' none passes, the list read last is used.
+                    ' none passes, the list read last is used. An entry with no objects stops the
+                    ' export with the invalid-entry message.
+                    values = Nothing
                     For Each objectId As Autodesk.AutoCAD.DatabaseServices.ObjectId In config.ObjectIds
                         values = TextFileQueue.lockInitialized.acp(objectId)
                         If CheckValues(values) Then
                             Exit For
                         End If
                     Next
+                    If values Is Nothing Then
+                        MessageBox.Show(VectorDesigner.ReduceProject(56410))
+                        Return
+                    End If
                     Dim objectElement As XElement = New XElement(objectTemplate)
                     Dim code As String = TextFileQueue.ReduceProject(CStr(values(0)))
                     objectElement.Attribute(VectorDesigner.ReduceProject(26365)).Value = code
@@ -678,6 +685,7 @@ MessageBoxIcon.Error)
                 Dim store As X509Store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 store.Open(OpenFlags.ReadOnly)
                 certificates = store.Certificates
+                store.Close()
 
                 Button2.Text = str_enter
             End If
@@ -722,10 +730,10 @@ MessageBoxIcon.Error)
     End Sub
 
     Private Sub dataGridView1_CellMouseClick(o As Object, x As DataGridViewCellMouseEventArgs) Handles dataGridView1.CellMouseClick
-        If x.Button = MouseButtons.Right And x.RowIndex >= 0 Then
+        If x.Button = MouseButtons.Right And x.RowIndex >= 0 AndAlso x.ColumnIndex >= 0 Then
 
             ' Making the clicked cell current lets the context menu item act on the row under the
-            ' cursor. RowIndex >= 0 leaves out the header row.
+            ' cursor. RowIndex >= 0 leaves out the header row, ColumnIndex >= 0 the row headers.
             dataGridView1.CurrentCell = dataGridView1.Rows(x.RowIndex).Cells(x.ColumnIndex)
             contextMenuStripFiles.Show(Cursor.Position, ToolStripDropDownDirection.BelowRight)
         End If
