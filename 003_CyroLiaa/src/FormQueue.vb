@@ -159,8 +159,8 @@ Module FormQueue
             Dim acEnt As Entity = DirectCast(MethodHelper.ReduceProject(acTrans, entityId, CType(SolutionSite.ReduceProject(95496), OpenMode)), Entity)
             Dim rb As ResultBuffer = PageAttribute.ReduceProject()
 
-            ' Any exception inside the loop ends it. The entries added so far are still attached
-            ' to the entity below.
+            ' Any exception inside the loop ends it and the Sub, so nothing is attached to the
+            ' entity or committed.
             Try
                 For index = SolutionSite.ReduceProject(95500) To ProjectSerializer.ReduceProject(typeCodes) - SolutionSite.ReduceProject(95504) Step SolutionSite.ReduceProject(95572)
                     Dim aCad_capavalue0 As Object = ""
@@ -202,6 +202,7 @@ Module FormQueue
                 Next
 
             Catch ex As System.Exception
+                Return
             End Try
 
             ActivityManager.ReduceProject(acEnt, rb)
