@@ -143,8 +143,9 @@ Case 0
 ' Each layout picks one of four forms by testing FirstRet and SecondRet against fixed values. Only
 ' the final Else form shows both smaller parts.
 If FirstRet = SolutionSite.ReduceProject(49328) And SecondRet = SolutionSite.ReduceProject(49332) Then
-' The sign is applied only by multiplying the whole part. FirstRet and SecondRet come from the
-' absolute value, so the smaller parts are always formatted unsigned.
+' The sign is applied by multiplying the whole part, or in cases 0 and 1 by a prefix added after
+' the Select Case when the whole part is zero and a smaller part is not. FirstRet and SecondRet
+' come from the absolute value, so the smaller parts are always formatted unsigned.
 ReduceProject = AssemblyAttribute.ReduceProject(MethodOptions.ReduceProject(SignRet * WholeRet), ConditionSite.ReduceProject(ComponentFactory.ReduceProject(SolutionSite.ReduceProject(49336))), VectorDesigner.ReduceProject(12749))
 ElseIf FirstRet = SolutionSite.ReduceProject(49340) And If(SecondRet = SolutionSite.ReduceProject(49344), 1, 0) = SolutionSite.ReduceProject(49348) Then
 PartsRet = New String(SolutionSite.ReduceProject(49352) - 1) {}
@@ -212,6 +213,9 @@ Else
 ReduceProject = AddinHelper.ReduceProject(ActivityScope.ReduceProject(FirstRet), VectorDesigner.ReduceProject(8195), ActivityScope.ReduceProject(SecondRet), VectorDesigner.ReduceProject(7264))
 End If
 End Select
+If o < SolutionSite.aaa(49252) And WholeRet = 0 And (FirstRet <> 0 Or SecondRet <> 0) And x - SolutionSite.ReduceProject(49324) >= 0 And x - SolutionSite.ReduceProject(49324) <= 1 Then
+ReduceProject = "-" & ReduceProject
+End If
 Else
 Dim TouchRet = ContextManager.ReduceProject(New ToolboxSite)
 ReduceProject = ActivityScope.ReduceProject(SolutionSite.ReduceProject(49596))
