@@ -203,14 +203,17 @@ Public Class MethodLayout
 
         Else
 
-            ' Neighbours must differ by exactly 1. A gap is accepted only when the run wraps from
-            ' index 0 to the last index. Example: 6 points, {0, 1, 5} counts as unbroken.
+            ' Neighbours must differ by exactly 1. One gap is accepted only when the run wraps from
+            ' index 0 to the last index. Example: 6 points, {0, 1, 5} and {0, 1, 4, 5} count as
+            ' unbroken.
+            Dim gapSeen As Boolean = False
             For i As Integer = 1 To Me.LineCollection.Count - 1
 
                 If Math.Abs(Me.LineCollection(i - 1) - Me.LineCollection(i)) <> 1 Then
 
-                    If Me.LineCollection(0) = 0 And Me.LineCollection(i) = Me.TargetWindowSite.ReduceProject().Count - 1 Then
+                    If Not gapSeen And Me.LineCollection(0) = 0 And Me.LineCollection(Me.LineCollection.Count - 1) = Me.TargetWindowSite.ReduceProject().Count - 1 Then
 
+                        gapSeen = True
                         Continue For
 
                     End If
@@ -272,8 +275,8 @@ Public Class MethodLayout
 
         Dim AtIndex As Integer = Me.SearchWindowByPoint()
 
-        ' More than one pick always counts as broken. A single pick is treated as none, and zero
-        ' leaves the labels unchanged.
+        ' More than one pick always counts as broken. A single pick is treated as none, and both
+        ' reset the labels.
         If Me.LineCollection.Count > 0 Then
 
             If Me.LineCollection.Count > 1 Then
@@ -301,6 +304,14 @@ Public Class MethodLayout
                 Me.CommandButton5.Enabled = False
 
             End If
+
+        Else
+
+            Me.Label5.Text = ""
+
+            Me.Label2.Text = "没有可点击的窗"
+
+            Me.CommandButton5.Enabled = False
 
         End If
 
@@ -795,7 +806,7 @@ Public Class MethodLayout
     Private Sub CommandButton5_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles CommandButton5.Click
 
         ' The standard area must be present and nonzero before confirming.
-        If Trim(Me.txtXmlArea.Text) = "" Then
+        If Trim(Me.txtXmlArea.Text) = "" OrElse Not IsNumeric(Builder.UnregisterProject(Me.txtXmlArea.Text)) Then
 
             Dim ProgressResult As DialogResult = MessageBox.Show("请输入标准面积！")
 
@@ -1061,7 +1072,7 @@ Public Class MethodLayout
     ''' </summary>
     Private Sub Button4_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles Button4.Click
 
-        If Trim(Me.txtXmlArea.Text) = "" Then
+        If Trim(Me.txtXmlArea.Text) = "" OrElse Not IsNumeric(Builder.UnregisterProject(Me.txtXmlArea.Text)) Then
 
             Dim ProgressResult As DialogResult = MessageBox.Show("请输入标准面积！")
             Exit Sub
