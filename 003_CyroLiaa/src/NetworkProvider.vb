@@ -83,8 +83,10 @@ Partial Public Class NetworkProvider
             doc = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
             db = doc.Database
             firstResult = doc.Editor.GetPoint(VectorDesigner.ReduceProject(38024))
+            If firstResult.Status <> PromptStatus.OK Then Exit Sub
             basePoint = firstResult.Value
             secondResult = doc.Editor.GetCorner(VectorDesigner.ReduceProject(38024), basePoint)
+            If secondResult.Status <> PromptStatus.OK Then Exit Sub
             cornerPoint = secondResult.Value
 
             ' All four bounds come from the same call, differing only in the last argument.
@@ -137,9 +139,10 @@ Partial Public Class NetworkProvider
                     DrawCell(cellX, cellY, scaleFactor, blockName, layerName)
                     drawnCount = drawnCount + SolutionSite.ReduceProject(129304)
                     SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(38222), SolutionSite.ReduceProject(129308), totalCells, drawnCount)
-                    ' Exit Sub here still disposes interaction through Using, but skips the call
-                    ' at 451 and the call at 457 that BtnGridClose also makes.
+                    ' Exit Sub here still disposes interaction through Using and closes the progress,
+                    ' but skips the call at 457 that BtnGridClose also makes.
                     If SymbolInvoker.fz = (SolutionSite.ReduceProject(129312) <> 0) Then
+                        SymbolInvoker.ReduceProject()
                         Exit Sub
                     End If
                 End While
