@@ -107,16 +107,23 @@ Public Class NetworkQueue
             doc = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
             db = doc.Database
             Dim firstResult As PromptPointResult = doc.Editor.GetPoint(VectorDesigner.ReduceProject(38024))
+            If firstResult.Status <> PromptStatus.OK Then Exit Sub
             FirstPoint = firstResult.Value
             Dim secondResult As PromptPointResult = doc.Editor.GetCorner(VectorDesigner.ReduceProject(38024), FirstPoint)
+            If secondResult.Status <> PromptStatus.OK Then Exit Sub
             SecondPoint = secondResult.Value
 
             ScaleText = cboGridScaleDrw.Text
             ScaleFactor = SolutionSite.aaa(130912) / GetScaleFactor(ScaleText)
             ' CLng rounds a fractional entry to the nearest whole number and throws on empty or
-            ' non-numeric text. A zero cell size makes every bound NaN, and the count conversion
-            ' below then throws.
-            CellSize = CLng(txtGridCell.Text)
+            ' non-numeric text. A zero cell size would make every bound NaN, so it ends the command
+            ' here.
+            Try
+                CellSize = CLng(txtGridCell.Text)
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                Exit Sub
+            End Try
+            If CellSize = 0 Then Exit Sub
 
             MaxX = CDbl(GetGridBound(FirstPoint, SecondPoint, CellSize, SolutionSite.ReduceProject(130920)))
             MaxY = CDbl(GetGridBound(FirstPoint, SecondPoint, CellSize, SolutionSite.ReduceProject(130924)))
@@ -164,9 +171,10 @@ Public Class NetworkQueue
                     'UPDATE STATUS BAR
                     SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(18451), SolutionSite.ReduceProject(131028), BlockCount, DoneCount)
 
-                    ' Exit Sub inside Using still disposes ui, but it returns before the closing
-                    ' calls below, so the form stays open after a cancel.
+                    ' Exit Sub inside Using still disposes ui. The progress is closed first, but Exit
+                    ' Sub returns before Me.Close below, so the form stays open after a cancel.
                     If SymbolInvoker.fz = (SolutionSite.ReduceProject(131032) <> 0) Then
+                        SymbolInvoker.ReduceProject()
                         Exit Sub
                     End If
                 Loop
@@ -192,19 +200,19 @@ Public Class NetworkQueue
         Dim MinY As Double
         Dim Result As Object = SolutionSite.ReduceProject(131040)
         'temp xy in cords
-        If FirstPoint(SolutionSite.ReduceProject(131052)) > SecondPoint(SolutionSite.ReduceProject(131064)) And FirstPoint(SolutionSite.ReduceProject(131080)) > SecondPoint(SolutionSite.ReduceProject(131092)) Then
+        If FirstPoint(SolutionSite.ReduceProject(131052)) >= SecondPoint(SolutionSite.ReduceProject(131064)) And FirstPoint(SolutionSite.ReduceProject(131080)) >= SecondPoint(SolutionSite.ReduceProject(131092)) Then
             MaxX = CDbl(FirstPoint(SolutionSite.ReduceProject(131108)))
             MaxY = CDbl(FirstPoint(SolutionSite.ReduceProject(131120)))
             MinX = CDbl(SecondPoint(SolutionSite.ReduceProject(131132)))
             MinY = CDbl(SecondPoint(SolutionSite.ReduceProject(131144)))
         Else
-            If FirstPoint(SolutionSite.ReduceProject(131156)) < SecondPoint(SolutionSite.ReduceProject(131168)) And FirstPoint(SolutionSite.ReduceProject(131184)) > SecondPoint(SolutionSite.ReduceProject(131196)) Then
+            If FirstPoint(SolutionSite.ReduceProject(131156)) < SecondPoint(SolutionSite.ReduceProject(131168)) And FirstPoint(SolutionSite.ReduceProject(131184)) >= SecondPoint(SolutionSite.ReduceProject(131196)) Then
                 MaxX = CDbl(SecondPoint(SolutionSite.ReduceProject(131212)))
                 MaxY = CDbl(FirstPoint(SolutionSite.ReduceProject(131224)))
                 MinX = CDbl(FirstPoint(SolutionSite.ReduceProject(131236)))
                 MinY = CDbl(SecondPoint(SolutionSite.ReduceProject(131248)))
             Else
-                If FirstPoint(SolutionSite.ReduceProject(131260)) > SecondPoint(SolutionSite.ReduceProject(131272)) And FirstPoint(SolutionSite.ReduceProject(131288)) < SecondPoint(SolutionSite.ReduceProject(131300)) Then
+                If FirstPoint(SolutionSite.ReduceProject(131260)) >= SecondPoint(SolutionSite.ReduceProject(131272)) And FirstPoint(SolutionSite.ReduceProject(131288)) < SecondPoint(SolutionSite.ReduceProject(131300)) Then
                     MaxX = CDbl(FirstPoint(SolutionSite.ReduceProject(131316)))
                     MaxY = CDbl(SecondPoint(SolutionSite.ReduceProject(131328)))
                     MinX = CDbl(SecondPoint(SolutionSite.ReduceProject(131340)))
@@ -251,8 +259,8 @@ Public Class NetworkQueue
         InsertPoint.lockInitialized = pts(SolutionSite.ReduceProject(131532))
         InsertPoint.windowCollection = pts(SolutionSite.ReduceProject(131536))
 
-        ' CInt rounds ScaleFactor to a whole number, with halves going to even. CStr writes X and
-        ' Y with the current culture's decimal separator.
-        Dim BlockId As ObjectId = PageToken.ReduceProject(InsertName, InsertPoint, LayerName, SolutionSite.ReduceProject(131540), CStr(X), CStr(Y), SettingValue, CInt(ScaleFactor))
+        ' ScaleFactor is passed as it is. CStr writes X and Y with the current culture's decimal
+        ' separator.
+        Dim BlockId As ObjectId = PageToken.ReduceProject(InsertName, InsertPoint, LayerName, SolutionSite.ReduceProject(131540), CStr(X), CStr(Y), SettingValue, ScaleFactor)
     End Sub
 End Class
