@@ -352,8 +352,9 @@ Module NetworkResolver
         If Not Builder.fo Then DialogList.ReduceProject()
         If Builder.fo Then
             Dim sign As Integer
-            ' The sign is taken from the raw value before total is derived. It is applied only to
-            ' the whole units, so minutes and seconds are always printed without it.
+            ' The sign is taken from the raw value before total is derived. It is applied to the
+            ' whole units (with their fraction in style 0), so minutes and seconds are always
+            ' printed without it.
             If value < SolutionSite.aaa(52204) Then
                 sign = SolutionSite.ReduceProject(52212)
             Else
@@ -361,9 +362,10 @@ Module NetworkResolver
             End If
             Dim total As Double = EditorSerializer.ReduceProject(value)
             ' Large totals are wrapped back into range by subtracting a whole multiple found with
-            ' integer division. CLng throws OverflowException for totals beyond the Long range.
+            ' integer division of the truncated total. CLng throws OverflowException for totals
+            ' beyond the Long range.
             If total >= SolutionSite.aaa(52220) Then total -= (SolutionSite.ReduceProject(52228) * _
-                (CLng(NodeList.ReduceProject(total)) \ SolutionSite.ReduceProject(52232)))
+                (CLng(NodeList.ReduceProject(ActivatorAttribute.ReduceProject(total))) \ SolutionSite.ReduceProject(52232)))
             Dim wholeUnits As Integer = CInt(NodeList.ReduceProject(ActivatorAttribute.ReduceProject(total)))
             Dim unitFraction As Double = total - wholeUnits
             Dim wholeMinutes As Integer = CInt(NodeList.ReduceProject(ActivatorAttribute.ReduceProject(unitFraction * SolutionSite.aaa(52236))))
@@ -393,11 +395,13 @@ Module NetworkResolver
                 wholeUnits += SolutionSite.ReduceProject(52364)
                 wholeMinutes = SolutionSite.ReduceProject(52368)
             End If
-            ' Only the whole-unit part carries the sign in all three styles.
+            ' Only the whole-unit part carries the sign in all three styles; in style 0 that part
+            ' includes its fraction. When the whole units are zero, styles 1 and 2 get the sign as a
+            ' prefix after the Select Case.
             Select Case style - SolutionSite.ReduceProject(52372)
                 Case 0
                     result = NodeSerializer.ReduceProject _
-                (ReduceProject(sign * wholeUnits + unitFraction, precision), ConditionSite.ReduceProject(ComponentFactory.ReduceProject _
+                (ReduceProject(sign * (wholeUnits + unitFraction), precision), ConditionSite.ReduceProject(ComponentFactory.ReduceProject _
                 (SolutionSite.ReduceProject(52376))))
                 Case 1
                     result = AddinHelper.ReduceProject _
@@ -413,6 +417,9 @@ Module NetworkResolver
                     parts(SolutionSite.ReduceProject(52412)) = VectorDesigner.ReduceProject(7264)
                     result = ClientLayout.ReduceProject(parts)
             End Select
+            If value < SolutionSite.aaa(52204) And wholeUnits = 0 And style - SolutionSite.ReduceProject(52372) >= 1 And style - SolutionSite.ReduceProject(52372) <= 2 Then
+                result = "-" & result
+            End If
         Else
             ContextManager.ReduceProject(New ToolboxSite())
             Return VectorDesigner.ReduceProject(12912)
