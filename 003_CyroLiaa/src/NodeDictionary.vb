@@ -98,14 +98,14 @@ Module NodeDictionary
         ' This block runs only when indices does not cover every point of source, which is a
         ' partial selection. The same test guards the trim at 137.
         If ProjectSerializer.ReduceProject(indices) <> MenuItemTable.ReduceProject(source.ReduceProject()) Then
-            Dim minY As Double = AssistantEventArgs.ReduceProject(path, SolutionSite.ReduceProject(112196)).windowCollection
-            Dim minX As Double = AssistantEventArgs.ReduceProject(path, SolutionSite.ReduceProject(112200)).lockInitialized
-            For i As Integer = SolutionSite.ReduceProject(112204) To MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(112208) Step SolutionSite.ReduceProject(112212)
-                If AssistantEventArgs.ReduceProject(path, i).windowCollection < minY Then
-                    minY = AssistantEventArgs.ReduceProject(path, i).windowCollection
+            Dim minY As Double = AssistantEventArgs.ReduceProject(points, SolutionSite.ReduceProject(112196)).windowCollection
+            Dim minX As Double = AssistantEventArgs.ReduceProject(points, SolutionSite.ReduceProject(112200)).lockInitialized
+            For i As Integer = SolutionSite.ReduceProject(112204) To MenuItemTable.ReduceProject(points) - SolutionSite.ReduceProject(112208) Step SolutionSite.ReduceProject(112212)
+                If AssistantEventArgs.ReduceProject(points, i).windowCollection < minY Then
+                    minY = AssistantEventArgs.ReduceProject(points, i).windowCollection
                 End If
-                If AssistantEventArgs.ReduceProject(path, i).lockInitialized < minX Then
-                    minX = AssistantEventArgs.ReduceProject(path, i).lockInitialized
+                If AssistantEventArgs.ReduceProject(points, i).lockInitialized < minX Then
+                    minX = AssistantEventArgs.ReduceProject(points, i).lockInitialized
                 End If
             Next
             ' corner lies past the smallest X and Y found above by fixed offsets. Every
@@ -288,7 +288,9 @@ Module NodeDictionary
         ' makes the Long division throw DivideByZeroException.
         If mode = SolutionSite.ReduceProject(112436) Then
             Dim parts As Integer = CInt(Partition.ReduceProject(total) \ CLng(NodeList.ReduceProject(tolerance)))
-            tolerance = ConditionDictionaryDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(total, CDec(parts)))
+            If parts <> 0 Then
+                tolerance = ConditionDictionaryDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(total, CDec(parts)))
+            End If
         End If
         ' A path no longer than tolerance is neither split nor drawn, and result is returned
         ' as created at 41.
@@ -309,12 +311,12 @@ Module NodeDictionary
             If ConditionDictionaryDatabaseLayout.ReduceProject(total) > tolerance Then
                 If Not (If(maxPasses = SolutionSite.ReduceProject(112460), 1, 0) = SolutionSite.ReduceProject(112464) And If(passCount < maxPasses, 1, 0) = SolutionSite.ReduceProject(112468)) Then
                     ViewService.ReduceProject(result, SplitAlongX(path, tolerance, angle, SolutionSite.ReduceProject(112472) <> 0, mode, passCount, maxPasses))
-                    ' This test uses total as measured at 202; the length after the call at
-                    ' 206 is measured separately at 208.
+                    total = CDec(EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(path)))
                     If Not (mode = SolutionSite.ReduceProject(112476) And ConditionDictionaryDatabaseLayout.ReduceProject(total) < tolerance * SolutionSite.aaa(112480)) Then
                         If EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(path)) > tolerance Then
                             If Not (If(maxPasses = SolutionSite.ReduceProject(112488), 1, 0) = SolutionSite.ReduceProject(112492) And If(passCount < maxPasses, 1, 0) = SolutionSite.ReduceProject(112496)) Then
                                 ViewService.ReduceProject(result, SplitAlongY(path, tolerance, angle, SolutionSite.ReduceProject(112500) <> 0, mode, passCount, maxPasses))
+                                total = CDec(EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(path)))
                                 If Not (mode = SolutionSite.ReduceProject(112504) And ConditionDictionaryDatabaseLayout.ReduceProject(total) < tolerance * SolutionSite.aaa(112508)) Then
                                     If EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(path)) > tolerance Then
                                         If Not (If(maxPasses = SolutionSite.ReduceProject(112516), 1, 0) = SolutionSite.ReduceProject(112520) And If(passCount < maxPasses, 1, 0) = SolutionSite.ReduceProject(112524)) Then
