@@ -39,7 +39,7 @@ Partial Module NodeInfo
                         mx = c
                         indexmx = i
                     End If
-                    If c.lockInitialized < mx.lockInitialized Then
+                    If c.lockInitialized < mn.lockInitialized Then
                         mn = c
                         indexmn = i
                     End If
