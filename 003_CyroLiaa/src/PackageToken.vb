@@ -118,7 +118,7 @@ Module PackageToken
             Next j
             ' Candidates are ranked by jd, the value AssemblyType.UnregisterProject gives for
             ' the far end and the link. The pairs below depend on this order.
-            SymbolTypeDatabaseLayout.ReduceProject(candidates, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117136)))))
+            SymbolTypeDatabaseLayout.ReduceProject(candidates, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117136))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117136)))))
             If StubManagerDatabaseLayout.ReduceProject(candidates) <> SolutionSite.ReduceProject(114768) Then
                 Dim pairs As List(Of NodeDictionary.AssistantType) = SolutionTokenDatabaseLayout.ReduceProject()
                 ' Ranked candidates are taken two at a time. pair.lockInitialized and
@@ -382,7 +382,7 @@ Module PackageToken
             indexEnumerator.Dispose()
         End Try
 
-        SymbolTypeDatabaseLayout.ReduceProject(distances, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117140)))))
+        SymbolTypeDatabaseLayout.ReduceProject(distances, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117140))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117140)))))
         Dim firstIndex As Integer = StreamLayoutDatabaseLayout.ReduceProject(distances, SolutionSite.ReduceProject(115128)).je
         Dim lastIndex As Integer = StreamLayoutDatabaseLayout.ReduceProject(distances, StubManagerDatabaseLayout.ReduceProject(distances) - SolutionSite.ReduceProject(115132)).je
 
@@ -462,7 +462,11 @@ Module PackageToken
         Dim shiftCos As Decimal = New Decimal(TemplateResolver.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(shiftAngle)))
         Dim shiftSin As Decimal = New Decimal(NodeEventArgs.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(shiftAngle)))
         ' lineCount uses integer division. If NodeList gives 1250 for side and 300 for
-        ' spacing, lineCount is 4. A side shorter than spacing gives no lines past the first.
+        ' spacing, lineCount is 4. A side shorter than spacing gives no lines past the first. A
+        ' spacing that rounds to zero ends the command without building paths.
+        If CLng(NodeList.ReduceProject(spacing)) = 0 Then
+            Return result
+        End If
         Dim lineCount As Integer = CInt(CLng(NodeList.ReduceProject(EditorSerializer.ReduceProject(side))) \ CLng(NodeList.ReduceProject(spacing)))
         ' Width plus height is never less than the box diagonal. A grid line of this length
         ' that starts inside the box therefore leaves the box in any direction.
@@ -517,7 +521,7 @@ Module PackageToken
                     End If
                 End If
             Next m
-            SymbolTypeDatabaseLayout.ReduceProject(distances, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117144)))))
+            SymbolTypeDatabaseLayout.ReduceProject(distances, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117144))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117144)))))
             ' Each edge adds its start vertex followed by its crossings ranked by jd, so
             ' crossings follows the outline in walk order.
             QueueContext.ReduceProject(crossings, segStart)
@@ -642,9 +646,10 @@ Module PackageToken
             Dim length As Decimal = New Decimal(EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(workPoints)))
             If extendMode = SolutionSite.ReduceProject(115492) Then
                 ' parts is length \ minLength with integer division. For 1000 and 300 it is 3.
-                ' minLength is then replaced by TextFileProvider of length and parts.
+                ' When parts is above zero, minLength is then replaced by TextFileProvider of
+                ' length and parts.
                 Dim parts As Integer = CInt(Partition.ReduceProject(length) \ CLng(NodeList.ReduceProject(minLength)))
-                minLength = ConditionDictionaryDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(length, New Decimal(parts)))
+                If parts > 0 Then minLength = ConditionDictionaryDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(length, New Decimal(parts)))
             End If
             ' Groups no longer than minLength are skipped with no ids added.
             If ConditionDictionaryDatabaseLayout.ReduceProject(length) <= minLength Then Continue For
@@ -851,7 +856,7 @@ Module PackageToken
                 End If
             Next i
 
-            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117148)))))
+            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117148))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117148)))))
 
             Dim secondPart As List(Of FormSerializer) = SelectionToken.ReduceProject()
             Dim combined As List(Of FormSerializer) = SelectionToken.ReduceProject()
@@ -1140,7 +1145,7 @@ Module PackageToken
             Next i
 
             Dim secondPart As List(Of FormSerializer) = SelectionToken.ReduceProject()
-            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117152)))))
+            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117152))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117152)))))
 
             If StubManagerDatabaseLayout.ReduceProject(hits) > SolutionSite.ReduceProject(116404) Then
                 Dim pairTotal As Integer = StubManagerDatabaseLayout.ReduceProject(hits) \ SolutionSite.ReduceProject(116408)
@@ -1334,6 +1339,7 @@ Module PackageToken
         Dim unmatched As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
         Dim keepGoing As Boolean
         Dim remaining As Integer
+        If ConnectionEditor.ReduceProject(selectedIds) > 0 Then
         Do
             Dim properties As List(Of Integer) = ProjectAttribute.ReduceProject()
             Dim values As List(Of Object) = SelectionType.ReduceProject()
@@ -1412,6 +1418,7 @@ Module PackageToken
             keepGoing = If(ConnectionEditor.ReduceProject(selectedIds) = SolutionSite.ReduceProject(116760), 1, 0) = SolutionSite.ReduceProject(116764)
             remaining = PluginInvoker.ReduceProject(outlines)
         Loop While keepGoing And If(remaining = SolutionSite.ReduceProject(116768), 1, 0) = SolutionSite.ReduceProject(116772)
+        End If
 
         Dim registered As Boolean = AssistantCollection.ReduceProject(VectorDesigner.ReduceProject(30960))
         For k As Integer = SolutionSite.ReduceProject(116776) To PluginInvoker.ReduceProject(outlines) - SolutionSite.ReduceProject(116780) Step SolutionSite.ReduceProject(116800)
@@ -1468,7 +1475,7 @@ Module PackageToken
                     LineDatabaseLayout.ReduceProject(hits, hit)
                 End If
             Next j
-            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117156)))))
+            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117156))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117156)))))
             For j As Integer = SolutionSite.ReduceProject(116848) To StubManagerDatabaseLayout.ReduceProject(hits) - SolutionSite.ReduceProject(116852) Step SolutionSite.ReduceProject(116856)
                 Dim link As FormSerializer = AssistantEventArgs.ReduceProject(links, StreamLayoutDatabaseLayout.ReduceProject(hits, j).je)
                 link.ax = j
@@ -1580,7 +1587,7 @@ Module PackageToken
                             LineDatabaseLayout.ReduceProject(sideHits, hit)
                         End If
                     Next m
-                    SymbolTypeDatabaseLayout.ReduceProject(sideHits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117160)))))
+                    SymbolTypeDatabaseLayout.ReduceProject(sideHits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117160))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117160)))))
                     Dim lowest As Integer = MenuItemTable.ReduceProject(links)
                     Dim branch As List(Of FormSerializer) = SelectionToken.ReduceProject()
                     For n As Integer = SolutionSite.ReduceProject(117004) To StubManagerDatabaseLayout.ReduceProject(sideHits) \ SolutionSite.ReduceProject(117008) - SolutionSite.ReduceProject(117012) Step SolutionSite.ReduceProject(117072)
@@ -1656,7 +1663,7 @@ Module PackageToken
                 End If
             Next j
 
-            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117164)))))
+            SymbolTypeDatabaseLayout.ReduceProject(hits, New Comparison(Of NodeDictionary.DialogConverter)(Function(itemA, itemB) CInt(CUInt(If(itemA.jd < itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117164))) - CInt(CUInt(If(itemA.jd > itemB.jd, 1, 0)) > CUInt(SolutionSite.ReduceProject(117164)))))
             For j As Integer = SolutionSite.ReduceProject(117108) To StubManagerDatabaseLayout.ReduceProject(hits) - SolutionSite.ReduceProject(117112) Step SolutionSite.ReduceProject(117116)
                 Dim link As FormSerializer = AssistantEventArgs.ReduceProject(links, StreamLayoutDatabaseLayout.ReduceProject(hits, j).je)
                 link.ax = j
