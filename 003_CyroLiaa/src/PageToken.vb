@@ -339,7 +339,7 @@ Friend Module PageToken
                                   Optional ByVal headerText As String = "",
                                   Optional ByVal footerText As String = "",
                                   Optional ByVal panelText As String = "",
-                                  Optional ByVal scale As Integer = 1) As ObjectId
+                                  Optional ByVal scale As Double = 1) As ObjectId
         Dim insertPoint As Point3d
         Dim scaleFactors As Scale3d
         Dim db As Database
@@ -363,14 +363,15 @@ Friend Module PageToken
                 If DomainManager.ReduceProject(NetworkSerializer.ReduceProject(definition), blockName, SolutionSite.ReduceProject(93500) <> 0) = SolutionSite.ReduceProject(93504) Then
                     Exit For
                 End If
+                definition = Nothing
             Next
+            If definition Is Nothing Then Return refId
             ' The third coordinate comes from form.urlInstance, which the group collectors
             ' never set. Forms built by them keep FormSerializer's own value there.
             DeviceOptions.ReduceProject(insertPoint, form.lockInitialized, form.windowCollection, form.urlInstance)
             insertRef = FileInvoker.ReduceProject(insertPoint, DatabaseProvider.ReduceProject(definition))
             AssistantConverter.ReduceProject(insertRef, colorIndex)
-            ' scale is an Integer, so only whole-number scales can be requested. The same
-            ' value goes on all three axes.
+            ' The same scale value goes on all three axes.
             ContextEditor.ReduceProject(scaleFactors, scale, scale, scale)
             AssemblyEventArgs.ReduceProject(insertRef, scaleFactors)
             PackageService.ReduceProject(space, insertRef)
@@ -463,7 +464,9 @@ Friend Module PageToken
                 If DomainManager.ReduceProject(NetworkSerializer.ReduceProject(definition), blockName, SolutionSite.ReduceProject(93584) <> 0) = SolutionSite.ReduceProject(93588) Then
                     Exit For
                 End If
+                definition = Nothing
             Next
+            If definition Is Nothing Then Return refId
             DeviceOptions.ReduceProject(insertPoint, form.lockInitialized, form.windowCollection, form.urlInstance)
             insertRef = FileInvoker.ReduceProject(insertPoint, DatabaseProvider.ReduceProject(definition))
             AssistantConverter.ReduceProject(insertRef, colorIndex)
@@ -697,7 +700,9 @@ Friend Module PageToken
             End Using
             ' Restores the layer saved before the switch, once the transaction has been
             ' committed.
-            DialogDesigner.ReduceProject(db, savedLayerId)
+            If TemplateEditor.ReduceProject(savedLayerId, LineList.ReduceProject()) Then
+                DialogDesigner.ReduceProject(db, savedLayerId)
+            End If
         End If
         Return result
     End Function
@@ -742,13 +747,13 @@ Friend Module PageToken
                             ' form.aq comes from the tag tested further down. Only one of the
                             ' two is ever read, and if that tag is absent aq keeps its
                             ' default.
-                            If Not useAlternate Then
+                            If Not useAlternate AndAlso Toolbar.ReduceProject(attRef) <> "" Then
                                 form.aq = ControlStack.ReduceProject(Toolbar.ReduceProject(attRef))
                             End If
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(15222), SolutionSite.ReduceProject(94036) <> 0) = SolutionSite.ReduceProject(94040) Then
                             form.aw = Toolbar.ReduceProject(attRef)
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(18959), SolutionSite.ReduceProject(94044) <> 0) = SolutionSite.ReduceProject(94048) Then
-                            If useAlternate Then
+                            If useAlternate AndAlso Toolbar.ReduceProject(attRef) <> "" Then
                                 form.aq = ControlStack.ReduceProject(Toolbar.ReduceProject(attRef))
                             End If
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(18540), SolutionSite.ReduceProject(94052) <> 0) = SolutionSite.ReduceProject(94056) Then
@@ -823,13 +828,13 @@ Friend Module PageToken
                         If DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(18512), SolutionSite.ReduceProject(94096) <> 0) = SolutionSite.ReduceProject(94100) Then
                             form.au = Toolbar.ReduceProject(attRef)
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(18515), SolutionSite.ReduceProject(94104) <> 0) = SolutionSite.ReduceProject(94108) Then
-                            If Not useAlternate Then
+                            If Not useAlternate AndAlso Toolbar.ReduceProject(attRef) <> "" Then
                                 form.aq = ControlStack.ReduceProject(Toolbar.ReduceProject(attRef))
                             End If
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(15222), SolutionSite.ReduceProject(94112) <> 0) = SolutionSite.ReduceProject(94116) Then
                             form.aw = Toolbar.ReduceProject(attRef)
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(18959), SolutionSite.ReduceProject(94120) <> 0) = SolutionSite.ReduceProject(94124) Then
-                            If useAlternate Then
+                            If useAlternate AndAlso Toolbar.ReduceProject(attRef) <> "" Then
                                 form.aq = ControlStack.ReduceProject(Toolbar.ReduceProject(attRef))
                             End If
                         ElseIf DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(18540), SolutionSite.ReduceProject(94128) <> 0) = SolutionSite.ReduceProject(94132) Then
