@@ -538,6 +538,7 @@ Module PaneService
             If ConnectionEditor.ReduceProject(lines) > SolutionSite.ReduceProject(90352) Then
                 SymbolInvoker.ReduceProject(AddinHelper.ReduceProject(VectorDesigner.ReduceProject(20838), MethodOptions.ReduceProject(lineIndex + SolutionSite.ReduceProject(90356)), VectorDesigner.ReduceProject(17014), ActivityScope.ReduceProject(ConnectionEditor.ReduceProject(lines))), SolutionSite.ReduceProject(90360), CLng(ConnectionEditor.ReduceProject(lines)), lineIndex)
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(90364) <> 0, SolutionSite.ReduceProject(90368) <> 0) Then
+                    SymbolInvoker.ReduceProject()
                     Return Nothing
                 End If
             End If
@@ -554,7 +555,7 @@ Module PaneService
                     Continue For
                 End If
                 If DriveDesigner.ReduceProject(NetworkLoader.OrderBookmark(NodeHelper.ReduceProject(values, SolutionSite.ReduceProject(90388))), VectorDesigner.ReduceProject(5304)) Then
-                    owner = XmlFile.ReduceProject(lines, CInt(ownerIndex))
+                    owner = XmlFile.ReduceProject(lines, CInt(lineIndex))
                 Else
                     owner = LineList.ReduceProject()
                 End If
@@ -603,7 +604,7 @@ Module PaneService
             End If
             ImageSettings.ReduceProject(records, record)
         Next lineIndex
-        ' The early returns above skip this call.
+        ' The cancel return inside the loop closes the progress display itself.
         SymbolInvoker.ReduceProject()
         Return records
 
