@@ -267,7 +267,7 @@ Public Class PartitionEditor
   Private Sub UnregisterStub(ByVal o As System.Object, _
     ByVal x As System.EventArgs) Handles chkAllWithoutN.CheckedChanged
     chkNumber.Enabled = chkAllWithoutN.Checked
-    txtNumbers.Enabled = chkAllWithoutN.Checked
+    txtNumbers.Enabled = chkAllWithoutN.Checked AndAlso chkNumber.Checked
   End Sub
 
   Private Sub AttachForm(ByVal o As System.Object, _
