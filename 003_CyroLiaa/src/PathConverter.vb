@@ -108,7 +108,7 @@ Module PathConverter
 
         Dim IsTrue As Boolean = ConditionFactory.ReduceProject(LayName)
 
-        ' Every failure inside one item is swallowed by the Catch blocks below. The progress
+        ' A failure inside one item is reported by the Catch block below. The progress
         ' update and the cancel check still run, and the loop moves on to the next outline.
         For bb = SolutionSite.ReduceProject(78488) To ConnectionEditor.ReduceProject(ReturnClass) - SolutionSite.ReduceProject(78492) Step SolutionSite.ReduceProject(78752)
             Try
@@ -138,12 +138,13 @@ Module PathConverter
                     ' ever raise it, never lower it. It is later multiplied by tlw, so
                     ' settings that change tlw also rescale this value.
                     Scepr = TemplateStack.ReduceProject(val) - SolutionSite.ReduceProject(78544)
+                    spaceid = Nothing
 
                     acTrans1 = StubContext.ReduceProject(IconManager.ReduceProject(acCurDb))
                     Try
-                        ' This inner Catch discards any error raised while building the text.
-                        ' ComponentHelper.ReduceProject is still called on acTrans1
-                        ' afterwards, so anything done before the error reaches that call.
+                        ' This inner Catch passes on any error raised while building the text.
+                        ' ComponentHelper.ReduceProject is then not called on acTrans1, so
+                        ' nothing done before the error is kept.
                         Try
                             If DomainManager.ReduceProject(val, "", SolutionSite.ReduceProject(78548)) <> SolutionSite.ReduceProject(78552) Then
 
@@ -223,6 +224,7 @@ Module PathConverter
                                 spaceid = DatabaseProvider.ReduceProject(mt)
                             End If
                         Catch ex As System.Exception
+                            Throw
                         End Try
                         ComponentHelper.ReduceProject(acTrans1)
                     Finally
@@ -232,14 +234,15 @@ Module PathConverter
                     End Try
 
                     ' Runs once per item after the transaction has been released, using
-                    ' spaceid from the text just added.
-                    ConditionFactory.ReduceProject(LayName, Nothing, spaceid)
+                    ' spaceid from the text just added; an item that added no text is skipped.
+                    If Not spaceid.IsNull Then ConditionFactory.ReduceProject(LayName, Nothing, spaceid)
                 End If
 
             Catch e
+                acDoc.Editor.WriteMessage(Environment.NewLine & e.Message)
             End Try
             SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(18078), SolutionSite.ReduceProject(78736), ConnectionEditor.ReduceProject(ReturnClass) - SolutionSite.ReduceProject(78740), bb)
-            If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(78744)), SolutionSite.ReduceProject(78748)) Then Exit Sub
+            If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(78744)), SolutionSite.ReduceProject(78748)) Then SymbolInvoker.ReduceProject() : Exit Sub
         Next
 
         SymbolInvoker.ReduceProject()
