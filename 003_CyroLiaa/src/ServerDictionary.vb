@@ -499,6 +499,7 @@ Partial Module ServerDictionary
         For longText = SolutionSite.ReduceProject(68912) To PluginInvoker.ReduceProject(elements) - SolutionSite.ReduceProject(68916) Step SolutionSite.ReduceProject(69100)
             nodeLoad = ""
             nodeFilter = ""
+            String7 = ""
             ' status and status1 are reset for every element, so a marker found in the previous
             ' element's text does not count for this one.
             status = SolutionSite.ReduceProject(68920) <> 0
@@ -524,8 +525,8 @@ Partial Module ServerDictionary
             Next
 
             ' Same scan for the VectorDesigner.ReduceProject(7753) text, collected in String7 with
-            ' status1 as its flag. String7 is declared outside the element loop and set only at
-            ' 379, so pieces from earlier elements stay in it.
+            ' status1 as its flag. String7 is cleared for every element together with nodeLoad
+            ' and nodeFilter, so pieces from earlier elements do not stay in it.
             For longText2 = TemplateStack.ReduceProject(NetworkLoader.OrderBookmark(NodeHelper.ReduceProject(buff4, SolutionSite.ReduceProject(68964)))) - SolutionSite.ReduceProject(68968) To SolutionSite.ReduceProject(68996) Step SolutionSite.ReduceProject(68992)
 
                 var1 = TextFileSerializer.ReduceProject(SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(buff4, SolutionSite.ReduceProject(68972))), CInt(longText2), SolutionSite.ReduceProject(68976))
@@ -947,7 +948,7 @@ Partial Module ServerDictionary
                             GroupFactory.ReduceProject(argumentOwner2, Nothing, VectorDesigner.ReduceProject(14530), setArguments2, Nothing, Nothing, SolutionSite.ReduceProject(70168) <> 0, SolutionSite.ReduceProject(70172) <> 0)
                         End If
 
-                        temp1 = IconSite.ReduceProject(StubFactory.ReduceProject(result1, result2))
+                        temp1 = IconSite.ReduceProject(StubFactory.ReduceProject(XmlFileQueue.ReduceProject(temp1, result1), result2))
                     Else
                         temp1 = IconSite.ReduceProject(XmlFileQueue.ReduceProject(temp1, SelectionInfo.ReduceProject(onePoly, Nothing, VectorDesigner.ReduceProject(5806), New Object(SolutionSite.ReduceProject(70176) - 1) {}, Nothing, Nothing, Nothing)))
                     End If
@@ -1151,11 +1152,12 @@ Partial Module ServerDictionary
 
                 ' Progress is reported after each entity, with its index j.
                 SymbolInvoker.ReduceProject(searchStr, SolutionSite.ReduceProject(70416), ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(70420), j)
-                ' A stop requested through SymbolInvoker.fz returns at once. The Finally still
-                ' runs PageTable.ReduceProject on trans, but ComponentHelper.ReduceProject at 946
-                ' and SymbolInvoker.ReduceProject() at 956 are skipped, and points keeps whatever
-                ' was added so far.
+                ' A stop requested through SymbolInvoker.fz closes the progress window and returns.
+                ' The Finally still runs PageTable.ReduceProject on trans, but
+                ' ComponentHelper.ReduceProject at 946 is skipped, and points keeps whatever was
+                ' added so far.
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(70424) <> 0, SolutionSite.ReduceProject(70428) <> 0) Then
+                    SymbolInvoker.ReduceProject()
                     Return
                 End If
             Next
