@@ -168,6 +168,7 @@ Public Class StoreEditor
     ''' </summary>
     Private Sub DeployNode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandButton1.Click
         If AssistantAttribute.ReduceProject(NetworkEditorDatabaseLayout.ReduceProject(cboNumbers), ignoredText, SolutionSite.ReduceProject(152648) <> 0) Then Exit Sub
+        If CommandEventArgs.ReduceProject(cboNumbers) < 0 Then Exit Sub
 
         Dim args As Object()
 
@@ -270,7 +271,7 @@ Public Class StoreEditor
             Else
                 args = New Object(SolutionSite.ReduceProject(152940) - 1) {}
                 args(SolutionSite.ReduceProject(152944)) = SolutionSite.ReduceProject(152948)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152952) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152956))))
+                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152952) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152956))))
             End If
             args = New Object(SolutionSite.ReduceProject(152960) - 1) {}
             args(SolutionSite.ReduceProject(152964)) = SolutionSite.ReduceProject(152968)
@@ -285,7 +286,7 @@ Public Class StoreEditor
             Else
                 args = New Object(SolutionSite.ReduceProject(152992) - 1) {}
                 args(SolutionSite.ReduceProject(152996)) = SolutionSite.ReduceProject(153000)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(153004) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153008))))
+                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(153004) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153008))))
             End If
             args = New Object(SolutionSite.ReduceProject(153012) - 1) {}
             args(SolutionSite.ReduceProject(153016)) = SolutionSite.ReduceProject(153020)
