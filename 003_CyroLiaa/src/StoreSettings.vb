@@ -536,6 +536,7 @@ Module StoreSettings
         ElseIf TemplateStack.ReduceProject(parts(SolutionSite.ReduceProject(100452))) < SolutionSite.ReduceProject(100456) Then
             parts(SolutionSite.ReduceProject(100460)) = ProjectStack.ReduceProject(parts(SolutionSite.ReduceProject(100464)), SolutionSite.ReduceProject(100468), ChrW(SolutionSite.ReduceProject(100472)))
         End If
+        If parts.Length = 1 Then Return text
         If TemplateStack.ReduceProject(parts(SolutionSite.ReduceProject(100476))) > SolutionSite.ReduceProject(100480) Then
             parts(SolutionSite.ReduceProject(100484)) = ViewSite.ReduceProject(parts(SolutionSite.ReduceProject(100488)), SolutionSite.ReduceProject(100492), SolutionSite.ReduceProject(100496))
         ElseIf TemplateStack.ReduceProject(parts(SolutionSite.ReduceProject(100500))) < SolutionSite.ReduceProject(100504) Then
@@ -1132,7 +1133,7 @@ Module StoreSettings
             If BookmarkLoader.ReduceProject(name, TemplateStack.ReduceProject(name) - SolutionSite.ReduceProject(101588)) <> SolutionSite.ReduceProject(101592) Then
                 name = NodeSerializer.ReduceProject(name, VectorDesigner.ReduceProject(8408))
             End If
-            path = NodeSerializer.ReduceProject(AddinSiteDatabaseLayout.ReduceProject(ProjectCollectionDatabaseLayout.ReduceProject(TextFileSetDatabaseLayout.ReduceProject(node), VectorDesigner.ReduceProject(26294))), path)
+            path = NodeSerializer.ReduceProject(name, path)
             ' The walk stops once path holds at least the limit count of the checked
             ' character. The count comes back as text and is converted before the comparison.
             If GroupToken.ReduceProject(ReduceProject(path, ChrW(SolutionSite.ReduceProject(101596)))) >= SolutionSite.aaa(101600) Then
