@@ -78,7 +78,7 @@ Partial Public Class TemplateInfo
                             ResName = CStr(brf.Name)
                         End If
 
-                        If ResName = "" Then
+                        If ResName <> "" Then
 
                             PosX = CDbl(brf.Position(0))
                             PosY = CDbl(brf.Position(1))
@@ -91,6 +91,7 @@ Partial Public Class TemplateInfo
                                 txtZone42.Focus()
                                 MessageBox.Show("Неверно указан номер зоны.", "Ошибка", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 Me.Activate()
+                                Progress.Finish()
                                 Return
                             End If
 
@@ -122,6 +123,7 @@ Partial Public Class TemplateInfo
                             ' Cancelling returns without Commit, so disposing the transaction
                             ' discards every attribute already changed in this run.
                             If Progress.Cancel = True Then
+                                Progress.Finish()
                                 Return
                             End If
 
