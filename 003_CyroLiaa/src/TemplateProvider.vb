@@ -143,6 +143,7 @@ Partial Module TemplateProvider
                 sites = ReduceProject(sites, CommandEventArgs.ReduceProject(func.ReduceProject()))
             Catch ex As Exception
                 TreeNodeConverter.ReduceProject(AssemblyAttribute.ReduceProject(VectorDesigner.ReduceProject(36272), MethodEventArgs.ReduceProject(), VectorDesigner.ReduceProject(36339)), VectorDesigner.ReduceProject(36378), CType(SolutionSite.ReduceProject(122748), System.Windows.Forms.MessageBoxButtons), CType(SolutionSite.ReduceProject(122752), System.Windows.Forms.MessageBoxIcon))
+                SymbolInvoker.ReduceProject()
                 Exit Sub
             End Try
             indexArgs = New Object(SolutionSite.ReduceProject(122756) - 1) {}
@@ -160,15 +161,16 @@ Partial Module TemplateProvider
             ' loops. When it holds, the command returns at once and the report window is never
             ' built.
             If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122784)), CBool(SolutionSite.ReduceProject(122788))) Then
+                SymbolInvoker.ReduceProject()
                 Exit Sub
             End If
             SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122792), total)
             ' counter is passed by reference into the numbering call and advanced there once
             ' per vertex, across all sites and children.
             counter = SolutionSite.ReduceProject(122796)
-            ' An exception anywhere in numbering or block tagging is caught without a message.
-            ' The rest of this block is skipped, including the call that passes blockIds on,
-            ' and the command carries on with the area step.
+            ' An exception anywhere in numbering or block tagging closes the progress window and
+            ' is shown in a message box. The rest of this block is skipped, including the call
+            ' that passes blockIds on, and the command ends without the area and report steps.
             Try
                 ReduceProject(sites, startIndex, message, total, counter, points, func.ko, If(LineEditor.ReduceProject(func.ChangeReference()), 1, 0) = SolutionSite.ReduceProject(122800), SolutionSite.ReduceProject(122804), SolutionSite.ReduceProject(122808))
                 message = VectorDesigner.ReduceProject(13819)
@@ -179,6 +181,7 @@ Partial Module TemplateProvider
                     point = AssistantEventArgs.ReduceProject(points, index)
                     SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122824), CLng(MenuItemTable.ReduceProject(points)), CLng(index))
                     If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122828)), CBool(SolutionSite.ReduceProject(122832))) Then
+                        SymbolInvoker.ReduceProject()
                         Exit Sub
                     End If
                     ' Both point.ay and the au/av comparison are evaluated (And, not AndAlso).
@@ -215,6 +218,9 @@ Partial Module TemplateProvider
                 indexArgs(SolutionSite.ReduceProject(122860)) = SolutionSite.ReduceProject(122864)
                 ConditionFactory.ReduceProject(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)), blockIds, emptyId)
             Catch ex As Exception
+                SymbolInvoker.ReduceProject()
+                TreeNodeConverter.ReduceProject(ex.Message, VectorDesigner.ReduceProject(36378), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                Exit Sub
             End Try
             message = VectorDesigner.ReduceProject(36397)
             counter = SolutionSite.ReduceProject(122868)
@@ -237,16 +243,19 @@ Partial Module TemplateProvider
                     ' modes, each passed to the site walk as a DialogResult value.
                     If RegistryAttributeDatabaseLayout.ReduceProject(parts(SolutionSite.ReduceProject(122908))) Then
                         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122912)), CBool(SolutionSite.ReduceProject(122916))) Then
+                            SymbolInvoker.ReduceProject()
                             Exit Sub
                         End If
                         ReduceProject(subSites, components, points, message, counter, total, CType(SolutionSite.ReduceProject(122920), System.Windows.Forms.DialogResult), SolutionSite.ReduceProject(122924), layerName)
                     ElseIf RegistryAttributeDatabaseLayout.ReduceProject(parts(SolutionSite.ReduceProject(122928))) Then
                         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122932)), CBool(SolutionSite.ReduceProject(122936))) Then
+                            SymbolInvoker.ReduceProject()
                             Exit Sub
                         End If
                         ReduceProject(subSites, components, points, message, counter, total, CType(SolutionSite.ReduceProject(122940), System.Windows.Forms.DialogResult), SolutionSite.ReduceProject(122944), layerName)
                     Else
                         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122948)), CBool(SolutionSite.ReduceProject(122952))) Then
+                            SymbolInvoker.ReduceProject()
                             Exit Sub
                         End If
                         ReduceProject(subSites, components, points, message, counter, total, CType(SolutionSite.ReduceProject(122956), System.Windows.Forms.DialogResult), SolutionSite.ReduceProject(122960), layerName)
@@ -254,6 +263,7 @@ Partial Module TemplateProvider
                 Next site
             Else
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122964)), CBool(SolutionSite.ReduceProject(122968))) Then
+                    SymbolInvoker.ReduceProject()
                     Exit Sub
                 End If
                 SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122972), total)
@@ -327,7 +337,7 @@ Partial Module TemplateProvider
             ' the number of sites found later.
             message = NodeSerializer.ReduceProject(message, ActivityScope.ReduceProject(count))
             ' startIndex goes into the numbering call by reference. The value printed here is
-            ' the one that call left behind, not the value assigned before it.
+            ' the one that call left behind.
             message = SelectionSerializer.ReduceProject(ActionInfo.ReduceProject(ActionInfo.ReduceProject(ActionInfo.ReduceProject(message, MenuInfo.lockInitialized), VectorDesigner.ReduceProject(14039)), startIndex))
             DialogEditor.ReduceProject(report.ReduceProject(), message)
             WindowProvider.ReduceProject(report)
@@ -761,10 +771,10 @@ Partial Module TemplateProvider
                             FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
                             site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124624) Then
-                            ' Only a pick whose status matches the tested value can leave this
-                            ' loop, either by hitting a vertex or by the user declining to
-                            ' retry. Any other prompt status runs the zoom, message and prompt
-                            ' again.
+                            ' A pick whose status matches the tested value leaves this loop by
+                            ' hitting a vertex or by the user declining to retry. Any other
+                            ' prompt status, such as a cancelled prompt, ends it with no vertex
+                            ' chosen.
                             While True
                                 PackageResolver.ReduceProject(line)
                                 mins = New Double(SolutionSite.ReduceProject(124628) - 1) {}
@@ -837,6 +847,9 @@ Partial Module TemplateProvider
                                     If CInt(answer) <> SolutionSite.ReduceProject(124924) Then
                                         Exit While
                                     End If
+                                Else
+                                    picked = SolutionSite.ReduceProject(124912)
+                                    Exit While
                                 End If
                             End While
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124928))
@@ -938,6 +951,7 @@ Partial Module TemplateProvider
         Dim other As FormSerializer
         Dim data As Dictionary(Of String, Object), newData As Dictionary(Of String, Object)
         Dim match As FormSerializer
+        Dim vertexIndex As Integer
         Dim indexArgs As Object() = New Object(SolutionSite.ReduceProject(125300) - 1) {}
         indexArgs(SolutionSite.ReduceProject(125304)) = SolutionSite.ReduceProject(125308)
         key = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing))
@@ -1021,12 +1035,10 @@ Partial Module TemplateProvider
                         related = ReduceProject(matches, point)
                         For g = SolutionSite.ReduceProject(125484) To SymbolTable.ReduceProject(related) - SolutionSite.ReduceProject(125488) Step SolutionSite.ReduceProject(125552)
                             provider = SymbolAttribute.ReduceProject(related, g)
-                            ' index here is the ByRef parameter of this Sub, not a local. This
-                            ' loop overwrites it, and the caller receives the last value it
-                            ' reached. The recursive call for children passes the same
-                            ' variable on.
-                            For index = SolutionSite.ReduceProject(125492) To MenuItemTable.ReduceProject(provider.lockInitialized) - SolutionSite.ReduceProject(125496) Step SolutionSite.ReduceProject(125548)
-                                vertex = AssistantEventArgs.ReduceProject(provider.lockInitialized, index)
+                            ' vertexIndex is a local, so the ByRef index parameter of this Sub
+                            ' is left as the caller passed it.
+                            For vertexIndex = SolutionSite.ReduceProject(125492) To MenuItemTable.ReduceProject(provider.lockInitialized) - SolutionSite.ReduceProject(125496) Step SolutionSite.ReduceProject(125548)
+                                vertex = AssistantEventArgs.ReduceProject(provider.lockInitialized, vertexIndex)
                                 otherIndex = CInt(Builder.fe.OrderBookmark(points, vertex))
                                 If otherIndex <> SolutionSite.ReduceProject(125500) Then
                                     other = AssistantEventArgs.ReduceProject(points, otherIndex)
@@ -1067,7 +1079,7 @@ Partial Module TemplateProvider
                                     QueueContext.ReduceProject(points, vertex)
                                     nextNumber = nextNumber + SolutionSite.ReduceProject(125544)
                                 End If
-                            Next index
+                            Next vertexIndex
                         Next g
                     End If
                 End If
@@ -1082,7 +1094,7 @@ Partial Module TemplateProvider
                         ' this level go through the shifting overload before the number is
                         ' assigned.
                         If NodeInfo.ReduceProject(points, nextPrefixed) Then
-                            ReduceProject(points, CInt(nextPrefixed), CLng(level))
+                            ReduceProject(points, level, nextPrefixed)
                         End If
                         point.au = NodeSerializer.ReduceProject(VectorDesigner.ReduceProject(7756), ProcessEventArgs.ReduceProject(nextPrefixed))
                         nextPrefixed = nextPrefixed + SolutionSite.ReduceProject(125560)
@@ -1124,7 +1136,7 @@ Partial Module TemplateProvider
                     End If
                     If NodeInfo.abh(match.au) = SolutionSite.aaa(125604) Then
                         If NodeInfo.ReduceProject(points, nextPrefixed) Then
-                            ReduceProject(points, CInt(nextPrefixed), CLng(level))
+                            ReduceProject(points, level, nextPrefixed)
                         End If
                         match.au = NodeSerializer.ReduceProject(VectorDesigner.ReduceProject(7756), ProcessEventArgs.ReduceProject(nextPrefixed))
                         nextPrefixed = nextPrefixed + SolutionSite.ReduceProject(125612)
