@@ -216,7 +216,7 @@ Module TextFileDesigner
 					Dim temp_object As List(Of Object) = FormQueue.ReduceProject(VectorDesigner.ReduceProject(10248), ObjectID, Steps, StepsType)
 					If TypeOf Objects Is Polyline Then
 						' A polyline replaces SplineCoordinated with its own vertex list. A
-						' circle appends its centre to the list already held in that variable.
+						' circle replaces it with a new list that holds only its centre.
 						SplineCoordinated = MenuInfo.ReduceProject(ObjectID, "", SolutionSite.ReduceProject(72888) <> 0, ObjectCount)
 					Else
 						Dim Circleobjcet As Circle = CType(Objects, Circle)
@@ -228,6 +228,7 @@ Module TextFileDesigner
 						CircleCenter.windowCollection = ConditionTable.ReduceProject(CenterPoint)
 						CenterPoint = DriveEditor.ReduceProject(Circleobjcet)
 						CircleCenter.urlInstance = ResourceDesigner.ReduceProject(CenterPoint)
+						SplineCoordinated = SelectionToken.ReduceProject()
 						QueueContext.ReduceProject(SplineCoordinated, CircleCenter)
 						ReDim PointCollection(SolutionSite.ReduceProject(72892) - 1)
 						' The circle centre is rounded in X, Y and Z and written back before
@@ -406,6 +407,7 @@ Module TextFileDesigner
 						CircleCenter.windowCollection = ConditionTable.ReduceProject(CenterPoint)
 						CenterPoint = DriveEditor.ReduceProject(Circleobjcet)
 						CircleCenter.urlInstance = ResourceDesigner.ReduceProject(CenterPoint)
+						SplineCoordinated = SelectionToken.ReduceProject()
 						QueueContext.ReduceProject(SplineCoordinated, CircleCenter)
 						ReDim PointCollection(SolutionSite.ReduceProject(73064) - 1)
 						PointCollection(SolutionSite.ReduceProject(73068)) = ConditionStack.ReduceProject(CircleCenter.lockInitialized, ObjectCount)
