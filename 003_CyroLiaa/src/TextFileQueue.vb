@@ -206,9 +206,8 @@ Public Class GroupAttribute
         Dim keyI As Integer
         Dim kvp As KeyValuePair(Of String, String)
         Dim tv As TypedValue = Nothing
-        ' The loop count comes from the record already in the drawing, which the constructor
-        ' creates when it is absent.
-        For keyI = SolutionSite.ReduceProject(70480) To OutlineList.ReduceProject(rb).Length - SolutionSite.ReduceProject(70484) Step SolutionSite.ReduceProject(70492)
+        ' The loop count comes from the in-memory dictionary, so every setting is written back.
+        For keyI = SolutionSite.ReduceProject(70480) To DeploymentQueue.ReduceProject(lockInitialized) - SolutionSite.ReduceProject(70484) Step SolutionSite.ReduceProject(70492)
             kvp = lockInitialized.ElementAt(keyI) 'This gets the keyvalue pairs from the dictionary though their number.
             FormEditor.ReduceProject(tv, SolutionSite.ReduceProject(70488), ConnectionSettings.ReduceProject(lockInitialized, FileFactory.ReduceProject(kvp)))
             MethodSite.ReduceProject(rb1, tv)
@@ -274,6 +273,7 @@ Public Class GroupAttribute
                     MethodSite.ReduceProject(RB2, tv)
                 Next
             Catch ex As System.Exception
+                Return
             End Try
             ActivityManager.ReduceProject(acEnt, RB2)
             ComponentHelper.ReduceProject(acTrans)
