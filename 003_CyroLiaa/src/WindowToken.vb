@@ -23,6 +23,7 @@ Partial Public Class WindowToken
             Try
 
                 collectionCertificates = certStore.Certificates
+                certStore.Close()
 
                 Dim objEnumerator As X509Certificate2Enumerator = collectionCertificates.GetEnumerator()
                 Dim objCert As X509Certificate2
@@ -130,6 +131,7 @@ Partial Public Class WindowToken
                 Dim certStore As X509Store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 certStore.Open(OpenFlags.ReadOnly Or OpenFlags.OpenExistingOnly)
                 collectionCertificates = certStore.Certificates
+                certStore.Close()
                 button1.Text = storeText
             End If
         Catch ex As Exception
