@@ -156,24 +156,25 @@ Module CommandSet
 
             ' Cases 2 and 5 use codes 8122 and 8135 in places where cases 1 and 4 use 8115 and
             ' 3555. The text comes from SolutionStream and is not built here.
+            Dim DegText As String = If(Sign < 0 And IntPart = 0 And (Minutes <> 0 Or Seconds <> 0), "-", "") & CStr(Sign * IntPart)
             Select Case pathDisposed
                 Case 1
                     If Minutes = 0 And Seconds = 0 Then
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                         Chr(176) & _
                             SolutionStream.BatchBuildCommand(8115)
 
                     ElseIf Minutes = 0 And Seconds <> 0 Then
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              SolutionStream.BatchBuildCommand(8115) & Seconds & _
                              SolutionStream.BatchBuildCommand(2612)
                     ElseIf Minutes <> 0 And Seconds = 0 Then
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              Minutes & SolutionStream.BatchBuildCommand(3555)
                     Else
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              Minutes & SolutionStream.BatchBuildCommand(3555) & Seconds & _
                              SolutionStream.BatchBuildCommand(2612)
@@ -181,23 +182,23 @@ Module CommandSet
 
                 Case 2
                     If Minutes = 0 And Seconds = 0 Then
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              SolutionStream.BatchBuildCommand(8122)
 
                     ElseIf Minutes = 0 And Seconds <> 0 Then
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              SolutionStream.BatchBuildCommand(8115) _
                              & Seconds & _
                              SolutionStream.BatchBuildCommand(2612)
                     ElseIf Minutes <> 0 And Seconds = 0 Then
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              Minutes & _
                              SolutionStream.BatchBuildCommand(8135)
                     Else
-                        BatchBuildCommand = Sign * IntPart & _
+                        BatchBuildCommand = DegText & _
                              Chr(176) & _
                              Minutes & SolutionStream.BatchBuildCommand(3555) _
                              & Seconds & _
