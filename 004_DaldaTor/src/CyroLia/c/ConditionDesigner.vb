@@ -293,9 +293,9 @@ Module ConditionDesigner
             If userData < 0 Then Sng = -1 Else Sng = 1 '5.2.
             Dim dDegree As Double = Math.Abs(userData) '5.2.
 
-            ' Takes off whole turns. CLng rounds rather than truncates. Example: 725.5 gives CLng
-            ' 726, 726 \ 360 = 2, leaving 5.5.
-            If dDegree >= 360 Then dDegree -= 360 * (CLng(dDegree) \ 360)
+            ' Takes off whole turns. Example: 725.5 gives Math.Floor(725.5 / 360) = 2, leaving
+            ' 5.5.
+            If dDegree >= 360 Then dDegree -= 360 * Math.Floor(dDegree / 360)
 
 
             Dim df As Double = dDegree
@@ -332,11 +332,11 @@ Module ConditionDesigner
 
             Select Case parRound
                 Case 1 'ГГГ
-                    sR = BatchBuildCommand(Sng * dd + m, AccurParam) & Chr(176)
+                    sR = BatchBuildCommand(Sng * (dd + m), AccurParam) & Chr(176)
                 Case 2 'ГГГ ММ
-                    sR = Sng * dd & Chr(176) & BatchBuildCommand((mmm + n), AccurParam) & SolutionStream.BatchBuildCommand(3555)
+                    sR = If(Sng < 0, "-", "") & dd & Chr(176) & BatchBuildCommand((mmm + n), AccurParam) & SolutionStream.BatchBuildCommand(3555)
                 Case 3 'ГГГ ММ сс
-                    sR = Sng * dd & Chr(176) & mmm & SolutionStream.BatchBuildCommand(3555) & BatchBuildCommand((sss + ss), AccurParam) & SolutionStream.BatchBuildCommand(2612)
+                    sR = If(Sng < 0, "-", "") & dd & Chr(176) & mmm & SolutionStream.BatchBuildCommand(3555) & BatchBuildCommand((sss + ss), AccurParam) & SolutionStream.BatchBuildCommand(2612)
             End Select
         Else
             Dim frmR As New frmRegistration
@@ -409,7 +409,7 @@ RestartSearch:  For i = k To userData.Length - 1
 ' j through this label. Every pass ends with such a jump, whether or not the parcel matched.
 RestartCollection:  For n = j To UBound(userData)
                         par = userData(n)
-                        l = par.CadNumb.IndexOf(prc.CadNumb) + prc.CadNumb.Length
+                        l = par.CadNumb.LastIndexOf(prc.CadNumb) + prc.CadNumb.Length
                         Dim strr As Char = Nothing
                         If l < par.CadNumb.Length Then
                             strr = par.CadNumb.Substring(l, 1)
