@@ -30,11 +30,15 @@ Module ConnectionDictionary
         progressWindow.Text = userData
         progressWindow.UncheckAspect.Maximum = CInt(syncObjectSet)
         Try
-            ' Values outside Minimum..Maximum throw, and the catch pins them to the maximum, so a
+            ' Values outside Minimum..Maximum throw, and the catch pins them to the nearer end, so a
             ' count of 120 against a maximum of 100 shows 100.
             progressWindow.UncheckAspect.Value = CInt(pathCache)
         Catch ex As Exception
-            progressWindow.UncheckAspect.Value = CInt(syncObjectSet)
+            If pathCache < progressWindow.UncheckAspect.Minimum Then
+                progressWindow.UncheckAspect.Value = progressWindow.UncheckAspect.Minimum
+            Else
+                progressWindow.UncheckAspect.Value = CInt(syncObjectSet)
+            End If
         End Try
         If progressWindow.isClosed Then
             cx = True
