@@ -538,7 +538,7 @@ L0:
     End Function
 
     'Insert(InsertBlock) a block . Central place code 120925
-    Public Function BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As MyPoint3d, ByVal syncObjectSet As String, Optional ByVal pathCache As Integer = 0, Optional ByVal idPosition As String = "", Optional ByVal categoryCount As String = "", Optional ByVal variableSet As String = "", Optional ByVal managerHandle As Integer = 1) As ObjectId
+    Public Function BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As MyPoint3d, ByVal syncObjectSet As String, Optional ByVal pathCache As Integer = 0, Optional ByVal idPosition As String = "", Optional ByVal categoryCount As String = "", Optional ByVal variableSet As String = "", Optional ByVal managerHandle As Double = 1) As ObjectId
 
         ' Inserts a reference to the definition named userData at pathDisposed. Only tags 2139,
         ' 2142 and 14726 are filled, and empty argument values are written as they are. Other
@@ -560,6 +560,7 @@ L0:
                     Exit For
                 End If
             Next
+            If batchRecord Is Nothing OrElse batchRecord.Name <> userData Then Return ObjectoId
 
             Dim locationList As New Point3d(pathDisposed.x, pathDisposed.y, pathDisposed.z)
             blockRef = New BlockReference(locationList, batchRecord.ObjectId)
@@ -625,7 +626,7 @@ L0:
     End Function
 
     'Insert(InsertBlock) a block . Central place code 120925
-    Public Function BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As MyPoint3d, ByVal syncObjectSet As String, Optional ByVal pathCache As Integer = 0, Optional ByVal idPosition As String = "", Optional ByVal categoryCount As String = "", Optional ByVal variableSet As String = "", Optional ByVal managerHandle As String = "", Optional ByVal idAvailable As Integer = 1) As ObjectId
+    Public Function BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As MyPoint3d, ByVal syncObjectSet As String, Optional ByVal pathCache As Integer = 0, Optional ByVal idPosition As String = "", Optional ByVal categoryCount As String = "", Optional ByVal variableSet As String = "", Optional ByVal managerHandle As String = "", Optional ByVal idAvailable As Double = 1) As ObjectId
 
         ' Calls that pass a String as the eighth argument bind here. The scale is the ninth
         ' argument, idAvailable. The tags 16680, 14726, 16685 and 16239 match the definition built
@@ -647,6 +648,7 @@ L0:
                     Exit For
                 End If
             Next
+            If batchRecord Is Nothing OrElse batchRecord.Name <> userData Then Return ObjectoId
 
             Dim locationList As New Point3d(pathDisposed.x, pathDisposed.y, pathDisposed.z)
             blockRef = New BlockReference(locationList, batchRecord.ObjectId)
@@ -909,12 +911,14 @@ L0:
                     Exit For
                 End If
             Next
+            If batchRecord Is Nothing OrElse batchRecord.Name <> userData Then Return ObjectoId
 
             Dim locationList As New Point3d(pathDisposed.x, pathDisposed.y, pathDisposed.z)
             blockRef = New BlockReference(locationList, batchRecord.ObjectId)
             Dim Do1 As ObjectId = currentSpaceObject.AppendEntity(blockRef)
             trans.AddNewlyCreatedDBObject(blockRef, True)
             Dim scaleApp2 As AttributeCollection = blockRef.AttributeCollection
+            ObjectoId = blockRef.ObjectId
             Dim currentItemData As Entity
             Dim scaleApp3 As AttributeDefinition
             Dim scaleApp4 As AttributeReference
@@ -987,7 +991,7 @@ L0:
                             oMyPoint3D.number = CType(attDef, DBText).TextString
 
                         ElseIf attDef.Tag = SolutionStream.BatchBuildCommand(13894) Then
-                            If pathDisposed = False Then
+                            If pathDisposed = False AndAlso CType(attDef, DBText).TextString <> "" Then
                                 oMyPoint3D.Type = CInt(CType(attDef, DBText).TextString)
                             End If
 
@@ -1079,7 +1083,7 @@ L0:
                             oMyPoint3D.number = CType(attDef, DBText).TextString
 
                         ElseIf attDef.Tag = SolutionStream.BatchBuildCommand(13894) Then
-                            If pathDisposed = False Then
+                            If pathDisposed = False AndAlso CType(attDef, DBText).TextString <> "" Then
                                 oMyPoint3D.Type = CInt(CType(attDef, DBText).TextString)
                             End If
 
