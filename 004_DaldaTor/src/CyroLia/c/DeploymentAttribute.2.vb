@@ -509,9 +509,9 @@ Partial Module DeploymentAttribute
                                 Data(1, ii - 1) = SolutionStream.BatchBuildCommand(1417)
                                 Data(3, ii - 1) = ConditionDesigner.BatchBuildCommand(CDbl(syncObjectSet(9, userData(g).sIncludNum)), pathCache, False)
                                 Data(4, ii - 1) = SolutionStream.BatchBuildCommand(1966)
-                                ' This label/value pair always takes s from the first segment,
-                                ' userData(0), whichever segment g starts the block.
-                                Data(5, ii - 1) = userData(0).BeginPoint.s
+                                ' This label/value pair takes s from segment g, the segment
+                                ' that starts the block.
+                                Data(5, ii - 1) = userData(g).BeginPoint.s
 
 
 
@@ -523,7 +523,7 @@ Partial Module DeploymentAttribute
                                 Data(3, ii - 1) = ConditionDesigner.BatchBuildCommand(CDbl(syncObjectSet(9, userData(g).sIncludNum)), pathCache, False)
 
                                 Data(4, ii - 1) = SolutionStream.BatchBuildCommand(1966)
-                                Data(5, ii - 1) = userData(0).BeginPoint.s
+                                Data(5, ii - 1) = userData(g).BeginPoint.s
                             End If
                             Data(1, ii) = SolutionStream.BatchBuildCommand(1485)
 
