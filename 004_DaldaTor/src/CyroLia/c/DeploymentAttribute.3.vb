@@ -157,7 +157,7 @@ Cancel:
             ' Items lie along the second dimension because ReDim Preserve can only resize the last
             ' dimension.
             For i As Long = 0 To baba Step 1
-                ReDim Preserve bc(6, style)
+                ReDim Preserve bc(UBound(userData, 1), style)
                 bc(0, style) = userData(0, i)
                 bc(1, style) = userData(1, i)
                 bc(2, style) = userData(2, i)
@@ -165,6 +165,9 @@ Cancel:
                 bc(4, style) = userData(4, i)
                 bc(5, style) = userData(5, i)
                 bc(6, style) = userData(6, i)
+                For j As Long = 7 To UBound(userData, 1) Step 1
+                    bc(j, style) = userData(j, i)
+                Next j
                 style = style + 1
             Next i
 
