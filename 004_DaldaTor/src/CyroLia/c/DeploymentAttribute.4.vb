@@ -15,6 +15,7 @@ Partial Module DeploymentAttribute
         Dim nRet As Integer
         Dim i2 As Long
         Dim J As Long
+        Dim k As Long
         Dim varutilname(,) As String
         Dim endprop As DialogResult
 
@@ -35,14 +36,13 @@ Partial Module DeploymentAttribute
                 layoutid = CreateObject(SolutionStream.BatchBuildCommand(3129))
             End If
             ' From here on, any failure jumps straight to end_ and skips the rest of the export.
-            ' The warning there appears only when no instance could be obtained, so later failures
-            ' give no message.
+            ' The warning there also reports later failures and switches screen updating back on.
             On Error GoTo end_
             CallByName(layoutid, SolutionStream.BatchBuildCommand(3164), CallType.Let, True)
             CallByName(layoutid, SolutionStream.BatchBuildCommand(3179), CallType.Let, 1)
             CallByName(CallByName(layoutid, SolutionStream.BatchBuildCommand(3218), CallType.Get), SolutionStream.BatchBuildCommand(3237), CallType.Method)
-            ' This is set back to True once the table is filled. A failure in between jumps past
-            ' that reset and leaves it False.
+            ' This is set back to True once the table is filled. A failure in between is reset
+            ' at end_.
             CallByName(layoutid, SolutionStream.BatchBuildCommand(3244), CallType.Let, False)
             layouts = CallByName(layoutid, SolutionStream.BatchBuildCommand(3273), CallType.Get, 1)
             CallByName(layouts, SolutionStream.BatchBuildCommand(3286), CallType.Let, SolutionStream.BatchBuildCommand(3295))
@@ -53,9 +53,9 @@ Partial Module DeploymentAttribute
             J = UBound(userData, 2)
             For I = 0 To J
                 ' ReDim Preserve may only resize the last dimension, so rows are kept in the
-                ' second dimension. The array grows by one row each pass, with fields 0 to 6
-                ' fixed.
-                ReDim Preserve varutilname(6, I)
+                ' second dimension. The array grows by one row each pass, with the field count
+                ' of userData fixed.
+                ReDim Preserve varutilname(UBound(userData, 1), I)
                 varutilname(0, I) = userData(0, I)
                 varutilname(1, I) = userData(1, I)
                 varutilname(2, I) = userData(2, I)
@@ -63,6 +63,9 @@ Partial Module DeploymentAttribute
                 varutilname(4, I) = userData(4, I)
                 varutilname(5, I) = userData(5, I)
                 varutilname(6, I) = userData(6, I)
+                For k = 7 To UBound(userData, 1)
+                    varutilname(k, I) = userData(k, I)
+                Next k
             Next I
             ' A value of 100 selects the fifteen-column layout. Any other value selects the
             ' seven-column layout.
@@ -146,6 +149,9 @@ end_:
             ' layoutid is still Nothing only when both GetObject and CreateObject failed.
             If layoutid Is Nothing Then
                 MessageBox.Show(SolutionStream.BatchBuildCommand(3565) & Environment.NewLine & SolutionStream.BatchBuildCommand(3626), SolutionStream.BatchBuildCommand(3723), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ElseIf Err.Number <> 0 Then
+                MessageBox.Show(Err.Description, SolutionStream.BatchBuildCommand(3723), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                RestoreScreenUpdating(layoutid)
             End If
             ' Dropping both references lets the application object be released once the export
             ' ends, whether it succeeded or failed.
@@ -156,6 +162,11 @@ end_:
             Dim sb As New DaldaTor.frmRegistration
             endprop = sb.ShowDialog()
         End If
+    End Sub
+
+    Private Sub RestoreScreenUpdating(ByVal app As Object)
+        On Error Resume Next
+        CallByName(app, SolutionStream.BatchBuildCommand(3244), CallType.Let, True)
     End Sub
 End Module
 End Namespace
