@@ -104,7 +104,9 @@ Partial Module DeploymentAttribute
 
             ' Passes the last record index, not the number of rows.
             Call BatchBuildCommand(connection, errorCalculate)
+            Exit Sub
 ErrorLand:
+            Err.Raise(Err.Number, Err.Source, Err.Description)
         Else
             Dim callDebug As DaldaTor.frmRegistration = New DaldaTor.frmRegistration()
             Dim dirSystem As DialogResult = callDebug.ShowDialog()
