@@ -144,6 +144,9 @@ ErrorHandler:
             ' hostApp is still Nothing only when Excel could be neither attached nor started.
             If hostApp Is Nothing Then
                 MsgBox(SolutionStream.BatchBuildCommand(5451), MsgBoxStyle.Critical, SolutionStream.BatchBuildCommand(3723))
+            ElseIf Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Critical, SolutionStream.BatchBuildCommand(3723))
+                hostApp.DisplayAlerts = True
             End If
 
             hostApp = Nothing
