@@ -214,6 +214,7 @@ Partial Public Class ComponentEditor
         If AssistantAttribute.ReduceProject(NetworkEditorDatabaseLayout.ReduceProject(cboNumbers), Me.compareText, SolutionSite.ReduceProject(153412) <> 0) Then
             Exit Sub
         End If
+        If CommandEventArgs.ReduceProject(cboNumbers) < 0 Then Exit Sub
         Dim lookupArgs As Object()
         ' Each type is tested in its own If rather than an ElseIf chain. If no type matches,
         ' addresseStructureCodes keeps its previous contents and is still handed on at the end.
@@ -275,9 +276,9 @@ Partial Public Class ComponentEditor
                 Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.urlID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153580))))
             End If
         End If
-        ' The three branches from here all pass the 58515 selector but index different lists:
-        ' windowHeader, urlInstance and optionsInstance. The list used depends on which TypeParcel
-        ' position matched.
+        ' The three branches from here index different lists: windowHeader, urlInstance and
+        ' optionsInstance. Each passes the selector its list was loaded with, 58515 for
+        ' windowHeader and 13395 for the other two.
         If CommandEventArgs.ReduceProject(TypeParcel) = SolutionSite.ReduceProject(153584) Then
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(153588) Then
                 lookupArgs = New Object(SolutionSite.ReduceProject(153592) - 1) {}
@@ -297,7 +298,7 @@ Partial Public Class ComponentEditor
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153644) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153648)) = SolutionSite.ReduceProject(153652)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153656) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153660))))
+                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153656) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153660))))
             End If
         End If
         If CommandEventArgs.ReduceProject(TypeParcel) = SolutionSite.ReduceProject(153664) Then
@@ -308,7 +309,7 @@ Partial Public Class ComponentEditor
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153684) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153688)) = SolutionSite.ReduceProject(153692)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153696) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153700))))
+                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153696) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153700))))
             End If
         End If
         ' The form is always handed on here, whether or not any branch above replaced
