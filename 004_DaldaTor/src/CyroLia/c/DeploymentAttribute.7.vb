@@ -37,14 +37,13 @@ Partial Module DeploymentAttribute
             End If
 
             ' From here any COM failure jumps straight to NoExcel and skips all remaining rows.
-            ' The message there shows only when xlApp is Nothing, so a failure after the
-            ' application object exists shows nothing.
+            ' The message there also reports a failure after the application object exists.
             On Error GoTo NoExcel
             CallByName(xlApp, SolutionStream.BatchBuildCommand(3164), CallType.Let, True)
             CallByName(xlApp, SolutionStream.BatchBuildCommand(3179), CallType.Let, 1)
             CallByName(CallByName(xlApp, SolutionStream.BatchBuildCommand(3218), CallType.Get), SolutionStream.BatchBuildCommand(3237), CallType.Method)
-            ' This property is set False here and set back to True only at the end. A jump to
-            ' NoExcel skips that restore.
+            ' This property is set False here and set back to True at the end. A jump to
+            ' NoExcel restores it there.
             CallByName(xlApp, SolutionStream.BatchBuildCommand(3244), CallType.Let, False)
 
             ' All sheet access below goes through xlWkb. Member 3393 with (row, column) gives one
@@ -338,11 +337,13 @@ Partial Module DeploymentAttribute
             ' error jumped past it.
             CallByName(xlApp, SolutionStream.BatchBuildCommand(3244), CallType.Let, True)
 
-' Reached after a normal finish and also after any COM error. The message appears only when no
-' application object was ever obtained.
+' Reached after a normal finish and also after any COM error.
 NoExcel:
             If xlApp Is Nothing Then
                 MsgBox(SolutionStream.BatchBuildCommand(5451), MsgBoxStyle.Critical, SolutionStream.BatchBuildCommand(3723))
+            ElseIf Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Critical, SolutionStream.BatchBuildCommand(3723))
+                RestoreScreenUpdating(xlApp)
             End If
 
             ' Clean up everything we declared
