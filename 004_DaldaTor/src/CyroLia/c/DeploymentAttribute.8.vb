@@ -13,7 +13,8 @@ Partial Module DeploymentAttribute
     Public Sub UncheckAspect(userData(,) As String, ByRef pathDisposed() As Object, syncObjectSet As List(Of MyLine), pathCache As List(Of Parcel1))
         If Connection.BatchBuildCommand() Then
             ' Any runtime error jumps to L0 and skips the final call, so no partial table is
-            ' passed on. An empty AllPoints list, for example, ends the whole report this way.
+            ' passed on; L0 raises the error again for the caller. An empty AllPoints list, for
+            ' example, ends the whole report this way.
             On Error GoTo L0
 
             Dim oSS As List(Of objectid) = FuncForGroup.GetGroupSSet(pathDisposed(71))
@@ -273,7 +274,9 @@ Partial Module DeploymentAttribute
             Next
 
             BatchBuildCommand(UBKask, path)
+            Exit Sub
 L0:
+            Err.Raise(Err.Number, Err.Source, Err.Description)
         Else
             Dim f As New frmRegistration
             f.ShowDialog()
