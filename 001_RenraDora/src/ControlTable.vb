@@ -38,6 +38,7 @@ Partial Public Class ControlTable
                 Dim exUIResult As DialogResult = MessageBox.Show("未找到可用的数字证书", "QuaberiaCAD", MessageBoxButtons.OKCancel, MessageBoxIcon.Error)
 
             End Try
+            store.Close()
 
         Catch ex As Exception
 
@@ -119,6 +120,7 @@ Partial Public Class ControlTable
                 Dim store As X509Store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 store.Open(OpenFlags.ReadOnly)
                 certs = store.Certificates
+                store.Close()
                 button1.Text = cancelText
             End If
         Catch ex As Exception
