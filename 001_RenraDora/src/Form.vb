@@ -159,15 +159,17 @@ Public Class Form
         If PcitureLoader.ReduceProject(rButtonsIdxs) = DriveQueue.ReduceProject(108276) Then
             flg_chg_const_col_try = DriveQueue.ReduceProject(108280) <> 0
         Else
+            Dim gapSeen As Boolean = False
             For n As Integer = DriveQueue.ReduceProject(108284) To PcitureLoader.ReduceProject(rButtonsIdxs) - DriveQueue.ReduceProject(108288) Step DriveQueue.ReduceProject(108316)
                 ' The flag is set at the first consecutive pair of chosen indices whose difference
                 ' fails this test, and the loop stops there.
                 If EditorOptions.ReduceProject(AssemblyInvoker.ReduceProject(rButtonsIdxs, n - DriveQueue.ReduceProject(108292)) - AssemblyInvoker.ReduceProject(rButtonsIdxs, n)) <> DriveQueue.ReduceProject(108296) Then
-                    ' The one pair let through has a fixed value at a fixed position of
-                    ' rButtonsIdxs and the current element at the end of existingstring. A
+                    ' The one gap let through has a fixed value at a fixed position of
+                    ' rButtonsIdxs and its last element at the end of existingstring. A
                     ' selection that wraps across the end of the list therefore does not set the
                     ' flag.
-                    If AssemblyInvoker.ReduceProject(rButtonsIdxs, DriveQueue.ReduceProject(108300)) = DriveQueue.ReduceProject(108304) And AssemblyInvoker.ReduceProject(rButtonsIdxs, n) = MenuItemResolver.ReduceProject(existingstring.ReduceProject()) - DriveQueue.ReduceProject(108308) Then
+                    If Not gapSeen And AssemblyInvoker.ReduceProject(rButtonsIdxs, DriveQueue.ReduceProject(108300)) = DriveQueue.ReduceProject(108304) And AssemblyInvoker.ReduceProject(rButtonsIdxs, PcitureLoader.ReduceProject(rButtonsIdxs) - 1) = MenuItemResolver.ReduceProject(existingstring.ReduceProject()) - DriveQueue.ReduceProject(108308) Then
+                        gapSeen = True
                         Continue For
                     End If
                     flg_chg_const_col_try = DriveQueue.ReduceProject(108312) <> 0
@@ -221,6 +223,10 @@ Public Class Form
                 Label2.Text = OutlineProvider.ReduceProject(27432)
                 CommandButton5.Enabled = DriveQueue.ReduceProject(108364) <> 0
             End If
+        Else
+            Label5.Text = ""
+            Label2.Text = OutlineProvider.ReduceProject(27432)
+            CommandButton5.Enabled = DriveQueue.ReduceProject(108364) <> 0
         End If
         FileSerializer.ReduceProject(Me)
     End Sub
@@ -522,6 +528,8 @@ Public Class Form
                         If confirm <> DriveQueue.ReduceProject(109172) Then
                             Exit Do
                         End If
+                    Else
+                        Exit Do
                     End If
                 Loop
                 If Not accepted Then
@@ -534,10 +542,10 @@ Public Class Form
     End Function
 
     Private Sub CommandButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommandButton5.Click
-        ' Checks run in order: empty text, a value equal to the rejected constant, then the angle
+        ' Checks run in order: empty or non-numeric text, a value equal to the rejected constant, then the angle
         ' only when Panel1 and CheckBox1 are both on. The first two failures leave both options
         ' unchanged. An angle failure exits after option_line_width has already been reset.
-        If DeviceLoader.ReduceProject(ConnectionEventArgs.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)), "", DriveQueue.ReduceProject(109180) <> 0) = DriveQueue.ReduceProject(109184) Then
+        If DeviceLoader.ReduceProject(ConnectionEventArgs.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)), "", DriveQueue.ReduceProject(109180) <> 0) = DriveQueue.ReduceProject(109184) OrElse Not IsNumeric(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(txtXmlArea))) Then
             PathAttribute.ReduceProject(OutlineProvider.ReduceProject(29720))
             Exit Sub
         End If
@@ -722,7 +730,7 @@ Public Class Form
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' Same validation order and messages as CommandButton5.
-        If DeviceLoader.ReduceProject(ConnectionEventArgs.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)), "", DriveQueue.ReduceProject(109376) <> 0) = DriveQueue.ReduceProject(109380) Then
+        If DeviceLoader.ReduceProject(ConnectionEventArgs.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)), "", DriveQueue.ReduceProject(109376) <> 0) = DriveQueue.ReduceProject(109380) OrElse Not IsNumeric(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(txtXmlArea))) Then
             PathAttribute.ReduceProject(OutlineProvider.ReduceProject(29720))
             Exit Sub
         End If
