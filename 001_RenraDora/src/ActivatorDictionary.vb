@@ -272,8 +272,8 @@ Partial Public Class ActivatorDictionary
         y = CreatePartitions(Me)
         view = System.Windows.Rect.Empty
         labelIds = New List(Of ObjectId)
-        ' Any exception ends the label loop early. Labels already appended are still committed and
-        ' listed in labelIds, so the erase below removes them.
+        ' Any exception ends the label loop early. Its message is shown and nothing is committed,
+        ' so no label is left for the erase below.
         Using tr As Transaction = db.TransactionManager.StartTransaction()
             Try
                 boundary = CType(tr.GetObject(CType(SymbolSet.uriDisposed, ObjectId), OpenMode.ForRead), Polyline)
@@ -299,9 +299,11 @@ Partial Public Class ActivatorDictionary
                     tr.AddNewlyCreatedDBObject(mt, True)
                     labelIds.Add(mt.ObjectId)
                 Next
+                tr.Commit()
             Catch ex As Exception
+                labelIds.Clear()
+                MessageBox.Show(ex.Message)
             End Try
-            tr.Commit()
         End Using
         ' This waits for Enter or any input so the labels stay visible; the result is not used.
         ' Only the labels are erased afterwards, and the parts in y remain.
@@ -623,9 +625,8 @@ Partial Public Class ActivatorDictionary
                             Exit While
                         End If
                         canAdd = False
-                    ElseIf picked(0) = 0 And pointIndex = SymbolSet.FreeView().Count - 1 Then
+                    ElseIf picked(picked.Count - 1) = 0 And pointIndex = SymbolSet.FreeView().Count - 1 Then
                     ElseIf picked(picked.Count - 1) = SymbolSet.FreeView().Count - 1 And pointIndex = 0 Then
-                    ElseIf picked.Contains(0) And pointIndex = SymbolSet.FreeView().Count - 1 Then
                     ElseIf Math.Abs(picked(picked.Count - 1) - pointIndex) <> 1 Then
                         answer = MessageBox.Show(CStr("所选点与上一点不相邻。" & (ComponentInvoker.uriDisposed & "是否重新选择？")), "警告", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
                         If answer <> System.Windows.Forms.DialogResult.Yes Then
