@@ -423,9 +423,8 @@ Public Class AssistantManager
                             Exit While
                         End If
                         addPoint = False
-                    ElseIf Not (picked(0) = 0 And result = nodeTable.Points.Count - 1) _
+                    ElseIf Not (picked(picked.Count - 1) = 0 And result = nodeTable.Points.Count - 1) _
                         AndAlso Not (picked(picked.Count - 1) = nodeTable.Points.Count - 1 And result = 0) _
-                        AndAlso Not (picked.Contains(0) And result = nodeTable.Points.Count - 1) _
                         AndAlso Math.Abs(picked(picked.Count - 1) - result) <> 1 Then
                         answer3 = MessageBox.Show(CStr("" & (promptPrefix & "")), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If answer3 <> System.Windows.Forms.DialogResult.Yes Then
@@ -592,9 +591,11 @@ Public Class AssistantManager
                     tr.AddNewlyCreatedDBObject(areaText, True)
                     labelIds.Add(areaText.ObjectId)
                 Next
+                tr.Commit()
             Catch ex As System.Exception
+                labelIds.Clear()
+                MessageBox.Show(ex.Message)
             End Try
-            tr.Commit()
         End Using
         Using ui As EditorUserInteraction = StartInteraction(Me)
             pointOptions = New PromptPointOptions(CStr(promptPrefix & ""))
