@@ -207,7 +207,7 @@ Partial Public Class ActivatorDictionary
             ' With no usable area (non-numeric or not above zero), neither field is updated.
             If total > 0 Then
                 If sender Is txtXmlArea Then
-                    If IsNumeric(txtXmlArea.Text) Then
+                    If IsNumeric(txtXmlArea.Text) AndAlso CLng(ContextDictionary.ConnectAssembly(txtXmlArea.Text)) <> 0 Then
                         ' An edited spacing gives the count by integer division after both values
                         ' become Long. An area of 1000 with spacing 300 gives 3.
                         Dim count As Integer = CInt(CLng(total) \ CLng(ContextDictionary.ConnectAssembly(txtXmlArea.Text)))
