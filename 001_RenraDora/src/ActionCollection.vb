@@ -871,6 +871,7 @@ Partial Module ActionCollection
                 Next
                 Call LineLoader.ReduceProject(progressText, DriveQueue.ReduceProject(70408), StreamAttribute.ReduceProject(ids) - DriveQueue.ReduceProject(70412), index)
                 If DockingPaneLayout.ReduceProject(LineLoader.fz, CBool(DriveQueue.ReduceProject(70416)), CBool(DriveQueue.ReduceProject(70420))) Then
+                    Call LineLoader.ReduceProject()
                     Exit Sub
                 End If
             Next
