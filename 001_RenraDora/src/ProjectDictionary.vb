@@ -117,6 +117,7 @@ Partial Public Class ProjectDictionary
                                 Dim ansfound As Boolean = FormProvider.FreeView(txtZone42)
                                 Dim msgresult As DialogResult = ConfigService.FreeView(NodeEventArgs.FreeView(33059), NodeEventArgs.FreeView(33308), CType(PackageScope.FreeView(119220), MessageBoxButtons), CType(PackageScope.FreeView(119224), MessageBoxIcon))
                                 AssistantOptions.FreeView(Me)
+                                CommandResolver.FreeView()
                                 Exit Sub
                             End If
                             ' The text box is read again for each matching block, so every block
@@ -148,6 +149,7 @@ Partial Public Class ProjectDictionary
                             ' here also skips DiskInfo.FreeView(trans) for the blocks already
                             ' done.
                             If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(119268) <> 0, PackageScope.FreeView(119272) <> 0) Then
+                                CommandResolver.FreeView()
                                 Exit Sub
                             End If
                         End If
