@@ -157,6 +157,7 @@ Module DeploymentLoader
                 designers = FreeView(designers, GroupProvider.FreeView(helper.FreeView()))
             Catch ex As System.Exception
                 ConfigService.FreeView(MenuItemSettings.FreeView(NodeEventArgs.FreeView(36343), ResourceCollection.FreeView(), NodeEventArgs.FreeView(36410)), NodeEventArgs.FreeView(36449), PackageScope.FreeView(122764), PackageScope.FreeView(122768))
+                CommandResolver.FreeView()
                 Return
             End Try
 
@@ -174,6 +175,7 @@ Module DeploymentLoader
             ' The progress dialog's cancel state is checked before each long step. Returning
             ' leaves everything written so far in the drawing.
             If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122800) <> 0, PackageScope.FreeView(122804) <> 0) Then
+                CommandResolver.FreeView()
                 Return
             End If
             CommandResolver.FreeView(message, PackageScope.FreeView(122808), totalCount)
@@ -181,8 +183,8 @@ Module DeploymentLoader
 
             Try
                 builtItems = DiskToken.FreeView()
-                ' numberCount, counter and queueItems come back changed through ByRef. The block
-                ' pass and the summary report below use the returned values.
+                ' counter and queueItems come back changed through ByRef; numberCount keeps its start
+                ' value. The block pass and the summary report below use these values.
                 FreeView(designers, numberCount, message, totalCount, counter, queueItems, helper.ko, If(DirectoryOptions.FreeView(helper.NavigateQueue()), 1, 0) = PackageScope.FreeView(122816), PackageScope.FreeView(122820), PackageScope.FreeView(122824))
                 message = NodeEventArgs.FreeView(13890)
                 CommandResolver.FreeView(message, PackageScope.FreeView(122828), CommandFactory.FreeView(queueItems))
@@ -192,6 +194,7 @@ Module DeploymentLoader
                     item = ToolbarConverter.FreeView(queueItems, itemIndex)
                     CommandResolver.FreeView(message, PackageScope.FreeView(122840), CommandFactory.FreeView(queueItems), itemIndex)
                     If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122844) <> 0, PackageScope.FreeView(122848) <> 0) Then
+                        CommandResolver.FreeView()
                         Return
                     End If
                     ' Only items whose ay flag is set and whose au passes this comparison get a
@@ -232,6 +235,9 @@ Module DeploymentLoader
                 indexArgs(PackageScope.FreeView(122876)) = PackageScope.FreeView(122880)
                 SolutionSettings.FreeView(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing)), blockIds, Nothing)
             Catch ex As System.Exception
+                CommandResolver.FreeView()
+                System.Windows.Forms.MessageBox.Show(ex.Message)
+                Return
             End Try
 
             message = NodeEventArgs.FreeView(36468)
@@ -254,16 +260,19 @@ Module DeploymentLoader
                     fields = DockingPaneSet.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(attrValues, PackageScope.FreeView(122908))), separators, PackageScope.FreeView(122920))
                     If MenuItemContext.FreeView(fields(PackageScope.FreeView(122924))) Then
                         If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122928) <> 0, PackageScope.FreeView(122932) <> 0) Then
+                            CommandResolver.FreeView()
                             Return
                         End If
                         FreeView(groupList, bookmarkLists, queueItems, message, counter, totalCount, PackageScope.FreeView(122936), PackageScope.FreeView(122940), modeName)
                     ElseIf MenuItemContext.FreeView(fields(PackageScope.FreeView(122944))) Then
                         If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122948) <> 0, PackageScope.FreeView(122952) <> 0) Then
+                            CommandResolver.FreeView()
                             Return
                         End If
                         FreeView(groupList, bookmarkLists, queueItems, message, counter, totalCount, PackageScope.FreeView(122956), PackageScope.FreeView(122960), modeName)
                     Else
                         If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122964) <> 0, PackageScope.FreeView(122968) <> 0) Then
+                            CommandResolver.FreeView()
                             Return
                         End If
                         FreeView(groupList, bookmarkLists, queueItems, message, counter, totalCount, PackageScope.FreeView(122972), PackageScope.FreeView(122976), modeName)
@@ -271,6 +280,7 @@ Module DeploymentLoader
                 Next
             Else
                 If FormHelper.FreeView(CommandResolver.fz, PackageScope.FreeView(122980) <> 0, PackageScope.FreeView(122984) <> 0) Then
+                    CommandResolver.FreeView()
                     Return
                 End If
                 CommandResolver.FreeView(message, PackageScope.FreeView(122988), totalCount)
@@ -789,9 +799,9 @@ Module DeploymentLoader
                             designer.FreeView(vertexList)
                             designer.FreeView(reordered)
                         ElseIf ContextDictionary.uriAvailable = PackageScope.FreeView(124640) Then
-                            ' The loop ends only when a picked point matches a vertex or the
-                            ' answer to the retry message stops it. A pick that returns any other
-                            ' status simply prompts again.
+                            ' The loop ends when a picked point matches a vertex or the answer
+                            ' to the retry message stops it. A pick that returns any other
+                            ' status, such as a cancelled prompt, ends it with no vertex chosen.
                             Do
                                 ClientStack.FreeView(pline)
                                 minPoint = New Double(PackageScope.FreeView(124644) - 1) {}
@@ -861,6 +871,9 @@ Module DeploymentLoader
                                     If answer <> PackageScope.FreeView(124940) Then
                                         Exit Do
                                     End If
+                                Else
+                                    pickedIndex = PackageScope.FreeView(124928)
+                                    Exit Do
                                 End If
                             Loop
                             PaneOptions.FreeView(keys, PackageScope.FreeView(124944))
@@ -1059,11 +1072,10 @@ Module DeploymentLoader
                         region = FreeView(matches, vertex)
                         For regionIndex As Integer = PackageScope.FreeView(125500) To View.FreeView(region) - PackageScope.FreeView(125504) Step PackageScope.FreeView(125568)
                             regionLayout = BitmapType.FreeView(region, regionIndex)
-                            ' position is a ByRef parameter, so using it as this loop's counter
-                            ' also changes the caller's variable. At the top-level call that
-                            ' variable is numberCount, which the summary report prints later.
-                            For position = PackageScope.FreeView(125508) To CommandFactory.FreeView(regionLayout.uriDisposed) - PackageScope.FreeView(125512) Step PackageScope.FreeView(125564)
-                                regionVertex = ToolbarConverter.FreeView(regionLayout.uriDisposed, position)
+                            ' vertexPos is a local, so the ByRef position parameter is left as
+                            ' the caller passed it.
+                            For vertexPos As Integer = PackageScope.FreeView(125508) To CommandFactory.FreeView(regionLayout.uriDisposed) - PackageScope.FreeView(125512) Step PackageScope.FreeView(125564)
+                                regionVertex = ToolbarConverter.FreeView(regionLayout.uriDisposed, vertexPos)
                                 matchIndex = CInt(ContextDictionary.fe.DetachTreeNode(queueItems, regionVertex))
                                 If matchIndex <> PackageScope.FreeView(125516) Then
                                     matchItem = ToolbarConverter.FreeView(queueItems, matchIndex)
@@ -1116,7 +1128,7 @@ Module DeploymentLoader
                         ' If nextLetter is already in use, existing letters are shifted up by one
                         ' first, so the new vertex can take it without a duplicate.
                         If IconSet.FreeView(queueItems, nextLetter) Then
-                            FreeView(queueItems, CInt(nextLetter), groupType)
+                            FreeView(queueItems, groupType, nextLetter)
                         End If
                         vertex.au = OutlineProvider.FreeView(NodeEventArgs.FreeView(7827), OutlineSet.FreeView(nextLetter))
                         nextLetter = nextLetter + PackageScope.FreeView(125576)
@@ -1167,7 +1179,7 @@ Module DeploymentLoader
                     ' falls through to the number branch below.
                     If IconSet.abh(found.au) = PackageScope.aaa(125620) Then
                         If IconSet.FreeView(queueItems, nextLetter) Then
-                            FreeView(queueItems, CInt(nextLetter), groupType)
+                            FreeView(queueItems, groupType, nextLetter)
                         End If
                         found.au = OutlineProvider.FreeView(NodeEventArgs.FreeView(7827), OutlineSet.FreeView(nextLetter))
                         nextLetter = nextLetter + PackageScope.FreeView(125628)
@@ -1200,8 +1212,8 @@ Module DeploymentLoader
     End Sub
 
     ''' <summary>
-    ''' This shifts letter entries up by one. The caller passes nextLetter as letterValue and
-    ''' groupType as limit. Only entries that are not final, whose aq equals letterValue and whose
+    ''' This shifts letter entries up by one. The caller passes groupType as letterValue and
+    ''' nextLetter as limit. Only entries that are not final, whose aq equals letterValue and whose
     ''' aaq value passes the limit test are changed.
     ''' </summary>
     Friend Sub FreeView(ByRef items As List(Of AssemblyScope), ByVal letterValue As Integer, ByVal limit As Long)
