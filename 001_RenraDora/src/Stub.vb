@@ -127,6 +127,7 @@ Partial Public Class Stub
                                 SelectionService.ReduceProject(txtZone42)
                                 PartitionSettings.ReduceProject(OutlineProvider.ReduceProject(32979), OutlineProvider.ReduceProject(33228), DriveQueue.ReduceProject(119196), DriveQueue.ReduceProject(119200))
                                 FileSerializer.ReduceProject(Me)
+                                LineLoader.ReduceProject()
                                 Exit Sub
                             End If
                             newString2 = ReferenceHelper.ReduceProject(txtZone42)
@@ -153,7 +154,7 @@ Partial Public Class Stub
                             ' progress update and the final message.
                             counter = counter + DriveQueue.ReduceProject(119236)
                             LineLoader.ReduceProject(OutlineProvider.ReduceProject(33060), DriveQueue.ReduceProject(119240), StreamAttribute.ReduceProject(ListselectedEntityIds), counter)
-                            If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(119244) <> 0, DriveQueue.ReduceProject(119248) <> 0) Then Exit Sub
+                            If DockingPaneLayout.ReduceProject(LineLoader.fz, DriveQueue.ReduceProject(119244) <> 0, DriveQueue.ReduceProject(119248) <> 0) Then LineLoader.ReduceProject() : Exit Sub
                         End If
                     End If
                 Next
