@@ -29,11 +29,11 @@ Namespace Part002
         End Sub
 
         <Fact>
-        Public Sub TheGapBetweenParallelSegmentsDependsOnTheirDirection()
+        Public Sub TheGapBetweenParallelSegmentsDoesNotDependOnTheirDirection()
             ' Same direction: the normals agree and the gap is 0 - (-2).
             Assert.Equal(2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(1, 0), P(0, 2), P(1, 2))), 12)
-            ' The second segment reversed flips its normal, and with it the sign.
-            Assert.Equal(-2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(1, 0), P(1, 2), P(0, 2))), 12)
+            ' The second segment reversed: its normal is turned to agree, so the gap stays 2.
+            Assert.Equal(2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(1, 0), P(1, 2), P(0, 2))), 12)
             ' The measure does not depend on the length of the segments.
             Assert.Equal(2.0, CDbl(CallModule("RenraDor.b.PathSerializer", "CloseToolbox", Four, P(0, 0), P(5, 0), P(0, 2), P(0.5, 2))), 12)
         End Sub
