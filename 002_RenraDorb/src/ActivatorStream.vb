@@ -64,7 +64,9 @@ Partial Public Class ActivatorStream
             If Not EmulatorType.NavigateReference(msgResult, CType(DirectorySet.NavigateReference(138620), DialogResult), DirectorySet.NavigateReference(138624) <> 0) Then
                 Exit Sub
             End If
-            DomainResolver.NavigateReference(New XmlFileDictionary())
+            Using indexDialog As New XmlFileDictionary()
+                DomainResolver.NavigateReference(indexDialog)
+            End Using
         End If
         ' The state is checked again because the dialog may have left it unchanged. In that case
         ' construction ends here with no lists filled.
