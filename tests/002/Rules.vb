@@ -1,5 +1,5 @@
 ' Rules of 002_RenraDorb's code that needs no constants table: the plane geometry of the area command
-' and the file-signing form's list and button rules.
+' and the file-signing form's list and button rules, the grid dialog's bounds and the XData layout reader.
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports RenraDor.b
@@ -140,6 +140,60 @@ Namespace Part002
                 Assert.Equal("?", button.Text)
                 Assert.Empty(certificates.Items)
             End Using
+        End Sub
+    End Class
+
+    ''' <summary>The grid dialog (FunctionConverter) and the XData layout reader (FunctionLayout).</summary>
+    Public Class GridAndLayout
+        Private Const Any As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+        <Fact>
+        Public Sub TheGridDialogOpensWithTheCellSizeOfItsScale()
+            Using form As New FunctionConverter()
+                Dim cell = CType(form.GetType().GetProperty("txtGridCell", Any).GetValue(form), TextBox)
+                ' CBN3 is 1:100, so the suggested cell is 5 / 0.01.
+                Assert.Equal("500", cell.Text)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub CornersOnOneVerticalLineStillBoundTheGrid()
+            Using form As New FunctionConverter()
+                Dim bound = form.GetType().GetMethod("GetGridBound", Any)
+                Dim first As New Teigha.Geometry.Point3d(1000, 0, 0), second As New Teigha.Geometry.Point3d(1000, 2000, 0)
+                Assert.Equal(2000.0, CDbl(bound.Invoke(form, {first, second, 500L, 2})))
+                Assert.Equal(1000.0, CDbl(bound.Invoke(form, {first, second, 500L, 3})))
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub ALayoutWithABlankValueIsReadWithIndexZero()
+            Dim file = IO.Path.Combine(AppContext.BaseDirectory, "layout002.txt")
+            IO.File.WriteAllText(file, "LINE 0,0 10,0" & vbLf)
+            Dim db = HostMgd.ApplicationServices.Application.DocumentManager.Open(file).Database
+            Dim id As Teigha.DatabaseServices.ObjectId
+            Using tr = db.TransactionManager.StartTransaction()
+                Dim apps = CType(tr.GetObject(db.RegAppTableId, Teigha.DatabaseServices.OpenMode.ForWrite), Teigha.DatabaseServices.RegAppTable)
+                Dim app As New Teigha.DatabaseServices.RegAppTableRecord() With {.Name = "LAYOUT"}
+                apps.Add(app)
+                tr.AddNewlyCreatedDBObject(app, True)
+                Dim bt = CType(tr.GetObject(db.BlockTableId, Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.BlockTable)
+                Dim ms = CType(tr.GetObject(bt(Teigha.DatabaseServices.BlockTableRecord.ModelSpace), Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.BlockTableRecord)
+                For Each entityId As Teigha.DatabaseServices.ObjectId In ms
+                    id = entityId
+                Next
+                Dim line = CType(tr.GetObject(id, Teigha.DatabaseServices.OpenMode.ForWrite), Teigha.DatabaseServices.Entity)
+                line.XData = New Teigha.DatabaseServices.ResultBuffer(New Teigha.DatabaseServices.TypedValue(1001, "LAYOUT"),
+                    New Teigha.DatabaseServices.TypedValue(1000, ""), New Teigha.DatabaseServices.TypedValue(1000, "a"),
+                    New Teigha.DatabaseServices.TypedValue(1000, "5"), New Teigha.DatabaseServices.TypedValue(1000, "b"))
+                tr.Commit()
+            End Using
+            Dim read = GetType(DeviceSite).Assembly.GetType("RenraDor.b.FunctionLayout", True).GetMethod("GetTableLayout", Any, Nothing,
+                {GetType(String), GetType(Teigha.DatabaseServices.ObjectId), GetType(List(Of Integer)).MakeByRefType(), GetType(List(Of Object)).MakeByRefType()}, Nothing)
+            Dim args As Object() = {"LAYOUT", id, Nothing, Nothing}
+            Dim headers = CType(read.Invoke(Nothing, args), List(Of Object))
+            Assert.Equal(New Object() {"", "5"}, headers.ToArray())
+            Assert.Equal({0, 5}, CType(args(2), List(Of Integer)).ToArray())
         End Sub
     End Class
 End Namespace
