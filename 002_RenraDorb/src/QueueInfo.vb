@@ -494,6 +494,7 @@ Friend Module QueueInfo
             Dim itemNodes As XmlNodeList = PageLoader.NavigateCondition(node, TreeNodeSerializer.NavigateCondition(7388))
             If PcitureEventArgs.NavigateCondition(itemNodes) = ConditionFactory.NavigateCondition(43144) Then itemNodes = PageLoader.NavigateCondition(node, TreeNodeSerializer.NavigateCondition(7388))
             For Each itemNode As XmlNode In itemNodes
+                If Form.NavigateCondition(itemNode) Is Nothing Then Continue For
                 Dim nodeName As String = StreamDictionary.NavigateCondition(Form.NavigateCondition(itemNode))
                 If TemplateQueue.NavigateCondition(nodeName, TreeNodeSerializer.NavigateCondition(7441), ConditionFactory.NavigateCondition(43148) <> 0) = ConditionFactory.NavigateCondition(43152) Then
                     ' Within one node, the five child lookups run in a fixed order, and that order
