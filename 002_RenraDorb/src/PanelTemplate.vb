@@ -86,7 +86,7 @@ Friend Class DockingPane
                 If argCount > 4 Then
                     Dim i As Integer = 4
                     While i < argCount
-                        il.Emit(OpCodes.Ldarg_S, i)    '' loading onto the stack
+                        il.Emit(OpCodes.Ldarg_S, CByte(i))    '' loading onto the stack
                         i += 1
                     End While
                 End If
@@ -186,7 +186,7 @@ Friend Class ToolbarScope
                 If argCount > 4 Then
                     Dim i As Integer = 4
                     While i < argCount
-                        il.Emit(OpCodes.Ldarg_S, i)
+                        il.Emit(OpCodes.Ldarg_S, CByte(i))
                         i += 1
                     End While
                 End If
