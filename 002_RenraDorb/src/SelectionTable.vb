@@ -70,7 +70,7 @@ Friend Class SelectionTable
                     If argCount > 4 Then
                         Dim i As Integer = 4
                         While i < argCount
-                            il.Emit(OpCodes.Ldarg_S, i)
+                            il.Emit(OpCodes.Ldarg_S, CByte(i))
                             i += 1
                         End While
                     End If
