@@ -62,7 +62,9 @@ Public Class PartitionType
             Dim userResults As Object = MessageBox.Show(DeviceSite.NavigateReference(10626) & DatabaseStack.pathPosition & DeviceSite.NavigateReference(10339), DeviceSite.NavigateReference(9280), CType(DirectorySet.NavigateReference(151804), MessageBoxButtons), CType(DirectorySet.NavigateReference(151808), MessageBoxIcon))
 
             If userResults = CType(DirectorySet.NavigateReference(151812), DialogResult) Then
-                Dim loginResult As DialogResult = New XmlFileDictionary().ShowDialog()
+                Using loginForm As New XmlFileDictionary()
+                    Dim loginResult As DialogResult = loginForm.ShowDialog()
+                End Using
             Else
                 Exit Sub
             End If
