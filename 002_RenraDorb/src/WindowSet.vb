@@ -192,7 +192,9 @@ Partial Public Class WindowSet
         If DatabaseStack.CheckLicense() = False Then
             result = MessageBox.Show(CStr(DeviceSite.GetString(10626) & DatabaseStack.pathPosition & DeviceSite.GetString(10339)), DeviceSite.GetString(9280), CType(DirectorySet.GetInt32(150688), System.Windows.Forms.MessageBoxButtons), CType(DirectorySet.GetInt32(150692), System.Windows.Forms.MessageBoxIcon))
             If result = CType(DirectorySet.GetInt32(150696), System.Windows.Forms.DialogResult) Then
-                Dim registerResult As System.Windows.Forms.DialogResult = New XmlFileDictionary().ShowDialog()
+                Using registerDialog As New XmlFileDictionary()
+                    Dim registerResult As System.Windows.Forms.DialogResult = registerDialog.ShowDialog()
+                End Using
             Else
                 Return
             End If
