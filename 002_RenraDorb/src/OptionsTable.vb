@@ -27,7 +27,9 @@ Partial Module OptionsTable
                               DirectorySet.NavigateReference(&H1AB9C), DirectorySet.NavigateReference(&H1ABA0))
 
                 If intNavigateReference = DirectorySet.NavigateReference(&H1ABA4) Then
-                    DomainResolver.NavigateReference(New XmlFileDictionary())
+                    Using indexDialog As New XmlFileDictionary()
+                        DomainResolver.NavigateReference(indexDialog)
+                    End Using
                     GoTo namevalue
                 End If
 
