@@ -126,6 +126,7 @@ Friend Class ContextInvoker
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbRegion.SelectedIndexChanged
+        range = New Rect
         If cmbRegion.SelectedIndex = 0 Or cmbRegion.SelectedIndex = 1 Then
             btnRegion.Visible = True
             If cmbRegion.SelectedIndex = 0 Then
@@ -157,16 +158,22 @@ Friend Class ContextInvoker
                     Dim objid As Teigha.DatabaseServices.ObjectId
                     Dim acent As Teigha.DatabaseServices.Entity
                     Dim extImage As Teigha.DatabaseServices.Extents3d
+                    Dim seeded As Boolean = False
 
 
                     For i = 0 To count - 1
                         objid = ss(i).ObjectId
                         acent = DirectCast(objtr.GetObject(objid, Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.Entity)
-                        extImage = acent.GeometricExtents
+                        Try
+                            extImage = acent.GeometricExtents
+                        Catch ex As Teigha.Runtime.Exception
+                            Continue For
+                        End Try
 
-                        ' The first entity seeds the bounds and later ones only widen them. For
-                        ' example, extents (0,0)-(10,5) and (-2,3)-(4,8) give (-2,0)-(10,8).
-                        If i = 0 Then
+                        ' The first entity with extents seeds the bounds and later ones only widen
+                        ' them. For example, extents (0,0)-(10,5) and (-2,3)-(4,8) give (-2,0)-(10,8).
+                        If Not seeded Then
+                            seeded = True
                             minx = extImage.MinPoint.X
                             maxx = extImage.MaxPoint.X
                             miny = extImage.MinPoint.Y
