@@ -130,8 +130,9 @@ Module DeploymentType
         Dim answer As DialogResult
         If ContextDictionary.fo Then
             ' The sign is kept apart and all splitting and rounding is done on the magnitude. Only
-            ' the whole part gets the sign back as sgn * inD. Notations 3 and 4 print no whole
-            ' part and so no sign.
+            ' the whole part gets the sign back as sgn * inD, or in notations 0 and 1 a prefix
+            ' after the Select Case when inD is zero and a smaller part is not. Notations 3 and 4
+            ' print no whole part and so no sign.
             If dbl < DriveQueue.aaa(49244) Then
                 sgn = DriveQueue.ReduceProject(49252)
             Else
@@ -239,6 +240,9 @@ Module DeploymentType
                         Result = AssemblySet.ReduceProject(FormTable.ReduceProject(ninD), OutlineProvider.ReduceProject(8186), FormTable.ReduceProject(nddD), OutlineProvider.ReduceProject(7255))
                     End If
             End Select
+            If dbl < DriveQueue.aaa(49244) And inD = 0 And (ninD <> 0 Or nddD <> 0) And unt - DriveQueue.ReduceProject(49316) >= 0 And unt - DriveQueue.ReduceProject(49316) <= 1 Then
+                Result = "-" & Result
+            End If
         Else
             answer = ConfigDesigner.ReduceProject(New ViewCollection())
             ' Unlicensed callers get a formatted fixed value, not a conversion of dbl.
