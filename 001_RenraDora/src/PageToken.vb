@@ -142,6 +142,7 @@ Partial Public Class PageToken
         If cboNumbers.SelectedItem = death Then
             Exit Sub
         End If
+        If cboNumbers.SelectedIndex < 0 Then Exit Sub
 
         ' Each type block replaces Me.id whole rather than adding to it. If no block matches, id
         ' keeps whatever it held before the click. The blocks are separate If statements, so a
@@ -199,7 +200,7 @@ Partial Public Class PageToken
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153644) Then
                 Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153656))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(ContextDictionary.fp(PackageScope.FreeView(153668))), PackageScope.FreeView(153672) <> 0, DomainSettings.FreeView(carBrandVehicle(cboNumbers.SelectedIndex - PackageScope.FreeView(153676))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(153668))), PackageScope.FreeView(153672) <> 0, DomainSettings.FreeView(carBrandVehicle(cboNumbers.SelectedIndex - PackageScope.FreeView(153676))))
             End If
         End If
 
@@ -207,7 +208,7 @@ Partial Public Class PageToken
             If cboNumbers.SelectedIndex = PackageScope.FreeView(153684) Then
                 Me.id = SolutionSettings.acv(CStr(ContextDictionary.fp(PackageScope.FreeView(153696))))
             Else
-                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(58571), CStr(ContextDictionary.fp(PackageScope.FreeView(153708))), PackageScope.FreeView(153712) <> 0, DomainSettings.FreeView(engineBrandType(cboNumbers.SelectedIndex - PackageScope.FreeView(153716))))
+                Me.id = DeploymentLoader.FreeView(NodeEventArgs.FreeView(13466), CStr(ContextDictionary.fp(PackageScope.FreeView(153708))), PackageScope.FreeView(153712) <> 0, DomainSettings.FreeView(engineBrandType(cboNumbers.SelectedIndex - PackageScope.FreeView(153716))))
             End If
         End If
 
