@@ -114,6 +114,7 @@ Partial Public Class ActivityResolver
         ' Choosing the placeholder returns before any item is recorded, so the dialog stays open
         ' and xb and xc keep their earlier values.
         If cboNumbers.SelectedItem = placeholderText Then Return
+        If cboNumbers.SelectedIndex < 0 Then Return
 
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
@@ -160,8 +161,8 @@ Partial Public Class ActivityResolver
             Me.xc = CStr(ContextDictionary.fp(0))
         End If
 
-        ' Types 4, 5 and 6 all query with the same key and differ only in which list supplies the
-        ' chosen value.
+        ' Types 4, 5 and 6 each query with the key their list was loaded with, 58506 for
+        ' windowHeader and 13386 for urlInstance and optionsInstance.
         If TypeParcel.SelectedIndex = 4 Then
             If cboNumbers.SelectedIndex = 0 Then
                 Me.xb = Me.EditCommand(ContextDictionary.fp(0))
@@ -175,7 +176,7 @@ Partial Public Class ActivityResolver
             If cboNumbers.SelectedIndex = 0 Then
                 Me.xb = Me.EditCommand(ContextDictionary.fp(0))
             Else
-                Me.xb = RegistryFactory.ReduceProject(OutlineProvider.ReduceProject(58506), ContextDictionary.fp(0), True, CStr(urlInstance(cboNumbers.SelectedIndex - 1)))
+                Me.xb = RegistryFactory.ReduceProject(OutlineProvider.ReduceProject(13386), ContextDictionary.fp(0), True, CStr(urlInstance(cboNumbers.SelectedIndex - 1)))
             End If
             Me.xc = CStr(ContextDictionary.fp(0))
         End If
@@ -184,7 +185,7 @@ Partial Public Class ActivityResolver
             If cboNumbers.SelectedIndex = 0 Then
                 Me.xb = Me.EditCommand(ContextDictionary.fp(0))
             Else
-                Me.xb = RegistryFactory.ReduceProject(OutlineProvider.ReduceProject(58506), ContextDictionary.fp(0), True, CStr(optionsInstance(cboNumbers.SelectedIndex - 1)))
+                Me.xb = RegistryFactory.ReduceProject(OutlineProvider.ReduceProject(13386), ContextDictionary.fp(0), True, CStr(optionsInstance(cboNumbers.SelectedIndex - 1)))
             End If
             Me.xc = CStr(ContextDictionary.fp(0))
         End If
