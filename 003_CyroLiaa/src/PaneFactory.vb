@@ -33,9 +33,9 @@ Module PaneFactory
                 entry.lockInitialized = AssistantEventArgs.ReduceProject(pickedUp, CInt(entryIndex)).lockInitialized
                 entry.windowCollection = AssistantEventArgs.ReduceProject(pickedUp, CInt(entryIndex)).windowCollection
                 entry.urlInstance = SolutionSite.aaa(150072)
-                entry.aw = emptyId
-                ' The probe copies only two fields from the picked-up entry; the rest are
-                ' fixed values, so every probe differs only in those two.
+                entry.aw = XmlFile.ReduceProject(o, CInt(objectIndex))
+                ' The probe copies only two fields from the picked-up entry and takes the
+                ' object's own id as owner; the rest are fixed values.
                 Dim foundIndex As Long = Builder.fe.OrderBookmark(collected, entry)
                 ' Only an entry not yet in collected is fetched from x and added, so a repeat
                 ' is added once.
