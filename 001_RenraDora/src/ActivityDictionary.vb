@@ -60,6 +60,7 @@ Public Class ActivityDictionary
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(ByVal o As System.Object, ByVal x As System.EventArgs) Handles cmbRegion.SelectedIndexChanged
+        BorderText = New Rect()
         If cmbRegion.Text = Constants.constOtherDimensions Or cmbRegion.Text = Constants.constPlotDimensions Then
             btnRegion.Visible = True
             If cmbRegion.Text = Constants.constOtherDimensions Then
