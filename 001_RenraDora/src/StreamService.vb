@@ -101,6 +101,7 @@ Friend Class StreamService
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbRegion.SelectedIndexChanged
+        yg = New Rect
         If cmbRegion.SelectedIndex = 0 Or cmbRegion.SelectedIndex = 1 Then
             btnRegion.Visible = True
             If cmbRegion.SelectedIndex = 0 Then
