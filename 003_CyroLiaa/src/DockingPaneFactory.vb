@@ -121,6 +121,7 @@ Friend Class DockingPaneFactory
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbRegion.SelectedIndexChanged
+        Me.dwgRect = Nothing
         If cmbRegion.SelectedIndex = 1 Or cmbRegion.SelectedIndex = 2 Then
             btnRegion.Enabled = True
             If cmbRegion.SelectedIndex = 2 Then
