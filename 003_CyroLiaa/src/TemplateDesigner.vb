@@ -435,6 +435,7 @@ Module TemplateDesigner
             Dim entry As Xml.XmlNode
             Dim kind As String
             For Each entry In entries
+                If VectorProvider.ReduceProject(entry) Is Nothing Then Continue For
                 kind = MenuItemDictionary.ReduceProject(VectorProvider.ReduceProject(entry))
                 If DomainManager.ReduceProject(kind, VectorDesigner.ReduceProject(12075), SolutionSite.ReduceProject(47468) <> 0) = SolutionSite.ReduceProject(47472) Then
                     If entry IsNot Nothing Then
