@@ -37,6 +37,7 @@ Public Class DeviceInvoker
 
         ' Selecting the entry equal to myAuthor closes nothing and leaves the result untouched.
         If cboNumbers.SelectedItem = myAuthor Then Exit Sub
+        If cboNumbers.SelectedIndex < 0 Then Exit Sub
 
         If TypeParcel.SelectedIndex = 0 Then
 
