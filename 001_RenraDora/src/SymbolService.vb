@@ -235,6 +235,7 @@ Public Class SymbolService
         ' This check runs before any state is reset. A click rejected here leaves
         ' lstInsertsRenamed, strSelectMethod and bolAllReferences as the previous click left them.
         If DockingPaneLayout.ReduceProject(EmulatorStream.ReduceProject(cboNumbers), strInsertionKey, DriveQueue.ReduceProject(122168) <> 0) Then Return
+        If LineEventArgs.ReduceProject(cboNumbers) < 0 Then Return
 
         ' Reset on every accepted click, so a value set by an earlier click never carries over.
         ' Only the special-entry branches below assign it again.
