@@ -45,6 +45,7 @@ Partial Public Class ToolboxAttribute
         If cboNumbers.SelectedItem = noSelectionItem Then
             Exit Sub
         End If
+        If cboNumbers.SelectedIndex < 0 Then Exit Sub
 
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
