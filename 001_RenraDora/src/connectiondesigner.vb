@@ -130,6 +130,7 @@ Public Class ConnectionDesigner
         If cboNumbers.SelectedItem = separator_item Then
             Exit Sub
         End If
+        If cboNumbers.SelectedIndex < 0 Then Exit Sub
 
         ' Service types map to layer_table slots: Tipo 1 to 7, Tipo 2 to 10, Tipo 3 to 8, Tipo 4
         ' to 9, Tipo 5 to 11, Tipo 6 to 12, Tipo 7 to 13.
