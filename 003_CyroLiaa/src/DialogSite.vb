@@ -29,6 +29,7 @@ Public Class DialogSite
         ' When the selection equals clearPoint, the method returns without hiding. The dialog
         ' stays open and Store2 is not changed.
         If cboNumbers.SelectedItem = clearPoint Then Exit Sub
+        If cboNumbers.SelectedIndex < 0 Then Exit Sub
 
         ' The index in cboNumbers is mapped as follows. Index 0 gathers everything. Indices 1 to
         ' Hunting.Count pick from Hunting, and the rest pick from Keys. For example, with 3
