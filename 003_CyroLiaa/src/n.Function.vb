@@ -144,6 +144,7 @@ Public Class [Function]
         ' A locked area returns before any collection, keeping the dialog open and isCancelled
         ' True.
         If IsAreaLocked(cboNumbers.Text, mBlockName, False) Then Return
+        If cboNumbers.SelectedIndex < 0 Then Return
         isAllSelected = False
 
         If TypeParcel.SelectedIndex = 0 Then
