@@ -150,15 +150,21 @@ Public Class frmGridRect
             Dim ThisDb As Database = thisDWG.Database
 
             Dim punto As PromptPointResult = thisDWG.Editor.GetPoint(LanguageSet.c_pointRefer)
+            If punto.Status <> PromptStatus.OK Then Exit Sub
             punt = punto.Value
 
             punto = thisDWG.Editor.GetCorner(LanguageSet.c_pointRefer, punt)
+            If punto.Status <> PromptStatus.OK Then Exit Sub
             punt2 = punto.Value
 
             Dim strCMD As String = Me.cboGridScaleDrw.Text
             ' Inverse of the scale factor, e.g. 1:2000 gives 1 / 0.2 = 5.
             doubleGridFactor = 1 / Me.ScaleProjection(strCMD)
-            Dim longGridScale As Long = Convert.ToInt32(Me.txtGridCell.Text)
+            Dim longGridScale As Long
+            If Not Long.TryParse(Me.txtGridCell.Text, longGridScale) Then
+                MessageBox.Show(LanguageSet.c_error, LanguageSet.c_warning, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
             ' Corners snapped onto multiples of the cell size, so vt and hz below divide exactly.
             Xp = Me.ProjectXY(punt, punt2, longGridScale, 1)
             Yp = Me.ProjectXY(punt, punt2, longGridScale, 2)
@@ -219,24 +225,24 @@ Public Class frmGridRect
 
     ''' <summary>
     ''' Orders the two corners into min and max whatever the pick direction, then snaps down to the
-    ''' cell size; intIndex 1..4 returns XMax, YMax, XMin, YMin. If the corners share an X or a Y,
-    ''' no branch matches and all four stay 0.
+    ''' cell size; intIndex 1..4 returns XMax, YMax, XMin, YMin. Corners that share an X or a Y
+    ''' match the branches that test with >=.
     ''' </summary>
     Private Function ProjectXY(ByVal ptFirst As Object, ByVal ptSecond As Object, ByVal lngGridSize As Long, ByVal intIndex As Integer) As Object
         ProjectXY = 0
         Dim XMax, XMin, YMax, YMin As Double
-        If ptFirst(0) > ptSecond(0) And ptFirst(1) > ptSecond(1) Then
+        If ptFirst(0) >= ptSecond(0) And ptFirst(1) >= ptSecond(1) Then
             XMax = ptFirst(0)
             YMax = ptFirst(1)
             XMin = ptSecond(0)
             YMin = ptSecond(1)
 
-        ElseIf ptFirst(0) < ptSecond(0) And ptFirst(1) > ptSecond(1) Then
+        ElseIf ptFirst(0) < ptSecond(0) And ptFirst(1) >= ptSecond(1) Then
             XMax = ptSecond(0)
             YMax = ptFirst(1)
             XMin = ptFirst(0)
             YMin = ptSecond(1)
-        ElseIf ptFirst(0) > ptSecond(0) And ptFirst(1) < ptSecond(1) Then
+        ElseIf ptFirst(0) >= ptSecond(0) And ptFirst(1) < ptSecond(1) Then
             XMax = ptFirst(0)
             YMax = ptSecond(1)
             XMin = ptSecond(0)
@@ -274,7 +280,7 @@ Public Class frmGridRect
         dblPoint(2) = 0
 
         Dim StrPntName As String = NetworkToken.m_NameList(4).ToString
-        Dim ObjectId1 As ObjectId = DatabaseQueue.BatchBuildCommand(strLayer0, New MyPoint3d With {.x = dblPoint(0), .y = dblPoint(1)}, strLayer1, 0, CStr(doubleDW), CStr(pointlist), StrPntName, CInt(longPImgX))
+        Dim ObjectId1 As ObjectId = DatabaseQueue.BatchBuildCommand(strLayer0, New MyPoint3d With {.x = dblPoint(0), .y = dblPoint(1)}, strLayer1, 0, CStr(doubleDW), CStr(pointlist), StrPntName, longPImgX)
 
     End Sub
 End Class
