@@ -104,8 +104,10 @@ met01:
 
             Dim StartPoint As Point3d
             Dim firstCornerResult As PromptPointResult = acDoc.Editor.GetPoint("Укажите первый угол: ")
+            If firstCornerResult.Status <> PromptStatus.OK Then Exit Sub
             StartPoint = firstCornerResult.Value
             Dim secondCornerResult As PromptPointResult = acDoc.Editor.GetCorner("Укажите первый угол: ", StartPoint)
+            If secondCornerResult.Status <> PromptStatus.OK Then Exit Sub
             Dim secondCorner As Object = secondCornerResult.Value
             ' Each call repeats all four coordinate transforms and returns one snapped bound. Part
             ' 1 is the largest longitude, 2 the largest latitude, 3 the smallest longitude and 4
@@ -185,7 +187,7 @@ met01:
             .x = coordSK42(0)
             .y = coordSK42(1)
         End With
-        DatabaseQueue.BatchBuildCommand(sheetBlock, sheetPoint, layerName, 0, longstring1, longstring2, latshortstring, zoneText, 1)
+        DatabaseQueue.BatchBuildCommand(sheetBlock, sheetPoint, layerName, 0, longstring1, longstring2, latshortstring, zoneText, drawScale)
 
     End Sub
 
@@ -201,12 +203,12 @@ met01:
         Dim lngMin As Double
         Dim latMin As Double
 
-        ' Points with equal X or equal Y match no branch, so every bound stays 0. A transform
-        ' error also returns 0.
+        ' Points with equal X or equal Y match the branches that test with >=. A transform
+        ' error returns 0.
         GetGridCorner = 0
         On Error GoTo L0
         Dim zoneText = txtGridZone42.Text
-        If firstCorner(0) > secondCorner(0) And firstCorner(1) > secondCorner(1) Then
+        If firstCorner(0) >= secondCorner(0) And firstCorner(1) >= secondCorner(1) Then
             lngMax = NetworkToken.coordTransform.SK42toPlkovo_lng(firstCorner(1), firstCorner(0), CInt(zoneText))
             latMax = NetworkToken.coordTransform.SK42toPlkovo_lat(firstCorner(1), firstCorner(0), CInt(zoneText))
 
@@ -214,7 +216,7 @@ met01:
             latMin = NetworkToken.coordTransform.SK42toPlkovo_lat(secondCorner(1), secondCorner(0), CInt(zoneText))
 
         Else
-            If firstCorner(0) < secondCorner(0) And firstCorner(1) > secondCorner(1) Then
+            If firstCorner(0) < secondCorner(0) And firstCorner(1) >= secondCorner(1) Then
                 lngMax = NetworkToken.coordTransform.SK42toPlkovo_lng(firstCorner(1), secondCorner(0), CInt(zoneText))
                 latMax = NetworkToken.coordTransform.SK42toPlkovo_lat(firstCorner(1), secondCorner(0), CInt(zoneText))
 
@@ -222,7 +224,7 @@ met01:
                 latMin = NetworkToken.coordTransform.SK42toPlkovo_lat(secondCorner(1), firstCorner(0), CInt(zoneText))
 
             Else
-                If firstCorner(0) > secondCorner(0) And firstCorner(1) < secondCorner(1) Then
+                If firstCorner(0) >= secondCorner(0) And firstCorner(1) < secondCorner(1) Then
                     lngMax = NetworkToken.coordTransform.SK42toPlkovo_lng(secondCorner(1), firstCorner(0), CInt(zoneText))
                     latMax = NetworkToken.coordTransform.SK42toPlkovo_lat(secondCorner(1), firstCorner(0), CInt(zoneText))
 
