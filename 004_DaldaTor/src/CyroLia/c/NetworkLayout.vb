@@ -134,8 +134,7 @@ Namespace CyroLia.c
                     ppd.Distance = dis
                     p0.Add(ppd)
                 Next
-                ' CB turns the Boolean into -1 for a smaller Distance and 0 otherwise, so p0(0)
-                ' holds the smallest key. It never returns 1.
+                ' CB orders by Distance, so p0(0) holds the smallest key.
                 p0.Sort(AddressOf CB)
                 Dim _min_index As Integer = p0(0).IndexN
                 Dim max_index As Integer = p0(p0.Count - 1).IndexN
@@ -251,11 +250,11 @@ Namespace CyroLia.c
             Dim Area As Decimal = Math.Abs(WindowLayout.UncheckAspect(ij))
             ' Mode 2 gives equal lots. The lot count is the whole number of rounded targets that
             ' fit, and the target becomes an exact share: area 1050 with target 200 gives 5 lots
-            ' of 210. An area below the rounded target makes FvalN 0, and the next division
-            ' throws.
+            ' of 210. An area below the rounded target makes FvalN 0; the target then stays as it
+            ' is, and nothing is drawn.
             If _Qi = 2 Then
                 FvalN = Area \ Math.Round(FvalP)
-                FvalP = Area / FvalN
+                If FvalN > 0 Then FvalP = Area / FvalN
             End If
             ' A region not larger than one target draws nothing and returns an empty list.
             If Convert.ToDouble(Area) > FvalP Then
@@ -274,6 +273,7 @@ Namespace CyroLia.c
                         GoTo KT1
                     End If
                     Ids.AddRange(BatchBuildCommand(ij, FvalP, Angle, False, _Qi, FMAX, jj))
+                    Area = Math.Abs(WindowLayout.UncheckAspect(ij))
                     If _Qi = 1 And Area < FvalP * 2 Then
                         GoTo KT1
                     End If
@@ -284,6 +284,7 @@ Namespace CyroLia.c
                         ' The third and fourth sweeps cut along Y, from the bottom and then from
                         ' the top.
                         Ids.AddRange(UncheckAspect(ij, FvalP, Angle, True, _Qi, FMAX, jj))
+                        Area = Math.Abs(WindowLayout.UncheckAspect(ij))
                         If _Qi = 1 And Area < FvalP * 2 Then
                             GoTo KT1
                         End If
@@ -1479,27 +1480,26 @@ KT3:
         End Function
 
         ''' <summary>
-        ''' Comparer for List.Sort: a smaller Distance gives -1 (True), and anything else gives 0
-        ''' (False).
+        ''' Comparer for List.Sort: orders by Distance, smallest first.
         ''' </summary>
         Private Function CB(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.Distance < pathDisposed.Distance
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function UncheckAspect(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.Distance < pathDisposed.Distance
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function ChangeMethod(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.Distance < pathDisposed.Distance
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function ExitDialog(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.Distance < pathDisposed.Distance
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function BatchBuildForm(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.Distance < pathDisposed.Distance
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         ''' <summary>
