@@ -686,7 +686,7 @@ FindEnd:
                 Dim dArea As Decimal = Math.Abs(WindowLayout.UncheckAspect(pg0))
                 If rt = 2 Then
                     Dim nParts As Integer = dArea \ cot
-                    cot = dArea / nParts
+                    If nParts > 0 Then cot = dArea / nParts
                 End If
                 ' Pieces no larger than the target area are left uncut.
                 If dArea <= cot Then
@@ -703,11 +703,13 @@ FindEnd:
                         Exit For
                     End If
                     idsCut.AddRange(BatchBuildCommand(pg0, cot, Az_osi_krishen, False, rt, s016, as0))
+                    dArea = Math.Abs(WindowLayout.UncheckAspect(pg0))
                     If idsCut.Count <> 2 AndAlso Not (rt = 1 And dArea < cot * 2) AndAlso Math.Abs(WindowLayout.UncheckAspect(pg0)) > cot Then
                         If as0 <> -1 And s016 >= as0 Then
                             Exit For
                         End If
                         idsCut.AddRange(UncheckAspect(pg0, cot, Az_osi_krishen, True, rt, s016, as0))
+                        dArea = Math.Abs(WindowLayout.UncheckAspect(pg0))
                         If idsCut.Count <> 2 AndAlso Not (rt = 1 And dArea < cot * 2) AndAlso Math.Abs(WindowLayout.UncheckAspect(pg0)) > cot Then
                             If as0 <> -1 And s016 >= as0 Then
                                 Exit For
