@@ -176,12 +176,13 @@ Public Class frmSelectContourAreaUpdate
             ValidRange = False
         Else
             ' The run is valid only when neighbouring indices differ by 1. One gap is allowed when
-            ' the list starts at 0 and the index after the gap is the last point, so the run wraps
-            ' over the closing vertex. With 6 points, {0,1,5} passes, while {0,2,3} and {0,1,4,5}
-            ' fail.
+            ' the list starts at 0 and ends at the last point, so the run wraps over the closing
+            ' vertex. With 6 points, {0,1,5} and {0,1,4,5} pass, while {0,2,3} fails.
+            Dim gapSeen As Boolean = False
             For i As Integer = 1 To selectedIndices.Count - 1
                 If Math.Abs(selectedIndices(i - 1) - selectedIndices(i)) <> 1 Then
-                    If selectedIndices(0) = 0 And selectedIndices(i) = CurParcel.AllPoints.Count - 1 Then
+                    If Not gapSeen And selectedIndices(0) = 0 And selectedIndices(selectedIndices.Count - 1) = CurParcel.AllPoints.Count - 1 Then
+                        gapSeen = True
                         Continue For
                     Else
                         ValidRange = False
@@ -233,8 +234,7 @@ Public Class frmSelectContourAreaUpdate
 
         selectedIndices.Clear()
         Dim counter As Integer = SelectRange()
-        ' Fewer than two picked indices count as no selection. With none at all, the labels keep
-        ' their earlier text.
+        ' Fewer than two picked indices count as no selection, and both reset the labels.
         If selectedIndices.Count > 0 Then
             If selectedIndices.Count > 1 Then
                 ' The indices come from one walk along the contour, so they are treated as a valid
@@ -251,6 +251,10 @@ Public Class frmSelectContourAreaUpdate
                 Label2.Text = SolutionStream.BatchBuildCommand(27545)
                 CommandButton5.Enabled = False
             End If
+        Else
+            Label5.Text = ""
+            Label2.Text = SolutionStream.BatchBuildCommand(27545)
+            CommandButton5.Enabled = False
         End If
         Me.Show()
     End Sub
@@ -514,6 +518,8 @@ ProcesoContinuar:
                         Dim dtRange As DialogResult = MessageBox.Show(SolutionStream.BatchBuildCommand(29726) & (MenuSettings.userData + SolutionStream.BatchBuildCommand(14252)), SolutionStream.BatchBuildCommand(28296), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         ' Yes asks for another point. No leaves the loop and returns -1.
                         If dtRange <> Windows.Forms.DialogResult.Yes Then Exit Do
+                    Else
+                        Exit Do
                     End If
                 Loop
                 SelectPoint = -1
@@ -533,7 +539,7 @@ PuntoValido:
         '-----------------------------------------------------------------------
 
         'Verifications about numeric Values.
-        If (txtXmlArea.Text.Trim = "") Then
+        If (txtXmlArea.Text.Trim = "") OrElse Not IsNumeric(NetworkToken.ChangeMethod(txtXmlArea.Text)) Then
             Dim msgResult = MessageBox.Show(SolutionStream.BatchBuildCommand(29833))
             Exit Sub
         ElseIf Convert.ToDouble(NetworkToken.ChangeMethod(txtXmlArea.Text)) = 0 Then
@@ -763,7 +769,7 @@ PuntoValido:
         'Output:     Preview of the new contour.
         '-----------------------------------------------------------------------
 
-        If (txtXmlArea.Text.Trim = "") Then
+        If (txtXmlArea.Text.Trim = "") OrElse Not IsNumeric(NetworkToken.ChangeMethod(txtXmlArea.Text)) Then
             MessageBox.Show(SolutionStream.BatchBuildCommand(29833))
             Exit Sub
         ElseIf Convert.ToDouble(NetworkToken.ChangeMethod(txtXmlArea.Text)) = 0 Then
