@@ -600,11 +600,9 @@ Partial Public Class frmContourParcelCut
 
                     Else
 
-                        If templistx.Item(0) = 0 And factor = Parcel.AllPoints.Count - 1 Then
+                        If templistx.Item(templistx.Count - 1) = 0 And factor = Parcel.AllPoints.Count - 1 Then
 
                         ElseIf templistx.Item(templistx.Count - 1) = Parcel.AllPoints.Count - 1 And factor = 0 Then
-
-                        ElseIf templistx.Contains(0) And factor = Parcel.AllPoints.Count - 1 Then
 
                         ElseIf Math.Abs(templistx.Item(templistx.Count - 1) - factor) <> 1 Then
 
@@ -737,9 +735,12 @@ Partial Public Class frmContourParcelCut
                     If ViewStack.BatchBuildCommand(txtXmlArea.Text) = True Then
                         ' The operator \ first converts both operands to Long, rounding them. A
                         ' total of 1000.4 and a part of 250 give 1000 \ 250 = 4. A part below 0.5
-                        ' rounds to 0 and the division throws.
-                        Dim BU As Integer = (totalArea \ NetworkToken.ExitDialog(txtXmlArea.Text))
-                        TextBox1.Text = BU.ToString
+                        ' rounds to 0 and leaves the count as it is.
+                        Dim partArea As Long = CLng(NetworkToken.ExitDialog(txtXmlArea.Text))
+                        If partArea <> 0 Then
+                            Dim BU As Integer = (totalArea \ partArea)
+                            TextBox1.Text = BU.ToString
+                        End If
                     End If
                 ElseIf CheckBox1.Checked = False Then
                     If ViewStack.BatchBuildCommand(TextBox1.Text) = True Then
@@ -923,7 +924,7 @@ Partial Public Class frmContourParcelCut
         Protected Overrides Function Update() As Boolean
 
             Dim pline As Polyline = Entity
-            pline.SetPointAt(0, New Point2d(0, 0))
+            If MyPointCol.Count > 0 Then pline.SetPointAt(0, New Point2d(MyPointCol.Item(0).X, MyPointCol.Item(0).Y))
             pline.SetPointAt(pline.NumberOfVertices - 1, New Point2d(Pt2.X, Pt2.Y))
             Return True
 
