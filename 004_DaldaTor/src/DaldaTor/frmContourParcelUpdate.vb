@@ -568,13 +568,10 @@ end_get:
                         Else
                             ' The first and last vertices are neighbours across the closing edge,
                             ' so the adjacency check below is skipped for them.
-                            If deployLayerPoints.Item(0) = 0 And iActiveAngle = Me.tmp_mpolygon.AllPoints.Count - 1 Then
+                            If deployLayerPoints.Item(deployLayerPoints.Count - 1) = 0 And iActiveAngle = Me.tmp_mpolygon.AllPoints.Count - 1 Then
                                 GoTo some_time
                             End If
                             If deployLayerPoints.Item(deployLayerPoints.Count - 1) = Me.tmp_mpolygon.AllPoints.Count - 1 And iActiveAngle = 0 Then
-                                GoTo some_time
-                            End If
-                            If deployLayerPoints.Contains(0) And iActiveAngle = Me.tmp_mpolygon.AllPoints.Count - 1 Then
                                 GoTo some_time
                             End If
                             ' A vertex not next to the previous pick is added only by way of the
@@ -704,9 +701,13 @@ some_time:
             If sender Is Me.txtXmlArea Then
                 If c.ViewStack.BatchBuildCommand(Me.txtXmlArea.Text) Then
                     ' Integer division drops the remainder. Example: an area of 1000 and a part
-                    ' area of 300 give 3 parts.
-                    Dim parcelPartion As Integer = partition_Area \ c.NetworkToken.ExitDialog(Me.txtXmlArea.Text)
-                    Me.TextBox1.Text = parcelPartion.ToString
+                    ' area of 300 give 3 parts. A part area that rounds to 0 leaves the count as
+                    ' it is.
+                    Dim partArea As Long = CLng(c.NetworkToken.ExitDialog(Me.txtXmlArea.Text))
+                    If partArea <> 0 Then
+                        Dim parcelPartion As Integer = partition_Area \ partArea
+                        Me.TextBox1.Text = parcelPartion.ToString
+                    End If
                 End If
             Else
                 'the parcels number changed, so update the area of each part
@@ -856,7 +857,7 @@ some_time:
 
         Protected Overrides Function Update() As Boolean
             Dim sLine As Polyline = DirectCast(Me.Entity, Polyline)
-            sLine.SetPointAt(0, New Point2d(0, 0))
+            If pointList.Count > 0 Then sLine.SetPointAt(0, New Point2d(pointList.Item(0).X, pointList.Item(0).Y))
             'the last vertex follows the cursor
             sLine.SetPointAt(sLine.NumberOfVertices - 1, New Point2d(currentPoint.X, currentPoint.Y))
             Return True
