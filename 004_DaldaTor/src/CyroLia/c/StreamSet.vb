@@ -148,7 +148,8 @@ Module StreamSet
                     rb.Add(New Teigha.DatabaseServices.TypedValue(pathDisposed(i), delay))
                 Next
             Catch ex As Exception
-
+                ' Nothing is attached or committed when a value fails.
+                Return
             End Try
             Framework.XData = rb
             netWork.Commit()
