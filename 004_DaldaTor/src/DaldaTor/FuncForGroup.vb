@@ -10,8 +10,8 @@ Namespace DaldaTor
 Public Module FuncForGroup
 
     ''' <summary>
-    ''' Despite the name, this also creates a selectable group under grpName when none exists. Every
-    ''' path that returns gives True, even when SetAt raised and was ignored.
+    ''' Despite the name, this also creates a selectable group under grpName when none exists. It
+    ''' gives False when SetAt raises, and True on every other path.
     ''' </summary>
     Public Function IsGroup(ByVal grpName As String) As Boolean
         Dim ret As Boolean = False
@@ -35,6 +35,7 @@ Public Module FuncForGroup
                     groupId = groupDict.SetAt(grpName, group)
                     trans.AddNewlyCreatedDBObject(group, True)
                 Catch ex As Teigha.Runtime.Exception
+                    Return False
                 End Try
                 ret = True
             End If
@@ -48,7 +49,7 @@ Public Module FuncForGroup
     Public Sub CreateAnonymousGroup(ByVal ids As List(Of ObjectId))
         Dim newGroupCreated As Boolean
         Dim groupId As ObjectId
-        If ids.Count > 0 Then
+        If ids IsNot Nothing AndAlso ids.Count > 0 Then
             newGroupCreated = False
             Dim objectIds As List(Of ObjectId)
 
@@ -118,7 +119,7 @@ Public Module FuncForGroup
             For Each dentry As DBDictionaryEntry In groupDict
                 group = CType(trans.GetObject(dentry.Value, OpenMode.ForWrite), Group)
                 If group.IsAnonymous Then
-                    For Each objectid As ObjectId In ids
+                    For Each objectid As ObjectId In objectIds
                         ent = CType(trans.GetObject(objectid, OpenMode.ForWrite), Entity)
                         ' Ids that are not members of this group, or that are already erased, are
                         ' left alone.
