@@ -765,8 +765,9 @@ L0:
         For i As Long = 0 To userData.Count - 1
             Dim strList As List(Of Object) = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), userData(i), inpolydat, syncObjectList)
 
-            ' firstStr lives outside the loop. An object whose text has none of the four markers
-            ' therefore reuses the marker found for the previous object.
+            ' firstStr is cleared per object, so an object whose text has none of the four markers
+            ' gets an empty marker.
+            firstStr = ""
             If syncObjectList(7).ToString.Contains(SolutionStream.BatchBuildCommand(8752)) = True Then
                 firstStr = SolutionStream.BatchBuildCommand(8752)
             ElseIf syncObjectList(7).ToString.Contains(SolutionStream.BatchBuildCommand(8768)) = True Then
@@ -918,7 +919,7 @@ L0:
 
     ''' <summary>
     ''' Flattens an object's vertices into x, y pairs and keeps only pairs not already present. An
-    ''' empty vertex list makes arraySegment(0) out of range, so at least one vertex is needed.
+    ''' empty vertex list leaves both outputs unchanged.
     ''' </summary>
     Public Sub BatchBuildCommand(ByVal userData As ObjectId, _
                                            ByRef pathDisposed As Object(), _
@@ -932,6 +933,7 @@ L0:
 
         Dim onDd As Integer = 2
         Dim addOnDd As Integer = listSegment.Count
+        If addOnDd = 0 Then Exit Sub
         Dim plusDd As Integer = addOnDd * 2 - 1
         Dim arraySegment(plusDd) As Double
         Dim dpDd1 As Integer = 0
