@@ -373,9 +373,10 @@ E100:
                     groupIdArray.Add(groupId)
                 End If
                 subKey = False
-                ' This resets state for the next parcel. idArray is kept, so the attribute loop
-                ' also sees markers from earlier parcels.
+                ' This resets state for the next parcel, idArray included, so the attribute loop
+                ' sees only this parcel's markers.
                 pathDatabase.AllPoints.Clear()
+                idArray.Clear()
                 numPosition = 0
                 segmentSet = False
             End If
