@@ -54,6 +54,7 @@ Public Class frmMegPlanParameter
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRegion.SelectedIndexChanged
+        segBnd = New Rect
         If cmbRegion.SelectedIndex = 0 Or cmbRegion.SelectedIndex = 1 Then
             btnRegion.Visible = True
             If cmbRegion.SelectedIndex = 0 Then btnRegion.Text = "Регион"
