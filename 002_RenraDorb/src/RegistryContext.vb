@@ -157,9 +157,8 @@ Partial Module RegistryContext
             Dim synergy_Counter As Long
             Dim emitCounter As Long
             Dim emptyCollider As List(Of ObjectId)
-            ' Any exception inside this block ends the numbering and writing loop without a
-            ' message. Execution then continues with the component data below, and the final
-            ' WindowFactory call for emptyCollider is skipped.
+            ' Any exception inside this block ends the numbering and writing loop, closes the
+            ' progress display, is shown in a message box and ends the sub.
             Try
                 Dim pickedPtsCopy As List(Of ConfigStream) = DeviceLoader.NavigateReference()
                 ' bidirectionalStage comes from the input and selects which numbering rules the
@@ -224,6 +223,9 @@ Partial Module RegistryContext
                 Next
                 Call WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122876)}, Nothing)), emptyCollider, networkId)
             Catch ex As Exception
+                Call DiskFactory.NavigateReference()
+                System.Windows.Forms.MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
             ' Component data pass. It takes a different path per layer name, and all paths use the
@@ -738,8 +740,8 @@ Partial Module RegistryContext
                         ElseIf AddinManager.uriDisposed = DirectorySet.NavigateReference(124636) Then
                             ' The user picks the start point. Each pass draws the element's
                             ' bounds, shows a message, and asks for a point. The loop ends when
-                            ' the point is found in the list or when the user declines to try
-                            ' again.
+                            ' the point is found in the list, when the user declines to try
+                            ' again, or when the prompt is cancelled.
                             While True
                                 Call AssemblySerializer.NavigateReference(polyLine)
                                 Dim p1(DirectorySet.NavigateReference(124640) - 1) As Double
@@ -819,6 +821,9 @@ Partial Module RegistryContext
                                     If CInt(r2) <> DirectorySet.NavigateReference(124936) Then
                                         Exit While
                                     End If
+                                Else
+                                    rowNumber = DirectorySet.NavigateReference(124924)
+                                    Exit While
                                 End If
                             End While
 
