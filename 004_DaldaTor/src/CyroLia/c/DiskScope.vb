@@ -154,8 +154,8 @@ Module DiskScope
             Try
                 ' keepNumbers is the negation of the FreeSymbol check box. countMaxP comes back
                 ' through pointCounter and is printed in the summary. Any exception from here to
-                ' the end of the loop below is caught and ignored, and the command goes on to draw
-                ' borders.
+                ' the end of the loop below closes the progress window, is shown in a message box
+                ' and ends the command.
                 RenumberPoints(listParcels, countMaxP, idonnexionDictGroup, idVertex, progressCount, listPointForConnection, digitForm.im, Not digitForm.FreeSymbol.Checked)
 
                 idonnexionDictGroup = SolutionStream.BatchBuildCommand(9185)
@@ -197,6 +197,9 @@ Module DiskScope
                 Next
                 FuncForGroup.AddObjsToGrp(CStr(NetworkToken.cq(0)), listNewIds, Nothing)
             Catch ex As Exception
+                ConnectionDictionary.BatchBuildCommand()
+                System.Windows.Forms.MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
             idonnexionDictGroup = SolutionStream.BatchBuildCommand(36501)
@@ -918,9 +921,9 @@ Module DiskScope
                             parcelItem.AllPoints = NetworkToken.cf.SortingPointArray(parcelItem.AllPoints, startIndex)
 
                         ElseIf NetworkToken.reasonSet = 4 Then
-                            ' Under rule 4 the user picks a vertex. The loop ends only when the
-                            ' pick lies on a vertex of the parcel or the message below returns
-                            ' something other than OK.
+                            ' Under rule 4 the user picks a vertex. The loop ends when the pick
+                            ' lies on a vertex of the parcel, when the message below returns
+                            ' something other than OK, or when the prompt is cancelled.
                             Do
                                 poly.Highlight()
                                 ReDim minPnt(2)
@@ -984,6 +987,9 @@ Module DiskScope
                                     If msgResult <> System.Windows.Forms.DialogResult.OK Then
                                         Exit Do
                                     End If
+                                Else
+                                    pointIndex = -1
+                                    Exit Do
                                 End If
                             Loop
                             xCodes.Add(1001)
@@ -1265,10 +1271,10 @@ Module DiskScope
                         tmpListUpdate = GetParcelsAtPoint(nearParcels, myPoint)
                         For nUpdate = 0 To tmpListUpdate.Count - 1
                             parcelUpdate = tmpListUpdate(nUpdate)
-                            ' pointCounter is the caller's ByRef argument, so its value after the
-                            ' last pass of this loop is what the caller receives.
-                            For pointCounter = 0 To parcelUpdate.AllPoints.Count - 1
-                                myPoint1 = parcelUpdate.AllPoints(pointCounter)
+                            ' A local index, so the caller's ByRef pointCounter counts only the new
+                            ' points.
+                            For neighbourPointNo As Integer = 0 To parcelUpdate.AllPoints.Count - 1
+                                myPoint1 = parcelUpdate.AllPoints(neighbourPointNo)
                                 pointIndexUpdate = CInt(NetworkToken.cf.IndexPointWithParent(listPoints, myPoint1))
                                 If pointIndexUpdate <> -1 Then
                                     myPointForUpdate = listPoints(pointIndexUpdate)
@@ -1370,6 +1376,7 @@ Module DiskScope
                     tmpUpdatePoint.Add(SolutionStream.BatchBuildCommand(9170), sheetId)
 
                     myPoint.dictForUpdate = tmpUpdatePoint
+                    pointCounter = pointCounter + 1
                     listPoints.Add(myPoint)
 
                 Else
