@@ -465,7 +465,9 @@ Namespace CyroLia.c
                     End If
 
                 Catch ex As Exception
-
+                    ConnectionDictionary.BatchBuildCommand()
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
 
                 progress = 0
@@ -1562,8 +1564,8 @@ Namespace CyroLia.c
 
                             ElseIf reasonSet = 4 Then
                                 ' reasonSet 4 asks the user to pick a vertex. The loop repeats
-                                ' until the pick lands on a parcel vertex or the message box
-                                ' returns something other than OK.
+                                ' until the pick lands on a parcel vertex, the message box
+                                ' returns something other than OK, or the prompt is cancelled.
                                 Do
                                     pline.Highlight()
                                     ReDim minXY(2)
@@ -1638,6 +1640,9 @@ Namespace CyroLia.c
                                         If answer <> DialogResult.OK Then
                                             Exit Do
                                         End If
+                                    Else
+                                        pickedIndex = -1
+                                        Exit Do
                                     End If
                                 Loop
                                 codes.Add(1001)
@@ -1998,8 +2003,8 @@ Namespace CyroLia.c
                             For neighbourNo = 0 To touching.Count - 1
                                 neighbour = touching(neighbourNo)
 
-                                For pointCounter = 0 To neighbour.AllPoints.Count - 1
-                                    neighbourPoint = neighbour.AllPoints(pointCounter)
+                                For neighbourPointNo As Integer = 0 To neighbour.AllPoints.Count - 1
+                                    neighbourPoint = neighbour.AllPoints(neighbourPointNo)
                                     neighbourIndex = CInt(cf.IndexPointWithParent(points, neighbourPoint))
 
                                     If neighbourIndex <> -1 Then
@@ -2199,8 +2204,8 @@ Namespace CyroLia.c
         End Sub
 
         ''' <summary>
-        ''' Numbering that creates point blocks straight away and keeps existing points. Only the
-        ''' first existing point sets firstOld and firstNew. Blocks made for each parcel are added
+        ''' Numbering that creates point blocks straight away and keeps existing points. The first
+        ''' existing old and new numbers set firstOld and firstNew. Blocks made for each parcel are added
         ''' to the cq(0) group when that parcel is done.
         ''' </summary>
         Sub UncheckAspect(ByRef parcels As List(Of Parcel), ByVal styleName As String, ByRef pointCounter As Integer, ByVal progressText As String, ByVal progressTotal As Long, ByRef progressValue As Long, ByRef points As List(Of MyPoint3d), ByVal tabForm As frmTabOrder)
@@ -2274,7 +2279,7 @@ Namespace CyroLia.c
                             existing = points(index)
                             curParcel.XdataParcelPointString = pointLayer + SolutionStream.BatchBuildCommand(1142) + DatabaseQueue.BatchBuildCommand(CType(existing.Objec, ObjectId))
                         End If
-                        If firstOld = -1 And firstNew = -1 Then
+                        If firstOld = -1 Or firstNew = -1 Then
 
                             firstFound = points(index)
 
