@@ -106,6 +106,8 @@ Partial Public Class frmSaveXml
             Catch
 
                 Me.CheckBox1.Checked = False
+            Finally
+                store.Close()
             End Try
 
         Catch ex As Teigha.Runtime.Exception
@@ -482,6 +484,12 @@ Partial Public Class frmSaveXml
                 ' ListSertificates is filled by walking curentFiles in order, so the selected list
                 ' index is also the index into curentFiles. Load and Button2_Click must both keep
                 ' the two in the same order.
+                If Me.ListSertificates.SelectedIndex < 0 Then
+                    MessageBox.Show(CyroLia.c.SolutionStream.BatchBuildCommand(37373),
+                                    CyroLia.c.SolutionStream.BatchBuildCommand(37450),
+                                    MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
                 curentCerty = curentFiles.Item(Me.ListSertificates.SelectedIndex)
                 If Not curentCerty.HasPrivateKey Then
                     publishFlag = False
@@ -576,11 +584,17 @@ Partial Public Class frmSaveXml
                     CyroLia.c.NetworkToken.yh()
                     Dim symbolData As List(Of Object)
                     ' Data is taken from the first entity of the item whose XData passes
-                    ' CheckXData.
+                    ' CheckXData. An item with no such entity stops the export after a message.
+                    symbolData = Nothing
                     For Each objId As ObjectId In symbol.SetNameTable
                         symbolData = CyroLia.c.DirectoryList.userData.GetXData(objId)
                         If Me.CheckXData(symbolData) Then Exit For
+                        symbolData = Nothing
                     Next
+                    If symbolData Is Nothing Then
+                        MessageBox.Show(CyroLia.c.SolutionStream.BatchBuildCommand(56514))
+                        Exit Sub
+                    End If
 
                     parcelNode = New XElement(parcelTemplate)
                     Dim kidFile As String = CyroLia.c.DirectoryList.BatchBuildCommand(symbolData.Item(2).ToString)
@@ -646,6 +660,10 @@ Partial Public Class frmSaveXml
                         Next
                         contourTemplate.Remove()
                     Else
+                        If parcels.Count = 0 Then
+                            MessageBox.Show(CyroLia.c.SolutionStream.BatchBuildCommand(56514))
+                            Exit Sub
+                        End If
                         contoursRoot.Remove()
                         Me.FillContour(contour, parcels.Item(0), galrivanNewFolder)
                         If Me.breakExport Then Exit Sub
@@ -878,6 +896,7 @@ Partial Public Class frmSaveXml
                 Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 store.Open(OpenFlags.ReadOnly)
                 Me.curentFiles = store.Certificates
+                store.Close()
                 Me.Button2.Text = strCheck
             End If
         Catch ex As Teigha.Runtime.Exception
@@ -922,7 +941,7 @@ Partial Public Class frmSaveXml
         End If
     End Sub
     Private Sub dataGridView1_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dataGridView1.CellMouseClick
-        If e.Button = MouseButtons.Right And e.RowIndex >= 0 Then
+        If e.Button = MouseButtons.Right And e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
             ' Makes the clicked cell current first, since RefreshSymbol works on CurrentCell.
             Me.dataGridView1.CurrentCell = Me.dataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
             contextMenuStripFiles.Show(MousePosition, ToolStripDropDownDirection.Right)
