@@ -45,6 +45,8 @@ Public Class frmEncryptedData
                 '' ASK HIM TO INSTALL THE CERTIFICAT IN THE WINDOWS CAPI STORE
                 MessageBox.Show(SolutionStream.BatchBuildCommand(37373), SolutionStream.BatchBuildCommand(37450), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return
+            Finally
+                store.Close()
             End Try
         Catch ex As Exception
             ''  EXIT IF NO CERT FOUND FOR MY CURRENT
@@ -179,6 +181,7 @@ Public Class frmEncryptedData
                 ''GET MY CURRENT USER
                 ''GET all the certificates
                 certCollection = store.Certificates()
+                store.Close()
                 button1.Text = strDefault
 
             End If
@@ -231,15 +234,13 @@ Public Class frmEncryptedData
                 ' The whole file is read into memory, because ContentInfo needs the bytes.
                 Dim lue As Byte() = System.IO.File.ReadAllBytes(ListFiles.Items(j).ToString)
 
+                ' Create the signer certificate using the MY store.
+                '''' hash of cert
+                Dim rlue As String = certCollection(ListSertificates.SelectedIndex).Thumbprint
                 ''Create myscope
                 Dim store As X509Store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
                 ''open
                 store.Open(OpenFlags.ReadOnly)
-
-
-                ' Create the signer certificate using the MY store.
-                '''' hash of cert
-                Dim rlue As String = certCollection(ListSertificates.SelectedIndex).Thumbprint
                 ' Signing always looks the certificate up again in the current user's My store by
                 ' thumbprint. A certificate listed from the other source but absent there leaves
                 ' cct empty, so cct(0) throws and every file fails with the error dialog. False
