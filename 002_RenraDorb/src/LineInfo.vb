@@ -248,12 +248,12 @@ Partial Public Class LineInfo
 
 
     ''' <summary>
-    ''' This enables txtNumbers as well, and chkNumber_CheckedChanged toggles it too, so whichever
-    ''' event fires last sets its state.
+    ''' This enables txtNumbers as well, but only while chkNumber is checked, as
+    ''' chkNumber_CheckedChanged does.
     ''' </summary>
     Private Sub chkAllWithoutN_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAllWithoutN.CheckedChanged
         chkNumber.Enabled = chkAllWithoutN.Checked
-        txtNumbers.Enabled = chkAllWithoutN.Checked
+        txtNumbers.Enabled = chkAllWithoutN.Checked AndAlso chkNumber.Checked
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
