@@ -49,7 +49,7 @@ Module StoreScope
                 colReturn.Add(x)
             End If
         Next
-
+        A1.Close()
 
         Return colReturn
     End Function
