@@ -417,8 +417,8 @@ Module AspectDesigner
             Dim syncRoot As String
             If flagParent.Count = 0 Then flagParent = userData.SelectNodes(SolutionStream.BatchBuildCommand(7388))
             For Each childStyle As Xml.XmlNode In flagParent
-                ' Each matched node must have a first child, since FirstChild is read without a
-                ' check.
+                ' A matched node without a first child adds nothing.
+                If childStyle.FirstChild Is Nothing Then Continue For
                 syncRoot = childStyle.FirstChild.Name
                 Select Case syncRoot
                     Case SolutionStream.BatchBuildCommand(7441)
