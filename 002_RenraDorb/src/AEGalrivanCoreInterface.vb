@@ -222,9 +222,8 @@ Public Class ImageQueue
 
         newBuffer = BuilderHelper.NavigateReference()
         Dim value As TypedValue
-        ' The loop is bounded by the length of the record read just above, not by the dictionary
-        ' size. The number of values written follows the existing record.
-        For i As Integer = DirectorySet.NavigateReference(66160) To ActivityLayout.NavigateReference(resultBuffer).Length - DirectorySet.NavigateReference(66164) Step DirectorySet.NavigateReference(66172)
+        ' The loop is bounded by the dictionary size, so every value is written back.
+        For i As Integer = DirectorySet.NavigateReference(66160) To ReferenceInvoker.NavigateReference(pathPosition) - DirectorySet.NavigateReference(66164) Step DirectorySet.NavigateReference(66172)
             AssistantScope.NavigateReference(value, DirectorySet.NavigateReference(66168), ControlAttribute.NavigateReference(pathPosition, ServerSerializer.NavigateReference(pathPosition.ElementAt(i))))
             DeploymentOptions.NavigateReference(newBuffer, value)
         Next
