@@ -148,13 +148,13 @@ Public Class XmlGalrivanParameter1
     End Sub
 
     ''' <summary>
-    ''' The number of parameter entries written comes from the record already stored, so this
-    ''' expects the record that New creates.
+    ''' The number of parameter entries written comes from the dictionary, so every value is
+    ''' written back.
     ''' </summary>
     Public Sub UpdateParams() 'Обновляет дынные в рубежном слое
         Dim ReadParamLayer As ResultBuffer = DomainLayout.BatchBuildCommand(SolutionStream.BatchBuildCommand(10167), SolutionStream.BatchBuildCommand(10188))
         Dim ParamLayer As New ResultBuffer
-        For i = 0 To ReadParamLayer.AsArray.Length - 1
+        For i = 0 To XmlGalrivanParameter.Count - 1
             ParamLayer.Add(New TypedValue(DxfCode.Text, XmlGalrivanParameter.Item(XmlGalrivanParameter.ElementAt(i).Key)))
         Next
         DomainLayout.BatchBuildCommand(SolutionStream.BatchBuildCommand(10167), SolutionStream.BatchBuildCommand(10188), ParamLayer)
