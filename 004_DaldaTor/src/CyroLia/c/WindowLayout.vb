@@ -114,6 +114,9 @@ Module WindowLayout
         a2 = a2 / ps
         b2 = b2 / ps
         C2 = C2 / ps
+        If a1 * a2 + b1 * b2 < 0 Then
+            C2 = -C2
+        End If
 
         Return C1 - C2
 
