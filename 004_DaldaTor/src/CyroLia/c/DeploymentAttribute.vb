@@ -41,6 +41,7 @@ Namespace CyroLia.c
                         ao = ""
 
                         Do Until ao Is Nothing
+                            ao = Nothing
                             ao = strReadFile.ReadLine
                             If ao Is Nothing Then Exit Do
                             apa = Split(ao, SolutionStream.BatchBuildCommand(1142))
