@@ -377,7 +377,7 @@ Module DiskScope
                 ' A group with more than one parcel is written as a multi-parcel area.
                 UpdateParcelAreas(ParcelPass, 0, Not (ParcelPass.Count = 1))
             Else
-                UpdateParcelAreas(ParcelPass, 0, Not (parcels.Count = 1))
+                UpdateParcelAreas(ParcelPass, 0, Not (ParcelPass.Count = 1))
             End If
         Next
     End Sub
@@ -747,7 +747,7 @@ Module DiskScope
             For i = 0 To listIds.Count - 1
                 objeEnt = objT.GetObject(listIds(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listIds(i), Nothing, Nothing)
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) > 0 Then
                         tmpInt = NetworkToken.cf.GetNumbTable(tmpStr1, tableName) - 1
@@ -793,7 +793,7 @@ Module DiskScope
             For i = 0 To listIds.Count - 1
                 objeEnt = objT.GetObject(listIds(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listIds(i), Nothing, Nothing)
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) > 0 Then
                         tmpInt = NetworkToken.cf.GetNumbTable(tmpStr1, tableName) - 1
@@ -1623,7 +1623,7 @@ Module DiskScope
             For i = 0 To listTmp1.Count - 1
                 objeEnt = objT.GetObject(listTmp1(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listTmp1(i), Nothing, Nothing)
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) > 0 Then
                         ' Example: with the last separator at index 9, only characters 0 to 8 are
@@ -1686,7 +1686,7 @@ Module DiskScope
             For i = 0 To listTmp1.Count - 1
                 objeEnt = objT.GetObject(listTmp1(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listTmp1(i), Nothing, Nothing)
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) > 0 Then
                         tmpPos = tmpStr1.LastIndexOf(SolutionStream.BatchBuildCommand(3101))
@@ -1739,7 +1739,7 @@ Module DiskScope
                 objeEnt = objT.GetObject(ObjIdEnt, OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), ObjIdEnt, Nothing, Nothing)
 
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) > 0 Then
                         tmpPos = tmpStr1.LastIndexOf(SolutionStream.BatchBuildCommand(3101))
@@ -1789,7 +1789,7 @@ Module DiskScope
                 objeEnt = objT.GetObject(ObjIdEnt, OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), ObjIdEnt, Nothing, Nothing)
 
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
 
                     tmpStr1 = listData(7)
 
@@ -1967,7 +1967,7 @@ Module DiskScope
             For i = 0 To listTmp1.Count - 1
                 objeEnt = objT.GetObject(listTmp1(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listTmp1(i), Nothing, Nothing)
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     If Not includeAll Then
                         If listData(17) = 1 Then
                             Continue For
@@ -2039,7 +2039,7 @@ Module DiskScope
                 objeEnt = objT.GetObject(listIds(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listIds(i), Nothing, Nothing)
 
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) <= 0 Then
                         'Estrapolo il nome senza il progressivo
@@ -2172,7 +2172,7 @@ Module DiskScope
             For i = listTmp1.Count - 1 To 0 Step -1
                 objeEnt = objT.GetObject(listTmp1(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listTmp1(i), Nothing, Nothing)
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     If Not includeAll Then
                         If listData(17) = 1 Then
                             Continue For
@@ -2235,7 +2235,7 @@ Module DiskScope
                 objeEnt = objT.GetObject(listIds(i), OpenMode.ForRead)
                 listData = StreamSet.BatchBuildCommand(SolutionStream.BatchBuildCommand(5611), listIds(i), Nothing, Nothing)
 
-                If listData.Count >= 2 Then
+                If listData.Count >= 8 Then
                     tmpStr1 = listData(7)
                     If InStr(tmpStr1, tableName) <= 0 Then
                         If sheetName = "" Then
