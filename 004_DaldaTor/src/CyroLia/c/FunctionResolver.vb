@@ -62,7 +62,7 @@ Module FunctionResolver
             coordList = New List(Of MyPoint3d)(coordList)
             MenuHelper.BatchBuildCommand(coordList, userData(frmReg))
             prcel1.AllPoints = coordList
-            prcel1.KadNumb = listCoord2.Item(7)
+            If listCoord2.Count > 7 Then prcel1.KadNumb = listCoord2.Item(7)
             prcel1.Objec = userData(frmReg)
             listReturn.Add(prcel1)
         Next frmReg
