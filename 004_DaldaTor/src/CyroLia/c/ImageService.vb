@@ -216,6 +216,7 @@ Module ImageService
 			list2.Item(CInt(9)) = 0
 			list2.Item(CInt(10)) = 0
 			list2.Item(CInt(11)) = 0
+			list2.Item(CInt(12)) = 0
 			list2.Item(CInt(13)) = 0
 			list2.Item(CInt(14)) = 0
 			list2.Item(CInt(15)) = 0
@@ -352,7 +353,7 @@ Module ImageService
 
 			Aparcel = userData.Item(CInt(i))
 			StreamSet.UncheckAspect(Aparcel.Objec, new4, list2)
-			For index = list2.Item(7).ToString.Length - 1 To 1 Step -1
+			For index = list2.Item(7).ToString.Length To 1 Step -1
 				Zitem = Mid(CStr(list2.Item(7)), index, 1)
 				If Zitem = SolutionStream.BatchBuildCommand(5897) Then
 					zstrAdeer = Zitem & zstrAdeer
@@ -362,7 +363,7 @@ Module ImageService
 				zstrAdeer = Zitem & zstrAdeer
 			Next
 
-			For index = list2.Item(7).ToString.Length - 1 To 1 Step -1
+			For index = list2.Item(7).ToString.Length To 1 Step -1
 				Zitem = Mid(CStr(list2.Item(7)), index, 1)
 				If Zitem = SolutionStream.BatchBuildCommand(3101) Then
 					zstr2 = Zitem & zstr2
@@ -372,7 +373,7 @@ Module ImageService
 				zstr2 = Zitem & zstr2
 			Next
 
-			For index = list2.Item(7).ToString.Length - 1 To 1 Step -1
+			For index = list2.Item(7).ToString.Length To 1 Step -1
 				Zitem = Mid(CStr(list2.Item(7)), index, 1)
 				If Zitem = SolutionStream.BatchBuildCommand(3768) Then
 					zstr = Left(CStr(list2.Item(7)), index - 1)
@@ -566,6 +567,7 @@ Module ImageService
 			StreamSet.UncheckAspect(Zlist2.Item(CInt(k)), Zlist, Zlist1)
 			On Error Resume Next
 			If Zlist.Count > 2 Then
+				zlayer = ""
 				zlayer = Zlist1.Item(7)
 				If zlayer.Contains(syncObjectSet) Then
 					zpo = NetworkToken.cf.GetNumbTable(zlayer, syncObjectSet) - 1
@@ -583,6 +585,7 @@ Module ImageService
 				StreamSet.UncheckAspect(Zlist2.Item(CInt(k)), Zlist, Zlist1)
 				On Error Resume Next
 				If Zlist.Count > 2 Then
+					zlayer = ""
 					zlayer = Zlist1.Item(7)
 					If InStr(zlayer, syncObjectSet) > 0 Then
 						zpo = NetworkToken.cf.GetNumbTable(zlayer, syncObjectSet) - 1
