@@ -965,6 +965,7 @@ Catchexit:
                     ' widthChars starts at text length minus one; MText width is widthChars *
                     ' textHeight. "1234" gives 3 * textHeight.
                     widthChars = parcelText.Length - 1
+                    textId = ObjectId.Null
                     Using trans As Transaction = db.TransactionManager.StartTransaction()
                         Try
                             If parcelText <> "" Then
@@ -1003,9 +1004,10 @@ Catchexit:
                                 trans.AddNewlyCreatedDBObject(mtext, True)
                                 textId = mtext.ObjectId
                             End If
+                            trans.Commit()
                         Catch ex As Exception
+                            textId = ObjectId.Null
                         End Try
-                        trans.Commit()
                     End Using
                     FuncForGroup.AddObjsToGrp(groupName, Nothing, textId)
                 End If
@@ -1315,11 +1317,11 @@ Catchexit:
                 bltobject = CType(trans.GetObject(pickIds(k), OpenMode.ForRead), Entity)
                 minPt = bltobject.GeometricExtents.MinPoint
                 maxPt = bltobject.GeometricExtents.MaxPoint
-                ' ext starts at zeros and a zero entry counts as not yet set.
-                If ext(0) = 0 Or ext(0) > minPt.Coordinate(0) Then ext(0) = minPt.Coordinate(0)
-                If ext(1) = 0 Or ext(1) > minPt.Coordinate(1) Then ext(1) = minPt.Coordinate(1)
-                If ext(2) = 0 Or ext(2) < maxPt.Coordinate(0) Then ext(2) = maxPt.Coordinate(0)
-                If ext(3) = 0 Or ext(3) < maxPt.Coordinate(1) Then ext(3) = maxPt.Coordinate(1)
+                ' The first entity sets ext; later entities only widen it.
+                If k = 0 Or ext(0) > minPt.Coordinate(0) Then ext(0) = minPt.Coordinate(0)
+                If k = 0 Or ext(1) > minPt.Coordinate(1) Then ext(1) = minPt.Coordinate(1)
+                If k = 0 Or ext(2) < maxPt.Coordinate(0) Then ext(2) = maxPt.Coordinate(0)
+                If k = 0 Or ext(3) < maxPt.Coordinate(1) Then ext(3) = maxPt.Coordinate(1)
             Next
             trans.Commit()
         End Using
