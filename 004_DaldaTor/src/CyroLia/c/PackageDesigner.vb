@@ -336,7 +336,11 @@ FindEnd:
             ' Degrees to radians: 90 gives about 1.5708.
             k_Orientation = Math.PI * NetworkToken.ChangeMethod(fm.OrderFunction.Text) / 180
             Az_osi_krishen = Math.PI * NetworkToken.ChangeMethod(fm.DeployLine.Text) / 180
+            If fm.ClonePage.Text = "" Then Return fc
             maxl = NetworkToken.ExitDialog(fm.ClonePage.Text)
+            If CLng(maxl) = 0 Then
+                Return fc
+            End If
             Dim xcaxO As Decimal = Math.Cos(k_Orientation)
             Dim xcaxO5 As Decimal = Math.Sin(k_Orientation)
             Dim b32, b33 As Boolean
@@ -508,7 +512,7 @@ FindEnd:
             Dim i7xcaxO As Decimal = Math.Cos(Az_1)
             Dim i7xcaxO5 As Decimal = Math.Sin(Az_1)
             Dim Imax As Integer
-            ' maxl must not be zero: the integer division throws otherwise. For example, Vesax 105
+            ' maxl does not round to zero here (checked above). For example, Vesax 105
             ' and maxl 20 give Imax 5, so six lines lie at offsets 0, 20 and on up to 100.
             Imax = Math.Abs(Vesax) \ maxl
             'окрашивание каналов 
@@ -700,22 +704,26 @@ FindEnd:
                 dArea = Math.Abs(WindowLayout.UncheckAspect(pg0))
                 If idsCut.Count <> 2 AndAlso Not (rt = 1 And dArea < cot * 2) AndAlso dArea > cot Then
                     If as0 <> -1 And s016 >= as0 Then
+                        fc.AddRange(idsCut)
                         Exit For
                     End If
                     idsCut.AddRange(BatchBuildCommand(pg0, cot, Az_osi_krishen, False, rt, s016, as0))
                     dArea = Math.Abs(WindowLayout.UncheckAspect(pg0))
                     If idsCut.Count <> 2 AndAlso Not (rt = 1 And dArea < cot * 2) AndAlso Math.Abs(WindowLayout.UncheckAspect(pg0)) > cot Then
                         If as0 <> -1 And s016 >= as0 Then
+                            fc.AddRange(idsCut)
                             Exit For
                         End If
                         idsCut.AddRange(UncheckAspect(pg0, cot, Az_osi_krishen, True, rt, s016, as0))
                         dArea = Math.Abs(WindowLayout.UncheckAspect(pg0))
                         If idsCut.Count <> 2 AndAlso Not (rt = 1 And dArea < cot * 2) AndAlso Math.Abs(WindowLayout.UncheckAspect(pg0)) > cot Then
                             If as0 <> -1 And s016 >= as0 Then
+                                fc.AddRange(idsCut)
                                 Exit For
                             End If
                             idsCut.AddRange(UncheckAspect(pg0, cot, Az_osi_krishen, False, rt, s016, as0))
                             If as0 <> -1 And s016 >= as0 Then
+                                fc.AddRange(idsCut)
                                 Exit For
                             End If
                         End If
