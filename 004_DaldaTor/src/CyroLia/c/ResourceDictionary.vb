@@ -571,11 +571,11 @@ Module ResourceDictionary
                     End If
                 End If
                 If userData = 6 Then
-                    ReDim Preserve MyPoly(UBound(MyPoly)).Segments(ptCount - 1)
+                    ReDim Preserve MyPoly(UBound(MyPoly)).Segments(ptCount - 2)
                     MyPoly(MyPoly.Length - 1).CurObjectId = listID(iPodl)
                 End If
 
-                For iPnt = 0 To ptCount - 1
+                For iPnt = 0 To ptCount - 2
                     ReDim Preserve tsegments(segmCount)
                     tsegments(segmCount).typeLn = 0
                     tsegments(segmCount).BeginPoint = pointArr(iPnt)
@@ -595,12 +595,12 @@ Module ResourceDictionary
         ConnectionDictionary.BatchBuildCommand()
         Dim isZero As Boolean
         isZero = False
-        ' Mode 5 needs b and l on every segment's begin point, and the first zero triggers the
-        ' prompt. Answering Yes runs the setup routine and drops the export; answering No exports
-        ' anyway.
+        ' Mode 5 needs b and l on every segment's begin and end point, and the first zero
+        ' triggers the prompt. Answering Yes runs the setup routine and drops the export;
+        ' answering No exports anyway.
         If userData = 5 Then
             For iPnt = 0 To UBound(tsegments)
-                If tsegments(iPnt).BeginPoint.b = 0 Or tsegments(iPnt).BeginPoint.l = 0 Then
+                If tsegments(iPnt).BeginPoint.b = 0 Or tsegments(iPnt).BeginPoint.l = 0 Or tsegments(iPnt).EndPoint.b = 0 Or tsegments(iPnt).EndPoint.l = 0 Then
                     isZero = True
                     Exit For
                 End If
@@ -1617,7 +1617,7 @@ L0:
                     Continue For
                 Else
                     If syncObjectList(7).ToString.Contains(SolutionStream.BatchBuildCommand(598)) Then
-                        Podl_V = listID(iKp)
+                        Podl_V = listID(iPodl)
                     Else : Podl_V = ObjectId.Null
                     End If
                 End If
