@@ -203,6 +203,7 @@ Module ServerDictionary
         Next
         DatabaseQueue.BatchBuildCommand(True)
         Dim AllInputPoint As New System.Collections.Generic.List(Of MyPoint3d)
+        Dim openLineEnds As New System.Collections.Generic.List(Of MyPoint3d)
         For i As Integer = 0 To abcdefg.Count - 1
             Dim x As Parcel = abcdefg(i)
             Dim firstP As MyPoint3d
@@ -281,6 +282,10 @@ Module ServerDictionary
                 ' Each kept point may bound a lot on either side, so the limit for one traced ring
                 ' is twice the point count. Example: lines with 10, 12 and 8 kept points give 60.
                 totalPointLimit += abcdefg(i).AllPoints.Count * 2
+                If Not x.w Then
+                    openLineEnds.Add(firstP)
+                    openLineEnds.Add(LastP)
+                End If
                 For ops As Integer = 0 To AllInputPoint.Count - 1
                     If x.w Then
                     Else
@@ -293,6 +298,14 @@ Module ServerDictionary
                     End If
                 Next
             End If
+        Next
+        For Each endP As MyPoint3d In openLineEnds
+            For ops As Integer = 0 To AllInputPoint.Count - 1
+                If endP = AllInputPoint(ops) Then
+                    MessageBox.Show(SolutionStream.BatchBuildCommand(30262))
+                    Exit Function
+                End If
+            Next
         Next
         Dim LastParcel As New List(Of MyPoint3d)
 11:     While True
@@ -310,7 +323,7 @@ Module ServerDictionary
                             If minimum_indexp = -1 Then
                                 minimum_indexp = c
                                 minIndex_Datum = b
-                                minimum_rakP = p.AllPoints(0).x
+                                minimum_rakP = oneP.x
                             Else
                                 If oneP.x < minimum_rakP Then
                                     minimum_indexp = c
@@ -331,8 +344,8 @@ Module ServerDictionary
                         For b As Integer = 0 To p.AllPoints.Count - 1
                             Dim oneP As MyPoint3d = p.AllPoints(b)
                             If oneP.ParentObject <> -2 Then
-                                minIndex_Datum = 1
-                                minimum_indexp = 0
+                                minIndex_Datum = b
+                                minimum_indexp = c
                                 Exit For
                             End If
                         Next
@@ -496,7 +509,7 @@ Module ServerDictionary
                         ' the node last.
                         If StartPoint.w And minimum_indexc <> minimum_indexp Then
                             StartP_39 = RotatePoints(StartP_39, startPointIndex + 1, False)
-                            startPointIndex = 0
+                            startPointIndex = -1
                         End If
                         For index As Integer = startPointIndex + 1 To StartP_39.Count - 1
                             Dim p As MyPoint3d = StartP_39(index)
