@@ -281,7 +281,8 @@ Module ServerService
                     arrSport(0) = li.X : arrSport(1) = li.Y
                     li = ln1.EndPoint
                     arrSport(2) = li.X : arrSport(3) = li.Y
-                    circlc = 3
+                    newLine = New List(Of MyPoint3d) From {New MyPoint3d With {.x = arrSport(0), .y = arrSport(1)}, New MyPoint3d With {.x = arrSport(2), .y = arrSport(3)}}
+                    circlc = 2
                     If BatchBuildCommand(arrSport, fsCache, removedCount) Then
                         If hasAscend Then
                             Call BatchBuildCommand(arrFs, arrSport, nos, fastAdd)
@@ -404,7 +405,7 @@ flg1:
                         Next
                         If hlStyle Then
                             newpline.ColorIndex = bg1
-                        ElseIf Not linkStype Then
+                        Else
                             newpline.ColorIndex = mlObj.colorindex
                             newpline.Linetype = mlObj.Linetype
                             newpline.LinetypeScale = mlObj.LinetypeScale
@@ -434,9 +435,8 @@ flg1:
                     Else
                         newCir = False
                     End If
-                    ' With linkStype every replaced source is erased except a lightweight
-                    ' Polyline, which stays in the drawing.
-                    If linkStype And Not TypeOf ent1 Is Polyline Then ent1.Erase()
+                    ' With linkStype the source is erased whether or not a replacement was created.
+                    If linkStype Then ent1.Erase()
                 End If
                 ' Compares this result with every earlier result of the run that has the same
                 ' vertex count. If every vertex of newLine lies within refLen (0.01) in both x and
@@ -549,6 +549,7 @@ L1:
                         ' The circle is upgraded to write because the transaction opened it for
                         ' read.
                         Dim cir As Circle = obj : cir.UpgradeOpen()
+                        myObjArr = New List(Of MyPoint3d)
                         Dim v As MyPoint3d = New MyPoint3d()
                         v.x = cir.Center.X : v.y = cir.Center.Y : v.z = cir.Center.Z
                         myObjArr.Add(v)
@@ -657,6 +658,7 @@ L1:
                         myObjArr = MenuSettings.BatchBuildCommand(mainPline, "", True, pathDisposed)
                     Else
                         Dim cir As Circle = obj : cir.UpgradeOpen()
+                        myObjArr = New List(Of MyPoint3d)
                         Dim v As MyPoint3d = New MyPoint3d()
                         v.x = cir.Center.X : v.y = cir.Center.Y : v.z = cir.Center.Z
                         myObjArr.Add(v)
