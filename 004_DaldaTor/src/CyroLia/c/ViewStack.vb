@@ -130,7 +130,7 @@ Module ViewStack
     ''' Copies number and Type from the first point lying within 0.000001 of userData in both x and
     ''' y; later matches are ignored.
     ''' </summary>
-    Sub BatchBuildCommand(ByVal userData As MyPoint3d, ByVal pathDisposed() As MyPoint3d)
+    Sub BatchBuildCommand(ByRef userData As MyPoint3d, ByVal pathDisposed() As MyPoint3d)
         If cp = False Then
             Dim syncObjectSet As Boolean = Connection.BatchBuildCommand()
         End If
@@ -2049,7 +2049,9 @@ L0:
             Else
                 For z = 0 To userData.Count - 1
                     aGrip = userData.Item(z)
-                    If ParseNumber(aGrip.number) = 0 And BatchBuildCommand(aGrip.number) = pathDisposed Then
+                    Dim matched As Boolean = False
+                    matched = (ParseNumber(aGrip.number) = 0 And BatchBuildCommand(aGrip.number) = pathDisposed)
+                    If matched Then
                         Return True
                     End If
                 Next
@@ -2078,7 +2080,9 @@ L0:
             Else
                 For z = 0 To userData.Count - 1
                     aGrip = userData.Item(z)
-                    If BatchBuildCommand(aGrip.number) = pathDisposed And aGrip.Type = syncObjectSet Then
+                    Dim matched As Boolean = False
+                    matched = (BatchBuildCommand(aGrip.number) = pathDisposed And aGrip.Type = syncObjectSet)
+                    If matched Then
                         Return True
                     End If
                 Next
@@ -2234,7 +2238,7 @@ L0:
                     If originalName(0) <> "" Then
                         originalName(12) = originalName(20)
 
-                        If InStr(userData(7, AddAttributesForStructuredQueryLanguage), SolutionStream.BatchBuildCommand(8752)) <> 0 Then
+                        If InStr(originalName(7), SolutionStream.BatchBuildCommand(8752)) <> 0 Then
                         Else
                             originalName(21) = CStr(UBoundValue(k))
                         End If
