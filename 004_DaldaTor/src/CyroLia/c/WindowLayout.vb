@@ -502,6 +502,8 @@ Module WindowLayout
                 ' from the moved position. Shares stay based on the original lengths.
                 LengList.Item(rsrList(1)) = redo0
                 LengList.Item(rsrList(2)) = redo1
+                If rsrList(1) = 1 Then LengList.Item(LengList.Count - 1) = redo0
+                If rsrList(2) = 1 Then LengList.Item(LengList.Count - 1) = redo1
 
             Next
 
@@ -698,14 +700,14 @@ Module WindowLayout
                 If atRef.Tag = SolutionStream.BatchBuildCommand(9485) Then
 
 
-                    atRef.TextString = acBlkRef.Position.Coordinate(0).ToString
+                    atRef.TextString = entPoint.Coordinate(0).ToString
 
                 End If
 
                 If atRef.Tag = SolutionStream.BatchBuildCommand(9488) Then
 
 
-                    atRef.TextString = acBlkRef.Position.Coordinate(1).ToString
+                    atRef.TextString = entPoint.Coordinate(1).ToString
                 End If
             Next
 
