@@ -198,7 +198,7 @@ Public Class XmlGalrivanParameter1
             Dim ent As Entity = trans.GetObject(obj, OpenMode.ForWrite)
             Dim newResBuf As New ResultBuffer
             Try
-                For dataIndex As Integer = 0 To Types.Count - 1
+                For dataIndex As Integer = 0 To data.Count - 1
                     ' ToString stores every item as text, whatever its original type.
                     newResBuf.Add(New TypedValue(Types(dataIndex), data(dataIndex).ToString))
                 Next
