@@ -36,7 +36,7 @@ Public Class frmCalcLB
     ''' back.
     ''' </summary>
     Private Sub txtZone42_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtZone42.TextChanged
-        ' Any conversion error ends the handler silently and leaves the text as typed.
+        ' Any conversion error ends the handler and restores the last accepted text.
         On Error GoTo L0
         If txtZone42.Text <> "" Then
             Dim zoneNumber As Integer = CInt(c.ViewStack.xk(txtZone42.Text))
@@ -54,7 +54,9 @@ Public Class frmCalcLB
         Else
             sZone1 = ""
         End If
+        Exit Sub
 L0:
+        txtZone42.Text = sZone1
     End Sub
     ''----------------------------Calculations-------------------------------------
 
@@ -116,6 +118,7 @@ L0:
                                 Show()
                                 ' Leaving here disposes the transaction uncommitted, so attribute
                                 ' writes already made in this run are discarded.
+                                Call c.ConnectionDictionary.BatchBuildCommand() 'TO SET ZERO PDATA
                                 Exit Sub
                             Else
                                 strZone = txtZone42.Text
@@ -141,7 +144,7 @@ L0:
                             Next
                             numPoints += 1
                             Call c.ConnectionDictionary.BatchBuildCommand(c.SolutionStream.BatchBuildCommand(33173), 0, IDSet.Count, numPoints)
-                            If c.ConnectionDictionary.cx = True Then Exit Sub
+                            If c.ConnectionDictionary.cx = True Then Call c.ConnectionDictionary.BatchBuildCommand() : Exit Sub
                         End If
                     End If
                 Next
