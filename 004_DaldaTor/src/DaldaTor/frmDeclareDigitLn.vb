@@ -178,7 +178,7 @@ Public Class frmDeclareDigitLn
             For i = 0 To ObjectIds.Count - 1
                 Ent = Trans.GetObject(ObjectIds(i), OpenMode.ForRead)
                 EntInfo = CyroLia.c.StreamSet.BatchBuildCommand(AcMapEbrWR(5611), ObjectIds(i))
-                If EntInfo.Count >= 2 Then
+                If EntInfo.Count >= 8 Then
                     CurrentLayer = EntInfo(7)
                     ' InStr returns 0 when filterText does not occur, so only values without it
                     ' are kept.
@@ -213,7 +213,7 @@ Public Class frmDeclareDigitLn
         ' separators count as one.
         vItems = numText.Split(AcMapEbrWR(3768).ToCharArray, StringSplitOptions.RemoveEmptyEntries)
         ' Single-part values all get the same empty key and sort together ahead of the others.
-        If vItems.Length = 1 Then
+        If vItems.Length <= 1 Then
             Return ""
         End If
         If vItems(0).Length > 2 Then
