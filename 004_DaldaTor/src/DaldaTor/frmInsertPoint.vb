@@ -214,8 +214,8 @@ FormLoad_Description:
         On Error GoTo Zone_Description
         If txtZonePlkv.Text <> "" Then
             Dim uConvert As Integer = CType(c.ViewStack.xk(txtZonePlkv.Text), Integer)
-            ' Only zones 1 to 32 are accepted. Text that fails to parse jumps to the label and
-            ' stays as typed.
+            ' Only zones 1 to 32 are accepted. Text that fails to parse jumps to the label, which
+            ' restores the last accepted text.
             If uConvert <= 32 And uConvert >= 1 Then
                 ' Writes back the normalized number, so "07" becomes "7". This raises TextChanged
                 ' once more with text that is already valid.
@@ -230,9 +230,10 @@ FormLoad_Description:
         Else
             ReportCount = ""
         End If
+        Exit Sub
 
 Zone_Description:
-
+        txtZonePlkv.Text = ReportCount
     End Sub
 
     Private Sub BtnAboutClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAboutClose.Click
@@ -346,6 +347,9 @@ DrawPoint_Description:
         Dim SymbolCodeReg As Integer
         Dim ExucLine As String = ""
         Dim Lline(3) As Double
+        Dim PrevPointName As String = lblPointName.Text
+        Dim PrevE As String = LblIns_E.Text
+        Dim PrevN As String = LblIns_N.Text
         'Выясняется вид заданных данных
         Select Case mpaInsPntCoord.SelectedTab.Name
             Case c.SolutionStream.BatchBuildCommand(40333)
@@ -422,21 +426,21 @@ DrawPoint_Description:
         Dim db As Teigha.DatabaseServices.Database = cadDoc.Database
 
         ' A non-empty lblPointName means a point has already been inserted in this dialog session.
-        ' LblIns_E and LblIns_N hold the last inserted point. When this call inserted a point,
-        ' they already equal point_t, so the first two vertices of a new polyline coincide.
-        If lblPointName.Text <> "" And chkLinePoint.Checked = True Then
+        ' PrevE and PrevN hold the point inserted before this call, read before the labels were
+        ' updated, so a new polyline starts at the previous point.
+        If PrevPointName <> "" And chkLinePoint.Checked = True Then
             Using trans As Teigha.DatabaseServices.Transaction = db.TransactionManager.StartTransaction()
                 If SSetOfReportMessage = Teigha.DatabaseServices.ObjectId.Null Then
-                    Lline(0) = Convert.ToDouble(LblIns_E.Text)
-                    Lline(1) = Convert.ToDouble(LblIns_N.Text)
+                    Lline(0) = Convert.ToDouble(PrevE)
+                    Lline(1) = Convert.ToDouble(PrevN)
                     Lline(2) = point_t.x
                     Lline(3) = point_t.y
 
                     Dim Pointes As New List(Of MyPoint3d)
 
                     Dim pointt As MyPoint3d
-                    pointt.x = Convert.ToDouble(LblIns_E.Text)
-                    pointt.y = Convert.ToDouble(LblIns_N.Text)
+                    pointt.x = Convert.ToDouble(PrevE)
+                    pointt.y = Convert.ToDouble(PrevN)
                     Pointes.Add(pointt)
 
                     pointt = New MyPoint3d
@@ -497,10 +501,11 @@ DrawPoint_Description:
             SSetOfReportMessage = Teigha.DatabaseServices.ObjectId.Null
         End If
         'Добавление номера точки к последовательности
+        On Error GoTo Numbering_Description
         If chkPointAuto.Checked = True Then
             ' The prefix is stripped before the name is parsed as a number and increased by one,
-            ' so "12" becomes "13". A non-numeric name raises an error and jumps to the label,
-            ' which leaves the number unchanged.
+            ' so "12" becomes "13". A non-numeric name raises an error and jumps to
+            ' Numbering_Description, which leaves the number unchanged without a message.
             handPlkv = CStr(CType(Replace(handPlkv, c.SolutionStream.BatchBuildCommand(3104), "", Compare:=vbBinaryCompare), Double) + 1)
 
             If chkNew.Checked = True Then
@@ -512,10 +517,14 @@ DrawPoint_Description:
         End If
 
         c.NetworkToken.BatchBuildForm()
+        Exit Sub
+Numbering_Description:
+        Exit Sub
 
-' Any runtime error in this handler lands here and exits without a message. Work done before the
+' Any runtime error in this handler lands here and is shown to the user. Work done before the
 ' error, such as an inserted block, is kept.
 EnterPoint_Description:
+        MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         '----------Обработка ошибки ненайденного файла------------------------------------------
         Exit Sub
