@@ -203,7 +203,7 @@ Partial Public Class frmParameter
             End If
         End If
 
-        If Convert.ToBoolean(NetworkToken.cq(22)) Or Me.ConnectPackage.Checked Then
+        If Convert.ToDouble(NetworkToken.cq(22)) <> 0 Or Me.ConnectPackage.Checked Then
             Me.FindActivator.Enabled = True
             Me.Publish.Enabled = True
             Me.QuoteProject.Enabled = True
@@ -215,7 +215,7 @@ Partial Public Class frmParameter
             Me.UpdateBookmark.Enabled = False
         End If
 
-        If Convert.ToBoolean(NetworkToken.cq(21)) Or Me.ExtractBookmark.Checked Then
+        If Convert.ToDouble(NetworkToken.cq(21)) <> 0 Or Me.ExtractBookmark.Checked Then
             Me.CloseImage.Enabled = True
             Me.ChangeProject.Enabled = True
         Else
@@ -223,7 +223,7 @@ Partial Public Class frmParameter
             Me.ChangeProject.Enabled = False
         End If
 
-        If Convert.ToBoolean(NetworkToken.cq(24)) Or Me.ToggleEmulator.Checked Then
+        If Convert.ToDouble(NetworkToken.cq(24)) <> 0 Or Me.ToggleEmulator.Checked Then
             Me.CleanView.Enabled = True
             Me.DeployLine.Enabled = True
             Me.PrintAspect.Enabled = True
