@@ -189,9 +189,8 @@ Public Class frmSelPredObr
                 Me.SelectPackage.Items.Add(NameGroup)
                 Cnt = 1
             Else
-                ' In this category, index 0 is the NameGroup placeholder, so choosing it takes the
-                ' early exit in NavigateDeployment.
-                Me.SelectPackage.Items.Add(NameGroup)
+                ' In this category, index 0 is the whole-group entry, as in the other categories.
+                Me.SelectPackage.Items.Add(iMainForm.SolutionStream.BatchBuildCommand(36324))
                 For Q As Long = 0 To myZipFileName.Count - 1
                     Me.SelectPackage.Items.Add(iMainForm.SolutionStream.BatchBuildCommand(8777) & myZipFileName(Q).ToString)
                 Next
@@ -266,6 +265,11 @@ Public Class frmSelPredObr
         End If
         If iMainForm.NetworkToken.nUserFunction(58) <> "" Then
             Dim varUncheck As String = iMainForm.NetworkToken.nUserFunction(58).ToString
+            FuncForGroup.IsGroup(varUncheck)
+            Me.UncheckAspect.Items.Add(varUncheck)
+        End If
+        If iMainForm.NetworkToken.nUserFunction(76) <> "" Then
+            Dim varUncheck As String = iMainForm.NetworkToken.nUserFunction(76).ToString
             FuncForGroup.IsGroup(varUncheck)
             Me.UncheckAspect.Items.Add(varUncheck)
         End If
