@@ -475,7 +475,7 @@ Handles PrintAspect.CheckedChanged
             For tableValue = 0 To PageId.Count - 1
                 getObject = obTrans.GetObject(PageId(tableValue), OpenMode.ForRead)
                 DlgSet = c.StreamSet.BatchBuildCommand(c.SolutionStream.BatchBuildCommand(5611), PageId(tableValue))
-                If DlgSet.Count >= 2 Then
+                If DlgSet.Count >= 8 Then
                     Select Case True
                         Case True
                             Dim DlgTypeSize As String = DlgSet(7)
@@ -525,7 +525,7 @@ Handles PrintAspect.CheckedChanged
                         Dim textTable As String = tempHandle.ToString.Replace(c.SolutionStream.BatchBuildCommand(5897), _
                                                                               "").Replace(c.SolutionStream.BatchBuildCommand(9256), "")
                         Dim locationTable As Long = Convert.ToInt32(textTable)
-                        If Not titleBinary.Contains(locationTable) Then
+                        If Not titleBinary.Contains(tempHandle) Then
                             If titleBinary.Length = 0 Then
                                 ReDim titleBinary(0)
                             Else
