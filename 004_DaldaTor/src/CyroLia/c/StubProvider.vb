@@ -24,8 +24,8 @@ Module StubProvider
 
         Dim syncObjectSet As String = ""
 
-        ' Any runtime error jumps to E100, which makes the same closing call as the normal path
-        ' but shows no report.
+        ' Any runtime error jumps to E100, which keeps the error description, makes the same
+        ' closing call as the normal path and then shows it.
         On Error GoTo E100
 
         Dim optionset As Boolean = False
@@ -116,7 +116,9 @@ Module StubProvider
         Exit Sub
 
 E100:
+        Dim errorText As String = Err.Description
         ConnectionDictionary.BatchBuildCommand()
+        System.Windows.Forms.MessageBox.Show(errorText, SolutionStream.BatchBuildCommand(10400), MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
 
@@ -277,9 +279,8 @@ E100:
                 numPosition += 1
             Else
                 If pathCache1Count = pathCache.Length - 1 Then
-                    ' Both coordinates must differ from the first point. A last row sharing only x
-                    ' or only y with it is not added to the outline.
-                    If pathCache1.x <> pathDatabase.Point(0).x And pathCache1.y <> pathDatabase.Point(0).y Then
+                    ' The last row is added to the outline unless it repeats the first point.
+                    If pathCache1.x <> pathDatabase.Point(0).x Or pathCache1.y <> pathDatabase.Point(0).y Then
                         pathDatabase.AllPoints.Add(idPosition)
 
                         If connection = True And resultSet = True Then
