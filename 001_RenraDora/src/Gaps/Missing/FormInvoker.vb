@@ -17,7 +17,9 @@ Partial Module FormInvoker
             Else
                 For index = 0 To points.Count - 1
                     point = points.Item(index)
-                    If abh(point.au) = 0 And ReduceProject(point.au) = number Then
+                    Dim matched As Boolean = False
+                    matched = (abh(point.au) = 0 And ReduceProject(point.au) = number)
+                    If matched Then
                         Return True
                     End If
                 Next
@@ -43,7 +45,9 @@ Partial Module FormInvoker
             Else
                 For index = 0 To points.Count - 1
                     point = points.Item(index)
-                    If ReduceProject(point.au) = number And point.aq = level Then
+                    Dim matched As Boolean = False
+                    matched = (ReduceProject(point.au) = number And point.aq = level)
+                    If matched Then
                         Return True
                     End If
                 Next
