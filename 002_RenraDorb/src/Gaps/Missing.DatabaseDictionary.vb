@@ -9,7 +9,9 @@ Partial Module DatabaseDictionary
         If AssemblySet.eo Then
             On Error Resume Next
             For Each p As ConfigStream In points
-                If ToolboxEditor.NavigateCondition(p.j) = locator And p.g = key Then Return True
+                Dim matched As Boolean = False
+                matched = (ToolboxEditor.NavigateCondition(p.j) = locator And p.g = key)
+                If matched Then Return True
             Next
             Return False
         Else
