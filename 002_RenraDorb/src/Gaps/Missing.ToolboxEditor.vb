@@ -297,7 +297,7 @@ L0:
                     End If
                     If summary(0) <> "" Then
                         summary(12) = summary(20)
-                        If InStr(Val(7, r), DeviceSite.NavigateReference(8752)) = 0 Then summary(21) = CStr(keys(k))
+                        If InStr(summary(7), DeviceSite.NavigateReference(8752)) = 0 Then summary(21) = CStr(keys(k))
                         summary(13) = CStr(DU)
                         summary(14) = CStr(CDbl(summary(20)) - DU)
                         summary(16) = CStr(Math.Round(3.5 * CDbl(AssemblySet.HideTreeNode(summary(15))) * Math.Sqrt(CDbl(AssemblySet.HideTreeNode(CStr(DU)))), 0))
