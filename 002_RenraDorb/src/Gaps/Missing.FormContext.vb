@@ -57,7 +57,7 @@ Partial Module FormContext
                 label = values.Item(7)
                 If label.Contains(prefix) Then
                     number = ToolboxEditor.NavigateCondition(label, prefix) - 1
-                    If number <= count + counter - 1 And number >= counter Then
+                    If Err.Number = 0 And number <= count + counter - 1 And number >= counter Then
                         clash = True
                         If Not used.Contains(number) Then used.Add(number)
                     End If
@@ -72,7 +72,7 @@ Partial Module FormContext
                     label = values.Item(7)
                     If InStr(label, prefix) > 0 Then
                         number = ToolboxEditor.NavigateCondition(label, prefix) - 1
-                        If number >= counter Then
+                        If Err.Number = 0 And number >= counter Then
                             values.Item(7) = ToolboxEditor.NavigateCondition(label, prefix, CLng(count))
                             values.Item(21) = values.Item(7)
                             FunctionLayout.SetTableLayout(ids.Item(k), codes, values)
