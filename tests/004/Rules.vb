@@ -232,6 +232,20 @@ Namespace Part004
             End Try
         End Sub
 
+        ''' <summary>ViewStack: a label without digits takes no number, with or without a type.</summary>
+        <Fact>
+        Public Sub ALabelWithoutDigitsTakesNoNumber()
+            SetLicensed(True)
+            Try
+                Dim a = P(0, 0) : a.number = "н" : a.Type = 0
+                Dim pts = New List(Of MyPoint3d) From {a}
+                Assert.False(CBool(CallViewStack("BatchBuildCommand", {GetType(List(Of MyPoint3d)), GetType(Long)}, pts, 5L)))
+                Assert.False(CBool(CallViewStack("BatchBuildCommand", {GetType(List(Of MyPoint3d)), GetType(Long), GetType(Integer)}, pts, 5L, 0)))
+            Finally
+                SetLicensed(False)
+            End Try
+        End Sub
+
         ''' <summary>ServerService (pre-processing): vertices snap to a pooled point closer than the tolerance; the others join the pool.</summary>
         <Fact>
         Public Sub VerticesSnapToAPooledPointStrictlyWithinTheTolerance()
