@@ -325,6 +325,7 @@ Module SymbolType
         ' to the cutting passes at 545-573.
         Dim angleA As Decimal = CDec(DriveQueue.aaa(114968) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.DisableServer()))) / DriveQueue.aaa(114976))
         Dim angleB As Decimal = CDec(DriveQueue.aaa(114984) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.BuildActivator()))) / DriveQueue.aaa(114992))
+        If ReferenceHelper.ReduceProject(pattern.EditPane()) = "" Then Return tabulation
         Dim spacing As Double = NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(pattern.EditPane())))
         Dim cosA As Decimal = CDec(AssistantQueue.ReduceProject(ActivityAttribute.ReduceProject(angleA)))
         Dim sinA As Decimal = CDec(ResourceResolver.ReduceProject(ActivityAttribute.ReduceProject(angleA)))
@@ -664,6 +665,7 @@ Module SymbolType
                 ' Exit For leaves the loop over groups, so the groups after this one are not
                 ' processed.
                 If If(limit = DriveQueue.ReduceProject(115508), 1, 0) = DriveQueue.ReduceProject(115512) And If(progress < limit, 1, 0) = DriveQueue.ReduceProject(115516) Then
+                    PluginStack.ReduceProject(tabulation, created)
                     Exit For
                 End If
                 PluginStack.ReduceProject(created, ReduceProject(ordered, targetLength, angleB, DriveQueue.ReduceProject(115520) <> 0, mode, progress, limit))
@@ -673,6 +675,7 @@ Module SymbolType
                     Not (ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)) <= targetLength) Then
 
                     If If(limit = DriveQueue.ReduceProject(115540), 1, 0) = DriveQueue.ReduceProject(115544) And If(progress < limit, 1, 0) = DriveQueue.ReduceProject(115548) Then
+                        PluginStack.ReduceProject(tabulation, created)
                         Exit For
                     End If
                     PluginStack.ReduceProject(created, OrderBookmark(ordered, targetLength, angleB, DriveQueue.ReduceProject(115552) <> 0, mode, progress, limit))
@@ -682,10 +685,12 @@ Module SymbolType
                         Not (ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)) <= targetLength) Then
 
                         If If(limit = DriveQueue.ReduceProject(115572), 1, 0) = DriveQueue.ReduceProject(115576) And If(progress < limit, 1, 0) = DriveQueue.ReduceProject(115580) Then
+                            PluginStack.ReduceProject(tabulation, created)
                             Exit For
                         End If
                         PluginStack.ReduceProject(created, OrderBookmark(ordered, targetLength, angleB, DriveQueue.ReduceProject(115584) <> 0, mode, progress, limit))
                         If If(limit = DriveQueue.ReduceProject(115588), 1, 0) = DriveQueue.ReduceProject(115592) And If(progress < limit, 1, 0) = DriveQueue.ReduceProject(115596) Then
+                            PluginStack.ReduceProject(tabulation, created)
                             Exit For
                         End If
                     End If
