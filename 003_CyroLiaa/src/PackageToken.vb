@@ -287,6 +287,7 @@ Module PackageToken
         ' Their cosine and sine are kept as Decimal and reused for every offset below.
         Dim gridAngle As Decimal = New Decimal(SolutionSite.aaa(114976) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.DisableServer()))) / SolutionSite.aaa(114984))
         Dim extendAngle As Decimal = New Decimal(SolutionSite.aaa(114992) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.BuildActivator()))) / SolutionSite.aaa(115000))
+        If ControlSet.ReduceProject(connection.EditPane()) = "" Then Return result
         Dim spacing As Double = GroupToken.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(connection.EditPane())))
         Dim cosAngle As Decimal = New Decimal(TemplateResolver.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(gridAngle)))
         Dim sinAngle As Decimal = New Decimal(NodeEventArgs.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(gridAngle)))
@@ -663,17 +664,17 @@ Module PackageToken
                 ' remaining outline is still longer than minLength. The first two calls sweep
                 ' along X and the last two along Y.
                 If Not (extendMode = SolutionSite.ReduceProject(115504) And ConditionDictionaryDatabaseLayout.ReduceProject(length) < minLength * SolutionSite.aaa(115508)) AndAlso Not (ConditionDictionaryDatabaseLayout.ReduceProject(length) <= minLength) Then
-                    If (If(maxExtensions = SolutionSite.ReduceProject(115516), 1, 0) = SolutionSite.ReduceProject(115520)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115524)) Then Exit For
+                    If (If(maxExtensions = SolutionSite.ReduceProject(115516), 1, 0) = SolutionSite.ReduceProject(115520)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115524)) Then ViewService.ReduceProject(result, created) : Exit For
                     ViewService.ReduceProject(created, ReduceProject(workPoints, minLength, extendAngle, SolutionSite.ReduceProject(115528) <> 0, extendMode, extended, maxExtensions))
                     If ConnectionEditor.ReduceProject(created) <> SolutionSite.ReduceProject(115532) Then
                         If Not (extendMode = SolutionSite.ReduceProject(115536) And ConditionDictionaryDatabaseLayout.ReduceProject(length) < minLength * SolutionSite.aaa(115540)) AndAlso Not (EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(workPoints)) <= minLength) Then
-                            If (If(maxExtensions = SolutionSite.ReduceProject(115548), 1, 0) = SolutionSite.ReduceProject(115552)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115556)) Then Exit For
+                            If (If(maxExtensions = SolutionSite.ReduceProject(115548), 1, 0) = SolutionSite.ReduceProject(115552)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115556)) Then ViewService.ReduceProject(result, created) : Exit For
                             ViewService.ReduceProject(created, OrderBookmark(workPoints, minLength, extendAngle, SolutionSite.ReduceProject(115560) <> 0, extendMode, extended, maxExtensions))
                             If ConnectionEditor.ReduceProject(created) <> SolutionSite.ReduceProject(115564) Then
                                 If Not (extendMode = SolutionSite.ReduceProject(115568) And ConditionDictionaryDatabaseLayout.ReduceProject(length) < minLength * SolutionSite.aaa(115572)) AndAlso Not (EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(workPoints)) <= minLength) Then
-                                    If (If(maxExtensions = SolutionSite.ReduceProject(115580), 1, 0) = SolutionSite.ReduceProject(115584)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115588)) Then Exit For
+                                    If (If(maxExtensions = SolutionSite.ReduceProject(115580), 1, 0) = SolutionSite.ReduceProject(115584)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115588)) Then ViewService.ReduceProject(result, created) : Exit For
                                     ViewService.ReduceProject(created, OrderBookmark(workPoints, minLength, extendAngle, SolutionSite.ReduceProject(115592) <> 0, extendMode, extended, maxExtensions))
-                                    If (If(maxExtensions = SolutionSite.ReduceProject(115596), 1, 0) = SolutionSite.ReduceProject(115600)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115604)) Then Exit For
+                                    If (If(maxExtensions = SolutionSite.ReduceProject(115596), 1, 0) = SolutionSite.ReduceProject(115600)) And (If(extended < maxExtensions, 1, 0) = SolutionSite.ReduceProject(115604)) Then ViewService.ReduceProject(result, created) : Exit For
                                 End If
                             End If
                         End If
