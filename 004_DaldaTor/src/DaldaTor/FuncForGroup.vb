@@ -120,7 +120,7 @@ Public Module FuncForGroup
                 group = CType(trans.GetObject(dentry.Value, OpenMode.ForWrite), Group)
                 If group.IsAnonymous Then
                     For Each objectid As ObjectId In objectIds
-                        ent = CType(trans.GetObject(objectid, OpenMode.ForWrite), Entity)
+                        ent = CType(trans.GetObject(objectid, OpenMode.ForWrite, True), Entity)
                         ' Ids that are not members of this group, or that are already erased, are
                         ' left alone.
                         If group.Has(ent) And Not ent.IsErased Then
@@ -310,6 +310,7 @@ L0:
                 If groupDict.Contains(bgroupName) Then
                     Dim group As Group = trans.GetObject(CType(groupDict(bgroupName), ObjectId), OpenMode.ForWrite)
                     For Each e In ents
+                        If Not e.IsValid OrElse e.IsErased Then Continue For
                         Dim ent As Entity = trans.GetObject(e, OpenMode.ForWrite)
                         ' Ids already in the group are skipped, so repeated calls do not duplicate
                         ' members.
