@@ -133,7 +133,7 @@ Public Module ImageAttribute
                 If group.IsAnonymous Then
                     For Each id As ObjectId In ids
 
-                        Dim ent As Entity = CType(trAction.GetObject(id, OpenMode.ForRead), Entity)
+                        Dim ent As Entity = CType(trAction.GetObject(id, OpenMode.ForRead, True), Entity)
 
                         ' Only entities that are in this group and not erased are removed.
                         If group.Has(ent) And ent.IsErased = False Then
@@ -293,6 +293,7 @@ Public Module ImageAttribute
                     Dim group As Group = CType(trAction.GetObject(CType(groupdict(o), ObjectId), OpenMode.ForWrite), Group)
 
                     For Each id As ObjectId In ids
+                        If Not id.IsValid OrElse id.IsErased Then Continue For
                         Dim ent As Entity = CType(trAction.GetObject(id, OpenMode.ForRead), Entity)
 
                         ' Ids already in the group are skipped, so calling this again with the
