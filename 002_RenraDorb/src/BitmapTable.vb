@@ -183,7 +183,7 @@ Public Module BitmapTable
 
                     For Each i As ObjectId In lines
 
-                        ent = CType(tr1.GetObject(i, OpenMode.ForRead), Entity)
+                        ent = CType(tr1.GetObject(i, OpenMode.ForRead, True), Entity)
 
                         'проверка на принадлежность элемента в группу 
                         If gs.Has(ent) And ent.IsErased = False Then
@@ -405,6 +405,7 @@ Public Module BitmapTable
 
                     For Each i As ObjectId In lines
 
+                        If Not i.IsValid OrElse i.IsErased Then Continue For
                         ent = CType(tr1.GetObject(i, OpenMode.ForRead), Entity)
 
                         ' Objects already in the group are skipped, so repeated calls do not
