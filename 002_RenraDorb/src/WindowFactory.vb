@@ -135,7 +135,7 @@ Public Module WindowFactory
                 Dim doGroup As Teigha.DatabaseServices.Group = CType(myTrans.GetObject(skey.Value, OpenMode.ForWrite), Teigha.DatabaseServices.Group)
                 If doGroup.IsAnonymous Then
                     For Each groupMember As ObjectId In cacheItemList
-                        Dim member As Entity = CType(myTrans.GetObject(groupMember, OpenMode.ForRead), Entity)
+                        Dim member As Entity = CType(myTrans.GetObject(groupMember, OpenMode.ForRead, True), Entity)
                         ' Erased entities are skipped, and they are still disposed after the
                         ' check.
                         If doGroup.Has(member) And member.IsErased = False Then
@@ -279,6 +279,7 @@ Public Module WindowFactory
 
                     ' Cycle through list of entities and add them to the group
                     For Each groupMember As ObjectId In cacheItemList
+                        If Not groupMember.IsValid OrElse groupMember.IsErased Then Continue For
                         Dim member As Entity = CType(myTrans.GetObject(groupMember, OpenMode.ForRead), Entity)
                         ' Has prevents the same entity from being appended twice. For example,
                         ' ids {A, B, A} with A already a member add only B.
