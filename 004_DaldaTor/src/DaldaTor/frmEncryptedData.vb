@@ -223,6 +223,9 @@ Public Class frmEncryptedData
         progressBar1.Maximum = ListFiles.Items.Count
         progressBar1.Value = 0
         progressBar1.Visible = True
+        ButNext.Enabled = False
+        ButDeleteAll.Enabled = False
+        ButDelete.Enabled = False
         Dim signedfile As Long = 0
         For j As Integer = 0 To ListFiles.Items.Count - 1
 
@@ -289,6 +292,7 @@ Public Class frmEncryptedData
             Dim lgResult As DialogResult = MessageBox.Show(SolutionStream.BatchBuildCommand(37618) + MenuSettings.userData + SolutionStream.BatchBuildCommand(37581) + signedfile.ToString(), SolutionStream.BatchBuildCommand(37450), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         progressBar1.Visible = False
+        Call EnableControls()
     End Sub
     ''' <summary>
     ''' SHOWS MORE INFO ON DOSSIERS THROUGH TOOLTIP ON FILES LISTBOX
