@@ -206,7 +206,7 @@ Partial Public Class frmSaveXml
                                                                    symbolColl.Item(ind), Nothing, Nothing)
 
                 xdataIDs = CyroLia.c.DirectoryList.userData.GetXData(symbolColl.Item(ind))
-                If Ids.Count >= 2 Then
+                If Ids.Count >= 8 Then
                     Dim pravoStr As String = CStr(Ids(7)) ' Номер КДЦ
                     ' InStr is 1-based and returns 0 when not found, so only numbers containing
                     ' the prefix are taken here. GetForeignSymbols takes the non-empty numbers
@@ -350,7 +350,7 @@ Partial Public Class frmSaveXml
                 Ids = CyroLia.c.StreamSet.BatchBuildCommand(CyroLia.c.SolutionStream.BatchBuildCommand(5611),
                                                                    symbolColl(ind), Nothing, Nothing)
                 xdataIDs = CyroLia.c.DirectoryList.userData.GetXData(symbolColl(ind))
-                If Ids.Count >= 2 Then
+                If Ids.Count >= 8 Then
                     Dim pravoStr As String = CStr(Ids(7)) ' Номер КДЦ
                     If pravoStr <> "" Then
                         If InStr(pravoStr, prefix) <= 0 Then
@@ -740,7 +740,7 @@ Partial Public Class frmSaveXml
             End If
 
 
-        Catch ex As Teigha.Runtime.Exception
+        Catch ex As System.Exception
             MessageBox.Show(ex.Message)
         Finally
             Me.lblProgress.Text = ""
