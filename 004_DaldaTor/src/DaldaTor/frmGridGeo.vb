@@ -56,8 +56,9 @@ Public Class frmGridGeo
             TempText = ""
         End If
         Exit Sub
-' A parse failure ends here silently and leaves the typed text as it is.
+' A parse failure ends here and restores the last accepted value.
 met01:
+        txtGridZone42.Text = TempText
     End Sub
 
     Private Sub BtnGridClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnGridClose.Click
