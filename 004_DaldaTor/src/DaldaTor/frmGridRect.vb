@@ -45,7 +45,7 @@ Public Class frmGridRect
     ''' <summary>
     ''' Keeps the cell size a whole number in 1..1000000. Writing Text here re-enters this handler;
     ''' the second pass sees an integer and accepts it. Math.Round rounds halves to even, so 2.5
-    ''' becomes 2. Any runtime error jumps to label 1 and leaves the text as typed.
+    ''' becomes 2. Any runtime error jumps to label 1, warns and restores the last accepted text.
     ''' </summary>
     Private Sub txtGridCell_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGridCell.TextChanged
         On Error GoTo 1
@@ -61,7 +61,10 @@ Public Class frmGridRect
         Else
             strCMDdef = ""
         End If
+        Exit Sub
 1:
+        MessageBox.Show(LanguageSet.c_error, LanguageSet.c_warning, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Me.txtGridCell.Text = strCMDdef
     End Sub
 
     ''' <summary>
