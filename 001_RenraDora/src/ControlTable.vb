@@ -148,6 +148,9 @@ Partial Public Class ControlTable
         progressBar1.Maximum = ListFiles.Items.Count
         progressBar1.Value = 0
         progressBar1.Visible = True
+        ButNext.Enabled = False
+        ButDeleteAll.Enabled = False
+        ButDelete.Enabled = False
         Dim signedCount As Long = 0
 
         Dim certsFound As X509Certificate2Collection
@@ -191,6 +194,7 @@ Partial Public Class ControlTable
             Dim partResult As DialogResult = MessageBox.Show("部分文件签名失败 " & TemplateScope.lockInitialized & " 已签名文件数：" & signedCount.ToString, "QuaberiaCAD", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         progressBar1.Visible = False
+        UpdateButtons()
     End Sub
 
     Private Sub ListFiles_MouseDown(sender As Object, e As MouseEventArgs) Handles ListFiles.MouseUp
