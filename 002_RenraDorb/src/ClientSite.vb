@@ -138,6 +138,9 @@ Public Class ClientSite
         Me.progressBar1.Maximum = Me.ListFiles.Items.Count
         Me.progressBar1.Value = 0
         Me.progressBar1.Visible = True
+        Me.ButNext.Enabled = False
+        Me.ButDeleteAll.Enabled = False
+        Me.ButDelete.Enabled = False
         Dim signedCount As Long = 0
         For index As Integer = 0 To Me.ListFiles.Items.Count - 1
             Try
@@ -186,6 +189,7 @@ Public Class ClientSite
             MessageBox.Show("Подписаны не все файлы" & DatabaseStack.pathPosition & "Подписано файлов: " & signedCount.ToString, "4 - Ошибка шифропровайдера", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         Me.progressBar1.Visible = False
+        Me.CheckButtons()
     End Sub
 
     Private Sub ListFiles_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ListFiles.MouseMove
