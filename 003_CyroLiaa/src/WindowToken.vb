@@ -165,6 +165,9 @@ Partial Public Class WindowToken
         progressBar1.Maximum = ListFiles.Items.Count
         progressBar1.Value = 0
         progressBar1.Visible = True
+        ButNext.Enabled = False
+        ButDeleteAll.Enabled = False
+        ButDelete.Enabled = False
         Dim signedCount As Long = 0
 
         For i As Integer = 0 To ListFiles.Items.Count - 1
@@ -222,6 +225,7 @@ Partial Public Class WindowToken
             Dim DialogResult2 As DialogResult = MessageBox.Show("Подписаны не все файлы. Подписант: " & SharedState.UserName & ". Количество файлов: " & signedCount.ToString(), MESSAGE_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         progressBar1.Visible = False
+        UpdateButtons()
     End Sub
 
     Private Sub ListFiles_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ListFiles.MouseMove
