@@ -615,7 +615,7 @@ Partial Public Class ToolbarStream
                     Dim res As DialogResult = PaneInvoker.NavigateReference(DeviceSite.NavigateReference(58149))
                 End If
 
-            Catch ex As Teigha.Runtime.Exception
+            Catch ex As System.Exception
                 Dim res As DialogResult = PaneInvoker.NavigateReference(FunctionEventArgs.NavigateReference(ex))
             End Try
         Finally
