@@ -573,7 +573,7 @@ Partial Public Class BitmapAttribute
                 Dim result As DialogResult = MessageBox.Show(EditorSerializer.GetString(58149))
             End If
             Return
-        Catch ex As Teigha.Runtime.Exception
+        Catch ex As System.Exception
             Dim varResult As DialogResult = MessageBox.Show(ex.Message)
             Return
         Finally
