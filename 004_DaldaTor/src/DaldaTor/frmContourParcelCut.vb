@@ -115,7 +115,7 @@ Partial Public Class frmContourParcelCut
 
             Dim codeseg As List(Of Object) = StreamSet.BatchBuildCommand("ActiveForm_acitivityname", ZZZZ2.Item(0), Nothing, Nothing)
 
-            If codeseg.Count > 19 Then
+            If codeseg.Count > 20 Then
                 txtCurArea1.Text = codeseg.Item(20).ToString
             Else
                 ' "0.00" here makes the check below choose the closed area.
@@ -733,12 +733,12 @@ Partial Public Class frmContourParcelCut
             If totalArea > 0 Then
                 If sender Is txtXmlArea Then
                     If ViewStack.BatchBuildCommand(txtXmlArea.Text) = True Then
-                        ' The operator \ first converts both operands to Long, rounding them. A
-                        ' total of 1000.4 and a part of 250 give 1000 \ 250 = 4. A part below 0.5
-                        ' rounds to 0 and leaves the count as it is.
-                        Dim partArea As Long = CLng(NetworkToken.ExitDialog(txtXmlArea.Text))
+                        ' The count is the number of whole parts that fit, taken on the values as
+                        ' typed: a total of 1000 and a part of 250.4 give 3. A part of 0 leaves
+                        ' the count as it is.
+                        Dim partArea As Double = NetworkToken.ExitDialog(txtXmlArea.Text)
                         If partArea <> 0 Then
-                            Dim BU As Integer = (totalArea \ partArea)
+                            Dim BU As Long = Math.Floor(totalArea / partArea)
                             TextBox1.Text = BU.ToString
                         End If
                     End If
@@ -756,14 +756,14 @@ Partial Public Class frmContourParcelCut
     End Sub
 
     ''' <summary>
-    ''' Divides whichever area box changed, whatever radio button is checked. Updating stops the
+    ''' Divides whichever area box changed, only while CheckBox1 is unchecked. Updating stops the
     ''' write to txtXmlArea from recalculating the count.
     ''' </summary>
     Private Sub CurArea_TextChanged(sender As Object, e As EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
 
         Dim GG As TextBox = sender
 
-        If ViewStack.BatchBuildCommand(GG.Text) = True Then
+        If CheckBox1.Checked = False AndAlso ViewStack.BatchBuildCommand(GG.Text) = True Then
             If ViewStack.BatchBuildCommand(TextBox1.Text) = True Then
                 Updating = True
                 Dim BU As Double = NetworkToken.ExitDialog(GG.Text) / NetworkToken.ExitDialog(TextBox1.Text)
