@@ -99,7 +99,7 @@ Public Class frmContourParcelUpdate
             Next
 
             Dim info As List(Of Object) = c.StreamSet.BatchBuildCommand(c.SolutionStream.BatchBuildCommand(5611), parcels_Ids.Item(0), Nothing, Nothing)
-            If info.Count > 19 Then
+            If info.Count > 20 Then
                 Me.txtCurArea1.Text = info.Item(20).ToString
             Else
                 ' The same text is tested below to decide that no stored area exists, which
@@ -700,12 +700,12 @@ some_time:
         If partition_Area > 0 Then
             If sender Is Me.txtXmlArea Then
                 If c.ViewStack.BatchBuildCommand(Me.txtXmlArea.Text) Then
-                    ' Integer division drops the remainder. Example: an area of 1000 and a part
-                    ' area of 300 give 3 parts. A part area that rounds to 0 leaves the count as
-                    ' it is.
-                    Dim partArea As Long = CLng(c.NetworkToken.ExitDialog(Me.txtXmlArea.Text))
+                    ' The remainder is dropped, on the values as typed. Example: an area of 1000
+                    ' and a part area of 300 give 3 parts, and 250.4 gives 3. A part area of 0
+                    ' leaves the count as it is.
+                    Dim partArea As Double = c.NetworkToken.ExitDialog(Me.txtXmlArea.Text)
                     If partArea <> 0 Then
-                        Dim parcelPartion As Integer = partition_Area \ partArea
+                        Dim parcelPartion As Long = Math.Floor(partition_Area / partArea)
                         Me.TextBox1.Text = parcelPartion.ToString
                     End If
                 End If
@@ -726,7 +726,8 @@ some_time:
 
     Private Sub CurAreaText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
         Dim tmp_textBox As TextBox = DirectCast(sender, TextBox)
-        If c.ViewStack.BatchBuildCommand(tmp_textBox.Text) Then
+        ' While CheckBox1 is checked the part area is left as it is, as in PartitionText_TextChanged.
+        If Not Me.CheckBox1.Checked AndAlso c.ViewStack.BatchBuildCommand(tmp_textBox.Text) Then
             If c.ViewStack.BatchBuildCommand(Me.TextBox1.Text) Then
                 ' The guard is set so that writing txtXmlArea here does not recompute the part
                 ' count.
