@@ -105,14 +105,14 @@ Public Class frmSelectContourAreaUpdate
             ' Each vertex is flattened to Z = 0 with no parent before the lookups. A point already
             ' in currentFilter is skipped, which drops repeated vertices. A match in ReturnValue
             ' puts that stored point in place of the new one. Otherwise the new point is kept and
-            ' its source index i is recorded.
+            ' its position in currentFilter is recorded.
             For i = 0 To RealArea.Count - 1
                 Dim point = New MyPoint3d With {.X = RealArea(i).X, .Y = RealArea(i).Y, .ParentObject = ObjectId.Null, .Z = 0}
                 Dim intValue As Integer = NetworkToken.cf.IndexPointWithParent(currentFilter, point)
                 If intValue = -1 Then
                     intValue = NetworkToken.cf.IndexPointWithParent(ReturnValue, point)
                     If intValue = -1 Then
-                        selectedIndices.Add(i)
+                        selectedIndices.Add(currentFilter.Count)
                         currentFilter.Add(point)
                     Else
                         currentFilter.Add(ReturnValue(intValue))
@@ -137,7 +137,7 @@ Public Class frmSelectContourAreaUpdate
             Dim dataCodes As List(Of Integer) = Nothing
             Dim dataItems As List(Of Object) = Nothing
             Dim dataValues As List(Of Object) = StreamSet.BatchBuildCommand(dataKey, parItems(0), dataCodes, dataItems)
-            If dataValues.Count > 19 Then
+            If dataValues.Count > 20 Then
                 txtCurArea1.Text = dataValues(20).ToString
                 txtSearchedArea.Text = dataValues(20).ToString
             Else
@@ -643,7 +643,7 @@ PuntoValido:
             End If
             Dim dll = Convert.ToDouble(NetworkToken.ChangeMethod(txtInput.Text))
             If txtInput.Text.Contains(SolutionStream.BatchBuildCommand(8275)) Then Throw lErrorExeption
-        Catch ex As Teigha.Runtime.Exception
+        Catch ex As System.Exception When TypeOf ex Is Teigha.Runtime.Exception OrElse TypeOf ex Is System.FormatException
             Try
                 ' The character just left of the caret is removed and the caret is put back. A
                 ' caret at 4 removes index 3 and leaves the caret at 3.
