@@ -115,6 +115,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
                                 ' This return also skips Commit, so nothing is written. The input
                                 ' is checked only once a matching block is found; with no match,
                                 ' any text passes and the count reported is zero.
+                                DiskFactory.NavigateReference()
                                 Return
                             End If
                             inputText = txtZone42.Text
@@ -148,6 +149,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
                                 ' Returning here leaves the Using block without reaching Commit,
                                 ' so the transaction is disposed and every attribute already
                                 ' changed in this run is rolled back.
+                                DiskFactory.NavigateReference()
                                 Return
                             End If
                         End If
