@@ -16,8 +16,8 @@ L0:
 
     ''' <summary>
     ''' Keeps the zone a whole number in 1..32: a valid entry is written back as the number and
-    ''' remembered in textValue, an invalid one is reported and replaced by textValue; a parse
-    ''' error leaves the text as typed.
+    ''' remembered in textValue, an invalid one is reported and replaced by textValue, as is one
+    ''' that fails to parse.
     ''' </summary>
     Private Sub ResolveDirectory(ByVal sender As Object, ByVal e As EventArgs)
         On Error GoTo L0
@@ -33,6 +33,8 @@ L0:
         Else
             textValue = ""
         End If
+        Exit Sub
 L0:
+        txtZone42.Text = textValue
     End Sub
 End Class
