@@ -559,8 +559,8 @@ Partial Public Class FormInvoker
     End Sub
 
     ''' <summary>
-    ''' Links the area, TextBox1 and txtXmlArea. Editing txtXmlArea sets TextBox1 = area \
-    ''' txtXmlArea. Editing TextBox1 sets txtXmlArea = area / TextBox1, unless CheckBox1 is checked.
+    ''' Links the area, TextBox1 and txtXmlArea. Editing txtXmlArea sets TextBox1 to the whole
+    ''' parts of area / txtXmlArea. Editing TextBox1 sets txtXmlArea = area / TextBox1, unless CheckBox1 is checked.
     ''' </summary>
     Private Sub RecalculateSlope(ByVal sender As Object, ByVal e As EventArgs) Handles txtXmlArea.TextChanged, TextBox1.TextChanged
 
@@ -580,12 +580,11 @@ Partial Public Class FormInvoker
             If ao > 0.003 Then
                 If sender Is txtXmlArea Then
                     If IsNumeric(txtXmlArea.Text) Then
-                        ' CLng rounds the area to a whole number and \ is integer division, so the
-                        ' result is whole. An area of 125.6 rounds to 126, and a divisor of 5
-                        ' gives 25.
-                        Dim dv As Long = CLng(AddinManager.EnableControl(txtXmlArea.Text))
+                        ' The count is the number of whole parts that fit, on the values as typed:
+                        ' an area of 125.6 and a part of 5 give 25, and a part of 25.2 gives 4.
+                        Dim dv As Double = CDbl(AddinManager.EnableControl(txtXmlArea.Text))
                         If dv <> 0 Then
-                            Dim an As Integer = CInt(CLng(ao) \ dv)
+                            Dim an As Long = CLng(Math.Floor(ao / dv))
                             TextBox1.Text = CStr(an)
                         End If
                     End If
@@ -607,10 +606,11 @@ Partial Public Class FormInvoker
         Dim ab As TextBox
         ab = CType(sender, TextBox)
 
-        If IsNumeric(ab.Text) Then
+        If Not CheckBox1.Checked AndAlso IsNumeric(ab.Text) Then
             If IsNumeric(TextBox1.Text) Then
                 ' me_change stops RecalculateSlope, raised by the txtXmlArea write, from rewriting
-                ' TextBox1. This path divides the box that changed, whichever radio button is set.
+                ' TextBox1. This path divides the box that changed, whichever radio button is set,
+                ' and only while CheckBox1 is unchecked, as in RecalculateSlope.
                 me_change = True
                 Dim am As Double = CDbl(AddinManager.EnableControl(ab.Text)) / CDbl(AddinManager.EnableControl(TextBox1.Text))
                 txtXmlArea.Text = CStr(am)
