@@ -509,9 +509,9 @@ Public Class AssistantManager
             If area > 0 Then
                 If sender Is txtXmlArea Then
                     If IsNumeric(txtXmlArea.Text) Then
-                        Dim divisor As Long = CLng(NumberValue(txtXmlArea.Text))
+                        Dim divisor As Double = CDbl(NumberValue(txtXmlArea.Text))
                         If divisor <> 0 Then
-                            Dim count As Integer = CInt(CLng(area) \ divisor)
+                            Dim count As Long = CLng(Math.Floor(area / divisor))
                             TextBox1.Text = count.ToString()
                         End If
                     End If
@@ -528,7 +528,7 @@ Public Class AssistantManager
 
     Private Sub txtCurArea_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
         Dim box As TextBox = CType(sender, TextBox)
-        If IsNumeric(box.Text) Then
+        If Not CheckBox1.Checked AndAlso IsNumeric(box.Text) Then
             If IsNumeric(TextBox1.Text) Then
                 isUpdating = True
                 Dim ratio As Double = CDbl(NumberValue(box.Text)) / CDbl(NumberValue(TextBox1.Text))
