@@ -207,10 +207,10 @@ Partial Public Class ActivatorDictionary
             ' With no usable area (non-numeric or not above zero), neither field is updated.
             If total > 0 Then
                 If sender Is txtXmlArea Then
-                    If IsNumeric(txtXmlArea.Text) AndAlso CLng(ContextDictionary.ConnectAssembly(txtXmlArea.Text)) <> 0 Then
-                        ' An edited spacing gives the count by integer division after both values
-                        ' become Long. An area of 1000 with spacing 300 gives 3.
-                        Dim count As Integer = CInt(CLng(total) \ CLng(ContextDictionary.ConnectAssembly(txtXmlArea.Text)))
+                    If IsNumeric(txtXmlArea.Text) AndAlso CDbl(ContextDictionary.ConnectAssembly(txtXmlArea.Text)) <> 0 Then
+                        ' An edited spacing gives the number of whole spacings that fit, on the
+                        ' values as typed. An area of 1000 with spacing 300 gives 3.
+                        Dim count As Long = CLng(Math.Floor(total / CDbl(ContextDictionary.ConnectAssembly(txtXmlArea.Text))))
                         TextBox1.Text = count.ToString()
                     End If
                 ElseIf Not CheckBox1.Checked Then
@@ -226,9 +226,10 @@ Partial Public Class ActivatorDictionary
 
     Private Sub AreaTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
         Dim box As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
-        ' This uses the area box that changed, whichever radio button is selected. Setting
-        ' isUpdating keeps the spacing written here from recalculating the count.
-        If IsNumeric(box.Text) Then
+        ' This uses the area box that changed, whichever radio button is selected, and only while
+        ' CheckBox1 is unchecked. Setting isUpdating keeps the spacing written here from
+        ' recalculating the count.
+        If Not CheckBox1.Checked AndAlso IsNumeric(box.Text) Then
             If IsNumeric(TextBox1.Text) Then
                 isUpdating = True
                 Dim spacing As Double = CDbl(ContextDictionary.ConnectAssembly(box.Text)) / CDbl(ContextDictionary.ConnectAssembly(TextBox1.Text))
