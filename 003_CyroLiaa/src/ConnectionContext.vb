@@ -573,11 +573,10 @@ Public Class ConnectionContext
             End If
             If distanceVertex > 0.0 Then
                 If sender Is txtXmlArea Then
-                    If IsNumeric(txtXmlArea.Text) = True AndAlso CLng(Builder.DisposeAspect(txtXmlArea.Text)) <> 0 Then
-                        ' A size entry gives the part count by integer division after both values
-                        ' are rounded by CLng. For example, an area of 1000.6 and a size of 300
-                        ' give 1001 \ 300 = 3.
-                        Dim numTimes As Integer = CInt(CLng(distanceVertex) \ CLng(Builder.DisposeAspect(txtXmlArea.Text)))
+                    If IsNumeric(txtXmlArea.Text) = True AndAlso CDbl(Builder.DisposeAspect(txtXmlArea.Text)) <> 0 Then
+                        ' A size entry gives the number of whole parts that fit, on the values as
+                        ' typed. For example, an area of 1000.6 and a size of 300 give 3.
+                        Dim numTimes As Long = CLng(Math.Floor(distanceVertex / CDbl(Builder.DisposeAspect(txtXmlArea.Text))))
                         TextBox1.Text = numTimes.ToString()
                     End If
                 ElseIf CheckBox1.Checked = False Then
@@ -595,11 +594,12 @@ Public Class ConnectionContext
 
     ''' <summary>
     ''' Recomputes the part size from the area box that changed, whether or not its radio button is
-    ''' checked. trigger is set so the size write does not recompute the count.
+    ''' checked, while CheckBox1 is unchecked. trigger is set so the size write does not recompute
+    ''' the count.
     ''' </summary>
     Private Sub CheckSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
         Dim getCurText As TextBox = CType(sender, TextBox)
-        If IsNumeric(getCurText.Text) = True Then
+        If CheckBox1.Checked = False AndAlso IsNumeric(getCurText.Text) = True Then
             If IsNumeric(TextBox1.Text) = True Then
                 trigger = True
                 Dim distMult As Double = CDbl(Builder.DisposeAspect(getCurText.Text)) / CDbl(Builder.DisposeAspect(TextBox1.Text))
