@@ -590,11 +590,11 @@ Public Class EmulatorSettings
             If area > 0 Then
                 If sender Is txtXmlArea Then
                     If IsNumeric(txtXmlArea.Text) Then
-                        ' The area is rounded to Long before integer division. For example, area
-                        ' 1050.7 and spacing 100 give 1051 \ 100 = 10 parts.
-                        Dim divisor As Long = CLng(Builder.DisposeAspect(txtXmlArea.Text))
+                        ' The count is the number of whole spacings that fit, on the values as
+                        ' typed. For example, area 1050.7 and spacing 100 give 10 parts.
+                        Dim divisor As Double = CDbl(Builder.DisposeAspect(txtXmlArea.Text))
                         If divisor <> 0 Then
-                            Dim count As Integer = CInt(CLng(area) \ divisor)
+                            Dim count As Long = CLng(Math.Floor(area / divisor))
                             TextBox1.Text = count.ToString()
                         End If
                     End If
@@ -611,9 +611,9 @@ Public Class EmulatorSettings
     End Sub
 
     Private Sub AreaText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
-        ' Uses the area box that changed, whichever radio button is checked.
+        ' Uses the area box that changed when its radio button is checked and CheckBox1 is not.
         Dim box As TextBox = CType(sender, TextBox)
-        If IsNumeric(box.Text) Then
+        If (box Is txtCurArea1) = rbtCurArea1.Checked AndAlso Not CheckBox1.Checked AndAlso IsNumeric(box.Text) Then
             If IsNumeric(TextBox1.Text) Then
                 ' Set so writing txtXmlArea does not recompute the count.
                 updating = True
