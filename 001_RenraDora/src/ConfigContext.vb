@@ -599,11 +599,10 @@ Partial Public Class ConfigContext
                 ' any other sender recomputes txtXmlArea. CommandButton2_Click passes TextBox1
                 ' on purpose, so it takes the second path.
                 If sender Is txtXmlArea Then
-                    If FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)) AndAlso TemplateSerializer.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(txtXmlArea))) <> 0 Then
-                        ' The \ operator is integer division. Both operands are made whole
-                        ' first and the remainder is dropped, so 1000 \ 12 gives 83. A divisor
-                        ' that becomes zero writes nothing.
-                        Dim count As Integer = CInt(CLng(StubOptions.ReduceProject(length)) \ TemplateSerializer.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(txtXmlArea))))
+                    If FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(txtXmlArea)) AndAlso NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(txtXmlArea))) <> 0 Then
+                        ' The count is the number of whole parts that fit, on the values as
+                        ' typed, so 1000 and 12 give 83. A divisor of zero writes nothing.
+                        Dim count As Long = CLng(Math.Floor(length / NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(txtXmlArea)))))
                         ActionQueue.ReduceProject(TextBox1, PluginSerializer.ReduceProject(count))
                     End If
                 ElseIf Not RegistryDictionary.ReduceProject(CheckBox1) Then
@@ -622,13 +621,13 @@ Partial Public Class ConfigContext
 
     Private Sub LengthBox_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtCurArea2.TextChanged, txtCurArea1.TextChanged
         Dim box As TextBox = DirectCast(sender, TextBox)
-        If FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(box)) Then
+        If Not RegistryDictionary.ReduceProject(CheckBox1) AndAlso FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(box)) Then
             If FormInvoker.ReduceProject(ReferenceHelper.ReduceProject(TextBox1)) Then
                 ' The flag is set around the write to txtXmlArea so that
                 ' ScaleInput_TextChanged, raised by that write, can tell it apart from typing.
                 updating = DriveQueue.ReduceProject(107188) <> 0
                 ' Unlike ScaleInput_TextChanged, this divides by the text of the box that
-                ' changed, whichever radio button is checked, and CheckBox1 is not consulted.
+                ' changed, whichever radio button is checked.
                 Dim scale As Double = NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(box))) / NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(TextBox1)))
                 ActionQueue.ReduceProject(txtXmlArea, BitmapProvider.ReduceProject(scale))
                 updating = DriveQueue.ReduceProject(107192) <> 0
