@@ -33,7 +33,7 @@ Partial Module RegistryContext
         Dim numbers As New List(Of Object)
         For i As Integer = 0 To ids.Count - 1
             Dim fields As List(Of Object) = ParcelFields(ids(i))
-            If fields.Count >= 2 Then
+            If fields.Count >= 8 Then
                 Dim text As String = CStr(fields(7))
                 If InStr(text, layerName) > 0 Then
                     Dim number As Long = TableNumber(text, layerName)
@@ -61,7 +61,7 @@ Partial Module RegistryContext
         Dim names As New List(Of Object)
         For i As Integer = 0 To ids.Count - 1
             Dim fields As List(Of Object) = ParcelFields(ids(i))
-            If fields.Count >= 2 Then
+            If fields.Count >= 8 Then
                 If Not flag AndAlso fields(17) = 1 Then Continue For
                 Dim text As String = CStr(fields(7))
                 If text <> "" AndAlso InStr(text, layerName) <= 0 Then
@@ -89,7 +89,7 @@ Partial Module RegistryContext
         Dim found As New List(Of ObjectId)
         For i As Integer = 0 To ids.Count - 1
             Dim fields As List(Of Object) = ParcelFields(ids(i))
-            If fields.Count >= 2 Then
+            If fields.Count >= 8 Then
                 Dim text As String = CStr(fields(7))
                 If InStr(text, blockName) > 0 Then
                     If tableNo = -1 OrElse tableNo = TableNumber(text, blockName) Then found.Add(ids(i))
@@ -112,7 +112,7 @@ Partial Module RegistryContext
         Dim found As New List(Of ObjectId)
         For i As Integer = ids.Count - 1 To 0 Step -1
             Dim fields As List(Of Object) = ParcelFields(ids(i))
-            If fields.Count >= 2 Then
+            If fields.Count >= 8 Then
                 If Not flag AndAlso fields(17) = 1 Then Continue For
                 Dim text As String = CStr(fields(7))
                 If text <> "" AndAlso InStr(text, blockName) <= 0 Then
