@@ -456,12 +456,11 @@ Partial Module RegistryFactory
                     ' the combined entries rather than the originals.
                     inforTable = ContextDictionary.fe.ReduceProject(inforTable, DriveQueue.ReduceProject(123344))
                     PageInvoker.ReduceProject(rooms, inforTable)
-                    ' useRange is decided by the count of the combined list here but by the
-                    ' count of all rooms in the other branch. The two calls are not
-                    ' interchangeable.
+                    ' useRange is decided by the count of the combined list here, and by the
+                    ' count of the group's own list in the other branch.
                     ReduceProject(inforTable, DriveQueue.ReduceProject(123348), (If(AssemblyCollection.ReduceProject(inforTable) = DriveQueue.ReduceProject(123352), 1, 0)) = DriveQueue.ReduceProject(123356))
                 Else
-                    ReduceProject(inforTable, DriveQueue.ReduceProject(123360), (If(AssemblyCollection.ReduceProject(rooms) = DriveQueue.ReduceProject(123364), 1, 0)) = DriveQueue.ReduceProject(123368))
+                    ReduceProject(inforTable, DriveQueue.ReduceProject(123360), (If(AssemblyCollection.ReduceProject(inforTable) = DriveQueue.ReduceProject(123364), 1, 0)) = DriveQueue.ReduceProject(123368))
                 End If
             End If
         Next
