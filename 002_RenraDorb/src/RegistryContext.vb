@@ -404,7 +404,7 @@ Partial Module RegistryContext
                     ' argument is true or false depending on the group's count.
                     Call NavigateReference(snap_objects, DirectorySet.NavigateReference(123368), If(ActivityQueue.NavigateReference(snap_objects) = DirectorySet.NavigateReference(123372), 1, 0) = DirectorySet.NavigateReference(123376))
                 Else
-                    Call NavigateReference(snap_objects, DirectorySet.NavigateReference(123380), If(ActivityQueue.NavigateReference(snap_objects_coll) = DirectorySet.NavigateReference(123384), 1, 0) = DirectorySet.NavigateReference(123388))
+                    Call NavigateReference(snap_objects, DirectorySet.NavigateReference(123380), If(ActivityQueue.NavigateReference(snap_objects) = DirectorySet.NavigateReference(123384), 1, 0) = DirectorySet.NavigateReference(123388))
                 End If
             End If
         Next
