@@ -421,9 +421,7 @@ Partial Module TemplateProvider
                     EditorStack.ReduceProject(sites, found)
                     ReduceProject(found, SolutionSite.ReduceProject(123356), If(PluginInvoker.ReduceProject(found) = SolutionSite.ReduceProject(123360), 1, 0) = SolutionSite.ReduceProject(123364))
                 Else
-                    ' This branch bases the flag on the size of sites, while the branch above
-                    ' bases it on found.
-                    ReduceProject(found, SolutionSite.ReduceProject(123368), If(PluginInvoker.ReduceProject(sites) = SolutionSite.ReduceProject(123372), 1, 0) = SolutionSite.ReduceProject(123376))
+                    ReduceProject(found, SolutionSite.ReduceProject(123368), If(PluginInvoker.ReduceProject(found) = SolutionSite.ReduceProject(123372), 1, 0) = SolutionSite.ReduceProject(123376))
                 End If
             End If
         Next item
