@@ -215,12 +215,10 @@ Module OptionsResolver
                                 DomainStack.NavigateReference(objTran, textSample, DirectorySet.NavigateReference(74412) <> 0)
                                 textId = PackageProvider.NavigateReference(textSample)
                             End If
+                            ResourceEventArgs.NavigateReference(objTran)
                         Catch ex As Exception
+                            textId = ObjectId.Null
                         End Try
-                        ' This runs after the inner Catch, so the transaction is still
-                        ' completed when building this object's text threw. Whatever was
-                        ' appended before the failure is kept.
-                        ResourceEventArgs.NavigateReference(objTran)
                     Finally
                         ' Disposed on every path, including when the outer Catch handles a
                         ' Teigha error.
