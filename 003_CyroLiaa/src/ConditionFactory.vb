@@ -114,6 +114,7 @@ Public Module ConditionFactory
                 Dim grp As Group = DirectCast(trans.GetObject(entry.Value, OpenMode.ForWrite), Group)
                 If ConnectionList.ReduceProject(grp) Then
                     For Each obj_id As ObjectId In current_list
+                        If obj_id.IsErased Then Continue For
                         Dim ent As Entity = DirectCast(trans.GetObject(obj_id, OpenMode.ForRead), Entity)
                         ' And evaluates both sides, so EditorService.ReduceProject runs for every
                         ' entity, even ones not in this group.
