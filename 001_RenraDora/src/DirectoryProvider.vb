@@ -143,7 +143,6 @@ Public Class DirectoryProvider
     ''' so every setting is written back.
     ''' </summary>
     Public Sub WriteProvider()
-        Dim xBuf As ResultBuffer = LineOptions.ReduceProject(OutlineProvider.ReduceProject(14779), OutlineProvider.ReduceProject(14800))
         Dim xBuf_out As ResultBuffer = DomainInvoker.ReduceProject()
         Dim i As Integer
         Dim value As TypedValue

@@ -224,7 +224,6 @@ Public Class FormContext
     Public Sub Save()
 
         Dim buffer As ResultBuffer
-        Dim stored As ResultBuffer = XmlFileEventArgs.FreeView(NodeEventArgs.FreeView(14859), NodeEventArgs.FreeView(14880))
         buffer = SymbolList.FreeView()
 
         Dim entry As KeyValuePair(Of String, String)

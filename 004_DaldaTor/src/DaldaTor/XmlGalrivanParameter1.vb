@@ -152,7 +152,6 @@ Public Class XmlGalrivanParameter1
     ''' written back.
     ''' </summary>
     Public Sub UpdateParams() 'Обновляет дынные в рубежном слое
-        Dim ReadParamLayer As ResultBuffer = DomainLayout.BatchBuildCommand(SolutionStream.BatchBuildCommand(10167), SolutionStream.BatchBuildCommand(10188))
         Dim ParamLayer As New ResultBuffer
         For i = 0 To XmlGalrivanParameter.Count - 1
             ParamLayer.Add(New TypedValue(DxfCode.Text, XmlGalrivanParameter.Item(XmlGalrivanParameter.ElementAt(i).Key)))
