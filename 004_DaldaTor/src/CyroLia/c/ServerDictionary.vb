@@ -286,19 +286,10 @@ Module ServerDictionary
                     openLineEnds.Add(firstP)
                     openLineEnds.Add(LastP)
                 End If
-                For ops As Integer = 0 To AllInputPoint.Count - 1
-                    If x.w Then
-                    Else
-                        ' firstP and LastP hold the open line's ends from before trimming. If
-                        ' either end is a crossing node, the whole command stops with a message.
-                        If firstP = AllInputPoint(ops) Or LastP = AllInputPoint(ops) Then
-                            MessageBox.Show(SolutionStream.BatchBuildCommand(30262))
-                            Exit Function
-                        End If
-                    End If
-                Next
             End If
         Next
+        ' openLineEnds hold the open lines' ends from before trimming. If any end is a crossing
+        ' node of any line, the whole command stops with a message.
         For Each endP As MyPoint3d In openLineEnds
             For ops As Integer = 0 To AllInputPoint.Count - 1
                 If endP = AllInputPoint(ops) Then
