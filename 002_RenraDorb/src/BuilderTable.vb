@@ -181,22 +181,16 @@ Partial Public Class BuilderTable
         ' reset the labels.
         segmentIndices.Clear()
         Dim picked As Integer = PickSegment()
-        If segmentIndices.Count > 0 Then
-            If segmentIndices.Count > 1 Then
-                isSplit = True
-                Panel1.Enabled = False
-                Label2.Text = "" & segmentIndices.Count.ToString
-                CommandButton5.Enabled = True
-                segmentIndices.Sort()
-                Label5.Text = ""
-            Else
-                Label5.Text = ""
-                segmentIndices.Clear()
-                Label2.Text = "XMLID"
-                CommandButton5.Enabled = False
-            End If
+        If segmentIndices.Count > 1 Then
+            isSplit = True
+            Panel1.Enabled = False
+            Label2.Text = "" & segmentIndices.Count.ToString
+            CommandButton5.Enabled = True
+            segmentIndices.Sort()
+            Label5.Text = ""
         Else
             Label5.Text = ""
+            segmentIndices.Clear()
             Label2.Text = "XMLID"
             CommandButton5.Enabled = False
         End If

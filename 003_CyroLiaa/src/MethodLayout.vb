@@ -277,37 +277,25 @@ Public Class MethodLayout
 
         ' More than one pick always counts as broken. A single pick is treated as none, and both
         ' reset the labels.
-        If Me.LineCollection.Count > 0 Then
+        If Me.LineCollection.Count > 1 Then
 
-            If Me.LineCollection.Count > 1 Then
+            Me.isCancelWindowMoved = True
 
-                Me.isCancelWindowMoved = True
+            Me.Panel1.Enabled = False
 
-                Me.Panel1.Enabled = False
+            Me.Label2.Text = "找到同类型窗体个数：" & CStr(Me.LineCollection.Count)
 
-                Me.Label2.Text = "找到同类型窗体个数：" & CStr(Me.LineCollection.Count)
+            Me.CommandButton5.Enabled = True
 
-                Me.CommandButton5.Enabled = True
+            Me.LineCollection.Sort()
 
-                Me.LineCollection.Sort()
-
-                Me.Label5.Text = "折断线形"
-
-            Else
-
-                Me.Label5.Text = ""
-
-                Me.LineCollection.Clear()
-
-                Me.Label2.Text = "没有可点击的窗"
-
-                Me.CommandButton5.Enabled = False
-
-            End If
+            Me.Label5.Text = "折断线形"
 
         Else
 
             Me.Label5.Text = ""
+
+            Me.LineCollection.Clear()
 
             Me.Label2.Text = "没有可点击的窗"
 

@@ -235,24 +235,18 @@ Public Class frmSelectContourAreaUpdate
         selectedIndices.Clear()
         Dim counter As Integer = SelectRange()
         ' Fewer than two picked indices count as no selection, and both reset the labels.
-        If selectedIndices.Count > 0 Then
-            If selectedIndices.Count > 1 Then
-                ' The indices come from one walk along the contour, so they are treated as a valid
-                ' range.
-                ValidRange = True
-                Panel1.Enabled = False
-                Label2.Text = SolutionStream.BatchBuildCommand(28142) & selectedIndices.Count.ToString
-                CommandButton5.Enabled = True
-                selectedIndices.Sort()
-                Label5.Text = SolutionStream.BatchBuildCommand(29648)
-            Else
-                Label5.Text = ""
-                selectedIndices.Clear()
-                Label2.Text = SolutionStream.BatchBuildCommand(27545)
-                CommandButton5.Enabled = False
-            End If
+        If selectedIndices.Count > 1 Then
+            ' The indices come from one walk along the contour, so they are treated as a valid
+            ' range.
+            ValidRange = True
+            Panel1.Enabled = False
+            Label2.Text = SolutionStream.BatchBuildCommand(28142) & selectedIndices.Count.ToString
+            CommandButton5.Enabled = True
+            selectedIndices.Sort()
+            Label5.Text = SolutionStream.BatchBuildCommand(29648)
         Else
             Label5.Text = ""
+            selectedIndices.Clear()
             Label2.Text = SolutionStream.BatchBuildCommand(27545)
             CommandButton5.Enabled = False
         End If
