@@ -512,7 +512,6 @@ Module AssemblyType
 
         Dim tr As Transaction = StubContext.ReduceProject(IconManager.ReduceProject(db))
         Dim center As Point3d
-        Dim blockPosition As Point3d
         Dim coordinate As Double
         Try
             Dim blkRef As BlockReference = DirectCast(MethodHelper.ReduceProject(tr, objId, CType(SolutionSite.ReduceProject(117856), OpenMode)), BlockReference)
@@ -524,13 +523,11 @@ Module AssemblyType
                 ' Labels whose tag matches one of two fixed strings each receive one coordinate of
                 ' the block's position.
                 If DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(14119), SolutionSite.ReduceProject(117872) <> 0) = SolutionSite.ReduceProject(117876) Then
-                    blockPosition = center
-                    coordinate = ActivityTable.ReduceProject(blockPosition, SolutionSite.ReduceProject(117880))
+                    coordinate = ActivityTable.ReduceProject(center, SolutionSite.ReduceProject(117880))
                     BuilderProvider.ReduceProject(attRef, SelectionProvider.ReduceProject(coordinate))
                 End If
                 If DomainManager.ReduceProject(ToolboxQueue.ReduceProject(attRef), VectorDesigner.ReduceProject(14122), SolutionSite.ReduceProject(117884) <> 0) = SolutionSite.ReduceProject(117888) Then
-                    blockPosition = center
-                    coordinate = ActivityTable.ReduceProject(blockPosition, SolutionSite.ReduceProject(117892))
+                    coordinate = ActivityTable.ReduceProject(center, SolutionSite.ReduceProject(117892))
                     BuilderProvider.ReduceProject(attRef, SelectionProvider.ReduceProject(coordinate))
                 End If
             Next attributeId

@@ -103,9 +103,7 @@ Public Class BitmapSet
         savedState = SaveDC(hdc)
         fillBrush = CreateSolidBrush(AspectSite.ReduceProject(SolutionSite.ReduceProject(4728)))
         backBrush = CreateSolidBrush(AspectSite.ReduceProject(SolutionSite.ReduceProject(4732)))
-        _windowHandle = hwnd
         _deviceContext = hdc
-        _savedState = savedState
         _fillBrush = fillBrush
         _backBrush = backBrush
         ' The text origin is a fraction of the window size. Width is reduced by a fixed offset

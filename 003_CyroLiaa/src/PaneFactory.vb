@@ -9,7 +9,6 @@ Module PaneFactory
         Dim processedCount As Long
         Dim results As List(Of WindowSite) = DriveDictionary.ReduceProject()
         Dim firstIndex As Long = SolutionSite.ReduceProject(150044)
-        Dim emptyId As ObjectId
 
         Dim lastIndex As Long = ConnectionEditor.ReduceProject(o) - SolutionSite.ReduceProject(150048)
         Dim objectIndex As Long = firstIndex

@@ -514,7 +514,7 @@ Module PaneService
         Dim lines As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
         lines = ConditionFactory.acv(NetworkLoader.OrderBookmark(selection))
         Dim lineIndex As Long = 0
-        Dim ownerIndex As Long = 0, lastVertex As Long, vertexIndex As Long, counter As Long = 0
+        Dim lastVertex As Long, vertexIndex As Long, counter As Long = 0
         Dim records As List(Of FileProvider) = EmulatorCollection.ReduceProject()
         If SymbolTable.ReduceProject(existing) <> SolutionSite.ReduceProject(90320) Then
             records = PathStack.ReduceProject(existing)
@@ -549,8 +549,7 @@ Module PaneService
             source = SelectionToken.ReduceProject()
             Dim data As List(Of Object) = FormQueue.ReduceProject(VectorDesigner.ReduceProject(10248), XmlFile.ReduceProject(lines, CInt(lineIndex)), keys, values)
             If AspectStack.ReduceProject(values) > SolutionSite.ReduceProject(90372) Then
-                ' A line whose value passes this test adds no record at all, and ownerIndex is not
-                ' advanced for it.
+                ' A line whose value passes this test adds no record at all.
                 If AssistantAttribute.ReduceProject(NodeHelper.ReduceProject(values, SolutionSite.ReduceProject(90376)), SolutionSite.ReduceProject(90380), SolutionSite.ReduceProject(90384) <> 0) Then
                     Continue For
                 End If
@@ -562,7 +561,6 @@ Module PaneService
             Else
                 owner = LineList.ReduceProject()
             End If
-            ownerIndex = ownerIndex + SolutionSite.ReduceProject(90392)
             ' A line in skipLines still adds a record, but with no vertices and an empty labels
             ' array. Record positions therefore keep matching the selected lines.
             If Not DatabaseService.ReduceProject(skipLines, XmlFile.ReduceProject(lines, CInt(lineIndex))) Then
