@@ -421,15 +421,14 @@ Partial Public Class FormInvoker
 
             DriveLayout.NavigateReference(maxV(0) + hy, minV(0) - hy, maxV(1) + hz, minV(1) - hz)
 
-            Dim gh As New Polyline
-            gh.ColorIndex = 200
-
             Dim result As DialogResult
             result = MessageBox.Show("Pick the points of the slope in order.", "Slope", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
             If result <> System.Windows.Forms.DialogResult.OK Then
-                gh.Dispose()
                 Return nx
             End If
+
+            Dim gh As New Polyline
+            gh.ColorIndex = 200
 
             Using bb3 As Transaction = wz.TransactionManager.StartTransaction()
                 Dim qr3 As BlockTable = CType(bb3.GetObject(wz.BlockTableId, OpenMode.ForRead), BlockTable)
