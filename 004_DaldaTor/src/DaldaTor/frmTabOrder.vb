@@ -522,16 +522,13 @@ Handles PrintAspect.CheckedChanged
                         Dim valueCriteria As Entity
                         valueCriteria = obTrans.GetObject(PageId(tempXdata), OpenMode.ForRead)
                         Dim tempHandle As ObjectId = valueCriteria.ObjectId
-                        Dim textTable As String = tempHandle.ToString.Replace(c.SolutionStream.BatchBuildCommand(5897), _
-                                                                              "").Replace(c.SolutionStream.BatchBuildCommand(9256), "")
-                        Dim locationTable As Long = Convert.ToInt32(textTable)
                         If Not titleBinary.Contains(tempHandle) Then
                             If titleBinary.Length = 0 Then
                                 ReDim titleBinary(0)
                             Else
                                 ReDim Preserve titleBinary(titleBinary.Length)
                             End If
-                            titleBinary(titleBinary.Length - 1) = locationTable
+                            titleBinary(titleBinary.Length - 1) = tempHandle
                         End If
 
                     Next
