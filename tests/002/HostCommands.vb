@@ -85,18 +85,5 @@ Namespace Part002
             Assert.Equal("RenraDor.b.DirectorySet", CType(inner, TypeInitializationException).TypeName)
             Assert.Empty(Plugin.GetManifestResourceNames().Where(Function(n) Not n.EndsWith(".resources")))
         End Sub
-
-        ''' <summary>The signing form (Rumb_EncryptData) shows its file list and the buttons that fill it.</summary>
-        <Fact>
-        Public Sub TheSigningFormShowsTheFilesToSign()
-            Using form As New RenraDor.b.ClientSite()
-                Dim control = Function(name As String) CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), System.Windows.Forms.Control)
-                Dim box = control("groupBox1")
-                Assert.True(form.ClientRectangle.Contains(box.Bounds))
-                For Each name In {"ListFiles", "ButAddFiles", "ButAddDirectory", "ButDelete", "ButDeleteAll"}
-                    Assert.True(control(name).Bottom <= box.ClientSize.Height, name)
-                Next
-            End Using
-        End Sub
     End Class
 End Namespace

@@ -53,6 +53,35 @@ Namespace Part002
             Assert.Equal(3.0, v.pathPosition)
             Assert.Equal(-4.0, v.uriCache)
         End Sub
+
+        <Fact>
+        Public Sub ALayoutWithABlankValueIsReadWithIndexZero()
+            Dim file = IO.Path.Combine(AppContext.BaseDirectory, "layout002.txt")
+            IO.File.WriteAllText(file, "LINE 0,0 10,0" & vbLf)
+            Dim db = HostMgd.ApplicationServices.Application.DocumentManager.Open(file).Database
+            Dim id As Teigha.DatabaseServices.ObjectId
+            Using tr = db.TransactionManager.StartTransaction()
+                Dim apps = CType(tr.GetObject(db.RegAppTableId, Teigha.DatabaseServices.OpenMode.ForWrite), Teigha.DatabaseServices.RegAppTable)
+                Dim app As New Teigha.DatabaseServices.RegAppTableRecord() With {.Name = "LAYOUT"}
+                apps.Add(app)
+                tr.AddNewlyCreatedDBObject(app, True)
+                Dim bt = CType(tr.GetObject(db.BlockTableId, Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.BlockTable)
+                Dim ms = CType(tr.GetObject(bt(Teigha.DatabaseServices.BlockTableRecord.ModelSpace), Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.BlockTableRecord)
+                For Each entityId As Teigha.DatabaseServices.ObjectId In ms
+                    id = entityId
+                Next
+                Dim line = CType(tr.GetObject(id, Teigha.DatabaseServices.OpenMode.ForWrite), Teigha.DatabaseServices.Entity)
+                line.XData = New Teigha.DatabaseServices.ResultBuffer(New Teigha.DatabaseServices.TypedValue(1001, "LAYOUT"),
+                    New Teigha.DatabaseServices.TypedValue(1000, ""), New Teigha.DatabaseServices.TypedValue(1000, "a"),
+                    New Teigha.DatabaseServices.TypedValue(1000, "5"), New Teigha.DatabaseServices.TypedValue(1000, "b"))
+                tr.Commit()
+            End Using
+            Dim args As Object() = {"LAYOUT", id, Nothing, Nothing}
+            Dim headers = CType(CallModule("RenraDor.b.FunctionLayout", "GetTableLayout",
+                {GetType(String), GetType(Teigha.DatabaseServices.ObjectId), GetType(List(Of Integer)).MakeByRefType(), GetType(List(Of Object)).MakeByRefType()}, args), List(Of Object))
+            Assert.Equal(New Object() {"", "5"}, headers.ToArray())
+            Assert.Equal({0, 5}, CType(args(2), List(Of Integer)).ToArray())
+        End Sub
     End Class
 
     ''' <summary>The file-signing form (Rumb_EncryptData): the buttons follow the two lists.</summary>
@@ -141,10 +170,22 @@ Namespace Part002
                 Assert.Empty(certificates.Items)
             End Using
         End Sub
+
+        ''' <summary>The signing form (Rumb_EncryptData) shows its file list and the buttons that fill it.</summary>
+        <Fact>
+        Public Sub TheSigningFormShowsTheFilesToSign()
+            Using form As New ClientSite()
+                Dim box = Control(Of GroupBox)(form, "groupBox1")
+                Assert.True(form.ClientRectangle.Contains(box.Bounds))
+                For Each name In {"ListFiles", "ButAddFiles", "ButAddDirectory", "ButDelete", "ButDeleteAll"}
+                    Assert.True(Control(Of System.Windows.Forms.Control)(form, name).Bottom <= box.ClientSize.Height, name)
+                Next
+            End Using
+        End Sub
     End Class
 
-    ''' <summary>The grid dialog (FunctionConverter) and the XData layout reader (FunctionLayout).</summary>
-    Public Class GridAndLayout
+    ''' <summary>The grid dialog (FunctionConverter).</summary>
+    Public Class GridDialog
         Private Const Any As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
         <Fact>
@@ -164,36 +205,6 @@ Namespace Part002
                 Assert.Equal(2000.0, CDbl(bound.Invoke(form, {first, second, 500L, 2})))
                 Assert.Equal(1000.0, CDbl(bound.Invoke(form, {first, second, 500L, 3})))
             End Using
-        End Sub
-
-        <Fact>
-        Public Sub ALayoutWithABlankValueIsReadWithIndexZero()
-            Dim file = IO.Path.Combine(AppContext.BaseDirectory, "layout002.txt")
-            IO.File.WriteAllText(file, "LINE 0,0 10,0" & vbLf)
-            Dim db = HostMgd.ApplicationServices.Application.DocumentManager.Open(file).Database
-            Dim id As Teigha.DatabaseServices.ObjectId
-            Using tr = db.TransactionManager.StartTransaction()
-                Dim apps = CType(tr.GetObject(db.RegAppTableId, Teigha.DatabaseServices.OpenMode.ForWrite), Teigha.DatabaseServices.RegAppTable)
-                Dim app As New Teigha.DatabaseServices.RegAppTableRecord() With {.Name = "LAYOUT"}
-                apps.Add(app)
-                tr.AddNewlyCreatedDBObject(app, True)
-                Dim bt = CType(tr.GetObject(db.BlockTableId, Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.BlockTable)
-                Dim ms = CType(tr.GetObject(bt(Teigha.DatabaseServices.BlockTableRecord.ModelSpace), Teigha.DatabaseServices.OpenMode.ForRead), Teigha.DatabaseServices.BlockTableRecord)
-                For Each entityId As Teigha.DatabaseServices.ObjectId In ms
-                    id = entityId
-                Next
-                Dim line = CType(tr.GetObject(id, Teigha.DatabaseServices.OpenMode.ForWrite), Teigha.DatabaseServices.Entity)
-                line.XData = New Teigha.DatabaseServices.ResultBuffer(New Teigha.DatabaseServices.TypedValue(1001, "LAYOUT"),
-                    New Teigha.DatabaseServices.TypedValue(1000, ""), New Teigha.DatabaseServices.TypedValue(1000, "a"),
-                    New Teigha.DatabaseServices.TypedValue(1000, "5"), New Teigha.DatabaseServices.TypedValue(1000, "b"))
-                tr.Commit()
-            End Using
-            Dim read = GetType(DeviceSite).Assembly.GetType("RenraDor.b.FunctionLayout", True).GetMethod("GetTableLayout", Any, Nothing,
-                {GetType(String), GetType(Teigha.DatabaseServices.ObjectId), GetType(List(Of Integer)).MakeByRefType(), GetType(List(Of Object)).MakeByRefType()}, Nothing)
-            Dim args As Object() = {"LAYOUT", id, Nothing, Nothing}
-            Dim headers = CType(read.Invoke(Nothing, args), List(Of Object))
-            Assert.Equal(New Object() {"", "5"}, headers.ToArray())
-            Assert.Equal({0, 5}, CType(args(2), List(Of Integer)).ToArray())
         End Sub
     End Class
 End Namespace

@@ -13,8 +13,8 @@ Namespace Part004
             Dim file = Path.Combine(AppContext.BaseDirectory, "inserts004.txt")
             System.IO.File.WriteAllText(file, "BLOCK CROSS 0,0" & vbLf & "LINE -3,0 3,0" & vbLf & "END" & vbLf & "LINE 0,0 100,0" & vbLf)
             Dim db = Application.DocumentManager.Open(file).Database
-            Dim insert = GetType(RumbCommands).Assembly.GetType("CyroLia.c.DatabaseQueue", True).GetMethod("BatchBuildCommand", {GetType(String), GetType(MyPoint3d), GetType(String), GetType(Integer), GetType(String), GetType(String), GetType(String), GetType(Integer)})
-            Dim run = Function(name As String) CType(insert.Invoke(Nothing, New Object() {name, New MyPoint3d With {.X = 5, .Y = 5}, "", 0, "", "", "", 1}), ObjectId)
+            Dim insert = GetType(RumbCommands).Assembly.GetType("CyroLia.c.DatabaseQueue", True).GetMethod("BatchBuildCommand", {GetType(String), GetType(MyPoint3d), GetType(String), GetType(Integer), GetType(String), GetType(String), GetType(String), GetType(Double)})
+            Dim run = Function(name As String) CType(insert.Invoke(Nothing, New Object() {name, New MyPoint3d With {.X = 5, .Y = 5}, "", 0, "", "", "", 1.0}), ObjectId)
 
             Assert.Equal(ObjectId.Null, run("NOSUCH"))
             Dim id = run("CROSS")
