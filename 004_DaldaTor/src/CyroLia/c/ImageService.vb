@@ -208,23 +208,23 @@ Module ImageService
 
 			' A non-empty label already in slot 7 replaces the one just built.
 			If list7.Count > 2 Then
-				If list7.Item(CInt(7)).ToString.Replace(SolutionStream.BatchBuildCommand(4436), "") <> "" Then
-					pstr = CStr(list7.Item(CInt(7)))
+				If list7.Item(7).ToString.Replace(SolutionStream.BatchBuildCommand(4436), "") <> "" Then
+					pstr = CStr(list7.Item(7))
 				End If
 			End If
-			list2.Item(CInt(8)) = 0
-			list2.Item(CInt(9)) = 0
-			list2.Item(CInt(10)) = 0
-			list2.Item(CInt(11)) = 0
-			list2.Item(CInt(12)) = 0
-			list2.Item(CInt(13)) = 0
-			list2.Item(CInt(14)) = 0
-			list2.Item(CInt(15)) = 0
-			list2.Item(CInt(16)) = 0
-			list2.Item(CInt(17)) = 0
-			list2.Item(CInt(18)) = 0
-			list2.Item(CInt(19)) = 0
-			list2.Item(CInt(20)) = 0
+			list2.Item(8) = 0
+			list2.Item(9) = 0
+			list2.Item(10) = 0
+			list2.Item(11) = 0
+			list2.Item(12) = 0
+			list2.Item(13) = 0
+			list2.Item(14) = 0
+			list2.Item(15) = 0
+			list2.Item(16) = 0
+			list2.Item(17) = 0
+			list2.Item(18) = 0
+			list2.Item(19) = 0
+			list2.Item(20) = 0
 			' Schemes 1 and 4 keep the parcel area to two decimals; others round it to whole
 			' units. For example, 12.345 becomes 12.35 or 12. The total area is always whole, and
 			' measures keep two decimals.
@@ -248,27 +248,27 @@ Module ImageService
 			End If
 			If pathCache.FreeSymbol.Checked Then
 				If list7.Count > 2 Then
-					list7.Item(CInt(7)) = Zfacc & pstr
-					list7.Item(CInt(21)) = Zfacc & pstr
+					list7.Item(7) = Zfacc & pstr
+					list7.Item(21) = Zfacc & pstr
 					If pathDisposed = 0 Then
-						list7.Item(CInt(12)) = index
+						list7.Item(12) = index
 						' Slot 13 keeps its first non-zero value, while slot 12 takes the new
 						' area.
-						list7.Item(CInt(13)) = If(list7.Item(CInt(13)) = 0, index, list7.Item(CInt(13)))
-						list7.Item(CInt(9)) = zMeasure
-						list7.Item(CInt(19)) = zTotalMeasure
-						list7.Item(CInt(20)) = zPcArea
+						list7.Item(13) = If(list7.Item(13) = 0, index, list7.Item(13))
+						list7.Item(9) = zMeasure
+						list7.Item(19) = zTotalMeasure
+						list7.Item(20) = zPcArea
 					End If
 					StreamSet.BatchBuildCommand(Aparcel.Objec, list6, list7)
 				Else
-					list2.Item(CInt(7)) = Zfacc & pstr
-					list2.Item(CInt(21)) = Zfacc & pstr
+					list2.Item(7) = Zfacc & pstr
+					list2.Item(21) = Zfacc & pstr
 					If pathDisposed = 0 Then
-						list2.Item(CInt(12)) = index
-						list2.Item(CInt(13)) = index
-						list2.Item(CInt(9)) = zMeasure
-						list2.Item(CInt(19)) = zTotalMeasure
-						list2.Item(CInt(20)) = zPcArea
+						list2.Item(12) = index
+						list2.Item(13) = index
+						list2.Item(9) = zMeasure
+						list2.Item(19) = zTotalMeasure
+						list2.Item(20) = zPcArea
 					End If
 
 					StreamSet.BatchBuildCommand(Aparcel.Objec, new4, list2)
@@ -276,28 +276,28 @@ Module ImageService
 			ElseIf list7.Count > 2 Then
 				' Without FreeSymbol, an existing label is filled only when empty, and
 				' measurements only when slot 12 is still 0.
-				If list7.Item(CInt(7)) = "" Then
-					list7.Item(CInt(6)) = Zfacc
-					list7.Item(CInt(7)) = Zfacc & pstr
-					list7.Item(CInt(21)) = Zfacc & pstr
+				If list7.Item(7) = "" Then
+					list7.Item(6) = Zfacc
+					list7.Item(7) = Zfacc & pstr
+					list7.Item(21) = Zfacc & pstr
 				End If
-				If list7.Item(CInt(12)) = 0 And pathDisposed = 0 Then
-					list7.Item(CInt(12)) = index
-					list7.Item(CInt(13)) = If(list7.Item(CInt(13)) = 0, index, list7.Item(CInt(13)))
-					list7.Item(CInt(9)) = zMeasure
-					list7.Item(CInt(19)) = zTotalMeasure
-					list7.Item(CInt(20)) = zPcArea
+				If list7.Item(12) = 0 And pathDisposed = 0 Then
+					list7.Item(12) = index
+					list7.Item(13) = If(list7.Item(13) = 0, index, list7.Item(13))
+					list7.Item(9) = zMeasure
+					list7.Item(19) = zTotalMeasure
+					list7.Item(20) = zPcArea
 				End If
 				StreamSet.BatchBuildCommand(Aparcel.Objec, list6, list7)
 			Else
-				list2.Item(CInt(7)) = Zfacc & pstr
-				list2.Item(CInt(21)) = Zfacc & pstr
+				list2.Item(7) = Zfacc & pstr
+				list2.Item(21) = Zfacc & pstr
 				If pathDisposed = 0 Then
-					list2.Item(CInt(12)) = index
-					list2.Item(CInt(13)) = index
-					list2.Item(CInt(9)) = zMeasure
-					list2.Item(CInt(19)) = zTotalMeasure
-					list2.Item(CInt(20)) = zPcArea
+					list2.Item(12) = index
+					list2.Item(13) = index
+					list2.Item(9) = zMeasure
+					list2.Item(19) = zTotalMeasure
+					list2.Item(20) = zPcArea
 				End If
 				StreamSet.BatchBuildCommand(Aparcel.Objec, new4, list2)
 			End If
@@ -320,8 +320,8 @@ Module ImageService
 		Dim new4 As New List(Of Integer)
 		For n As Integer = 0 To userData.Count - 1
 			Call StreamSet.UncheckAspect(userData.Item(CInt(n)).Objec, new4, list2)
-			list2.Item(CInt(24)) = NetworkToken.reasonSet.ToString & SolutionStream.BatchBuildCommand(1142) & pathDisposed.DisableAspect.Checked.ToString & SolutionStream.BatchBuildCommand(1142) & pathDisposed.ToggleEmulator.Checked.ToString
-			list2.Item(CInt(25)) = userData.Item(n).XdataParcelPointString
+			list2.Item(24) = NetworkToken.reasonSet.ToString & SolutionStream.BatchBuildCommand(1142) & pathDisposed.DisableAspect.Checked.ToString & SolutionStream.BatchBuildCommand(1142) & pathDisposed.ToggleEmulator.Checked.ToString
+			list2.Item(25) = userData.Item(n).XdataParcelPointString
 			Call StreamSet.BatchBuildCommand(userData.Item(CInt(n)).Objec, new4, list2)
 			If userData.Item(CInt(n)).IntroParcels.Count > 0 Then
 				BatchBuildCommand(userData.Item(CInt(n)).IntroParcels, pathDisposed)
@@ -385,13 +385,13 @@ Module ImageService
 			' 5897. The 3101 tail or a bare cut is used only when syncObjectSet is 0 and something
 			' precedes 3768. Otherwise the tail from the first scan is kept.
 			If Not boolean3 Then
-				list2.Item(CInt(7)) = zstr & zstrAdeer
+				list2.Item(7) = zstr & zstrAdeer
 			ElseIf syncObjectSet = 0 And Not boolean4 And zstr <> "" Then
-				list2.Item(CInt(7)) = zstr
+				list2.Item(7) = zstr
 			ElseIf boolean4 And syncObjectSet = 0 And zstr <> "" Then
-				list2.Item(CInt(7)) = zstr & zstr2
+				list2.Item(7) = zstr & zstr2
 			Else
-				list2.Item(CInt(7)) = zstrAdeer
+				list2.Item(7) = zstrAdeer
 			End If
 
 			StreamSet.BatchBuildCommand(Aparcel.Objec, new4, list2)
@@ -418,10 +418,10 @@ Module ImageService
 				list7 = New List(Of Object)
 				Call StreamSet.UncheckAspect(Yolo1.Objec, new4, list7)
 				If list7.Count > 2 Then
-					list7.Item(CInt(7)) = ""
-					list7.Item(CInt(12)) = 0
-					list7.Item(CInt(21)) = ""
-					list7.Item(CInt(24)) = ""
+					list7.Item(7) = ""
+					list7.Item(12) = 0
+					list7.Item(21) = ""
+					list7.Item(24) = ""
 				End If
 				Call StreamSet.BatchBuildCommand(Yolo1.Objec, new4, list7)
 				If Yolo1.IntroParcels.Count > 0 Then UncheckAspect(Yolo1.IntroParcels, pathDisposed)
