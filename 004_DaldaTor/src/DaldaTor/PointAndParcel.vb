@@ -22,17 +22,17 @@ Namespace DaldaTor
         Public isModified As Boolean
         Public isRenamed As Boolean
 
-        Public Shared Operator <>(ByVal cA1 As MyPoint3d, ByVal cA2 As MyPoint3d) As Boolean
-            If cA1.X <> cA2.X OrElse cA1.Y <> cA2.Y Then
+        Public Shared Operator <>(ByVal point1 As MyPoint3d, ByVal point2 As MyPoint3d) As Boolean
+            If point1.X <> point2.X OrElse point1.Y <> point2.Y Then
                 Return True
             Else
                 Return False
             End If
         End Operator
 
-        Public Shared Operator =(ByVal cA1 As MyPoint3d, ByVal cA2 As MyPoint3d) As Boolean
-            If cA1.X = cA2.X Then
-                If cA1.Y = cA2.Y Then
+        Public Shared Operator =(ByVal point1 As MyPoint3d, ByVal point2 As MyPoint3d) As Boolean
+            If point1.X = point2.X Then
+                If point1.Y = point2.Y Then
                     Return True
                 End If
             End If
@@ -44,11 +44,11 @@ Namespace DaldaTor
                 Return False
             End If
 
-            Dim cA As MyPoint3d
+            Dim other As MyPoint3d
 
             If TypeOf obj Is MyPoint3d Then
-                cA = CType(obj, MyPoint3d)
-                If Me.X <> cA.X OrElse Me.Y <> cA.Y Then
+                other = CType(obj, MyPoint3d)
+                If Me.X <> other.X OrElse Me.Y <> other.Y Then
                     Return False
                 Else
                     Return True
