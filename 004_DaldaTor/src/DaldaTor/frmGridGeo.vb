@@ -99,7 +99,7 @@ met01:
                 Exit Sub
             End If
             Dim blockName As String = NetworkToken.settingsValues(35).ToString
-            DatabaseQueue.BuildCrossBlock4(blockName, True)
+            DatabaseQueue.BuildFourAttributeCrossBlock(blockName, True)
             Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
             Dim acCurDb As Database = acDoc.Database
 

@@ -252,7 +252,7 @@ Partial Public Class frmParameter
         End If
 
         ' Same one-way lock as above, keyed on the value at index 35.
-        isLocked = DatabaseQueue.BuildCrossBlock4(NetworkToken.cq(35).ToString, False)
+        isLocked = DatabaseQueue.BuildFourAttributeCrossBlock(NetworkToken.cq(35).ToString, False)
         If isLocked Then
             Me.NavigateTreeNode.Enabled = False
             Me.HideContext.Enabled = False

@@ -713,7 +713,7 @@ L0:
     ''' Returns True only when the name already exists. A fresh build, a refused prompt or a failed
     ''' registration check returns False.
     ''' </summary>
-    Public Function BuildCrossBlock4(ByVal userData As String, ByVal pathDisposed As Boolean) As Boolean
+    Public Function BuildFourAttributeCrossBlock(ByVal userData As String, ByVal pathDisposed As Boolean) As Boolean
 
         Dim objectMap As Boolean = False
         Dim intResult As Integer
