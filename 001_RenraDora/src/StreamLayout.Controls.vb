@@ -1,4 +1,4 @@
-' StreamLayout's controls as StreamLayout.2.vb reads and sets them: the n-th control it creates is the n-th it sets up, and each getter and setter pair reaches one field of the form.
+' StreamLayout's controls as StreamLayout.InitializeLayout.vb reads and sets them: the n-th control it creates is the n-th it sets up, and each getter and setter pair reaches one field of the form.
 Partial Class StreamLayout
 
     Friend Function ReduceProject() As System.Windows.Forms.TabControl
