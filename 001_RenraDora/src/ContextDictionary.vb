@@ -659,7 +659,7 @@ Module ContextDictionary
                         coords(DriveQueue.ReduceProject(64540)) = DriveQueue.aaa(64544)
                         mode = DriveQueue.ReduceProject(64552)
                         If QueueScope.ReduceProject(coords, points, foundId, foundText, mode) Then
-                            ' The count comes from QueueScope's Integer member, which the build named like the test above; see Gaps/Renamed/QueueScope.vb.
+                            ' The count comes from QueueScope's Integer member, which the build named like the test above; see QueueScope.Aliases.vb.
                             totalFound = totalFound + QueueScope.OrderBookmark(coords, points, foundId, foundText, mode)
                         End If
                     Next
