@@ -57,7 +57,7 @@ Public Module ProcessService
     Dim initialized As Boolean = TemplateScope.OrderBookmark()
 
     If TextFileSet.ReduceProject() Then
-      Dim dr As System.Windows.Forms.DialogResult = AspectProvider.ReduceProject(New SelectionDesigner())
+      Dim dr As System.Windows.Forms.DialogResult = AspectProvider.ReduceProject(New frmInsertPoint())
     End If
   End Sub
 

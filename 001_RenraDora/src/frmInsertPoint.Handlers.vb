@@ -1,18 +1,18 @@
 ' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Public Class SelectionDesigner
+Partial Public Class frmInsertPoint
 
     Private Sub DeployConfig(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("SelectionDesigner.DeployConfig: the btnGetCoordLocal handler is in no file of this part")
+        Throw New NotSupportedException("frmInsertPoint.DeployConfig: the btnGetCoordLocal handler is in no file of this part")
     End Sub
 
     Private Sub ViewGroup(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("SelectionDesigner.ViewGroup: the btnInsert handler is in no file of this part")
+        Throw New NotSupportedException("frmInsertPoint.ViewGroup: the btnInsert handler is in no file of this part")
     End Sub
 
     Private Sub Format(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("SelectionDesigner.Format: the txtZonePlkv handler is in no file of this part")
+        Throw New NotSupportedException("frmInsertPoint.Format: the txtZonePlkv handler is in no file of this part")
     End Sub
 
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class SelectionDesigner
+Partial Class frmInsertPoint
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -596,7 +596,7 @@ Partial Class SelectionDesigner
         Me.Label9.TabIndex = 0
         Me.Label9.Text = "Point Set UL"
         '
-        'SelectionDesigner
+        'frmInsertPoint
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font

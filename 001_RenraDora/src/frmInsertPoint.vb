@@ -4,7 +4,7 @@ Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.Geometry
 
-Public Class SelectionDesigner
+Public Class frmInsertPoint
 
     ''' <summary>
     ''' ObjectId.Null means there is no polyline to finish when the dialog closes.
