@@ -1,4 +1,4 @@
-Public Class StubManager
+Public Class frmPointAtrr
 
     ''' <summary>
     ''' True only after Применить; closing by Выход or the title bar leaves it False.

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class StubManager
+Partial Class frmPointAtrr
     Inherits System.Windows.Forms.Form
 
     'Форма переопределяет dispose для очистки списка компонентов.
@@ -145,7 +145,7 @@ Partial Class StubManager
         Me.Button2.Text = "Выход"
         Me.Button2.UseVisualStyleBackColor = True
         '
-        'StubManager
+        'frmPointAtrr
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
