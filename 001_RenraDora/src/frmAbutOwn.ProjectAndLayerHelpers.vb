@@ -1,10 +1,10 @@
-' What ActionHelper's code names and no file of this part declares: the other program's project
+' What frmAbutOwn's code names and no file of this part declares: the other program's project
 ' report, its project window, its layer settings and two layer helpers. They are nested, so they
-' stand only for the names as ActionHelper sees them; each stops with NotSupportedException
+' stand only for the names as frmAbutOwn sees them; each stops with NotSupportedException
 ' naming itself.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Public Class ActionHelper
+Partial Public Class frmAbutOwn
 
     Private NotInheritable Class Report
         Friend Shared Function ckVal() As Boolean
@@ -33,11 +33,11 @@ Partial Public Class ActionHelper
     End Class
 
     Private Function IsLayerExists(ByVal layerName As String) As Boolean
-        Throw New NotSupportedException("ActionHelper.IsLayerExists: it is in no file of this part")
+        Throw New NotSupportedException("frmAbutOwn.IsLayerExists: it is in no file of this part")
     End Function
 
     Private Function GetSelectionSetListAsList(ByVal layerName As String) As List(Of ObjectId)
-        Throw New NotSupportedException("ActionHelper.GetSelectionSetListAsList: it is in no file of this part")
+        Throw New NotSupportedException("frmAbutOwn.GetSelectionSetListAsList: it is in no file of this part")
     End Function
 
 End Class

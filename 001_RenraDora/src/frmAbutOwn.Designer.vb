@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ActionHelper
+Partial Class frmAbutOwn
   Inherits System.Windows.Forms.Form
 
   'Form overrides dispose to clean up the component list.
@@ -178,7 +178,7 @@ Partial Class ActionHelper
     Me.cboAbutKadNumb.Size = New System.Drawing.Size(80, 21)
     Me.cboAbutKadNumb.TabIndex = 34
     '
-    'ActionHelper
+    'frmAbutOwn
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font

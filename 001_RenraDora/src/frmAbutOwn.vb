@@ -11,7 +11,7 @@ Imports Autodesk.AutoCAD.Runtime
 ''' Dialog for adding a neighbouring land parcel; the caller reads ProhodCheck to learn whether OK
 ''' was pressed.
 ''' </summary>
-Public Class ActionHelper
+Public Class frmAbutOwn
 
   ''' <summary>
   ''' Stays False until OK is clicked; Close and any early exit from New leave it False.
