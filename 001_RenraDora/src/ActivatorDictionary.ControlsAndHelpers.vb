@@ -1,4 +1,4 @@
-' Members PartitionDesigner reaches in ActivatorDictionary (this build's ConfigContext) under names its file does not declare: each returns the control or field ConfigContext's member of the same role returns.
+' Members PartitionDesigner reaches in ActivatorDictionary (this build's frmContourParcelCut) under names its file does not declare: each returns the control or field frmContourParcelCut's member of the same role returns.
 
 Partial Public Class ActivatorDictionary
 
@@ -20,27 +20,27 @@ Partial Public Class ActivatorDictionary
         End Set
     End Property
 
-    ''' <summary>ConfigContext.ViewXmlFile.</summary>
+    ''' <summary>frmContourParcelCut.ViewXmlFile.</summary>
     Friend Function Quote() As System.Windows.Forms.ComboBox
         Return ComboBox1
     End Function
 
-    ''' <summary>ConfigContext.RebuildGroup.</summary>
+    ''' <summary>frmContourParcelCut.RebuildGroup.</summary>
     Friend Function BuildPlugin() As System.Windows.Forms.CheckBox
         Return CheckBox1
     End Function
 
-    ''' <summary>ConfigContext.AttachComponent.</summary>
+    ''' <summary>frmContourParcelCut.AttachComponent.</summary>
     Friend Function PrintNetwork() As System.Windows.Forms.TextBox
         Return TextBox1
     End Function
 
-    ''' <summary>ConfigContext.DisableServer.</summary>
+    ''' <summary>frmContourParcelCut.DisableServer.</summary>
     Friend Function ExitConnection() As System.Windows.Forms.TextBox
         Return txtAngle
     End Function
 
-    ''' <summary>ConfigContext.FormatActivator.</summary>
+    ''' <summary>frmContourParcelCut.FormatActivator.</summary>
     Friend Function CopyDisk() As System.Windows.Forms.TextBox
         Return txtXmlArea
     End Function
@@ -66,7 +66,7 @@ Partial Public Class ActivatorDictionary
         Return DomainSerializer.ReduceProject(applicationName, id, codes, values)
     End Function
 
-    ''' <summary>The partition run over this form's settings (ConfigContext calls RegistryOptions with itself).</summary>
+    ''' <summary>The partition run over this form's settings (frmContourParcelCut calls RegistryOptions with itself).</summary>
     Private Function CreatePartitions(ByVal settings As ActivatorDictionary) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
         Return PartitionDesigner.FreeView(settings)
     End Function

@@ -32,7 +32,7 @@ Friend Module RegistryOptions
             Dim answer As DialogResult = AspectProvider.ReduceProject(ContextDictionary.fe.aan())
             Return
         End If
-        Dim config As ConfigContext
+        Dim config As frmContourParcelCut
         If Not TemplateScope.ReduceProject() Then
             Try
                 Dim choice As Integer = CInt(PartitionSettings.ReduceProject(ResourceOptions.ReduceProject(AddinLayout.ReduceProject(AddinLayout.ReduceProject(OutlineProvider.ReduceProject(15238), TemplateScope.lockInitialized), OutlineProvider.ReduceProject(14951))), OutlineProvider.ReduceProject(13905), CType(DriveQueue.ReduceProject(112104), MessageBoxButtons), CType(DriveQueue.ReduceProject(112108), MessageBoxIcon)))
@@ -50,7 +50,7 @@ Friend Module RegistryOptions
         If Not TemplateScope.ReduceProject() Then
             Return
         End If
-        config = New ConfigContext()
+        config = New frmContourParcelCut()
         If CInt(AspectProvider.ReduceProject(config)) = DriveQueue.ReduceProject(112116) Then
             Dim ids As List(Of ObjectId) = ReduceProject(config)
         End If
@@ -62,7 +62,7 @@ Friend Module RegistryOptions
     ''' two in Y. Returns the ids of all polylines drawn, including the remainder drawn at the
     ''' end. An outline no larger than one parcel returns an empty list.
     ''' </summary>
-    Friend Function ReduceProject(ByVal config As ConfigContext) As List(Of ObjectId)
+    Friend Function ReduceProject(ByVal config As frmContourParcelCut) As List(Of ObjectId)
         Dim angle, area, directionX As Decimal
         Dim passes As Integer
         Dim wrap As Boolean

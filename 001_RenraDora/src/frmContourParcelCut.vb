@@ -3,7 +3,7 @@ Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.Geometry
 
-Partial Public Class ConfigContext
+Partial Public Class frmContourParcelCut
     Inherits System.Windows.Forms.Form
 
     Public Sub New()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ConfigContext
+Partial Class frmContourParcelCut
     Inherits System.Windows.Forms.Form
 
     'Form 重写 Dispose，以清理组件列表。
@@ -23,7 +23,7 @@ Partial Class ConfigContext
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ConfigContext))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmContourParcelCut))
         Me.rbtCurArea2 = New System.Windows.Forms.RadioButton()
         Me.rbtCurArea1 = New System.Windows.Forms.RadioButton()
         Me.txtCurArea2 = New System.Windows.Forms.TextBox()
@@ -247,7 +247,7 @@ Partial Class ConfigContext
         Me.Button2.Text = "加选项"
         Me.Button2.UseVisualStyleBackColor = False
         '
-        'ConfigContext
+        'frmContourParcelCut
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
