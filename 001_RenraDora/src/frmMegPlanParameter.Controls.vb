@@ -1,6 +1,6 @@
 ' Controls of the forms as other modules call them: the k-th control a form declares is read through the k-th name of the obfuscator's list (the one StreamLayout.Designer.vb spells out).
 
-Partial Class ActivityDictionary
+Partial Class frmMegPlanParameter
     Friend Function DeployNode() As System.Windows.Forms.CheckBox
         Return chkCreateOZ
     End Function

@@ -1,7 +1,7 @@
 ' Members that callers reach under the build's names while this version of the file declares them under readable ones: each hands the call on to its declaration.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Public Class ActivityDictionary
+Partial Public Class frmMegPlanParameter
     Friend Property qs As System.Windows.Rect
         Get
             Return BorderText

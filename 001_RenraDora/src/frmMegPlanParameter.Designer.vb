@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ActivityDictionary
+Partial Class frmMegPlanParameter
     Inherits System.Windows.Forms.Form
 
     'Форма переопределяет dispose для очистки списка компонентов.
@@ -295,7 +295,7 @@ Partial Class ActivityDictionary
         Me.cmbRegion.Size = New System.Drawing.Size(188, 21)
         Me.cmbRegion.TabIndex = 33
         '
-        'ActivityDictionary
+        'frmMegPlanParameter
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font

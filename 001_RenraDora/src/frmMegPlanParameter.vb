@@ -4,7 +4,7 @@ Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.Geometry
 
-Public Class ActivityDictionary
+Public Class frmMegPlanParameter
     Public Sub New()
         InitializeComponent()
     End Sub
