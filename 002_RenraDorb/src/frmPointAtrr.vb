@@ -1,4 +1,4 @@
-Public Class AssemblyHelper
+Public Class frmPointAtrr
     Public isOK As Boolean = False
     Public Sub New()
         ' Этот вызов является обязательным для конструктора.
