@@ -197,7 +197,7 @@ Public Module AspectConverter
         ' registered here.
         If Not RegistryQueue.IsValid() Then Return
 
-        Dim re As Windows.Forms.DialogResult = DomainResolver.ShowForm(New ClientSite)
+        Dim re As Windows.Forms.DialogResult = DomainResolver.ShowForm(New frmEncryptedData)
 
     End Sub
 

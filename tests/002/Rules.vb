@@ -103,7 +103,7 @@ Namespace Part002
 
         <Fact>
         Public Sub SigningNeedsAFileAndACertificate()
-            Using form As New ClientSite()
+            Using form As New frmEncryptedData()
                 Dim files = Control(Of ListBox)(form, "ListFiles")
                 Dim certificates = Control(Of ListBox)(form, "ListSertificates")
                 Dim sign = Control(Of Button)(form, "ButNext")
@@ -131,7 +131,7 @@ Namespace Part002
 
         <Fact>
         Public Sub DeleteRemovesOnlyTheSelectedFileAndClearRemovesAll()
-            Using form As New ClientSite()
+            Using form As New frmEncryptedData()
                 Dim files = Control(Of ListBox)(form, "ListFiles")
                 Dim deleteAll = Control(Of Button)(form, "ButDeleteAll")
                 files.Items.AddRange({"a.pdf", "b.pdf", "c.pdf"})
@@ -152,7 +152,7 @@ Namespace Part002
 
         <Fact>
         Public Sub TheCaptionSaysWhatTheEmulatorButtonDoesNext()
-            Using form As New ClientSite()
+            Using form As New frmEncryptedData()
                 Dim button = Control(Of Button)(form, "button1")
                 Dim certificates = Control(Of ListBox)(form, "ListSertificates")
                 Assert.Equal("Очистка емулятора", button.Text)
@@ -174,7 +174,7 @@ Namespace Part002
         ''' <summary>The signing form (Rumb_EncryptData) shows its file list and the buttons that fill it.</summary>
         <Fact>
         Public Sub TheSigningFormShowsTheFilesToSign()
-            Using form As New ClientSite()
+            Using form As New frmEncryptedData()
                 Dim box = Control(Of GroupBox)(form, "groupBox1")
                 Assert.True(form.ClientRectangle.Contains(box.Bounds))
                 For Each name In {"ListFiles", "ButAddFiles", "ButAddDirectory", "ButDelete", "ButDeleteAll"}

@@ -3,7 +3,7 @@ Imports System.Security.Cryptography.X509Certificates
 Imports System.Security.Cryptography.Pkcs
 Imports System.Security.Cryptography.Xml
 Imports System.IO
-Public Class ClientSite
+Public Class frmEncryptedData
     Dim certificates As New X509Certificate2Collection
 
     Public Sub New()
