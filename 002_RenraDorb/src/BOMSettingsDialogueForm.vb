@@ -3,7 +3,7 @@ Imports Teigha.DatabaseServices
 
 Friend Module DiskFactory
     Private pathPosition As Long = 0
-    Private activeComponent As ComponentType
+    Private activeComponent As frmProgress
     ''' <summary>
     ''' Declared without a type, so it is an Object holding a Boolean, written by both InitComponent
     ''' and UpdateComponent.
@@ -17,7 +17,7 @@ Friend Module DiskFactory
         If activeComponent IsNot Nothing Then
             AssemblyProvider.NavigateReference(activeComponent)
         End If
-        activeComponent = New ComponentType()
+        activeComponent = New frmProgress()
         ResourceResolver.NavigateReference(activeComponent, a)
         ' vf is fixed here for the component's life and later decides whether UpdateComponent may
         ' change componentFlag.

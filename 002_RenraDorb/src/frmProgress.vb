@@ -1,4 +1,4 @@
-Public Class ComponentType
+Public Class frmProgress
 
     ''' <summary>
     ''' Stays True until the window closes.

@@ -1,6 +1,6 @@
 ' The progress window's members under the names DiskFactory reads them by.
 
-Partial Public Class ComponentType
+Partial Public Class frmProgress
     Public Property vf As Boolean
         Get
             Return active

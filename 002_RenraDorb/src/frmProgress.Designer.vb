@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ComponentType
+Partial Class frmProgress
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
