@@ -1,4 +1,4 @@
-' WindowStream's member FormInvoker calls and no file of any part holds: it throws NotSupportedException naming itself.
+' WindowStream's member frmContourParcelCut calls and no file of any part holds: it throws NotSupportedException naming itself.
 
 Partial Friend Class WindowStream
     Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form) As List(Of Teigha.DatabaseServices.ObjectId)

@@ -3,7 +3,7 @@ Imports Teigha.Geometry
 Imports HostMgd.ApplicationServices
 Imports HostMgd.EditorInput
 
-Partial Public Class FormInvoker
+Partial Public Class frmContourParcelCut
 
     Private curveIds As New List(Of ObjectId)              ' storage lists
     Private labelIds As New List(Of ObjectId)
