@@ -131,7 +131,7 @@ Partial Module AssemblySet
 End Module
 
 Partial Module AssemblySet
-    ' DomainQueue's licence reload after the activation dialog.
+    ' frmSelObjProperty's licence reload after the activation dialog.
     Public Sub OpenContext()
         Throw New NotSupportedException("AssemblySet.OpenContext")
     End Sub

@@ -1,5 +1,5 @@
-' WindowLayout is a third copy of the selection dialog (PartitionType, DomainQueue), with its helpers on named
-' classes. They join what DomainQueue calls at the same places: the layer names are the global module's
+' WindowLayout is a third copy of the selection dialog (PartitionType, frmSelObjProperty), with its helpers on named
+' classes. They join what frmSelObjProperty calls at the same places: the layer names are the global module's
 ' layerNames, EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids), PickObjects
 ' is MethodLoader's PickEntities, LayerTools' layer check and selection are BitmapTable's (which throw). The
 ' category handler is declared nowhere; it throws.

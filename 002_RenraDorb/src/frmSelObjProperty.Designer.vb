@@ -1,4 +1,4 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class DomainQueue
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmSelObjProperty
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.

@@ -1,10 +1,10 @@
-' DomainQueue is PartitionType's named twin (the same selection dialog with readable helper names). Its helpers
+' frmSelObjProperty is PartitionType's named twin (the same selection dialog with readable helper names). Its helpers
 ' join where the part already holds them under those names: the lookups are RegistryContext's QueryDataTable and
 ' SelectPolyline, the hand-over is MethodLoader's PickEntities (PartitionType's NavigateReference(Me, ids)),
 ' closing is the form's Close (PartitionType closes at the same places), and the licence test is the gate's check.
 ' Its category handler, the layer selection and the licence reload are declared nowhere; they throw.
 
-Partial Public Class DomainQueue
+Partial Public Class frmSelObjProperty
     Private Function CreateTextDirectory(ByVal layerName As String, ByVal color As String, Optional ByVal flag As Boolean = False) As List(Of Object)
         Return RegistryContext.QueryDataTable(layerName, color, flag)
     End Function
@@ -26,6 +26,6 @@ Partial Public Class DomainQueue
     End Function
 
     Private Sub CloseContext(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("DomainQueue.CloseContext")
+        Throw New NotSupportedException("frmSelObjProperty.CloseContext")
     End Sub
 End Class

@@ -2,7 +2,7 @@
 Imports Teigha.DatabaseServices
 #End Region
 
-Public Class DomainQueue
+Public Class frmSelObjProperty
 
     Public matchList As New List(Of ObjectId)
     Public includeDevice As Boolean
