@@ -78,7 +78,7 @@ Partial Friend Class PageLayout
     End Function
 End Class
 
-Partial Class BuilderTable
+Partial Class frmSelectContourAreaUpdate
     Private Function HandleClassType(ByVal id As Teigha.DatabaseServices.ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of ConfigStream)
         Return DatabaseStack.NavigateReference(id, layerName, flag, mode)
     End Function
@@ -194,7 +194,7 @@ Partial Module WindowFactory
     End Function
 End Module
 
-Partial Class BuilderTable
+Partial Class frmSelectContourAreaUpdate
     Private Function EraseEntities(ByVal ids As Object, ByVal id As Teigha.DatabaseServices.ObjectId) As Object
         Return WindowFactory.NavigateReference(CType(ids, List(Of ObjectId)), id)
     End Function

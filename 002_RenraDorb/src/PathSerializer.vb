@@ -211,7 +211,7 @@ Module PathSerializer
 
     ''' <summary>
     ''' Command entry. It checks the add-in state, offers XmlFileDictionary through a message box
-    ''' when DatabaseStack is not ready, then shows BuilderTable and runs the area command with its
+    ''' when DatabaseStack is not ready, then shows frmSelectContourAreaUpdate and runs the area command with its
     ''' settings.
     ''' </summary>
     Friend Sub NavigateReference()
@@ -250,7 +250,7 @@ Module PathSerializer
         ' Checked again because a failure above is only reported, not returned on.
         If Not DatabaseStack.NavigateReference() Then Return
 
-        Dim table As New BuilderTable()
+        Dim table As New frmSelectContourAreaUpdate()
 
         ' The dialog result decides whether the area command runs at all.
         If CInt(DomainResolver.NavigateReference(table)) = DirectorySet.NavigateReference(117400) Then
@@ -264,7 +264,7 @@ Module PathSerializer
     ''' measured with the edges that follow it. Returns Nothing, or the ObjectId from
     ''' DatabaseStack.CloseToolbox when drawResult is False.
     ''' </summary>
-    Friend Function NavigateReference(ByVal table As BuilderTable, ByVal drawResult As Boolean) As ObjectId
+    Friend Function NavigateReference(ByVal table As frmSelectContourAreaUpdate, ByVal drawResult As Boolean) As ObjectId
         If table.jd Then
             If SymbolSite.NavigateReference(table.jc, DirectorySet.NavigateReference(117408)) = DirectorySet.NavigateReference(117412) And
                 SymbolSite.NavigateReference(table.jc, ActivityProvider.NavigateReference(table.jc) - DirectorySet.NavigateReference(117416)) = PluginProvider.NavigateReference(table.iz.NavigateReference()) - DirectorySet.NavigateReference(117420) And

@@ -129,7 +129,7 @@ End Class
 
 Partial Public Class BuilderLoader
     Inherits System.Windows.Forms.Form
-    ' The area dialog StreamAttribute opens (BuilderTable's twin); declared in no part, so it cannot be built.
+    ' The area dialog StreamAttribute opens (frmSelectContourAreaUpdate's twin); declared in no part, so it cannot be built.
     Friend ja As SelectionSet
     Friend jd As List(Of Integer)
     Friend je As Boolean

@@ -1,6 +1,6 @@
-' BuilderTable's helpers under the names it calls them by, where another file holds them: GetXData is FunctionLayout's table reader, AssemblyHash DirectoryInvoker's group reader, AreasBetween DatabaseDictionary's angle at a vertex.
+' frmSelectContourAreaUpdate's helpers under the names it calls them by, where another file holds them: GetXData is FunctionLayout's table reader, AssemblyHash DirectoryInvoker's group reader, AreasBetween DatabaseDictionary's angle at a vertex.
 
-Partial Class BuilderTable
+Partial Class frmSelectContourAreaUpdate
     Private Function GetXData(ByVal tableName As String, ByVal setId As Teigha.DatabaseServices.ObjectId, ByRef numbers As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
         Return FunctionLayout.GetTableLayout(tableName, setId, numbers, values)
     End Function
@@ -15,7 +15,7 @@ Partial Class BuilderTable
 End Class
 
 ' CheckString is BitmapTable's find-or-create of a group by name (004's twin form calls FuncForGroup.IsGroup on the same setting at this point).
-Partial Class BuilderTable
+Partial Class frmSelectContourAreaUpdate
     Private Function CheckString(ByVal name As String) As Boolean
         Return BitmapTable.NavigateCondition(name)
     End Function

@@ -1,7 +1,7 @@
-' BuilderTable's members under the names the files call them by.
+' frmSelectContourAreaUpdate's members under the names the files call them by.
 Imports Teigha.DatabaseServices
 
-Partial Class BuilderTable
+Partial Class frmSelectContourAreaUpdate
     ''' <summary>The area box PathSerializer reads the target area from.</summary>
     Friend Function NavigateReference() As System.Windows.Forms.TextBox
         Return txtXmlArea

@@ -5,7 +5,7 @@ Imports HostMgd.EditorInput
 Imports Teigha.Runtime
 Imports acApp = HostMgd.ApplicationServices.Application
 
-Partial Public Class BuilderTable
+Partial Public Class frmSelectContourAreaUpdate
     Private selectedIds As New List(Of ObjectId)
     Friend rotationAngle As Double = 0
     Friend useAngle As Boolean = False
