@@ -38,7 +38,7 @@ Partial Module OptionsResolver
         Throw New NotSupportedException("Rumb_RumbOrderMap")
     End Sub
     ''' <summary>
-    ''' Rumb_RumbGridRect: behind the licence check, the point-lattice dialog FunctionConverter
+    ''' Rumb_RumbGridRect: behind the licence check, the point-lattice dialog frmGridRect
     ''' (004's MenuHelper.ExitDialog opens frmGridRect, whose controls and handlers it has); an
     ''' error in the dialog ends the command quietly, as in the twin.
     ''' </summary>
@@ -48,7 +48,7 @@ Partial Module OptionsResolver
             Exit Sub
         End If
         On Error GoTo ErrExit
-        DomainResolver.NavigateReference(New FunctionConverter())
+        DomainResolver.NavigateReference(New frmGridRect())
 ErrExit:
     End Sub
 End Module

@@ -184,13 +184,13 @@ Namespace Part002
         End Sub
     End Class
 
-    ''' <summary>The grid dialog (FunctionConverter).</summary>
+    ''' <summary>The grid dialog (frmGridRect).</summary>
     Public Class GridDialog
         Private Const Any As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
         <Fact>
         Public Sub TheGridDialogOpensWithTheCellSizeOfItsScale()
-            Using form As New FunctionConverter()
+            Using form As New frmGridRect()
                 Dim cell = CType(form.GetType().GetProperty("txtGridCell", Any).GetValue(form), TextBox)
                 ' CBN3 is 1:100, so the suggested cell is 5 / 0.01.
                 Assert.Equal("500", cell.Text)
@@ -199,7 +199,7 @@ Namespace Part002
 
         <Fact>
         Public Sub CornersOnOneVerticalLineStillBoundTheGrid()
-            Using form As New FunctionConverter()
+            Using form As New frmGridRect()
                 Dim bound = form.GetType().GetMethod("GetGridBound", Any)
                 Dim first As New Teigha.Geometry.Point3d(1000, 0, 0), second As New Teigha.Geometry.Point3d(1000, 2000, 0)
                 Assert.Equal(2000.0, CDbl(bound.Invoke(form, {first, second, 500L, 2})))

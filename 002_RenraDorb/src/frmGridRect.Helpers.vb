@@ -1,9 +1,9 @@
-' What FunctionConverter (a grid-block form of another version) calls and no file of any part holds: its host
+' What frmGridRect (a grid-block form of another version) calls and no file of any part holds: its host
 ' helpers (product name, caption, grid settings, block loading, block insertion), the
 ' open-drawing dialog and the BlockPoint record. The editor interaction and the progress meter join what the
 ' part's other forms call for them (DriveLayout, DiskFactory), the layer helper ActionTable's; the rest throws NotSupportedException naming itself.
 
-Partial Public Class FunctionConverter
+Partial Public Class frmGridRect
     Private Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
         Return DriveLayout.NavigateReference(form)
     End Function
@@ -33,19 +33,19 @@ Partial Public Class FunctionConverter
 
     Private ReadOnly Property CadProductName As String
         Get
-            Throw New NotSupportedException("FunctionConverter.CadProductName")
+            Throw New NotSupportedException("frmGridRect.CadProductName")
         End Get
     End Property
 
     Private ReadOnly Property AcCaption As String
         Get
-            Throw New NotSupportedException("FunctionConverter.AcCaption")
+            Throw New NotSupportedException("frmGridRect.AcCaption")
         End Get
     End Property
 
     Private ReadOnly Property GridSettings As Object()
         Get
-            Throw New NotSupportedException("FunctionConverter.GridSettings")
+            Throw New NotSupportedException("frmGridRect.GridSettings")
         End Get
     End Property
 
@@ -55,15 +55,15 @@ Partial Public Class FunctionConverter
     End Function
 
     Private Function LoadBlock(ByVal blockName As String) As Boolean
-        Throw New NotSupportedException("FunctionConverter.LoadBlock")
+        Throw New NotSupportedException("frmGridRect.LoadBlock")
     End Function
 
     Private Function InsertBlock(ByVal layerName As String, ByVal position As BlockPoint, ByVal blockName As String, ByVal rotation As Double, ByVal xText As String, ByVal yText As String, ByVal text As String, ByVal scale As Integer) As Teigha.DatabaseServices.ObjectId
-        Throw New NotSupportedException("FunctionConverter.InsertBlock")
+        Throw New NotSupportedException("frmGridRect.InsertBlock")
     End Function
 
     Private Sub txtGridCell_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("FunctionConverter.txtGridCell_TextChanged")
+        Throw New NotSupportedException("frmGridRect.txtGridCell_TextChanged")
     End Sub
 End Class
 

@@ -3,7 +3,7 @@ Imports Teigha.Geometry
 Imports HostMgd.EditorInput
 
 
-Partial Public Class FunctionConverter
+Partial Public Class frmGridRect
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Dialog that fills a picked rectangle with grid blocks. The cell size and the block scale
