@@ -410,9 +410,9 @@ Partial Module NodeInfo
         End If
     End Function
 
-    ''' <summary>The index of the point of x at c's place (Builder.fe), or -1.</summary>
-    Friend Function abg(ByVal x As List(Of FormSerializer), ByVal c As FormSerializer) As Long
-        Return Builder.fe.OrderBookmark(x, c)
+    ''' <summary>The index of the point of points at vertex's place (Builder.fe), or -1.</summary>
+    Friend Function abg(ByVal points As List(Of FormSerializer), ByVal vertex As FormSerializer) As Long
+        Return Builder.fe.OrderBookmark(points, vertex)
     End Function
 
 End Module
