@@ -288,7 +288,7 @@ Partial Class DockingPaneFactory
 
 End Class
 
-Partial Class ConnectionContext
+Partial Class frmContourParcelCut
     Friend Function BuildActivator() As System.Windows.Forms.TextBox
         Return txtAngle2
     End Function

@@ -14,7 +14,7 @@ Module PackageToken
             Dim licenceResult As DialogResult = DeploymentEventArgs.ReduceProject(Builder.fe.aan())
             Return
         End If
-        Dim connection As ConnectionContext
+        Dim connection As frmContourParcelCut
         If Not MenuInfo.ReduceProject() Then
             ' If this prompt throws, the exception is dropped and the method goes on to
             ' Builder.acm().
@@ -32,8 +32,8 @@ Module PackageToken
         If Not MenuInfo.ReduceProject() Then
             Return
         End If
-        connection = New ConnectionContext()
-        ' The main pass runs only when the ConnectionContext dialog returns the fixed result.
+        connection = New frmContourParcelCut()
+        ' The main pass runs only when the frmContourParcelCut dialog returns the fixed result.
         If CInt(DeploymentEventArgs.ReduceProject(connection)) = SolutionSite.ReduceProject(114696) Then
             Dim ids As List(Of ObjectId) = ReduceProject(connection)
         End If
@@ -261,7 +261,7 @@ Module PackageToken
     ''' outline into groups between the lines and extends each group. It returns every id
     ''' created.
     ''' </summary>
-    Friend Function ReduceProject(ByVal connection As ConnectionContext) As List(Of ObjectId)
+    Friend Function ReduceProject(ByVal connection As frmContourParcelCut) As List(Of ObjectId)
         Dim gridIndex As Integer
         Dim result As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
         Dim selectedIndexes As List(Of Integer) = TemplateQueueDatabaseLayout.ReduceProject(connection.hd)

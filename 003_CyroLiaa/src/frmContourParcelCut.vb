@@ -8,7 +8,7 @@ Imports acadApp = Autodesk.AutoCAD.ApplicationServices.Application
 ''' TopMost tool dialog for splitting a boundary. OK (CommandButton5) needs at least two chosen
 ''' vertices in numVertexArray; CommandButton4 cancels.
 ''' </summary>
-Public Class ConnectionContext
+Public Class frmContourParcelCut
     Private polyId1 As New List(Of ObjectId)
     Private polyId2 As New List(Of ObjectId)
     Friend placeForm As New WindowSite
