@@ -74,7 +74,7 @@ Public Module AspectTable
 
         If Not ActivityDesigner.ReduceProject() Then Exit Sub
 
-        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New DatabaseEventArgs)
+        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New frmInsertPoint)
 
     End Sub
 

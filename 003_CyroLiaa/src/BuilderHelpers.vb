@@ -62,7 +62,7 @@ Partial Module DialogList
     End Function
 End Module
 
-Partial Public Class DatabaseEventArgs
+Partial Public Class frmInsertPoint
     Private Sub DeployConfig(ByVal sender As Object, ByVal e As EventArgs)
         Throw New NotSupportedException("Rumb_Insert_Point: btnGetCoordLocal")
     End Sub

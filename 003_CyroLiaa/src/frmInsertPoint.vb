@@ -1,6 +1,6 @@
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Public Class DatabaseEventArgs
+Partial Public Class frmInsertPoint
 
     Private mBasePoint As Autodesk.AutoCAD.DatabaseServices.ObjectId
     Private mflag_new As Boolean
