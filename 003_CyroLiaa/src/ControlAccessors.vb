@@ -1,7 +1,7 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class DialogSite
+Partial Class frmSelObjProperty
     Friend Function UnregisterProject() As System.Windows.Forms.Button
         Return CommandButton2
     End Function

@@ -94,7 +94,7 @@ Partial Friend Module OtherVersion
     End Function
 End Module
 
-Partial Public Class DialogSite
+Partial Public Class frmSelObjProperty
     ''' <summary>
     ''' Fills cboNumbers for the chosen category: one entry for the whole category, then its
     ''' numbers and then its names, in the order CommandButton1_Click maps indices back. With no

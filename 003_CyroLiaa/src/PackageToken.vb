@@ -1309,7 +1309,7 @@ Module PackageToken
         If ConnectionEditor.ReduceProject(selectedIds) = SolutionSite.ReduceProject(116612) Then
             ClientInvoker.ReduceProject(VectorDesigner.ReduceProject(30898))
         End If
-        Dim dialog As New DialogSite()
+        Dim dialog As New frmSelObjProperty()
         SelectionEventArgs.ReduceProject(dialog, VectorDesigner.ReduceProject(13914))
         PcitureResolver.ReduceProject(dialog.UnregisterProject(), SolutionSite.ReduceProject(116616) <> 0)
         dialog.wm = SolutionSite.ReduceProject(116620) <> 0

@@ -62,7 +62,7 @@ Module PathConverter
         keyArgs(SolutionSite.ReduceProject(78404)) = SolutionSite.ReduceProject(78408)
         tlw = ViewList.ReduceProject(Builder.UnregisterProject(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing))))
 
-        Dim DSdialog As New DialogSite
+        Dim DSdialog As New frmSelObjProperty
 
         SelectionEventArgs.ReduceProject(DSdialog, VectorDesigner.ReduceProject(17531))
         DSdialog.wm = SolutionSite.ReduceProject(78412)

@@ -138,7 +138,7 @@ Module TextFileDesigner
 
 		If MenuInfo.ReduceProject() = False Then Exit Sub
 
-		Dim PropertiesForm1 As New DialogSite()
+		Dim PropertiesForm1 As New frmSelObjProperty()
 		SelectionEventArgs.ReduceProject(PropertiesForm1, VectorDesigner.ReduceProject(13914))
 		PropertiesForm1.wm = SolutionSite.ReduceProject(71536) <> 0
 		PropertiesForm1.wn = SolutionSite.ReduceProject(71540) <> 0
@@ -738,7 +738,7 @@ Module TextFileDesigner
 
 		If MenuInfo.ReduceProject() = False Then Exit Sub
 
-		Dim PropertiesForm1 As New DialogSite()
+		Dim PropertiesForm1 As New frmSelObjProperty()
 		SelectionEventArgs.ReduceProject(PropertiesForm1, VectorDesigner.ReduceProject(13914))
 		PropertiesForm1.wm = SolutionSite.ReduceProject(74252) <> 0
 		PropertiesForm1.wn = SolutionSite.ReduceProject(74256) <> 0

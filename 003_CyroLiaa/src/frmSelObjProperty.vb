@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Public Class DialogSite
+Public Class frmSelObjProperty
     Public selSet As New List(Of ObjectId)
     Public OK As Boolean
     Public IsCmdDiesel As Boolean
