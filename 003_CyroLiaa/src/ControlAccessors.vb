@@ -105,7 +105,7 @@ Partial Class MethodLayout
 
 End Class
 
-Partial Class EmulatorSettings
+Partial Class frmContourParcelUpdate
     Friend Function AttachComponent() As System.Windows.Forms.TextBox
         Return TextBox1
     End Function

@@ -15,7 +15,7 @@ Module NodeDictionary
             Dim pathResult As DialogResult = DeploymentEventArgs.ReduceProject(Builder.fe.aan())
             Return
         End If
-        Dim settings As EmulatorSettings
+        Dim settings As frmContourParcelUpdate
         If Not MenuInfo.ReduceProject() Then
             ' An error raised while prompting is passed to WindowManager.ReduceProject and
             ' TemplateSite.ReduceProject and does not end the sub, so control still reaches
@@ -40,7 +40,7 @@ Module NodeDictionary
         If Not MenuInfo.ReduceProject() Then
             Return
         End If
-        settings = New EmulatorSettings()
+        settings = New frmContourParcelUpdate()
         ' The split runs only when the settings dialog returns one specific result.
         If CInt(DeploymentEventArgs.ReduceProject(settings)) = SolutionSite.ReduceProject(112124) Then
             Dim ids As List(Of ObjectId) = ReduceProject(settings)
@@ -52,7 +52,7 @@ Module NodeDictionary
     ''' it into pieces near tolerance in length. Returns the ObjectIds from the split calls and
     ''' from drawing any remainder.
     ''' </summary>
-    Friend Function ReduceProject(o As EmulatorSettings) As List(Of ObjectId)
+    Friend Function ReduceProject(o As frmContourParcelUpdate) As List(Of ObjectId)
         Dim result As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
         Dim indices As List(Of Integer) = TemplateQueueDatabaseLayout.ReduceProject(o.hz)
         Dim source As WindowSite = o.hy

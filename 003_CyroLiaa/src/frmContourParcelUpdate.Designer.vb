@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class EmulatorSettings
+Partial Class frmContourParcelUpdate
     Inherits System.Windows.Forms.Form
 
     'Form 重写 Dispose，以清理组件列表。  
@@ -25,7 +25,7 @@ Partial Class EmulatorSettings
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(EmulatorSettings))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmContourParcelUpdate))
         Me.rbtCurArea2 = New System.Windows.Forms.RadioButton()
         Me.rbtCurArea1 = New System.Windows.Forms.RadioButton()
         Me.txtCurArea2 = New System.Windows.Forms.TextBox()

@@ -6,7 +6,7 @@ Imports Autodesk.AutoCAD.Geometry
 ''' Dialog that drives the outline split: pick an outline, get its area, set spacing or part count,
 ''' pick the vertex order, preview labelled parts, then close with OK or Cancel.
 ''' </summary>
-Public Class EmulatorSettings
+Public Class frmContourParcelUpdate
     Public Sub New()
 
         ' 此调用是设计器所必需的。
