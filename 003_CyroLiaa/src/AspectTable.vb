@@ -233,7 +233,7 @@ Public Module AspectTable
 
         If Not ActivityDesigner.ReduceProject() Then Exit Sub
 
-        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New FormAttribute)
+        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New frmSaveXml)
 
     End Sub
     <CommandMethod("Rumb_Modify_Parcel")>

@@ -5,7 +5,7 @@ Imports AcadApp = Autodesk.AutoCAD.ApplicationServices.Application
 Partial Module TemplateProvider
 
     ''' <summary>
-    ''' The data list that a parcel carries under the part's data name (the name FormAttribute
+    ''' The data list that a parcel carries under the part's data name (the name frmSaveXml
     ''' reads a part's data under). Field 7 is the parcel's label, field 17 marks a parcel that
     ''' only the full lists show.
     ''' </summary>

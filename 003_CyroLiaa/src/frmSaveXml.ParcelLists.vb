@@ -1,7 +1,7 @@
 ' The two parcel lists of the export form (own parcels, whose label holds the prefix, and foreign ones), which the form calls and no file of this version holds; written after the same two lists of 004's export form with this form's own checks.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Public Class FormAttribute
+Partial Public Class frmSaveXml
 
     ''' <summary>
     ''' The members of groupName whose label holds prefix, one entry per table number (the number

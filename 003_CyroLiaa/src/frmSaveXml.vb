@@ -4,7 +4,7 @@ Imports System.Security.Cryptography.Pkcs
 Imports System.Security.Cryptography.X509Certificates
 Imports Ionic.Zip
 
-Public Class FormAttribute
+Public Class frmSaveXml
     Dim isForeign As Boolean
     Dim certificates As New X509Certificate2Collection()
     Dim AtributeFromFFile As New List(Of ActivatorOptions)
