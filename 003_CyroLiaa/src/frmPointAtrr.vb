@@ -1,4 +1,4 @@
-Public Class FunctionHelper
+Public Class frmPointAtrr
     ''' <summary>
     ''' Stays True unless Button1 is pressed, so closing the dialog any other way reads the same as
     ''' Button2.
