@@ -258,7 +258,7 @@ Module AssemblyType
             Dim accountResult As DialogResult = DeploymentEventArgs.ReduceProject(Builder.fe.aan())
             Return
         End If
-        Dim layout As MethodLayout
+        Dim layout As frmSelectContourAreaUpdate
         ' When this check fails, the user is asked first, and the ProjectService dialog opens only
         ' for the expected answer. Exceptions are reported instead of rethrown.
         If Not MenuInfo.ReduceProject() Then
@@ -280,7 +280,7 @@ Module AssemblyType
             Return
         End If
 
-        layout = New MethodLayout()
+        layout = New frmSelectContourAreaUpdate()
         ' Only the expected dialog result starts a committing reshape.
         If CInt(DeploymentEventArgs.ReduceProject(layout)) = SolutionSite.ReduceProject(117388) Then
             Dim nodeId As ObjectId = ReduceProject(layout, SolutionSite.ReduceProject(117392) <> 0)
@@ -293,7 +293,7 @@ Module AssemblyType
     ''' section fails to shift. With commit off, it returns the result of MenuInfo.OrderBookmark
     ''' instead of writing.
     ''' </summary>
-    Friend Function ReduceProject(connector As MethodLayout, commit As Boolean) As ObjectId
+    Friend Function ReduceProject(connector As frmSelectContourAreaUpdate, commit As Boolean) As ObjectId
         Dim vertexPoint As Point2d
         If connector.jc Then
             If ComponentSet.ReduceProject(connector.jb, SolutionSite.ReduceProject(117396)) = SolutionSite.ReduceProject(117400) And ComponentSet.ReduceProject(connector.jb, ProjectSerializer.ReduceProject(connector.jb) - SolutionSite.ReduceProject(117404)) = MenuItemTable.ReduceProject(connector.iy.ReduceProject()) - SolutionSite.ReduceProject(117408) And ProjectSerializer.ReduceProject(connector.jb) > SolutionSite.ReduceProject(117412) Then

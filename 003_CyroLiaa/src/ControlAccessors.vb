@@ -53,7 +53,7 @@ Partial Class frmSelObjProperty
 
 End Class
 
-Partial Class MethodLayout
+Partial Class frmSelectContourAreaUpdate
     Friend Function ReduceProject() As System.Windows.Forms.TextBox
         Return txtXmlArea
     End Function

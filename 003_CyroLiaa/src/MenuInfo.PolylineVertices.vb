@@ -1,4 +1,4 @@
-' The vertex reader that the callers of MenuInfo (and MethodLayout's GetPolylinePoints) use and no file declares.
+' The vertex reader that the callers of MenuInfo (and frmSelectContourAreaUpdate's GetPolylinePoints) use and no file declares.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module MenuInfo

@@ -63,7 +63,7 @@ Partial Friend Module OtherVersion
         Return ConditionFactory.ReduceProject(list, id)
     End Function
 
-    Friend Function SetUcs(ByVal connector As MethodLayout, ByVal commit As Boolean) As ObjectId
+    Friend Function SetUcs(ByVal connector As frmSelectContourAreaUpdate, ByVal commit As Boolean) As ObjectId
         Return AssemblyType.ReduceProject(connector, commit)
     End Function
 

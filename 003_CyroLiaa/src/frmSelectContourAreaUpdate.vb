@@ -9,7 +9,7 @@ Imports AcApp = Autodesk.AutoCAD.ApplicationServices.Application
 ''' Dialog for one selected window outline. LineCollection holds indices into TargetWindowSite's
 ''' point list; isCancelWindowMoved is True when those indices do not form one unbroken run.
 ''' </summary>
-Public Class MethodLayout
+Public Class frmSelectContourAreaUpdate
     Dim subWindowList As List(Of ObjectId) = New List(Of ObjectId)
     Friend LevelHeight As Double = 0
     Friend DynamicPreview As Boolean = False
