@@ -232,7 +232,7 @@ Partial Class PartitionEditor
 
 End Class
 
-Partial Class MethodQueue
+Partial Class frmMegPlanParameter
     Friend Function BuildSelection() As System.Windows.Forms.CheckBox
         Return chkRenameBlock
     End Function

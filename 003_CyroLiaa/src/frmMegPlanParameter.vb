@@ -8,7 +8,7 @@ Imports Autodesk.AutoCAD.Colors
 Imports Autodesk.AutoCAD.Geometry
 Imports Autodesk.AutoCAD.Runtime
 
-Public Class MethodQueue
+Public Class frmMegPlanParameter
     Sub New()
 
         ' Этот вызов является обязательным для конструктора форм Windows.
