@@ -259,7 +259,7 @@ Partial Public Class [Function]
     End Sub
 End Class
 
-Partial Public Class NetworkProvider
+Partial Public Class frmGridGeo
     ''' <summary>
     ''' The grid steps from the degree, minute and second fields, as 004's twin frmGridGeo.ReadGridStep
     ''' reads them: hasError is set (never reset) when a field fails to parse (the field takes the

@@ -59,13 +59,13 @@ Partial Friend Module OtherVersion
 End Module
 
 ''' <summary>The grid form's bound helper and zone check (004's frmGridGeo GetGridCorner, txtGridZone42_TextChanged): the first needs a coordinate transform, the second message texts, that this version lacks.</summary>
-Partial Public Class NetworkProvider
+Partial Public Class frmGridGeo
     Private Function UpdateFunction(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object) As Object
-        Throw New NotSupportedException("NetworkProvider.UpdateFunction(bounds)")
+        Throw New NotSupportedException("frmGridGeo.UpdateFunction(bounds)")
     End Function
 
     Private Sub UpdateFunction(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("NetworkProvider.UpdateFunction(zone check)")
+        Throw New NotSupportedException("frmGridGeo.UpdateFunction(zone check)")
     End Sub
 End Class
 

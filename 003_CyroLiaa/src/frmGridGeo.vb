@@ -3,7 +3,7 @@ Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.Geometry
 
 
-Partial Public Class NetworkProvider
+Partial Public Class frmGridGeo
     Private tf As String = ""
     Sub New()
 
