@@ -56,12 +56,12 @@ Partial Module PathConverter
 
     ''' <summary>
     ''' The point-lattice command: shows the rectangular grid form. Its readable twin (part 004,
-    ''' MenuHelper.ExitDialog) shows frmGridRect, whose form in this part is NetworkQueue (same
-    ''' controls cboGridScaleDrw and txtGridCell); the command has run the licence check before.
+    ''' MenuHelper.ExitDialog) shows its frmGridRect, which has the same controls (cboGridScaleDrw
+    ''' and txtGridCell); the command has run the licence check before.
     ''' </summary>
     Public Sub DisposeAspect()
         On Error GoTo ErrExit
-        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New NetworkQueue())
+        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New frmGridRect())
 ErrExit:
     End Sub
 End Module

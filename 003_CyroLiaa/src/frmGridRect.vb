@@ -7,7 +7,7 @@ Imports Autodesk.AutoCAD.Geometry
 ''' Dialog that takes a drawing scale and a cell size, then fills a picked rectangle with a grid of
 ''' blocks snapped to that cell size.
 ''' </summary>
-Public Class NetworkQueue
+Public Class frmGridRect
     Dim InfoText As String = ""
     Sub New()
         InitializeComponent()
