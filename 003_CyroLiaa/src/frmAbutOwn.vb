@@ -1,7 +1,7 @@
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Public Class Page
+Public Class frmAbutOwn
     ''' <summary>
     ''' Read after the form closes: True only after the button captioned OK, False otherwise. The
     ''' form has no border, so the two buttons are the usual way to close it.
