@@ -158,7 +158,7 @@ Partial Class DockingPaneHelper
     End Function
 End Class
 
-Partial Public Class StoreEditor
+Partial Public Class frmSelObjTable
     ''' <summary>The whole category: the outlines of the group (ConditionFactory.SelectAll).</summary>
     Private Function EditCommand(ByVal group As Object) As List(Of ObjectId)
         Return ConditionFactory.SelectAll(group)

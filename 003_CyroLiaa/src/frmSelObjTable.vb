@@ -3,7 +3,7 @@
 ''' sets sourceInstance for the chosen category and item number before closing. Callers read both
 ''' public fields after the form closes.
 ''' </summary>
-Public Class StoreEditor
+Public Class frmSelObjTable
     Inherits System.Windows.Forms.Form
 
     Public Sub New()
