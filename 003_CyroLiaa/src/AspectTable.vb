@@ -193,7 +193,7 @@ Public Module AspectTable
     Public Sub ViewXmlFile()
         If Not ActivityDesigner.ReduceProject() Then Exit Sub
 
-        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New WindowToken)
+        Dim dr As DialogResult = DeploymentEventArgs.ReduceProject(New frmEncryptedData)
 
     End Sub
 

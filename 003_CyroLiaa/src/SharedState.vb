@@ -1,6 +1,6 @@
 ' Helper modules of another version that the files call, with the members called.
 
-''' <summary>What the signing form (WindowToken) reads: its message title and the user who signs.</summary>
+''' <summary>What the signing form (frmEncryptedData) reads: its message title and the user who signs.</summary>
 Friend Module SharedState
     Friend Const MESSAGE_TITLE As String = "Подписание файлов"
 

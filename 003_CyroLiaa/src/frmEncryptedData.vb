@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Security.Cryptography.Pkcs
 Imports System.Security.Cryptography.X509Certificates
 
-Partial Public Class WindowToken
+Partial Public Class frmEncryptedData
     ''' <summary>
     ''' Items are added to ListSertificates in this collection's order, so a list index is also an
     ''' index into this collection; the signing loop depends on that.
