@@ -6,7 +6,7 @@ Imports Autodesk.AutoCAD.Runtime
 Imports Autodesk.AutoCAD.Colors
 Imports Autodesk.AutoCAD.Geometry
 
-Partial Public Class TemplateInfo
+Partial Public Class frmCalcLB
 
     Dim DiffSizePoint As String = ""
 

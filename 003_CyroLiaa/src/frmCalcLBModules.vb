@@ -1,4 +1,4 @@
-' The modules of another version that TemplateInfo calls, joined to this version's own pieces where it has them
+' The modules of another version that frmCalcLB calls, joined to this version's own pieces where it has them
 ' (the progress window of SymbolInvoker, the editor's user interaction) and written with the host calls otherwise.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
@@ -94,8 +94,8 @@ Partial Module Builder
     End Property
 End Module
 
-Partial Public Class TemplateInfo
+Partial Public Class frmCalcLB
     Private Sub txtZone42_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotSupportedException("TemplateInfo.txtZone42_TextChanged")
+        Throw New NotSupportedException("frmCalcLB.txtZone42_TextChanged")
     End Sub
 End Class
