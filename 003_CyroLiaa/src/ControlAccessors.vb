@@ -332,7 +332,7 @@ Partial Class frmContourParcelCut
     End Property
 
 End Class
-Partial Class [Function]
+Partial Class frmDeclareDigitLn
     Friend Function ReduceProject() As System.Windows.Forms.ComboBox
         Return TypeParcel
     End Function

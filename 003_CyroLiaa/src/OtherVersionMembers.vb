@@ -225,7 +225,7 @@ Partial Public Class PartitionEditor
     End Sub
 End Class
 
-Partial Public Class [Function]
+Partial Public Class frmDeclareDigitLn
     ''' <summary>
     ''' Fills cboNumbers for the chosen area type, in the order Button1_Click maps indices back:
     ''' the entry for the whole type, then the type's numbers (shown after its block name), then its

@@ -8,7 +8,7 @@ Partial Module TemplateProvider
     ''' entity with its vertex list, applies the stored start rules, numbers vertices and tags
     ''' blocks, computes areas, and shows the result in a report window.
     ''' </summary>
-    Friend Sub ReduceProject(ByVal func As [Function])
+    Friend Sub ReduceProject(ByVal func As frmDeclareDigitLn)
 
         Dim components As List(Of ServerSettings)
         Dim sites As List(Of WindowSite)

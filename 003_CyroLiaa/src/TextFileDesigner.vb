@@ -27,7 +27,7 @@ Module TextFileDesigner
 		Dim values_rx() As Double = New Double(SolutionSite.ReduceProject(71488) - 1) {}
 
 		Dim DatabaseDwg As Database
-		Dim PropertiesForm As [Function]
+		Dim PropertiesForm As frmDeclareDigitLn
 		Dim ActiveDoc As Acp.Document
 		Dim ActiveEditor As Editor
 		Dim StatusCodes() As Object
@@ -69,7 +69,7 @@ Module TextFileDesigner
 		' False.
 		If MenuInfo.ReduceProject() = False Then Exit Sub
 
-		PropertiesForm = New [Function]
+		PropertiesForm = New frmDeclareDigitLn
 
 		Dim temp_object3 As DialogResult = DeploymentEventArgs.ReduceProject(PropertiesForm)
 		' ImageManager receives the form exactly once on each path, because the False branch

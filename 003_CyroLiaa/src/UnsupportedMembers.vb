@@ -191,7 +191,7 @@ Partial Public Class ComponentEditor
 End Class
 
 
-Partial Public Class [Function]
+Partial Public Class frmDeclareDigitLn
 End Class
 
 

@@ -1,6 +1,6 @@
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Public Class [Function]
+Public Class frmDeclareDigitLn
     ' Containers to hold the values read from the drawing
     Dim type1Numbers As New List(Of Object)
     Dim type1Texts As New List(Of Object)
