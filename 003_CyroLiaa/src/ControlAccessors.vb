@@ -1,58 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class frmSelObjProperty
-    Friend Function UnregisterProject() As System.Windows.Forms.Button
-        Return CommandButton2
-    End Function
-
-    Friend Property wl As List(Of ObjectId)
-        Get
-            Return selSet
-        End Get
-        Set(ByVal value As List(Of ObjectId))
-            selSet = value
-        End Set
-    End Property
-
-    Friend Property wm As Boolean
-        Get
-            Return OK
-        End Get
-        Set(ByVal value As Boolean)
-            OK = value
-        End Set
-    End Property
-
-    Friend Property wn As Boolean
-        Get
-            Return IsCmdDiesel
-        End Get
-        Set(ByVal value As Boolean)
-            IsCmdDiesel = value
-        End Set
-    End Property
-
-    Friend Property wo As Boolean
-        Get
-            Return IsCmdPlusbuss
-        End Get
-        Set(ByVal value As Boolean)
-            IsCmdPlusbuss = value
-        End Set
-    End Property
-
-    Friend Property wp As String
-        Get
-            Return CWriter
-        End Get
-        Set(ByVal value As String)
-            CWriter = value
-        End Set
-    End Property
-
-End Class
-
 Partial Class frmSelectContourAreaUpdate
     Friend Function ReduceProject() As System.Windows.Forms.TextBox
         Return txtXmlArea

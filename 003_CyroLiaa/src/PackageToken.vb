@@ -1311,14 +1311,14 @@ Module PackageToken
         End If
         Dim dialog As New frmSelObjProperty()
         SelectionEventArgs.ReduceProject(dialog, VectorDesigner.ReduceProject(13914))
-        PcitureResolver.ReduceProject(dialog.UnregisterProject(), SolutionSite.ReduceProject(116616) <> 0)
-        dialog.wm = SolutionSite.ReduceProject(116620) <> 0
-        dialog.wn = SolutionSite.ReduceProject(116624) <> 0
-        dialog.wo = SolutionSite.ReduceProject(116628) <> 0
+        PcitureResolver.ReduceProject(dialog.CommandButton2, SolutionSite.ReduceProject(116616) <> 0)
+        dialog.OK = SolutionSite.ReduceProject(116620) <> 0
+        dialog.IsCmdDiesel = SolutionSite.ReduceProject(116624) <> 0
+        dialog.IsCmdPlusbuss = SolutionSite.ReduceProject(116628) <> 0
         Dim answer As DialogResult = DeploymentEventArgs.ReduceProject(dialog)
-        Builder.fq = dialog.wp
+        Builder.fq = dialog.CWriter
         Dim chosenIds As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
-        chosenIds = dialog.wl
+        chosenIds = dialog.selSet
         ImageManager.ReduceProject(dialog)
 
         ' With no outlines chosen the command ends here and no label is read.

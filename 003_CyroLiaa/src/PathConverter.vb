@@ -65,12 +65,12 @@ Module PathConverter
         Dim DSdialog As New frmSelObjProperty
 
         SelectionEventArgs.ReduceProject(DSdialog, VectorDesigner.ReduceProject(17531))
-        DSdialog.wm = SolutionSite.ReduceProject(78412)
-        DSdialog.wn = SolutionSite.ReduceProject(78416)
-        DSdialog.wo = SolutionSite.ReduceProject(78420)
+        DSdialog.OK = SolutionSite.ReduceProject(78412)
+        DSdialog.IsCmdDiesel = SolutionSite.ReduceProject(78416)
+        DSdialog.IsCmdPlusbuss = SolutionSite.ReduceProject(78420)
 
         Dim Visiable As DialogResult = DeploymentEventArgs.ReduceProject(DSdialog)
-        ReturnClass = DSdialog.wl
+        ReturnClass = DSdialog.selSet
 
         ImageManager.ReduceProject(DSdialog)
 

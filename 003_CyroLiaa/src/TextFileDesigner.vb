@@ -140,15 +140,15 @@ Module TextFileDesigner
 
 		Dim PropertiesForm1 As New frmSelObjProperty()
 		SelectionEventArgs.ReduceProject(PropertiesForm1, VectorDesigner.ReduceProject(13914))
-		PropertiesForm1.wm = SolutionSite.ReduceProject(71536) <> 0
-		PropertiesForm1.wn = SolutionSite.ReduceProject(71540) <> 0
-		PropertiesForm1.wo = SolutionSite.ReduceProject(71544) <> 0
+		PropertiesForm1.OK = SolutionSite.ReduceProject(71536) <> 0
+		PropertiesForm1.IsCmdDiesel = SolutionSite.ReduceProject(71540) <> 0
+		PropertiesForm1.IsCmdPlusbuss = SolutionSite.ReduceProject(71544) <> 0
 
 		Dim temp_object4 As DialogResult = DeploymentEventArgs.ReduceProject(PropertiesForm1)
 		' Builder.fq and the selected ids are read from the selection form before it is passed
 		' to ImageManager.
-		Builder.fq = PropertiesForm1.wp
-		Dim Properties As List(Of ObjectId) = PropertiesForm1.wl
+		Builder.fq = PropertiesForm1.CWriter
+		Dim Properties As List(Of ObjectId) = PropertiesForm1.selSet
 		ImageManager.ReduceProject(PropertiesForm1)
 		' An empty selection ends the command. Above the second limit Builder.DisposeAspect()
 		' runs first, and the selection is still processed.
@@ -740,13 +740,13 @@ Module TextFileDesigner
 
 		Dim PropertiesForm1 As New frmSelObjProperty()
 		SelectionEventArgs.ReduceProject(PropertiesForm1, VectorDesigner.ReduceProject(13914))
-		PropertiesForm1.wm = SolutionSite.ReduceProject(74252) <> 0
-		PropertiesForm1.wn = SolutionSite.ReduceProject(74256) <> 0
-		PropertiesForm1.wo = SolutionSite.ReduceProject(74260) <> 0
+		PropertiesForm1.OK = SolutionSite.ReduceProject(74252) <> 0
+		PropertiesForm1.IsCmdDiesel = SolutionSite.ReduceProject(74256) <> 0
+		PropertiesForm1.IsCmdPlusbuss = SolutionSite.ReduceProject(74260) <> 0
 
 		Dim temp_object3 As DialogResult = DeploymentEventArgs.ReduceProject(PropertiesForm1)
-		Builder.fq = PropertiesForm1.wp
-		Dim Properties As List(Of ObjectId) = PropertiesForm1.wl
+		Builder.fq = PropertiesForm1.CWriter
+		Dim Properties As List(Of ObjectId) = PropertiesForm1.selSet
 		ImageManager.ReduceProject(PropertiesForm1)
 
 		If ConnectionEditor.ReduceProject(Properties) = SolutionSite.ReduceProject(74264) Then Exit Sub
