@@ -288,32 +288,32 @@ Module AssemblyType
     End Sub
 
     ''' <summary>
-    ''' Reshapes the outline held in connector.iy. connector.jc chooses sections built from edges
+    ''' Reshapes the outline held in connector.TargetWindowSite. connector.isCancelWindowMoved chooses sections built from edges
     ''' (four points each) or from corners (three points each). Returns Nothing as soon as any
     ''' section fails to shift. With commit off, it returns the result of MenuInfo.OrderBookmark
     ''' instead of writing.
     ''' </summary>
     Friend Function ReduceProject(connector As frmSelectContourAreaUpdate, commit As Boolean) As ObjectId
         Dim vertexPoint As Point2d
-        If connector.jc Then
-            If ComponentSet.ReduceProject(connector.jb, SolutionSite.ReduceProject(117396)) = SolutionSite.ReduceProject(117400) And ComponentSet.ReduceProject(connector.jb, ProjectSerializer.ReduceProject(connector.jb) - SolutionSite.ReduceProject(117404)) = MenuItemTable.ReduceProject(connector.iy.ReduceProject()) - SolutionSite.ReduceProject(117408) And ProjectSerializer.ReduceProject(connector.jb) > SolutionSite.ReduceProject(117412) Then
-                ClientScope.ReduceProject(connector.jb, SolutionSite.ReduceProject(117416))
+        If connector.isCancelWindowMoved Then
+            If ComponentSet.ReduceProject(connector.LineCollection, SolutionSite.ReduceProject(117396)) = SolutionSite.ReduceProject(117400) And ComponentSet.ReduceProject(connector.LineCollection, ProjectSerializer.ReduceProject(connector.LineCollection) - SolutionSite.ReduceProject(117404)) = MenuItemTable.ReduceProject(connector.TargetWindowSite.ReduceProject()) - SolutionSite.ReduceProject(117408) And ProjectSerializer.ReduceProject(connector.LineCollection) > SolutionSite.ReduceProject(117412) Then
+                ClientScope.ReduceProject(connector.LineCollection, SolutionSite.ReduceProject(117416))
             End If
             Dim edges As Dictionary(Of Integer, Object()) = DriveQueueDatabaseLayout.ReduceProject()
             Dim totalLength As Decimal = 0D
-            Dim path As List(Of FormSerializer) = PathCollection.ReduceProject(connector.iy.ReduceProject())
+            Dim path As List(Of FormSerializer) = PathCollection.ReduceProject(connector.TargetWindowSite.ReduceProject())
             ' A copy of an end point is added at each end of path, so section index arithmetic can
             ' reach across the closing vertex. As a result, indices into path are offset from
-            ' indices into connector.iy, as the writes below show.
+            ' indices into connector.TargetWindowSite, as the writes below show.
             NodeResolverDatabaseLayout.ReduceProject(path, SolutionSite.ReduceProject(117420), AssistantEventArgs.ReduceProject(path, MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117424)))
             QueueContext.ReduceProject(path, AssistantEventArgs.ReduceProject(path, SolutionSite.ReduceProject(117428)))
-            For index As Integer = SolutionSite.ReduceProject(117432) To ProjectSerializer.ReduceProject(connector.jb) - SolutionSite.ReduceProject(117436) Step SolutionSite.ReduceProject(117540)
+            For index As Integer = SolutionSite.ReduceProject(117432) To ProjectSerializer.ReduceProject(connector.LineCollection) - SolutionSite.ReduceProject(117436) Step SolutionSite.ReduceProject(117540)
                 ' Each entry holds the section's point indices and its length. edges is keyed by
                 ' the loop index.
                 Dim entry As Object() = New Object(SolutionSite.ReduceProject(117440) - 1) {}
                 Dim contentPaths As List(Of Integer) = ProjectAttribute.ReduceProject()
-                Dim firstIndex As Integer = ComponentSet.ReduceProject(connector.jb, index - SolutionSite.ReduceProject(117444)) + SolutionSite.ReduceProject(117448)
-                Dim secondIndex As Integer = ComponentSet.ReduceProject(connector.jb, index) + SolutionSite.ReduceProject(117452)
+                Dim firstIndex As Integer = ComponentSet.ReduceProject(connector.LineCollection, index - SolutionSite.ReduceProject(117444)) + SolutionSite.ReduceProject(117448)
+                Dim secondIndex As Integer = ComponentSet.ReduceProject(connector.LineCollection, index) + SolutionSite.ReduceProject(117452)
                 ' The closing-edge case uses fixed indices at both ends of path instead of the
                 ' four built from firstIndex and secondIndex.
                 If (firstIndex = SolutionSite.ReduceProject(117456) And secondIndex = MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117460)) Or (firstIndex = MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117464) And secondIndex = SolutionSite.ReduceProject(117468)) Then
@@ -341,8 +341,8 @@ Module AssemblyType
                 PcitureProviderDatabaseLayout.ReduceProject(edges, index, entry)
             Next index
 
-            Dim orientation As Double = Builder.fe.aap(PathCollection.ReduceProject(connector.iy.ReduceProject()))
-            Dim depth As Decimal = DeploymentManagerDatabaseLayout.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connector.ReduceProject())))
+            Dim orientation As Double = Builder.fe.aap(PathCollection.ReduceProject(connector.TargetWindowSite.ReduceProject()))
+            Dim depth As Decimal = DeploymentManagerDatabaseLayout.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connector.txtXmlArea)))
 
             For position As Integer = SolutionSite.ReduceProject(117544) To ContextContextDatabaseLayout.ReduceProject(edges) - SolutionSite.ReduceProject(117548) Step SolutionSite.ReduceProject(117652)
                 Dim element As KeyValuePair(Of Integer, Object()) = edges.ElementAt(position)
@@ -359,14 +359,14 @@ Module AssemblyType
                 ' branch below then reads start and end from the matching ends of the shifted
                 ' result.
                 If orientation < SolutionSite.aaa(117560) Then ConditionSettings.ReduceProject(sectionPoints)
-                Dim shifted As List(Of FormSerializer) = ReduceProject(sectionPoints, value, connector.iy.ReduceProject())
-                ' Earlier sections may already have moved points in connector.iy and path. No
+                Dim shifted As List(Of FormSerializer) = ReduceProject(sectionPoints, value, connector.TargetWindowSite.ReduceProject())
+                ' Earlier sections may already have moved points in connector.TargetWindowSite and path. No
                 ' transaction has started yet, so returning here leaves the drawing untouched.
                 If MenuItemTable.ReduceProject(shifted) = SolutionSite.ReduceProject(117568) Then Return Nothing
-                ' startVector and endVector are fetched from connector.iy, overwritten with the
+                ' startVector and endVector are fetched from connector.TargetWindowSite, overwritten with the
                 ' shifted coordinates and then written back explicitly.
-                Dim startVector As FormSerializer = AssistantEventArgs.ReduceProject(connector.iy.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117572)) - SolutionSite.ReduceProject(117576))
-                Dim endVector As FormSerializer = AssistantEventArgs.ReduceProject(connector.iy.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117580)) - SolutionSite.ReduceProject(117584))
+                Dim startVector As FormSerializer = AssistantEventArgs.ReduceProject(connector.TargetWindowSite.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117572)) - SolutionSite.ReduceProject(117576))
+                Dim endVector As FormSerializer = AssistantEventArgs.ReduceProject(connector.TargetWindowSite.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117580)) - SolutionSite.ReduceProject(117584))
                 If orientation < SolutionSite.aaa(117588) Then
                     startVector.lockInitialized = AssistantEventArgs.ReduceProject(shifted, SolutionSite.ReduceProject(117596)).lockInitialized
                     startVector.windowCollection = AssistantEventArgs.ReduceProject(shifted, SolutionSite.ReduceProject(117600)).windowCollection
@@ -378,11 +378,11 @@ Module AssemblyType
                     endVector.lockInitialized = AssistantEventArgs.ReduceProject(shifted, SolutionSite.ReduceProject(117620)).lockInitialized
                     endVector.windowCollection = AssistantEventArgs.ReduceProject(shifted, SolutionSite.ReduceProject(117624)).windowCollection
                 End If
-                ' Each moved point is written both to connector.iy and to the padded path. Later
+                ' Each moved point is written both to connector.TargetWindowSite and to the padded path. Later
                 ' sections read their points from path, so a vertex shared by two sections starts
                 ' from its moved position.
-                QueueSerializer.ReduceProject(connector.iy.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117628)) - SolutionSite.ReduceProject(117632), startVector)
-                QueueSerializer.ReduceProject(connector.iy.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117636)) - SolutionSite.ReduceProject(117640), endVector)
+                QueueSerializer.ReduceProject(connector.TargetWindowSite.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117628)) - SolutionSite.ReduceProject(117632), startVector)
+                QueueSerializer.ReduceProject(connector.TargetWindowSite.ReduceProject(), ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117636)) - SolutionSite.ReduceProject(117640), endVector)
                 QueueSerializer.ReduceProject(path, ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117644)), startVector)
                 QueueSerializer.ReduceProject(path, ComponentSet.ReduceProject(lst, SolutionSite.ReduceProject(117648)), endVector)
             Next position
@@ -392,12 +392,12 @@ Module AssemblyType
             Dim ed As Editor = ReferenceResolver.ReduceProject(doc)
             ' path is replaced by the unpadded points. Their indices are used directly as polyline
             ' vertex indices, so both must match one for one.
-            path = connector.iy.ReduceProject()
+            path = connector.TargetWindowSite.ReduceProject()
             If commit Then
                 ' Update the database to contain the new geometry data
                 Dim tr As Transaction = StubContext.ReduceProject(IconManager.ReduceProject(db))
                 Try
-                    Dim outline As Polyline = DirectCast(MethodHelper.ReduceProject(tr, CType(connector.iy.lockInitialized, ObjectId), CType(SolutionSite.ReduceProject(117656), OpenMode)), Polyline)
+                    Dim outline As Polyline = DirectCast(MethodHelper.ReduceProject(tr, CType(connector.TargetWindowSite.lockInitialized, ObjectId), CType(SolutionSite.ReduceProject(117656), OpenMode)), Polyline)
                     For vertex As Integer = SolutionSite.ReduceProject(117660) To MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117664) Step SolutionSite.ReduceProject(117668)
                         Dim blockId As ObjectId = CType(AssistantEventArgs.ReduceProject(path, vertex).ar, ObjectId)
                         ' The marker move starts and commits its own transaction while tr is still
@@ -417,18 +417,18 @@ Module AssemblyType
             Else
                 ' With commit off, nothing goes through a transaction; the reshaped points are
                 ' handed to MenuInfo.OrderBookmark instead.
-                Return MenuInfo.OrderBookmark(connector.iy.ReduceProject(), "", SolutionSite.ReduceProject(117672), SolutionSite.ReduceProject(117676) <> 0)
+                Return MenuInfo.OrderBookmark(connector.TargetWindowSite.ReduceProject(), "", SolutionSite.ReduceProject(117672), SolutionSite.ReduceProject(117676) <> 0)
             End If
             Return Nothing
         Else
-            Dim path As List(Of FormSerializer) = PathCollection.ReduceProject(connector.iy.ReduceProject())
+            Dim path As List(Of FormSerializer) = PathCollection.ReduceProject(connector.TargetWindowSite.ReduceProject())
             NodeResolverDatabaseLayout.ReduceProject(path, SolutionSite.ReduceProject(117680), AssistantEventArgs.ReduceProject(path, MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117684)))
             QueueContext.ReduceProject(path, AssistantEventArgs.ReduceProject(path, SolutionSite.ReduceProject(117688)))
             Dim corners As Dictionary(Of Integer, Object()) = DriveQueueDatabaseLayout.ReduceProject()
             Dim totalLength As Decimal = 0D
             ' Each corner entry holds three indices and the summed length of the corner's two
             ' sides. corners is keyed by the corner's index in path.
-            For Each index As Integer In connector.jb
+            For Each index As Integer In connector.LineCollection
                 Dim entry As Object() = New Object(SolutionSite.ReduceProject(117692) - 1) {}
                 Dim contentPaths As List(Of Integer) = ProjectAttribute.ReduceProject()
                 ClientScope.ReduceProject(contentPaths, index)
@@ -442,8 +442,8 @@ Module AssemblyType
                 PcitureProviderDatabaseLayout.ReduceProject(corners, index + SolutionSite.ReduceProject(117772), entry)
             Next index
 
-            Dim depth As Decimal = DeploymentManagerDatabaseLayout.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connector.ReduceProject())))
-            Dim orientation As Double = Builder.fe.aap(connector.iy.ReduceProject())
+            Dim depth As Decimal = DeploymentManagerDatabaseLayout.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connector.txtXmlArea)))
+            Dim orientation As Double = Builder.fe.aap(connector.TargetWindowSite.ReduceProject())
             For position As Integer = SolutionSite.ReduceProject(117776) To ContextContextDatabaseLayout.ReduceProject(corners) - SolutionSite.ReduceProject(117780) Step SolutionSite.ReduceProject(117828)
                 Dim element As KeyValuePair(Of Integer, Object()) = corners.ElementAt(position)
                 Dim value As Double = IconSite.ReduceProject(DeploymentConverter.ReduceProject(DomainDesigner.ReduceProject(depth, NetworkServiceDatabaseLayout.ReduceProject(element)(SolutionSite.ReduceProject(117784))), totalLength))
@@ -455,16 +455,16 @@ Module AssemblyType
                 Next pointIndex
 
                 If orientation < SolutionSite.aaa(117792) Then ConditionSettings.ReduceProject(lstPt)
-                ' When connector.ix is set, the corner moves along the angle connector.iw instead
+                ' When connector.DynamicPreview is set, the corner moves along the angle connector.LevelHeight instead
                 ' of one computed from its two sides.
-                Dim lstPt2 As List(Of FormSerializer) = ReduceProject(lstPt, value, connector.iy.ReduceProject(), connector.ix, connector.iw)
+                Dim lstPt2 As List(Of FormSerializer) = ReduceProject(lstPt, value, connector.TargetWindowSite.ReduceProject(), connector.DynamicPreview, connector.LevelHeight)
                 If MenuItemTable.ReduceProject(lstPt2) = SolutionSite.ReduceProject(117800) Then Return Nothing
-                ' The corner's index in connector.iy is its key in corners minus the padding
+                ' The corner's index in connector.TargetWindowSite is its key in corners minus the padding
                 ' offset.
-                Dim cornerPoint As FormSerializer = AssistantEventArgs.ReduceProject(connector.iy.ReduceProject(), ComponentLayoutDatabaseLayout.ReduceProject(element) - SolutionSite.ReduceProject(117804))
+                Dim cornerPoint As FormSerializer = AssistantEventArgs.ReduceProject(connector.TargetWindowSite.ReduceProject(), ComponentLayoutDatabaseLayout.ReduceProject(element) - SolutionSite.ReduceProject(117804))
                 cornerPoint.lockInitialized = AssistantEventArgs.ReduceProject(lstPt2, SolutionSite.ReduceProject(117808)).lockInitialized
                 cornerPoint.windowCollection = AssistantEventArgs.ReduceProject(lstPt2, SolutionSite.ReduceProject(117812)).windowCollection
-                QueueSerializer.ReduceProject(connector.iy.ReduceProject(), ComponentLayoutDatabaseLayout.ReduceProject(element) - SolutionSite.ReduceProject(117816), cornerPoint)
+                QueueSerializer.ReduceProject(connector.TargetWindowSite.ReduceProject(), ComponentLayoutDatabaseLayout.ReduceProject(element) - SolutionSite.ReduceProject(117816), cornerPoint)
                 ' When the moved corner is the one duplicated by padding, its copy at the far end
                 ' of path is updated too, so both copies stay equal.
                 If ComponentLayoutDatabaseLayout.ReduceProject(element) = SolutionSite.ReduceProject(117820) Then QueueSerializer.ReduceProject(path, MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117824), cornerPoint)
@@ -475,12 +475,12 @@ Module AssemblyType
             Dim db As Database = DeviceCollection.ReduceProject(doc)
             Dim ed As Editor = ReferenceResolver.ReduceProject(doc)
 
-            path = connector.iy.ReduceProject()
+            path = connector.TargetWindowSite.ReduceProject()
             If commit Then
                 ' Update the database to contain the new geometry data
                 Dim tr As Transaction = StubContext.ReduceProject(IconManager.ReduceProject(db))
                 Try
-                    Dim outline As Polyline = DirectCast(MethodHelper.ReduceProject(tr, CType(connector.iy.lockInitialized, ObjectId), CType(SolutionSite.ReduceProject(117832), OpenMode)), Polyline)
+                    Dim outline As Polyline = DirectCast(MethodHelper.ReduceProject(tr, CType(connector.TargetWindowSite.lockInitialized, ObjectId), CType(SolutionSite.ReduceProject(117832), OpenMode)), Polyline)
                     For vertex As Integer = SolutionSite.ReduceProject(117836) To MenuItemTable.ReduceProject(path) - SolutionSite.ReduceProject(117840) Step SolutionSite.ReduceProject(117844)
                         Dim blockId As ObjectId = CType(AssistantEventArgs.ReduceProject(path, vertex).ar, ObjectId)
                         ReduceProject(blockId, AssistantEventArgs.ReduceProject(path, vertex))
@@ -494,7 +494,7 @@ Module AssemblyType
                     End If
                 End Try
             Else
-                Return MenuInfo.OrderBookmark(connector.iy.ReduceProject(), "", SolutionSite.ReduceProject(117848), SolutionSite.ReduceProject(117852) <> 0)
+                Return MenuInfo.OrderBookmark(connector.TargetWindowSite.ReduceProject(), "", SolutionSite.ReduceProject(117848), SolutionSite.ReduceProject(117852) <> 0)
             End If
         End If
 

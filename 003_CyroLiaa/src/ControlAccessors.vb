@@ -1,58 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class frmSelectContourAreaUpdate
-    Friend Function ReduceProject() As System.Windows.Forms.TextBox
-        Return txtXmlArea
-    End Function
-
-    Friend Property iw As Double
-        Get
-            Return LevelHeight
-        End Get
-        Set(ByVal value As Double)
-            LevelHeight = value
-        End Set
-    End Property
-
-    Friend Property ix As Boolean
-        Get
-            Return DynamicPreview
-        End Get
-        Set(ByVal value As Boolean)
-            DynamicPreview = value
-        End Set
-    End Property
-
-    Friend Property iy As WindowSite
-        Get
-            Return TargetWindowSite
-        End Get
-        Set(ByVal value As WindowSite)
-            TargetWindowSite = value
-        End Set
-    End Property
-
-    Friend Property jb As List(Of Integer)
-        Get
-            Return LineCollection
-        End Get
-        Set(ByVal value As List(Of Integer))
-            LineCollection = value
-        End Set
-    End Property
-
-    Friend Property jc As Boolean
-        Get
-            Return isCancelWindowMoved
-        End Get
-        Set(ByVal value As Boolean)
-            isCancelWindowMoved = value
-        End Set
-    End Property
-
-End Class
-
 Partial Class frmContourParcelUpdate
     Friend Function AttachComponent() As System.Windows.Forms.TextBox
         Return TextBox1
