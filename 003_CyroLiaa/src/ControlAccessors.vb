@@ -1,47 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class frmContourParcelUpdate
-    Friend Function AttachComponent() As System.Windows.Forms.TextBox
-        Return TextBox1
-    End Function
-
-    Friend Function DisableServer() As System.Windows.Forms.TextBox
-        Return txtAngle
-    End Function
-
-    Friend Function FormatActivator() As System.Windows.Forms.TextBox
-        Return txtXmlArea
-    End Function
-
-    Friend Function RebuildGroup() As System.Windows.Forms.CheckBox
-        Return CheckBox1
-    End Function
-
-    Friend Function ViewXmlFile() As System.Windows.Forms.ComboBox
-        Return ComboBox1
-    End Function
-
-    Friend Property hy As WindowSite
-        Get
-            Return site
-        End Get
-        Set(ByVal value As WindowSite)
-            site = value
-        End Set
-    End Property
-
-    Friend Property hz As List(Of Integer)
-        Get
-            Return orderList
-        End Get
-        Set(ByVal value As List(Of Integer))
-            orderList = value
-        End Set
-    End Property
-
-End Class
-
 Partial Class PartitionEditor
     Friend Function BuildActivator() As System.Windows.Forms.CheckBox
         Return chkWithoutNumer

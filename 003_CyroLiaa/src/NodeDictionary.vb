@@ -54,17 +54,17 @@ Module NodeDictionary
     ''' </summary>
     Friend Function ReduceProject(o As frmContourParcelUpdate) As List(Of ObjectId)
         Dim result As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
-        Dim indices As List(Of Integer) = TemplateQueueDatabaseLayout.ReduceProject(o.hz)
-        Dim source As WindowSite = o.hy
-        Dim mode As Integer = CommandEventArgs.ReduceProject(o.ViewXmlFile())
+        Dim indices As List(Of Integer) = TemplateQueueDatabaseLayout.ReduceProject(o.orderList)
+        Dim source As WindowSite = o.site
+        Dim mode As Integer = CommandEventArgs.ReduceProject(o.ComboBox1)
         Dim points As List(Of FormSerializer) = PathCollection.ReduceProject(source.ReduceProject())
         Dim path As List(Of FormSerializer) = SelectionToken.ReduceProject()
         ' maxPasses keeps its default unless the settings entry passes both checks and its
         ' value exceeds a fixed threshold. A smaller value is ignored rather than clamped.
         Dim maxPasses As Integer = SolutionSite.ReduceProject(112128)
-        If LineEditor.ReduceProject(o.RebuildGroup()) Then
-            If NodeInfo.ReduceProject(CObj(ControlSet.ReduceProject(o.AttachComponent()))) Then
-                Dim passes As Integer = ControlStack.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(o.AttachComponent())))
+        If LineEditor.ReduceProject(o.CheckBox1) Then
+            If NodeInfo.ReduceProject(CObj(ControlSet.ReduceProject(o.TextBox1))) Then
+                Dim passes As Integer = ControlStack.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(o.TextBox1)))
                 If passes > SolutionSite.ReduceProject(112132) Then
                     maxPasses = passes
                 End If
@@ -72,7 +72,7 @@ Module NodeDictionary
         End If
         ' The angle from the settings is scaled by two constants here, once. SplitAlongX and
         ' SplitAlongY receive this scaled value and compute their own cosine and sine from it.
-        Dim angle As Decimal = CDec(SolutionSite.aaa(112136) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(o.DisableServer()))) / SolutionSite.aaa(112144))
+        Dim angle As Decimal = CDec(SolutionSite.aaa(112136) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(o.txtAngle))) / SolutionSite.aaa(112144))
         Dim cosAngle As Decimal = CDec(TemplateResolver.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(angle)))
         Dim sinAngle As Decimal = CDec(NodeEventArgs.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(angle)))
         ' reversed starts from a constant. Each of the two tests below can override it, and
@@ -174,7 +174,7 @@ Module NodeDictionary
 
         ' tolerance is the target piece length passed to the split calls; in one mode it is
         ' adjusted at 195.
-        Dim tolerance As Double = ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(o.FormatActivator())))
+        Dim tolerance As Double = ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(o.txtXmlArea)))
         ' path is filled from points starting at an entry of indices. reversed, as last set at
         ' 68, chooses the walking order. Each branch uses two loops so the walk can pass one
         ' end of points and continue from the other.
