@@ -365,11 +365,11 @@ Partial Module Builder
 		' variant and OrderBookmark. It must therefore be decided here, before either runs: first
 		' reset, then set by mode.
 		fs = SolutionSite.ReduceProject(64008) <> 0
-		' Or in Visual Basic evaluates every operand, so settings.UnregisterProject() is called
+		' Or in Visual Basic evaluates every operand, so settings.TypeParcel is read
 		' once per comparison here and in the similar tests below.
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64012) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64016) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64020) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64024) Then
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64012) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64016) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64020) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64024) Then
 			fs = SolutionSite.ReduceProject(64028) <> 0
-			If LineEditor.ReduceProject(settings.ResolveConfig()) And ResourceStack.ReduceProject(settings.ResolveConfig()) Then
+			If LineEditor.ReduceProject(settings.chkAllWithoutN) And ResourceStack.ReduceProject(settings.chkAllWithoutN) Then
 				fs = SolutionSite.ReduceProject(64032) <> 0
 			End If
 			args = New Object(SolutionSite.ReduceProject(64036) - 1) {}
@@ -378,41 +378,41 @@ Partial Module Builder
 			' as the empty string set above. The test at the big If below then decides whether
 			' anything past it runs, the summary included.
 			modeName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-			If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64048) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64052) Then
+			If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64048) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64052) Then
 				args = New Object(SolutionSite.ReduceProject(64056) - 1) {}
 				args(SolutionSite.ReduceProject(64060)) = SolutionSite.ReduceProject(64064)
 				modeName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
 			End If
-		ElseIf CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64068) Then
+		ElseIf CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64068) Then
 			args = New Object(SolutionSite.ReduceProject(64072) - 1) {}
 			args(SolutionSite.ReduceProject(64076)) = SolutionSite.ReduceProject(64080)
 			modeName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-		ElseIf CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64084) Then
+		ElseIf CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64084) Then
 			fs = SolutionSite.ReduceProject(64088) <> 0
 			args = New Object(SolutionSite.ReduceProject(64092) - 1) {}
 			args(SolutionSite.ReduceProject(64096)) = SolutionSite.ReduceProject(64100)
 			modeName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-		ElseIf CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64104) Then
+		ElseIf CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64104) Then
 			args = New Object(SolutionSite.ReduceProject(64108) - 1) {}
 			args(SolutionSite.ReduceProject(64112)) = SolutionSite.ReduceProject(64116)
 			modeName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-		ElseIf CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64120) Then
+		ElseIf CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64120) Then
 			args = New Object(SolutionSite.ReduceProject(64124) - 1) {}
 			args(SolutionSite.ReduceProject(64128)) = SolutionSite.ReduceProject(64132)
 			modeName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
 		End If
 		args = New Object(SolutionSite.ReduceProject(64136) - 1) {}
 		args(SolutionSite.ReduceProject(64140)) = SolutionSite.ReduceProject(64144)
-		' colorValue and settings.zg depend on which of three options modeName equals. If none is
-		' equal, colorValue takes the last Else value and settings.zg keeps its previous value.
+		' colorValue and settings.RenameObjects depend on which of three options modeName equals. If none is
+		' equal, colorValue takes the last Else value and settings.RenameObjects keeps its previous value.
 		If AssistantAttribute.ReduceProject(modeName, ConfigStack.ReduceProject(fp, args, Nothing), SolutionSite.ReduceProject(64148) <> 0) Then
 			colorValue = SolutionSite.ReduceProject(64152)
-			settings.zg = SolutionSite.ReduceProject(64156) <> 0
+			settings.RenameObjects = SolutionSite.ReduceProject(64156) <> 0
 		Else
 			args = New Object(SolutionSite.ReduceProject(64160) - 1) {}
 			args(SolutionSite.ReduceProject(64164)) = SolutionSite.ReduceProject(64168)
 			If AssistantAttribute.ReduceProject(modeName, ConfigStack.ReduceProject(fp, args, Nothing), SolutionSite.ReduceProject(64172) <> 0) Then
-				settings.zg = SolutionSite.ReduceProject(64176) <> 0
+				settings.RenameObjects = SolutionSite.ReduceProject(64176) <> 0
 				colorValue = SolutionSite.ReduceProject(64180)
 			Else
 				args = New Object(SolutionSite.ReduceProject(64184) - 1) {}
@@ -435,7 +435,7 @@ Partial Module Builder
 			args = New Object(SolutionSite.ReduceProject(64220) - 1) {}
 			args(SolutionSite.ReduceProject(64224)) = SolutionSite.ReduceProject(64228)
 			' startNumber goes only to TextFileDesigner.ReduceProject below. The numbering
-			' routines read their own start from settings.InsertTextFile().
+			' routines read their own start from settings.txtNumbers.
 			startNumber = FormType.ReduceProject(CommandTable.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing)))
 			doc = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
 			db = DeviceCollection.ReduceProject(doc)
@@ -488,12 +488,12 @@ Partial Module Builder
 			args(SolutionSite.ReduceProject(64316)) = SolutionSite.ReduceProject(64320)
 			groupName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
 			lineList = ReduceProject(groupName)
-			' Both flags can be set; the zh pass then runs before the zg pass on the same points
+			' Both flags can be set; the InteractiveNumbering pass then runs before the RenameObjects pass on the same points
 			' list.
-			If settings.zh Then
+			If settings.InteractiveNumbering Then
 				ReduceProject(points, SolutionSite.ReduceProject(64324) <> 0)
 			End If
-			If settings.zg Then
+			If settings.RenameObjects Then
 				ReduceProject(points, SolutionSite.ReduceProject(64328) <> 0)
 			End If
 			args = New Object(SolutionSite.ReduceProject(64332) - 1) {}
@@ -536,7 +536,7 @@ Partial Module Builder
 			' An exception in either numbering path is caught here. Its message is shown and the
 			' run stops before the tags and the report.
 			Try
-				If LineEditor.ReduceProject(settings.OrderStream()) Then
+				If LineEditor.ReduceProject(settings.chkRename) Then
 					' prefix goes in the parameter named layerName. That routine stores it in
 					' point data and site text, not as a layer.
 					ReduceProject(sites, prefix, resultCount, message, totalSteps, counter, points, settings, SolutionSite.ReduceProject(64412), SolutionSite.ReduceProject(64416))
@@ -586,7 +586,7 @@ Partial Module Builder
 					' after the loop.
 					ConditionFactory.ReduceProject(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing)), newIds, emptyId)
 				Else
-					' Without OrderStream, OrderBookmark numbers the points and creates their
+					' Without chkRename, OrderBookmark numbers the points and creates their
 					' objects directly, instead of the create-or-update loop above.
 					OrderBookmark(sites, prefix, resultCount, message, totalSteps, counter, points, settings)
 				End If
@@ -607,12 +607,12 @@ Partial Module Builder
 			args(SolutionSite.ReduceProject(64500)) = SolutionSite.ReduceProject(64504)
 			If ComponentToken.ReduceProject(ImageLayout.ReduceProject(isFirstMode, PartitionDesigner.ReduceProject(modeName, ConfigStack.ReduceProject(fp, args, Nothing), SolutionSite.ReduceProject(64508) <> 0))) Then
 				' ServerDictionary.ReduceProject(sites, counter, "", settings) runs unless
-				' settings.FormatGroup() is set. The Else branch applies the same rule for its
+				' settings.rbtNoDelXdata is set. The Else branch applies the same rule for its
 				' four listed modes.
-				If Not ContextAttribute.ReduceProject(settings.FormatGroup()) Then
+				If Not ContextAttribute.ReduceProject(settings.rbtNoDelXdata) Then
 					ServerDictionary.ReduceProject(sites, counter, "", settings)
 				End If
-				If ContextAttribute.ReduceProject(settings.LoadMethod()) Then
+				If ContextAttribute.ReduceProject(settings.rbtExistXdata) Then
 					tagName = ""
 					position = New Double(SolutionSite.ReduceProject(64512) - 1) {}
 					tagPoints = SelectionToken.ReduceProject()
@@ -635,7 +635,7 @@ Partial Module Builder
 							matchTotal = matchTotal + ConfigEditor.UpdateBlockAttributes(position, points, foundId, tagName, tagIndex)
 						End If
 					Next
-					If CommandEventArgs.ReduceProject(settings.UnregisterProject()) <> SolutionSite.ReduceProject(64568) Then
+					If CommandEventArgs.ReduceProject(settings.TypeParcel) <> SolutionSite.ReduceProject(64568) Then
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64572) <> 0), SolutionSite.ReduceProject(64576) <> 0) Then
 							SymbolInvoker.ReduceProject()
 							Exit Sub
@@ -645,8 +645,8 @@ Partial Module Builder
 						' and starting depth they pass.
 						ReduceProject(sites, lineList, points, message, counter, totalSteps, CType(SolutionSite.ReduceProject(64584), DialogResult), SolutionSite.ReduceProject(64588), modeName, settings)
 					End If
-				ElseIf CommandEventArgs.ReduceProject(settings.UnregisterProject()) <> SolutionSite.ReduceProject(64592) Then
-					If LineEditor.ReduceProject(settings.BuildSelection()) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64596) Then
+				ElseIf CommandEventArgs.ReduceProject(settings.TypeParcel) <> SolutionSite.ReduceProject(64592) Then
+					If LineEditor.ReduceProject(settings.CheckBox2) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64596) Then
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64600) <> 0), SolutionSite.ReduceProject(64604) <> 0) Then
 							SymbolInvoker.ReduceProject()
 							Exit Sub
@@ -663,8 +663,8 @@ Partial Module Builder
 					End If
 				End If
 			Else
-				If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64640) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64644) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64648) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64652) Then
-					If Not ContextAttribute.ReduceProject(settings.FormatGroup()) Then
+				If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64640) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64644) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64648) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64652) Then
+					If Not ContextAttribute.ReduceProject(settings.rbtNoDelXdata) Then
 						ServerDictionary.ReduceProject(sites, counter, "", settings)
 					End If
 				End If
@@ -678,13 +678,13 @@ Partial Module Builder
 			' MatchPoints writes group membership through ConditionFactory before
 			' RemoveUnusedPoints reads group members through ConditionFactory.acv, so they must
 			' stay in this order.
-			If LineEditor.ReduceProject(settings.GenerateDialog()) And (If(settings.zh, 1, 0) = SolutionSite.ReduceProject(64672)) Then
+			If LineEditor.ReduceProject(settings.chkDelOtherBlocks) And (If(settings.InteractiveNumbering, 1, 0) = SolutionSite.ReduceProject(64672)) Then
 				Dim matches As List(Of FileProvider) = MatchPoints(points, ids)
 				RemoveUnusedPoints(points)
 			End If
 			' FreeReference rewrites stored labels for one mode only, after all numbering and
 			' tagging are done.
-			If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64676) Then
+			If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64676) Then
 				FreeReference()
 			End If
 			message = ""
@@ -697,10 +697,10 @@ Partial Module Builder
 			' In one mode the ids go as a whole through ConditionFactory.OrderBookmark and
 			' ConditionFactory.ReduceProject. In another, ReduceProject(sites) does the same per
 			' site that has children.
-			If ConnectionEditor.ReduceProject(ids) > SolutionSite.ReduceProject(64688) And (If(CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64692), 1, 0) = SolutionSite.ReduceProject(64696)) Then
+			If ConnectionEditor.ReduceProject(ids) > SolutionSite.ReduceProject(64688) And (If(CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64692), 1, 0) = SolutionSite.ReduceProject(64696)) Then
 				ConditionFactory.OrderBookmark(ids)
 				ConditionFactory.ReduceProject(ids)
-			ElseIf ConnectionEditor.ReduceProject(ids) > SolutionSite.ReduceProject(64700) And CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64704) Then
+			ElseIf ConnectionEditor.ReduceProject(ids) > SolutionSite.ReduceProject(64700) And CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64704) Then
 				Dim orderedIds As List(Of ObjectId) = ReduceProject(sites)
 			End If
 			' Builds the summary text: one entry per site, followed by one per child site, each
@@ -718,7 +718,7 @@ Partial Module Builder
 				' A label line is added only when all three tests pass: the stored value's test,
 				' the test of lastValue against its looked-up value, and the mode being one of
 				' two. lastValue is then set from the stored value.
-				If ComponentToken.ReduceProject(DialogService.ReduceProject(DialogService.ReduceProject(ViewSettings.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64752)), CObj(SolutionSite.ReduceProject(64756)), SolutionSite.ReduceProject(64760) <> 0), CObj(lastValue = SolutionSite.aaa(64764))), CObj(CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64772) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64776)))) Then
+				If ComponentToken.ReduceProject(DialogService.ReduceProject(DialogService.ReduceProject(ViewSettings.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64752)), CObj(SolutionSite.ReduceProject(64756)), SolutionSite.ReduceProject(64760) <> 0), CObj(lastValue = SolutionSite.aaa(64764))), CObj(CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64772) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64776)))) Then
 					lastValue = IconSite.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64780)))
 					Dim labelText As String = BitmapEditor.ReduceProject(SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64784))), GroupConverter.ReduceProject(SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64788))), VectorDesigner.ReduceProject(10531), CType(SolutionSite.ReduceProject(64792), CompareMethod)))
 					numberValue = NodeList.ReduceProject(DiskList.ReduceProject(CommandTable.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64796)))))
@@ -735,7 +735,7 @@ Partial Module Builder
 							message = SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(XmlFileQueue.ReduceProject(message, NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64840))), VectorDesigner.ReduceProject(13893)))
 						End If
 					End If
-					If ComponentToken.ReduceProject(DialogService.ReduceProject(DialogService.ReduceProject(ViewSettings.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64844)), CObj(SolutionSite.ReduceProject(64848)), SolutionSite.ReduceProject(64852) <> 0), CObj(lastValue = SolutionSite.aaa(64856))), CObj(CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64864) Or CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(64868)))) Then
+					If ComponentToken.ReduceProject(DialogService.ReduceProject(DialogService.ReduceProject(ViewSettings.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64844)), CObj(SolutionSite.ReduceProject(64848)), SolutionSite.ReduceProject(64852) <> 0), CObj(lastValue = SolutionSite.aaa(64856))), CObj(CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64864) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64868)))) Then
 						lastValue = IconSite.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64872)))
 						Dim childLabel As String = BitmapEditor.ReduceProject(SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64876))), GroupConverter.ReduceProject(SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64880))), VectorDesigner.ReduceProject(10531), CType(SolutionSite.ReduceProject(64884), CompareMethod)))
 						numberValue = NodeList.ReduceProject(DiskList.ReduceProject(CommandTable.ReduceProject(NodeHelper.ReduceProject(values2, SolutionSite.ReduceProject(64888)))))
@@ -1536,10 +1536,10 @@ Partial Module Builder
 						' site.
 						ViewOptions.ReduceProject(sorted, i, site)
 					End If
-					' With OrderMethod set, the site's vertex list goes through
+					' With chkNumeration set, the site's vertex list goes through
 					' ConditionSettings.ReduceProject. For closed polylines the fixed-index vertex
 					' is appended before that call and the last entry removed after it.
-					If LineEditor.ReduceProject(settings.OrderMethod()) And ResourceStack.ReduceProject(settings.OrderMethod()) Then
+					If LineEditor.ReduceProject(settings.chkNumeration) And ResourceStack.ReduceProject(settings.chkNumeration) Then
 						If LineDictionary.ReduceProject(pline) Then
 							QueueContext.ReduceProject(LineStream.ReduceProject(sorted, i).ReduceProject(), AssistantEventArgs.ReduceProject(LineStream.ReduceProject(sorted, i).ReduceProject(), SolutionSite.ReduceProject(66760)))
 						End If
@@ -1678,17 +1678,17 @@ Partial Module Builder
 		args(SolutionSite.ReduceProject(67116)) = SolutionSite.ReduceProject(67120)
 		color = AddinQueue.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
 		' color starts from an option and is then overridden by mode and by
-		' settings.ResolveConfig(); the last override that applies wins.
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(67124) Then
+		' settings.chkAllWithoutN; the last override that applies wins.
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(67124) Then
 			color = SolutionSite.ReduceProject(67128)
 		End If
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(67132) Then
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(67132) Then
 			color = SolutionSite.ReduceProject(67136)
 		End If
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(67140) Then
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(67140) Then
 			color = SolutionSite.ReduceProject(67144)
 		End If
-		If ResourceStack.ReduceProject(settings.ResolveConfig()) And LineEditor.ReduceProject(settings.ResolveConfig()) Then
+		If ResourceStack.ReduceProject(settings.chkAllWithoutN) And LineEditor.ReduceProject(settings.chkAllWithoutN) Then
 			color = SolutionSite.ReduceProject(67148)
 		End If
 		args = New Object(SolutionSite.ReduceProject(67152) - 1) {}
@@ -1697,10 +1697,10 @@ Partial Module Builder
 		Dim layerMade As Boolean = AssistantCollection.ReduceProject(layer)
 		Dim regenDone As Boolean = PageToken.ReduceProject(SolutionSite.ReduceProject(67164) <> 0)
 		startNumber = SolutionSite.ReduceProject(67168)
-		' If InsertTextFile's text cannot be converted, the exception is dropped and startNumber
+		' If txtNumbers' text cannot be converted, the exception is dropped and startNumber
 		' keeps the looked-up default.
 		Try
-			startNumber = ProcessDesigner.ReduceProject(ControlSet.ReduceProject(settings.InsertTextFile()))
+			startNumber = ProcessDesigner.ReduceProject(ControlSet.ReduceProject(settings.txtNumbers))
 		Catch ex As Exception
 		End Try
 		' allMatches and siteMatches are set only when fs is true, and they are read only under
@@ -1719,9 +1719,9 @@ Partial Module Builder
 				prefixNumber = DialogFactory.ReduceProject(fe.ReduceProject(points))
 			End If
 		End If
-		' A non-empty InsertTextFile start wins for node numbers. Otherwise the lowest existing
+		' A non-empty txtNumbers start wins for node numbers. Otherwise the lowest existing
 		' number of numberColor is used, with fe's value as the fallback.
-		If ResourceStack.ReduceProject(settings.InsertTextFile()) And (If(DomainManager.ReduceProject(ControlSet.ReduceProject(settings.InsertTextFile()), "", SolutionSite.ReduceProject(67192) <> 0) = SolutionSite.ReduceProject(67196), 1, 0) = SolutionSite.ReduceProject(67200)) Then
+		If ResourceStack.ReduceProject(settings.txtNumbers) And (If(DomainManager.ReduceProject(ControlSet.ReduceProject(settings.txtNumbers), "", SolutionSite.ReduceProject(67192) <> 0) = SolutionSite.ReduceProject(67196), 1, 0) = SolutionSite.ReduceProject(67200)) Then
 			If nodeNumber = SolutionSite.ReduceProject(67204) Then
 				nodeNumber = startNumber
 			End If
@@ -1948,7 +1948,7 @@ Partial Module Builder
 				End If
 			Next
 			' After the vertices, site.cm is followed by firstNumber, lastNumber and the
-			' ResolveConfig flag, each after separator 5803.
+			' chkAllWithoutN flag, each after separator 5803.
 			parts = New String(SolutionSite.ReduceProject(67608) - 1) {}
 			parts(SolutionSite.ReduceProject(67612)) = site.cm
 			parts(SolutionSite.ReduceProject(67616)) = VectorDesigner.ReduceProject(5803)
@@ -1956,7 +1956,7 @@ Partial Module Builder
 			parts(SolutionSite.ReduceProject(67624)) = VectorDesigner.ReduceProject(5803)
 			parts(SolutionSite.ReduceProject(67628)) = FileType.ReduceProject(lastNumber)
 			site.cm = ClientLayout.ReduceProject(parts)
-			site.cm = AssemblyAttribute.ReduceProject(site.cm, VectorDesigner.ReduceProject(5803), DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(settings.ResolveConfig()) And ResourceStack.ReduceProject(settings.ResolveConfig())))
+			site.cm = AssemblyAttribute.ReduceProject(site.cm, VectorDesigner.ReduceProject(5803), DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(settings.chkAllWithoutN) And ResourceStack.ReduceProject(settings.chkAllWithoutN)))
 			acm()
 			' Children are numbered after their parent with the running numbers, and the updated
 			' child list is stored back on site.
@@ -1997,16 +1997,16 @@ Partial Module Builder
 		args = New Object(SolutionSite.ReduceProject(67656) - 1) {}
 		args(SolutionSite.ReduceProject(67660)) = SolutionSite.ReduceProject(67664)
 		color = AddinQueue.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(67668) Then
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(67668) Then
 			color = SolutionSite.ReduceProject(67672)
 		End If
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(67676) Then
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(67676) Then
 			color = SolutionSite.ReduceProject(67680)
 		End If
-		If CommandEventArgs.ReduceProject(settings.UnregisterProject()) = SolutionSite.ReduceProject(67684) Then
+		If CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(67684) Then
 			color = SolutionSite.ReduceProject(67688)
 		End If
-		If ResourceStack.ReduceProject(settings.ResolveConfig()) And LineEditor.ReduceProject(settings.ResolveConfig()) Then
+		If ResourceStack.ReduceProject(settings.chkAllWithoutN) And LineEditor.ReduceProject(settings.chkAllWithoutN) Then
 			color = SolutionSite.ReduceProject(67692)
 		End If
 		args = New Object(SolutionSite.ReduceProject(67696) - 1) {}
@@ -2016,7 +2016,7 @@ Partial Module Builder
 		Dim regenDone As Boolean = PageToken.ReduceProject(SolutionSite.ReduceProject(67708) <> 0)
 		startNumber = SolutionSite.ReduceProject(67712)
 		Try
-			startNumber = ProcessDesigner.ReduceProject(ControlSet.ReduceProject(settings.InsertTextFile()))
+			startNumber = ProcessDesigner.ReduceProject(ControlSet.ReduceProject(settings.txtNumbers))
 		Catch ex As Exception
 		End Try
 		Dim emptyId As ObjectId
@@ -2084,11 +2084,11 @@ Partial Module Builder
 						BuilderTable.ReduceProject(newIds, CType(vertex.ar, ObjectId))
 						pointCount = pointCount + SolutionSite.ReduceProject(67852)
 					Else
-						' With a non-empty InsertTextFile start, fe chooses each node number from
+						' With a non-empty txtNumbers start, fe chooses each node number from
 						' startNumber, and startNumber advances after every point. Otherwise fe
 						' chooses from a fixed value.
-						If ResourceStack.ReduceProject(settings.InsertTextFile()) And (If(DomainManager.ReduceProject(ControlSet.ReduceProject(settings.InsertTextFile()), "", SolutionSite.ReduceProject(67856) <> 0) = SolutionSite.ReduceProject(67860), 1, 0) = SolutionSite.ReduceProject(67864)) Then
-							nodeNumber = DialogFactory.ReduceProject(fe.ReduceProject(points, color, renumbered, startNumber, LineEditor.ReduceProject(settings.ExitWindow())))
+						If ResourceStack.ReduceProject(settings.txtNumbers) And (If(DomainManager.ReduceProject(ControlSet.ReduceProject(settings.txtNumbers), "", SolutionSite.ReduceProject(67856) <> 0) = SolutionSite.ReduceProject(67860), 1, 0) = SolutionSite.ReduceProject(67864)) Then
+							nodeNumber = DialogFactory.ReduceProject(fe.ReduceProject(points, color, renumbered, startNumber, LineEditor.ReduceProject(settings.chkNumberChange)))
 							startNumber = startNumber + SolutionSite.ReduceProject(67868)
 						Else
 							nodeNumber = DialogFactory.ReduceProject(fe.ReduceProject(points, color, renumbered, SolutionSite.ReduceProject(67872), SolutionSite.ReduceProject(67876) <> 0))
@@ -2125,7 +2125,7 @@ Partial Module Builder
 			parts(SolutionSite.ReduceProject(67940)) = VectorDesigner.ReduceProject(5803)
 			parts(SolutionSite.ReduceProject(67944)) = FileType.ReduceProject(lastNumber)
 			site.cm = ClientLayout.ReduceProject(parts)
-			site.cm = AssemblyAttribute.ReduceProject(site.cm, VectorDesigner.ReduceProject(5803), DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(settings.ResolveConfig()) And ResourceStack.ReduceProject(settings.ResolveConfig())))
+			site.cm = AssemblyAttribute.ReduceProject(site.cm, VectorDesigner.ReduceProject(5803), DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(settings.chkAllWithoutN) And ResourceStack.ReduceProject(settings.chkAllWithoutN)))
 			acm()
 			ConditionFactory.ReduceProject(groupName, newIds, emptyId)
 			If PluginInvoker.ReduceProject(site.ChildList) > SolutionSite.ReduceProject(67948) Then

@@ -82,22 +82,22 @@ Partial Module ServerDictionary
         Dim arguments As Object() = New Object(SolutionSite.ReduceProject(69244) - 1) {}
         arguments(SolutionSite.ReduceProject(69248)) = SolutionSite.ReduceProject(69252)
         Dim path As String = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, arguments, Nothing))
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69256) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69256) Then
             arguments = New Object(SolutionSite.ReduceProject(69260) - 1) {}
             arguments(SolutionSite.ReduceProject(69264)) = SolutionSite.ReduceProject(69268)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69272) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69272) Then
             arguments = New Object(SolutionSite.ReduceProject(69276) - 1) {}
             arguments(SolutionSite.ReduceProject(69280)) = SolutionSite.ReduceProject(69284)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69288) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69288) Then
             arguments = New Object(SolutionSite.ReduceProject(69292) - 1) {}
             arguments(SolutionSite.ReduceProject(69296)) = SolutionSite.ReduceProject(69300)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69304) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69304) Then
             arguments = New Object(SolutionSite.ReduceProject(69308) - 1) {}
             arguments(SolutionSite.ReduceProject(69312)) = SolutionSite.ReduceProject(69316)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, arguments, Nothing))

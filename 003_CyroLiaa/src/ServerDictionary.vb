@@ -23,7 +23,7 @@ Partial Module ServerDictionary
         maxLine(SolutionSite.ReduceProject(67988)) = New WindowSite
         strMaxLine = ""
         ' space is computed once per call and reused for every element below.
-        space = ControlSet.ReduceProject(editor.PrintTextFile())
+        space = ControlSet.ReduceProject(editor.TextBox2)
         Dim funk1DeleteSelection As Long
         Dim path As String
         Dim funk1CheckboxSelection As Long
@@ -34,13 +34,13 @@ Partial Module ServerDictionary
         ' Integer and Long defaults, for the whole call.
         If sortBy = SolutionSite.ReduceProject(67992) Then
             OrderBookmark(timerElements, editor)
-            ' funk1Delete is read once here from editor.UnregisterProject() and chooses which text
+            ' funk1Delete is read once here from editor.TypeParcel and chooses which text
             ' the branches below add to strMaxLine. Later steps test it again, and it is rewritten
             ' at 70, 75 and 77.
-            funk1Delete = CommandEventArgs.ReduceProject(editor.UnregisterProject())
+            funk1Delete = CommandEventArgs.ReduceProject(editor.TypeParcel)
             If funk1Delete = SolutionSite.ReduceProject(67996) Or funk1Delete = SolutionSite.ReduceProject(68000) Then
-                If ContextAttribute.ReduceProject(editor.LoadMethod()) Then
-                    If LineEditor.ReduceProject(editor.BuildActivator()) And funk1Delete = SolutionSite.ReduceProject(68004) Then
+                If ContextAttribute.ReduceProject(editor.rbtExistXdata) Then
+                    If LineEditor.ReduceProject(editor.chkWithoutNumer) And funk1Delete = SolutionSite.ReduceProject(68004) Then
                         If DomainManager.ReduceProject(SelectionInvoker.ReduceProject(strMaxLine, SolutionSite.ReduceProject(68008)), VectorDesigner.ReduceProject(8408), SolutionSite.ReduceProject(68012) <> 0) <> SolutionSite.ReduceProject(68016) Then
                             strMaxLine = NodeSerializer.ReduceProject(strMaxLine, VectorDesigner.ReduceProject(8408))
                         End If
@@ -57,7 +57,7 @@ Partial Module ServerDictionary
                     strMaxLine = NodeSerializer.ReduceProject(strMaxLine, VectorDesigner.ReduceProject(13411))
                 End If
             ElseIf funk1Delete = SolutionSite.ReduceProject(68064) Or funk1Delete = SolutionSite.ReduceProject(68068) Then
-                If ContextAttribute.ReduceProject(editor.LoadMethod()) Then
+                If ContextAttribute.ReduceProject(editor.rbtExistXdata) Then
                     If DomainManager.ReduceProject(SelectionInvoker.ReduceProject(strMaxLine, SolutionSite.ReduceProject(68072)), VectorDesigner.ReduceProject(8414), SolutionSite.ReduceProject(68076) <> 0) <> SolutionSite.ReduceProject(68080) Then
                         strMaxLine = NodeSerializer.ReduceProject(strMaxLine, VectorDesigner.ReduceProject(8414))
                     End If
@@ -66,11 +66,11 @@ Partial Module ServerDictionary
                 End If
             End If
             ' funk1DeleteSelection is the running number for this call. It starts from the
-            ' editor.UncheckView() value plus a fixed offset and is stepped at 153 and 156 for
+            ' editor.cboNumbers value plus a fixed offset and is stepped at 153 and 156 for
             ' each numbered element. It is a local, so each recursive call starts its own count
             ' here instead of continuing the parent's.
-            funk1DeleteSelection = CommandEventArgs.ReduceProject(editor.UncheckView()) + SolutionSite.ReduceProject(68096)
-            If ResourceStack.ReduceProject(editor.UncheckView()) And If(funk1Delete = SolutionSite.ReduceProject(68100), 1, 0) = SolutionSite.ReduceProject(68104) And sortBy = SolutionSite.ReduceProject(68108) Then
+            funk1DeleteSelection = CommandEventArgs.ReduceProject(editor.cboNumbers) + SolutionSite.ReduceProject(68096)
+            If ResourceStack.ReduceProject(editor.cboNumbers) And If(funk1Delete = SolutionSite.ReduceProject(68100), 1, 0) = SolutionSite.ReduceProject(68104) And sortBy = SolutionSite.ReduceProject(68108) Then
                 funk1CheckboxEditSelection = funk1DeleteSelection
                 funk1CopySelection = strMaxLine
 
@@ -181,16 +181,16 @@ Partial Module ServerDictionary
             Next
             ' For these funk1Delete and sortBy pairs, the number placed in path comes from the
             ' counter lookup OrderBookmark(String, editor). Its name is built from space when
-            ' LoadMethod is set and from path otherwise. The other two pairs use the running
+            ' rbtExistXdata is set and from path otherwise. The other two pairs use the running
             ' funk1DeleteSelection instead.
             If funk1Delete = SolutionSite.ReduceProject(68308) And sortBy = SolutionSite.ReduceProject(68312) Then
-                If ContextAttribute.ReduceProject(editor.LoadMethod()) Then
+                If ContextAttribute.ReduceProject(editor.rbtExistXdata) Then
                     path = AssemblyAttribute.ReduceProject(VectorDesigner.ReduceProject(10531), ProcessEventArgs.ReduceProject(OrderBookmark(NodeSerializer.ReduceProject(space, VectorDesigner.ReduceProject(10531)), editor)), VectorDesigner.ReduceProject(13890))
                 Else
                     path = AddinHelper.ReduceProject(path, VectorDesigner.ReduceProject(10531), ProcessEventArgs.ReduceProject(OrderBookmark(NodeSerializer.ReduceProject(path, VectorDesigner.ReduceProject(10531)), editor)), VectorDesigner.ReduceProject(13890))
                 End If
             ElseIf funk1Delete = SolutionSite.ReduceProject(68316) And sortBy = SolutionSite.ReduceProject(68320) Then
-                If Not ContextAttribute.ReduceProject(editor.LoadMethod()) Then
+                If Not ContextAttribute.ReduceProject(editor.rbtExistXdata) Then
                     path = NodeSerializer.ReduceProject(path, ProcessEventArgs.ReduceProject(funk1DeleteSelection))
                 End If
                 ' The step happens whether or not a number was appended at 151, so an element
@@ -200,7 +200,7 @@ Partial Module ServerDictionary
                 path = NodeSerializer.ReduceProject(path, ProcessEventArgs.ReduceProject(funk1DeleteSelection))
                 funk1DeleteSelection += SolutionSite.ReduceProject(68336)
             ElseIf funk1Delete = SolutionSite.ReduceProject(68340) And sortBy = SolutionSite.ReduceProject(68344) Then
-                If ContextAttribute.ReduceProject(editor.LoadMethod()) Then
+                If ContextAttribute.ReduceProject(editor.rbtExistXdata) Then
                     path = AssemblyAttribute.ReduceProject(VectorDesigner.ReduceProject(10531), ProcessEventArgs.ReduceProject(OrderBookmark(NodeSerializer.ReduceProject(space, VectorDesigner.ReduceProject(10531)), editor)), VectorDesigner.ReduceProject(13890))
                 Else
                     path = AddinHelper.ReduceProject(path, VectorDesigner.ReduceProject(10531), ProcessEventArgs.ReduceProject(OrderBookmark(NodeSerializer.ReduceProject(path, VectorDesigner.ReduceProject(10531)), editor)), VectorDesigner.ReduceProject(13890))
@@ -291,10 +291,10 @@ Partial Module ServerDictionary
                         upper = notUsed2
                     End If
                     path = path
-                ElseIf ContextAttribute.ReduceProject(editor.LoadMethod()) Then
+                ElseIf ContextAttribute.ReduceProject(editor.rbtExistXdata) Then
                     ' Outside the measuring branch, path gets a number from the counter lookup
                     ' ReduceProject(String, editor). The lookup name is built from space and path
-                    ' when LoadMethod is set, and from path alone otherwise.
+                    ' when rbtExistXdata is set, and from path alone otherwise.
                     path = AssemblyAttribute.ReduceProject(path, VectorDesigner.ReduceProject(7753), ProcessEventArgs.ReduceProject(ReduceProject(AssemblyAttribute.ReduceProject(space, path, VectorDesigner.ReduceProject(7753)), editor)))
                 Else
                     path = AssemblyAttribute.ReduceProject(path, VectorDesigner.ReduceProject(7753), ProcessEventArgs.ReduceProject(ReduceProject(NodeSerializer.ReduceProject(path, VectorDesigner.ReduceProject(7753)), editor)))
@@ -354,10 +354,10 @@ Partial Module ServerDictionary
                     TextFileQueue.lockInitialized.ReduceProject(Line1.lockInitialized, buff5)
                 End If
             End If
-            ' With editor.ChangeReference() set, the element is written from buff3 if buff3 has
+            ' With editor.rbtNewXdata set, the element is written from buff3 if buff3 has
             ' entries, and from buff1 otherwise. Without it, existing buff3 data is updated only
             ' as far as the checks at 299 and 304 allow.
-            If ContextAttribute.ReduceProject(editor.ChangeReference()) Then
+            If ContextAttribute.ReduceProject(editor.rbtNewXdata) Then
                 If AspectStack.ReduceProject(buff3) > SolutionSite.ReduceProject(68648) Then
                     ResourceLoader.ReduceProject(buff3, SolutionSite.ReduceProject(68652), NodeSerializer.ReduceProject(space, path))
                     ResourceLoader.ReduceProject(buff3, SolutionSite.ReduceProject(68656), NodeSerializer.ReduceProject(space, path))
@@ -434,7 +434,7 @@ Partial Module ServerDictionary
 
     ''' <summary>
     ''' Stores on every element of the tree a text built from Builder.timerPosition and the editor's
-    ''' LoadMethod and BuildSelection flags, together with the element's cm value, then recurses
+    ''' rbtExistXdata and CheckBox2 flags, together with the element's cm value, then recurses
     ''' into the children.
     ''' </summary>
     Public Sub ReduceProject(ByVal timerElements As List(Of WindowSite), ByVal editor As PartitionEditor)
@@ -450,16 +450,16 @@ Partial Module ServerDictionary
         For long1 = SolutionSite.ReduceProject(68864) To PluginInvoker.ReduceProject(timerElements) - SolutionSite.ReduceProject(68868) Step SolutionSite.ReduceProject(68908)
 
             FormQueue.ReduceProject(LineStream.ReduceProject(timerElements, long1).lockInitialized, buff1Int, buff1)
-            ' parts combines Builder.timerPosition with the LoadMethod and BuildSelection flags
+            ' parts combines Builder.timerPosition with the rbtExistXdata and CheckBox2 flags
             ' and two copies of VectorDesigner.ReduceProject(5803), joined by
             ' ClientLayout.ReduceProject. The stored text therefore changes whenever either flag
             ' changes.
             Dim parts(SolutionSite.ReduceProject(68876) - 1) As String
             parts(SolutionSite.ReduceProject(68880)) = FileType.ReduceProject(Builder.timerPosition)
             parts(SolutionSite.ReduceProject(68884)) = VectorDesigner.ReduceProject(5803)
-            parts(SolutionSite.ReduceProject(68888)) = DatabaseDesigner.ReduceProject(ContextAttribute.ReduceProject(editor.LoadMethod()))
+            parts(SolutionSite.ReduceProject(68888)) = DatabaseDesigner.ReduceProject(ContextAttribute.ReduceProject(editor.rbtExistXdata))
             parts(SolutionSite.ReduceProject(68892)) = VectorDesigner.ReduceProject(5803)
-            parts(SolutionSite.ReduceProject(68896)) = DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(editor.BuildSelection()))
+            parts(SolutionSite.ReduceProject(68896)) = DatabaseDesigner.ReduceProject(LineEditor.ReduceProject(editor.CheckBox2))
             ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68872), ClientLayout.ReduceProject(parts))
             ResourceLoader.ReduceProject(buff1, SolutionSite.ReduceProject(68900), LineStream.ReduceProject(timerElements, long1).cm)
 
@@ -599,29 +599,29 @@ Partial Module ServerDictionary
         Dim arguments As Object() = New Object(SolutionSite.ReduceProject(69244) - 1) {}
         arguments(SolutionSite.ReduceProject(69248)) = SolutionSite.ReduceProject(69252)
         ' path starts from the default settings lookup and may be replaced below according to
-        ' editor.UnregisterProject().
+        ' editor.TypeParcel.
         path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
-        ' These are four separate If blocks, not ElseIf. editor.UnregisterProject() is called
+        ' These are four separate If blocks, not ElseIf. editor.TypeParcel is read
         ' again for each one, and if more than one matched, the last would decide path.
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69256) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69256) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69260) - 1) {}
             arguments(SolutionSite.ReduceProject(69264)) = SolutionSite.ReduceProject(69268)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69272) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69272) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69276) - 1) {}
             arguments(SolutionSite.ReduceProject(69280)) = SolutionSite.ReduceProject(69284)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69288) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69288) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69292) - 1) {}
             arguments(SolutionSite.ReduceProject(69296)) = SolutionSite.ReduceProject(69300)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69304) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69304) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69308) - 1) {}
             arguments(SolutionSite.ReduceProject(69312)) = SolutionSite.ReduceProject(69316)
@@ -710,25 +710,25 @@ Partial Module ServerDictionary
         Dim arguments As Object() = New Object(SolutionSite.ReduceProject(69384) - 1) {}
         arguments(SolutionSite.ReduceProject(69388)) = SolutionSite.ReduceProject(69392)
         path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69396) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69396) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69400) - 1) {}
             arguments(SolutionSite.ReduceProject(69404)) = SolutionSite.ReduceProject(69408)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69412) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69412) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69416) - 1) {}
             arguments(SolutionSite.ReduceProject(69420)) = SolutionSite.ReduceProject(69424)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69428) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69428) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69432) - 1) {}
             arguments(SolutionSite.ReduceProject(69436)) = SolutionSite.ReduceProject(69440)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(settings, arguments, Nothing))
         End If
-        If CommandEventArgs.ReduceProject(editor.UnregisterProject()) = SolutionSite.ReduceProject(69444) Then
+        If CommandEventArgs.ReduceProject(editor.TypeParcel) = SolutionSite.ReduceProject(69444) Then
             settings = Builder.fp
             arguments = New Object(SolutionSite.ReduceProject(69448) - 1) {}
             arguments(SolutionSite.ReduceProject(69452)) = SolutionSite.ReduceProject(69456)

@@ -161,7 +161,7 @@ Module TextFileDesigner
 		PropertiesForm = New PartitionEditor()
 
 		Dim temp_object3 As DialogResult = DeploymentEventArgs.ReduceProject(PropertiesForm)
-		If PropertiesForm.zf = False Then
+		If PropertiesForm.IsAccepted = False Then
 			ImageManager.ReduceProject(PropertiesForm)
 			Exit Sub
 		Else
