@@ -1,42 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class frmMegPlanParameter
-    Friend Function BuildSelection() As System.Windows.Forms.CheckBox
-        Return chkRenameBlock
-    End Function
-
-    Friend Function DeployNode() As System.Windows.Forms.CheckBox
-        Return chkCreateOZ
-    End Function
-
-    Friend Function DisposeResource() As System.Windows.Forms.CheckBox
-        Return chkCreateParcel
-    End Function
-
-    Friend Function FormatActivator() As System.Windows.Forms.CheckBox
-        Return chkCreateOks
-    End Function
-
-    Friend Function InsertOutline() As System.Windows.Forms.CheckBox
-        Return chkCreateKD
-    End Function
-
-    Friend Function UncheckControl() As System.Windows.Forms.CheckBox
-        Return chkCraeteBlock
-    End Function
-
-    Friend Property qs As System.Windows.Rect
-        Get
-            Return mapExt
-        End Get
-        Set(ByVal value As System.Windows.Rect)
-            mapExt = value
-        End Set
-    End Property
-
-End Class
-
 Partial Class DockingPaneFactory
     Friend Function DeployNode() As System.Windows.Forms.CheckBox
         Return chkCraeteBlock

@@ -738,12 +738,12 @@ Module StoreSettings
         If DomainManager.ReduceProject(code, "", SolutionSite.ReduceProject(100928) <> 0) = SolutionSite.ReduceProject(100932) Then
             BuildPath(element, code)
         End If
-        kindA = (GetElementKind(element) = SolutionSite.ReduceProject(100936)) And (If(LineEditor.ReduceProject(target.InsertOutline()), 1, 0) = SolutionSite.ReduceProject(100940))
-        kindB = (GetElementKind(element) = SolutionSite.ReduceProject(100944)) And (If(LineEditor.ReduceProject(target.DisposeResource()), 1, 0) = SolutionSite.ReduceProject(100948))
-        kindC = (GetElementKind(element) = SolutionSite.ReduceProject(100952)) And (If(LineEditor.ReduceProject(target.FormatActivator()), 1, 0) = SolutionSite.ReduceProject(100956))
-        kindD = (GetElementKind(element) = SolutionSite.ReduceProject(100960)) And (If(LineEditor.ReduceProject(target.DeployNode()), 1, 0) = SolutionSite.ReduceProject(100964))
+        kindA = (GetElementKind(element) = SolutionSite.ReduceProject(100936)) And (If(LineEditor.ReduceProject(target.chkCreateKD), 1, 0) = SolutionSite.ReduceProject(100940))
+        kindB = (GetElementKind(element) = SolutionSite.ReduceProject(100944)) And (If(LineEditor.ReduceProject(target.chkCreateParcel), 1, 0) = SolutionSite.ReduceProject(100948))
+        kindC = (GetElementKind(element) = SolutionSite.ReduceProject(100952)) And (If(LineEditor.ReduceProject(target.chkCreateOks), 1, 0) = SolutionSite.ReduceProject(100956))
+        kindD = (GetElementKind(element) = SolutionSite.ReduceProject(100960)) And (If(LineEditor.ReduceProject(target.chkCreateOZ), 1, 0) = SolutionSite.ReduceProject(100964))
         skipByKind = kindA Or kindB Or kindC Or kindD
-        noneFlag = If(LineEditor.ReduceProject(target.InsertOutline()) Or LineEditor.ReduceProject(target.DisposeResource()) Or LineEditor.ReduceProject(target.FormatActivator()) Or LineEditor.ReduceProject(target.DeployNode()), 1, 0) = SolutionSite.ReduceProject(100968)
+        noneFlag = If(LineEditor.ReduceProject(target.chkCreateKD) Or LineEditor.ReduceProject(target.chkCreateParcel) Or LineEditor.ReduceProject(target.chkCreateOks) Or LineEditor.ReduceProject(target.chkCreateOZ), 1, 0) = SolutionSite.ReduceProject(100968)
         skipOwn = If(noneFlag Or If(skipByKind, 1, 0) = SolutionSite.ReduceProject(100972), 1, 0) = SolutionSite.ReduceProject(100976)
         ' Nothing is drawn only when both flags hold. skipByKind alone still lets every point
         ' be processed and skips only the outline blocks further down.
@@ -810,9 +810,9 @@ Module StoreSettings
             Next
             ' Only rows with at least one point marked inside get a block.
             If inside Then
-                ' When target.qs equals an empty Rect, the row's outline points are fed
+                ' When target.mapExt equals an empty Rect, the row's outline points are fed
                 ' through OrderBookmark into pointsX and pointsY.
-                If AspectManager.ReduceProject(target.qs, emptyRect) Then
+                If AspectManager.ReduceProject(target.mapExt, emptyRect) Then
                     For Each point In outline
                         OrderBookmark(pointsX, pointsY, point.lockInitialized, point.windowCollection)
                     Next
@@ -930,12 +930,12 @@ Module StoreSettings
         End If
         ConditionFactory.ReduceProject(blockKey)
         AssistantCollection.ReduceProject(layerName)
-        kindA = (GetElementKind(element) = SolutionSite.ReduceProject(101236)) And (If(LineEditor.ReduceProject(target.InsertOutline()), 1, 0) = SolutionSite.ReduceProject(101240))
-        kindB = (GetElementKind(element) = SolutionSite.ReduceProject(101244)) And (If(LineEditor.ReduceProject(target.DisposeResource()), 1, 0) = SolutionSite.ReduceProject(101248))
-        kindC = (GetElementKind(element) = SolutionSite.ReduceProject(101252)) And (If(LineEditor.ReduceProject(target.FormatActivator()), 1, 0) = SolutionSite.ReduceProject(101256))
-        kindD = (GetElementKind(element) = SolutionSite.ReduceProject(101260)) And (If(LineEditor.ReduceProject(target.DeployNode()), 1, 0) = SolutionSite.ReduceProject(101264))
+        kindA = (GetElementKind(element) = SolutionSite.ReduceProject(101236)) And (If(LineEditor.ReduceProject(target.chkCreateKD), 1, 0) = SolutionSite.ReduceProject(101240))
+        kindB = (GetElementKind(element) = SolutionSite.ReduceProject(101244)) And (If(LineEditor.ReduceProject(target.chkCreateParcel), 1, 0) = SolutionSite.ReduceProject(101248))
+        kindC = (GetElementKind(element) = SolutionSite.ReduceProject(101252)) And (If(LineEditor.ReduceProject(target.chkCreateOks), 1, 0) = SolutionSite.ReduceProject(101256))
+        kindD = (GetElementKind(element) = SolutionSite.ReduceProject(101260)) And (If(LineEditor.ReduceProject(target.chkCreateOZ), 1, 0) = SolutionSite.ReduceProject(101264))
         skipByKind = kindA Or kindB Or kindC Or kindD
-        noneFlag = If(LineEditor.ReduceProject(target.InsertOutline()) Or LineEditor.ReduceProject(target.DisposeResource()) Or LineEditor.ReduceProject(target.FormatActivator()) Or LineEditor.ReduceProject(target.DeployNode()), 1, 0) = SolutionSite.ReduceProject(101268)
+        noneFlag = If(LineEditor.ReduceProject(target.chkCreateKD) Or LineEditor.ReduceProject(target.chkCreateParcel) Or LineEditor.ReduceProject(target.chkCreateOks) Or LineEditor.ReduceProject(target.chkCreateOZ), 1, 0) = SolutionSite.ReduceProject(101268)
         skipOwn = If(noneFlag Or If(skipByKind, 1, 0) = SolutionSite.ReduceProject(101272), 1, 0) = SolutionSite.ReduceProject(101276)
         If skipByKind And skipOwn Then
             Return
@@ -1040,7 +1040,7 @@ Module StoreSettings
                 Builder.acm()
             Next
             If inside Then
-                If AspectManager.ReduceProject(target.qs, emptyRect) Then
+                If AspectManager.ReduceProject(target.mapExt, emptyRect) Then
                     For Each point In outline
                         OrderBookmark(pointsX, pointsY, point.lockInitialized, point.windowCollection)
                     Next
@@ -1283,13 +1283,13 @@ Module StoreSettings
                 pointY = ViewList.ReduceProject(Builder.UnregisterProject(ReferenceManager.ReduceProject(valueNode)))
             End If
             visible = SolutionSite.ReduceProject(101688) <> 0
-            ' target.qs equal to an empty Rect means there is no region, so every point counts
+            ' target.mapExt equal to an empty Rect means there is no region, so every point counts
             ' as inside. Otherwise a point outside the region loses only its symbol. inside is
             ' never assigned in the outside case, so a single point inside marks the whole
             ' row.
-            If Not AspectManager.ReduceProject(target.qs, noRect) Then
+            If Not AspectManager.ReduceProject(target.mapExt, noRect) Then
                 EditorStream.ReduceProject(location, pointX, pointY)
-                If Not ConditionHelper.ReduceProject(target.qs, location) Then
+                If Not ConditionHelper.ReduceProject(target.mapExt, location) Then
                     visible = SolutionSite.ReduceProject(101692) <> 0
                 Else
                     inside = SolutionSite.ReduceProject(101696) <> 0
@@ -1299,7 +1299,7 @@ Module StoreSettings
             End If
             ' This switch can change only visible, never inside. It hides symbols but does not
             ' stop the row from being drawn.
-            If Not LineEditor.ReduceProject(target.UncheckControl()) Then
+            If Not LineEditor.ReduceProject(target.chkCraeteBlock) Then
                 visible = SolutionSite.ReduceProject(101704) <> 0
             End If
             ' No symbol is placed when the point is hidden or the read-only test fails. The
@@ -1507,7 +1507,7 @@ Module StoreSettings
                         xText = MenuItemService.ReduceProject(pointX)
                         yText = MenuItemService.ReduceProject(pointY)
                     End If
-                    blockId = ReduceProject(numberText, pointX, pointY, SolutionSite.aaa(102056), SolutionSite.aaa(102064), description, placed, heightText, layerKey, primaryName, secondaryName, LineEditor.ReduceProject(target.BuildSelection()), "", pointNumber, xText, yText)
+                    blockId = ReduceProject(numberText, pointX, pointY, SolutionSite.aaa(102056), SolutionSite.aaa(102064), description, placed, heightText, layerKey, primaryName, secondaryName, LineEditor.ReduceProject(target.chkRenameBlock), "", pointNumber, xText, yText)
                     ' The counters move, and the point joins placed, only after this check on
                     ' the returned id passes.
                     If TemplateEditor.ReduceProject(blockId, LineList.ReduceProject()) Then
