@@ -1,26 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class DockingPaneFactory
-    Friend Function DeployNode() As System.Windows.Forms.CheckBox
-        Return chkCraeteBlock
-    End Function
-
-    Friend Function DisableServer() As System.Windows.Forms.CheckBox
-        Return chkRenameBlock
-    End Function
-
-    Friend Property yg As System.Windows.Rect
-        Get
-            Return dwgRect
-        End Get
-        Set(ByVal value As System.Windows.Rect)
-            dwgRect = value
-        End Set
-    End Property
-
-End Class
-
 Partial Class frmContourParcelCut
     Friend Function BuildActivator() As System.Windows.Forms.TextBox
         Return txtAngle2

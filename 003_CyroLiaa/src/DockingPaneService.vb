@@ -102,7 +102,7 @@ Module DockingPaneService
             ConditionFactory.ReduceProject(commands, SolutionSite.ReduceProject(71124) <> 0)
         End If
 
-        Dim groupDisable As Boolean = LineEditor.ReduceProject(DockingPaneFactory.DeployNode())
+        Dim groupDisable As Boolean = LineEditor.ReduceProject(DockingPaneFactory.chkCraeteBlock)
         Dim displayZone As String = NetworkLoader.OrderBookmark(Builder.fp(SolutionSite.ReduceProject(71136)))
         Dim validZoom As Boolean = AssistantCollection.ReduceProject(displayZone)
         Dim disableGroups As Boolean = SolutionSite.ReduceProject(71140) <> 0
@@ -115,11 +115,11 @@ Module DockingPaneService
             tempGroups.windowCollection = tempList.bd
             ' Reset for every entry, so one point's viewport test never affects the next point.
             Dim drawGroups As Boolean = SolutionSite.ReduceProject(71160) <> 0
-            If Not AspectManager.ReduceProject(DockingPaneFactory.yg, topLeftClip) Then
+            If Not AspectManager.ReduceProject(DockingPaneFactory.dwgRect, topLeftClip) Then
                 EditorStream.ReduceProject(clipPoint, tempGroups.lockInitialized, tempGroups.windowCollection)
                 ' A point that fails the viewport test may have drawGroups changed, which only
                 ' decides whether a block is inserted. The point is still added to the run.
-                If Not ConditionHelper.ReduceProject(DockingPaneFactory.yg, clipPoint) Then
+                If Not ConditionHelper.ReduceProject(DockingPaneFactory.dwgRect, clipPoint) Then
                     drawGroups = SolutionSite.ReduceProject(71164) <> 0
                 Else
                     zoneResult = SolutionSite.ReduceProject(71168) <> 0
@@ -150,7 +150,7 @@ Module DockingPaneService
                                     functionCount, commands,
                                     SelectionSerializer.ReduceProject(tempList.be),
                                     SelectionSerializer.ReduceProject(tempList.bf),
-                                    LineEditor.ReduceProject(DockingPaneFactory.DisableServer()))
+                                    LineEditor.ReduceProject(DockingPaneFactory.chkRenameBlock))
                     BuilderTable.ReduceProject(allGID, objID)
                 End If
                 availableStatus += SolutionSite.ReduceProject(71220)
@@ -174,7 +174,7 @@ Module DockingPaneService
                                     functionCount, commands,
                                     SelectionSerializer.ReduceProject(tempList.be),
                                     SelectionSerializer.ReduceProject(tempList.bf),
-                                    LineEditor.ReduceProject(DockingPaneFactory.DisableServer()))
+                                    LineEditor.ReduceProject(DockingPaneFactory.chkRenameBlock))
                     BuilderTable.ReduceProject(allGID, objID)
                 End If
                 availableStatus += SolutionSite.ReduceProject(71284)
@@ -195,7 +195,7 @@ Module DockingPaneService
                                         functionCount, commands,
                                         SelectionSerializer.ReduceProject(tempList.be),
                                         SelectionSerializer.ReduceProject(tempList.bf),
-                                        LineEditor.ReduceProject(DockingPaneFactory.DisableServer()))
+                                        LineEditor.ReduceProject(DockingPaneFactory.chkRenameBlock))
                         BuilderTable.ReduceProject(allGID, objID)
                     End If
                 End If
@@ -218,7 +218,7 @@ Module DockingPaneService
                     conversionInfo = AddinQueue.ReduceProject(groupID)
                 End If
 
-                If AspectManager.ReduceProject(DockingPaneFactory.yg, topLeftClip) Then
+                If AspectManager.ReduceProject(DockingPaneFactory.dwgRect, topLeftClip) Then
                     ' Each point of the run is passed with clipboardComponents and screenLines
                     ' before the group is built.
                     For Each lTemp As FormSerializer In lastFunctionCall.ReduceProject()
