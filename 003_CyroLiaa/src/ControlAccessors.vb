@@ -1,50 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class frmContourParcelCut
-    Friend Function BuildActivator() As System.Windows.Forms.TextBox
-        Return txtAngle2
-    End Function
-
-    Friend Function DetachFunction() As System.Windows.Forms.TextBox
-        Return TextBox1
-    End Function
-
-    Friend Function DisableServer() As System.Windows.Forms.TextBox
-        Return txtAngleParall
-    End Function
-
-    Friend Function EditPane() As System.Windows.Forms.TextBox
-        Return txtDistance
-    End Function
-
-    Friend Function FormatActivator() As System.Windows.Forms.TextBox
-        Return txtXmlArea
-    End Function
-
-    Friend Function InsertOutline() As System.Windows.Forms.CheckBox
-        Return CheckBox1
-    End Function
-
-    Friend Property hc As WindowSite
-        Get
-            Return placeForm
-        End Get
-        Set(ByVal value As WindowSite)
-            placeForm = value
-        End Set
-    End Property
-
-    Friend Property hd As List(Of Integer)
-        Get
-            Return numVertexArray
-        End Get
-        Set(ByVal value As List(Of Integer))
-            numVertexArray = value
-        End Set
-    End Property
-
-End Class
 Partial Class frmDeclareDigitLn
     Friend Function ReduceProject() As System.Windows.Forms.ComboBox
         Return TypeParcel

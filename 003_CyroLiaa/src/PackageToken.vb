@@ -264,9 +264,9 @@ Module PackageToken
     Friend Function ReduceProject(ByVal connection As frmContourParcelCut) As List(Of ObjectId)
         Dim gridIndex As Integer
         Dim result As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
-        Dim selectedIndexes As List(Of Integer) = TemplateQueueDatabaseLayout.ReduceProject(connection.hd)
+        Dim selectedIndexes As List(Of Integer) = TemplateQueueDatabaseLayout.ReduceProject(connection.numVertexArray)
 
-        Dim outline As WindowSite = connection.hc
+        Dim outline As WindowSite = connection.placeForm
         Dim extendMode As Integer = SolutionSite.ReduceProject(114964)
 
         Dim gridPoints As List(Of FormSerializer) = PathCollection.ReduceProject(outline.ReduceProject())
@@ -274,21 +274,21 @@ Module PackageToken
 
         Dim maxExtensions As Integer = SolutionSite.ReduceProject(114968)
 
-        ' maxExtensions keeps its default unless the DetachFunction text passes the NodeInfo
+        ' maxExtensions keeps its default unless the TextBox1 text passes the NodeInfo
         ' test and its parsed count is above the fixed floor.
-        If LineEditor.ReduceProject(connection.InsertOutline()) Then
-            If NodeInfo.ReduceProject(ControlSet.ReduceProject(connection.DetachFunction())) Then
-                Dim count As Integer = ControlStack.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(connection.DetachFunction())))
+        If LineEditor.ReduceProject(connection.CheckBox1) Then
+            If NodeInfo.ReduceProject(ControlSet.ReduceProject(connection.TextBox1)) Then
+                Dim count As Integer = ControlStack.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(connection.TextBox1)))
                 If count > SolutionSite.ReduceProject(114972) Then maxExtensions = count
             End If
         End If
 
         ' Both angles are read from dialog text and scaled by the same pair of constants.
         ' Their cosine and sine are kept as Decimal and reused for every offset below.
-        Dim gridAngle As Decimal = New Decimal(SolutionSite.aaa(114976) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.DisableServer()))) / SolutionSite.aaa(114984))
-        Dim extendAngle As Decimal = New Decimal(SolutionSite.aaa(114992) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.BuildActivator()))) / SolutionSite.aaa(115000))
-        If ControlSet.ReduceProject(connection.EditPane()) = "" Then Return result
-        Dim spacing As Double = GroupToken.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(connection.EditPane())))
+        Dim gridAngle As Decimal = New Decimal(SolutionSite.aaa(114976) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.txtAngleParall))) / SolutionSite.aaa(114984))
+        Dim extendAngle As Decimal = New Decimal(SolutionSite.aaa(114992) * ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.txtAngle2))) / SolutionSite.aaa(115000))
+        If ControlSet.ReduceProject(connection.txtDistance) = "" Then Return result
+        Dim spacing As Double = GroupToken.ReduceProject(Builder.DisposeAspect(ControlSet.ReduceProject(connection.txtDistance)))
         Dim cosAngle As Decimal = New Decimal(TemplateResolver.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(gridAngle)))
         Dim sinAngle As Decimal = New Decimal(NodeEventArgs.ReduceProject(ConditionDictionaryDatabaseLayout.ReduceProject(gridAngle)))
 
@@ -424,7 +424,7 @@ Module PackageToken
             markEnumerator.Dispose()
         End Try
 
-        Dim minLength As Double = ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.FormatActivator())))
+        Dim minLength As Double = ViewList.ReduceProject(Builder.UnregisterProject(ControlSet.ReduceProject(connection.txtXmlArea)))
         workPoints = ReduceProject(gridPoints, ComponentSet.ReduceProject(selectedIndexes, SolutionSite.ReduceProject(115160)), reverse)
         Dim startPoint As FormSerializer = AssistantEventArgs.ReduceProject(gridPoints, ComponentSet.ReduceProject(selectedIndexes, ProjectSerializer.ReduceProject(selectedIndexes) - SolutionSite.ReduceProject(115164)))
         Dim endPoint As FormSerializer = AssistantEventArgs.ReduceProject(gridPoints, ComponentSet.ReduceProject(selectedIndexes, SolutionSite.ReduceProject(115168)))
