@@ -1,43 +1,6 @@
 ' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Class frmDeclareDigitLn
-    Friend Function ReduceProject() As System.Windows.Forms.ComboBox
-        Return TypeParcel
-    End Function
-
-    Friend Function ChangeReference() As System.Windows.Forms.CheckBox
-        Return chkNotRename
-    End Function
-
-    Friend ReadOnly Property ko As Boolean
-        Get
-            Return isCancelled
-        End Get
-    End Property
-
-    Friend ReadOnly Property kq As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
-        Get
-            Return MyBlockID
-        End Get
-    End Property
-
-    Friend ReadOnly Property kr As String
-        Get
-            Return BlockName
-        End Get
-    End Property
-
-    Friend Property kn As Boolean
-        Get
-            Return isAllSelected
-        End Get
-        Set(ByVal value As Boolean)
-            isAllSelected = value
-        End Set
-    End Property
-End Class
-
 Partial Public Structure ResourceService
     Public Property bc As Double
         Get

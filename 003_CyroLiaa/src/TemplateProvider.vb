@@ -33,9 +33,9 @@ Partial Module TemplateProvider
         codes = ProjectAttribute.ReduceProject()
         values = SelectionType.ReduceProject()
         sites = DriveDictionary.ReduceProject()
-        layerName = func.kr
+        layerName = func.BlockName
         Builder.UncheckView()
-        ids = func.kq
+        ids = func.MyBlockID
         ids = PaneService.ReduceProject(ids)
         Dim vertexList As List(Of FormSerializer)
         Dim otherValues As List(Of Object)
@@ -140,7 +140,7 @@ Partial Module TemplateProvider
             Try
                 ' The function returns the same list object it received, after changing its
                 ' sites in place.
-                sites = ReduceProject(sites, CommandEventArgs.ReduceProject(func.ReduceProject()))
+                sites = ReduceProject(sites, CommandEventArgs.ReduceProject(func.TypeParcel))
             Catch ex As Exception
                 TreeNodeConverter.ReduceProject(AssemblyAttribute.ReduceProject(VectorDesigner.ReduceProject(36272), MethodEventArgs.ReduceProject(), VectorDesigner.ReduceProject(36339)), VectorDesigner.ReduceProject(36378), CType(SolutionSite.ReduceProject(122748), System.Windows.Forms.MessageBoxButtons), CType(SolutionSite.ReduceProject(122752), System.Windows.Forms.MessageBoxIcon))
                 SymbolInvoker.ReduceProject()
@@ -172,7 +172,7 @@ Partial Module TemplateProvider
             ' is shown in a message box. The rest of this block is skipped, including the call
             ' that passes blockIds on, and the command ends without the area and report steps.
             Try
-                ReduceProject(sites, startIndex, message, total, counter, points, func.ko, If(LineEditor.ReduceProject(func.ChangeReference()), 1, 0) = SolutionSite.ReduceProject(122800), SolutionSite.ReduceProject(122804), SolutionSite.ReduceProject(122808))
+                ReduceProject(sites, startIndex, message, total, counter, points, func.isCancelled, If(LineEditor.ReduceProject(func.chkNotRename), 1, 0) = SolutionSite.ReduceProject(122800), SolutionSite.ReduceProject(122804), SolutionSite.ReduceProject(122808))
                 message = VectorDesigner.ReduceProject(13819)
                 SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122812), CLng(MenuItemTable.ReduceProject(points)))
                 blockIds = AssemblyDesigner.ReduceProject()

@@ -74,7 +74,7 @@ Module TextFileDesigner
 		Dim temp_object3 As DialogResult = DeploymentEventArgs.ReduceProject(PropertiesForm)
 		' ImageManager receives the form exactly once on each path, because the False branch
 		' returns before the call below it.
-		If PropertiesForm.kn = False Then
+		If PropertiesForm.isAllSelected = False Then
 			ImageManager.ReduceProject(PropertiesForm)
 			Exit Sub
 		Else
