@@ -111,8 +111,8 @@ Module DockingPaneService
         For L = SolutionSite.ReduceProject(71152) To parameters.Length - SolutionSite.ReduceProject(71156) Step SolutionSite.ReduceProject(71440)
             Dim tempList As ResourceService = parameters(L)
             Dim tempGroups As New FormSerializer
-            tempGroups.lockInitialized = tempList.bc
-            tempGroups.windowCollection = tempList.bd
+            tempGroups.lockInitialized = tempList.FirstNumber
+            tempGroups.windowCollection = tempList.SecondNumber
             ' Reset for every entry, so one point's viewport test never affects the next point.
             Dim drawGroups As Boolean = SolutionSite.ReduceProject(71160) <> 0
             If Not AspectManager.ReduceProject(DockingPaneFactory.dwgRect, topLeftClip) Then
@@ -129,7 +129,7 @@ Module DockingPaneService
             End If
             If availableStatus = SolutionSite.ReduceProject(71176) Then
                 disableGroups = SolutionSite.ReduceProject(71180) <> 0
-                If tempList.bc = SolutionSite.aaa(71184) And tempList.bd = SolutionSite.aaa(71192) And DomainManager.ReduceProject(tempList.logSet, "", SolutionSite.ReduceProject(71200) <> 0) = SolutionSite.ReduceProject(71204) Then
+                If tempList.FirstNumber = SolutionSite.aaa(71184) And tempList.SecondNumber = SolutionSite.aaa(71192) And DomainManager.ReduceProject(tempList.logSet, "", SolutionSite.ReduceProject(71200) <> 0) = SolutionSite.ReduceProject(71204) Then
                     ' Skipped entries do not change availableStatus, so the next entry is tested
                     ' against this branch again.
                     Continue For
@@ -143,21 +143,21 @@ Module DockingPaneService
                 QueueContext.ReduceProject(lastFunctionCall.ReduceProject(), tempGroups)
                 If drawGroups And groupDisable Then
                     objID = InsertBlock(tempList.logSet,
-                                    tempList.bc,
-                                    tempList.bd,
-                                    tempList.bg, maximizedFunctionCalls,
-                                    tempList.bi,
+                                    tempList.FirstNumber,
+                                    tempList.SecondNumber,
+                                    tempList.Label, maximizedFunctionCalls,
+                                    tempList.FirstText,
                                     functionCount, commands,
-                                    SelectionSerializer.ReduceProject(tempList.be),
-                                    SelectionSerializer.ReduceProject(tempList.bf),
+                                    SelectionSerializer.ReduceProject(tempList.FirstItem),
+                                    SelectionSerializer.ReduceProject(tempList.SecondItem),
                                     LineEditor.ReduceProject(DockingPaneFactory.chkRenameBlock))
                     BuilderTable.ReduceProject(allGID, objID)
                 End If
                 availableStatus += SolutionSite.ReduceProject(71220)
-            ElseIf If(tempList.bc = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71224)).lockInitialized And
-                    tempList.bd = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71228)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71232) And
-                    If(tempList.bc = SolutionSite.aaa(71236) And
-                    tempList.bd = SolutionSite.aaa(71244) And
+            ElseIf If(tempList.FirstNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71224)).lockInitialized And
+                    tempList.SecondNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71228)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71232) And
+                    If(tempList.FirstNumber = SolutionSite.aaa(71236) And
+                    tempList.SecondNumber = SolutionSite.aaa(71244) And
                     DomainManager.ReduceProject(tempList.logSet, "", SolutionSite.ReduceProject(71252) <> 0) = SolutionSite.ReduceProject(71256), 1, 0) = SolutionSite.ReduceProject(71260) And
                     If(L = parameters.Length - SolutionSite.ReduceProject(71264), 1, 0) = SolutionSite.ReduceProject(71268) Then
 
@@ -167,13 +167,13 @@ Module DockingPaneService
                 QueueContext.ReduceProject(lastFunctionCall.ReduceProject(), tempGroups)
                 If drawGroups And groupDisable Then
                     objID = InsertBlock(tempList.logSet,
-                                    tempList.bc,
-                                    tempList.bd,
-                                    tempList.bg, maximizedFunctionCalls,
-                                    tempList.bi,
+                                    tempList.FirstNumber,
+                                    tempList.SecondNumber,
+                                    tempList.Label, maximizedFunctionCalls,
+                                    tempList.FirstText,
                                     functionCount, commands,
-                                    SelectionSerializer.ReduceProject(tempList.be),
-                                    SelectionSerializer.ReduceProject(tempList.bf),
+                                    SelectionSerializer.ReduceProject(tempList.FirstItem),
+                                    SelectionSerializer.ReduceProject(tempList.SecondItem),
                                     LineEditor.ReduceProject(DockingPaneFactory.chkRenameBlock))
                     BuilderTable.ReduceProject(allGID, objID)
                 End If
@@ -182,27 +182,27 @@ Module DockingPaneService
                 ' On the last entry, a point that differs from the run's stored point is added
                 ' before the run closes, so the final point is not dropped.
                 If L = parameters.Length - SolutionSite.ReduceProject(71288) And
-                    If(tempList.bc = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71292)).lockInitialized, 1, 0) = SolutionSite.ReduceProject(71296) And
-                    If(tempList.bd = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71300)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71304) Then
+                    If(tempList.FirstNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71292)).lockInitialized, 1, 0) = SolutionSite.ReduceProject(71296) And
+                    If(tempList.SecondNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71300)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71304) Then
 
                     QueueContext.ReduceProject(lastFunctionCall.ReduceProject(), tempGroups)
                     If drawGroups And groupDisable Then
                         objID = InsertBlock(tempList.logSet,
-                                        tempList.bc,
-                                        tempList.bd,
-                                        tempList.bg, maximizedFunctionCalls,
-                                        tempList.bi,
+                                        tempList.FirstNumber,
+                                        tempList.SecondNumber,
+                                        tempList.Label, maximizedFunctionCalls,
+                                        tempList.FirstText,
                                         functionCount, commands,
-                                        SelectionSerializer.ReduceProject(tempList.be),
-                                        SelectionSerializer.ReduceProject(tempList.bf),
+                                        SelectionSerializer.ReduceProject(tempList.FirstItem),
+                                        SelectionSerializer.ReduceProject(tempList.SecondItem),
                                         LineEditor.ReduceProject(DockingPaneFactory.chkRenameBlock))
                         BuilderTable.ReduceProject(allGID, objID)
                     End If
                 End If
                 Dim defaultVicinity As Boolean = SolutionSite.ReduceProject(71308) <> 0
 
-                If tempList.bc = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71312)).lockInitialized And
-                          tempList.bd = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71316)).windowCollection Then
+                If tempList.FirstNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71312)).lockInitialized And
+                          tempList.SecondNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71316)).windowCollection Then
                     defaultVicinity = SolutionSite.ReduceProject(71320) <> 0
                 Else
                     defaultVicinity = SolutionSite.ReduceProject(71324) <> 0

@@ -91,19 +91,19 @@ Module NetworkResolver
                 DialogService.ReduceProject( _
                 DialogService.ReduceProject( _
                 attributes.urlInstance = empty.urlInstance, _
-                PartitionDesigner.ReduceProject(attributes.be, empty.be, CBool(SolutionSite.ReduceProject(51796)))), _
+                PartitionDesigner.ReduceProject(attributes.FirstItem, empty.FirstItem, CBool(SolutionSite.ReduceProject(51796)))), _
                 DomainManager.ReduceProject(attributes.optionsInstance, empty.optionsInstance, CBool(SolutionSite.ReduceProject(51800))) = SolutionSite.ReduceProject(51804)), _
-                DomainManager.ReduceProject(attributes.bj, empty.bj, CBool(SolutionSite.ReduceProject(51808))) = SolutionSite.ReduceProject(51812)), _
-                attributes.bh = empty.bh), _
-                PartitionDesigner.ReduceProject(attributes.bf, empty.bf, CBool(SolutionSite.ReduceProject(51816)))), _
+                DomainManager.ReduceProject(attributes.SecondText, empty.SecondText, CBool(SolutionSite.ReduceProject(51808))) = SolutionSite.ReduceProject(51812)), _
+                attributes.Count = empty.Count), _
+                PartitionDesigner.ReduceProject(attributes.SecondItem, empty.SecondItem, CBool(SolutionSite.ReduceProject(51816)))), _
                 DomainManager.ReduceProject(attributes.wrapperSet, empty.wrapperSet, CBool(SolutionSite.ReduceProject(51820))) = SolutionSite.ReduceProject(51824)), _
-                DomainManager.ReduceProject(attributes.bg, empty.bg, CBool(SolutionSite.ReduceProject(51828))) = SolutionSite.ReduceProject(51832)), _
+                DomainManager.ReduceProject(attributes.Label, empty.Label, CBool(SolutionSite.ReduceProject(51828))) = SolutionSite.ReduceProject(51832)), _
                 DomainManager.ReduceProject(attributes.logSet, empty.logSet, CBool(SolutionSite.ReduceProject(51836))) = SolutionSite.ReduceProject(51840)), _
-                DomainManager.ReduceProject(attributes.bi, empty.bi, CBool(SolutionSite.ReduceProject(51844))) = SolutionSite.ReduceProject(51848)), _
+                DomainManager.ReduceProject(attributes.FirstText, empty.FirstText, CBool(SolutionSite.ReduceProject(51844))) = SolutionSite.ReduceProject(51848)), _
                 DomainManager.ReduceProject(attributes.lockInitialized, empty.lockInitialized, CBool(SolutionSite.ReduceProject(51852))) = SolutionSite.ReduceProject(51856)), _
-                attributes.bc = empty.bc), _
+                attributes.FirstNumber = empty.FirstNumber), _
                 attributes.windowCollection = empty.windowCollection), _
-                attributes.bd = empty.bd), _
+                attributes.SecondNumber = empty.SecondNumber), _
                 attributes.outputID = empty.outputID)) Then
                 Return CBool(SolutionSite.ReduceProject(51860))
             Else
