@@ -1,6 +1,3 @@
-' The forms' controls and fields as their callers name them: the obfuscated names follow the forms' declaration order.
-Imports Autodesk.AutoCAD.DatabaseServices
-
 ''' <summary>
 ''' DockingPaneSite's controls that its obfuscated designer stops short of (it names the readable designer's first
 ''' 66 controls, in the same order and kinds); each is declared with the kind its use needs: two buttons and a grid
