@@ -1174,7 +1174,7 @@ Partial Module Builder
 			site = LineStream.ReduceProject(sites, j)
 			siteMatches = TemplateProvider.ReduceProject(matches, site)
 			For k = SolutionSite.ReduceProject(65384) To MenuItemTable.ReduceProject(site.ReduceProject()) - SolutionSite.ReduceProject(65388) Step SolutionSite.ReduceProject(65396)
-				vertex = site.ReduceProject(k)
+				vertex = site.GetPoint(k)
 				index = CInt(fe.OrderBookmark(points, vertex))
 			Next
 		Next
@@ -1375,7 +1375,7 @@ Partial Module Builder
 							' Picks the vertex with the smallest lockInitialized; the strict
 							' comparison keeps the earliest vertex on ties.
 							For j = SolutionSite.ReduceProject(66380) To lastVertex Step SolutionSite.ReduceProject(66392)
-								vertex = site.ReduceProject(j)
+								vertex = site.GetPoint(j)
 								If j = SolutionSite.ReduceProject(66384) Then
 									lowest = vertex
 									startIndex = SolutionSite.ReduceProject(66388)
@@ -1397,7 +1397,7 @@ Partial Module Builder
 							' Picks the vertex with the largest windowCollection; ties keep the
 							' earliest vertex.
 							For j = SolutionSite.ReduceProject(66408) To lastVertex Step SolutionSite.ReduceProject(66420)
-								vertex = site.ReduceProject(j)
+								vertex = site.GetPoint(j)
 								If j = SolutionSite.ReduceProject(66412) Then
 									lowest = vertex
 									startIndex = SolutionSite.ReduceProject(66416)
@@ -1578,7 +1578,7 @@ Partial Module Builder
 		Dim vertex As FormSerializer
 		For i = SolutionSite.ReduceProject(66796) To MenuItemTable.ReduceProject(site.ReduceProject()) - SolutionSite.ReduceProject(66800) Step SolutionSite.ReduceProject(66804)
 			acm()
-			vertex = site.ReduceProject(i)
+			vertex = site.GetPoint(i)
 			ReduceProject(vertex, points, flag)
 		Next
 	End Sub
@@ -1744,7 +1744,7 @@ Partial Module Builder
 			' is created.
 			For j = SolutionSite.ReduceProject(67252) To MenuItemTable.ReduceProject(site.ReduceProject()) - SolutionSite.ReduceProject(67256) Step SolutionSite.ReduceProject(67604)
 				acm()
-				vertex = site.ReduceProject(j)
+				vertex = site.GetPoint(j)
 				index = CInt(fe.OrderBookmark(points, vertex))
 				SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(67260), totalSteps, stepIndex)
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(67264) <> 0), SolutionSite.ReduceProject(67268) <> 0) Then
@@ -2028,7 +2028,7 @@ Partial Module Builder
 			lastNumber = SolutionSite.ReduceProject(67732)
 			For j = SolutionSite.ReduceProject(67736) To MenuItemTable.ReduceProject(site.ReduceProject()) - SolutionSite.ReduceProject(67740) Step SolutionSite.ReduceProject(67920)
 				acm()
-				vertex = site.ReduceProject(j)
+				vertex = site.GetPoint(j)
 				index = CInt(fe.OrderBookmark(points, vertex))
 				SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(67744), totalSteps, stepIndex)
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(67748) <> 0), SolutionSite.ReduceProject(67752) <> 0) Then

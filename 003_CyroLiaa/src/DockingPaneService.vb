@@ -154,8 +154,8 @@ Module DockingPaneService
                     BuilderTable.ReduceProject(allGID, objID)
                 End If
                 availableStatus += SolutionSite.ReduceProject(71220)
-            ElseIf If(tempList.FirstNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71224)).lockInitialized And
-                    tempList.SecondNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71228)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71232) And
+            ElseIf If(tempList.FirstNumber = lastFunctionCall.GetPoint(SolutionSite.ReduceProject(71224)).lockInitialized And
+                    tempList.SecondNumber = lastFunctionCall.GetPoint(SolutionSite.ReduceProject(71228)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71232) And
                     If(tempList.FirstNumber = SolutionSite.aaa(71236) And
                     tempList.SecondNumber = SolutionSite.aaa(71244) And
                     DomainManager.ReduceProject(tempList.logSet, "", SolutionSite.ReduceProject(71252) <> 0) = SolutionSite.ReduceProject(71256), 1, 0) = SolutionSite.ReduceProject(71260) And
@@ -182,8 +182,8 @@ Module DockingPaneService
                 ' On the last entry, a point that differs from the run's stored point is added
                 ' before the run closes, so the final point is not dropped.
                 If L = parameters.Length - SolutionSite.ReduceProject(71288) And
-                    If(tempList.FirstNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71292)).lockInitialized, 1, 0) = SolutionSite.ReduceProject(71296) And
-                    If(tempList.SecondNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71300)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71304) Then
+                    If(tempList.FirstNumber = lastFunctionCall.GetPoint(SolutionSite.ReduceProject(71292)).lockInitialized, 1, 0) = SolutionSite.ReduceProject(71296) And
+                    If(tempList.SecondNumber = lastFunctionCall.GetPoint(SolutionSite.ReduceProject(71300)).windowCollection, 1, 0) = SolutionSite.ReduceProject(71304) Then
 
                     QueueContext.ReduceProject(lastFunctionCall.ReduceProject(), tempGroups)
                     If drawGroups And groupDisable Then
@@ -201,8 +201,8 @@ Module DockingPaneService
                 End If
                 Dim defaultVicinity As Boolean = SolutionSite.ReduceProject(71308) <> 0
 
-                If tempList.FirstNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71312)).lockInitialized And
-                          tempList.SecondNumber = lastFunctionCall.ReduceProject(SolutionSite.ReduceProject(71316)).windowCollection Then
+                If tempList.FirstNumber = lastFunctionCall.GetPoint(SolutionSite.ReduceProject(71312)).lockInitialized And
+                          tempList.SecondNumber = lastFunctionCall.GetPoint(SolutionSite.ReduceProject(71316)).windowCollection Then
                     defaultVicinity = SolutionSite.ReduceProject(71320) <> 0
                 Else
                     defaultVicinity = SolutionSite.ReduceProject(71324) <> 0

@@ -361,12 +361,12 @@ Partial Module NodeInfo
             Dim a(aLength) As FormSerializer
             Dim b(bLength) As FormSerializer
             For i = SolutionSite.ReduceProject(55760) To aLength Step SolutionSite.ReduceProject(55764)
-                a(i).lockInitialized = w.ReduceProject(i).lockInitialized
-                a(i).windowCollection = w.ReduceProject(i).windowCollection
+                a(i).lockInitialized = w.GetPoint(i).lockInitialized
+                a(i).windowCollection = w.GetPoint(i).windowCollection
             Next
             For i = SolutionSite.ReduceProject(55768) To bLength Step SolutionSite.ReduceProject(55772)
-                b(i).lockInitialized = s.ReduceProject(i).lockInitialized
-                b(i).windowCollection = s.ReduceProject(i).windowCollection
+                b(i).lockInitialized = s.GetPoint(i).lockInitialized
+                b(i).windowCollection = s.GetPoint(i).windowCollection
             Next
 
             For i = SolutionSite.ReduceProject(55776) To bLength Step SolutionSite.ReduceProject(55784)
@@ -709,9 +709,9 @@ Partial Module NodeInfo
 
                     ' filteredVertices is ByRef and shared by every recursive call, so entries
                     ' from all matching levels land in one list in visit order.
-                    PartitionManager.ReduceProject(filteredVertices, curPoint.OrderBookmark())
+                    PartitionManager.ReduceProject(filteredVertices, curPoint.Clone())
 
-                    curPoint.aay()
+                    curPoint.ClearChildren()
                 Next
 
                 Return filteredVertices
@@ -727,9 +727,9 @@ Partial Module NodeInfo
                         Dim children As List(Of WindowSite) = ReduceProject(tmpPoint.ChildList, filteredVertices, i + SolutionSite.ReduceProject(56056))
                     End If
 
-                    PartitionManager.ReduceProject(fV, tmpPoint.aax())
+                    PartitionManager.ReduceProject(fV, tmpPoint.CopyWithChildren())
 
-                    tmpPoint.aay()
+                    tmpPoint.ClearChildren()
                 Next
 
                 ' fV is local, so what this branch collects goes back only to the direct caller.
@@ -1198,9 +1198,9 @@ Partial Module NodeInfo
                 If f = SolutionSite.ReduceProject(57676) Or f = SolutionSite.ReduceProject(57680) Then
                     For j = SolutionSite.ReduceProject(57684) To lastPoint Step SolutionSite.ReduceProject(57704)
                         If lastPoint = SolutionSite.ReduceProject(57688) Then
-                            value = curPoint.ReduceProject(j).windowCollection - SolutionSite.aaa(57692)
+                            value = curPoint.GetPoint(j).windowCollection - SolutionSite.aaa(57692)
                         Else
-                            value = curPoint.ReduceProject(j).windowCollection
+                            value = curPoint.GetPoint(j).windowCollection
                         End If
                         If j = SolutionSite.ReduceProject(57700) Then
                             key = value
@@ -1211,9 +1211,9 @@ Partial Module NodeInfo
                 ElseIf f = SolutionSite.ReduceProject(57708) Or f = SolutionSite.ReduceProject(57712) Then
                     For j = SolutionSite.ReduceProject(57716) To lastPoint Step SolutionSite.ReduceProject(57736)
                         If lastPoint = SolutionSite.ReduceProject(57720) Then
-                            value = curPoint.ReduceProject(j).lockInitialized - SolutionSite.aaa(57724)
+                            value = curPoint.GetPoint(j).lockInitialized - SolutionSite.aaa(57724)
                         Else
-                            value = curPoint.ReduceProject(j).lockInitialized
+                            value = curPoint.GetPoint(j).lockInitialized
                         End If
                         If j = SolutionSite.ReduceProject(57732) Then
                             key = value

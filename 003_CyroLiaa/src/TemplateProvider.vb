@@ -714,7 +714,7 @@ Partial Module TemplateProvider
                             ' the choice. Among equal smallest lockInitialized values, the
                             ' lowest index wins.
                             For j = SolutionSite.ReduceProject(124560) To lastIndex Step SolutionSite.ReduceProject(124572)
-                                candidate = site.ReduceProject(j)
+                                candidate = site.GetPoint(j)
                                 If j = SolutionSite.ReduceProject(124564) Then
                                     best = candidate
                                     selectedIndex = SolutionSite.ReduceProject(124568)
@@ -736,7 +736,7 @@ Partial Module TemplateProvider
                             ' Ties keep the earlier vertex here as well, because only a
                             ' strictly larger windowCollection replaces best.
                             For j = SolutionSite.ReduceProject(124588) To lastIndex Step SolutionSite.ReduceProject(124600)
-                                candidate = site.ReduceProject(j)
+                                candidate = site.GetPoint(j)
                                 If j = SolutionSite.ReduceProject(124592) Then
                                     best = candidate
                                     selectedIndex = SolutionSite.ReduceProject(124596)
@@ -1012,7 +1012,7 @@ Partial Module TemplateProvider
             End If
             For j = SolutionSite.ReduceProject(125444) To MenuItemTable.ReduceProject(site.ReduceProject()) - SolutionSite.ReduceProject(125448) Step SolutionSite.ReduceProject(125656)
                 Builder.acm()
-                point = site.ReduceProject(j)
+                point = site.GetPoint(j)
                 SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(125452), total, counter)
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(125456)), CBool(SolutionSite.ReduceProject(125460))) Then
                     Exit Sub
