@@ -469,7 +469,7 @@ Partial Module Builder
 					vertexList = SelectionToken.ReduceProject()
 					Dim modeMade As Boolean = ConditionFactory.ReduceProject(modeName)
 					vertexList = MenuInfo.ReduceProject(XmlFile.ReduceProject(ids, i), modeName, SolutionSite.ReduceProject(64280) <> 0, SolutionSite.ReduceProject(64284))
-					LineStream.ReduceProject(sites, i).ReduceProject(vertexList)
+					LineStream.ReduceProject(sites, i).GeneralList = vertexList
 					' totalSteps grows by each polyline's vertex count less a fixed amount, and it
 					' is the progress total for the numbering pass.
 					totalSteps = totalSteps + (MenuItemTable.ReduceProject(vertexList) - SolutionSite.ReduceProject(64288))
@@ -1391,8 +1391,8 @@ Partial Module Builder
 							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, startIndex)
-							site.ReduceProject(siteVertices)
-							site.ReduceProject(rotated)
+							site.GeneralList = siteVertices
+							site.GeneralList = rotated
 						ElseIf timerPosition = SolutionSite.ReduceProject(66404) Then
 							' Picks the vertex with the largest windowCollection; ties keep the
 							' earliest vertex.
@@ -1413,8 +1413,8 @@ Partial Module Builder
 							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, startIndex)
-							site.ReduceProject(siteVertices)
-							site.ReduceProject(rotated)
+							site.GeneralList = siteVertices
+							site.GeneralList = rotated
 						ElseIf timerPosition = SolutionSite.ReduceProject(66432) Then
 							' Builds a target from one value of each of two extents corners, then
 							' takes the index fe.ReduceProject returns for it among the site's
@@ -1433,8 +1433,8 @@ Partial Module Builder
 							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, startIndex)
-							site.ReduceProject(siteVertices)
-							site.ReduceProject(rotated)
+							site.GeneralList = siteVertices
+							site.GeneralList = rotated
 						ElseIf timerPosition = SolutionSite.ReduceProject(66444) Then
 							' Interactive choice: zoom to the polyline with a margin, ask for a
 							' point, and accept it only if it matches a site vertex. Any other
@@ -1521,8 +1521,8 @@ Partial Module Builder
 							FormQueue.WriteXData(DatabaseProvider.ReduceProject(pline), codes, values)
 							siteVertices = site.ReduceProject()
 							rotated = fe.ReduceProject(siteVertices, pickedIndex)
-							site.ReduceProject(siteVertices)
-							site.ReduceProject(rotated)
+							site.GeneralList = siteVertices
+							site.GeneralList = rotated
 							' DirectorySettings.ReduceProject runs on pline once after the choice;
 							' PackageResolver.ReduceProject ran at the start of each pass.
 							DirectorySettings.ReduceProject(pline)

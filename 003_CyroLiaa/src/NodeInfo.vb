@@ -699,7 +699,7 @@ Partial Module NodeInfo
                 Dim filteredCount As Long = PluginInvoker.ReduceProject(filteredVertices)
 
                 For index = SolutionSite.ReduceProject(56024) To PluginInvoker.ReduceProject(vertices) - SolutionSite.ReduceProject(56028) Step SolutionSite.ReduceProject(56040)
-                    curPoint.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject())
+                    curPoint.GeneralList = LineStream.ReduceProject(vertices, CInt(index)).ReduceProject()
                     curPoint.lockInitialized = CommandTable.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).lockInitialized)
 
                     If PluginInvoker.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ChildList) > SolutionSite.ReduceProject(56032) Then
@@ -717,7 +717,7 @@ Partial Module NodeInfo
                 Return filteredVertices
             Else
                 For index = SolutionSite.ReduceProject(56044) To PluginInvoker.ReduceProject(vertices) - SolutionSite.ReduceProject(56048) Step SolutionSite.ReduceProject(56060)
-                    tmpPoint.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ReduceProject())
+                    tmpPoint.GeneralList = LineStream.ReduceProject(vertices, CInt(index)).ReduceProject()
                     tmpPoint.lockInitialized = CommandTable.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).lockInitialized)
 
                     If PluginInvoker.ReduceProject(LineStream.ReduceProject(vertices, CInt(index)).ChildList) > SolutionSite.ReduceProject(56052) Then

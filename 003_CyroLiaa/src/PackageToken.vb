@@ -179,7 +179,7 @@ Module PackageToken
                         ViewConverter.ReduceProject(segment)
                         PackageLoader.ReduceProject(segment, GroupLayoutDatabaseLayout.ReduceProject(links, startIdx, matchIndex - startIdx + SolutionSite.ReduceProject(114860)))
                         Dim closedGroup As New WindowSite
-                        closedGroup.ReduceProject(PathCollection.ReduceProject(segment))
+                        closedGroup.GeneralList = PathCollection.ReduceProject(segment)
                         PartitionManager.ReduceProject(groups, closedGroup)
                         ' The interior between startIdx and matchIndex is removed from links,
                         ' and the two end points stay behind, so the remaining ring still runs
@@ -234,7 +234,7 @@ Module PackageToken
                             EditorStack.ReduceProject(groups, ReduceProject(i, lastIndex, LineStream.ReduceProject(branches, r).ReduceProject(), reverse, points))
                         Next r
                         Dim remaining As New WindowSite
-                        remaining.ReduceProject(PathCollection.ReduceProject(segment))
+                        remaining.GeneralList = PathCollection.ReduceProject(segment)
                         PartitionManager.ReduceProject(groups, remaining)
 
                         RegistryOptionsDatabaseLayout.ReduceProject(links, startIdx + SolutionSite.ReduceProject(114944), matchIndex - startIdx - SolutionSite.ReduceProject(114948))
@@ -248,7 +248,7 @@ Module PackageToken
         ' the fixed floor.
         If MenuItemTable.ReduceProject(links) > SolutionSite.ReduceProject(114960) Then
             Dim lastGroup As New WindowSite
-            lastGroup.ReduceProject(links)
+            lastGroup.GeneralList = links
             PartitionManager.ReduceProject(groups, lastGroup)
         End If
         Return groups
@@ -1328,7 +1328,7 @@ Module PackageToken
         For i As Integer = SolutionSite.ReduceProject(116636) To ConnectionEditor.ReduceProject(chosenIds) - SolutionSite.ReduceProject(116640) Step SolutionSite.ReduceProject(116652)
             Dim outline As New WindowSite
             outline.lockInitialized = XmlFile.ReduceProject(chosenIds, i)
-            outline.ReduceProject(MenuInfo.ReduceProject(XmlFile.ReduceProject(chosenIds, i), "", SolutionSite.ReduceProject(116644) <> 0, SolutionSite.ReduceProject(116648)))
+            outline.GeneralList = MenuInfo.ReduceProject(XmlFile.ReduceProject(chosenIds, i), "", SolutionSite.ReduceProject(116644) <> 0, SolutionSite.ReduceProject(116648))
             PartitionManager.ReduceProject(outlines, outline)
         Next i
 
@@ -1576,7 +1576,7 @@ Module PackageToken
                 If split Then
                     Dim drawnId As ObjectId = MenuInfo.OrderBookmark(segment, "", SolutionSite.ReduceProject(116984), SolutionSite.ReduceProject(116988) <> 0)
                     Dim group As New WindowSite
-                    group.ReduceProject(segment)
+                    group.GeneralList = segment
                     PartitionManager.ReduceProject(groups, group)
                     Dim sideHits As List(Of NodeDictionary.DialogConverter) = StubDatabaseLayout.ReduceProject()
                     For m As Integer = SolutionSite.ReduceProject(116992) To MenuItemTable.ReduceProject(links) - SolutionSite.ReduceProject(116996) Step SolutionSite.ReduceProject(117000)
@@ -1627,7 +1627,7 @@ Module PackageToken
                 End If
 
                 Dim piece As New WindowSite
-                piece.ReduceProject(segment)
+                piece.GeneralList = segment
                 PartitionManager.ReduceProject(groups, piece)
                 ' An unsplit piece is drawn and the search repeats on the same line until no
                 ' tagged points remain.
@@ -1637,7 +1637,7 @@ Module PackageToken
 
         ' What remains of links after all lines becomes the last group and is drawn.
         Dim rest As New WindowSite
-        rest.ReduceProject(links)
+        rest.GeneralList = links
         PartitionManager.ReduceProject(groups, rest)
         Dim restId As ObjectId = MenuInfo.OrderBookmark(links, "", SolutionSite.ReduceProject(117088), SolutionSite.ReduceProject(117092) <> 0)
         Return groups
@@ -1682,7 +1682,7 @@ Module PackageToken
         ' Reached only when no line between firstIndex and lastIndex has a tagged point. All
         ' of links then becomes one group and is drawn.
         Dim rest As New WindowSite
-        rest.ReduceProject(links)
+        rest.GeneralList = links
         PartitionManager.ReduceProject(groups, rest)
         Dim restId As ObjectId = MenuInfo.OrderBookmark(links, "", SolutionSite.ReduceProject(117128), SolutionSite.ReduceProject(117132) <> 0)
         Return groups

@@ -55,7 +55,7 @@ Module PaneFactory
             ' to site.
             collected = PathCollection.ReduceProject(collected)
             PathConverter.ReduceProject(collected, XmlFile.ReduceProject(o, CInt(objectIndex)))
-            site.ReduceProject(collected)
+            site.GeneralList = collected
             site.cm = SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(filterItems, SolutionSite.ReduceProject(150088)))
             site.lockInitialized = XmlFile.ReduceProject(o, CInt(objectIndex))
             PartitionManager.ReduceProject(results, site)

@@ -118,7 +118,7 @@ Partial Module TemplateProvider
                             WindowDictionary.ReduceProject(vertexList, MenuItemTable.ReduceProject(vertexList) - SolutionSite.ReduceProject(122708))
                         End If
                     End If
-                    LineStream.ReduceProject(sites, level).ReduceProject(vertexList)
+                    LineStream.ReduceProject(sites, level).GeneralList = vertexList
                     ' total sums the per-entity vertex counts, less an offset each. It is
                     ' reused later as the progress maximum for the numbering and area passes.
                     total = total + (MenuItemTable.ReduceProject(vertexList) - SolutionSite.ReduceProject(122712))
@@ -731,7 +731,7 @@ Partial Module TemplateProvider
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124580))
                             Drive.ReduceProject(values, selectedIndex)
                             FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
-                            site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
+                            site.GeneralList = Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex)
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124584) Then
                             ' Ties keep the earlier vertex here as well, because only a
                             ' strictly larger windowCollection replaces best.
@@ -750,7 +750,7 @@ Partial Module TemplateProvider
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124608))
                             Drive.ReduceProject(values, selectedIndex)
                             FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
-                            site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
+                            site.GeneralList = Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex)
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124612) Then
                             ' The bounds are read once for each corner. best is a synthetic
                             ' point whose two fields come from two corners of the extents, and
@@ -767,7 +767,7 @@ Partial Module TemplateProvider
                             ClientScope.ReduceProject(codes, SolutionSite.ReduceProject(124620))
                             Drive.ReduceProject(values, selectedIndex)
                             FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
-                            site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex))
+                            site.GeneralList = Builder.fe.ReduceProject(site.ReduceProject(), selectedIndex)
                         ElseIf Builder.timerPosition = SolutionSite.ReduceProject(124624) Then
                             ' A pick whose status matches the tested value leaves this loop by
                             ' hitting a vertex or by the user declining to retry. Any other
@@ -858,7 +858,7 @@ Partial Module TemplateProvider
                             ' reorder the site's vertices.
                             Drive.ReduceProject(values, picked)
                             FormQueue.WriteXData(DatabaseProvider.ReduceProject(line), codes, values)
-                            site.ReduceProject(Builder.fe.ReduceProject(site.ReduceProject(), picked))
+                            site.GeneralList = Builder.fe.ReduceProject(site.ReduceProject(), picked)
                             DirectorySettings.ReduceProject(line)
                         End If
                         ' Children are visited only when this polyline is closed. An open

@@ -4,8 +4,4 @@ Partial Public Class WindowSite
     Friend Function ReduceProject() As List(Of FormSerializer)
         Return GeneralList
     End Function
-
-    Friend Sub ReduceProject(ByVal value As List(Of FormSerializer))
-        GeneralList = value
-    End Sub
 End Class

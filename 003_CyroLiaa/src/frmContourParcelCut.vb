@@ -75,7 +75,7 @@ Public Class frmContourParcelCut
                 vertices(i) = vertex
             Next
             placeForm = New WindowSite
-            placeForm.ReduceProject(vertices)
+            placeForm.GeneralList = vertices
             ' Renumbers aq by position in placeForm's own list, because the indices stored in
             ' numVertexArray refer to that list.
             counter = 0

@@ -98,7 +98,7 @@ Public Class frmContourParcelUpdate
             ' site is rebuilt from the fresh points each time, so no vertex data from an earlier
             ' outline stays.
             site = New WindowSite
-            site.ReduceProject(points)
+            site.GeneralList = points
             index = 1
             For Each entry In site.ReduceProject()
                 entry.aq = index

@@ -136,7 +136,7 @@ Public Class frmSelectContourAreaUpdate
 
             Next
 
-            Me.TargetWindowSite.ReduceProject(WindowList)
+            Me.TargetWindowSite.GeneralList = WindowList
 
             ' A separate list object. The confirm handlers copy it back into TargetWindowSite.
             Me.InsertingWindowList = New List(Of FormSerializer)(WindowList)
@@ -836,7 +836,7 @@ Public Class frmSelectContourAreaUpdate
         Dim R = UCSMatrix(Nothing, Me.CurrentUcs)
 
         ' Resets the point list to a fresh copy before closing with OK.
-        Me.TargetWindowSite.ReduceProject(New List(Of FormSerializer)(Me.InsertingWindowList))
+        Me.TargetWindowSite.GeneralList = New List(Of FormSerializer)(Me.InsertingWindowList)
 
         Me.DialogResult = DialogResult.OK
 
@@ -1096,7 +1096,7 @@ Public Class frmSelectContourAreaUpdate
 
         Dim R = UCSMatrix(Nothing, Me.CurrentUcs)
 
-        Me.TargetWindowSite.ReduceProject(New List(Of FormSerializer)(Me.InsertingWindowList))
+        Me.TargetWindowSite.GeneralList = New List(Of FormSerializer)(Me.InsertingWindowList)
 
         Me.CurrentUcs = SetUcs(Me, False)
 
@@ -1117,7 +1117,7 @@ Public Class frmSelectContourAreaUpdate
         End Using
 
         ' Resets the point list again after the prompt.
-        Me.TargetWindowSite.ReduceProject(New List(Of FormSerializer)(Me.InsertingWindowList))
+        Me.TargetWindowSite.GeneralList = New List(Of FormSerializer)(Me.InsertingWindowList)
 
         Me.Activate()
 
