@@ -158,13 +158,6 @@ Partial Class DockingPaneHelper
     End Function
 End Class
 
-Partial Public Class frmSelObjTable
-    ''' <summary>The whole category: the outlines of the group (ConditionFactory.SelectAll).</summary>
-    Private Function EditCommand(ByVal group As Object) As List(Of ObjectId)
-        Return ConditionFactory.SelectAll(group)
-    End Function
-End Class
-
 Partial Module Builder
     ''' <summary>
     ''' Erases the point blocks of the list that stand at the target's place (within 0.00001) and,

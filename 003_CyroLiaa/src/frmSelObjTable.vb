@@ -172,13 +172,13 @@ Public Class frmSelObjTable
 
         Dim args As Object()
 
-        ' In each block, one particular item number is handled by the single-argument EditCommand
+        ' In each block, one particular item number is handled by ConditionFactory.SelectAll
         ' instead of indexing into the lists.
         If CommandEventArgs.ReduceProject(TypeParcel) = SolutionSite.ReduceProject(152652) Then
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152656) Then
                 args = New Object(SolutionSite.ReduceProject(152660) - 1) {}
                 args(SolutionSite.ReduceProject(152664)) = SolutionSite.ReduceProject(152668)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             ElseIf AspectStack.ReduceProject(firstItems) >= CommandEventArgs.ReduceProject(cboNumbers) Then
                 args = New Object(SolutionSite.ReduceProject(152672) - 1) {}
                 args(SolutionSite.ReduceProject(152676)) = SolutionSite.ReduceProject(152680)
@@ -203,7 +203,7 @@ Public Class frmSelObjTable
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152724) Then
                 args = New Object(SolutionSite.ReduceProject(152728) - 1) {}
                 args(SolutionSite.ReduceProject(152732)) = SolutionSite.ReduceProject(152736)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             ElseIf AspectStack.ReduceProject(secondItems) >= CommandEventArgs.ReduceProject(cboNumbers) Then
                 args = New Object(SolutionSite.ReduceProject(152740) - 1) {}
                 args(SolutionSite.ReduceProject(152744)) = SolutionSite.ReduceProject(152748)
@@ -224,7 +224,7 @@ Public Class frmSelObjTable
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152792) Then
                 args = New Object(SolutionSite.ReduceProject(152796) - 1) {}
                 args(SolutionSite.ReduceProject(152800)) = SolutionSite.ReduceProject(152804)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             End If
             args = New Object(SolutionSite.ReduceProject(152808) - 1) {}
             args(SolutionSite.ReduceProject(152812)) = SolutionSite.ReduceProject(152816)
@@ -237,7 +237,7 @@ Public Class frmSelObjTable
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152824) Then
                 args = New Object(SolutionSite.ReduceProject(152828) - 1) {}
                 args(SolutionSite.ReduceProject(152832)) = SolutionSite.ReduceProject(152836)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             Else
                 args = New Object(SolutionSite.ReduceProject(152840) - 1) {}
                 args(SolutionSite.ReduceProject(152844)) = SolutionSite.ReduceProject(152848)
@@ -252,7 +252,7 @@ Public Class frmSelObjTable
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152872) Then
                 args = New Object(SolutionSite.ReduceProject(152876) - 1) {}
                 args(SolutionSite.ReduceProject(152880)) = SolutionSite.ReduceProject(152884)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             Else
                 args = New Object(SolutionSite.ReduceProject(152888) - 1) {}
                 args(SolutionSite.ReduceProject(152892)) = SolutionSite.ReduceProject(152896)
@@ -267,7 +267,7 @@ Public Class frmSelObjTable
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152924) Then
                 args = New Object(SolutionSite.ReduceProject(152928) - 1) {}
                 args(SolutionSite.ReduceProject(152932)) = SolutionSite.ReduceProject(152936)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             Else
                 args = New Object(SolutionSite.ReduceProject(152940) - 1) {}
                 args(SolutionSite.ReduceProject(152944)) = SolutionSite.ReduceProject(152948)
@@ -282,7 +282,7 @@ Public Class frmSelObjTable
             If CommandEventArgs.ReduceProject(cboNumbers) = SolutionSite.ReduceProject(152976) Then
                 args = New Object(SolutionSite.ReduceProject(152980) - 1) {}
                 args(SolutionSite.ReduceProject(152984)) = SolutionSite.ReduceProject(152988)
-                selectedIds = Me.EditCommand(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                selectedIds = ConditionFactory.SelectAll(NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
             Else
                 args = New Object(SolutionSite.ReduceProject(152992) - 1) {}
                 args(SolutionSite.ReduceProject(152996)) = SolutionSite.ReduceProject(153000)
