@@ -1,5 +1,4 @@
-' The wrapper objects that Builder holds (fe..fj) and no file declares: each member hands on to the module of this
-' version that has its shape, as Image does for DeploymentInvoker. Members with no counterpart throw, naming themselves.
+' Builder's helper objects fe..fj: each member hands on to the module of this version that has its shape; members with no counterpart throw NotSupportedException naming themselves.
 
 ''' <summary>Builder.fh: the angle and list helpers of GroupStack.</summary>
 Public Class Bitmap

@@ -1,6 +1,4 @@
-' Builder.fe, the object of another version whose helpers this version keeps in the module NodeInfo: each member
-' called hands on to the NodeInfo function of the same shape. Members with no counterpart in the project throw,
-' naming themselves.
+' Builder.fe, another version's helper object: each member hands on to the NodeInfo function of the same shape; members with no counterpart throw NotSupportedException naming themselves.
 Partial Public Class ControlConverter
     ''' <summary>The number a label stands for (NodeInfo.abh).</summary>
     Public Function ReduceProject(ByVal text As String) As Double

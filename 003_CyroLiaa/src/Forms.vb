@@ -1,4 +1,4 @@
-' Forms that the files open and no file declares, in their plainest working form.
+' Small forms that the files open.
 
 ''' <summary>The dialog shown where a job needs the licence and it is not there.</summary>
 Friend Class ToolboxSite

@@ -1,4 +1,4 @@
-' Proxies that stand for framework members: one line each, called as their call sites imply.
+' Proxies for framework members, one line each.
 Imports System.Collections
 Imports System.Xml
 Imports Microsoft.VisualBasic.CompilerServices

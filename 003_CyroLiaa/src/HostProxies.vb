@@ -1,4 +1,4 @@
-' Proxies that stand for host (CAD) members: one line each, called as their call sites imply.
+' Proxies for host (CAD) members, one line each.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput

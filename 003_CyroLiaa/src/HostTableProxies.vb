@@ -1,4 +1,4 @@
-' Proxies that stand for members of the host's table entity: one line each, called as their call sites imply.
+' Proxies for members of the host's table entity, one line each.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput

@@ -1,4 +1,4 @@
-' The vertex reader that the callers of MenuInfo (and frmSelectContourAreaUpdate's GetPolylinePoints) use and no file declares.
+' MenuInfo's polyline vertex reader, also used by frmSelectContourAreaUpdate's GetPolylinePoints.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module MenuInfo

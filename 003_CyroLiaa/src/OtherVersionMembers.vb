@@ -1,4 +1,4 @@
-' Members of other versions and proxies that the files call and no file holds, written from their callers with the part's own functions or the host calls they stand for.
+' Members of other versions and proxies that the files call, written with the part's own functions or the host calls they stand for.
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput
 

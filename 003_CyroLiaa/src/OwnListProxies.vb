@@ -1,4 +1,4 @@
-' Proxies that stand for framework members on lists of the part's own types.
+' Proxies for framework members on lists of the part's own types.
 
 Friend Class DriveDictionary
     Friend Shared Function ReduceProject() As List(Of WindowSite)

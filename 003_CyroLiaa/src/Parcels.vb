@@ -1,4 +1,4 @@
-' The parcel lists and group helpers that the parcel forms and TemplateProvider call and no file of this version holds, written after the same jobs of 004's readable modules (DiskScope, ViewStack, FuncForGroup) with this part's own readers and markers.
+' The parcel lists and group helpers of the parcel forms and TemplateProvider, after the same jobs of 004's modules DiskScope, ViewStack and FuncForGroup.
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports AcadApp = Autodesk.AutoCAD.ApplicationServices.Application
 

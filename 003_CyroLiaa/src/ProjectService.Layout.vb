@@ -1,5 +1,4 @@
-' ProjectService's layout code, which no file holds, in its plainest working form: every declared control is made;
-' the controls that the handlers use sit on the first page of the form's tab control, and the handlers are wired.
+' ProjectService's layout code: every declared control is made; the controls that the handlers use sit on the first page of the tab control, and the handlers are wired.
 Partial Class ProjectService
     Private Sub InitializeComponent()
         Me.ReduceProject = New System.Windows.Forms.TabControl() With {.Name = "ReduceProject"}

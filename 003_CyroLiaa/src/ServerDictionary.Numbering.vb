@@ -1,4 +1,4 @@
-' ServerDictionary's two numbering steps that its own routine calls and no file of this version holds, written after the same two steps of 004's twin module (ImageService) with this part's readers.
+' ServerDictionary's two numbering steps, after the same two steps of 004's twin module ImageService.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module ServerDictionary

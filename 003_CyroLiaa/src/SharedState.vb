@@ -1,4 +1,4 @@
-' Helper modules of another version that the files call, with the members called.
+' Helper modules of another version, with the members the files call.
 
 ''' <summary>What the signing form (frmEncryptedData) reads: its message title and the user who signs.</summary>
 Friend Module SharedState

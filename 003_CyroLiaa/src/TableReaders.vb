@@ -1,5 +1,4 @@
-' Constant tables that the files call and no file declares. Each loads, through AssistantProvider, the embedded
-' resource named after its class; the build holds no such resource, so the first read fails as 001's readers do.
+' Constant tables: each loads, through AssistantProvider, the embedded resource named after its class; the build holds no such resource, so the first read fails as 001's readers do.
 Friend Class SolutionSite
     Friend Shared ReadOnly lockInitialized As Byte()
     Shared Sub New()

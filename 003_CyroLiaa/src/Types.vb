@@ -1,4 +1,4 @@
-' Own types that the files use and no file declares, with the members their callers read.
+' The part's own data types, with the members their callers read.
 
 ''' <summary>A point of an outline with its number, color, linked object and flags.</summary>
 Public Structure FormSerializer

@@ -1,5 +1,4 @@
-' Command targets that AspectTable calls and that no file of this version holds, under the name called or any other:
-' each throws NotSupportedException naming its command, but the grid command, whose form is here.
+' Command targets of AspectTable whose job this version lacks: each throws NotSupportedException naming its command, except the grid command, whose form is here.
 
 Partial Module StoreSettings
     Public Sub ReduceProject()

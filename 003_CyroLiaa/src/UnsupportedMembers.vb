@@ -1,7 +1,4 @@
-' Members that the files call and that no file of this version holds (functions of another version, or
-' overloads that are missing) and whose work neither the callers nor 004's twins tell: each throws
-' NotSupportedException naming itself; the README lists them. The settings of other versions (GlobalData,
-' World) read the part's settings array; OtherVersion.CreateLayer and LayerTools.CreateLayer hand on; Builder.ReduceProject(matches, match) is written from 004's twin NetworkToken.FindTouchingParcels.
+' Members whose body no file of the part holds: each throws NotSupportedException naming itself (the README lists them). The settings of other versions (GlobalData, World) read the part's settings array; OtherVersion.CreateLayer and LayerTools.CreateLayer hand on; Builder.ReduceProject(matches, match) follows 004's twin NetworkToken.FindTouchingParcels.
 
 Partial Module ToolboxAttribute
     Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object)

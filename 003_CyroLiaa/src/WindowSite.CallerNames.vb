@@ -1,4 +1,4 @@
-' Members that the callers use under other names than the declarations: each hands on to the declared member.
+' WindowSite's point list (GeneralList) under the name ReduceProject() that its callers use.
 
 Partial Public Class WindowSite
     Friend Function ReduceProject() As List(Of FormSerializer)

@@ -1,5 +1,4 @@
-' The modules of another version that frmCalcLB calls, joined to this version's own pieces where it has them
-' (the progress window of SymbolInvoker, the editor's user interaction) and written with the host calls otherwise.
+' The modules of another version that frmCalcLB calls: they use this version's progress window (SymbolInvoker) and editor interaction where it has them, the host calls otherwise.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput

@@ -1,4 +1,4 @@
-' The two parcel lists of the export form (own parcels, whose label holds the prefix, and foreign ones), which the form calls and no file of this version holds; written after the same two lists of 004's export form with this form's own checks.
+' The export form's two parcel lists (own parcels, whose label holds the prefix, and foreign ones), after the same two lists of 004's export form.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Public Class frmSaveXml
