@@ -83,9 +83,9 @@ Module PluginQueue
         oFile = New XmlFileManager()
 
         DomainResolver.NavigateReference(oFile)
-        ' Only a confirmed dialog (ko) is applied. The dialog is released on both paths, on the
+        ' Only a confirmed dialog (FlagReaded) is applied. The dialog is released on both paths, on the
         ' cancel path before Exit Sub.
-        If oFile.ko Then
+        If oFile.FlagReaded Then
             RegistryContext.NavigateReference(oFile)
         Else
             AssemblyProvider.NavigateReference(oFile)

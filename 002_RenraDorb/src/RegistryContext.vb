@@ -29,13 +29,13 @@ Partial Module RegistryContext
         Dim cur_orientation As List(Of Integer) = ComponentFactory.NavigateReference()
         Dim cur_network As List(Of Object) = MemoryCollection.NavigateReference()
         illegibleCount = ReferenceEditor.NavigateReference()
-        Dim lay_name As String = input.ks
+        Dim lay_name As String = input.strCreat
 
-        ' This call comes before input.kr is read, and it is paired with
+        ' This call comes before input.CreatId is read, and it is paired with
         ' AddinManager.ReduceSelection at the very end of the pass.
         Call AddinManager.OrderFile()
-        localAttributes = input.kr
-        ' From here on the pass works on the list returned by ActionSite, not on the raw input.kr
+        localAttributes = input.CreatId
+        ' From here on the pass works on the list returned by ActionSite, not on the raw input.CreatId
         ' list.
         localAttributes = ActionSite.NavigateReference(localAttributes)
 
@@ -134,7 +134,7 @@ Partial Module RegistryContext
             ' Ordering of illegibleCount. Any exception here shows a message and ends the whole
             ' pass, so nothing is numbered or written for a set that cannot be ordered.
             Try
-                illegibleCount = NavigateReference(illegibleCount, PackageAttribute.NavigateReference(input.NavigateReference()))
+                illegibleCount = NavigateReference(illegibleCount, PackageAttribute.NavigateReference(input.TypeParcel))
             Catch ex As Exception
                 Dim ref_retVal As DialogResult = PluginEventArgs.NavigateReference(StoreSet.NavigateReference(DeviceSite.NavigateReference(36456), LineEditor.NavigateReference(), DeviceSite.NavigateReference(36523)), DeviceSite.NavigateReference(36562), CType(DirectorySet.NavigateReference(122760), MessageBoxButtons), CType(DirectorySet.NavigateReference(122764), MessageBoxIcon))
                 Exit Sub
@@ -163,12 +163,12 @@ Partial Module RegistryContext
                 Dim pickedPtsCopy As List(Of ConfigStream) = DeviceLoader.NavigateReference()
                 ' bidirectionalStage comes from the input and selects which numbering rules the
                 ' numbering sub applies.
-                Dim bidirectionalStage As Boolean = If(TreeNodeEditor.NavigateReference(input.LoadEditor()), 1, 0) = DirectorySet.NavigateReference(122812)
+                Dim bidirectionalStage As Boolean = If(TreeNodeEditor.NavigateReference(input.chkNotRename), 1, 0) = DirectorySet.NavigateReference(122812)
                 synergy_Counter = DirectorySet.NavigateReference(122816)
                 emitCounter = DirectorySet.NavigateReference(122820)
                 ' synergy_Counter and emitCounter are passed by reference. They start from the
                 ' configured values above and come back advanced past the last number handed out.
-                Call NavigateReference(illegibleCount, networkType, str, startup_value, obj_networkCount, pickedPts, input.kp, bidirectionalStage, synergy_Counter, emitCounter)
+                Call NavigateReference(illegibleCount, networkType, str, startup_value, obj_networkCount, pickedPts, input.CheckRename, bidirectionalStage, synergy_Counter, emitCounter)
 
                 str = DeviceSite.NavigateReference(9185)
                 Call DiskFactory.NavigateReference(str, DirectorySet.NavigateReference(122824), PluginProvider.NavigateReference(pickedPts))
