@@ -259,17 +259,17 @@ Module PathSerializer
     End Sub
 
     ''' <summary>
-    ''' table.jd selects the mode. With it, each pair of consecutive entries in table.jc bounds a
+    ''' table.isSplit selects the mode. With it, each pair of consecutive entries in table.segmentIndices bounds a
     ''' side whose two end points move. Without it, each entry marks one vertex that moves alone,
     ''' measured with the edges that follow it. Returns Nothing, or the ObjectId from
     ''' DatabaseStack.CloseToolbox when drawResult is False.
     ''' </summary>
     Friend Function NavigateReference(ByVal table As frmSelectContourAreaUpdate, ByVal drawResult As Boolean) As ObjectId
-        If table.jd Then
-            If SymbolSite.NavigateReference(table.jc, DirectorySet.NavigateReference(117408)) = DirectorySet.NavigateReference(117412) And
-                SymbolSite.NavigateReference(table.jc, ActivityProvider.NavigateReference(table.jc) - DirectorySet.NavigateReference(117416)) = PluginProvider.NavigateReference(table.iz.NavigateReference()) - DirectorySet.NavigateReference(117420) And
-                ActivityProvider.NavigateReference(table.jc) > DirectorySet.NavigateReference(117424) Then
-                NetworkSettings.NavigateReference(table.jc, DirectorySet.NavigateReference(117428))
+        If table.isSplit Then
+            If SymbolSite.NavigateReference(table.segmentIndices, DirectorySet.NavigateReference(117408)) = DirectorySet.NavigateReference(117412) And
+                SymbolSite.NavigateReference(table.segmentIndices, ActivityProvider.NavigateReference(table.segmentIndices) - DirectorySet.NavigateReference(117416)) = PluginProvider.NavigateReference(table.outline.NavigateReference()) - DirectorySet.NavigateReference(117420) And
+                ActivityProvider.NavigateReference(table.segmentIndices) > DirectorySet.NavigateReference(117424) Then
+                NetworkSettings.NavigateReference(table.segmentIndices, DirectorySet.NavigateReference(117428))
             End If
             ' Each segments value is an Object array holding the index list into points and the
             ' side length as a Decimal, stored under the key given to QueueSerializer.
@@ -280,14 +280,14 @@ Module PathSerializer
             ' after a segment end then stay inside the list without wrap-around. Indices into
             ' points are therefore shifted against outline indices by the offset subtracted at the
             ' write-back.
-            Dim points As List(Of ConfigStream) = Toolbox.NavigateReference(table.iz.NavigateReference())
+            Dim points As List(Of ConfigStream) = Toolbox.NavigateReference(table.outline.NavigateReference())
             PackageQueue.NavigateReference(points, DirectorySet.NavigateReference(117432), BuilderCollection.NavigateReference(points, PluginProvider.NavigateReference(points) - DirectorySet.NavigateReference(117436)))
             Connection.NavigateReference(points, BuilderCollection.NavigateReference(points, DirectorySet.NavigateReference(117440)))
-            For index As Integer = DirectorySet.NavigateReference(117444) To ActivityProvider.NavigateReference(table.jc) - DirectorySet.NavigateReference(117448) Step DirectorySet.NavigateReference(117552)
+            For index As Integer = DirectorySet.NavigateReference(117444) To ActivityProvider.NavigateReference(table.segmentIndices) - DirectorySet.NavigateReference(117448) Step DirectorySet.NavigateReference(117552)
                 Dim segment(DirectorySet.NavigateReference(117452) - 1) As Object
                 Dim indices As List(Of Integer) = ComponentFactory.NavigateReference()
-                Dim fromIndex As Integer = SymbolSite.NavigateReference(table.jc, index - DirectorySet.NavigateReference(117456)) + DirectorySet.NavigateReference(117460),
-                    toIndex As Integer = SymbolSite.NavigateReference(table.jc, index) + DirectorySet.NavigateReference(117464)
+                Dim fromIndex As Integer = SymbolSite.NavigateReference(table.segmentIndices, index - DirectorySet.NavigateReference(117456)) + DirectorySet.NavigateReference(117460),
+                    toIndex As Integer = SymbolSite.NavigateReference(table.segmentIndices, index) + DirectorySet.NavigateReference(117464)
                 ' The pair that closes the outline, in either order, takes its indices from both
                 ' ends of the padded list. A pair passing the index-difference test gets the point
                 ' before, its two ends and the point after. Any other pair is skipped and gets no
@@ -316,9 +316,9 @@ Module PathSerializer
 
             ' direction is read once from the outline before any vertex moves. Later moves do not
             ' update it.
-            Dim direction As Double = AddinManager.ee.aag(Toolbox.NavigateReference(table.iz.NavigateReference()))
+            Dim direction As Double = AddinManager.ee.aag(Toolbox.NavigateReference(table.outline.NavigateReference()))
 
-            Dim area As Decimal = PaneAttribute.NavigateReference(AddinManager.PublishBuilder(SelectionOptions.NavigateReference(table.NavigateReference())))
+            Dim area As Decimal = PaneAttribute.NavigateReference(AddinManager.PublishBuilder(SelectionOptions.NavigateReference(table.txtXmlArea)))
 
             For j As Integer = DirectorySet.NavigateReference(117556) To OptionsProvider.NavigateReference(segments) - DirectorySet.NavigateReference(117560) Step DirectorySet.NavigateReference(117664)
                 Dim entry As KeyValuePair(Of Integer, Object()) = segments.ElementAt(j)
@@ -338,15 +338,15 @@ Module PathSerializer
                 End If
 
                 ' An empty list from the solver ends the whole command with Nothing. Shares
-                ' already solved earlier in this loop stay written into table.iz and points, but
+                ' already solved earlier in this loop stay written into table.outline and points, but
                 ' nothing reaches the drawing, because drawing only starts after the loop.
-                Dim shifted As List(Of ConfigStream) = NavigateReference(segmentPoints, targetArea, table.iz.NavigateReference())
+                Dim shifted As List(Of ConfigStream) = NavigateReference(segmentPoints, targetArea, table.outline.NavigateReference())
                 If PluginProvider.NavigateReference(shifted) = DirectorySet.NavigateReference(117580) Then
                     Return Nothing
                 End If
 
-                Dim firstVertex As ConfigStream = BuilderCollection.NavigateReference(table.iz.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117584)) - DirectorySet.NavigateReference(117588))
-                Dim secondVertex As ConfigStream = BuilderCollection.NavigateReference(table.iz.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117592)) - DirectorySet.NavigateReference(117596))
+                Dim firstVertex As ConfigStream = BuilderCollection.NavigateReference(table.outline.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117584)) - DirectorySet.NavigateReference(117588))
+                Dim secondVertex As ConfigStream = BuilderCollection.NavigateReference(table.outline.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117592)) - DirectorySet.NavigateReference(117596))
                 ' The order of points in shifted follows segmentPoints, which went through
                 ' ActivatorDesigner under the same direction test. These two branches must stay in
                 ' step with that test.
@@ -365,8 +365,8 @@ Module PathSerializer
                 ' Each moved vertex is written twice: into the outline list, whose index is the
                 ' padded index minus the offset, and into the padded points list. Later segments
                 ' in this loop therefore start from positions already moved.
-                QueueManager.NavigateReference(table.iz.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117640)) - DirectorySet.NavigateReference(117644), firstVertex)
-                QueueManager.NavigateReference(table.iz.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117648)) - DirectorySet.NavigateReference(117652), secondVertex)
+                QueueManager.NavigateReference(table.outline.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117640)) - DirectorySet.NavigateReference(117644), firstVertex)
+                QueueManager.NavigateReference(table.outline.NavigateReference(), SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117648)) - DirectorySet.NavigateReference(117652), secondVertex)
                 QueueManager.NavigateReference(points, SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117656)), firstVertex)
 
                 QueueManager.NavigateReference(points, SymbolSite.NavigateReference(segmentIndices, DirectorySet.NavigateReference(117660)), secondVertex)
@@ -378,13 +378,13 @@ Module PathSerializer
             Dim ed As Editor = DeploymentAttribute.NavigateReference(doc)
             ' points refers back to the unpadded outline list again, so i below matches the
             ' polyline vertex index.
-            points = table.iz.NavigateReference()
+            points = table.outline.NavigateReference()
             If drawResult Then
 
                 Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
 
-                    ' The outline ObjectId is kept in table.iz.pathPosition.
-                    Dim outline As Polyline = DirectCast(TreeNodeResolver.NavigateReference(tr, CType(table.iz.pathPosition, ObjectId), CType(DirectorySet.NavigateReference(117668), OpenMode)), Polyline)
+                    ' The outline ObjectId is kept in table.outline.pathPosition.
+                    Dim outline As Polyline = DirectCast(TreeNodeResolver.NavigateReference(tr, CType(table.outline.pathPosition, ObjectId), CType(DirectorySet.NavigateReference(117668), OpenMode)), Polyline)
                     Dim vertex As Point2d
 
                     For i As Integer = DirectorySet.NavigateReference(117672) To PluginProvider.NavigateReference(points) - DirectorySet.NavigateReference(117676) Step DirectorySet.NavigateReference(117680)
@@ -408,18 +408,18 @@ Module PathSerializer
                 ' Without drawResult the adjusted outline points go to DatabaseStack.CloseToolbox
                 ' and its ObjectId is returned. The existing outline and markers are not modified
                 ' on this path.
-                Return DatabaseStack.CloseToolbox(table.iz.NavigateReference(), "", DirectorySet.NavigateReference(117684), DirectorySet.NavigateReference(117688) <> 0)
+                Return DatabaseStack.CloseToolbox(table.outline.NavigateReference(), "", DirectorySet.NavigateReference(117684), DirectorySet.NavigateReference(117688) <> 0)
             End If
             Return Nothing
         Else
             ' Same padding as in the first branch. Each entry's three indices from pointIndex
             ' onward give two edges, whose lengths are summed into the segment's length.
-            Dim points As List(Of ConfigStream) = Toolbox.NavigateReference(table.iz.NavigateReference())
+            Dim points As List(Of ConfigStream) = Toolbox.NavigateReference(table.outline.NavigateReference())
             PackageQueue.NavigateReference(points, DirectorySet.NavigateReference(117692), BuilderCollection.NavigateReference(points, PluginProvider.NavigateReference(points) - DirectorySet.NavigateReference(117696)))
             Connection.NavigateReference(points, BuilderCollection.NavigateReference(points, DirectorySet.NavigateReference(117700)))
             Dim segments As Dictionary(Of Integer, Object()) = NodeSettings.NavigateReference()
             Dim totalLength As Decimal = 0D
-            For Each pointIndex As Integer In table.jc
+            For Each pointIndex As Integer In table.segmentIndices
                 Dim segment(DirectorySet.NavigateReference(117704) - 1) As Object
                 Dim indices As List(Of Integer) = ComponentFactory.NavigateReference()
                 NetworkSettings.NavigateReference(indices, pointIndex)
@@ -437,8 +437,8 @@ Module PathSerializer
                 QueueSerializer.NavigateReference(segments, pointIndex + DirectorySet.NavigateReference(117784), segment)
             Next
 
-            Dim area As Decimal = PaneAttribute.NavigateReference(AddinManager.PublishBuilder(SelectionOptions.NavigateReference(table.NavigateReference())))
-            Dim direction As Double = AddinManager.ee.aag(table.iz.NavigateReference())
+            Dim area As Decimal = PaneAttribute.NavigateReference(AddinManager.PublishBuilder(SelectionOptions.NavigateReference(table.txtXmlArea)))
+            Dim direction As Double = AddinManager.ee.aag(table.outline.NavigateReference())
 
             For j As Integer = DirectorySet.NavigateReference(117788) To OptionsProvider.NavigateReference(segments) - DirectorySet.NavigateReference(117792) Step DirectorySet.NavigateReference(117840)
                 Dim entry As KeyValuePair(Of Integer, Object()) = segments.ElementAt(j)
@@ -454,17 +454,17 @@ Module PathSerializer
                     ActivatorDesigner.NavigateReference(segmentPoints)
                 End If
 
-                ' table.iy and table.ix let a fixed direction be used for the move instead of one
+                ' table.useAngle and table.rotationAngle let a fixed direction be used for the move instead of one
                 ' derived from the neighbouring sides.
-                Dim shifted As List(Of ConfigStream) = NavigateReference(segmentPoints, targetArea, table.iz.NavigateReference(), table.iy, table.ix)
+                Dim shifted As List(Of ConfigStream) = NavigateReference(segmentPoints, targetArea, table.outline.NavigateReference(), table.useAngle, table.rotationAngle)
                 If PluginProvider.NavigateReference(shifted) = DirectorySet.NavigateReference(117812) Then
                     Return Nothing
                 End If
 
-                Dim movedVertex As ConfigStream = BuilderCollection.NavigateReference(table.iz.NavigateReference(), MemoryStream.NavigateReference(entry) - DirectorySet.NavigateReference(117816))
+                Dim movedVertex As ConfigStream = BuilderCollection.NavigateReference(table.outline.NavigateReference(), MemoryStream.NavigateReference(entry) - DirectorySet.NavigateReference(117816))
                 movedVertex.pathPosition = BuilderCollection.NavigateReference(shifted, DirectorySet.NavigateReference(117820)).pathPosition
                 movedVertex.uriCache = BuilderCollection.NavigateReference(shifted, DirectorySet.NavigateReference(117824)).uriCache
-                QueueManager.NavigateReference(table.iz.NavigateReference(), MemoryStream.NavigateReference(entry) - DirectorySet.NavigateReference(117828), movedVertex)
+                QueueManager.NavigateReference(table.outline.NavigateReference(), MemoryStream.NavigateReference(entry) - DirectorySet.NavigateReference(117828), movedVertex)
                 ' For this entry key the vertex also exists as the copy appended at the end of the
                 ' padded list. That copy is updated too, so a later segment reading the end of
                 ' points sees the new position.
@@ -477,12 +477,12 @@ Module PathSerializer
             Dim doc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
             Dim db As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
             Dim ed As Editor = DeploymentAttribute.NavigateReference(doc)
-            points = table.iz.NavigateReference()
+            points = table.outline.NavigateReference()
             If drawResult Then
 
                 Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
 
-                    Dim outline As Polyline = DirectCast(TreeNodeResolver.NavigateReference(tr, CType(table.iz.pathPosition, ObjectId), CType(DirectorySet.NavigateReference(117844), OpenMode)), Polyline)
+                    Dim outline As Polyline = DirectCast(TreeNodeResolver.NavigateReference(tr, CType(table.outline.pathPosition, ObjectId), CType(DirectorySet.NavigateReference(117844), OpenMode)), Polyline)
                     Dim vertex As Point2d
 
                     For i As Integer = DirectorySet.NavigateReference(117848) To PluginProvider.NavigateReference(points) - DirectorySet.NavigateReference(117852) Step DirectorySet.NavigateReference(117856)
@@ -499,7 +499,7 @@ Module PathSerializer
                 End Using
 
             Else
-                Return DatabaseStack.CloseToolbox(table.iz.NavigateReference(), "", DirectorySet.NavigateReference(117860), DirectorySet.NavigateReference(117864) <> 0)
+                Return DatabaseStack.CloseToolbox(table.outline.NavigateReference(), "", DirectorySet.NavigateReference(117860), DirectorySet.NavigateReference(117864) <> 0)
             End If
             Return Nothing
         End If
