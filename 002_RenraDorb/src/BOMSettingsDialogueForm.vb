@@ -19,16 +19,16 @@ Friend Module DiskFactory
         End If
         activeComponent = New frmProgress()
         ResourceResolver.NavigateReference(activeComponent, a)
-        ' vf is fixed here for the component's life and later decides whether UpdateComponent may
+        ' active is fixed here for the component's life and later decides whether UpdateComponent may
         ' change componentFlag.
-        activeComponent.vf = DirectorySet.NavigateReference(75524) <> 0
+        activeComponent.active = DirectorySet.NavigateReference(75524) <> 0
         componentFlag = DirectorySet.NavigateReference(75528) <> 0
 
-        ' The three ReduceSelection values are set before DialogLayout runs, so it sees the fully
+        ' The three ProgressBar1 values are set before DialogLayout runs, so it sees the fully
         ' configured component.
-        XmlFileStream.NavigateReference(activeComponent.ReduceSelection(), DirectorySet.NavigateReference(75532))
-        DeviceQueue.NavigateReference(activeComponent.ReduceSelection(), o)
-        IconSite.NavigateReference(activeComponent.ReduceSelection(), s)
+        XmlFileStream.NavigateReference(activeComponent.ProgressBar1, DirectorySet.NavigateReference(75532))
+        DeviceQueue.NavigateReference(activeComponent.ProgressBar1, o)
+        IconSite.NavigateReference(activeComponent.ProgressBar1, s)
         DialogLayout.NavigateReference(activeComponent)
     End Sub
 
@@ -37,16 +37,16 @@ Friend Module DiskFactory
     ''' </summary>
     Public Sub UpdateComponent(ByVal a As String, ByVal o As Integer, ByVal s As Long, ByVal x As Long)
         ResourceResolver.NavigateReference(activeComponent, a)
-        IconSite.NavigateReference(activeComponent.ReduceSelection(), s)
+        IconSite.NavigateReference(activeComponent.ProgressBar1, s)
         ' If setting x throws any exception, s is written in its place, so the call never fails on
         ' this value.
         Try
-            XmlFileStream.NavigateReference(activeComponent.ReduceSelection(), x)
+            XmlFileStream.NavigateReference(activeComponent.ProgressBar1, x)
         Catch ex As System.Exception
-            XmlFileStream.NavigateReference(activeComponent.ReduceSelection(), s)
+            XmlFileStream.NavigateReference(activeComponent.ProgressBar1, s)
         End Try
-        ' componentFlag changes here only for components whose vf was set at init.
-        If activeComponent.vf Then
+        ' componentFlag changes here only for components whose active was set at init.
+        If activeComponent.active Then
             componentFlag = DirectorySet.NavigateReference(75572) <> 0
         End If
 
