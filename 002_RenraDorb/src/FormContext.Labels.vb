@@ -11,7 +11,7 @@ Partial Module FormContext
         Dim item As OutlineSettings
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        If info.LoadEditor().Checked Or info.DeployMemory().Checked Then
+        If info.rbtNewXdata.Checked Or info.rbtExistXdata.Checked Then
             For index As Integer = 0 To items.Count - 1
                 item = items.Item(index)
                 codes = New List(Of Integer)
@@ -44,10 +44,10 @@ Partial Module FormContext
         Dim number As Long
         Dim clash As Boolean = False
         Dim groupName As String = CStr(AssemblySet.ep(25))
-        If info.PublishBuilder().SelectedIndex = 3 Then groupName = CStr(AssemblySet.ep(71))
-        If info.PublishBuilder().SelectedIndex = 4 Then groupName = CStr(AssemblySet.ep(71))
-        If info.PublishBuilder().SelectedIndex = 5 Then groupName = CStr(AssemblySet.ep(58))
-        If info.PublishBuilder().SelectedIndex = 6 Then groupName = CStr(AssemblySet.ep(57))
+        If info.TypeParcel.SelectedIndex = 3 Then groupName = CStr(AssemblySet.ep(71))
+        If info.TypeParcel.SelectedIndex = 4 Then groupName = CStr(AssemblySet.ep(71))
+        If info.TypeParcel.SelectedIndex = 5 Then groupName = CStr(AssemblySet.ep(58))
+        If info.TypeParcel.SelectedIndex = 6 Then groupName = CStr(AssemblySet.ep(57))
         BitmapTable.NavigateCondition(groupName)
         ids = BitmapTable.acn(groupName)
         For k = 0 To ids.Count - 1

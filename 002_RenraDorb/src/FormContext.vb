@@ -24,7 +24,7 @@ Partial Module FormContext
         codeText = ""
         ' baseText is computed once per call and combined with every code written below, so
         ' all items in one list share it.
-        baseText = SelectionOptions.NavigateReference(info.RemoveActivity())
+        baseText = SelectionOptions.NavigateReference(info.TextBox2)
         Dim counter As Long
         Dim itemCode As String
         Dim nextLevel As Long
@@ -33,12 +33,12 @@ Partial Module FormContext
         ' parent's code, unchanged.
         If level = DirectorySet.NavigateReference(63672) Then
             CloseToolbox(items, info)
-            kind = PackageAttribute.NavigateReference(info.PublishBuilder())
+            kind = PackageAttribute.NavigateReference(info.TypeParcel)
             ' Each kind branch appends at most one marker text to codeText, guarded by a
             ' comparison on part of codeText.
             If kind = DirectorySet.NavigateReference(63676) Or kind = DirectorySet.NavigateReference(63680) Then
-                If ConditionSite.NavigateReference(info.DeployMemory()) Then
-                    If TreeNodeEditor.NavigateReference(info.CleanMenuItem()) And kind = DirectorySet.NavigateReference(63684) Then
+                If ConditionSite.NavigateReference(info.rbtExistXdata) Then
+                    If TreeNodeEditor.NavigateReference(info.chkWithoutNumer) And kind = DirectorySet.NavigateReference(63684) Then
                         If EmulatorSite.NavigateReference(DriveService.NavigateReference(codeText, DirectorySet.NavigateReference(63688)), DeviceSite.NavigateReference(3768), DirectorySet.NavigateReference(63692) <> 0) <> DirectorySet.NavigateReference(63696) Then
                             codeText = MenuType.NavigateReference(codeText, DeviceSite.NavigateReference(3768))
                         End If
@@ -55,7 +55,7 @@ Partial Module FormContext
                     codeText = MenuType.NavigateReference(codeText, DeviceSite.NavigateReference(8777))
                 End If
             ElseIf kind = DirectorySet.NavigateReference(63744) Or kind = DirectorySet.NavigateReference(63748) Then
-                If ConditionSite.NavigateReference(info.DeployMemory()) Then
+                If ConditionSite.NavigateReference(info.rbtExistXdata) Then
                     If EmulatorSite.NavigateReference(DriveService.NavigateReference(codeText, DirectorySet.NavigateReference(63752)), DeviceSite.NavigateReference(3774), DirectorySet.NavigateReference(63756) <> 0) <> DirectorySet.NavigateReference(63760) Then
                         codeText = MenuType.NavigateReference(codeText, DeviceSite.NavigateReference(3774))
                     End If
@@ -66,8 +66,8 @@ Partial Module FormContext
             ' counter starts from the number read from info plus an offset and advances per
             ' numbered item below. It is local, so each call starts over, and at levels that
             ' skip this branch it stays at zero.
-            counter = PackageAttribute.NavigateReference(info.OrderFile()) + DirectorySet.NavigateReference(63776)
-            If BitmapStack.NavigateReference(info.OrderFile()) And If(kind = DirectorySet.NavigateReference(63780), 1, 0) = DirectorySet.NavigateReference(63784) And level = DirectorySet.NavigateReference(63788) Then
+            counter = PackageAttribute.NavigateReference(info.cboNumbers) + DirectorySet.NavigateReference(63776)
+            If BitmapStack.NavigateReference(info.cboNumbers) And If(kind = DirectorySet.NavigateReference(63780), 1, 0) = DirectorySet.NavigateReference(63784) And level = DirectorySet.NavigateReference(63788) Then
                 NavigateReference(ActivityQueue.NavigateReference(items), counter, codeText, info)
             End If
             If (kind = DirectorySet.NavigateReference(63792) Or kind = DirectorySet.NavigateReference(63796)) And level = DirectorySet.NavigateReference(63800) Then
@@ -167,7 +167,7 @@ Partial Module FormContext
                 ' With this flag set, the code is rebuilt from baseText rather than from the
                 ' current itemCode. The number comes from the name lookup, which scans the
                 ' drawing's entities.
-                If ConditionSite.NavigateReference(info.DeployMemory()) Then
+                If ConditionSite.NavigateReference(info.rbtExistXdata) Then
                     itemCode = StoreSet.NavigateReference(DeviceSite.NavigateReference(5897), ActivatorHelper.NavigateReference(CloseToolbox(MenuType.NavigateReference(baseText, DeviceSite.NavigateReference(5897)), info)), DeviceSite.NavigateReference(9256))
                 Else
                     itemCode = CommandEditor.NavigateReference(itemCode, DeviceSite.NavigateReference(5897), ActivatorHelper.NavigateReference(CloseToolbox(MenuType.NavigateReference(itemCode, DeviceSite.NavigateReference(5897)), info)), DeviceSite.NavigateReference(9256))
@@ -175,7 +175,7 @@ Partial Module FormContext
             ElseIf kind = DirectorySet.NavigateReference(63996) And level = DirectorySet.NavigateReference(64000) Then
                 ' counter advances even when the number is not appended, so later items keep
                 ' the numbers their positions would give them.
-                If Not ConditionSite.NavigateReference(info.DeployMemory()) Then
+                If Not ConditionSite.NavigateReference(info.rbtExistXdata) Then
                     itemCode = MenuType.NavigateReference(itemCode, ActivatorHelper.NavigateReference(counter))
                 End If
                 counter += DirectorySet.NavigateReference(64004)
@@ -183,7 +183,7 @@ Partial Module FormContext
                 itemCode = MenuType.NavigateReference(itemCode, ActivatorHelper.NavigateReference(counter))
                 counter += DirectorySet.NavigateReference(64016)
             ElseIf kind = DirectorySet.NavigateReference(64020) And level = DirectorySet.NavigateReference(64024) Then
-                If ConditionSite.NavigateReference(info.DeployMemory()) Then
+                If ConditionSite.NavigateReference(info.rbtExistXdata) Then
                     itemCode = StoreSet.NavigateReference(DeviceSite.NavigateReference(5897), ActivatorHelper.NavigateReference(CloseToolbox(MenuType.NavigateReference(baseText, DeviceSite.NavigateReference(5897)), info)), DeviceSite.NavigateReference(9256))
                 Else
                     itemCode = CommandEditor.NavigateReference(itemCode, DeviceSite.NavigateReference(5897), ActivatorHelper.NavigateReference(CloseToolbox(MenuType.NavigateReference(itemCode, DeviceSite.NavigateReference(5897)), info)), DeviceSite.NavigateReference(9256))
@@ -264,7 +264,7 @@ Partial Module FormContext
                         totalLength = itemLength
                         totalArea = itemArea
                     End If
-                ElseIf ConditionSite.NavigateReference(info.DeployMemory()) Then
+                ElseIf ConditionSite.NavigateReference(info.rbtExistXdata) Then
                     ' At other levels the item takes its number from a scan of entities whose
                     ' stored name matches, not from counter.
                     itemCode = StoreSet.NavigateReference(itemCode, DeviceSite.NavigateReference(3101), ActivatorHelper.NavigateReference(NavigateReference(StoreSet.NavigateReference(baseText, itemCode, DeviceSite.NavigateReference(3101)), info)))
@@ -319,7 +319,7 @@ Partial Module FormContext
             ' With this flag set, an existing record is updated in place, and an entity
             ' without data gets the fresh record. In both cases the name and code fields are
             ' overwritten.
-            If ConditionSite.NavigateReference(info.LoadEditor()) Then
+            If ConditionSite.NavigateReference(info.rbtNewXdata) Then
                 If File.NavigateReference(values) > DirectorySet.NavigateReference(64328) Then
                     CommandList.NavigateReference(values, DirectorySet.NavigateReference(64332), MenuType.NavigateReference(baseText, itemCode))
                     CommandList.NavigateReference(values, DirectorySet.NavigateReference(64336), MenuType.NavigateReference(baseText, itemCode))
@@ -409,9 +409,9 @@ Partial Module FormContext
             Dim parts As String() = New String(DirectorySet.NavigateReference(64556) - 1) {}
             parts(DirectorySet.NavigateReference(64560)) = ContextScope.NavigateReference(AddinManager.uriDisposed)
             parts(DirectorySet.NavigateReference(64564)) = DeviceSite.NavigateReference(1142)
-            parts(DirectorySet.NavigateReference(64568)) = ServerScope.NavigateReference(ConditionSite.NavigateReference(info.DeployMemory()))
+            parts(DirectorySet.NavigateReference(64568)) = ServerScope.NavigateReference(ConditionSite.NavigateReference(info.rbtExistXdata))
             parts(DirectorySet.NavigateReference(64572)) = DeviceSite.NavigateReference(1142)
-            parts(DirectorySet.NavigateReference(64576)) = ServerScope.NavigateReference(TreeNodeEditor.NavigateReference(info.ListStream()))
+            parts(DirectorySet.NavigateReference(64576)) = ServerScope.NavigateReference(TreeNodeEditor.NavigateReference(info.CheckBox2))
             CommandList.NavigateReference(values, DirectorySet.NavigateReference(64552), DeviceTable.NavigateReference(parts))
             CommandList.NavigateReference(values, DirectorySet.NavigateReference(64580), ConnectionLoader.NavigateReference(items, index).az)
             FunctionLayout.NavigateReference(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
@@ -528,22 +528,22 @@ Partial Module FormContext
         ' The filter starts at the first lookup. Each following If can replace it, and if more
         ' than one test matched, the last would win.
         filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(64936) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(64936) Then
             indexArgs = New Object(DirectorySet.NavigateReference(64940) - 1) {}
             indexArgs(DirectorySet.NavigateReference(64944)) = DirectorySet.NavigateReference(64948)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(64952) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(64952) Then
             indexArgs = New Object(DirectorySet.NavigateReference(64956) - 1) {}
             indexArgs(DirectorySet.NavigateReference(64960)) = DirectorySet.NavigateReference(64964)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(64968) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(64968) Then
             indexArgs = New Object(DirectorySet.NavigateReference(64972) - 1) {}
             indexArgs(DirectorySet.NavigateReference(64976)) = DirectorySet.NavigateReference(64980)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(64984) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(64984) Then
             indexArgs = New Object(DirectorySet.NavigateReference(64988) - 1) {}
             indexArgs(DirectorySet.NavigateReference(64992)) = DirectorySet.NavigateReference(64996)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
@@ -603,22 +603,22 @@ Partial Module FormContext
         Dim indexArgs As Object() = New Object(DirectorySet.NavigateReference(65064) - 1) {}
         indexArgs(DirectorySet.NavigateReference(65068)) = DirectorySet.NavigateReference(65072)
         filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(65076) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(65076) Then
             indexArgs = New Object(DirectorySet.NavigateReference(65080) - 1) {}
             indexArgs(DirectorySet.NavigateReference(65084)) = DirectorySet.NavigateReference(65088)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(65092) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(65092) Then
             indexArgs = New Object(DirectorySet.NavigateReference(65096) - 1) {}
             indexArgs(DirectorySet.NavigateReference(65100)) = DirectorySet.NavigateReference(65104)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(65108) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(65108) Then
             indexArgs = New Object(DirectorySet.NavigateReference(65112) - 1) {}
             indexArgs(DirectorySet.NavigateReference(65116)) = DirectorySet.NavigateReference(65120)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        If PackageAttribute.NavigateReference(info.PublishBuilder()) = DirectorySet.NavigateReference(65124) Then
+        If PackageAttribute.NavigateReference(info.TypeParcel) = DirectorySet.NavigateReference(65124) Then
             indexArgs = New Object(DirectorySet.NavigateReference(65128) - 1) {}
             indexArgs(DirectorySet.NavigateReference(65132)) = DirectorySet.NavigateReference(65136)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
