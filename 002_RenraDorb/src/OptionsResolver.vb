@@ -73,11 +73,11 @@ Module OptionsResolver
         wndOptions = New WindowSet
         ResourceResolver.NavigateReference(wndOptions, DeviceSite.NavigateReference(12910))
         wndOptions.wn = DirectorySet.NavigateReference(74092) <> 0
-        wndOptions.wo = DirectorySet.NavigateReference(74096) <> 0
-        wndOptions.wp = DirectorySet.NavigateReference(74100) <> 0
+        wndOptions.SelectCommand = DirectorySet.NavigateReference(74096) <> 0
+        wndOptions.removeitem = DirectorySet.NavigateReference(74100) <> 0
         Dim selectResult As DialogResult = DomainResolver.NavigateReference(wndOptions)
         ' The form's own selection replaces the one read at the start.
-        ssAll = wndOptions.wm
+        ssAll = wndOptions.dueSet
         AssemblyProvider.NavigateReference(wndOptions)
         ' Returns before the progress bar or any transaction starts.
         If Server.NavigateReference(ssAll) = DirectorySet.NavigateReference(74104) Then Exit Sub

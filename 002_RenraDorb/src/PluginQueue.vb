@@ -166,16 +166,16 @@ Module PluginQueue
 
         ResourceResolver.NavigateReference(oSelect, DeviceSite.NavigateReference(9280))
 
-        ' wn, wo and wp must be set before DomainResolver shows the dialog.
+        ' wn, SelectCommand and removeitem must be set before DomainResolver shows the dialog.
         oSelect.wn = DirectorySet.NavigateReference(67216)
-        oSelect.wo = DirectorySet.NavigateReference(67220)
-        oSelect.wp = DirectorySet.NavigateReference(67224)
+        oSelect.SelectCommand = DirectorySet.NavigateReference(67220)
+        oSelect.removeitem = DirectorySet.NavigateReference(67224)
 
         DomainResolver.NavigateReference(oSelect)
-        ' wq and wm are read before AssemblyProvider releases the dialog.
-        AddinManager.eq = oSelect.wq
+        ' endleft and dueSet are read before AssemblyProvider releases the dialog.
+        AddinManager.eq = oSelect.endleft
 
-        Dim oList As List(Of ObjectId) = oSelect.wm
+        Dim oList As List(Of ObjectId) = oSelect.dueSet
 
         AssemblyProvider.NavigateReference(oSelect)
 
@@ -857,13 +857,13 @@ Module PluginQueue
         ResourceResolver.NavigateReference(oSelect, DeviceSite.NavigateReference(9280))
 
         oSelect.wn = DirectorySet.NavigateReference(69932)
-        oSelect.wo = DirectorySet.NavigateReference(69936)
-        oSelect.wp = DirectorySet.NavigateReference(69940)
+        oSelect.SelectCommand = DirectorySet.NavigateReference(69936)
+        oSelect.removeitem = DirectorySet.NavigateReference(69940)
 
         DomainResolver.NavigateReference(oSelect)
-        AddinManager.eq = oSelect.wq
+        AddinManager.eq = oSelect.endleft
 
-        Dim oListInput As List(Of ObjectId) = oSelect.wm
+        Dim oListInput As List(Of ObjectId) = oSelect.dueSet
 
         AssemblyProvider.NavigateReference(oSelect)
 
