@@ -168,7 +168,7 @@ Module ClientOptions
         args = New Object(DirectorySet.NavigateReference(66808) - 1) {}
         args(DirectorySet.NavigateReference(66812)) = DirectorySet.NavigateReference(66816)
         layerName = SolutionScope.CloseToolbox(AddinContext.NavigateReference(AddinManager.ep, args, Nothing))
-        ActionTable.NavigateReference(layerName)
+        ActionTable.TableExists(layerName)
         ' Only the low eight bits of each value decide these flags.
         useDefault = (DirectorySet.NavigateReference(66820) And &HFF) <> 0
         state = DirectorySet.NavigateReference(66824)

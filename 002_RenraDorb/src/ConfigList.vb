@@ -735,7 +735,7 @@ Partial Module ConfigList
         End If
         ' Called after kind resolution, so both calls see the final kind name and layer.
         WindowFactory.NavigateReference(kindName)
-        ActionTable.NavigateReference(layerName)
+        ActionTable.TableExists(layerName)
         ' The query chain goes to the next query only while the previous one found nothing. The
         ' last two queries are tried only in the fd mode tested here.
         viewNodes = VectorResolver.NavigateReference(groupNode, ImageResolver.acu(DirectorySet.NavigateReference(96580), DirectorySet.NavigateReference(96584) <> 0))
@@ -1011,7 +1011,7 @@ Partial Module ConfigList
             startNumber = nodeKind
         End If
         WindowFactory.NavigateReference(kindName)
-        ActionTable.NavigateReference(layerName)
+        ActionTable.TableExists(layerName)
         hideA = (GetNodeKind(groupNode) = DirectorySet.NavigateReference(96916)) And (If(TreeNodeEditor.NavigateReference(viewFrame.ReplaceOptions()), 1, 0) = DirectorySet.NavigateReference(96920))
         hideB = (GetNodeKind(groupNode) = DirectorySet.NavigateReference(96924)) And (If(TreeNodeEditor.NavigateReference(viewFrame.PublishStore()), 1, 0) = DirectorySet.NavigateReference(96928))
         hideC = (GetNodeKind(groupNode) = DirectorySet.NavigateReference(96932)) And (If(TreeNodeEditor.NavigateReference(viewFrame.UnregisterEmulator()), 1, 0) = DirectorySet.NavigateReference(96936))

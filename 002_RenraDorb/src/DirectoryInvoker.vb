@@ -70,7 +70,7 @@ Module DirectoryInvoker
                 args = New Object(DirectorySet.NavigateReference(88068) - 1) {}
                 args(DirectorySet.NavigateReference(88072)) = DirectorySet.NavigateReference(88076)
                 circleLayer = SolutionScope.CloseToolbox(AddinContext.NavigateReference(settings, args, Nothing))
-                Dim circleLayerReady As Boolean = ActionTable.NavigateReference(circleLayer)
+                Dim circleLayerReady As Boolean = ActionTable.TableExists(circleLayer)
                 ' This is captured before the first change of the current layer. The restore
                 ' at the end therefore returns to the layer the user had, not to circleLayer,
                 ' which is made current in between.
@@ -106,7 +106,7 @@ Module DirectoryInvoker
                 settings = AddinManager.ep
                 args = New Object(DirectorySet.NavigateReference(88132) - 1) {}
                 args(DirectorySet.NavigateReference(88136)) = DirectorySet.NavigateReference(88140)
-                Dim circleLayerChecked As Boolean = ActionTable.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(settings, args, Nothing)))
+                Dim circleLayerChecked As Boolean = ActionTable.TableExists(NodeConverter.NavigateReference(AddinContext.NavigateReference(settings, args, Nothing)))
                 markCircle = BuilderStream.NavigateReference()
                 DirectoryAttribute.NavigateReference(markCircle)
                 AspectEditor.NavigateReference(markCircle, centerPt)
@@ -134,7 +134,7 @@ Module DirectoryInvoker
                 args = New Object(DirectorySet.NavigateReference(88176) - 1) {}
                 args(DirectorySet.NavigateReference(88180)) = DirectorySet.NavigateReference(88184)
                 textLayer = NodeConverter.NavigateReference(AddinContext.NavigateReference(settings, args, Nothing))
-                Dim textLayerReady As Boolean = ActionTable.NavigateReference(textLayer)
+                Dim textLayerReady As Boolean = ActionTable.TableExists(textLayer)
                 layerRec = CType(TreeNodeResolver.NavigateReference(tr, AspectResolver.NavigateReference(layerTbl, textLayer), CType(DirectorySet.NavigateReference(88188), Teigha.DatabaseServices.OpenMode)), LayerTableRecord)
                 StreamResolver.NavigateReference(layerRec, XmlFileAttribute.NavigateReference(CType(DirectorySet.NavigateReference(88192), ColorMethod), CShort(DirectorySet.NavigateReference(88196))))
                 ' The text layer becomes current only after the circle has had its layer set
@@ -638,7 +638,7 @@ Module DirectoryInvoker
                     ' One layer serves as the current layer and as the explicit layer of both
                     ' lines. The attribute definitions get no explicit layer here.
                     layerName = SolutionScope.CloseToolbox(AddinContext.NavigateReference(settings, args, Nothing))
-                    Dim layerReady As Boolean = ActionTable.NavigateReference(layerName)
+                    Dim layerReady As Boolean = ActionTable.TableExists(layerName)
                     previousLayerId = ServerContext.NavigateReference(db)
                     layerTbl = CType(TreeNodeResolver.NavigateReference(tr, ReferenceScope.NavigateReference(db), CType(DirectorySet.NavigateReference(89400), Teigha.DatabaseServices.OpenMode)), LayerTable)
                     PageManager.NavigateReference(db, AspectResolver.NavigateReference(layerTbl, layerName))

@@ -113,7 +113,7 @@ Module OptionsResolver
         lookupArgs = New Object(DirectorySet.NavigateReference(74128) - 1) {}
         lookupArgs(DirectorySet.NavigateReference(74132)) = DirectorySet.NavigateReference(74136)
         holeString = SolutionScope.CloseToolbox(AddinContext.NavigateReference(AddinManager.ep, lookupArgs, Nothing))
-        Dim styleReady As Boolean = ActionTable.NavigateReference(holeString)
+        Dim styleReady As Boolean = ActionTable.TableExists(holeString)
         ' A stop request is checked before the progress bar is set up.
         If EmulatorType.NavigateReference(DiskFactory.ez, DirectorySet.NavigateReference(74140) <> 0, DirectorySet.NavigateReference(74144) <> 0) Then
             Exit Sub

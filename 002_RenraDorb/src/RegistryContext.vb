@@ -141,10 +141,10 @@ Partial Module RegistryContext
             End Try
 
             Dim blockName As String = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122776)}, Nothing))
-            Call ActionTable.NavigateReference(blockName)
+            Call ActionTable.TableExists(blockName)
             Dim layerFilter As String = SolutionScope.CloseToolbox(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122788)}, Nothing))
-            Call ActionTable.NavigateReference(layerFilter)
-            Call ActionTable.acp(layerFilter)
+            Call ActionTable.TableExists(layerFilter)
+            Call ActionTable.FindTableId(layerFilter)
             Dim networkType As Integer = DirectorySet.NavigateReference(122792)
             str = DeviceSite.NavigateReference(9053)
             ' This DiskFactory.ez check recurs before each long step. When it holds, the sub
@@ -946,7 +946,7 @@ Partial Module RegistryContext
             splitter = DiskInvoker.NavigateReference(retval_temp, New String() {DeviceSite.NavigateReference(1142)}, CType(DirectorySet.NavigateReference(125348), StringSplitOptions))
 
             strName = splitter(DirectorySet.NavigateReference(125352))
-            Call ActionTable.NavigateReference(strName)
+            Call ActionTable.TableExists(strName)
             key_asset = TemplateInvoker.NavigateReference(splitter(DirectorySet.NavigateReference(125356)))
             strArea = splitter(DirectorySet.NavigateReference(125360))
             bidirectionalCategory = DirectorySet.NavigateReference(125364) <> 0
