@@ -257,7 +257,7 @@ Public Class ImageQueue
     Public Function acg(ByVal Layout As ObjectId) As List(Of Object)
         Dim codes As List(Of Integer) = Nothing
         Dim values As List(Of Object) = Nothing
-        Return FunctionLayout.NavigateReference(DeviceSite.NavigateReference(10257), Layout, codes, values)
+        Return FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(10257), Layout, codes, values)
     End Function
 
     Public Sub NavigateReference(ByVal Layout As ObjectId, ByVal data As List(Of Object))

@@ -10,7 +10,7 @@ Module ActionSite
         Dim vDataArr As List(Of Object)
         Dim intDataIndex As List(Of Integer) = ComponentFactory.NavigateReference()
         vDataArr = MemoryCollection.NavigateReference()
-        Dim vResult As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), ObjArr, intDataIndex, vDataArr)
+        Dim vResult As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), ObjArr, intDataIndex, vDataArr)
         Dim mm As Integer = ActivityProvider.NavigateReference(intDataIndex) - DirectorySet.NavigateReference(83092)
         Select Case mm
             Case DirectorySet.NavigateReference(83096)
@@ -58,7 +58,7 @@ Module ActionSite
         ' Per entity: read its data, build a sort key from the layer fields, and put the handle
         ' into one of two groups.
         For i As Integer = DirectorySet.NavigateReference(83224) To Server.NavigateReference(lstHandle) - DirectorySet.NavigateReference(83228) Step DirectorySet.NavigateReference(83296)
-            Dim vResout As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstHandle, i), intIndex, vDataArr)
+            Dim vResout As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstHandle, i), intIndex, vDataArr)
             Dim strLayer As String = SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(vDataArr, DirectorySet.NavigateReference(83232)))
             Dim strSeparator As String() = New String(DirectorySet.NavigateReference(83236) - 1) {}
             strSeparator(DirectorySet.NavigateReference(83240)) = DeviceSite.NavigateReference(1142)
@@ -136,7 +136,7 @@ Module ActionSite
         Dim lngFirst As Long
         Dim lngLast As Long
         For i = DirectorySet.NavigateReference(83312) To Server.NavigateReference(lstHandle) - DirectorySet.NavigateReference(83316) Step DirectorySet.NavigateReference(83436)
-            Dim vResult As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstHandle, CInt(i)), intIndex, vDataArr)
+            Dim vResult As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstHandle, CInt(i)), intIndex, vDataArr)
             ' strBlockLine is cleared per entity, so when none of the four markers is found it
             ' stays empty.
             strBlockLine = ""
@@ -329,7 +329,7 @@ Module ActionSite
         Dim sStr() As String
         Dim k As Long
         If swOutWard Then
-            Dim vResb As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstObj, n), intDataIndex, vDataArr)
+            Dim vResb As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstObj, n), intDataIndex, vDataArr)
             If File.NavigateReference(vDataArr) > DirectorySet.NavigateReference(85688) Then
                 If IsSinglePart(NodeConverter.NavigateReference(CommandAttribute.NavigateReference(vDataArr, DirectorySet.NavigateReference(85692)))) Then
                     NewLayer0 = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(vDataArr, DirectorySet.NavigateReference(85696)))
@@ -366,7 +366,7 @@ Module ActionSite
                 intDataIndex = ComponentFactory.NavigateReference()
                 strInput = DeviceLoader.NavigateReference()
                 lstsubstinfo = DeviceLoader.NavigateReference()
-                Dim vResult As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstObj, i), intDataIndex, vDataArr)
+                Dim vResult As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstObj, i), intDataIndex, vDataArr)
                 If File.NavigateReference(vDataArr) > DirectorySet.NavigateReference(85756) Then
                     ' And evaluates both comparisons every time; entities tied to NewLayer0 by
                     ' them are left out.
@@ -448,7 +448,7 @@ Module ActionSite
             Dim lstsubstinfo As List(Of ConfigStream) = DeviceLoader.NavigateReference()
             Dim intDataIndex As List(Of Integer) = ComponentFactory.NavigateReference()
             Dim sStr() As String = New String(DirectorySet.NavigateReference(85908) - 1) {}
-            Dim vResult As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstObj, CInt(i)), intDataIndex, vDataArr)
+            Dim vResult As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstObj, CInt(i)), intDataIndex, vDataArr)
 
             If File.NavigateReference(vDataArr) > DirectorySet.NavigateReference(85912) Then
                 If DiskHelper.NavigateReference(SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(vDataArr, DirectorySet.NavigateReference(85916))), DeviceSite.NavigateReference(598)) Then
@@ -549,7 +549,7 @@ Module ActionSite
             lstDataIndex = ComponentFactory.NavigateReference()
             lstObjInfo = DeviceLoader.NavigateReference()
             lstsubstinfo = DeviceLoader.NavigateReference()
-            Dim vResult As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstDbcontent, CInt(intLoop)), lstDataIndex, lstDataXdata)
+            Dim vResult As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(lstDbcontent, CInt(intLoop)), lstDataIndex, lstDataXdata)
             If File.NavigateReference(lstDataXdata) > DirectorySet.NavigateReference(86052) Then
                 ' Entities whose data field equals the fixed value are skipped entirely and get no
                 ' record in lstOut.

@@ -228,7 +228,7 @@ Friend Module ControlSettings
         bValFound = DirectorySet.NavigateReference(78976) <> 0
         ' Each element is cast to ObjectId, so any other element type throws InvalidCastException.
         For Each objId As ObjectId In objVal
-            Dim ObjListVal As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), objId, ValVar, LocVar)
+            Dim ObjListVal As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), objId, ValVar, LocVar)
             ' These slots are rewritten with the same fixed values for every object. Only the
             ' value from the last pass counts.
             numVals(DirectorySet.NavigateReference(78980)) = DirectorySet.NavigateReference(78984)

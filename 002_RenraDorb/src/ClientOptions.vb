@@ -290,8 +290,8 @@ Module ClientOptions
                         WindowFactory.NavigateReference(currentName, CType(Nothing, List(Of ObjectId)), outlineId)
                     End If
 
-                    FunctionLayout.NavigateReference(outlineId, numbers, objects)
-                    FunctionLayout.NavigateReference(outlineId, numbers, objects)
+                    FunctionLayout.SetTableLayout(outlineId, numbers, objects)
+                    FunctionLayout.SetTableLayout(outlineId, numbers, objects)
 
                     ' Each block placed in this group gets the outline's id written into its first
                     ' attribute whose tag matches. Only the first match per block is written,
@@ -342,7 +342,7 @@ Module ClientOptions
                     SymbolStack.NavigateReference(objects, DeviceSite.NavigateReference(9551))
                     NetworkSettings.NavigateReference(numbers, DirectorySet.NavigateReference(67100))
                     SymbolStack.NavigateReference(objects, CObj(DirectorySet.NavigateReference(67104)))
-                    FunctionLayout.NavigateReference(outlineId, numbers, objects)
+                    FunctionLayout.SetTableLayout(outlineId, numbers, objects)
 
                     ' Outline ids are collected for the single call after the loop.
                     DatabaseResolver.NavigateReference(groupIds, outlineId)

@@ -1810,7 +1810,7 @@ Partial Module ConfigList
         codes(codes.Length - DirectorySet.NavigateReference(97840)) = DirectorySet.NavigateReference(97844)
         values(values.Length - DirectorySet.NavigateReference(97848)) = DirectorySet.NavigateReference(97852)
         ' The first write uses only the two trailing code and value pairs.
-        FunctionLayout.NavigateReference(viewId, codes.ToList(), values.ToList())
+        FunctionLayout.SetTableLayout(viewId, codes.ToList(), values.ToList())
         ' ReDim Preserve keeps the entries written above only where the new size still covers
         ' their index. The second write then sends the full record.
         ReDim Preserve values(DirectorySet.NavigateReference(97856) - 1)
@@ -1957,7 +1957,7 @@ Partial Module ConfigList
             ActivityFactory.pathPosition.NavigateReference(viewId, noteList)
         End If
         ' The final write sends the full code and value record.
-        FunctionLayout.NavigateReference(viewId, codes.ToList(), values.ToList())
+        FunctionLayout.SetTableLayout(viewId, codes.ToList(), values.ToList())
     End Sub
 
     'Store the layout id in the reference attribute of the placed view blocks

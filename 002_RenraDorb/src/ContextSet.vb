@@ -26,7 +26,7 @@ Friend Module ContextSet
             markerPosition = DeviceLoader.NavigateReference()
 
             Dim handleIndexes As System.Collections.Generic.List(Of Integer) = ComponentFactory.NavigateReference()
-            Dim queryResult As System.Collections.Generic.List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(editor, CInt(startDefine)), handleIndexes, objectContainer)
+            Dim queryResult As System.Collections.Generic.List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(editor, CInt(startDefine)), handleIndexes, objectContainer)
 
             If File.NavigateReference(objectContainer) > DirectorySet.NavigateReference(86784) Then
                 If DiskHelper.NavigateReference(SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(objectContainer, DirectorySet.NavigateReference(86788))), DeviceSite.NavigateReference(598)) Then

@@ -23,7 +23,7 @@ Module DatabaseHelper
         Dim st As List(Of OutlineSettings) = ReferenceEditor.NavigateReference()
 
         'just pass the Store so it will be disposed of
-        FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(objectIds, 0), settingNames, attValues2)
+        FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(objectIds, 0), settingNames, attValues2)
 
         For i As Long = DirectorySet.NavigateReference(150056) To Server.NavigateReference(objectIds) - DirectorySet.NavigateReference(150060) Step DirectorySet.NavigateReference(150104)
 
@@ -39,7 +39,7 @@ Module DatabaseHelper
             settingNames = ComponentFactory.NavigateReference
 
             'populate attvalues and settingnames
-            attValues2 = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(objectIds, i), settingNames, attValues2)
+            attValues2 = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(objectIds, i), settingNames, attValues2)
 
             settings2 = DatabaseStack.NavigateReference(BookmarkEventArgs.NavigateReference(objectIds, i), "", DirectorySet.NavigateReference(150064) <> 0, DirectorySet.NavigateReference(150068))
             y = PluginProvider.NavigateReference(settings2) - DirectorySet.NavigateReference(150072)

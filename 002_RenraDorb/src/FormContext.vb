@@ -120,7 +120,7 @@ Partial Module FormContext
             ' The entity's existing record is read into codes and values before anything is
             ' written. Whether values has entries decides later whether that record is updated
             ' or a fresh one is written.
-            FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), codes, values)
+            FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
             ' Reset per item. An entity that is neither a circle nor a polyline, or an item at
             ' another level, then gets these values instead of the previous item's
             ' measurements.
@@ -334,7 +334,7 @@ Partial Module FormContext
                     End If
                     ' Written back with the codes that were read, so fields not set above keep
                     ' their stored values.
-                    FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), codes, values)
+                    FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
                 Else
                     CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64380), MenuType.NavigateReference(baseText, itemCode))
                     CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64384), MenuType.NavigateReference(baseText, itemCode))
@@ -345,7 +345,7 @@ Partial Module FormContext
                         CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64404), totalArea)
                         CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64408), totalLength)
                     End If
-                    FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), newCodes, newValues)
+                    FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), newCodes, newValues)
                 End If
             ElseIf File.NavigateReference(values) > DirectorySet.NavigateReference(64412) Then
                 ' Without the flag, the name fields are written only when the stored one
@@ -365,7 +365,7 @@ Partial Module FormContext
                     CommandList.NavigateReference(values, DirectorySet.NavigateReference(64480), totalArea)
                     CommandList.NavigateReference(values, DirectorySet.NavigateReference(64484), totalLength)
                 End If
-                FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), codes, values)
+                FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
             Else
                 ' An entity with no attached data receives the fresh record built above.
                 CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64488), MenuType.NavigateReference(baseText, itemCode))
@@ -377,7 +377,7 @@ Partial Module FormContext
                     CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64512), totalArea)
                     CommandList.NavigateReference(newValues, DirectorySet.NavigateReference(64516), totalLength)
                 End If
-                FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), newCodes, newValues)
+                FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), newCodes, newValues)
             End If
             ' Recurse into the children at the next level with this item's code as their
             ' prefix, so child codes extend the parent's code.
@@ -403,7 +403,7 @@ Partial Module FormContext
         Dim codes As List(Of Integer) = ComponentFactory.NavigateReference()
         Dim startIndex As Integer = DirectorySet.NavigateReference(64544)
         For index As Integer = startIndex To ActivityQueue.NavigateReference(items) - DirectorySet.NavigateReference(64548) Step DirectorySet.NavigateReference(64588)
-            FunctionLayout.NavigateReference(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
+            FunctionLayout.SetTableLayout(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
             ' Five pieces are joined: the value, a separator, a flag, the same separator, and
             ' a second flag.
             Dim parts As String() = New String(DirectorySet.NavigateReference(64556) - 1) {}
@@ -414,7 +414,7 @@ Partial Module FormContext
             parts(DirectorySet.NavigateReference(64576)) = ServerScope.NavigateReference(TreeNodeEditor.NavigateReference(info.CheckBox2))
             CommandList.NavigateReference(values, DirectorySet.NavigateReference(64552), DeviceTable.NavigateReference(parts))
             CommandList.NavigateReference(values, DirectorySet.NavigateReference(64580), ConnectionLoader.NavigateReference(items, index).az)
-            FunctionLayout.NavigateReference(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
+            FunctionLayout.SetTableLayout(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
             ' There is no depth limit. The recursion ends at items that have no children.
             If ActivityQueue.NavigateReference(ConnectionLoader.NavigateReference(items, index).NavigateReference()) > DirectorySet.NavigateReference(64584) Then
                 NavigateReference(ConnectionLoader.NavigateReference(items, index).NavigateReference(), info)
@@ -448,7 +448,7 @@ Partial Module FormContext
             hasMarker = DirectorySet.NavigateReference(64600) <> 0
             hasSeparator = DirectorySet.NavigateReference(64604) <> 0
             current = ConnectionLoader.NavigateReference(items, CInt(index))
-            FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), codes, values)
+            FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
             ' Scans from the text's length minus an offset and puts each character in front of
             ' the text gathered so far. The marker character is added to tailText before the
             ' loop is left.
@@ -492,7 +492,7 @@ Partial Module FormContext
             Else
                 CommandList.NavigateReference(values, DirectorySet.NavigateReference(64768), tailText)
             End If
-            FunctionLayout.NavigateReference(CType(current.pathPosition, ObjectId), codes, values)
+            FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
             If ActivityQueue.NavigateReference(current.NavigateReference()) > DirectorySet.NavigateReference(64772) Then
                 counter += DirectorySet.NavigateReference(64776)
                 Dim parent As OutlineSettings = current
@@ -558,7 +558,7 @@ Partial Module FormContext
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
             For index = DirectorySet.NavigateReference(65004) To Server.NavigateReference(ids) - DirectorySet.NavigateReference(65008) Step DirectorySet.NavigateReference(65032)
                 currentEntity = CType(TreeNodeResolver.NavigateReference(tr, BookmarkEventArgs.NavigateReference(ids, index), DirectorySet.NavigateReference(65012)), Entity)
-                FunctionLayout.NavigateReference(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
+                FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
                 ' Entities without attached codes are skipped.
                 If ActivityProvider.NavigateReference(codes) > DirectorySet.NavigateReference(65016) Then
                     entryName = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(values, DirectorySet.NavigateReference(65020)))
@@ -632,7 +632,7 @@ Partial Module FormContext
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
             For index = DirectorySet.NavigateReference(65140) To Server.NavigateReference(ids) - DirectorySet.NavigateReference(65144) Step DirectorySet.NavigateReference(65168)
                 currentEntity = CType(TreeNodeResolver.NavigateReference(tr, BookmarkEventArgs.NavigateReference(ids, index), DirectorySet.NavigateReference(65148)), Entity)
-                FunctionLayout.NavigateReference(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
+                FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
                 If ActivityProvider.NavigateReference(codes) > DirectorySet.NavigateReference(65152) Then
                     entryName = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(values, DirectorySet.NavigateReference(65156)))
                     If DiskHelper.NavigateReference(entryName, name) Then

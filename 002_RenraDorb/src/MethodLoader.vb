@@ -160,7 +160,7 @@ Module MethodLoader
         For rowCellCurr As Integer = DirectorySet.NavigateReference(102940) To Server.NavigateReference(ids) - DirectorySet.NavigateReference(102944) Step DirectorySet.NavigateReference(102988)
             ' The same listMemory and cell_inter lists go to every call; the checks below read
             ' listMemory after each one.
-            Dim result As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(9825), BookmarkEventArgs.NavigateReference(ids, rowCellCurr), cell_inter, listMemory)
+            Dim result As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(9825), BookmarkEventArgs.NavigateReference(ids, rowCellCurr), cell_inter, listMemory)
 
             If IconAttribute.NavigateReference(XmlFileType.NavigateReference(DockingPaneSite.NavigateReference(CommandAttribute.NavigateReference(listMemory, DirectorySet.NavigateReference(102948)), DirectorySet.NavigateReference(102952), DirectorySet.NavigateReference(102956) <> 0), DockingPaneSite.NavigateReference(CommandAttribute.NavigateReference(listMemory, DirectorySet.NavigateReference(102960)), DirectorySet.NavigateReference(102964), DirectorySet.NavigateReference(102968) <> 0))) Then
                 If EmulatorType.NavigateReference(CommandAttribute.NavigateReference(listMemory, DirectorySet.NavigateReference(102972)), DirectorySet.NavigateReference(102976), DirectorySet.NavigateReference(102980) <> 0) Then

@@ -126,7 +126,7 @@ Module OptionsResolver
         For counter = DirectorySet.NavigateReference(74168) To Server.NavigateReference(ssAll) - DirectorySet.NavigateReference(74172) Step DirectorySet.NavigateReference(74432)
             Try
                 MainXData = NavigateReference(BookmarkEventArgs.NavigateReference(ssAll, counter), objExploded)
-                Dim arrListComponentSpec As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(ssAll, counter), lstConnected, lstCollec)
+                Dim arrListComponentSpec As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(ssAll, counter), lstConnected, lstCollec)
                 For i = DirectorySet.NavigateReference(74176) To ActivityProvider.NavigateReference(lstConnected) - DirectorySet.NavigateReference(74180) Step DirectorySet.NavigateReference(74184)
                     ' arrComponentSpec is sized once before the loop. Slots this object
                     ' doesn't fill keep the previous object's values.

@@ -261,7 +261,7 @@ Module PluginQueue
 
                     ' oIndexArray and oValue are created once for the whole call. The per-point
                     ' test below reads oValue as it stands after this call.
-                    Dim oUDValues As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), oNodeId, oIndexArray, oValue)
+                    Dim oUDValues As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), oNodeId, oIndexArray, oValue)
 
                     If TypeOf oEnt Is Polyline Then
                         oWorkPointArray = DatabaseStack.NavigateReference(oNodeId, "", DirectorySet.NavigateReference(68568), nIndex)
@@ -493,7 +493,7 @@ Module PluginQueue
                 If TypeOf oEnt Is Polyline _
                 Or TypeOf oEnt Is Circle Then
 
-                    Dim oUDValues As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), oNodeId, oIndexArray, oValue)
+                    Dim oUDValues As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), oNodeId, oIndexArray, oValue)
 
                     If TypeOf oEnt Is Polyline Then
                         oWorkPointArray = DatabaseStack.NavigateReference(oNodeId, "", DirectorySet.NavigateReference(68740), nIndex)
@@ -696,7 +696,7 @@ Module PluginQueue
             For iList As Long = DirectorySet.NavigateReference(69296) To Server.NavigateReference(oEntList) - DirectorySet.NavigateReference(69300) Step DirectorySet.NavigateReference(69448)
                 Dim oValue As List(Of Object) = MemoryCollection.NavigateReference
                 Dim oIndex As List(Of Integer) = ComponentFactory.NavigateReference
-                Dim ud As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(oEntList, CInt(iList)), oIndex, oValue)
+                Dim ud As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), BookmarkEventArgs.NavigateReference(oEntList, CInt(iList)), oIndex, oValue)
 
                 If File.NavigateReference(oValue) > DirectorySet.NavigateReference(69304) Then
                     ' Entities whose first user-data value passes this test get no vertices.
@@ -911,7 +911,7 @@ Module PluginQueue
                 Next
 
                 ' One write per entity, reached only after every point of it has been matched.
-                FunctionLayout.NavigateReference(BookmarkEventArgs.NavigateReference(oListInput, i), oIndex, oValues)
+                FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(oListInput, i), oIndex, oValues)
             Next
 
             ResourceEventArgs.NavigateReference(oTrans)

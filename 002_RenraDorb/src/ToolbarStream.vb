@@ -522,7 +522,7 @@ Partial Public Class ToolbarStream
                             For outlineIndex As Integer = DirectorySet.NavigateReference(149728) To ActivityQueue.NavigateReference(outlineList) - DirectorySet.NavigateReference(149732) Step DirectorySet.NavigateReference(149740)
                                 AddinManager.acd()
                                 Dim outline As OutlineSettings = ConnectionLoader.NavigateReference(outlineList, outlineIndex)
-                                Dim parameters As List(Of Object) = FunctionLayout.NavigateReference(DeviceSite.NavigateReference(5611), CType(outline.pathPosition, ObjectId), Nothing, Nothing)
+                                Dim parameters As List(Of Object) = FunctionLayout.GetTableLayout(DeviceSite.NavigateReference(5611), CType(outline.pathPosition, ObjectId), Nothing, Nothing)
                                 Dim outlineItem As XElement = ConditionEventArgs.NavigateReference(outlineTemplate)
                                 ' Each outline name combines objectName, fixed text and
                                 ' outlineIndex plus a fixed offset.

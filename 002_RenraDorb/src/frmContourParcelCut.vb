@@ -88,7 +88,7 @@ Partial Public Class frmContourParcelCut
             Next
 
             Dim al As List(Of Object)
-            al = FunctionLayout.NavigateReference("Model_Site", curveIds.Item(0), Nothing, Nothing)
+            al = FunctionLayout.GetTableLayout("Model_Site", curveIds.Item(0), Nothing, Nothing)
 
             If al.Count > 0 Then
                 txtCurArea1.Text = SolutionScope.CloseToolbox(al.Item(0))
