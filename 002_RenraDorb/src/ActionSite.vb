@@ -507,9 +507,9 @@ Module ActionSite
     Public Function AddPlinescc(ByVal swtinout As Object,
                          ByVal NewLayer As List(Of ActivityDesigner),
                          ByVal ObjSetRef As List(Of [ObjectId])) As List(Of ActivityDesigner)
-        Dim bln As Boolean = WindowFactory.NavigateReference(SolutionScope.CloseToolbox(swtinout))
+        Dim bln As Boolean = WindowFactory.AddGroup(SolutionScope.CloseToolbox(swtinout))
         Dim lstDbcontent As List(Of [ObjectId]) = StoreTable.NavigateReference()
-        lstDbcontent = WindowFactory.acm(SolutionScope.CloseToolbox(swtinout))
+        lstDbcontent = WindowFactory.GetGroupMembers(SolutionScope.CloseToolbox(swtinout))
         Dim intLoop As Long = 0
         Dim lngMax As Long
         Dim k As Long

@@ -114,10 +114,10 @@ Module ClientOptions
         args = New Object(DirectorySet.NavigateReference(66636) - 1) {}
         args(DirectorySet.NavigateReference(66640)) = DirectorySet.NavigateReference(66644)
         currentName = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing))
-        WindowFactory.NavigateReference(currentName)
+        WindowFactory.AddGroup(currentName)
         insertedItems = DirectoryInvoker.NavigateReference(CObj(currentName), DirectorySet.NavigateReference(66648) <> 0)
         currentName = typeName
-        WindowFactory.NavigateReference(currentName)
+        WindowFactory.AddGroup(currentName)
         args = New Object(DirectorySet.NavigateReference(66652) - 1) {}
         args(DirectorySet.NavigateReference(66656)) = DirectorySet.NavigateReference(66660)
         ' The setting read here is the default style. The Else chain below replaces it with the
@@ -160,7 +160,7 @@ Module ClientOptions
         args = New Object(DirectorySet.NavigateReference(66788) - 1) {}
         args(DirectorySet.NavigateReference(66792)) = DirectorySet.NavigateReference(66796)
         If IconAttribute.NavigateReference(XmlFileType.NavigateReference(pattern, DockingPaneSite.NavigateReference(currentName, AddinContext.NavigateReference(AddinManager.ep, args, Nothing), DirectorySet.NavigateReference(66800) <> 0))) Then
-            WindowFactory.NavigateReference(typeName, DirectorySet.NavigateReference(66804) <> 0)
+            WindowFactory.SetGroupSelectable(typeName, DirectorySet.NavigateReference(66804) <> 0)
         End If
         ' canInsert is read once, so the same answer applies to every record in this run.
         canInsert = TreeNodeEditor.NavigateReference(options.DisposeEmulator())
@@ -285,9 +285,9 @@ Module ClientOptions
                     If useDefault Then
                         args = New Object(DirectorySet.NavigateReference(67036) - 1) {}
                         args(DirectorySet.NavigateReference(67040)) = DirectorySet.NavigateReference(67044)
-                        WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), CType(Nothing, List(Of ObjectId)), outlineId)
+                        WindowFactory.MoveToGroup(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), CType(Nothing, List(Of ObjectId)), outlineId)
                     Else
-                        WindowFactory.NavigateReference(currentName, CType(Nothing, List(Of ObjectId)), outlineId)
+                        WindowFactory.MoveToGroup(currentName, CType(Nothing, List(Of ObjectId)), outlineId)
                     End If
 
                     FunctionLayout.SetTableLayout(outlineId, numbers, objects)

@@ -734,7 +734,7 @@ Partial Module ConfigList
             startNumber = nodeKind
         End If
         ' Called after kind resolution, so both calls see the final kind name and layer.
-        WindowFactory.NavigateReference(kindName)
+        WindowFactory.AddGroup(kindName)
         ActionTable.TableExists(layerName)
         ' The query chain goes to the next query only while the previous one found nothing. The
         ' last two queries are tried only in the fd mode tested here.
@@ -909,7 +909,7 @@ Partial Module ConfigList
                     ' The group index is the running groupCount, and the mode is a fixed value.
                     WriteViewportData(layoutId, titleText, subtitleText, scaleText, nodePath, QueueOptions.NavigateReference(sheetNumber), sheetValue, prefixText, suffixText, nodeKind, QueueOptions.NavigateReference(labelState), labelText, firstNumber, lastNumber, noteLines, scaleValue, DirectorySet.NavigateReference(96800), isSection, groupCount, layoutTag)
                     ' Passes the layout id with the resolved kind name.
-                    WindowFactory.NavigateReference(kindName, Nothing, layoutId)
+                    WindowFactory.MoveToGroup(kindName, Nothing, layoutId)
                     ' In this path every new layout is recorded. ImportSheetGroups records one
                     ' only after both ProjectLoader tests on its id pass.
                     DatabaseResolver.NavigateReference(createdLayoutIds, layoutId)
@@ -1010,7 +1010,7 @@ Partial Module ConfigList
         If EmulatorType.NavigateReference(kindName, AddinContext.NavigateReference(AddinManager.ep, args, Nothing), DirectorySet.NavigateReference(96912) <> 0) Then
             startNumber = nodeKind
         End If
-        WindowFactory.NavigateReference(kindName)
+        WindowFactory.AddGroup(kindName)
         ActionTable.TableExists(layerName)
         hideA = (GetNodeKind(groupNode) = DirectorySet.NavigateReference(96916)) And (If(TreeNodeEditor.NavigateReference(viewFrame.ReplaceOptions()), 1, 0) = DirectorySet.NavigateReference(96920))
         hideB = (GetNodeKind(groupNode) = DirectorySet.NavigateReference(96924)) And (If(TreeNodeEditor.NavigateReference(viewFrame.PublishStore()), 1, 0) = DirectorySet.NavigateReference(96928))
@@ -1207,18 +1207,18 @@ Partial Module ConfigList
                     ' group sits under.
                     If (If(FindAncestor(groupNode, DeviceSite.NavigateReference(21552), DirectorySet.NavigateReference(97156), "") Is Nothing, 1, 0) = DirectorySet.NavigateReference(97160)) Or
                         (If(FindAncestor(groupNode, DeviceSite.NavigateReference(21575), DirectorySet.NavigateReference(97164), "") Is Nothing, 1, 0) = DirectorySet.NavigateReference(97168)) Then
-                        WindowFactory.NavigateReference(kindName, Nothing, layoutId)
+                        WindowFactory.MoveToGroup(kindName, Nothing, layoutId)
                     ElseIf FindAncestor(groupNode, DeviceSite.NavigateReference(21673), DirectorySet.NavigateReference(97172), "") IsNot Nothing Then
                         args = New Object(DirectorySet.NavigateReference(97176) - 1) {}
                         args(DirectorySet.NavigateReference(97180)) = DirectorySet.NavigateReference(97184)
                         ' A kind name from the settings is used when the group sits under this
                         ' tag.
-                        WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, layoutId)
+                        WindowFactory.MoveToGroup(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, layoutId)
                     Else
                         args = New Object(DirectorySet.NavigateReference(97188) - 1) {}
                         args(DirectorySet.NavigateReference(97192)) = DirectorySet.NavigateReference(97196)
                         ' Otherwise a different setting value names the kind.
-                        WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, layoutId)
+                        WindowFactory.MoveToGroup(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, layoutId)
                     End If
                     ' Only a layout id that passes both ProjectLoader tests is registered for
                     ' renumbering and in createdLayoutIds.
@@ -1245,10 +1245,10 @@ Partial Module ConfigList
                             args(DirectorySet.NavigateReference(97248)) = DirectorySet.NavigateReference(97252)
                             ' The detail layout id is passed under two kind names from the
                             ' settings.
-                            WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, detailLayoutId)
+                            WindowFactory.MoveToGroup(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, detailLayoutId)
                             args = New Object(DirectorySet.NavigateReference(97256) - 1) {}
                             args(DirectorySet.NavigateReference(97260)) = DirectorySet.NavigateReference(97264)
-                            WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, detailLayoutId)
+                            WindowFactory.MoveToGroup(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, args, Nothing)), Nothing, detailLayoutId)
                             ' The detail layout is registered only after both ProjectLoader tests
                             ' pass.
                             If ProjectLoader.NavigateReference(detailLayoutId, emptyId) Then
@@ -2096,7 +2096,7 @@ Partial Module ConfigList
         Dim coordinates As Double() = New Double(DirectorySet.NavigateReference(98652) - 1) {}
         blockIds = StoreTable.NavigateReference()
         ' The block ids are looked up by blockName.
-        blockIds = WindowFactory.acm(blockName)
+        blockIds = WindowFactory.GetGroupMembers(blockName)
         Dim database As Teigha.DatabaseServices.Database
         Dim document As HostMgd.ApplicationServices.Document
         ' moved starts from a fixed value and is set only when a block is matched.

@@ -35,8 +35,8 @@ Public Class ConnectionManager
 
         Dim ViewReference As [String] = AddinManager.ep(0)
 
-        WindowFactory.NavigateReference(ViewReference)
-        scanGraph = WindowFactory.acm(ViewReference)
+        WindowFactory.AddGroup(ViewReference)
+        scanGraph = WindowFactory.GetGroupMembers(ViewReference)
         Dim ArrayPanes(5) As String
         Dim ArrayNames(5) As String
         Dim ArrayCategOwn(4) As String

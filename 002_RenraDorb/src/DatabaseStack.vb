@@ -126,8 +126,8 @@ Module DatabaseStack
         Dim objectIDs As New List(Of ObjectId)
         Dim layerName As String = CStr(AddinManager.ep(0))
 
-        WindowFactory.NavigateReference(layerName)
-        objectIDs = WindowFactory.acm(layerName)
+        WindowFactory.AddGroup(layerName)
+        objectIDs = WindowFactory.GetGroupMembers(layerName)
 
         Dim acDocument As Document = Application.DocumentManager.MdiActiveDocument
         Dim database As Teigha.DatabaseServices.Database = acDocument.Database

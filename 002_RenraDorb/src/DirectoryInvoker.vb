@@ -767,7 +767,7 @@ Module DirectoryInvoker
     ''' </summary>
     Public Function NavigateReference(ByVal groupName As Object, Optional ByVal altCode As Boolean = False) As List(Of ConfigStream)
         Dim items As List(Of ConfigStream) = DeviceLoader.NavigateReference()
-        Dim groupExists As Boolean = WindowFactory.NavigateReference(SolutionScope.CloseToolbox(groupName))
+        Dim groupExists As Boolean = WindowFactory.AddGroup(SolutionScope.CloseToolbox(groupName))
         Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
@@ -786,7 +786,7 @@ Module DirectoryInvoker
         Dim attRef As AttributeReference
         Dim attId As ObjectId
         Using tr
-            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.acn(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89684), Teigha.DatabaseServices.OpenMode)), Teigha.DatabaseServices.Group)
+            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.GetGroupId(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89684), Teigha.DatabaseServices.OpenMode)), Teigha.DatabaseServices.Group)
             ids = DirectoryToken.NavigateReference(grp)
             ' Only block references in the group produce an entry, one per reference, in the
             ' order the group returns its ids. Other members are skipped.
@@ -862,7 +862,7 @@ Module DirectoryInvoker
     ''' </summary>
     Public Function CloseToolbox(ByVal groupName As Object, Optional ByVal altCode As Boolean = False) As List(Of ConfigStream)
         Dim items As List(Of ConfigStream) = DeviceLoader.NavigateReference()
-        Dim groupExists As Boolean = WindowFactory.NavigateReference(SolutionScope.CloseToolbox(groupName))
+        Dim groupExists As Boolean = WindowFactory.AddGroup(SolutionScope.CloseToolbox(groupName))
         Dim db As Teigha.DatabaseServices.Database
 
         ' Get the current document and database
@@ -881,7 +881,7 @@ Module DirectoryInvoker
         Dim attRef As AttributeReference
         Dim attId As ObjectId
         Using tr
-            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.acn(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89760), Teigha.DatabaseServices.OpenMode)), Teigha.DatabaseServices.Group)
+            grp = CType(TreeNodeResolver.NavigateReference(tr, WindowFactory.GetGroupId(NodeConverter.NavigateReference(groupName)), CType(DirectorySet.NavigateReference(89760), Teigha.DatabaseServices.OpenMode)), Teigha.DatabaseServices.Group)
             ids = DirectoryToken.NavigateReference(grp)
             For Each entId In ids
                 ent = CType(TreeNodeResolver.NavigateReference(tr, entId, CType(DirectorySet.NavigateReference(89768), Teigha.DatabaseServices.OpenMode)), Entity)

@@ -39,7 +39,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
         InitializeComponent()
 
         ' Thêm bất kỳ mã khởi tạo nào sau lệnh InitializeComponent().
-        For Each layerName As String In WindowFactory.NavigateReference()
+        For Each layerName As String In WindowFactory.GetGroupNames()
             cboGroupAtr.Items.Add(layerName)
         Next
         If cboGroupAtr.Items.Count = 0 Then
@@ -68,7 +68,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
         Dim value2 As Double
         Dim count As Long = 0
         ids = New List(Of ObjectId)
-        ids = WindowFactory.acm(layerName)
+        ids = WindowFactory.GetGroupMembers(layerName)
         doc = AcadApp.DocumentManager.MdiActiveDocument
         db = doc.Database
         Dim labelText As String

@@ -548,9 +548,9 @@ Partial Module FormContext
             indexArgs(DirectorySet.NavigateReference(64992)) = DirectorySet.NavigateReference(64996)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        Dim hasFilter As Boolean = WindowFactory.NavigateReference(filterText)
+        Dim hasFilter As Boolean = WindowFactory.AddGroup(filterText)
         ids = StoreTable.NavigateReference()
-        ids = WindowFactory.acm(filterText)
+        ids = WindowFactory.GetGroupMembers(filterText)
         points = DeviceLoader.NavigateReference()
         index = DirectorySet.NavigateReference(65000)
         doc = FileService.NavigateReference(MenuInfo.NavigateReference())
@@ -623,9 +623,9 @@ Partial Module FormContext
             indexArgs(DirectorySet.NavigateReference(65132)) = DirectorySet.NavigateReference(65136)
             filterText = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, indexArgs, Nothing))
         End If
-        Dim hasFilter As Boolean = WindowFactory.NavigateReference(filterText)
+        Dim hasFilter As Boolean = WindowFactory.AddGroup(filterText)
         ids = StoreTable.NavigateReference()
-        ids = WindowFactory.acm(filterText)
+        ids = WindowFactory.GetGroupMembers(filterText)
         points = DeviceLoader.NavigateReference()
         doc = FileService.NavigateReference(MenuInfo.NavigateReference())
         db = ToolboxQueue.NavigateReference(doc)

@@ -122,7 +122,7 @@ Module OptionsResolver
         lookupArgs = New Object(DirectorySet.NavigateReference(74156) - 1) {}
         lookupArgs(DirectorySet.NavigateReference(74160)) = DirectorySet.NavigateReference(74164)
         isoLayer = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, lookupArgs, Nothing))
-        Dim layerReady As Boolean = WindowFactory.NavigateReference(isoLayer)
+        Dim layerReady As Boolean = WindowFactory.AddGroup(isoLayer)
         For counter = DirectorySet.NavigateReference(74168) To Server.NavigateReference(ssAll) - DirectorySet.NavigateReference(74172) Step DirectorySet.NavigateReference(74432)
             Try
                 MainXData = NavigateReference(BookmarkEventArgs.NavigateReference(ssAll, counter), objExploded)
@@ -224,7 +224,7 @@ Module OptionsResolver
                         ' Teigha error.
                         If Not objTran Is Nothing Then CommandQueue.NavigateReference(objTran)
                     End Try
-                    If Not textId.IsNull Then WindowFactory.NavigateReference(isoLayer, Nothing, textId)
+                    If Not textId.IsNull Then WindowFactory.MoveToGroup(isoLayer, Nothing, textId)
                 End If
             Catch ex As Teigha.Runtime.Exception
             End Try

@@ -688,7 +688,7 @@ Module PluginQueue
         Dim nDist As Double = ContextEventArgs.NavigateReference(AddinManager.PublishBuilder(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, oArgs, Nothing))))
 
         Dim oEntList As List(Of ObjectId) = StoreTable.NavigateReference
-        oEntList = WindowFactory.acm(sLayer)
+        oEntList = WindowFactory.GetGroupMembers(sLayer)
         Dim oDoc As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
         Dim oDb As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(oDoc)
 

@@ -55,12 +55,12 @@ Partial Module RegistryContext
         ' gives something other than the guard value. Otherwise the sub ends with nothing written
         ' and no summary shown.
         If EmulatorSite.NavigateReference(lay_name, "", DirectorySet.NavigateReference(122620) <> 0) <> DirectorySet.NavigateReference(122624) Then
-            Call WindowFactory.NavigateReference(lay_name)
+            Call WindowFactory.AddGroup(lay_name)
             ' The count is taken here, before the list is handed to the WindowFactory calls below.
             ' The summary title at the end reports this value.
             Dim pathSymbol As Integer = Server.NavigateReference(localAttributes)
-            Call WindowFactory.NavigateReference(lay_name, localAttributes)
-            Call WindowFactory.NavigateReference(lay_name, localAttributes, networkId)
+            Call WindowFactory.MoveToGroup(lay_name, localAttributes)
+            Call WindowFactory.MoveToGroup(lay_name, localAttributes, networkId)
             Dim start_edit As Integer = AspectAttribute.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122636)}, Nothing))
             Dim lockstocktype As Document = FileService.NavigateReference(MenuInfo.NavigateReference())
             Dim holeNNN As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(lockstocktype)
@@ -77,7 +77,7 @@ Partial Module RegistryContext
             ' Reports a stage whose size comes from the id count, using the text id held in str.
             Call DiskFactory.NavigateReference(str, DirectorySet.NavigateReference(122656), Server.NavigateReference(localAttributes) - DirectorySet.NavigateReference(122660))
             group_By = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122672)}, Nothing))
-            Call WindowFactory.NavigateReference(group_By)
+            Call WindowFactory.AddGroup(group_By)
             ' pickedPts is replaced here by the list read for group_By. That list is handed on
             ' with componscol and str before the per-element loop starts.
             pickedPts = DirectoryInvoker.NavigateReference(CObj(group_By), DirectorySet.NavigateReference(122676) <> 0)
@@ -99,7 +99,7 @@ Partial Module RegistryContext
                     ConnectionLoader.NavigateReference(illegibleCount, counter_main).pathPosition = BookmarkEventArgs.NavigateReference(localAttributes, counter_main)
 
                     Dim polyPoints As List(Of ConfigStream) = DeviceLoader.NavigateReference()
-                    Call WindowFactory.NavigateReference(lay_name)
+                    Call WindowFactory.AddGroup(lay_name)
                     polyPoints = DatabaseStack.NavigateReference(BookmarkEventArgs.NavigateReference(localAttributes, counter_main), lay_name, DirectorySet.NavigateReference(122692) <> 0, DirectorySet.NavigateReference(122696))
                     ' The first and last points are compared only when the list is longer than the
                     ' threshold, so both lookups below stay in range.
@@ -221,7 +221,7 @@ Partial Module RegistryContext
 
                     Call QueueManager.NavigateReference(pickedPts, counter_main, pickedPts1)
                 Next
-                Call WindowFactory.NavigateReference(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122876)}, Nothing)), emptyCollider, networkId)
+                Call WindowFactory.MoveToGroup(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(122876)}, Nothing)), emptyCollider, networkId)
             Catch ex As Exception
                 Call DiskFactory.NavigateReference()
                 System.Windows.Forms.MessageBox.Show(ex.Message)
@@ -430,11 +430,11 @@ Partial Module RegistryContext
         Dim current_ConfigStream As ConfigStream
 
         dxf_type = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(123400)}, Nothing))
-        Call WindowFactory.NavigateReference(dxf_type)
+        Call WindowFactory.AddGroup(dxf_type)
         ' networkIds holds the ids from both the dxf_type layer and the second configured layer. A
         ' polyline on either layer can be linked.
-        networkIds = WindowFactory.acm(dxf_type)
-        Call ActivatorConverter.NavigateReference(networkIds, WindowFactory.acm(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(123412)}, Nothing))))
+        networkIds = WindowFactory.GetGroupMembers(dxf_type)
+        Call ActivatorConverter.NavigateReference(networkIds, WindowFactory.GetGroupMembers(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(123412)}, Nothing))))
 
         For counter_get_3 = DirectorySet.NavigateReference(123416) To ActivityQueue.NavigateReference(snap_objects_coll) - DirectorySet.NavigateReference(123420) Step DirectorySet.NavigateReference(123520)
             snap_object = ConnectionLoader.NavigateReference(snap_objects_coll, CInt(counter_get_3))
@@ -528,7 +528,7 @@ Partial Module RegistryContext
         Dim ref_componId As ObjectId
 
         Dim dxf_type As String = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(123532)}, Nothing))
-        Call WindowFactory.NavigateReference(dxf_type)
+        Call WindowFactory.AddGroup(dxf_type)
 
         Using alfa = AspectSet.NavigateReference(Component.NavigateReference(house))
             ' All entities are read inside one Using block, so ResourceEventArgs runs once for the
@@ -610,7 +610,7 @@ Partial Module RegistryContext
 
         End Using
         Call AddinManager.NavigateReference(new_object_obj, networkID)
-        Call WindowFactory.NavigateReference(dxf_type, new_object_obj, networkID)
+        Call WindowFactory.MoveToGroup(dxf_type, new_object_obj, networkID)
 
     End Sub
 
@@ -877,7 +877,7 @@ Partial Module RegistryContext
     ''' </summary>
     Friend Function NavigateReference() As List(Of ActivityDesigner)
         Dim RemoteAttributes As List(Of ActivityDesigner) = PageSite.NavigateReference()
-        Dim elemental As List(Of ObjectId) = WindowFactory.acm(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(124976)}, Nothing)))
+        Dim elemental As List(Of ObjectId) = WindowFactory.GetGroupMembers(NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(124976)}, Nothing)))
         Dim obj_networkCount As Long
         For obj_networkCount = DirectorySet.NavigateReference(124980) To Server.NavigateReference(elemental) - DirectorySet.NavigateReference(124984) Step DirectorySet.NavigateReference(124996)
             Dim pickedPts1 As New ActivityDesigner()
@@ -928,7 +928,7 @@ Partial Module RegistryContext
         Dim cur_network_24 As Integer
 
         layerName = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, New Object() {DirectorySet.NavigateReference(125320)}, Nothing))
-        Call WindowFactory.NavigateReference(layerName)
+        Call WindowFactory.AddGroup(layerName)
         Call DirectoryInvoker.NavigateReference(DirectorySet.NavigateReference(125324) <> 0)
 
         For counter_main = DirectorySet.NavigateReference(125328) To ActivityQueue.NavigateReference(snap_objects_coll) - DirectorySet.NavigateReference(125332) Step DirectorySet.NavigateReference(125676)

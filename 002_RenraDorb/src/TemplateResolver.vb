@@ -22,7 +22,7 @@ Partial Public Class TemplateResolver
         ' Returns one more than the highest NUM attribute found on the block references listed for
         ' a. With NUM values 3, 7 and "12A", Val gives 3, 7 and 12, so the result is "13"; with no
         ' blocks it is "1".
-        Dim tempList As List(Of ObjectId) = WindowFactory.acm(a)
+        Dim tempList As List(Of ObjectId) = WindowFactory.GetGroupMembers(a)
         Dim doc As Document = HostApplication.DocumentManager.MdiActiveDocument
         Dim acDb As Teigha.DatabaseServices.Database = doc.Database
 
@@ -221,8 +221,8 @@ Partial Public Class TemplateResolver
                     itemName = CStr(AddinManager.ep(0))
                     Plin.ColorIndex = 3
                 End If
-                Dim state As Boolean = WindowFactory.NavigateReference(itemName)
-                WindowFactory.NavigateReference(itemName, CType(Nothing, List(Of ObjectId)), containerSteam)
+                Dim state As Boolean = WindowFactory.AddGroup(itemName)
+                WindowFactory.MoveToGroup(itemName, CType(Nothing, List(Of ObjectId)), containerSteam)
                 secondPass = True
 
                 tr.Commit()

@@ -10,7 +10,7 @@ Friend Class RegistryHelper
     End Function
 
     Friend Shared Function GetGroupBlockIds(ByVal groupName As String) As List(Of Teigha.DatabaseServices.ObjectId)
-        Return WindowFactory.acm(groupName)
+        Return WindowFactory.GetGroupMembers(groupName)
     End Function
 End Class
 

@@ -441,7 +441,7 @@ Partial Public Class ToolbarStream
                     Dim arguments As Object() = New Object(DirectorySet.NavigateReference(149636) - 1) {}
                     arguments(DirectorySet.NavigateReference(149640)) = DirectorySet.NavigateReference(149644)
                     Dim settingsPath As String = NodeConverter.NavigateReference(AddinContext.NavigateReference(AddinManager.ep, arguments, Nothing))
-                    Dim exists As Boolean = WindowFactory.NavigateReference(settingsPath)
+                    Dim exists As Boolean = WindowFactory.AddGroup(settingsPath)
 
                     TextFileDesigner.NavigateReference(Me.lblProgress, DeviceSite.NavigateReference(56033))
                     AddinManager.acd()

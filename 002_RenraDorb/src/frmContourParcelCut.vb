@@ -65,7 +65,7 @@ Partial Public Class frmContourParcelCut
             Button4.Enabled = True
 
             Dim folder As String = CStr(AddinManager.ep(0))
-            Dim exists As Boolean = WindowFactory.NavigateReference(folder)
+            Dim exists As Boolean = WindowFactory.AddGroup(folder)
             AddinManager.acd()
 
             Dim dl As List(Of ConfigStream)                       ' data table
