@@ -1,4 +1,4 @@
-' AssemblyTable's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' AssemblyTable's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Class AssemblyTable
     Public Function NavigateReference(ByVal text As String, ByVal width As Integer) As String

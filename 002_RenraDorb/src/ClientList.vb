@@ -1,4 +1,4 @@
-' Proxies over the part's own types declared in AspectContext.vb (they join the build with that file).
+' Proxies over the part's own types declared in AspectContext.vb.
 Imports Teigha.DatabaseServices
 Imports Teigha.Geometry
 Imports HostMgd.EditorInput

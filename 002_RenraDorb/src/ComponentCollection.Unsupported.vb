@@ -1,4 +1,4 @@
-' ComponentCollection's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' ComponentCollection's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Public Class ComponentCollection
     Public Function NavigateReference(ByVal arr As List(Of MenuItemDictionary), ByVal x As Double, ByVal y As Double, ByVal W As Double, ByVal h As Double) As MenuItemDictionary

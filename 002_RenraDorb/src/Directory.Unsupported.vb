@@ -1,4 +1,4 @@
-' Directory's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' Directory's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module Directory
     Private Function adc() As String

@@ -1,4 +1,4 @@
-' Dialog and module members the files call that no file of any part holds: each throws NotSupportedException naming itself.
+' LineInfo's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Public Class LineInfo
     Private Function RebuildPackage(ByVal tag As String, ByVal layerName As Object) As Object

@@ -1,4 +1,4 @@
-' Proxies whose types are nested in the part's own forms (they join the build with their form).
+' Proxies whose types are nested in the part's own forms.
 
 Partial Friend Class PathAttribute
     Friend Shared Function NavigateReference() As List(Of ToolbarStream.ConnectionService)

@@ -1,4 +1,4 @@
-' Dialog and module members the files call that no file of any part holds: each throws NotSupportedException naming itself.
+' OptionsResolver's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module OptionsResolver
     Public Sub NavigateReference(ByVal settings As List(Of ConfigStream), ByVal id As Teigha.DatabaseServices.ObjectId)

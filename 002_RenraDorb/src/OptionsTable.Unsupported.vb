@@ -1,4 +1,4 @@
-' OptionsTable's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' OptionsTable's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module OptionsTable
     Private Function NavigateReference(ByVal ptgroups As List(Of Teigha.DatabaseServices.ObjectId)) As List(Of Teigha.DatabaseServices.ObjectId)

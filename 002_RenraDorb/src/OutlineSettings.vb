@@ -1,4 +1,4 @@
-' OutlineSettings' members that DatabaseDictionary calls and no file of any part holds: each throws NotSupportedException naming itself.
+' OutlineSettings' members whose body no file of the part holds (DatabaseDictionary calls them): each throws NotSupportedException naming itself.
 
 Partial Public Class OutlineSettings
     Public Function CloseToolbox() As OutlineSettings

@@ -1,4 +1,4 @@
-' PackageService's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' PackageService's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module PackageService
     Friend Sub AddItem(ByRef len As Long, ByRef buf() As PartitionContext, ByVal database_type As String, ByVal id As Integer)

@@ -1,4 +1,4 @@
-' Proxies over the part's own types declared in MenuItemDictionary.vb (they join the build with that file).
+' Proxies over the part's own types declared in MenuItemDictionary.vb.
 Imports Teigha.DatabaseServices
 Imports Teigha.Geometry
 Imports HostMgd.EditorInput

@@ -1,4 +1,4 @@
-' PageLayout's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' PageLayout's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 Imports Teigha.DatabaseServices
 
 Partial Friend Class PageLayout

@@ -1,4 +1,4 @@
-' ProcessLoader's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' ProcessLoader's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Friend Class ProcessLoader
     Friend Shared Sub NavigateCondition(ByVal sets As Object, ByVal stage As Object, ByVal text As String, ByVal opts As LineInfo)

@@ -1,4 +1,4 @@
-' QueueSite's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' QueueSite's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module QueueSite
     Friend Function CompositeParam(ByVal _DrawingExtmax As Double, ByVal padding As Double, ByVal interval As Integer) As Double

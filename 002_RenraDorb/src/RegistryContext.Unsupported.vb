@@ -1,4 +1,4 @@
-' RegistryContext's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' RegistryContext's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module RegistryContext
     Private Sub NavigateReference(ByVal illegibleCount As List(Of OutlineSettings), ByVal networkType As Object, ByVal str As String, ByVal startupValue As Object, ByRef networkCount As Long, ByVal pickedPts As List(Of ConfigStream), ByVal rename As Boolean, ByVal bidirectionalStage As Boolean, ByRef synergyCounter As Object, ByRef emitCounter As Object)

@@ -1,4 +1,4 @@
-' RegistryQueue's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' RegistryQueue's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Friend Class RegistryQueue
     Friend Shared Function NavigateReference(ByVal first As Boolean, ByVal second As Boolean) As String

@@ -1,4 +1,4 @@
-' TemplateResolver's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' TemplateResolver's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Public Class TemplateResolver
     Private Sub ResolveActivator(ByVal sender As Object, ByVal e As EventArgs)

@@ -1,4 +1,4 @@
-' Dialog and module members the files call that no file of any part holds: each throws NotSupportedException naming itself.
+' ThemeConverter's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Friend Class ThemeConverter
     ''' <summary>Set by no file of any part, so it reads False.</summary>

@@ -1,4 +1,4 @@
-' VectorContext's members that the files call and no file of any part holds: each throws NotSupportedException naming itself.
+' VectorContext's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Module VectorContext
     Friend Sub NavigateCondition(ByRef Position As Long, ByRef Values() As ServerSite, ByVal fName As String, ByVal Count As Integer)

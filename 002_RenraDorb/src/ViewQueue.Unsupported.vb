@@ -1,4 +1,4 @@
-' Dialog and module members the files call that no file of any part holds: each throws NotSupportedException naming itself.
+' ViewQueue's members whose body no file of the part holds: each throws NotSupportedException naming itself.
 
 Partial Class ViewQueue
     Friend Property vg As Boolean
