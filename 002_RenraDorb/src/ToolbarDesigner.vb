@@ -17,7 +17,7 @@ Partial Public Class ToolbarDesigner
         '***********************************
         Dim strGroup As String
 
-        For Each strGroup In RegistryHelper.GetGroupNames()
+        For Each strGroup In WindowFactory.GetGroupNames()
             cboGroupAtr.Items.Add(strGroup)
         Next strGroup
 
@@ -56,7 +56,7 @@ Partial Public Class ToolbarDesigner
         Dim dblHt As Double
         Dim exitTxtZone20 As Long = 0
         selColl = New List(Of ObjectId)
-        selColl = RegistryHelper.GetGroupBlockIds(strCatAtr)
+        selColl = WindowFactory.GetGroupMembers(strCatAtr)
 
         '*****************************************************************
         'OUVERTURE DE LA BASE DE DONNEES DU FICHIER COURANT EN ACTIVITE

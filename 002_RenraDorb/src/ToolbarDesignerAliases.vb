@@ -1,18 +1,8 @@
 ' ToolbarDesigner is the French-commented twin of DockingPaneTable (the same grid-height form). Its named helpers
-' join what DockingPaneTable calls at the same places: the group names and ids (WindowFactory), the editor
+' join what DockingPaneTable calls at the same places: the editor
 ' interaction (DriveLayout), the host version test (DriveLayout.gc/gd), the progress meter and its cancel flag
 ' (DiskFactory), and the coordinate converter (the global module's eg). The message text, the zone check and its
 ' text handler are declared nowhere (DockingPaneTable lacks the same two); they throw.
-
-Friend Class RegistryHelper
-    Friend Shared Function GetGroupNames() As List(Of String)
-        Return WindowFactory.GetGroupNames()
-    End Function
-
-    Friend Shared Function GetGroupBlockIds(ByVal groupName As String) As List(Of Teigha.DatabaseServices.ObjectId)
-        Return WindowFactory.GetGroupMembers(groupName)
-    End Function
-End Class
 
 Friend Class FunctionContext
     Friend Shared Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
