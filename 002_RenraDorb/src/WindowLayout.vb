@@ -112,7 +112,7 @@ Partial Public Class WindowLayout
     End Sub
 
     Private Sub CommandButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommandButton2.Click
-        PickObjects(Me, ObjectsCreated)
+        MethodLoader.PickEntities(Me, ObjectsCreated)
         _Answer = ComboBox1.Text
         ' Keeps the dialog open when nothing was picked, although _Answer has already been set.
         If ObjectsCreated.Count = 0 Then

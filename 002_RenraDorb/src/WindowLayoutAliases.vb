@@ -1,7 +1,7 @@
 ' WindowLayout is a third copy of the selection dialog (PartitionType, frmSelObjProperty), with its helpers on named
 ' classes. They join what frmSelObjProperty calls at the same places: the layer names are the global module's
-' layerNames, EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids), PickObjects
-' is MethodLoader's PickEntities, LayerTools' layer check and selection are BitmapTable's (which throw). The
+' layerNames, EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids),
+' LayerTools' layer check and selection are BitmapTable's (which throw). The
 ' category handler is declared nowhere; it throws.
 
 Partial Friend Class Config
@@ -37,10 +37,6 @@ Friend Class LayerTools
 End Class
 
 Partial Public Class WindowLayout
-    Private Sub PickObjects(ByVal dialog As System.Windows.Forms.Form, ByVal ids As List(Of Teigha.DatabaseServices.ObjectId))
-        MethodLoader.PickEntities(dialog, ids)
-    End Sub
-
     Private Sub TypeParcel_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         Throw New NotSupportedException("WindowLayout.TypeParcel_SelectedIndexChanged")
     End Sub
