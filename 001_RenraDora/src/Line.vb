@@ -423,7 +423,7 @@ Module Line
             Next
 
             orientation = ContextDictionary.fe.aap(ProcessAttribute.ReduceProject(inputForm.iy.ReduceProject()))
-            totalArea = ToolbarStream.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(inputForm.ReduceProject())))
+            totalArea = ToolbarStream.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(inputForm.txtXmlArea)))
             For segmentIndex As Integer = DriveQueue.ReduceProject(117536) To VectorManager.ReduceProject(segments) - DriveQueue.ReduceProject(117540) Step DriveQueue.ReduceProject(117644)
                 pair = segments.ElementAt(segmentIndex)
                 ' Each part's area is taken in proportion to its side length against
@@ -547,7 +547,7 @@ Module Line
             DatabaseSettings.ReduceProject(cornerSegments, vertexIndex + DriveQueue.ReduceProject(117764), cornerData)
         Next
 
-        cornerArea = ToolbarStream.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(inputForm.ReduceProject())))
+        cornerArea = ToolbarStream.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(inputForm.txtXmlArea)))
         cornerOrientation = ContextDictionary.fe.aap(inputForm.iy.ReduceProject())
         For segmentIndex As Integer = DriveQueue.ReduceProject(117768) To VectorManager.ReduceProject(cornerSegments) - DriveQueue.ReduceProject(117772) Step DriveQueue.ReduceProject(117820)
             cornerPair = cornerSegments.ElementAt(segmentIndex)

@@ -1323,7 +1323,7 @@ Module SymbolType
         Dim diag As New DeviceInvoker
         PartitionSite.ReduceProject(diag, OutlineProvider.ReduceProject(13905))
 
-        ConnectionManager.ReduceProject(diag.UnregisterProject(), DriveQueue.ReduceProject(116608) <> 0)
+        ConnectionManager.ReduceProject(diag.CommandButton2, DriveQueue.ReduceProject(116608) <> 0)
         diag.wm = DriveQueue.ReduceProject(116612) <> 0
         diag.wn = DriveQueue.ReduceProject(116616) <> 0
         diag.wo = DriveQueue.ReduceProject(116620) <> 0
