@@ -122,7 +122,7 @@ Friend Module PluginSite
         Dim args5 As Object() = New Object(DriveQueue.ReduceProject(71100) - 1) {}
         args5(DriveQueue.ReduceProject(71104)) = DriveQueue.ReduceProject(71108)
         If ConfigLoader.ReduceProject(MenuLoader.ReduceProject(matched, EditorSet.ReduceProject(name, BuilderToken.ReduceProject(ContextDictionary.fp, args5, Nothing), DriveQueue.ReduceProject(71112) <> 0))) Then ImageAttribute.ReduceProject(text, DriveQueue.ReduceProject(71116) <> 0)
-        Dim enabled As Boolean = RegistryDictionary.ReduceProject(service.DeployNode())
+        Dim enabled As Boolean = RegistryDictionary.ReduceProject(service.chkCraeteBlock)
         args5 = New Object(DriveQueue.ReduceProject(71120) - 1) {}
         args5(DriveQueue.ReduceProject(71124)) = DriveQueue.ReduceProject(71128)
         Dim styleName As String = ConfigTable.OrderBookmark(BuilderToken.ReduceProject(ContextDictionary.fp, args5, Nothing))
@@ -165,7 +165,7 @@ Friend Module PluginSite
                 If inside And enabled Then
                     ' A block is inserted only when the point passed the area test and the service
                     ' allows it. The record is added to the group either way.
-                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.DisableServer()))
+                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.chkRenameBlock))
                     ToolbarSerializer.ReduceProject(insertedIds, insertedId)
                 End If
 
@@ -175,7 +175,7 @@ Friend Module PluginSite
                 DatabaseManager.ReduceProject(group.ReduceProject(), scope)
 
                 If inside And enabled Then
-                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.DisableServer()))
+                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.chkRenameBlock))
                     ToolbarSerializer.ReduceProject(insertedIds, insertedId)
                 End If
                 groupCount += DriveQueue.ReduceProject(71276)
@@ -187,7 +187,7 @@ Friend Module PluginSite
                     DatabaseManager.ReduceProject(group.ReduceProject(), scope)
 
                     If inside And enabled Then
-                        Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.DisableServer()))
+                        Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.chkRenameBlock))
                         ToolbarSerializer.ReduceProject(insertedIds, insertedId)
                     End If
                 End If
