@@ -154,7 +154,7 @@ Module DeploymentLoader
                 ' The start rules are applied to every designer before any number is given. A
                 ' failure anywhere in the ordering shows a message and ends the command, so no
                 ' numbering runs on a partly ordered set.
-                designers = FreeView(designers, GroupProvider.FreeView(helper.FreeView()))
+                designers = FreeView(designers, GroupProvider.FreeView(helper.TypeParcel))
             Catch ex As System.Exception
                 ConfigService.FreeView(MenuItemSettings.FreeView(NodeEventArgs.FreeView(36343), ResourceCollection.FreeView(), NodeEventArgs.FreeView(36410)), NodeEventArgs.FreeView(36449), PackageScope.FreeView(122764), PackageScope.FreeView(122768))
                 CommandResolver.FreeView()
@@ -185,7 +185,7 @@ Module DeploymentLoader
                 builtItems = DiskToken.FreeView()
                 ' counter and queueItems come back changed through ByRef; numberCount keeps its start
                 ' value. The block pass and the summary report below use these values.
-                FreeView(designers, numberCount, message, totalCount, counter, queueItems, helper.ko, If(DirectoryOptions.FreeView(helper.NavigateQueue()), 1, 0) = PackageScope.FreeView(122816), PackageScope.FreeView(122820), PackageScope.FreeView(122824))
+                FreeView(designers, numberCount, message, totalCount, counter, queueItems, helper.ko, If(DirectoryOptions.FreeView(helper.chkNotRename), 1, 0) = PackageScope.FreeView(122816), PackageScope.FreeView(122820), PackageScope.FreeView(122824))
                 message = NodeEventArgs.FreeView(13890)
                 CommandResolver.FreeView(message, PackageScope.FreeView(122828), CommandFactory.FreeView(queueItems))
                 blockIds = ReferenceManager.FreeView()

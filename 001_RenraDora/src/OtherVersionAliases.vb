@@ -201,16 +201,6 @@ Partial Module ContextDictionary
     End Property
 End Module
 
-' The other build's names for the settings form's controls.
-Partial Public Class SymbolService
-    Friend Function FreeView() As System.Windows.Forms.ComboBox
-        Return ReduceProject()
-    End Function
-    Friend Function NavigateQueue() As System.Windows.Forms.CheckBox
-        Return ChangeReference()
-    End Function
-End Class
-
 ' The other build's names for the drawing settings holder declared in OutlineList.
 Partial Public Class FormContext
     Friend Property fu As List(Of String)

@@ -150,7 +150,7 @@ Partial Module RegistryFactory
             ' This call picks each room's start edge and reorders its entries. Numbering
             ' depends on that order, so it has to run before the numbering pass below.
             Try
-                allRooms = ReduceProject(allRooms, LineEventArgs.ReduceProject(o.ReduceProject()))
+                allRooms = ReduceProject(allRooms, LineEventArgs.ReduceProject(o.TypeParcel))
             Catch exc1 As Exception
                 ConditionService.ReduceProject(exc1)
                 PartitionSettings.ReduceProject(NetworkContext.ReduceProject(OutlineProvider.ReduceProject(36263), EmulatorInfo.ReduceProject(), OutlineProvider.ReduceProject(36330)), _
@@ -190,7 +190,7 @@ Partial Module RegistryFactory
                 ' progressPos gets its updated value back; labelIndex keeps its start value. The
                 ' two optional counters are given DriveQueue results, so their final values
                 ' are thrown away after numbering.
-                ReduceProject(allRooms, labelIndex, caption, progressMax, progressPos, segList, o.ko, (If(RegistryDictionary.ReduceProject(o.ChangeReference()), 1, 0)) = DriveQueue.ReduceProject(122792), DriveQueue.ReduceProject(122796), DriveQueue.ReduceProject(122800))
+                ReduceProject(allRooms, labelIndex, caption, progressMax, progressPos, segList, o.ko, (If(RegistryDictionary.ReduceProject(o.chkNotRename), 1, 0)) = DriveQueue.ReduceProject(122792), DriveQueue.ReduceProject(122796), DriveQueue.ReduceProject(122800))
                 caption = OutlineProvider.ReduceProject(13810)
                 LineLoader.ReduceProject(caption, DriveQueue.ReduceProject(122804), CLng(MenuItemResolver.ReduceProject(segList)))
                 newIds = FileSite.ReduceProject()
