@@ -312,9 +312,9 @@ Module SymbolType
 
         ' limit keeps its default unless both checks pass and the parsed value is above the
         ' DriveQueue threshold.
-        If RegistryDictionary.ReduceProject(pattern.InsertOutline()) Then
-            If FormInvoker.ReduceProject(CObj(ReferenceHelper.ReduceProject(pattern.DetachFunction()))) Then
-                parsed = MenuScope.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(pattern.DetachFunction())))
+        If RegistryDictionary.ReduceProject(pattern.CheckBox1) Then
+            If FormInvoker.ReduceProject(CObj(ReferenceHelper.ReduceProject(pattern.TextBox1))) Then
+                parsed = MenuScope.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(pattern.TextBox1)))
                 If parsed > DriveQueue.ReduceProject(114964) Then
                     limit = parsed
                 End If
@@ -323,10 +323,10 @@ Module SymbolType
 
         ' angleA sets the direction of the guides through cosA and sinA, and angleB is passed on
         ' to the cutting passes at 545-573.
-        Dim angleA As Decimal = CDec(DriveQueue.aaa(114968) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.DisableServer()))) / DriveQueue.aaa(114976))
-        Dim angleB As Decimal = CDec(DriveQueue.aaa(114984) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.BuildActivator()))) / DriveQueue.aaa(114992))
-        If ReferenceHelper.ReduceProject(pattern.EditPane()) = "" Then Return tabulation
-        Dim spacing As Double = NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(pattern.EditPane())))
+        Dim angleA As Decimal = CDec(DriveQueue.aaa(114968) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.txtAngleParall))) / DriveQueue.aaa(114976))
+        Dim angleB As Decimal = CDec(DriveQueue.aaa(114984) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.txtAngle2))) / DriveQueue.aaa(114992))
+        If ReferenceHelper.ReduceProject(pattern.txtDistance) = "" Then Return tabulation
+        Dim spacing As Double = NodeDesigner.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(pattern.txtDistance)))
         Dim cosA As Decimal = CDec(AssistantQueue.ReduceProject(ActivityAttribute.ReduceProject(angleA)))
         Dim sinA As Decimal = CDec(ResourceResolver.ReduceProject(ActivityAttribute.ReduceProject(angleA)))
 
@@ -432,7 +432,7 @@ Module SymbolType
             ResourceStream.ReduceProject(points, cornerIndex, corner)
         Next
 
-        Dim targetLength As Double = FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.FormatActivator())))
+        Dim targetLength As Double = FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(pattern.txtXmlArea)))
         ordered = ReduceProject(points, AssemblyInvoker.ReduceProject(corners, DriveQueue.ReduceProject(115152)), reversed)
         startPoint = ImageService.ReduceProject(points, AssemblyInvoker.ReduceProject(corners, PcitureLoader.ReduceProject(corners) - DriveQueue.ReduceProject(115156)))
         endPoint = ImageService.ReduceProject(points, AssemblyInvoker.ReduceProject(corners, DriveQueue.ReduceProject(115160)))
