@@ -514,12 +514,12 @@ Partial Module EditorHelper
         ' The address is built once, from this node upward, and only when the caller passed
         ' none.
         If DeviceLoader.ReduceProject(address, "", DriveQueue.ReduceProject(100920) <> 0) = DriveQueue.ReduceProject(100924) Then BuildAddress(node, address)
-        matchFirst = GetNodeKind(node) = DriveQueue.ReduceProject(100928) And If(RegistryDictionary.ReduceProject(settings.InsertOutline()), 1, 0) = DriveQueue.ReduceProject(100932)
-        matchSecond = GetNodeKind(node) = DriveQueue.ReduceProject(100936) And If(RegistryDictionary.ReduceProject(settings.DisposeResource()), 1, 0) = DriveQueue.ReduceProject(100940)
-        matchThird = GetNodeKind(node) = DriveQueue.ReduceProject(100944) And If(RegistryDictionary.ReduceProject(settings.FormatActivator()), 1, 0) = DriveQueue.ReduceProject(100948)
-        matchFourth = GetNodeKind(node) = DriveQueue.ReduceProject(100952) And If(RegistryDictionary.ReduceProject(settings.DeployNode()), 1, 0) = DriveQueue.ReduceProject(100956)
+        matchFirst = GetNodeKind(node) = DriveQueue.ReduceProject(100928) And If(RegistryDictionary.ReduceProject(settings.chkCreateKD), 1, 0) = DriveQueue.ReduceProject(100932)
+        matchSecond = GetNodeKind(node) = DriveQueue.ReduceProject(100936) And If(RegistryDictionary.ReduceProject(settings.chkCreateParcel), 1, 0) = DriveQueue.ReduceProject(100940)
+        matchThird = GetNodeKind(node) = DriveQueue.ReduceProject(100944) And If(RegistryDictionary.ReduceProject(settings.chkCreateOks), 1, 0) = DriveQueue.ReduceProject(100948)
+        matchFourth = GetNodeKind(node) = DriveQueue.ReduceProject(100952) And If(RegistryDictionary.ReduceProject(settings.chkCreateOZ), 1, 0) = DriveQueue.ReduceProject(100956)
         anyMatch = matchFirst Or matchSecond Or matchThird Or matchFourth
-        noneSelected = If(RegistryDictionary.ReduceProject(settings.InsertOutline()) Or RegistryDictionary.ReduceProject(settings.DisposeResource()) Or RegistryDictionary.ReduceProject(settings.FormatActivator()) Or RegistryDictionary.ReduceProject(settings.DeployNode()), 1, 0) = DriveQueue.ReduceProject(100960)
+        noneSelected = If(RegistryDictionary.ReduceProject(settings.chkCreateKD) Or RegistryDictionary.ReduceProject(settings.chkCreateParcel) Or RegistryDictionary.ReduceProject(settings.chkCreateOks) Or RegistryDictionary.ReduceProject(settings.chkCreateOZ), 1, 0) = DriveQueue.ReduceProject(100960)
         ' skipDrawing combines the category match with whether any of the four settings is on.
         ' When it holds together with anyMatch, the node is dropped.
         skipDrawing = If(noneSelected Or (If(anyMatch, 1, 0) = DriveQueue.ReduceProject(100964)), 1, 0) = DriveQueue.ReduceProject(100968)
@@ -658,12 +658,12 @@ Partial Module EditorHelper
         End If
         ImageAttribute.ReduceProject(currentKind)
         DeploymentCollection.ReduceProject(prefix)
-        matchFirst = GetNodeKind(node) = DriveQueue.ReduceProject(101228) And If(RegistryDictionary.ReduceProject(settings.InsertOutline()), 1, 0) = DriveQueue.ReduceProject(101232)
-        matchSecond = GetNodeKind(node) = DriveQueue.ReduceProject(101236) And If(RegistryDictionary.ReduceProject(settings.DisposeResource()), 1, 0) = DriveQueue.ReduceProject(101240)
-        matchThird = GetNodeKind(node) = DriveQueue.ReduceProject(101244) And If(RegistryDictionary.ReduceProject(settings.FormatActivator()), 1, 0) = DriveQueue.ReduceProject(101248)
-        matchFourth = GetNodeKind(node) = DriveQueue.ReduceProject(101252) And If(RegistryDictionary.ReduceProject(settings.DeployNode()), 1, 0) = DriveQueue.ReduceProject(101256)
+        matchFirst = GetNodeKind(node) = DriveQueue.ReduceProject(101228) And If(RegistryDictionary.ReduceProject(settings.chkCreateKD), 1, 0) = DriveQueue.ReduceProject(101232)
+        matchSecond = GetNodeKind(node) = DriveQueue.ReduceProject(101236) And If(RegistryDictionary.ReduceProject(settings.chkCreateParcel), 1, 0) = DriveQueue.ReduceProject(101240)
+        matchThird = GetNodeKind(node) = DriveQueue.ReduceProject(101244) And If(RegistryDictionary.ReduceProject(settings.chkCreateOks), 1, 0) = DriveQueue.ReduceProject(101248)
+        matchFourth = GetNodeKind(node) = DriveQueue.ReduceProject(101252) And If(RegistryDictionary.ReduceProject(settings.chkCreateOZ), 1, 0) = DriveQueue.ReduceProject(101256)
         anyMatch = matchFirst Or matchSecond Or matchThird Or matchFourth
-        noneSelected = If(RegistryDictionary.ReduceProject(settings.InsertOutline()) Or RegistryDictionary.ReduceProject(settings.DisposeResource()) Or RegistryDictionary.ReduceProject(settings.FormatActivator()) Or RegistryDictionary.ReduceProject(settings.DeployNode()), 1, 0) = DriveQueue.ReduceProject(101260)
+        noneSelected = If(RegistryDictionary.ReduceProject(settings.chkCreateKD) Or RegistryDictionary.ReduceProject(settings.chkCreateParcel) Or RegistryDictionary.ReduceProject(settings.chkCreateOks) Or RegistryDictionary.ReduceProject(settings.chkCreateOZ), 1, 0) = DriveQueue.ReduceProject(101260)
         skipDrawing = If(noneSelected Or (If(anyMatch, 1, 0) = DriveQueue.ReduceProject(101264)), 1, 0) = DriveQueue.ReduceProject(101268)
         If anyMatch And skipDrawing Then Exit Sub
         parts = DriveTable.ReduceProject(node, DiskCollection.zs(DriveQueue.ReduceProject(101272), DriveQueue.ReduceProject(101276) <> 0))
@@ -940,7 +940,7 @@ Partial Module EditorHelper
             End If
             ' This setting can replace the area result after inside has already been set. It
             ' affects whether a block is placed, not whether the caller draws the outline.
-            If Not RegistryDictionary.ReduceProject(settings.UncheckControl()) Then inRange = DriveQueue.ReduceProject(101696) <> 0
+            If Not RegistryDictionary.ReduceProject(settings.chkCraeteBlock) Then inRange = DriveQueue.ReduceProject(101696) <> 0
             If inRange And If(skip, 1, 0) = DriveQueue.ReduceProject(101700) Then
                 useStep = DriveQueue.ReduceProject(101704) <> 0
                 nameNode = MemorySet.ReduceProject(pointNode, OutlineProvider.ReduceProject(26420))
@@ -1069,7 +1069,7 @@ Partial Module EditorHelper
                         lastX = FunctionProvider.ReduceProject(pointX)
                         lastY = FunctionProvider.ReduceProject(pointY)
                     End If
-                    blockId = ReduceProject(numberText, pointX, pointY, DriveQueue.aaa(102048), DriveQueue.aaa(102056), elevation, points, label, kind, pointStyle, lineStyle, RegistryDictionary.ReduceProject(settings.BuildSelection()), "", startNumber, lastX, lastY)
+                    blockId = ReduceProject(numberText, pointX, pointY, DriveQueue.aaa(102048), DriveQueue.aaa(102056), elevation, points, label, kind, pointStyle, lineStyle, RegistryDictionary.ReduceProject(settings.chkRenameBlock), "", startNumber, lastX, lastY)
                     ' Only a placed block advances the counters, returns numberText and
                     ' records the vertex, with its block id, in points.
                     If SolutionSerializer.ReduceProject(blockId, WindowEditor.ReduceProject()) Then
