@@ -78,16 +78,16 @@ Friend Module RegistryOptions
         Dim mode As Integer
         Dim directionY As Decimal
         Dim region As StubTable = config.hy
-        mode = LineEventArgs.ReduceProject(config.ViewXmlFile())
+        mode = LineEventArgs.ReduceProject(config.ComboBox1)
         points = ProcessAttribute.ReduceProject(region.ReduceProject())
         outline = SelectionDictionary.ReduceProject()
         ' parts keeps its default unless the value from config passes both checks and is above
         ' the threshold.
         parts = DriveQueue.ReduceProject(112120)
         Dim partCount As Integer
-        If RegistryDictionary.ReduceProject(config.RebuildGroup()) Then
-            If FormInvoker.ReduceProject(CObj(ReferenceHelper.ReduceProject(config.AttachComponent()))) Then
-                partCount = MenuScope.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(config.AttachComponent())))
+        If RegistryDictionary.ReduceProject(config.CheckBox1) Then
+            If FormInvoker.ReduceProject(CObj(ReferenceHelper.ReduceProject(config.TextBox1))) Then
+                partCount = MenuScope.ReduceProject(ContextDictionary.DisposeAspect(ReferenceHelper.ReduceProject(config.TextBox1)))
                 If partCount > DriveQueue.ReduceProject(112124) Then
                     parts = partCount
                 End If
@@ -96,7 +96,7 @@ Friend Module RegistryOptions
         ' angle is the value from config scaled by two fixed constants. directionX and
         ' directionY both come from it, and every cut end below is a start point plus a fixed
         ' multiple of them.
-        angle = CDec(DriveQueue.aaa(112128) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(config.DisableServer()))) / DriveQueue.aaa(112136))
+        angle = CDec(DriveQueue.aaa(112128) * FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(config.txtAngle))) / DriveQueue.aaa(112136))
         directionX = CDec(AssistantQueue.ReduceProject(ActivityAttribute.ReduceProject(angle)))
         directionY = CDec(ResourceResolver.ReduceProject(ActivityAttribute.ReduceProject(angle)))
         ' wrap decides which pair of loops copies points into outline further down. Its tests
@@ -181,7 +181,7 @@ Friend Module RegistryOptions
 
         ' targetArea is the requested parcel area from config; in the equal-parts mode it is
         ' replaced further down.
-        targetArea = FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(config.FormatActivator())))
+        targetArea = FormManager.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(config.txtXmlArea)))
         ' Copies points into outline starting at the first picked corner and continuing past
         ' the end of the list, so outline begins at a chosen corner. The wrap branch runs its
         ' two loops from high index to low.
