@@ -15,7 +15,7 @@ Partial Module ActionCollection
         Dim stub As StubTable
         Dim values As List(Of Object)
         Dim codes As List(Of Integer)
-        If token.ChangeReference().Checked Or token.LoadMethod().Checked Then
+        If token.rbtNewXdata.Checked Or token.rbtExistXdata.Checked Then
             For index = 0 To stubs.Count - 1
                 stub = stubs(index)
                 codes = New List(Of Integer)

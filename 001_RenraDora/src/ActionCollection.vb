@@ -22,16 +22,16 @@ Partial Module ActionCollection
         stubArray = New StubTable(DriveQueue.ReduceProject(67976) - 1) {}
         stubArray(DriveQueue.ReduceProject(67980)) = New StubTable
         labelText = ""
-        baseText = ReferenceHelper.ReduceProject(token.PrintTextFile())
+        baseText = ReferenceHelper.ReduceProject(token.TextBox2)
         Dim sequenceNumber As Long
         Dim currentText As String
         Dim childLevel As Long
         If level = DriveQueue.ReduceProject(67984) Then
             OrderBookmark(stubs, token)
-            mode = LineEventArgs.ReduceProject(token.UnregisterProject())
+            mode = LineEventArgs.ReduceProject(token.TypeParcel)
             If mode = DriveQueue.ReduceProject(67988) Or mode = DriveQueue.ReduceProject(67992) Then
-                If ViewTable.ReduceProject(token.LoadMethod()) Then
-                    If RegistryDictionary.ReduceProject(token.BuildActivator()) And mode = DriveQueue.ReduceProject(67996) Then
+                If ViewTable.ReduceProject(token.rbtExistXdata) Then
+                    If RegistryDictionary.ReduceProject(token.chkWithoutNumer) And mode = DriveQueue.ReduceProject(67996) Then
                         If DeviceLoader.ReduceProject(TextFileContext.ReduceProject(labelText, DriveQueue.ReduceProject(68000)), OutlineProvider.ReduceProject(8399), CBool(DriveQueue.ReduceProject(68004))) <> DriveQueue.ReduceProject(68008) Then
                             labelText = TreeNodeList.ReduceProject(labelText, OutlineProvider.ReduceProject(8399))
                         End If
@@ -48,7 +48,7 @@ Partial Module ActionCollection
                     labelText = TreeNodeList.ReduceProject(labelText, OutlineProvider.ReduceProject(13402))
                 End If
             ElseIf mode = DriveQueue.ReduceProject(68056) Or mode = DriveQueue.ReduceProject(68060) Then
-                If ViewTable.ReduceProject(token.LoadMethod()) Then
+                If ViewTable.ReduceProject(token.rbtExistXdata) Then
                     If DeviceLoader.ReduceProject(TextFileContext.ReduceProject(labelText, DriveQueue.ReduceProject(68064)), OutlineProvider.ReduceProject(8405), CBool(DriveQueue.ReduceProject(68068))) <> DriveQueue.ReduceProject(68072) Then
                         labelText = TreeNodeList.ReduceProject(labelText, OutlineProvider.ReduceProject(8405))
                     End If
@@ -57,8 +57,8 @@ Partial Module ActionCollection
                 End If
             End If
             ' Numbering starts from a value taken from the token, shifted by a fixed offset.
-            sequenceNumber = LineEventArgs.ReduceProject(token.UncheckView()) + DriveQueue.ReduceProject(68088)
-            If EditorConverter.ReduceProject(token.UncheckView()) And If(mode = DriveQueue.ReduceProject(68092), 1, 0) = DriveQueue.ReduceProject(68096) And level = DriveQueue.ReduceProject(68100) Then
+            sequenceNumber = LineEventArgs.ReduceProject(token.cboNumbers) + DriveQueue.ReduceProject(68088)
+            If EditorConverter.ReduceProject(token.cboNumbers) And If(mode = DriveQueue.ReduceProject(68092), 1, 0) = DriveQueue.ReduceProject(68096) And level = DriveQueue.ReduceProject(68100) Then
                 Call ReduceProject(AssemblyCollection.ReduceProject(stubs), sequenceNumber, labelText, token)
             End If
             If (mode = DriveQueue.ReduceProject(68104) Or mode = DriveQueue.ReduceProject(68108)) And level = DriveQueue.ReduceProject(68112) Then
@@ -152,13 +152,13 @@ Partial Module ActionCollection
                 Call ToolbarProvider.ReduceProject(newValues, "")
             Next
             If mode = DriveQueue.ReduceProject(68300) And level = DriveQueue.ReduceProject(68304) Then
-                If ViewTable.ReduceProject(token.LoadMethod()) Then
+                If ViewTable.ReduceProject(token.rbtExistXdata) Then
                     currentText = NetworkContext.ReduceProject(OutlineProvider.ReduceProject(10522), FunctionFactory.ReduceProject(OrderBookmark(TreeNodeList.ReduceProject(baseText, OutlineProvider.ReduceProject(10522)), token)), OutlineProvider.ReduceProject(13881))
                 Else
                     currentText = AssemblySet.ReduceProject(currentText, OutlineProvider.ReduceProject(10522), FunctionFactory.ReduceProject(OrderBookmark(TreeNodeList.ReduceProject(currentText, OutlineProvider.ReduceProject(10522)), token)), OutlineProvider.ReduceProject(13881))
                 End If
             ElseIf mode = DriveQueue.ReduceProject(68308) And level = DriveQueue.ReduceProject(68312) Then
-                If Not ViewTable.ReduceProject(token.LoadMethod()) Then
+                If Not ViewTable.ReduceProject(token.rbtExistXdata) Then
                     currentText = TreeNodeList.ReduceProject(currentText, FunctionFactory.ReduceProject(sequenceNumber))
                 End If
                 ' The sequence number advances once per sibling, so siblings in this mode get
@@ -168,7 +168,7 @@ Partial Module ActionCollection
                 currentText = TreeNodeList.ReduceProject(currentText, FunctionFactory.ReduceProject(sequenceNumber))
                 sequenceNumber += DriveQueue.ReduceProject(68328)
             ElseIf mode = DriveQueue.ReduceProject(68332) And level = DriveQueue.ReduceProject(68336) Then
-                If ViewTable.ReduceProject(token.LoadMethod()) Then
+                If ViewTable.ReduceProject(token.rbtExistXdata) Then
                     currentText = NetworkContext.ReduceProject(OutlineProvider.ReduceProject(10522), FunctionFactory.ReduceProject(OrderBookmark(TreeNodeList.ReduceProject(baseText, OutlineProvider.ReduceProject(10522)), token)), OutlineProvider.ReduceProject(13881))
                 Else
                     currentText = AssemblySet.ReduceProject(currentText, OutlineProvider.ReduceProject(10522), FunctionFactory.ReduceProject(OrderBookmark(TreeNodeList.ReduceProject(currentText, OutlineProvider.ReduceProject(10522)), token)), OutlineProvider.ReduceProject(13881))
@@ -240,7 +240,7 @@ Partial Module ActionCollection
                         totalLength = itemLength
                         totalArea = itemArea
                     End If
-                ElseIf ViewTable.ReduceProject(token.LoadMethod()) Then
+                ElseIf ViewTable.ReduceProject(token.rbtExistXdata) Then
                     ' Below the top level, the label gets a number suffix from the text
                     ' overload, which searches stored keys for ones matching the candidate
                     ' text.
@@ -296,7 +296,7 @@ Partial Module ActionCollection
             ' place and written back with its own codes, which keeps the fields this routine
             ' does not touch. Without an existing record, a fresh one is built from the new
             ' codes.
-            If ViewTable.ReduceProject(token.ChangeReference()) Then
+            If ViewTable.ReduceProject(token.rbtNewXdata) Then
                 If SymbolResolver.ReduceProject(oldValues) > DriveQueue.ReduceProject(68640) Then
                     Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68644), TreeNodeList.ReduceProject(baseText, currentText))
                     Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68648), TreeNodeList.ReduceProject(baseText, currentText))
@@ -379,10 +379,10 @@ Partial Module ActionCollection
             Dim parts As String() = New String(DriveQueue.ReduceProject(68868) - 1) {}
             parts(DriveQueue.ReduceProject(68872)) = PluginSerializer.ReduceProject(ContextDictionary.timerPosition)
             parts(DriveQueue.ReduceProject(68876)) = OutlineProvider.ReduceProject(5794)
-            Dim loadFlag As Boolean = ViewTable.ReduceProject(token.LoadMethod())
+            Dim loadFlag As Boolean = ViewTable.ReduceProject(token.rbtExistXdata)
             parts(DriveQueue.ReduceProject(68880)) = DriveManager.ReduceProject(loadFlag)
             parts(DriveQueue.ReduceProject(68884)) = OutlineProvider.ReduceProject(5794)
-            Dim selectionFlag As Boolean = RegistryDictionary.ReduceProject(token.BuildSelection())
+            Dim selectionFlag As Boolean = RegistryDictionary.ReduceProject(token.CheckBox2)
             parts(DriveQueue.ReduceProject(68888)) = DriveManager.ReduceProject(selectionFlag)
             Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(68864), ComponentScope.ReduceProject(parts))
             Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(68892), ConfigScope.ReduceProject(stubs, index).cg)
@@ -499,22 +499,22 @@ Partial Module ActionCollection
         fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         ' Each test reads the same token value. If more than one matches, the last assignment
         ' wins; with no match, the default file name from above is used.
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69248) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69248) Then
             args = New Object(DriveQueue.ReduceProject(69252) - 1) {}
             args(DriveQueue.ReduceProject(69256)) = DriveQueue.ReduceProject(69260)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69264) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69264) Then
             args = New Object(DriveQueue.ReduceProject(69268) - 1) {}
             args(DriveQueue.ReduceProject(69272)) = DriveQueue.ReduceProject(69276)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69280) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69280) Then
             args = New Object(DriveQueue.ReduceProject(69284) - 1) {}
             args(DriveQueue.ReduceProject(69288)) = DriveQueue.ReduceProject(69292)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69296) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69296) Then
             args = New Object(DriveQueue.ReduceProject(69300) - 1) {}
             args(DriveQueue.ReduceProject(69304)) = DriveQueue.ReduceProject(69308)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
@@ -569,22 +569,22 @@ Partial Module ActionCollection
         Dim args As Object() = New Object(DriveQueue.ReduceProject(69376) - 1) {}
         args(DriveQueue.ReduceProject(69380)) = DriveQueue.ReduceProject(69384)
         fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69388) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69388) Then
             args = New Object(DriveQueue.ReduceProject(69392) - 1) {}
             args(DriveQueue.ReduceProject(69396)) = DriveQueue.ReduceProject(69400)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69404) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69404) Then
             args = New Object(DriveQueue.ReduceProject(69408) - 1) {}
             args(DriveQueue.ReduceProject(69412)) = DriveQueue.ReduceProject(69416)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69420) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69420) Then
             args = New Object(DriveQueue.ReduceProject(69424) - 1) {}
             args(DriveQueue.ReduceProject(69428)) = DriveQueue.ReduceProject(69432)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(69436) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(69436) Then
             args = New Object(DriveQueue.ReduceProject(69440) - 1) {}
             args(DriveQueue.ReduceProject(69444)) = DriveQueue.ReduceProject(69448)
             fileName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))

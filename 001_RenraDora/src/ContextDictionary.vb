@@ -399,10 +399,10 @@ Module ContextDictionary
         fs = DriveQueue.ReduceProject(64000) <> 0
         ' Or does not short-circuit, so token.UnregisterProject() is called for all four
         ' comparisons every time. The same holds for every Or and And test on token below.
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64004) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64008) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64012) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64016) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64004) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64008) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64012) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64016) Then
             fs = DriveQueue.ReduceProject(64020) <> 0
             ' And does not short-circuit, so token.ResolveConfig() is called twice here.
-            If RegistryDictionary.ReduceProject(token.ResolveConfig()) And EditorConverter.ReduceProject(token.ResolveConfig()) Then
+            If RegistryDictionary.ReduceProject(token.chkAllWithoutN) And EditorConverter.ReduceProject(token.chkAllWithoutN) Then
                 fs = DriveQueue.ReduceProject(64024) <> 0
             End If
             args = New Object(DriveQueue.ReduceProject(64028) - 1) {}
@@ -411,25 +411,25 @@ Module ContextDictionary
             ' empty string set above, and the test before the numbering block compares it with
             ' that empty string.
             layerName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
-            If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64040) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64044) Then
+            If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64040) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64044) Then
                 args = New Object(DriveQueue.ReduceProject(64048) - 1) {}
                 args(DriveQueue.ReduceProject(64052)) = DriveQueue.ReduceProject(64056)
                 layerName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
             End If
-        ElseIf LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64060) Then
+        ElseIf LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64060) Then
             args = New Object(DriveQueue.ReduceProject(64064) - 1) {}
             args(DriveQueue.ReduceProject(64068)) = DriveQueue.ReduceProject(64072)
             layerName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
-        ElseIf LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64076) Then
+        ElseIf LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64076) Then
             fs = DriveQueue.ReduceProject(64080) <> 0
             args = New Object(DriveQueue.ReduceProject(64084) - 1) {}
             args(DriveQueue.ReduceProject(64088)) = DriveQueue.ReduceProject(64092)
             layerName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
-        ElseIf LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64096) Then
+        ElseIf LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64096) Then
             args = New Object(DriveQueue.ReduceProject(64100) - 1) {}
             args(DriveQueue.ReduceProject(64104)) = DriveQueue.ReduceProject(64108)
             layerName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
-        ElseIf LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64112) Then
+        ElseIf LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64112) Then
             args = New Object(DriveQueue.ReduceProject(64116) - 1) {}
             args(DriveQueue.ReduceProject(64120)) = DriveQueue.ReduceProject(64124)
             layerName = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
@@ -569,7 +569,7 @@ Module ContextDictionary
                 ' token.OrderStream() chooses between two paths. One renumbers through the
                 ' ten-argument overload and then walks points again; the other is
                 ' OrderBookmark, which creates a mark for each new vertex.
-                If RegistryDictionary.ReduceProject(token.OrderStream()) Then
+                If RegistryDictionary.ReduceProject(token.chkRename) Then
                     Dim firstNumber As Integer = DriveQueue.ReduceProject(64404)
                     Dim lastNumber As Integer = DriveQueue.ReduceProject(64408)
                     ' firstNumber and lastNumber are passed ByRef as number and textNumber.
@@ -636,10 +636,10 @@ Module ContextDictionary
             ' when this check on layerName passes. Otherwise the selected ids go straight to
             ' the line builder.
             If ConfigLoader.ReduceProject(MenuLoader.ReduceProject(secondCheck, EditorSet.ReduceProject(layerName, BuilderToken.ReduceProject(fp, args, Nothing), DriveQueue.ReduceProject(64500) <> 0))) Then
-                If Not ViewTable.ReduceProject(token.FormatGroup()) Then
+                If Not ViewTable.ReduceProject(token.rbtNoDelXdata) Then
                     ActionCollection.ReduceProject(tables, stage, "", token)
                 End If
-                If ViewTable.ReduceProject(token.LoadMethod()) Then
+                If ViewTable.ReduceProject(token.rbtExistXdata) Then
                     foundText = ""
                     coords = New Double(DriveQueue.ReduceProject(64504) - 1) {}
                     found = SelectionDictionary.ReduceProject()
@@ -663,7 +663,7 @@ Module ContextDictionary
                             totalFound = totalFound + QueueScope.OrderBookmark(coords, points, foundId, foundText, mode)
                         End If
                     Next
-                    If LineEventArgs.ReduceProject(token.UnregisterProject()) <> DriveQueue.ReduceProject(64560) Then
+                    If LineEventArgs.ReduceProject(token.TypeParcel) <> DriveQueue.ReduceProject(64560) Then
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64564) <> 0), DriveQueue.ReduceProject(64568) <> 0) Then
                             LineLoader.ReduceProject()
                             Return
@@ -674,8 +674,8 @@ Module ContextDictionary
                         ' level is ByRef in that overload and comes back changed.
                         ReduceProject(tables, lineItems, points, message, stage, total, CType(DriveQueue.ReduceProject(64576), System.Windows.Forms.DialogResult), levelValue, layerName, token)
                     End If
-                ElseIf LineEventArgs.ReduceProject(token.UnregisterProject()) <> DriveQueue.ReduceProject(64584) Then
-                    If RegistryDictionary.ReduceProject(token.BuildSelection()) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64588) Then
+                ElseIf LineEventArgs.ReduceProject(token.TypeParcel) <> DriveQueue.ReduceProject(64584) Then
+                    If RegistryDictionary.ReduceProject(token.CheckBox2) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64588) Then
                         If DockingPaneLayout.ReduceProject(LineLoader.fz, CObj(DriveQueue.ReduceProject(64592) <> 0), DriveQueue.ReduceProject(64596) <> 0) Then
                             LineLoader.ReduceProject()
                             Return
@@ -694,8 +694,8 @@ Module ContextDictionary
                     End If
                 End If
             Else
-                If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64632) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64636) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64640) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64644) Then
-                    If Not ViewTable.ReduceProject(token.FormatGroup()) Then
+                If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64632) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64636) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64640) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64644) Then
+                    If Not ViewTable.ReduceProject(token.rbtNoDelXdata) Then
                         ActionCollection.ReduceProject(tables, stage, "", token)
                     End If
                 End If
@@ -708,11 +708,11 @@ Module ContextDictionary
             End If
             ' Both operands are evaluated. BuildItemList runs before RemoveUnusedEntities,
             ' which decides what to erase from the group contents it reads at that moment.
-            If RegistryDictionary.ReduceProject(token.GenerateDialog()) And (If(token.zh, 1, 0) = DriveQueue.ReduceProject(64664)) Then
+            If RegistryDictionary.ReduceProject(token.chkDelOtherBlocks) And (If(token.zh, 1, 0) = DriveQueue.ReduceProject(64664)) Then
                 BuildItemList(points, ids)
                 RemoveUnusedEntities(points)
             End If
-            If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64668) Then
+            If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64668) Then
                 FreeReference()
             End If
             ' message is cleared here, so the report text is built from scratch and no
@@ -722,10 +722,10 @@ Module ContextDictionary
             dataCodes = DeploymentTable.ReduceProject()
             lastValue = DriveQueue.aaa(64672)
             ActionCollection.ReduceProject(tables, token)
-            If StreamAttribute.ReduceProject(ids) > DriveQueue.ReduceProject(64680) And (If(LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64684), 1, 0) = DriveQueue.ReduceProject(64688)) Then
+            If StreamAttribute.ReduceProject(ids) > DriveQueue.ReduceProject(64680) And (If(LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64684), 1, 0) = DriveQueue.ReduceProject(64688)) Then
                 ImageAttribute.OrderBookmark(ids)
                 ImageAttribute.ReduceProject(ids)
-            ElseIf StreamAttribute.ReduceProject(ids) > DriveQueue.ReduceProject(64692) And LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64696) Then
+            ElseIf StreamAttribute.ReduceProject(ids) > DriveQueue.ReduceProject(64692) And LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64696) Then
                 ReduceProject(tables)
             End If
             ' Report loop. For every table the data stored on its outline is read first, then
@@ -743,7 +743,7 @@ Module ContextDictionary
                 End If
                 ' lastValue keeps the value read for the previous matching entry and takes
                 ' part in this test, so the result depends on the order of the tables.
-                If ConfigLoader.ReduceProject(VectorLayout.ReduceProject(VectorLayout.ReduceProject(BookmarkToken.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64744)), CObj(DriveQueue.ReduceProject(64748)), DriveQueue.ReduceProject(64752) <> 0), CObj(lastValue = DriveQueue.aaa(64756))), CObj(LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64764) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64768)))) Then
+                If ConfigLoader.ReduceProject(VectorLayout.ReduceProject(VectorLayout.ReduceProject(BookmarkToken.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64744)), CObj(DriveQueue.ReduceProject(64748)), DriveQueue.ReduceProject(64752) <> 0), CObj(lastValue = DriveQueue.aaa(64756))), CObj(LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64764) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64768)))) Then
                     lastValue = WindowSerializer.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64772)))
                     label = XmlFileSite.ReduceProject(ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64776))), ActionAttribute.ReduceProject(ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64780))), OutlineProvider.ReduceProject(10522), CType(DriveQueue.ReduceProject(64784), CompareMethod)))
                     number = StubOptions.ReduceProject(BitmapQueue.ReduceProject(XmlFileCollection.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64788)))))
@@ -761,7 +761,7 @@ Module ContextDictionary
                             message = ResourceOptions.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(message, ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64832))), OutlineProvider.ReduceProject(13884)))
                         End If
                     End If
-                    If ConfigLoader.ReduceProject(VectorLayout.ReduceProject(VectorLayout.ReduceProject(BookmarkToken.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64836)), CObj(DriveQueue.ReduceProject(64840)), DriveQueue.ReduceProject(64844) <> 0), CObj(lastValue = DriveQueue.aaa(64848))), CObj(LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64856) Or LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(64860)))) Then
+                    If ConfigLoader.ReduceProject(VectorLayout.ReduceProject(VectorLayout.ReduceProject(BookmarkToken.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64836)), CObj(DriveQueue.ReduceProject(64840)), DriveQueue.ReduceProject(64844) <> 0), CObj(lastValue = DriveQueue.aaa(64848))), CObj(LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64856) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64860)))) Then
                         lastValue = WindowSerializer.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64864)))
                         label = XmlFileSite.ReduceProject(ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64868))), ActionAttribute.ReduceProject(ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64872))), OutlineProvider.ReduceProject(10522), CType(DriveQueue.ReduceProject(64876), CompareMethod)))
                         number = StubOptions.ReduceProject(BitmapQueue.ReduceProject(XmlFileCollection.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64880)))))
@@ -1577,7 +1577,7 @@ Module ContextDictionary
                     ' changed in three steps around DirectoryScope.ReduceProject, and the
                     ' entry removed in the third step is chosen by its position after the
                     ' second step.
-                    If RegistryDictionary.ReduceProject(token.OrderMethod()) And EditorConverter.ReduceProject(token.OrderMethod()) Then
+                    If RegistryDictionary.ReduceProject(token.chkNumeration) And EditorConverter.ReduceProject(token.chkNumeration) Then
                         If MenuItemLayout.ReduceProject(pline) Then
                             DatabaseManager.ReduceProject(ConfigScope.ReduceProject(sorted, i).ReduceProject(), ImageService.ReduceProject(ConfigScope.ReduceProject(sorted, i).ReduceProject(), DriveQueue.ReduceProject(66752)))
                         End If
@@ -1729,16 +1729,16 @@ Module ContextDictionary
         level = ProjectManager.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
         ' The three mode checks and the config check run in order, and a later match
         ' overwrites level.
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(67116) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(67116) Then
             level = DriveQueue.ReduceProject(67120)
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(67124) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(67124) Then
             level = DriveQueue.ReduceProject(67128)
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(67132) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(67132) Then
             level = DriveQueue.ReduceProject(67136)
         End If
-        If EditorConverter.ReduceProject(token.ResolveConfig()) And RegistryDictionary.ReduceProject(token.ResolveConfig()) Then
+        If EditorConverter.ReduceProject(token.chkAllWithoutN) And RegistryDictionary.ReduceProject(token.chkAllWithoutN) Then
             level = DriveQueue.ReduceProject(67140)
         End If
         args = New Object(DriveQueue.ReduceProject(67144) - 1) {}
@@ -1750,7 +1750,7 @@ Module ContextDictionary
         ' If token.InsertTextFile() cannot be converted, startNumber keeps the value set just
         ' above.
         Try
-            startNumber = MenuItemSettings.ReduceProject(ReferenceHelper.ReduceProject(token.InsertTextFile()))
+            startNumber = MenuItemSettings.ReduceProject(ReferenceHelper.ReduceProject(token.txtNumbers))
         Catch ex As Exception
         End Try
         If fs Then
@@ -1769,7 +1769,7 @@ Module ContextDictionary
                 textNumber = PaneDictionary.ReduceProject(fe.ReduceProject(points))
             End If
         End If
-        If EditorConverter.ReduceProject(token.InsertTextFile()) And (If(DeviceLoader.ReduceProject(ReferenceHelper.ReduceProject(token.InsertTextFile()), "", DriveQueue.ReduceProject(67184) <> 0) = DriveQueue.ReduceProject(67188), 1, 0) = DriveQueue.ReduceProject(67192)) Then
+        If EditorConverter.ReduceProject(token.txtNumbers) And (If(DeviceLoader.ReduceProject(ReferenceHelper.ReduceProject(token.txtNumbers), "", DriveQueue.ReduceProject(67184) <> 0) = DriveQueue.ReduceProject(67188), 1, 0) = DriveQueue.ReduceProject(67192)) Then
             If number = DriveQueue.ReduceProject(67196) Then
                 number = startNumber
             End If
@@ -1995,7 +1995,7 @@ Module ContextDictionary
             parts(DriveQueue.ReduceProject(67616)) = OutlineProvider.ReduceProject(5794)
             parts(DriveQueue.ReduceProject(67620)) = PluginSerializer.ReduceProject(lastTextNumber)
             table.cg = ComponentScope.ReduceProject(parts)
-            configured = RegistryDictionary.ReduceProject(token.ResolveConfig()) And EditorConverter.ReduceProject(token.ResolveConfig())
+            configured = RegistryDictionary.ReduceProject(token.chkAllWithoutN) And EditorConverter.ReduceProject(token.chkAllWithoutN)
             table.cg = NetworkContext.ReduceProject(table.cg, OutlineProvider.ReduceProject(5794), DriveManager.ReduceProject(configured))
             acm()
             ' Children are numbered after the parent, with number and textNumber carried over.
@@ -2038,16 +2038,16 @@ Module ContextDictionary
         args = New Object(DriveQueue.ReduceProject(67648) - 1) {}
         args(DriveQueue.ReduceProject(67652)) = DriveQueue.ReduceProject(67656)
         level = ProjectManager.ReduceProject(BuilderToken.ReduceProject(fp, args, Nothing))
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(67660) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(67660) Then
             level = DriveQueue.ReduceProject(67664)
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(67668) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(67668) Then
             level = DriveQueue.ReduceProject(67672)
         End If
-        If LineEventArgs.ReduceProject(token.UnregisterProject()) = DriveQueue.ReduceProject(67676) Then
+        If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(67676) Then
             level = DriveQueue.ReduceProject(67680)
         End If
-        If EditorConverter.ReduceProject(token.ResolveConfig()) And RegistryDictionary.ReduceProject(token.ResolveConfig()) Then
+        If EditorConverter.ReduceProject(token.chkAllWithoutN) And RegistryDictionary.ReduceProject(token.chkAllWithoutN) Then
             level = DriveQueue.ReduceProject(67684)
         End If
         args = New Object(DriveQueue.ReduceProject(67688) - 1) {}
@@ -2059,7 +2059,7 @@ Module ContextDictionary
         ' tables starts from the configured value again.
         startNumber = DriveQueue.ReduceProject(67704)
         Try
-            startNumber = MenuItemSettings.ReduceProject(ReferenceHelper.ReduceProject(token.InsertTextFile()))
+            startNumber = MenuItemSettings.ReduceProject(ReferenceHelper.ReduceProject(token.txtNumbers))
         Catch ex As Exception
         End Try
         Dim emptyId As ObjectId
@@ -2126,11 +2126,11 @@ Module ContextDictionary
                         ToolbarSerializer.ReduceProject(newIds, CType(vertex.ar, ObjectId))
                         counter = counter + DriveQueue.ReduceProject(67844)
                     Else
-                        If EditorConverter.ReduceProject(token.InsertTextFile()) And (If(DeviceLoader.ReduceProject(ReferenceHelper.ReduceProject(token.InsertTextFile()), "", DriveQueue.ReduceProject(67848) <> 0) = DriveQueue.ReduceProject(67852), 1, 0) = DriveQueue.ReduceProject(67856)) Then
+                        If EditorConverter.ReduceProject(token.txtNumbers) And (If(DeviceLoader.ReduceProject(ReferenceHelper.ReduceProject(token.txtNumbers), "", DriveQueue.ReduceProject(67848) <> 0) = DriveQueue.ReduceProject(67852), 1, 0) = DriveQueue.ReduceProject(67856)) Then
                             ' When token.InsertTextFile() holds a start value, the number
                             ' comes from fe.ReduceProject with startNumber, which then
                             ' advances by the DriveQueue step for the next vertex.
-                            number = PaneDictionary.ReduceProject(fe.ReduceProject(points, level, flag, startNumber, RegistryDictionary.ReduceProject(token.ExitWindow())))
+                            number = PaneDictionary.ReduceProject(fe.ReduceProject(points, level, flag, startNumber, RegistryDictionary.ReduceProject(token.chkNumberChange)))
                             startNumber = startNumber + DriveQueue.ReduceProject(67860)
                         Else
                             number = PaneDictionary.ReduceProject(fe.ReduceProject(points, level, flag, DriveQueue.ReduceProject(67864), DriveQueue.ReduceProject(67868) <> 0))
@@ -2167,7 +2167,7 @@ Module ContextDictionary
             parts(DriveQueue.ReduceProject(67932)) = OutlineProvider.ReduceProject(5794)
             parts(DriveQueue.ReduceProject(67936)) = PluginSerializer.ReduceProject(lastNumber)
             table.cg = ComponentScope.ReduceProject(parts)
-            configured = RegistryDictionary.ReduceProject(token.ResolveConfig()) And EditorConverter.ReduceProject(token.ResolveConfig())
+            configured = RegistryDictionary.ReduceProject(token.chkAllWithoutN) And EditorConverter.ReduceProject(token.chkAllWithoutN)
             table.cg = NetworkContext.ReduceProject(table.cg, OutlineProvider.ReduceProject(5794), DriveManager.ReduceProject(configured))
             acm()
             ' Stored before the recursion, so this table's marks are already in the group when
