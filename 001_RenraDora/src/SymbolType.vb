@@ -302,8 +302,8 @@ Module SymbolType
         Dim tabulation As List(Of ObjectId) = FileSite.ReduceProject()
         ' corners holds indices into points. It is reordered and trimmed below, and points is
         ' changed in place.
-        Dim corners As List(Of Integer) = ServerProvider.ReduceProject(pattern.hd)
-        Dim shape As StubTable = pattern.hc
+        Dim corners As List(Of Integer) = ServerProvider.ReduceProject(pattern.debugOptions)
+        Dim shape As StubTable = pattern.nodeTable
         Dim mode As Integer = DriveQueue.ReduceProject(114956)
         Dim points As List(Of AssemblyScope) = ProcessAttribute.ReduceProject(shape.ReduceProject())
         Dim ordered As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
