@@ -73,11 +73,11 @@ Friend Module RegistryOptions
         Dim result As List(Of ObjectId) = FileSite.ReduceProject()
         ' indexes holds positions into points for the corners picked in config.hz. It drives
         ' the wrap test, the corner trimming and the start of the outline.
-        indexes = ServerProvider.ReduceProject(config.hz)
+        indexes = ServerProvider.ReduceProject(config.selectedIndexes)
         Dim targetArea As Double
         Dim mode As Integer
         Dim directionY As Decimal
-        Dim region As StubTable = config.hy
+        Dim region As StubTable = config.pointTable
         mode = LineEventArgs.ReduceProject(config.ComboBox1)
         points = ProcessAttribute.ReduceProject(region.ReduceProject())
         outline = SelectionDictionary.ReduceProject()
