@@ -130,8 +130,8 @@ Module SymbolType
                 If Line.UnregisterProject(logData, structLayout, selectionSet) Then
                     Dim qo As New RegistryOptions.QueueOptions
                     qo.lockInitialized = logData
-                    qo.jd = Line.UnregisterProject(selectionSet, logData)
-                    qo.je = o
+                    qo.distance = Line.UnregisterProject(selectionSet, logData)
+                    qo.Index = o
 
                     ToolbarService.ReduceProject(toolBarBitmaps, qo)
                 End If
@@ -139,7 +139,7 @@ Module SymbolType
             ' This comparison returns a negative value when lhs.jd is smaller, zero when equal and
             ' a positive value otherwise, so entries are sorted by increasing jd. The same
             ' comparison is used at 334, 434, 745, 1013, 1323, 1434 and 1514.
-            BitmapEventArgs.ReduceProject(toolBarBitmaps, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+            BitmapEventArgs.ReduceProject(toolBarBitmaps, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
             If PartitionInfo.ReduceProject(toolBarBitmaps) <> DriveQueue.ReduceProject(114760) Then
                 Dim toolSet As List(Of RegistryOptions.OutlineHelper) = MemoryScope.ReduceProject()
 
@@ -395,14 +395,14 @@ Module SymbolType
             ' farthest corners.
             Dim distance As Double = Line.ReduceProject(farPoint, startPoint, directionPoint)
             Dim qo As New RegistryOptions.QueueOptions
-            qo.je = cornerIndex
-            qo.jd = distance
+            qo.Index = cornerIndex
+            qo.distance = distance
             ToolbarService.ReduceProject(distances, qo)
         Next
 
-        BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
-        Dim nearest As Integer = DeploymentEditor.ReduceProject(distances, DriveQueue.ReduceProject(115120)).je
-        Dim farthest As Integer = DeploymentEditor.ReduceProject(distances, PartitionInfo.ReduceProject(distances) - DriveQueue.ReduceProject(115124)).je
+        BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
+        Dim nearest As Integer = DeploymentEditor.ReduceProject(distances, DriveQueue.ReduceProject(115120)).Index
+        Dim farthest As Integer = DeploymentEditor.ReduceProject(distances, PartitionInfo.ReduceProject(distances) - DriveQueue.ReduceProject(115124)).Index
         Dim startPos As Integer = PaneConverter.ReduceProject(corners, nearest)
         Dim endPos As Integer = PaneConverter.ReduceProject(corners, farthest) + DriveQueue.ReduceProject(115128)
         Dim cornerCount As Integer
@@ -525,13 +525,13 @@ Module SymbolType
                         ' jd is built from the differences between segStart and the hit. After the
                         ' sort at 434, hits go into crossings by increasing jd, right after
                         ' segStart.
-                        qo.jd = BuilderContext.ReduceProject(VectorLoader.ReduceProject(segStart.lockInitialized - hit.lockInitialized, DriveQueue.aaa(115276)) + VectorLoader.ReduceProject(segStart.windowCollection - hit.windowCollection, DriveQueue.aaa(115284)))
+                        qo.distance = BuilderContext.ReduceProject(VectorLoader.ReduceProject(segStart.lockInitialized - hit.lockInitialized, DriveQueue.aaa(115276)) + VectorLoader.ReduceProject(segStart.windowCollection - hit.windowCollection, DriveQueue.aaa(115284)))
                         ToolbarService.ReduceProject(distances, qo)
                     End If
                 End If
             Next
 
-            BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+            BitmapEventArgs.ReduceProject(distances, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
             DatabaseManager.ReduceProject(crossings, segStart)
             For Each found As RegistryOptions.QueueOptions In distances
                 DatabaseManager.ReduceProject(crossings, found.lockInitialized)
@@ -582,8 +582,8 @@ Module SymbolType
                 If Line.UnregisterProject(crossing, guide, guideEnd) Then
                     Dim qo As New RegistryOptions.QueueOptions
                     qo.lockInitialized = crossing
-                    qo.jd = Line.UnregisterProject(guideEnd, crossing)
-                    qo.je = i
+                    qo.distance = Line.UnregisterProject(guideEnd, crossing)
+                    qo.Index = i
                     ToolbarService.ReduceProject(hits, qo)
                 End If
             Next
@@ -591,9 +591,9 @@ Module SymbolType
                 For i = DriveQueue.ReduceProject(115400) To PartitionInfo.ReduceProject(hits) - DriveQueue.ReduceProject(115404) Step DriveQueue.ReduceProject(115412)
                     Dim crossing As AssemblyScope = DeploymentEditor.ReduceProject(hits, i).lockInitialized
                     If ClientDesigner.ReduceProject(startPoint.lockInitialized - crossing.lockInitialized) < tolerance And ClientDesigner.ReduceProject(startPoint.windowCollection - crossing.windowCollection) < tolerance Then
-                        crossing = ImageService.ReduceProject(crossings, DeploymentEditor.ReduceProject(hits, i).je)
+                        crossing = ImageService.ReduceProject(crossings, DeploymentEditor.ReduceProject(hits, i).Index)
                         crossing.aw = DriveQueue.ReduceProject(115408)
-                        ResourceStream.ReduceProject(crossings, DeploymentEditor.ReduceProject(hits, i).je, crossing)
+                        ResourceStream.ReduceProject(crossings, DeploymentEditor.ReduceProject(hits, i).Index, crossing)
                         DiskConverter.ReduceProject(hits, i)
                         Exit For
                     End If
@@ -870,14 +870,14 @@ Module SymbolType
                         Dim qo As New RegistryOptions.QueueOptions
                         cross.aq = DriveQueue.ReduceProject(115896)
                         qo.lockInitialized = cross
-                        qo.je = j
-                        qo.jd = BuilderContext.ReduceProject(VectorLoader.ReduceProject(anchor.lockInitialized - cross.lockInitialized, DriveQueue.aaa(115900)) + VectorLoader.ReduceProject(anchor.windowCollection - cross.windowCollection, DriveQueue.aaa(115908)))
+                        qo.Index = j
+                        qo.distance = BuilderContext.ReduceProject(VectorLoader.ReduceProject(anchor.lockInitialized - cross.lockInitialized, DriveQueue.aaa(115900)) + VectorLoader.ReduceProject(anchor.windowCollection - cross.windowCollection, DriveQueue.aaa(115908)))
                         ToolbarService.ReduceProject(hits, qo)
                     End If
                 End If
             Next
 
-            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
             Dim tailPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
             Dim joined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
 
@@ -903,15 +903,15 @@ Module SymbolType
                     ' points from insert.je up to lin.je, then lin's point, with insert's point as
                     ' tail. Otherwise the piece wraps past the end of affected: head takes the
                     ' points before lin and tail takes the points from insert to the end.
-                    If lin.je > insert.je Then
-                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, insert.je, lin.je - insert.je))
+                    If lin.Index > insert.Index Then
+                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, insert.Index, lin.Index - insert.Index))
                         DatabaseManager.ReduceProject(head, lin.lockInitialized)
                         DatabaseManager.ReduceProject(tail, insert.lockInitialized)
                     Else
-                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, DriveQueue.ReduceProject(115952), lin.je))
+                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, DriveQueue.ReduceProject(115952), lin.Index))
                         DatabaseManager.ReduceProject(head, lin.lockInitialized)
                         DatabaseManager.ReduceProject(tail, insert.lockInitialized)
-                        BuilderQueue.ReduceProject(tail, EditorList.ReduceProject(affected, insert.je, MenuItemResolver.ReduceProject(affected) - insert.je))
+                        BuilderQueue.ReduceProject(tail, EditorList.ReduceProject(affected, insert.Index, MenuItemResolver.ReduceProject(affected) - insert.Index))
                     End If
                     BuilderQueue.ReduceProject(combined, head)
                     BuilderQueue.ReduceProject(combined, tail)
@@ -961,10 +961,10 @@ Module SymbolType
                 ' lin and insert are reused here only as holders for the two orders. Points from
                 ' the ends of tailPart and headPart are put back into list, either at the recorded
                 ' position or at the front, so the remaining outline runs along the cut.
-                lin.je = secondOrder : insert.je = firstOrder
-                If lin.je > insert.je Or secondOrder = DriveQueue.ReduceProject(116040) Then
-                    DockingPaneInvoker.ReduceProject(list, insert.je, ImageService.ReduceProject(tailPart, DriveQueue.ReduceProject(116044)))
-                    DockingPaneInvoker.ReduceProject(list, insert.je + DriveQueue.ReduceProject(116048), ImageService.ReduceProject(headPart, MenuItemResolver.ReduceProject(headPart) - DriveQueue.ReduceProject(116052)))
+                lin.Index = secondOrder : insert.Index = firstOrder
+                If lin.Index > insert.Index Or secondOrder = DriveQueue.ReduceProject(116040) Then
+                    DockingPaneInvoker.ReduceProject(list, insert.Index, ImageService.ReduceProject(tailPart, DriveQueue.ReduceProject(116044)))
+                    DockingPaneInvoker.ReduceProject(list, insert.Index + DriveQueue.ReduceProject(116048), ImageService.ReduceProject(headPart, MenuItemResolver.ReduceProject(headPart) - DriveQueue.ReduceProject(116052)))
                 Else
                     DockingPaneInvoker.ReduceProject(list, DriveQueue.ReduceProject(116056), ImageService.ReduceProject(headPart, MenuItemResolver.ReduceProject(headPart) - DriveQueue.ReduceProject(116060)))
                     DatabaseManager.ReduceProject(list, ImageService.ReduceProject(tailPart, DriveQueue.ReduceProject(116064)))
@@ -1163,15 +1163,15 @@ Module SymbolType
                         Dim qo As New RegistryOptions.QueueOptions
                         cross.aq = DriveQueue.ReduceProject(116372)
                         qo.lockInitialized = cross
-                        qo.je = j
-                        qo.jd = BuilderContext.ReduceProject(VectorLoader.ReduceProject(anchor.lockInitialized - cross.lockInitialized, DriveQueue.aaa(116376)) + VectorLoader.ReduceProject(anchor.windowCollection - cross.windowCollection, DriveQueue.aaa(116384)))
+                        qo.Index = j
+                        qo.distance = BuilderContext.ReduceProject(VectorLoader.ReduceProject(anchor.lockInitialized - cross.lockInitialized, DriveQueue.aaa(116376)) + VectorLoader.ReduceProject(anchor.windowCollection - cross.windowCollection, DriveQueue.aaa(116384)))
                         ToolbarService.ReduceProject(hits, qo)
                     End If
                 End If
             Next
 
             Dim tailPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
-            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+            BitmapEventArgs.ReduceProject(hits, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
 
             If PartitionInfo.ReduceProject(hits) > DriveQueue.ReduceProject(116396) Then
                 Dim pairs As Integer = PartitionInfo.ReduceProject(hits) \ DriveQueue.ReduceProject(116400)
@@ -1188,15 +1188,15 @@ Module SymbolType
                     lin = DeploymentEditor.ReduceProject(hits, DriveQueue.ReduceProject(116416) * p)
                     insert = DeploymentEditor.ReduceProject(hits, DriveQueue.ReduceProject(116420) * p + DriveQueue.ReduceProject(116424))
 
-                    If lin.je > insert.je Then
-                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, insert.je, lin.je - insert.je))
+                    If lin.Index > insert.Index Then
+                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, insert.Index, lin.Index - insert.Index))
                         DatabaseManager.ReduceProject(head, lin.lockInitialized)
                         DatabaseManager.ReduceProject(tail, insert.lockInitialized)
                     Else
-                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, DriveQueue.ReduceProject(116428), lin.je))
+                        BuilderQueue.ReduceProject(head, EditorList.ReduceProject(affected, DriveQueue.ReduceProject(116428), lin.Index))
                         DatabaseManager.ReduceProject(head, lin.lockInitialized)
                         DatabaseManager.ReduceProject(tail, insert.lockInitialized)
-                        BuilderQueue.ReduceProject(tail, EditorList.ReduceProject(affected, insert.je, MenuItemResolver.ReduceProject(affected) - insert.je))
+                        BuilderQueue.ReduceProject(tail, EditorList.ReduceProject(affected, insert.Index, MenuItemResolver.ReduceProject(affected) - insert.Index))
                     End If
                     BuilderQueue.ReduceProject(combined, head)
                     BuilderQueue.ReduceProject(combined, tail)
@@ -1242,10 +1242,10 @@ Module SymbolType
                         Next
                     End If
                 Next
-                lin.je = secondOrder : insert.je = firstOrder
-                If lin.je > insert.je Or secondOrder = DriveQueue.ReduceProject(116516) Then
-                    DockingPaneInvoker.ReduceProject(list, insert.je, ImageService.ReduceProject(tailPart, DriveQueue.ReduceProject(116520)))
-                    DockingPaneInvoker.ReduceProject(list, insert.je + DriveQueue.ReduceProject(116524), ImageService.ReduceProject(headPart, MenuItemResolver.ReduceProject(headPart) - DriveQueue.ReduceProject(116528)))
+                lin.Index = secondOrder : insert.Index = firstOrder
+                If lin.Index > insert.Index Or secondOrder = DriveQueue.ReduceProject(116516) Then
+                    DockingPaneInvoker.ReduceProject(list, insert.Index, ImageService.ReduceProject(tailPart, DriveQueue.ReduceProject(116520)))
+                    DockingPaneInvoker.ReduceProject(list, insert.Index + DriveQueue.ReduceProject(116524), ImageService.ReduceProject(headPart, MenuItemResolver.ReduceProject(headPart) - DriveQueue.ReduceProject(116528)))
                 Else
                     DockingPaneInvoker.ReduceProject(list, DriveQueue.ReduceProject(116532), ImageService.ReduceProject(headPart, MenuItemResolver.ReduceProject(headPart) - DriveQueue.ReduceProject(116536)))
                     DatabaseManager.ReduceProject(list, ImageService.ReduceProject(tailPart, DriveQueue.ReduceProject(116540)))
@@ -1505,17 +1505,17 @@ Module SymbolType
 
                 If Line.UnregisterProject(layout, leadZone, paybar) Then
                     Dim list As New RegistryOptions.QueueOptions
-                    list.jd = Line.UnregisterProject(paybar, layout)
-                    list.je = i
+                    list.distance = Line.UnregisterProject(paybar, layout)
+                    list.Index = i
                     ToolbarService.ReduceProject(inside, list)
                 End If
             Next
-            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
 
             For i = DriveQueue.ReduceProject(116840) To PartitionInfo.ReduceProject(inside) - DriveQueue.ReduceProject(116844) Step DriveQueue.ReduceProject(116848)
-                Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).je)
+                Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).Index)
                 layout.ax = i
-                ResourceStream.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).je, layout)
+                ResourceStream.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).Index, layout)
             Next
 
             Do
@@ -1631,12 +1631,12 @@ Module SymbolType
                         Dim candidate As AssemblyScope = ImageService.ReduceProject(InfoPal, k)
                         If Line.UnregisterProject(candidate, leadZone, paybar) Then
                             Dim qo As New RegistryOptions.QueueOptions
-                            qo.jd = Line.UnregisterProject(paybar, candidate)
-                            qo.je = k
+                            qo.distance = Line.UnregisterProject(paybar, candidate)
+                            qo.Index = k
                             ToolbarService.ReduceProject(branches, qo)
                         End If
                     Next
-                    BitmapEventArgs.ReduceProject(branches, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+                    BitmapEventArgs.ReduceProject(branches, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
 
                     Dim lowest As Integer = MenuItemResolver.ReduceProject(InfoPal)
                     Dim subList As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
@@ -1644,22 +1644,22 @@ Module SymbolType
                     For k As Integer = DriveQueue.ReduceProject(116996) To PartitionInfo.ReduceProject(branches) \ DriveQueue.ReduceProject(117000) - DriveQueue.ReduceProject(117004) Step DriveQueue.ReduceProject(117064)
                         Dim first As RegistryOptions.QueueOptions = DeploymentEditor.ReduceProject(branches, DriveQueue.ReduceProject(117008) * k)
                         Dim second As RegistryOptions.QueueOptions = DeploymentEditor.ReduceProject(branches, DriveQueue.ReduceProject(117012) * k + DriveQueue.ReduceProject(117016))
-                        Dim pivotIndex As Integer = first.je
+                        Dim pivotIndex As Integer = first.Index
                         ' If the first point of the pair carries the DriveQueue tag, the rotation
                         ' starts from the second point instead.
                         If MethodResolver.ReduceProject(ImageService.ReduceProject(InfoPal, pivotIndex).aw, DriveQueue.ReduceProject(117020), DriveQueue.ReduceProject(117024) <> 0) Then
-                            pivotIndex = second.je
+                            pivotIndex = second.Index
                         End If
                         Dim rotated As List(Of AssemblyScope) = ReduceProject(InfoPal, pivotIndex, DriveQueue.ReduceProject(117028) <> 0)
                         DatabaseManager.ReduceProject(rotated, ImageService.ReduceProject(rotated, DriveQueue.ReduceProject(117032)))
                         If DockingPaneLayout.ReduceProject(ImageService.ReduceProject(rotated, DriveQueue.ReduceProject(117036)).aw, DriveQueue.ReduceProject(117040), DriveQueue.ReduceProject(117044) <> 0) Then
                             DirectoryScope.ReduceProject(rotated)
                         End If
-                        If lowest > first.je Then
-                            lowest = first.je
+                        If lowest > first.Index Then
+                            lowest = first.Index
                         End If
-                        If lowest > second.je Then
-                            lowest = second.je
+                        If lowest > second.Index Then
+                            lowest = second.Index
                         End If
 
                         subList = SelectionDictionary.ReduceProject()
@@ -1720,18 +1720,18 @@ Module SymbolType
 
                 If Line.UnregisterProject(layout, leadZone, paybar) Then
                     Dim list As New RegistryOptions.QueueOptions
-                    list.jd = Line.UnregisterProject(paybar, layout)
-                    list.je = i
+                    list.distance = Line.UnregisterProject(paybar, layout)
+                    list.Index = i
                     ToolbarService.ReduceProject(inside, list)
                 End If
             Next
-            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.jd.CompareTo(rhs.jd)))
+            BitmapEventArgs.ReduceProject(inside, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
 
             For i = DriveQueue.ReduceProject(117100) To PartitionInfo.ReduceProject(inside) - DriveQueue.ReduceProject(117104) Step DriveQueue.ReduceProject(117108)
-                Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).je)
+                Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).Index)
 
                 layout.ax = i
-                ResourceStream.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).je, layout)
+                ResourceStream.ReduceProject(InfoPal, DeploymentEditor.ReduceProject(inside, i).Index, layout)
             Next
 
             Dim natural As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
