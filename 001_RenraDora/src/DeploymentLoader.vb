@@ -36,9 +36,9 @@ Module DeploymentLoader
         attrKeys = EmulatorInfo.FreeView()
         attrValues = DiskType.FreeView()
         designers = DialogEventArgs.FreeView()
-        modeName = helper.kr
+        modeName = helper.strSelectMethod
         ContextDictionary.ResolveComponent()
-        ids = helper.kq
+        ids = helper.lstInsertsRenamed
         ids = ConditionLayout.FreeView(ids)
         Dim tr As Transaction
         Dim rowValues As List(Of Object)
@@ -185,7 +185,7 @@ Module DeploymentLoader
                 builtItems = DiskToken.FreeView()
                 ' counter and queueItems come back changed through ByRef; numberCount keeps its start
                 ' value. The block pass and the summary report below use these values.
-                FreeView(designers, numberCount, message, totalCount, counter, queueItems, helper.ko, If(DirectoryOptions.FreeView(helper.chkNotRename), 1, 0) = PackageScope.FreeView(122816), PackageScope.FreeView(122820), PackageScope.FreeView(122824))
+                FreeView(designers, numberCount, message, totalCount, counter, queueItems, helper.bolAllReferences, If(DirectoryOptions.FreeView(helper.chkNotRename), 1, 0) = PackageScope.FreeView(122816), PackageScope.FreeView(122820), PackageScope.FreeView(122824))
                 message = NodeEventArgs.FreeView(13890)
                 CommandResolver.FreeView(message, PackageScope.FreeView(122828), CommandFactory.FreeView(queueItems))
                 blockIds = ReferenceManager.FreeView()

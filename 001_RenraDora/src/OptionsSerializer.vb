@@ -57,7 +57,7 @@ Module OptionsSerializer
         AspectProvider.ReduceProject(aff)
         ' RegistryFactory receives the form itself, so the form is released only after that call.
         ' On the other path it is released before exiting.
-        If aff.kn Then
+        If aff.bolDoDuplicate Then
             RegistryFactory.ReduceProject(aff)
         Else
             DeviceAttribute.ReduceProject(aff)

@@ -33,10 +33,10 @@ Partial Module RegistryFactory
         keys = DeploymentTable.ReduceProject()
         values = MemoryAttribute.ReduceProject()
         allRooms = PaneSite.ReduceProject()
-        modeText = o.kr
+        modeText = o.strSelectMethod
         ContextDictionary.UncheckView()
         '获取所有形体
-        list_Obj = o.kq
+        list_Obj = o.lstInsertsRenamed
         '只读房间外框
         list_Obj = EmulatorProvider.ReduceProject(list_Obj)
         Dim points As Point3dCollection
@@ -190,7 +190,7 @@ Partial Module RegistryFactory
                 ' progressPos gets its updated value back; labelIndex keeps its start value. The
                 ' two optional counters are given DriveQueue results, so their final values
                 ' are thrown away after numbering.
-                ReduceProject(allRooms, labelIndex, caption, progressMax, progressPos, segList, o.ko, (If(RegistryDictionary.ReduceProject(o.chkNotRename), 1, 0)) = DriveQueue.ReduceProject(122792), DriveQueue.ReduceProject(122796), DriveQueue.ReduceProject(122800))
+                ReduceProject(allRooms, labelIndex, caption, progressMax, progressPos, segList, o.bolAllReferences, (If(RegistryDictionary.ReduceProject(o.chkNotRename), 1, 0)) = DriveQueue.ReduceProject(122792), DriveQueue.ReduceProject(122796), DriveQueue.ReduceProject(122800))
                 caption = OutlineProvider.ReduceProject(13810)
                 LineLoader.ReduceProject(caption, DriveQueue.ReduceProject(122804), CLng(MenuItemResolver.ReduceProject(segList)))
                 newIds = FileSite.ReduceProject()
