@@ -286,7 +286,7 @@ Partial Module ActionCollection
             If level = DriveQueue.ReduceProject(68628) Then
                 ' At this level the separate data list from ProcessStack is updated too, but
                 ' only when it already has entries; an empty list is left alone.
-                dataList = ProcessStack.lockInitialized.acp(currentStub.lockInitialized)
+                dataList = ProcessStack.lockInitialized.EntityStack(currentStub.lockInitialized)
                 If SymbolResolver.ReduceProject(dataList) > DriveQueue.ReduceProject(68632) Then
                     Call DirectoryConverter.ReduceProject(dataList, DriveQueue.ReduceProject(68636), BitmapProvider.ReduceProject(totalLength))
                     Call ProcessStack.lockInitialized.ReduceProject(currentStub.lockInitialized, dataList)

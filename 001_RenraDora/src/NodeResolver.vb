@@ -204,7 +204,7 @@ Partial Public Class NodeResolver
     Private Function CheckFileConstants() As Boolean ' проверка состояния файловых констант
         Dim Result As Boolean = DriveQueue.ReduceProject(149148)
         If ContextEventArgs.ReduceProject(ProcessStack.lockInitialized.logSet) = DriveQueue.ReduceProject(149152) Then Result = DriveQueue.ReduceProject(149156)
-        If ContextEventArgs.ReduceProject(ProcessStack.lockInitialized.fu) = DriveQueue.ReduceProject(149160) Then Result = DriveQueue.ReduceProject(149164)
+        If ContextEventArgs.ReduceProject(ProcessStack.lockInitialized.textLog) = DriveQueue.ReduceProject(149160) Then Result = DriveQueue.ReduceProject(149164)
 
         If DeviceLoader.ReduceProject(ConnectionEventArgs.ReduceProject(LineFactory.ReduceProject(NetworkSite.ReduceProject(ProcessStack.lockInitialized.lockInitialized, OutlineProvider.ReduceProject(14746)))), "", DriveQueue.ReduceProject(149168)) = DriveQueue.ReduceProject(149172) Then Result = DriveQueue.ReduceProject(149176)
         If DeviceLoader.ReduceProject(ConnectionEventArgs.ReduceProject(LineFactory.ReduceProject(NetworkSite.ReduceProject(ProcessStack.lockInitialized.lockInitialized, OutlineProvider.ReduceProject(14630)))), "", DriveQueue.ReduceProject(149180)) = DriveQueue.ReduceProject(149184) Then Result = DriveQueue.ReduceProject(149188)
@@ -368,7 +368,7 @@ Partial Public Class NodeResolver
                 ' Each pass derives a new element from fBudgetLoadedFiles and attaches it to
                 ' fBudget. The template is dropped only after the loop, because every pass reads
                 ' it.
-                For Each bundleFile As String In ProcessStack.lockInitialized.fu
+                For Each bundleFile As String In ProcessStack.lockInitialized.textLog
                     Dim fileElement As XElement = MethodAttribute.ReduceProject(fBudgetLoadedFiles)
                     PackageSite.ReduceProject(fileElement, bundleFile)
                     ImageCollection.ReduceProject(fBudget, fileElement)
@@ -419,7 +419,7 @@ Partial Public Class NodeResolver
                     ' with a message.
                     myColumn = Nothing
                     For Each idFile As ObjectId In ff2.EntityIds
-                        myColumn = ProcessStack.lockInitialized.acp(idFile)
+                        myColumn = ProcessStack.lockInitialized.EntityStack(idFile)
 
                         If Me.IsColumnValid(myColumn) Then
                             Exit For
@@ -823,7 +823,7 @@ Partial Public Class NodeResolver
             End If
 
             ' Each entry is refreshed from the data for its single EntityId, not from EntityIds.
-            Dim myColumn As List(Of Object) = ProcessStack.lockInitialized.acp(ff2.EntityId)
+            Dim myColumn As List(Of Object) = ProcessStack.lockInitialized.EntityStack(ff2.EntityId)
 
             If If(ff2.IsValid, 1, 0) = DriveQueue.ReduceProject(149952) And SymbolResolver.ReduceProject(myColumn) > DriveQueue.ReduceProject(149956) Then ff2.IsValid = Me.CheckFileConstants() And Me.IsColumnValid(myColumn)
             If DeviceLoader.ReduceProject(ff2.Description, "", DriveQueue.ReduceProject(149960)) = DriveQueue.ReduceProject(149964) And SymbolResolver.ReduceProject(myColumn) > DriveQueue.ReduceProject(149968) Then ff2.Description = ConnectionEventArgs.ReduceProject(ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(myColumn, DriveQueue.ReduceProject(149972))))

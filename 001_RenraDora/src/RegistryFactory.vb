@@ -1377,7 +1377,7 @@ Partial Module RegistryFactory
             If mode = DriveQueue.ReduceProject(126820) Then
                 ' This branch writes firstValue into the attribute list held by ProcessStack,
                 ' but only when that list has enough entries.
-                attrs = ProcessStack.lockInitialized.acp(CType(room.lockInitialized, ObjectId))
+                attrs = ProcessStack.lockInitialized.EntityStack(CType(room.lockInitialized, ObjectId))
                 If SymbolResolver.ReduceProject(attrs) > DriveQueue.ReduceProject(126824) Then
                     DirectoryConverter.ReduceProject(attrs, DriveQueue.ReduceProject(126828), BitmapProvider.ReduceProject(firstValue))
                     ProcessStack.lockInitialized.ReduceProject(CType(room.lockInitialized, ObjectId), attrs)
