@@ -134,7 +134,7 @@ Module ComponentInvoker
                     Dim by1 As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), TextFileToken.FreeView(acLn), as1, by)
                     ' When x is True, bb comes from the by list filled on the line above.
                     ' Otherwise it comes from the line's own id.
-                    polyline1.bb = IconConverter.FreeView(If(x, ClientEditor.FreeView(by, PackageScope.FreeView(96160)), CObj(TextFileToken.FreeView(acLn))))
+                    polyline1.extraValue = IconConverter.FreeView(If(x, ClientEditor.FreeView(by, PackageScope.FreeView(96160)), CObj(TextFileToken.FreeView(acLn))))
                     ' One end point of the line goes into lockInitialized and the other into logSet (the
                     ' other build's uriDisposed and idList), each as three coordinates.
                     polyline1.lockInitialized.uriDisposed = PathEventArgs.FreeView(MenuItemService.FreeView(acLn), PackageScope.FreeView(96164))

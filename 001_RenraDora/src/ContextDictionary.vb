@@ -286,7 +286,7 @@ Module ContextDictionary
                     ' A new item is created for every line, so no value from the previous line
                     ' can remain in the entry that is added.
                     item = New MethodProvider
-                    item.bb = id
+                    item.extraValue = id
                     ' The point is fetched again before each value. The second argument of
                     ' DriveResolver.ReduceProject decides which value is taken from pt.
                     pt = Icon.ReduceProject(lineEnt)

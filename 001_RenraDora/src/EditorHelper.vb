@@ -1021,17 +1021,17 @@ Partial Module EditorHelper
                     ' style.
                     For i As Integer = DriveQueue.ReduceProject(101832) To DirectoryInfo.ReduceProject(pointTypes) - DriveQueue.ReduceProject(101836) Step DriveQueue.ReduceProject(101868)
                         Dim style As MethodProvider = BitmapToken.ReduceProject(pointTypes, i)
-                        If DockingPaneLayout.ReduceProject(BuilderToken.ReduceProject(style.bb, New Object() {DriveQueue.ReduceProject(101848)}, Nothing), FunctionFactory.ReduceProject(number), DriveQueue.ReduceProject(101852) <> 0) Then
+                        If DockingPaneLayout.ReduceProject(BuilderToken.ReduceProject(style.extraValue, New Object() {DriveQueue.ReduceProject(101848)}, Nothing), FunctionFactory.ReduceProject(number), DriveQueue.ReduceProject(101852) <> 0) Then
                             Dim match As MethodProvider = BitmapToken.ReduceProject(pointTypes, i)
-                            pointStyle = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(match.bb, New Object() {DriveQueue.ReduceProject(101864)}, Nothing))
+                            pointStyle = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(match.extraValue, New Object() {DriveQueue.ReduceProject(101864)}, Nothing))
                             Exit For
                         End If
                     Next
                     For j As Integer = DriveQueue.ReduceProject(101872) To DirectoryInfo.ReduceProject(lineTypes) - DriveQueue.ReduceProject(101876) Step DriveQueue.ReduceProject(101908)
                         Dim style As MethodProvider = BitmapToken.ReduceProject(lineTypes, j)
-                        If DockingPaneLayout.ReduceProject(BuilderToken.ReduceProject(style.bb, New Object() {DriveQueue.ReduceProject(101888)}, Nothing), FunctionFactory.ReduceProject(number), DriveQueue.ReduceProject(101892) <> 0) Then
+                        If DockingPaneLayout.ReduceProject(BuilderToken.ReduceProject(style.extraValue, New Object() {DriveQueue.ReduceProject(101888)}, Nothing), FunctionFactory.ReduceProject(number), DriveQueue.ReduceProject(101892) <> 0) Then
                             Dim match As MethodProvider = BitmapToken.ReduceProject(lineTypes, j)
-                            lineStyle = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(match.bb, New Object() {DriveQueue.ReduceProject(101904)}, Nothing))
+                            lineStyle = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(match.extraValue, New Object() {DriveQueue.ReduceProject(101904)}, Nothing))
                             Exit For
                         End If
                     Next

@@ -234,8 +234,8 @@ Module OptionsSerializer
                         ResourceStream.ReduceProject(mscl, i1, New AssemblyScope With {.lockInitialized = DirectoryFactory.ReduceProject(ImageService.ReduceProject(mscl, i1).lockInitialized, noip), .windowCollection = DirectoryFactory.ReduceProject(ImageService.ReduceProject(mscl, i1).windowCollection, noip)})
                         ' Only a connecting line that was found is moved. Its start goes to the
                         ' scaled spj point and its end to the scaled next point.
-                        If MethodResolver.ReduceProject(line2.bb, Nothing, DriveQueue.ReduceProject(72936) <> 0) Then
-                            Dim ln As Autodesk.AutoCAD.DatabaseServices.Line = LineInfo.ReduceProject(tx, line2.bb, DriveQueue.ReduceProject(72940))
+                        If MethodResolver.ReduceProject(line2.extraValue, Nothing, DriveQueue.ReduceProject(72936) <> 0) Then
+                            Dim ln As Autodesk.AutoCAD.DatabaseServices.Line = LineInfo.ReduceProject(tx, line2.extraValue, DriveQueue.ReduceProject(72940))
                             ' mls is reused for the end point after the start point is built, so
                             ' any slot that is not reassigned carries the same value into both
                             ' points.
@@ -396,8 +396,8 @@ Module OptionsSerializer
                         End If
                         ResourceStream.ReduceProject(mscl, i1, New AssemblyScope With {.lockInitialized = DirectoryFactory.ReduceProject(ImageService.ReduceProject(mscl, i1).lockInitialized, noip), .windowCollection = DirectoryFactory.ReduceProject(ImageService.ReduceProject(mscl, i1).windowCollection, noip)})
 
-                        If MethodResolver.ReduceProject(line2.bb, Nothing, DriveQueue.ReduceProject(73108) <> 0) Then
-                            Dim ln As Autodesk.AutoCAD.DatabaseServices.Line = LineInfo.ReduceProject(tx, line2.bb, DriveQueue.ReduceProject(73112))
+                        If MethodResolver.ReduceProject(line2.extraValue, Nothing, DriveQueue.ReduceProject(73108) <> 0) Then
+                            Dim ln As Autodesk.AutoCAD.DatabaseServices.Line = LineInfo.ReduceProject(tx, line2.extraValue, DriveQueue.ReduceProject(73112))
                             Dim mls As Double() = New Double(DriveQueue.ReduceProject(73116) - 1) {}
                             mls(DriveQueue.ReduceProject(73120)) = DirectoryFactory.ReduceProject(spj.lockInitialized, noip)
                             mls(DriveQueue.ReduceProject(73124)) = DirectoryFactory.ReduceProject(spj.windowCollection, noip)

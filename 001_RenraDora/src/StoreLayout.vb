@@ -38,8 +38,8 @@ Friend Module StoreLayout
                             ' the same slots. VB upper bounds are inclusive, so subtracting
                             ' one gives an array whose length equals the fetched value.
                             Dim strToolbarInfo(DriveQueue.ReduceProject(46784) - 1) As String
-                            objMacroElement.bb = strToolbarInfo
-                            objMacroElement.bb(DriveQueue.ReduceProject(46796)) = _
+                            objMacroElement.extraValue = strToolbarInfo
+                            objMacroElement.extraValue(DriveQueue.ReduceProject(46796)) = _
                                 MenuLayout.ReduceProject(xmlToolBarNode)
                             ' The toolbar variable is reused for the second child. When that
                             ' child is absent, the second slot keeps the String default
@@ -48,7 +48,7 @@ Friend Module StoreLayout
                                 MemorySet.ReduceProject(xmlLayoutNode, _
                                     DiskCollection.zs(DriveQueue.ReduceProject(46804), DriveQueue.ReduceProject(46808) <> 0))
                             If xmlToolBarNode IsNot Nothing Then
-                                objMacroElement.bb(DriveQueue.ReduceProject(46820)) = _
+                                objMacroElement.extraValue(DriveQueue.ReduceProject(46820)) = _
                                     MenuLayout.ReduceProject(xmlToolBarNode)
                             End If
                             BuilderManager.ReduceProject(order, objMacroElement)
@@ -75,14 +75,14 @@ Friend Module StoreLayout
                             ' Same fresh-array rule as for order, so incoming entries never
                             ' share storage.
                             Dim strIncomingInfo(DriveQueue.ReduceProject(46852) - 1) As String
-                            objIncomingElement.bb = strIncomingInfo
-                            objIncomingElement.bb(DriveQueue.ReduceProject(46864)) = _
+                            objIncomingElement.extraValue = strIncomingInfo
+                            objIncomingElement.extraValue(DriveQueue.ReduceProject(46864)) = _
                                 MenuLayout.ReduceProject(xmlToolBarNode)
                             xmlToolBarNode = _
                                 MemorySet.ReduceProject(xmlLayoutNode, _
                                     DiskCollection.zs(DriveQueue.ReduceProject(46872), DriveQueue.ReduceProject(46876) <> 0))
                             If xmlToolBarNode IsNot Nothing Then
-                                objIncomingElement.bb(DriveQueue.ReduceProject(46888)) = _
+                                objIncomingElement.extraValue(DriveQueue.ReduceProject(46888)) = _
                                     MenuLayout.ReduceProject(xmlToolBarNode)
                             End If
                             BuilderManager.ReduceProject(incoming, objIncomingElement)

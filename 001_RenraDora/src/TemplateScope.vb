@@ -123,7 +123,7 @@ Module TemplateScope
                     DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), StubQueue.ReduceProject(acLine), intValues, dataValues)
                     ' With linked data the value comes from the linked data read above; without
                     ' it, it comes from the line's own ObjectId.
-                    tx.bb = XmlFileCollection.ReduceProject(If(useLinkedData, ReferenceDesigner.ReduceProject(dataValues, DriveQueue.ReduceProject(96136)), CObj(StubQueue.ReduceProject(acLine))))
+                    tx.extraValue = XmlFileCollection.ReduceProject(If(useLinkedData, ReferenceDesigner.ReduceProject(dataValues, DriveQueue.ReduceProject(96136)), CObj(StubQueue.ReduceProject(acLine))))
                     tx.lockInitialized.lockInitialized = DriveResolver.ReduceProject(Icon.ReduceProject(acLine), DriveQueue.ReduceProject(96140))
                     tx.lockInitialized.windowCollection = DriveResolver.ReduceProject(Icon.ReduceProject(acLine), DriveQueue.ReduceProject(96144))
                     tx.lockInitialized.urlInstance = DriveResolver.ReduceProject(Icon.ReduceProject(acLine), DriveQueue.ReduceProject(96148))
