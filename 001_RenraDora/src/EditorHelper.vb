@@ -561,7 +561,7 @@ Partial Module EditorHelper
             If hasPoints Then
                 ' Bounds are widened from the contour only when settings.qs equals an empty
                 ' Rect. This is the same test that turns the area check off in DrawPoint.
-                If FileScope.ReduceProject(settings.qs, New System.Windows.Rect()) Then
+                If FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then
                     For Each corner As AssemblyScope In contour
                         OrderBookmark(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
                     Next
@@ -730,7 +730,7 @@ Partial Module EditorHelper
                 ContextDictionary.acm()
             Next
             If hasPoints Then
-                If FileScope.ReduceProject(settings.qs, New System.Windows.Rect()) Then
+                If FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then
                     For Each corner As AssemblyScope In contour
                         OrderBookmark(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
                     Next
@@ -926,9 +926,9 @@ Partial Module EditorHelper
             ' An empty settings.qs disables the area filter, and every point counts as inside.
             ' Otherwise only a point whose location lies in the area sets inside, and the
             ' caller draws an outline only when inside has been set for at least one point.
-            If Not FileScope.ReduceProject(settings.qs, New System.Windows.Rect()) Then
+            If Not FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then
                 OptionsLayout.ReduceProject(location, pointX, pointY)
-                If Not IconStack.ReduceProject(settings.qs, location) Then
+                If Not IconStack.ReduceProject(settings.BorderText, location) Then
                     ' A point outside the area gets no block and no number, but it still
                     ' reaches the contour code below.
                     inRange = DriveQueue.ReduceProject(101684) <> 0
