@@ -49,13 +49,13 @@ Friend Module DeploymentSerializer
         Dim ATT As New DeviceInvoker
         PartitionSite.ReduceProject(ATT, OutlineProvider.ReduceProject(17522))
 
-        ATT.wm = (DriveQueue.ReduceProject(78404) <> 0)
-        ATT.wn = (DriveQueue.ReduceProject(78408) <> 0)
-        ATT.wo = (DriveQueue.ReduceProject(78412) <> 0)
+        ATT.myBool = (DriveQueue.ReduceProject(78404) <> 0)
+        ATT.idx = (DriveQueue.ReduceProject(78408) <> 0)
+        ATT.idxa = (DriveQueue.ReduceProject(78412) <> 0)
         Dim openForm As DialogResult = AspectProvider.ReduceProject(ATT)
         ' The picked IDs come from the form's wl list and replace the list made earlier. They are
         ' read before the form is passed to DeviceAttribute.ReduceProject.
-        polyIDTable = ATT.wl
+        polyIDTable = ATT.myIntsNumbers
         DeviceAttribute.ReduceProject(ATT)
 
         If StreamAttribute.ReduceProject(polyIDTable) = DriveQueue.ReduceProject(78416) Then Exit Sub

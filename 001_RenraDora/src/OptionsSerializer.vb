@@ -108,13 +108,13 @@ Module OptionsSerializer
         If Not TemplateScope.ReduceProject() Then Exit Sub
         Dim parsmod As New DeviceInvoker
         PartitionSite.ReduceProject(parsmod, OutlineProvider.ReduceProject(13905))
-        parsmod.wm = DriveQueue.ReduceProject(71528)
-        parsmod.wn = DriveQueue.ReduceProject(71532)
-        parsmod.wo = DriveQueue.ReduceProject(71536)
+        parsmod.myBool = DriveQueue.ReduceProject(71528)
+        parsmod.idx = DriveQueue.ReduceProject(71532)
+        parsmod.idxa = DriveQueue.ReduceProject(71536)
         AspectProvider.ReduceProject(parsmod)
         ' wp and wl must be read before DeviceAttribute releases parsmod.
-        ContextDictionary.fq = parsmod.wp
-        Dim lopoin As List(Of ObjectId) = parsmod.wl
+        ContextDictionary.fq = parsmod.myString
+        Dim lopoin As List(Of ObjectId) = parsmod.myIntsNumbers
         DeviceAttribute.ReduceProject(parsmod)
         ' The count of lopoin decides what happens next: one value ends the command, and above
         ' another value ContextDictionary.DisposeAspect runs before the list is stored in ft.
@@ -672,12 +672,12 @@ Module OptionsSerializer
         If Not TemplateScope.ReduceProject() Then Exit Sub
         Dim parsmod As New DeviceInvoker
         PartitionSite.ReduceProject(parsmod, OutlineProvider.ReduceProject(13905))
-        parsmod.wm = DriveQueue.ReduceProject(74244)
-        parsmod.wn = DriveQueue.ReduceProject(74248)
-        parsmod.wo = DriveQueue.ReduceProject(74252)
+        parsmod.myBool = DriveQueue.ReduceProject(74244)
+        parsmod.idx = DriveQueue.ReduceProject(74248)
+        parsmod.idxa = DriveQueue.ReduceProject(74252)
         AspectProvider.ReduceProject(parsmod)
-        ContextDictionary.fq = parsmod.wp
-        Dim lopoin As List(Of ObjectId) = parsmod.wl
+        ContextDictionary.fq = parsmod.myString
+        Dim lopoin As List(Of ObjectId) = parsmod.myIntsNumbers
         DeviceAttribute.ReduceProject(parsmod)
         If StreamAttribute.ReduceProject(lopoin) = DriveQueue.ReduceProject(74256) Then Exit Sub
         Dim lateArgs(DriveQueue.ReduceProject(74260) - 1) As Object

@@ -1324,15 +1324,15 @@ Module SymbolType
         PartitionSite.ReduceProject(diag, OutlineProvider.ReduceProject(13905))
 
         ConnectionManager.ReduceProject(diag.CommandButton2, DriveQueue.ReduceProject(116608) <> 0)
-        diag.wm = DriveQueue.ReduceProject(116612) <> 0
-        diag.wn = DriveQueue.ReduceProject(116616) <> 0
-        diag.wo = DriveQueue.ReduceProject(116620) <> 0
+        diag.myBool = DriveQueue.ReduceProject(116612) <> 0
+        diag.idx = DriveQueue.ReduceProject(116616) <> 0
+        diag.idxa = DriveQueue.ReduceProject(116620) <> 0
 
         Dim dr As DialogResult = AspectProvider.ReduceProject(diag)
-        ContextDictionary.fq = diag.wp
+        ContextDictionary.fq = diag.myString
 
         Dim model As List(Of ObjectId) = FileSite.ReduceProject()
-        model = diag.wl
+        model = diag.myIntsNumbers
 
         DeviceAttribute.ReduceProject(diag)
         ' Stops without changes when the dialog returned the DriveQueue count of outlines.
