@@ -359,7 +359,7 @@ Module Line
         Dim emptyId As ObjectId
         Dim vertexPoint As Point2d
 
-        If inputForm.jc Then
+        If inputForm.flg_chg_const_col_try Then
             Dim db As Autodesk.AutoCAD.DatabaseServices.Database
             Dim segments As Dictionary(Of Integer, Object())
             Dim totalArea As Decimal
@@ -383,19 +383,19 @@ Module Line
 
             ' This test reads the count of inputForm.jb and its first and last entries. The
             ' call below changes jb before the loop at 332 reads it.
-            If AssemblyInvoker.ReduceProject(inputForm.jb, DriveQueue.ReduceProject(117388)) = DriveQueue.ReduceProject(117392) And AssemblyInvoker.ReduceProject(inputForm.jb, PcitureLoader.ReduceProject(inputForm.jb) - DriveQueue.ReduceProject(117396)) = MenuItemResolver.ReduceProject(inputForm.iy.ReduceProject()) - DriveQueue.ReduceProject(117400) And PcitureLoader.ReduceProject(inputForm.jb) > DriveQueue.ReduceProject(117404) Then
-                FormOptions.ReduceProject(inputForm.jb, DriveQueue.ReduceProject(117408))
+            If AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, DriveQueue.ReduceProject(117388)) = DriveQueue.ReduceProject(117392) And AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) - DriveQueue.ReduceProject(117396)) = MenuItemResolver.ReduceProject(inputForm.existingstring.ReduceProject()) - DriveQueue.ReduceProject(117400) And PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) > DriveQueue.ReduceProject(117404) Then
+                FormOptions.ReduceProject(inputForm.rButtonsIdxs, DriveQueue.ReduceProject(117408))
             End If
             segments = ProjectSet.ReduceProject()
             totalLength = 0
-            points = ProcessAttribute.ReduceProject(inputForm.iy.ReduceProject())
+            points = ProcessAttribute.ReduceProject(inputForm.existingstring.ReduceProject())
             DockingPaneInvoker.ReduceProject(points, DriveQueue.ReduceProject(117412), ImageService.ReduceProject(points, MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(117416)))
             DatabaseManager.ReduceProject(points, ImageService.ReduceProject(points, DriveQueue.ReduceProject(117420)))
-            For index As Integer = DriveQueue.ReduceProject(117424) To PcitureLoader.ReduceProject(inputForm.jb) - DriveQueue.ReduceProject(117428) Step DriveQueue.ReduceProject(117532)
+            For index As Integer = DriveQueue.ReduceProject(117424) To PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) - DriveQueue.ReduceProject(117428) Step DriveQueue.ReduceProject(117532)
                 itemData = New Object(DriveQueue.ReduceProject(117432) - 1) {}
                 indices = DeploymentTable.ReduceProject()
-                startIndex = AssemblyInvoker.ReduceProject(inputForm.jb, index - DriveQueue.ReduceProject(117436)) + DriveQueue.ReduceProject(117440)
-                endIndex = AssemblyInvoker.ReduceProject(inputForm.jb, index) + DriveQueue.ReduceProject(117444)
+                startIndex = AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, index - DriveQueue.ReduceProject(117436)) + DriveQueue.ReduceProject(117440)
+                endIndex = AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, index) + DriveQueue.ReduceProject(117444)
                 ' This branch covers the side that joins the last and first vertices of
                 ' points, where the neighbouring indices cannot be reached by simple offsets.
                 If startIndex = DriveQueue.ReduceProject(117448) And endIndex = MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(117452) Or startIndex = MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(117456) And endIndex = DriveQueue.ReduceProject(117460) Then
@@ -422,7 +422,7 @@ Module Line
                 DatabaseSettings.ReduceProject(segments, index, itemData)
             Next
 
-            orientation = ContextDictionary.fe.aap(ProcessAttribute.ReduceProject(inputForm.iy.ReduceProject()))
+            orientation = ContextDictionary.fe.aap(ProcessAttribute.ReduceProject(inputForm.existingstring.ReduceProject()))
             totalArea = ToolbarStream.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(inputForm.txtXmlArea)))
             For segmentIndex As Integer = DriveQueue.ReduceProject(117536) To VectorManager.ReduceProject(segments) - DriveQueue.ReduceProject(117540) Step DriveQueue.ReduceProject(117644)
                 pair = segments.ElementAt(segmentIndex)
@@ -441,15 +441,15 @@ Module Line
                 ' CutArea returns the new corner points of this part, or an empty list when
                 ' the search fails. An empty list ends the whole method at 373, before
                 ' anything has been written to the drawing.
-                newPoints = CutArea(partPoints, partArea, inputForm.iy.ReduceProject())
+                newPoints = CutArea(partPoints, partArea, inputForm.existingstring.ReduceProject())
                 If MenuItemResolver.ReduceProject(newPoints) = DriveQueue.ReduceProject(117560) Then
                     Return emptyId
                 End If
                 ' Indices into points are shifted by a fixed amount against indices into the
                 ' outline list. That is why a constant is subtracted here and at 389-390 but
                 ' not at 391-392, and the two lists must keep that shift.
-                firstPoint = ImageService.ReduceProject(inputForm.iy.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117564)) - DriveQueue.ReduceProject(117568))
-                secondPoint = ImageService.ReduceProject(inputForm.iy.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117572)) - DriveQueue.ReduceProject(117576))
+                firstPoint = ImageService.ReduceProject(inputForm.existingstring.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117564)) - DriveQueue.ReduceProject(117568))
+                secondPoint = ImageService.ReduceProject(inputForm.existingstring.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117572)) - DriveQueue.ReduceProject(117576))
                 ' This must use the same orientation test as 369. When partPoints is passed
                 ' through DirectoryScope, the test also decides which entries of newPoints
                 ' belong to firstPoint and which to secondPoint.
@@ -467,8 +467,8 @@ Module Line
                 ' Each cut is written back into both the outline list and points, so the next
                 ' part is cut from vertices that have already moved. The order of the entries
                 ' in segments therefore changes the result.
-                ResourceStream.ReduceProject(inputForm.iy.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117620)) - DriveQueue.ReduceProject(117624), firstPoint)
-                ResourceStream.ReduceProject(inputForm.iy.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117628)) - DriveQueue.ReduceProject(117632), secondPoint)
+                ResourceStream.ReduceProject(inputForm.existingstring.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117620)) - DriveQueue.ReduceProject(117624), firstPoint)
+                ResourceStream.ReduceProject(inputForm.existingstring.ReduceProject(), AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117628)) - DriveQueue.ReduceProject(117632), secondPoint)
                 ResourceStream.ReduceProject(points, AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117636)), firstPoint)
                 ResourceStream.ReduceProject(points, AssemblyInvoker.ReduceProject(partIndices, DriveQueue.ReduceProject(117640)), secondPoint)
             Next
@@ -478,10 +478,10 @@ Module Line
             ed = BitmapService.ReduceProject(doc)
             ' This is reloaded from the outline, so the blocks and polyline vertices take the
             ' positions written by the cuts above.
-            points = inputForm.iy.ReduceProject()
+            points = inputForm.existingstring.ReduceProject()
             If commit Then
                 Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-                    polyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.iy.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(117648), OpenMode)), Polyline)
+                    polyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.existingstring.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(117648), OpenMode)), Polyline)
                     For vertex As Integer = DriveQueue.ReduceProject(117652) To MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(117656) Step DriveQueue.ReduceProject(117660)
                         blockId = CType(ImageService.ReduceProject(points, vertex).ar, ObjectId)
                         ' MoveBlockToPoint starts its own transaction while tr is still open.
@@ -494,7 +494,7 @@ Module Line
             Else
                 ' Without commit, no block or vertex is moved; the updated outline is handed
                 ' to TemplateScope.OrderBookmark and its result is returned instead.
-                Return TemplateScope.OrderBookmark(inputForm.iy.ReduceProject(), "", DriveQueue.ReduceProject(117664), DriveQueue.ReduceProject(117668) <> 0)
+                Return TemplateScope.OrderBookmark(inputForm.existingstring.ReduceProject(), "", DriveQueue.ReduceProject(117664), DriveQueue.ReduceProject(117668) <> 0)
             End If
             ' emptyId is never assigned, so it holds the default ObjectId. The same holds for
             ' resultId at 503.
@@ -522,14 +522,14 @@ Module Line
         Dim cornerPolyline As Polyline
         Dim cornerBlockId As ObjectId
 
-        cornerPoints = ProcessAttribute.ReduceProject(inputForm.iy.ReduceProject())
+        cornerPoints = ProcessAttribute.ReduceProject(inputForm.existingstring.ReduceProject())
         DockingPaneInvoker.ReduceProject(cornerPoints, DriveQueue.ReduceProject(117672), ImageService.ReduceProject(cornerPoints, MenuItemResolver.ReduceProject(cornerPoints) - DriveQueue.ReduceProject(117676)))
         DatabaseManager.ReduceProject(cornerPoints, ImageService.ReduceProject(cornerPoints, DriveQueue.ReduceProject(117680)))
         cornerSegments = ProjectSet.ReduceProject()
         cornerLength = 0
         ' Each entry of inputForm.jb gives one corner. Its part is made of that index and the
         ' two indices after it in cornerPoints.
-        For Each vertexIndex As Integer In inputForm.jb
+        For Each vertexIndex As Integer In inputForm.rButtonsIdxs
             cornerData = New Object(DriveQueue.ReduceProject(117684) - 1) {}
             cornerIndices = DeploymentTable.ReduceProject()
             FormOptions.ReduceProject(cornerIndices, vertexIndex)
@@ -548,7 +548,7 @@ Module Line
         Next
 
         cornerArea = ToolbarStream.ReduceProject(ContextDictionary.UnregisterProject(ReferenceHelper.ReduceProject(inputForm.txtXmlArea)))
-        cornerOrientation = ContextDictionary.fe.aap(inputForm.iy.ReduceProject())
+        cornerOrientation = ContextDictionary.fe.aap(inputForm.existingstring.ReduceProject())
         For segmentIndex As Integer = DriveQueue.ReduceProject(117768) To VectorManager.ReduceProject(cornerSegments) - DriveQueue.ReduceProject(117772) Step DriveQueue.ReduceProject(117820)
             cornerPair = cornerSegments.ElementAt(segmentIndex)
             cornerPartArea = WindowSerializer.ReduceProject(MemoryDictionary.ReduceProject(StubStream.ReduceProject(cornerArea, PageQueue.ReduceProject(cornerPair)(DriveQueue.ReduceProject(117776))), cornerLength))
@@ -562,14 +562,14 @@ Module Line
             End If
             ' Only the new position of the corner comes back. inputForm.ix and inputForm.iw
             ' choose between a computed angle and a fixed one.
-            cornerNewPoints = CutAreaCorner(cornerPartPoints, cornerPartArea, inputForm.iy.ReduceProject(), inputForm.ix, inputForm.iw)
+            cornerNewPoints = CutAreaCorner(cornerPartPoints, cornerPartArea, inputForm.existingstring.ReduceProject(), inputForm.option_line_width, inputForm.option_text_size)
             If MenuItemResolver.ReduceProject(cornerNewPoints) = DriveQueue.ReduceProject(117792) Then
                 Return emptyId
             End If
-            cornerPoint = ImageService.ReduceProject(inputForm.iy.ReduceProject(), WindowLoader.ReduceProject(cornerPair) - DriveQueue.ReduceProject(117796))
+            cornerPoint = ImageService.ReduceProject(inputForm.existingstring.ReduceProject(), WindowLoader.ReduceProject(cornerPair) - DriveQueue.ReduceProject(117796))
             cornerPoint.lockInitialized = ImageService.ReduceProject(cornerNewPoints, DriveQueue.ReduceProject(117800)).lockInitialized
             cornerPoint.windowCollection = ImageService.ReduceProject(cornerNewPoints, DriveQueue.ReduceProject(117804)).windowCollection
-            ResourceStream.ReduceProject(inputForm.iy.ReduceProject(), WindowLoader.ReduceProject(cornerPair) - DriveQueue.ReduceProject(117808), cornerPoint)
+            ResourceStream.ReduceProject(inputForm.existingstring.ReduceProject(), WindowLoader.ReduceProject(cornerPair) - DriveQueue.ReduceProject(117808), cornerPoint)
             ' For one key value, the last entry of cornerPoints is set as well, keeping the
             ' entry at the far end of the list equal to the moved corner.
             If WindowLoader.ReduceProject(cornerPair) = DriveQueue.ReduceProject(117812) Then
@@ -581,10 +581,10 @@ Module Line
         cornerDoc = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         cornerDb = SelectionEditor.ReduceProject(cornerDoc)
         cornerEd = BitmapService.ReduceProject(cornerDoc)
-        cornerPoints = inputForm.iy.ReduceProject()
+        cornerPoints = inputForm.existingstring.ReduceProject()
         If commit Then
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(cornerDb))
-                cornerPolyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.iy.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(117824), OpenMode)), Polyline)
+                cornerPolyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.existingstring.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(117824), OpenMode)), Polyline)
                 For vertex As Integer = DriveQueue.ReduceProject(117828) To MenuItemResolver.ReduceProject(cornerPoints) - DriveQueue.ReduceProject(117832) Step DriveQueue.ReduceProject(117836)
                     cornerBlockId = CType(ImageService.ReduceProject(cornerPoints, vertex).ar, ObjectId)
                     MoveBlockToPoint(cornerBlockId, ImageService.ReduceProject(cornerPoints, vertex))
@@ -594,7 +594,7 @@ Module Line
                 RegistryAttribute.ReduceProject(tr)
             End Using
         Else
-            Return TemplateScope.OrderBookmark(inputForm.iy.ReduceProject(), "", DriveQueue.ReduceProject(117840), DriveQueue.ReduceProject(117844) <> 0)
+            Return TemplateScope.OrderBookmark(inputForm.existingstring.ReduceProject(), "", DriveQueue.ReduceProject(117840), DriveQueue.ReduceProject(117844) <> 0)
         End If
         Return resultId
     End Function
