@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
+' The region names frmMegPlanParameter reads: each throws NotSupportedException naming itself.
 
 ''' <summary>The region names of another program's option window (frmMegPlanParameter); their texts are in no file of this part.</summary>
 Friend Module Constants

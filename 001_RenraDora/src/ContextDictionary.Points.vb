@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares: written from their readable twins in part 004 (NetworkToken, whose members ContextDictionary holds in the same order); the one whose twin is not in part 004 either stops with NotSupportedException naming itself.
+' ContextDictionary's point lookups, after NetworkToken in part 004; the one whose twin is not there throws NotSupportedException naming itself.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports autocad = Autodesk.AutoCAD.ApplicationServices.Application

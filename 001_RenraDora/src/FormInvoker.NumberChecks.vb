@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares: written from their readable twins in part 004 (ViewStack, the ClassMyFunc module whose neighbours FormInvoker holds).
+' FormInvoker's number checks, after ViewStack (ClassMyFunc) in part 004.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module FormInvoker

@@ -1,4 +1,4 @@
-' Members that the files call, that no file declares, and whose whole work their call sites state: written out.
+' FormInvoker's index of a point in an outline.
 
 Partial Module FormInvoker
 

@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares. Those whose job the part holds under another name, or whose readable twin in part 004 shows it, are written or handed on; each of the others stops with NotSupportedException naming itself.
+' IconTable's hook for a form's Load handler.
 Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Class IconTable

@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares: written from their readable twins in part 004 (FuncForGroup.CleanAllGroup and RemoveObjects, which stand between the same neighbours there).
+' ImageAttribute's erasing of groups and objects, after FuncForGroup.CleanAllGroup and RemoveObjects in part 004.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports autocad = Autodesk.AutoCAD.ApplicationServices.Application

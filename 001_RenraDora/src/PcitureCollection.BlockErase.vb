@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares: written from the readable twin in part 004 (DatabaseQueue.BatchBuildCommand(), beside the builder of the same block).
+' PcitureCollection's block erase, after DatabaseQueue.BatchBuildCommand() in part 004.
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports autocad = Autodesk.AutoCAD.ApplicationServices.Application

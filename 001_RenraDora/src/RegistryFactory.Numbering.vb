@@ -1,4 +1,4 @@
-' Members that the files call and that no file declares: written from their readable twins in part 004 (DiskScope, the numbering module whose other members RegistryFactory holds in the same order).
+' RegistryFactory's numbering members, after DiskScope in part 004.
 
 Partial Module RegistryFactory
 

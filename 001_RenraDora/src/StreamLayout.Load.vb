@@ -1,4 +1,4 @@
-' Members that the files call and that no file of this part declares: StreamLayout's load routine.
+' StreamLayout's load routine.
 
 Partial Class StreamLayout
 
