@@ -755,7 +755,7 @@ Public Class Form
 
         Dim temp_obj As Object = ImageAttribute.ReduceProject(Nothing, lyrId)
         existingstring.ReduceProject(ProcessAttribute.ReduceProject(rowprties))
-        lyrId = Line.ReduceProject(Me, DriveQueue.ReduceProject(109416) <> 0)
+        lyrId = Line.ApplyFormPoints(Me, DriveQueue.ReduceProject(109416) <> 0)
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)

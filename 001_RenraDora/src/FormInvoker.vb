@@ -1111,7 +1111,7 @@ Partial Friend Module FormInvoker
                         For edgeIndex = DriveQueue.ReduceProject(57568) To MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(57572) Step DriveQueue.ReduceProject(57604)
                             edgeStart = ImageService.ReduceProject(points, edgeIndex - DriveQueue.ReduceProject(57576))
                             edgeEnd = ImageService.ReduceProject(points, edgeIndex)
-                            If Line.ReduceProject(pathStart, pathEnd, edgeStart, edgeEnd, crossing) Then
+                            If Line.Perspectiveline80(pathStart, pathEnd, edgeStart, edgeEnd, crossing) Then
                                 crossDistance = BuilderContext.ReduceProject(VectorLoader.ReduceProject(pathStart.lockInitialized - crossing.lockInitialized, DriveQueue.aaa(57580)) + VectorLoader.ReduceProject(pathStart.windowCollection - crossing.windowCollection, DriveQueue.aaa(57588)))
                                 ' ce keeps the smallest crossing distance over all edges of
                                 ' the candidate. The DriveQueue.aaa value it is compared with

@@ -483,7 +483,7 @@ End Class
 
 Partial Class WindowHelper
     Friend Shared Function FreeView(point As AssemblyScope, lineStart As AssemblyScope, lineEnd As AssemblyScope) As Double
-        Return Line.ReduceProject(point, lineStart, lineEnd)
+        Return Line.GetDistanceFromlinePoint(point, lineStart, lineEnd)
     End Function
 End Class
 

@@ -142,7 +142,7 @@ Friend Module RegistryOptions
                 ending.windowCollection = start.windowCollection + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(112228)), directionY))
                 ' distance runs from origin to the line through the corner in the cut
                 ' direction, so sorting by it orders the corners along the sweep.
-                Dim distance As Double = Line.ReduceProject(origin, start, ending)
+                Dim distance As Double = Line.GetDistanceFromlinePoint(origin, start, ending)
                 Dim item As New QueueOptions()
                 item.Index = pointIndex
                 item.distance = distance
@@ -229,7 +229,7 @@ Friend Module RegistryOptions
                     DatabaseManager.ReduceProject(trimmed, segStart)
                 End If
                 Dim segEnd As AssemblyScope = ImageService.ReduceProject(outline, i)
-                If Line.OrderBookmark(segStart, segEnd, firstCorner, firstEnd, crossing) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, firstCorner, firstEnd, crossing) Then
                     ' A crossing is ignored only when it matches the corner within tolerance
                     ' in both X and Y. Otherwise the cut line through a corner would flip keep
                     ' at its own start point.
@@ -260,7 +260,7 @@ Friend Module RegistryOptions
                     DatabaseManager.ReduceProject(trimmed, segStart)
                 End If
                 Dim segEnd As AssemblyScope = ImageService.ReduceProject(outline, i)
-                If Line.OrderBookmark(segStart, segEnd, lastCorner, lastEnd, crossing) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, lastCorner, lastEnd, crossing) Then
                     If ClientDesigner.ReduceProject(lastCorner.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(lastCorner.windowCollection - crossing.windowCollection) > tolerance Then
                         crossing.aq = DriveQueue.ReduceProject(112416)
                         keep = (If(keep, 1, 0) = DriveQueue.ReduceProject(112420))
@@ -273,7 +273,7 @@ Friend Module RegistryOptions
 
         ' Area of the working outline; the parcel count and all the stop tests below compare
         ' against it.
-        area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
+        area = CDec(ClientDesigner.ReduceProject(Line.GetArea(outline)))
         ' In this mode the requested area only sets the number of pieces, and targetArea
         ' becomes the exact share. Example: an area of 1000 with 300 requested gives 1000 \
         ' 300 = 3 pieces, so each parcel gets 333.33.
@@ -292,7 +292,7 @@ Friend Module RegistryOptions
         ' The first two rounds move the cut in X. A remainder the X sweep could not split is
         ' then tried along Y.
         PluginStack.ReduceProject(result, ReduceProject(outline, targetArea, angle, DriveQueue.ReduceProject(112436) <> 0, mode, passes, parts))
-        area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
+        area = CDec(ClientDesigner.ReduceProject(Line.GetArea(outline)))
         ' These are the same three tests a round uses to end itself. A later round starts only
         ' when the earlier one stopped for another reason, such as the search giving up, and
         ' the remainder is still larger than targetArea.
@@ -300,22 +300,22 @@ Friend Module RegistryOptions
             AndAlso ActivityAttribute.ReduceProject(area) > targetArea _
             AndAlso Not ((If(parts = DriveQueue.ReduceProject(112452), 1, 0) = DriveQueue.ReduceProject(112456)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(112460))) Then
             PluginStack.ReduceProject(result, ReduceProject(outline, targetArea, angle, DriveQueue.ReduceProject(112464) <> 0, mode, passes, parts))
-            area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
+            area = CDec(ClientDesigner.ReduceProject(Line.GetArea(outline)))
             If Not (mode = DriveQueue.ReduceProject(112468) And ActivityAttribute.ReduceProject(area) < targetArea * DriveQueue.aaa(112472)) _
-                AndAlso ClientDesigner.ReduceProject(Line.OrderBookmark(outline)) > targetArea _
+                AndAlso ClientDesigner.ReduceProject(Line.GetArea(outline)) > targetArea _
                 AndAlso Not ((If(parts = DriveQueue.ReduceProject(112480), 1, 0) = DriveQueue.ReduceProject(112484)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(112488))) Then
                 ' From the third round on, the cut moves along Y instead of X.
                 PluginStack.ReduceProject(result, OrderBookmark(outline, targetArea, angle, DriveQueue.ReduceProject(112492) <> 0, mode, passes, parts))
-                area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
+                area = CDec(ClientDesigner.ReduceProject(Line.GetArea(outline)))
                 If Not (mode = DriveQueue.ReduceProject(112496) And ActivityAttribute.ReduceProject(area) < targetArea * DriveQueue.aaa(112500)) _
-                    AndAlso ClientDesigner.ReduceProject(Line.OrderBookmark(outline)) > targetArea _
+                    AndAlso ClientDesigner.ReduceProject(Line.GetArea(outline)) > targetArea _
                     AndAlso Not ((If(parts = DriveQueue.ReduceProject(112508), 1, 0) = DriveQueue.ReduceProject(112512)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(112516))) Then
                     PluginStack.ReduceProject(result, OrderBookmark(outline, targetArea, angle, DriveQueue.ReduceProject(112520) <> 0, mode, passes, parts))
                 End If
             End If
         End If
 
-        area = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(outline)))
+        area = CDec(ClientDesigner.ReduceProject(Line.GetArea(outline)))
         ' At most one of these branches draws the remainder as a final polyline. A remainder
         ' that matches none of them is left undrawn.
         If mode = DriveQueue.ReduceProject(112524) And ActivityAttribute.ReduceProject(area) < targetArea * DriveQueue.aaa(112528) And parts = DriveQueue.ReduceProject(112536) Then
@@ -375,7 +375,7 @@ Friend Module RegistryOptions
             For j As Integer = DriveQueue.ReduceProject(112648) To MenuItemResolver.ReduceProject(reversedPoints) - DriveQueue.ReduceProject(112652) Step DriveQueue.ReduceProject(112704)
                 Dim segStart As AssemblyScope = ImageService.ReduceProject(reversedPoints, j - DriveQueue.ReduceProject(112656))
                 Dim segEnd As AssemblyScope = ImageService.ReduceProject(reversedPoints, j)
-                If Line.OrderBookmark(segStart, segEnd, start, ending, crossing) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, start, ending, crossing) Then
                     If ClientDesigner.ReduceProject(start.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(start.windowCollection - crossing.windowCollection) > tolerance Then
                         ClientSite.ReduceProject(firstPart)
                         ' The candidate is the run of reversedPoints up to the crossed edge,
@@ -385,7 +385,7 @@ Friend Module RegistryOptions
                         DirectoryScope.ReduceProject(firstPart)
                         BuilderQueue.ReduceProject(firstPart, EditorList.ReduceProject(sourcePoints, DriveQueue.ReduceProject(112668), first + DriveQueue.ReduceProject(112672)))
                         DatabaseManager.ReduceProject(firstPart, crossing)
-                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(firstPart))
+                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.GetArea(firstPart))
                         ' Stops at the first candidate above targetArea. Below that, firstArea
                         ' keeps the last candidate whose area is not the fixed value tested
                         ' here.
@@ -420,14 +420,14 @@ Friend Module RegistryOptions
             For j As Integer = DriveQueue.ReduceProject(112724) To MenuItemResolver.ReduceProject(sourcePoints) - DriveQueue.ReduceProject(112728) Step DriveQueue.ReduceProject(112780)
                 Dim segStart As AssemblyScope = ImageService.ReduceProject(sourcePoints, j - DriveQueue.ReduceProject(112732))
                 Dim segEnd As AssemblyScope = ImageService.ReduceProject(sourcePoints, j)
-                If Line.OrderBookmark(segStart, segEnd, start, ending, crossing) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, start, ending, crossing) Then
                     If ClientDesigner.ReduceProject(start.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(start.windowCollection - crossing.windowCollection) > tolerance Then
                         ClientSite.ReduceProject(secondPart)
                         BuilderQueue.ReduceProject(secondPart, EditorList.ReduceProject(sourcePoints, DriveQueue.ReduceProject(112736), j - DriveQueue.ReduceProject(112740)))
                         DirectoryScope.ReduceProject(secondPart)
                         BuilderQueue.ReduceProject(secondPart, EditorList.ReduceProject(reversedPoints, DriveQueue.ReduceProject(112744), second + DriveQueue.ReduceProject(112748)))
                         DatabaseManager.ReduceProject(secondPart, crossing)
-                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(secondPart))
+                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.GetArea(secondPart))
                         If partArea > targetArea Then
                             secondArea = partArea
                             found = DriveQueue.ReduceProject(112752) <> 0
@@ -497,7 +497,7 @@ Friend Module RegistryOptions
         Dim polylineId As ObjectId = TemplateScope.OrderBookmark(firstPart, "", DriveQueue.ReduceProject(112908), DriveQueue.ReduceProject(112912) <> 0)
         ' Recursion ends once the remainder is below targetArea, and that remainder is not
         ' drawn here.
-        If ClientDesigner.ReduceProject(Line.OrderBookmark(polygon)) < targetArea Then
+        If ClientDesigner.ReduceProject(Line.GetArea(polygon)) < targetArea Then
             Return
         End If
         ReduceProject(polygon, targetArea, angle)
@@ -634,15 +634,15 @@ Friend Module RegistryOptions
                 Dim cutEnd As New AssemblyScope
                 cutEnd.lockInitialized = cutStart.lockInitialized + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(113104)), directionX))
                 cutEnd.windowCollection = cutStart.windowCollection + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(113108)), directionY))
-                If Not Line.UnregisterProject(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
-                    Dim hitLeft As Boolean = Line.UnregisterProject(cutStart, cutEnd, leftFar, leftNear, hit)
+                If Not Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
+                    Dim hitLeft As Boolean = Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, leftFar, leftNear, hit)
                 End If
                 Dim firstPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 For i As Integer = DriveQueue.ReduceProject(113112) To MenuItemResolver.ReduceProject(ordered) - DriveQueue.ReduceProject(113116) Step DriveQueue.ReduceProject(113144)
                     Dim crossing As New AssemblyScope
                     Dim segStart As AssemblyScope = ImageService.ReduceProject(ordered, i - DriveQueue.ReduceProject(113120))
                     Dim segEnd As AssemblyScope = ImageService.ReduceProject(ordered, i)
-                    If Line.OrderBookmark(segStart, segEnd, cutStart, cutEnd, crossing) Then
+                    If Line.GetWayNewFromSegment(segStart, segEnd, cutStart, cutEnd, crossing) Then
                         If ClientDesigner.ReduceProject(cutStart.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(cutStart.windowCollection - crossing.windowCollection) > tolerance Then
                             Dim item As New QueueOptions()
                             crossing.aq = DriveQueue.ReduceProject(113124)
@@ -676,7 +676,7 @@ Friend Module RegistryOptions
                         End If
                         BuilderQueue.ReduceProject(joined, leftPart)
                         BuilderQueue.ReduceProject(joined, rightPart)
-                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(joined))
+                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.GetArea(joined))
                         If (If(Not (partArea >= targetArea), 1, 0) = DriveQueue.ReduceProject(113184)) Or pair = pairCount - DriveQueue.ReduceProject(113188) Then
                             secondPart = rightPart
                             firstPart = leftPart
@@ -687,7 +687,7 @@ Friend Module RegistryOptions
                 Dim combined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 BuilderQueue.ReduceProject(combined, firstPart)
                 BuilderQueue.ReduceProject(combined, secondPart)
-                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(combined))
+                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.GetArea(combined))
                 If ClientDesigner.ReduceProject(combinedArea - targetArea) < DriveQueue.aaa(113196) Then
                     Dim polylineId As ObjectId = TemplateScope.OrderBookmark(combined, "", DriveQueue.ReduceProject(113204), DriveQueue.ReduceProject(113208) <> 0)
                     Dim pointCount As Integer = MenuItemResolver.ReduceProject(polygon)
@@ -857,15 +857,15 @@ Friend Module RegistryOptions
                 Dim cutEnd As New AssemblyScope
                 cutEnd.lockInitialized = cutStart.lockInitialized + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(113476)), directionX))
                 cutEnd.windowCollection = cutStart.windowCollection + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(113480)), directionY))
-                If Not Line.UnregisterProject(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
-                    Dim hitLeft As Boolean = Line.UnregisterProject(cutStart, cutEnd, leftFar, leftNear, hit)
+                If Not Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
+                    Dim hitLeft As Boolean = Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, leftFar, leftNear, hit)
                 End If
                 Dim firstPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 For i As Integer = DriveQueue.ReduceProject(113484) To MenuItemResolver.ReduceProject(ordered) - DriveQueue.ReduceProject(113488) Step DriveQueue.ReduceProject(113512)
                     Dim crossing As New AssemblyScope
                     Dim segStart As AssemblyScope = ImageService.ReduceProject(ordered, i - DriveQueue.ReduceProject(113492))
                     Dim segEnd As AssemblyScope = ImageService.ReduceProject(ordered, i)
-                    If Line.OrderBookmark(segStart, segEnd, cutStart, cutEnd, crossing) Then
+                    If Line.GetWayNewFromSegment(segStart, segEnd, cutStart, cutEnd, crossing) Then
                         If ClientDesigner.ReduceProject(cutStart.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(cutStart.windowCollection - crossing.windowCollection) > tolerance Then
                             Dim item As New QueueOptions()
                             item.lockInitialized = crossing
@@ -899,7 +899,7 @@ Friend Module RegistryOptions
                         BuilderQueue.ReduceProject(joined, leftPart)
                         BuilderQueue.ReduceProject(joined, rightPart)
                         Dim pieceId As ObjectId = TemplateScope.OrderBookmark(joined, "", DriveQueue.ReduceProject(113552), DriveQueue.ReduceProject(113556) <> 0)
-                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(joined))
+                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.GetArea(joined))
                         If (If(Not (partArea >= targetArea), 1, 0) = DriveQueue.ReduceProject(113560)) Or pair = pairCount - DriveQueue.ReduceProject(113564) Then
                             secondPart = rightPart
                             firstPart = leftPart
@@ -910,7 +910,7 @@ Friend Module RegistryOptions
                 Dim combined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 BuilderQueue.ReduceProject(combined, firstPart)
                 BuilderQueue.ReduceProject(combined, secondPart)
-                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(combined))
+                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.GetArea(combined))
                 If ClientDesigner.ReduceProject(combinedArea - targetArea) < DriveQueue.aaa(113572) Then
                     Dim polylineId As ObjectId = TemplateScope.OrderBookmark(combined, "", DriveQueue.ReduceProject(113580), DriveQueue.ReduceProject(113584) <> 0)
                     Dim pointCount As Integer = MenuItemResolver.ReduceProject(polygon)
@@ -1124,8 +1124,8 @@ Friend Module RegistryOptions
                 Dim crossings As List(Of QueueOptions) = ReferenceToken.ReduceProject()
                 ' The bottom reference line is tried first. The left one is only used when the
                 ' cut does not meet the bottom line.
-                If Not Line.UnregisterProject(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
-                    Dim hitLeft As Boolean = Line.UnregisterProject(cutStart, cutEnd, leftFar, leftNear, hit)
+                If Not Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
+                    Dim hitLeft As Boolean = Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, leftFar, leftNear, hit)
                 End If
                 Dim firstPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 For i As Integer = DriveQueue.ReduceProject(113904) To MenuItemResolver.ReduceProject(ordered) - DriveQueue.ReduceProject(113908) Step DriveQueue.ReduceProject(113936)
@@ -1135,7 +1135,7 @@ Friend Module RegistryOptions
                     ' Every edge of ordered that the cut line crosses adds one entry.
                     ' item.Index is i, the index of segEnd, so the crossing lies on the edge
                     ' just before ordered(i).
-                    If Line.OrderBookmark(segStart, segEnd, cutStart, cutEnd, crossing) Then
+                    If Line.GetWayNewFromSegment(segStart, segEnd, cutStart, cutEnd, crossing) Then
                         ' A crossing that matches cutStart within tolerance in both X and Y is
                         ' left out. One that is off by more than tolerance in either is kept.
                         If ClientDesigner.ReduceProject(cutStart.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(cutStart.windowCollection - crossing.windowCollection) > tolerance Then
@@ -1186,7 +1186,7 @@ Friend Module RegistryOptions
                         End If
                         BuilderQueue.ReduceProject(joined, leftPart)
                         BuilderQueue.ReduceProject(joined, rightPart)
-                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(joined))
+                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.GetArea(joined))
                         ' The first pair that passes the area test is kept. The last pair is
                         ' kept in any case, so once there is at least one pair, firstPart and
                         ' secondPart always hold a piece.
@@ -1202,7 +1202,7 @@ Friend Module RegistryOptions
                 ' tell a miss from a real piece.
                 BuilderQueue.ReduceProject(combined, firstPart)
                 BuilderQueue.ReduceProject(combined, secondPart)
-                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(combined))
+                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.GetArea(combined))
                 ' A piece is accepted when its area is within a fixed tolerance of targetArea.
                 ' Otherwise the cut moves and the attempt repeats.
                 If ClientDesigner.ReduceProject(combinedArea - targetArea) < DriveQueue.aaa(113988) Then
@@ -1261,7 +1261,7 @@ Friend Module RegistryOptions
                     ' combinedArea now holds the area left in polygon. In the mode tested
                     ' here, a remainder below targetArea times a fixed factor ends the pass
                     ' and is left for the caller to draw.
-                    combinedArea = ClientDesigner.ReduceProject(Line.OrderBookmark(polygon))
+                    combinedArea = ClientDesigner.ReduceProject(Line.GetArea(polygon))
                     If mode = DriveQueue.ReduceProject(114104) And combinedArea < targetArea * DriveQueue.aaa(114108) Then
                         Exit Do
                     End If
@@ -1449,15 +1449,15 @@ Friend Module RegistryOptions
                 Dim cutEnd As New AssemblyScope
                 cutEnd.lockInitialized = cutStart.lockInitialized + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(114396)), directionX))
                 cutEnd.windowCollection = cutStart.windowCollection + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(114400)), directionY))
-                If Not Line.UnregisterProject(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
-                    Dim hitLeft As Boolean = Line.UnregisterProject(cutStart, cutEnd, leftFar, leftNear, hit)
+                If Not Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, bottomFar, bottomNear, hit) Then
+                    Dim hitLeft As Boolean = Line.GetWayNewFromSegmentGauss(cutStart, cutEnd, leftFar, leftNear, hit)
                 End If
                 Dim firstPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 For i As Integer = DriveQueue.ReduceProject(114404) To MenuItemResolver.ReduceProject(ordered) - DriveQueue.ReduceProject(114408) Step DriveQueue.ReduceProject(114436)
                     Dim crossing As New AssemblyScope
                     Dim segStart As AssemblyScope = ImageService.ReduceProject(ordered, i - DriveQueue.ReduceProject(114412))
                     Dim segEnd As AssemblyScope = ImageService.ReduceProject(ordered, i)
-                    If Line.OrderBookmark(segStart, segEnd, cutStart, cutEnd, crossing) Then
+                    If Line.GetWayNewFromSegment(segStart, segEnd, cutStart, cutEnd, crossing) Then
                         If ClientDesigner.ReduceProject(cutStart.lockInitialized - crossing.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(cutStart.windowCollection - crossing.windowCollection) > tolerance Then
                             Dim item As New QueueOptions()
                             crossing.aq = DriveQueue.ReduceProject(114416)
@@ -1494,7 +1494,7 @@ Friend Module RegistryOptions
                         End If
                         BuilderQueue.ReduceProject(joined, leftPart)
                         BuilderQueue.ReduceProject(joined, rightPart)
-                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(joined))
+                        Dim partArea As Double = ClientDesigner.ReduceProject(Line.GetArea(joined))
                         If (If(Not (partArea >= targetArea), 1, 0) = DriveQueue.ReduceProject(114476)) Or pair = pairCount - DriveQueue.ReduceProject(114480) Then
                             secondPart = rightPart
                             firstPart = leftPart
@@ -1505,7 +1505,7 @@ Friend Module RegistryOptions
                 Dim combined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
                 BuilderQueue.ReduceProject(combined, firstPart)
                 BuilderQueue.ReduceProject(combined, secondPart)
-                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(combined))
+                Dim combinedArea As Double = ClientDesigner.ReduceProject(Line.GetArea(combined))
                 If ClientDesigner.ReduceProject(combinedArea - targetArea) < DriveQueue.aaa(114488) Then
                     ToolbarSerializer.ReduceProject(result, TemplateScope.OrderBookmark(combined, "", DriveQueue.ReduceProject(114496), DriveQueue.ReduceProject(114500) <> 0))
                     Dim combinedCount As Integer = MenuItemResolver.ReduceProject(combined)
@@ -1544,7 +1544,7 @@ Friend Module RegistryOptions
                     If (If(parts = DriveQueue.ReduceProject(114592), 1, 0) = DriveQueue.ReduceProject(114596)) And (If(passes < parts, 1, 0) = DriveQueue.ReduceProject(114600)) Then
                         Exit Do
                     End If
-                    combinedArea = ClientDesigner.ReduceProject(Line.OrderBookmark(polygon))
+                    combinedArea = ClientDesigner.ReduceProject(Line.GetArea(polygon))
                     If mode = DriveQueue.ReduceProject(114604) And combinedArea < targetArea * DriveQueue.aaa(114608) Then
                         Exit Do
                     End If

@@ -127,10 +127,10 @@ Module SymbolType
                 ' guide.
                 If DockingPaneLayout.ReduceProject(logData.aw, DriveQueue.ReduceProject(114748), DriveQueue.ReduceProject(114752) <> 0) Then Continue For
 
-                If Line.UnregisterProject(logData, structLayout, selectionSet) Then
+                If Line.Perspective(logData, structLayout, selectionSet) Then
                     Dim qo As New RegistryOptions.QueueOptions
                     qo.lockInitialized = logData
-                    qo.distance = Line.UnregisterProject(selectionSet, logData)
+                    qo.distance = Line.GetLength(selectionSet, logData)
                     qo.Index = o
 
                     ToolbarService.ReduceProject(toolBarBitmaps, qo)
@@ -242,7 +242,7 @@ Module SymbolType
                             ' When current lies between affected and affected2, the open sub-piece
                             ' is closed into partitionsV and aforopt flips, so the points that
                             ' follow go to the other collector.
-                            If Line.adk(current, affected, affected2) Then
+                            If Line.PerspectiveLeft(current, affected, affected2) Then
                                 current.aw = DriveQueue.ReduceProject(114912)
 
                                 If aforopt Then DatabaseManager.ReduceProject(encN, current)
@@ -393,7 +393,7 @@ Module SymbolType
             ' Each corner is measured from farPoint against the line through that corner along
             ' angleA. After the sort at 334, the first and last entries give the nearest and
             ' farthest corners.
-            Dim distance As Double = Line.ReduceProject(farPoint, startPoint, directionPoint)
+            Dim distance As Double = Line.GetDistanceFromlinePoint(farPoint, startPoint, directionPoint)
             Dim qo As New RegistryOptions.QueueOptions
             qo.Index = cornerIndex
             qo.distance = distance
@@ -454,7 +454,7 @@ Module SymbolType
         ' orientation is measured between the lines along angleA through startPoint and endPoint.
         ' Its sign decides which way angleC is turned from angleA, and its size gives lineCount at
         ' 389.
-        Dim orientation As Double = Line.OrderBookmark(startPoint, directionPoint, endPoint, endDirection)
+        Dim orientation As Double = Line.GetWayNewFromSegment(startPoint, directionPoint, endPoint, endDirection)
         Dim tolerance As Double = DriveQueue.aaa(115184)
         Dim tries As Integer = DriveQueue.ReduceProject(115192)
         Dim angleC As Decimal = angleA
@@ -506,7 +506,7 @@ Module SymbolType
                 Dim guide As AssemblyScope = ImageService.ReduceProject(guideLines, j)
                 Dim guideEnd As AssemblyScope = CType(guide.aw, AssemblyScope)
                 Dim hit As New AssemblyScope
-                If Line.OrderBookmark(segStart, segEnd, guide, guideEnd, hit) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, guide, guideEnd, hit) Then
                     ' Closeness is tested per axis, so tolerance bounds a square around the point
                     ' rather than a circle. A guide passing through an existing vertex tags that
                     ' vertex instead of adding another crossing.
@@ -579,10 +579,10 @@ Module SymbolType
             Dim hits As List(Of RegistryOptions.QueueOptions) = ReferenceToken.ReduceProject()
             For i = DriveQueue.ReduceProject(115380) To MenuItemResolver.ReduceProject(crossings) - DriveQueue.ReduceProject(115384) Step DriveQueue.ReduceProject(115388)
                 Dim crossing As AssemblyScope = ImageService.ReduceProject(crossings, i)
-                If Line.UnregisterProject(crossing, guide, guideEnd) Then
+                If Line.Perspective(crossing, guide, guideEnd) Then
                     Dim qo As New RegistryOptions.QueueOptions
                     qo.lockInitialized = crossing
-                    qo.distance = Line.UnregisterProject(guideEnd, crossing)
+                    qo.distance = Line.GetLength(guideEnd, crossing)
                     qo.Index = i
                     ToolbarService.ReduceProject(hits, qo)
                 End If
@@ -639,7 +639,7 @@ Module SymbolType
         For i = DriveQueue.ReduceProject(115476) To AssemblyCollection.ReduceProject(groups) - DriveQueue.ReduceProject(115480) Step DriveQueue.ReduceProject(115640)
             Dim created As List(Of ObjectId) = FileSite.ReduceProject()
             ordered = ConfigScope.ReduceProject(groups, i).ReduceProject()
-            Dim length As Decimal = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)))
+            Dim length As Decimal = CDec(ClientDesigner.ReduceProject(Line.GetArea(ordered)))
             If mode = DriveQueue.ReduceProject(115484) Then
                 ' factor is the whole number of target lengths in the group's length after the
                 ' conversions on each side: 95 and 20 give 4. A targetLength that rounds to zero
@@ -656,7 +656,7 @@ Module SymbolType
             ' (854). Each further pass depends on the count in created, on the remaining length
             ' against targetLength, and on progress against limit.
             PluginStack.ReduceProject(created, ReduceProject(ordered, targetLength, angleB, DriveQueue.ReduceProject(115488) <> 0, mode, progress, limit))
-            length = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)))
+            length = CDec(ClientDesigner.ReduceProject(Line.GetArea(ordered)))
 
             If StreamAttribute.ReduceProject(created) <> DriveQueue.ReduceProject(115492) AndAlso
                 Not (mode = DriveQueue.ReduceProject(115496) And ActivityAttribute.ReduceProject(length) < targetLength * DriveQueue.aaa(115500)) AndAlso
@@ -672,7 +672,7 @@ Module SymbolType
 
                 If StreamAttribute.ReduceProject(created) <> DriveQueue.ReduceProject(115524) AndAlso
                     Not (mode = DriveQueue.ReduceProject(115528) And ActivityAttribute.ReduceProject(length) < targetLength * DriveQueue.aaa(115532)) AndAlso
-                    Not (ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)) <= targetLength) Then
+                    Not (ClientDesigner.ReduceProject(Line.GetArea(ordered)) <= targetLength) Then
 
                     If If(limit = DriveQueue.ReduceProject(115540), 1, 0) = DriveQueue.ReduceProject(115544) And If(progress < limit, 1, 0) = DriveQueue.ReduceProject(115548) Then
                         PluginStack.ReduceProject(tabulation, created)
@@ -682,7 +682,7 @@ Module SymbolType
 
                     If StreamAttribute.ReduceProject(created) <> DriveQueue.ReduceProject(115556) AndAlso
                         Not (mode = DriveQueue.ReduceProject(115560) And ActivityAttribute.ReduceProject(length) < targetLength * DriveQueue.aaa(115564)) AndAlso
-                        Not (ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)) <= targetLength) Then
+                        Not (ClientDesigner.ReduceProject(Line.GetArea(ordered)) <= targetLength) Then
 
                         If If(limit = DriveQueue.ReduceProject(115572), 1, 0) = DriveQueue.ReduceProject(115576) And If(progress < limit, 1, 0) = DriveQueue.ReduceProject(115580) Then
                             PluginStack.ReduceProject(tabulation, created)
@@ -697,7 +697,7 @@ Module SymbolType
                 End If
             End If
 
-            length = CDec(ClientDesigner.ReduceProject(Line.OrderBookmark(ordered)))
+            length = CDec(ClientDesigner.ReduceProject(Line.GetArea(ordered)))
             PluginStack.ReduceProject(tabulation, created)
         Next
 
@@ -856,8 +856,8 @@ Module SymbolType
             ' anchor is where the probe meets the edge along minY, or else the edge along minX. It
             ' starts as Nothing and only these calls set it. Hit distances at 739 are measured
             ' from it, so the sort at 745 orders hits along the probe from that side.
-            If Not Line.UnregisterProject(probe, probeEnd, edgeA1, edgeA2, anchor) Then
-                Line.UnregisterProject(probe, probeEnd, edgeB1, edgeB2, anchor)
+            If Not Line.GetWayNewFromSegmentGauss(probe, probeEnd, edgeA1, edgeA2, anchor) Then
+                Line.GetWayNewFromSegmentGauss(probe, probeEnd, edgeB1, edgeB2, anchor)
             End If
 
             Dim headPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
@@ -865,7 +865,7 @@ Module SymbolType
                 Dim cross As New AssemblyScope
                 Dim segStart As AssemblyScope = ImageService.ReduceProject(affected, j - DriveQueue.ReduceProject(115892))
                 Dim segEnd As AssemblyScope = ImageService.ReduceProject(affected, j)
-                If Line.OrderBookmark(segStart, segEnd, probe, probeEnd, cross) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, probe, probeEnd, cross) Then
                     If ClientDesigner.ReduceProject(probe.lockInitialized - cross.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(probe.windowCollection - cross.windowCollection) > tolerance Then
                         Dim qo As New RegistryOptions.QueueOptions
                         cross.aq = DriveQueue.ReduceProject(115896)
@@ -916,7 +916,7 @@ Module SymbolType
                     BuilderQueue.ReduceProject(combined, head)
                     BuilderQueue.ReduceProject(combined, tail)
 
-                    Dim dist As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(combined))
+                    Dim dist As Double = ClientDesigner.ReduceProject(Line.GetArea(combined))
 
                     If If(Not (dist >= x), 1, 0) = DriveQueue.ReduceProject(115956) Or p = pairs - DriveQueue.ReduceProject(115960) Then
                         tailPart = tail
@@ -928,7 +928,7 @@ Module SymbolType
 
             BuilderQueue.ReduceProject(joined, headPart)
             BuilderQueue.ReduceProject(joined, tailPart)
-            Dim measured As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(joined))
+            Dim measured As Double = ClientDesigner.ReduceProject(Line.GetArea(joined))
 
             ' A piece is accepted when measured is within a DriveQueue tolerance of x. The piece
             ' is then drawn, its original points leave list, and the method returns.
@@ -1149,8 +1149,8 @@ Module SymbolType
             Dim probeEnd As New AssemblyScope
             probeEnd.lockInitialized = probe.lockInitialized + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(116352)), cosY))
             probeEnd.windowCollection = probe.windowCollection + ActivityAttribute.ReduceProject(ConditionScope.ReduceProject(CDec(DriveQueue.ReduceProject(116356)), sinY))
-            If Not Line.UnregisterProject(probe, probeEnd, edgeA1, edgeA2, anchor) Then
-                Line.UnregisterProject(probe, probeEnd, edgeB1, edgeB2, anchor)
+            If Not Line.GetWayNewFromSegmentGauss(probe, probeEnd, edgeA1, edgeA2, anchor) Then
+                Line.GetWayNewFromSegmentGauss(probe, probeEnd, edgeB1, edgeB2, anchor)
             End If
 
             Dim headPart As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
@@ -1158,7 +1158,7 @@ Module SymbolType
                 Dim cross As New AssemblyScope
                 Dim segStart As AssemblyScope = ImageService.ReduceProject(affected, j - DriveQueue.ReduceProject(116368))
                 Dim segEnd As AssemblyScope = ImageService.ReduceProject(affected, j)
-                If Line.OrderBookmark(segStart, segEnd, probe, probeEnd, cross) Then
+                If Line.GetWayNewFromSegment(segStart, segEnd, probe, probeEnd, cross) Then
                     If ClientDesigner.ReduceProject(probe.lockInitialized - cross.lockInitialized) > tolerance Or ClientDesigner.ReduceProject(probe.windowCollection - cross.windowCollection) > tolerance Then
                         Dim qo As New RegistryOptions.QueueOptions
                         cross.aq = DriveQueue.ReduceProject(116372)
@@ -1201,7 +1201,7 @@ Module SymbolType
                     BuilderQueue.ReduceProject(combined, head)
                     BuilderQueue.ReduceProject(combined, tail)
 
-                    Dim dist As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(combined))
+                    Dim dist As Double = ClientDesigner.ReduceProject(Line.GetArea(combined))
 
                     If If(Not (dist >= x), 1, 0) = DriveQueue.ReduceProject(116432) Or p = pairs - DriveQueue.ReduceProject(116436) Then
                         tailPart = tail
@@ -1214,7 +1214,7 @@ Module SymbolType
             Dim joined As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
             BuilderQueue.ReduceProject(joined, headPart)
             BuilderQueue.ReduceProject(joined, tailPart)
-            Dim measured As Double = ClientDesigner.ReduceProject(Line.OrderBookmark(joined))
+            Dim measured As Double = ClientDesigner.ReduceProject(Line.GetArea(joined))
 
             If ClientDesigner.ReduceProject(measured - x) < DriveQueue.aaa(116444) Then
                 ToolbarSerializer.ReduceProject(tabulation, TemplateScope.OrderBookmark(joined, "", DriveQueue.ReduceProject(116452), DriveQueue.ReduceProject(116456) <> 0))
@@ -1503,9 +1503,9 @@ Module SymbolType
             For i = DriveQueue.ReduceProject(116828) To MenuItemResolver.ReduceProject(InfoPal) - DriveQueue.ReduceProject(116832) Step DriveQueue.ReduceProject(116836)
                 Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, i)
 
-                If Line.UnregisterProject(layout, leadZone, paybar) Then
+                If Line.Perspective(layout, leadZone, paybar) Then
                     Dim list As New RegistryOptions.QueueOptions
-                    list.distance = Line.UnregisterProject(paybar, layout)
+                    list.distance = Line.GetLength(paybar, layout)
                     list.Index = i
                     ToolbarService.ReduceProject(inside, list)
                 End If
@@ -1589,7 +1589,7 @@ Module SymbolType
                         For k As Integer = DriveQueue.ReduceProject(116932) To MenuItemResolver.ReduceProject(InfoPal) - DriveQueue.ReduceProject(116936) Step DriveQueue.ReduceProject(116948)
                             Dim candidate As AssemblyScope = ImageService.ReduceProject(InfoPal, k)
                             If DockingPaneLayout.ReduceProject(candidate.aw, vbx, DriveQueue.ReduceProject(116940) <> 0) Then
-                                If Line.adk(candidate, nextItem, startPoint) Then
+                                If Line.PerspectiveLeft(candidate, nextItem, startPoint) Then
                                     If Not foundStart Then
                                         startItem = k
                                         foundStart = (DriveQueue.ReduceProject(116944) And &HFF) <> 0
@@ -1629,9 +1629,9 @@ Module SymbolType
                     Dim branches As List(Of RegistryOptions.QueueOptions) = ReferenceToken.ReduceProject()
                     For k As Integer = DriveQueue.ReduceProject(116984) To MenuItemResolver.ReduceProject(InfoPal) - DriveQueue.ReduceProject(116988) Step DriveQueue.ReduceProject(116992)
                         Dim candidate As AssemblyScope = ImageService.ReduceProject(InfoPal, k)
-                        If Line.UnregisterProject(candidate, leadZone, paybar) Then
+                        If Line.Perspective(candidate, leadZone, paybar) Then
                             Dim qo As New RegistryOptions.QueueOptions
-                            qo.distance = Line.UnregisterProject(paybar, candidate)
+                            qo.distance = Line.GetLength(paybar, candidate)
                             qo.Index = k
                             ToolbarService.ReduceProject(branches, qo)
                         End If
@@ -1667,7 +1667,7 @@ Module SymbolType
                         ' The sublist runs from the rotated start up to and including the first
                         ' later point on this guide.
                         For m As Integer = DriveQueue.ReduceProject(117052) To MenuItemResolver.ReduceProject(rotated) - DriveQueue.ReduceProject(117056) Step DriveQueue.ReduceProject(117060)
-                            If Line.UnregisterProject(ImageService.ReduceProject(rotated, m), leadZone, paybar) Then
+                            If Line.Perspective(ImageService.ReduceProject(rotated, m), leadZone, paybar) Then
                                 DatabaseManager.ReduceProject(subList, ImageService.ReduceProject(rotated, m))
                                 Exit For
                             End If
@@ -1718,9 +1718,9 @@ Module SymbolType
             For i = DriveQueue.ReduceProject(117088) To MenuItemResolver.ReduceProject(InfoPal) - DriveQueue.ReduceProject(117092) Step DriveQueue.ReduceProject(117096)
                 Dim layout As AssemblyScope = ImageService.ReduceProject(InfoPal, i)
 
-                If Line.UnregisterProject(layout, leadZone, paybar) Then
+                If Line.Perspective(layout, leadZone, paybar) Then
                     Dim list As New RegistryOptions.QueueOptions
-                    list.distance = Line.UnregisterProject(paybar, layout)
+                    list.distance = Line.GetLength(paybar, layout)
                     list.Index = i
                     ToolbarService.ReduceProject(inside, list)
                 End If

@@ -347,7 +347,7 @@ Partial Module ViewQueue
                     ecry = ImageService.ReduceProject(xa, t)
 
                     ' tscr is read only after this call returns True.
-                    If Line.ReduceProject(iscrs, iscry, ecrs, ecry, tscr) Then
+                    If Line.Perspectiveline80(iscrs, iscry, ecrs, ecry, tscr) Then
 
                         ' sch is derived from the x and y differences between the segment start
                         ' iscrs and the crossing point tscr.
