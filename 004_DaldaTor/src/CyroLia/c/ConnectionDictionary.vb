@@ -11,9 +11,9 @@ Module ConnectionDictionary
         progressWindow.Text = userData
         progressWindow.isClosed = False
         cx = False
-        progressWindow.UncheckAspect.Value = 0
-        progressWindow.UncheckAspect.Minimum = pathDisposed
-        progressWindow.UncheckAspect.Maximum = CInt(syncObjectSet)
+        progressWindow.ProgressBar1.Value = 0
+        progressWindow.ProgressBar1.Minimum = pathDisposed
+        progressWindow.ProgressBar1.Maximum = CInt(syncObjectSet)
         HostMgd.ApplicationServices.Application.ShowModelessDialog(progressWindow)
     End Sub
 
@@ -28,16 +28,16 @@ Module ConnectionDictionary
 
     Public Sub BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As Integer, ByVal syncObjectSet As Long, ByVal pathCache As Long)
         progressWindow.Text = userData
-        progressWindow.UncheckAspect.Maximum = CInt(syncObjectSet)
+        progressWindow.ProgressBar1.Maximum = CInt(syncObjectSet)
         Try
             ' Values outside Minimum..Maximum throw, and the catch pins them to the nearer end, so a
             ' count of 120 against a maximum of 100 shows 100.
-            progressWindow.UncheckAspect.Value = CInt(pathCache)
+            progressWindow.ProgressBar1.Value = CInt(pathCache)
         Catch ex As Exception
-            If pathCache < progressWindow.UncheckAspect.Minimum Then
-                progressWindow.UncheckAspect.Value = progressWindow.UncheckAspect.Minimum
+            If pathCache < progressWindow.ProgressBar1.Minimum Then
+                progressWindow.ProgressBar1.Value = progressWindow.ProgressBar1.Minimum
             Else
-                progressWindow.UncheckAspect.Value = CInt(syncObjectSet)
+                progressWindow.ProgressBar1.Value = CInt(syncObjectSet)
             End If
         End Try
         If progressWindow.isClosed Then
