@@ -1,12 +1,5 @@
 ' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
 Namespace DaldaTor
-    Partial Class frmSelObjTable
-        Friend ReadOnly Property FreeSymbol As CheckBox
-            Get
-                Return chkSearch
-            End Get
-        End Property
-    End Class
     Partial Class frmSelObjProperty
         Friend ReadOnly Property ExitDialog As CheckBox
             Get

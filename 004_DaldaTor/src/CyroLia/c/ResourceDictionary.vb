@@ -204,9 +204,9 @@ Module ResourceDictionary
         ' silently.
         On Error GoTo L0
         Dim fmSel As New frmSelObjTable
-        If userData <> 6 And userData <> 10 Then fmSel.FreeSymbol.Visible = False
+        If userData <> 6 And userData <> 10 Then fmSel.chkSearch.Visible = False
 
-        If pathDisposed = True Then fmSel.FreeSymbol.Visible = False
+        If pathDisposed = True Then fmSel.chkSearch.Visible = False
 
         Application.ShowModalDialog(fmSel)
 
@@ -215,7 +215,7 @@ Module ResourceDictionary
             MySegmType = False
         Else
             'составная
-            MySegmType = fmSel.FreeSymbol.Checked
+            MySegmType = fmSel.chkSearch.Checked
         End If
 
         If pathDisposed = True Then MySegmType = False
@@ -1110,7 +1110,7 @@ L0:
         On Error GoTo L0
 
         Dim fmSel As New frmSelObjTable
-        fmSel.FreeSymbol.Visible = False
+        fmSel.chkSearch.Visible = False
         Application.ShowModalDialog(fmSel)
 
         Dim ListID1 As New List(Of ObjectId)
