@@ -1,17 +1,5 @@
 ' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
 Namespace DaldaTor
-    Partial Class frmSelObjProperty
-        Friend ReadOnly Property ExitDialog As CheckBox
-            Get
-                Return chkLicvid
-            End Get
-        End Property
-        Friend ReadOnly Property UncheckAspect As CheckBox
-            Get
-                Return chkLicvid
-            End Get
-        End Property
-    End Class
     Partial Class frmDeclareDigitLn
         Friend ReadOnly Property it As String
             Get

@@ -148,10 +148,10 @@ Partial Module MenuHelper
             frmThis.IsClosedFind = False
             frmThis.IsUnClosedFind = False
             frmThis.IsCircle = True
-            frmThis.ExitDialog.Visible = True
+            frmThis.chkLicvid.Visible = True
             Application.ShowModalDialog(frmThis)
             ' The checkbox on the selection form turns on the parcel lookup used below.
-            selectReg = frmThis.ExitDialog.Checked
+            selectReg = frmThis.chkLicvid.Checked
             pickSset = frmThis.sset
             selGroupName = frmThis.ThisBgroupName
             frmThis.Close()

@@ -1331,7 +1331,7 @@ FindEnd:
             'вызов диалога выбора типов объектов
             Dim fmselobject As New frmSelObjProperty
             fmselobject.Text = SolutionStream.BatchBuildCommand(9280)
-            fmselobject.UncheckAspect.Visible = False
+            fmselobject.chkLicvid.Visible = False
             fmselobject.IsClosedFind = True
             fmselobject.IsUnClosedFind = True
             fmselobject.IsCircle = True
