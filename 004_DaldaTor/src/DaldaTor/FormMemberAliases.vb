@@ -1,32 +1,5 @@
 ' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
 Namespace DaldaTor
-    Partial Class frmDeclareDigitLn
-        Friend ReadOnly Property it As String
-            Get
-                Return SelectedLy
-            End Get
-        End Property
-        Friend ReadOnly Property iq As List(Of Teigha.DatabaseServices.ObjectId)
-            Get
-                Return Lns
-            End Get
-        End Property
-        Friend ReadOnly Property im As Boolean
-            Get
-                Return isUCS
-            End Get
-        End Property
-        Friend ReadOnly Property FreeSymbol As CheckBox
-            Get
-                Return chkNotRename
-            End Get
-        End Property
-        Friend ReadOnly Property BatchBuildCommand As ComboBox
-            Get
-                Return TypeParcel
-            End Get
-        End Property
-    End Class
     Partial Class frmPointAtrr
         Friend ReadOnly Property ExitDialog As ComboBox
             Get

@@ -37,11 +37,11 @@ Module DiskScope
         Dim frmNote As frmInfoParcel
         Dim messageResult As System.Windows.Forms.DialogResult
 
-        Dim groupName As String = digitForm.it
+        Dim groupName As String = digitForm.SelectedLy
         NetworkToken.FreeSymbol()
 
         Dim listIdsForGrp As New List(Of ObjectId)
-        listIdsForGrp = digitForm.iq
+        listIdsForGrp = digitForm.Lns
         listIdsForGrp = ResourceDictionary.BatchBuildCommand(listIdsForGrp)
 
         ' Parcels of the cq(58) group are coloured 2, those of cq(57) 3, and those of any other
@@ -127,7 +127,7 @@ Module DiskScope
             ' If choosing start points fails, a message is shown and the command ends. Colours and
             ' extended data committed in the loop above stay in the drawing.
             Try
-                listParcels = SetParcelStartPoints(listParcels, digitForm.BatchBuildCommand.SelectedIndex)
+                listParcels = SetParcelStartPoints(listParcels, digitForm.TypeParcel.SelectedIndex)
             Catch ex As Exception
                 messageResult = System.Windows.Forms.MessageBox.Show(SolutionStream.BatchBuildCommand(36376) + System.Environment.NewLine + SolutionStream.BatchBuildCommand(36443), SolutionStream.BatchBuildCommand(36482), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 Exit Sub
@@ -156,7 +156,7 @@ Module DiskScope
                 ' through pointCounter and is printed in the summary. Any exception from here to
                 ' the end of the loop below closes the progress window, is shown in a message box
                 ' and ends the command.
-                RenumberPoints(listParcels, countMaxP, idonnexionDictGroup, idVertex, progressCount, listPointForConnection, digitForm.im, Not digitForm.FreeSymbol.Checked)
+                RenumberPoints(listParcels, countMaxP, idonnexionDictGroup, idVertex, progressCount, listPointForConnection, digitForm.isUCS, Not digitForm.chkNotRename.Checked)
 
                 idonnexionDictGroup = SolutionStream.BatchBuildCommand(9185)
                 ConnectionDictionary.BatchBuildCommand(idonnexionDictGroup, 0, listPointForConnection.Count)
