@@ -1,32 +1,5 @@
 ' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
 Namespace DaldaTor
-    Partial Class frmPointAtrr
-        Friend ReadOnly Property ExitDialog As ComboBox
-            Get
-                Return CboPatrZakr
-            End Get
-        End Property
-        Friend ReadOnly Property BatchBuildForm As ComboBox
-            Get
-                Return CboPatrType
-            End Get
-        End Property
-        Friend ReadOnly Property ChangeMethod As TextBox
-            Get
-                Return TxtPatrS
-            End Get
-        End Property
-        Friend ReadOnly Property DisableAspect As ComboBox
-            Get
-                Return Cbo_Geopoint_Opred
-            End Get
-        End Property
-        Friend ReadOnly Property FreeSymbol As TextBox
-            Get
-                Return TxtFormula
-            End Get
-        End Property
-    End Class
     Partial Class frmAbutOwn
         Friend ReadOnly Property ChangeMethod As TextBox
             Get

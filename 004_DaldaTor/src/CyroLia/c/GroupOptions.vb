@@ -417,31 +417,31 @@ ending:
             pointForm = New frmPointAtrr
             Application.ShowModalDialog(pointForm)
             If Not pointForm.isClosed Then
-                If pointForm.ExitDialog.Text = SolutionStream.BatchBuildCommand(8406) Then
+                If pointForm.CboPatrZakr.Text = SolutionStream.BatchBuildCommand(8406) Then
                     typeText = SolutionStream.BatchBuildCommand(8381)
                 End If
-                If pointForm.ExitDialog.Text = SolutionStream.BatchBuildCommand(8486) Then
+                If pointForm.CboPatrZakr.Text = SolutionStream.BatchBuildCommand(8486) Then
                     typeText = SolutionStream.BatchBuildCommand(8461)
                 End If
-                If pointForm.ExitDialog.Text = SolutionStream.BatchBuildCommand(8556) Then
+                If pointForm.CboPatrZakr.Text = SolutionStream.BatchBuildCommand(8556) Then
                     typeText = SolutionStream.BatchBuildCommand(8531)
                 End If
-                If pointForm.BatchBuildForm.SelectedIndex = 0 Then
+                If pointForm.CboPatrType.SelectedIndex = 0 Then
                     modeText = SolutionStream.BatchBuildCommand(5882)
                 End If
-                If pointForm.BatchBuildForm.SelectedIndex = 1 Then
+                If pointForm.CboPatrType.SelectedIndex = 1 Then
                     modeText = SolutionStream.BatchBuildCommand(5885)
                 End If
                 ' This test comes last, so a matching text overrides the index-based choice above.
-                If pointForm.BatchBuildForm.Text = SolutionStream.BatchBuildCommand(14643) Then
+                If pointForm.CboPatrType.Text = SolutionStream.BatchBuildCommand(14643) Then
                     modeText = SolutionStream.BatchBuildCommand(5888)
                 End If
-                valueText = pointForm.ChangeMethod.Text
+                valueText = pointForm.TxtPatrS.Text
                 Dim acCurDb As Database
                 Dim acCurDoc As Document
                 Dim extraText As String
-                Dim descText As String = pointForm.DisableAspect.Text
-                extraText = pointForm.FreeSymbol.Text
+                Dim descText As String = pointForm.Cbo_Geopoint_Opred.Text
+                extraText = pointForm.TxtFormula.Text
                 changedCount = 0
                 Dim selectedIds As New List(Of ObjectId)
                 acCurDoc = Application.DocumentManager.MdiActiveDocument
