@@ -1,42 +1,5 @@
 ' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
 Namespace DaldaTor
-    Partial Class frmAbutOwn
-        Friend ReadOnly Property ChangeMethod As TextBox
-            Get
-                Return cboAbutName
-            End Get
-        End Property
-        Friend ReadOnly Property ExitDialog As TextBox
-            Get
-                Return cboAbutOwner
-            End Get
-        End Property
-        Friend ReadOnly Property BatchBuildForm As TextBox
-            Get
-                Return cboAbutLocation
-            End Get
-        End Property
-        Friend ReadOnly Property UncheckAspect As ComboBox
-            Get
-                Return cboLandCategory
-            End Get
-        End Property
-        Friend ReadOnly Property DisableAspect As TextBox
-            Get
-                Return cboKadSquare
-            End Get
-        End Property
-        Friend ReadOnly Property BatchBuildActivity As ComboBox
-            Get
-                Return cboAbutKadNumb
-            End Get
-        End Property
-        Friend ReadOnly Property QuoteProject As RichTextBox
-            Get
-                Return Prohogd
-            End Get
-        End Property
-    End Class
     Partial Class frmContourParcelUpdate
         Friend ReadOnly Property ga As List(Of Integer)
             Get

@@ -711,23 +711,23 @@ ending:
             ' only shared values.
             GetCommonXData(selectedLines, commonTypes, commonValues)
             abutForm.Text = SolutionStream.BatchBuildCommand(15534)
-            abutForm.ChangeMethod.Text = commonValues(2)
-            abutForm.ExitDialog.Text = commonValues(3)
-            abutForm.BatchBuildForm.Text = commonValues(4)
-            abutForm.UncheckAspect.Text = commonValues(5)
-            abutForm.DisableAspect.Text = commonValues(6)
+            abutForm.cboAbutName.Text = commonValues(2)
+            abutForm.cboAbutOwner.Text = commonValues(3)
+            abutForm.cboAbutLocation.Text = commonValues(4)
+            abutForm.cboLandCategory.Text = commonValues(5)
+            abutForm.cboKadSquare.Text = commonValues(6)
             ' The shared value goes in first so that SelectedIndex 0 below preselects it, even
             ' when it is "". Names from DiskScope follow without duplicates.
-            abutForm.BatchBuildActivity.Items.Add(commonValues(7))
+            abutForm.cboAbutKadNumb.Items.Add(commonValues(7))
             groupNames = DiskScope.GetParcelNames(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(77).ToString, True)
             Dim nameIndex As Integer
             For nameIndex = 0 To groupNames.Count - 1
-                If Not abutForm.BatchBuildActivity.Items.Contains(groupNames(nameIndex)) Then
-                    abutForm.BatchBuildActivity.Items.Add(groupNames(nameIndex))
+                If Not abutForm.cboAbutKadNumb.Items.Contains(groupNames(nameIndex)) Then
+                    abutForm.cboAbutKadNumb.Items.Add(groupNames(nameIndex))
                 End If
             Next
-            abutForm.BatchBuildActivity.SelectedIndex = 0
-            abutForm.QuoteProject.Text = commonValues(8)
+            abutForm.cboAbutKadNumb.SelectedIndex = 0
+            abutForm.Prohogd.Text = commonValues(8)
             Application.ShowModalDialog(abutForm)
             ' DXF group codes: 1001 names the registered application, 1070 is a 16-bit integer,
             ' 1000 a string.
@@ -768,13 +768,13 @@ ending:
                     ' An empty dialog field keeps each line's own value. GetCommonXData shows ""
                     ' wherever the lines differ, so leaving such a field blank keeps the per-line
                     ' values instead of clearing them.
-                    values(2) = If(abutForm.ChangeMethod.Text = "", values(2), abutForm.ChangeMethod.Text)
-                    values(3) = If(abutForm.ExitDialog.Text = "", values(3), abutForm.ExitDialog.Text)
-                    values(4) = If(abutForm.BatchBuildForm.Text = "", values(4), abutForm.BatchBuildForm.Text)
-                    values(5) = If(abutForm.UncheckAspect.Text = "", values(5), abutForm.UncheckAspect.Text)
-                    values(6) = If(abutForm.DisableAspect.Text = "", values(6), abutForm.DisableAspect.Text)
-                    values(7) = If(abutForm.BatchBuildActivity.Text = "", values(7), abutForm.BatchBuildActivity.Text)
-                    values(8) = If(abutForm.QuoteProject.Text = "", values(8), abutForm.QuoteProject.Text)
+                    values(2) = If(abutForm.cboAbutName.Text = "", values(2), abutForm.cboAbutName.Text)
+                    values(3) = If(abutForm.cboAbutOwner.Text = "", values(3), abutForm.cboAbutOwner.Text)
+                    values(4) = If(abutForm.cboAbutLocation.Text = "", values(4), abutForm.cboAbutLocation.Text)
+                    values(5) = If(abutForm.cboLandCategory.Text = "", values(5), abutForm.cboLandCategory.Text)
+                    values(6) = If(abutForm.cboKadSquare.Text = "", values(6), abutForm.cboKadSquare.Text)
+                    values(7) = If(abutForm.cboAbutKadNumb.Text = "", values(7), abutForm.cboAbutKadNumb.Text)
+                    values(8) = If(abutForm.Prohogd.Text = "", values(8), abutForm.Prohogd.Text)
                     StreamSet.BatchBuildCommand(selectedLines(k), types.ToList, values.ToList)
                     ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(15581), 0, selectedLines.Count - 1, k)
                     If ConnectionDictionary.cx = True Then
@@ -800,7 +800,7 @@ ending:
                         ' shifts every later item.
                         For j = 2 To values.Length - 1
                             If j = 5 Then
-                                newLines(k).Objec = newLines(k).Objec + SolutionStream.BatchBuildCommand(15630) + abutForm.UncheckAspect.SelectedIndex.ToString
+                                newLines(k).Objec = newLines(k).Objec + SolutionStream.BatchBuildCommand(15630) + abutForm.cboLandCategory.SelectedIndex.ToString
                             Else
                                 newLines(k).Objec = newLines(k).Objec + SolutionStream.BatchBuildCommand(15630) + values(j).ToString
                             End If
