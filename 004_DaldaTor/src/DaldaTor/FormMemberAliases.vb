@@ -1,42 +1,5 @@
 ' Form members that 004's modules call under other names: each is the form's own control or field that does that job (read from the callers and the form's layout and code).
 Namespace DaldaTor
-    Partial Class frmContourParcelUpdate
-        Friend ReadOnly Property ga As List(Of Integer)
-            Get
-                Return indexes
-            End Get
-        End Property
-        Friend ReadOnly Property fz As Parcel
-            Get
-                Return tmp_mpolygon
-            End Get
-        End Property
-        Friend ReadOnly Property QuoteProject As ComboBox
-            Get
-                Return ComboBox1
-            End Get
-        End Property
-        Friend ReadOnly Property SaveNetwork As CheckBox
-            Get
-                Return CheckBox1
-            End Get
-        End Property
-        Friend ReadOnly Property ExtractBookmark As TextBox
-            Get
-                Return TextBox1
-            End Get
-        End Property
-        Friend ReadOnly Property OrderFunction As TextBox
-            Get
-                Return txtAngle
-            End Get
-        End Property
-        Friend ReadOnly Property PublishEditor As TextBox
-            Get
-                Return txtXmlArea
-            End Get
-        End Property
-    End Class
     Partial Class frmContourParcelCut
         Friend ReadOnly Property fe As List(Of Integer)
             Get

@@ -56,9 +56,9 @@ Namespace CyroLia.c
             ' drawn polygon.
             Dim Ids As New List(Of ObjectId)
             ' ga must hold at least two indices, because aa(0) and aa(1) are read below.
-            Dim aa As New List(Of Integer)(userData.ga)
-            Dim fParcelData As Parcel = userData.fz
-            Dim _Qi As Integer = userData.QuoteProject.SelectedIndex
+            Dim aa As New List(Of Integer)(userData.indexes)
+            Dim fParcelData As Parcel = userData.tmp_mpolygon
+            Dim _Qi As Integer = userData.ComboBox1.SelectedIndex
             Dim FvalN As Integer
             Dim FvalP As Double
             Dim Angle As Decimal
@@ -70,9 +70,9 @@ Namespace CyroLia.c
             ' jj caps the number of lots, and -1 means no cap. It takes a positive number from
             ' ExtractBookmark only when SaveNetwork is checked and ViewStack accepts the text.
             Dim jj As Integer = -1
-            If userData.SaveNetwork.Checked Then
-                If ViewStack.BatchBuildCommand(userData.ExtractBookmark.Text) Then
-                    Dim i As Integer = NetworkToken.ExitDialog(userData.ExtractBookmark.Text)
+            If userData.CheckBox1.Checked Then
+                If ViewStack.BatchBuildCommand(userData.TextBox1.Text) Then
+                    Dim i As Integer = NetworkToken.ExitDialog(userData.TextBox1.Text)
                     If i > 0 Then
                         jj = i
                     End If
@@ -80,7 +80,7 @@ Namespace CyroLia.c
             End If
             ' The bearing is converted from degrees to radians. Every cut line is defined by a
             ' point and a second point 20 units along (cos, sin).
-            Angle = (Math.PI * Convert.ToDouble(NetworkToken.ChangeMethod(userData.OrderFunction.Text))) / 180
+            Angle = (Math.PI * Convert.ToDouble(NetworkToken.ChangeMethod(userData.txtAngle.Text))) / 180
             Fval_Cos = Math.Cos(Angle)
             Fval_Sin = Math.Sin(Angle)
             Dim aId As Boolean = True
@@ -165,7 +165,7 @@ Namespace CyroLia.c
                 Next
             End If
             ' FvalP is the target area of one lot.
-            FvalP = Convert.ToDouble(NetworkToken.ChangeMethod(userData.PublishEditor.Text))
+            FvalP = Convert.ToDouble(NetworkToken.ChangeMethod(userData.txtXmlArea.Text))
             If Not aId Then
                 ' ij is the ring rotated to start at aa(0).
                 For g As Integer = aa(0) To ir.Count - 1
