@@ -301,13 +301,13 @@ FindEnd:
 
             ' gd is a copy, so trimming it below leaves fm.fe unchanged. It holds contour indices
             ' into scl.
-            gd = New List(Of Integer)(fm.fe)
+            gd = New List(Of Integer)(fm.ContourPoints)
 
 
             Dim s016 As Integer
             Dim rt As Integer
             Dim axo As MyPoint3d
-            Dim Parel1 As Parcel = fm.fd  'контур карты
+            Dim Parel1 As Parcel = fm.Parcel  'контур карты
             rt = 0
 
             scl = New List(Of MyPoint3d)(Parel1.AllPoints)
@@ -318,9 +318,9 @@ FindEnd:
             ' as0 stays -1 (no limit) unless the box is checked and the text gives a positive
             ' number. It is checked only before the second and later searches on each piece, so
             ' one more strip can be cut after the limit is reached.
-            If fm.CloseImage.Checked = True Then
-                If ViewStack.BatchBuildCommand(fm.BatchBuildActivity.Text) = True Then
-                    Dim ln5 As Integer = NetworkToken.ExitDialog(fm.BatchBuildActivity.Text)
+            If fm.CheckBox1.Checked = True Then
+                If ViewStack.BatchBuildCommand(fm.TextBox1.Text) = True Then
+                    Dim ln5 As Integer = NetworkToken.ExitDialog(fm.TextBox1.Text)
                     If ln5 > 0 Then
                         as0 = ln5
                     End If
@@ -334,10 +334,10 @@ FindEnd:
 
 
             ' Degrees to radians: 90 gives about 1.5708.
-            k_Orientation = Math.PI * NetworkToken.ChangeMethod(fm.OrderFunction.Text) / 180
-            Az_osi_krishen = Math.PI * NetworkToken.ChangeMethod(fm.DeployLine.Text) / 180
-            If fm.ClonePage.Text = "" Then Return fc
-            maxl = NetworkToken.ExitDialog(fm.ClonePage.Text)
+            k_Orientation = Math.PI * NetworkToken.ChangeMethod(fm.txtAngleParall.Text) / 180
+            Az_osi_krishen = Math.PI * NetworkToken.ChangeMethod(fm.txtAngle2.Text) / 180
+            If fm.txtDistance.Text = "" Then Return fc
+            maxl = NetworkToken.ExitDialog(fm.txtDistance.Text)
             If CLng(maxl) = 0 Then
                 Return fc
             End If
@@ -469,7 +469,7 @@ FindEnd:
 
 
 
-            Dim cot As Double = NetworkToken.ChangeMethod(fm.PublishEditor.Text)
+            Dim cot As Double = NetworkToken.ChangeMethod(fm.txtXmlArea.Text)
             ' pg0 is the contour rotated to start at the first kept vertex. It is reversed when
             ' the original direction b33 was backward, so the walk always goes from mpt3 towards
             ' mpt2.
