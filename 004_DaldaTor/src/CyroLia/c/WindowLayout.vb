@@ -380,19 +380,19 @@ Module WindowLayout
     Friend Function BatchBuildCommand(ByVal dirVertex As frmSelectContourAreaUpdate, ByVal idPosition As Boolean) As ObjectId
         Dim DeleteMenuCommand As ObjectId
 
-        If dirVertex.ha Then
+        If dirVertex.ValidRange Then
             ' Appending 0 lets the pair loop below also see the side from the last vertex back to
             ' the first.
-            If dirVertex.gz(0) = 0 And dirVertex.gz(dirVertex.gz.Count - 1) = dirVertex.gw.AllPoints.Count - 1 And _
-                dirVertex.gz.Count > 2 Then
+            If dirVertex.selectedIndices(0) = 0 And dirVertex.selectedIndices(dirVertex.selectedIndices.Count - 1) = dirVertex.CurParcel.AllPoints.Count - 1 And _
+                dirVertex.selectedIndices.Count > 2 Then
                 '这个多线段是闭合的
                 '闭合操作，要增加重复的顶点
-                dirVertex.gz.Add(0)
+                dirVertex.selectedIndices.Add(0)
             End If
 
             Dim SetStyleUpdate As New Dictionary(Of Integer, Object())
             Dim LabStyle As Decimal = 0
-            Dim LengList As New List(Of MyPoint3d)(dirVertex.gw.AllPoints)
+            Dim LengList As New List(Of MyPoint3d)(dirVertex.CurParcel.AllPoints)
             Dim CreateMangerSubItems As MyPoint3d
             Dim sp As MyPoint3d
             ' Pads the list with the last vertex in front and the first at the end, so every
@@ -403,11 +403,11 @@ Module WindowLayout
             LengList.Add(LengList(1))
             ' Each pair of consecutive gz entries is one side. Pairs that are not neighbouring
             ' vertices are skipped, so a side moves only when both its ends are selected.
-            For cad As Integer = 1 To dirVertex.gz.Count - 1
+            For cad As Integer = 1 To dirVertex.selectedIndices.Count - 1
                 Dim bArray(2) As Object
                 Dim rsdRes As New List(Of Integer)
-                Dim abSub As Integer = dirVertex.gz(cad - 1) + 1
-                Dim opnSub As Integer = dirVertex.gz(cad) + 1
+                Dim abSub As Integer = dirVertex.selectedIndices(cad - 1) + 1
+                Dim opnSub As Integer = dirVertex.selectedIndices(cad) + 1
                 ' The first and last vertices are neighbours across the closing side. Its four
                 ' indices run from the first vertex back to the last, with each end's other
                 ' neighbour outside.
@@ -443,9 +443,9 @@ Module WindowLayout
 
                 SetStyleUpdate.Add(cad, bArray)
             Next
-            Dim mk As Double = NetworkToken.cf.PolygonAreaForNumeration(New List(Of MyPoint3d)(dirVertex.gw.AllPoints))
+            Dim mk As Double = NetworkToken.cf.PolygonAreaForNumeration(New List(Of MyPoint3d)(dirVertex.CurParcel.AllPoints))
 
-            Dim bigLength As Decimal = Convert.ToDecimal(NetworkToken.ChangeMethod(dirVertex.BatchBuildCommand.Text))
+            Dim bigLength As Decimal = Convert.ToDecimal(NetworkToken.ChangeMethod(dirVertex.txtXmlArea.Text))
 
             Dim redo0 As New MyPoint3d
             Dim redo1 As New MyPoint3d
@@ -469,7 +469,7 @@ Module WindowLayout
                 If mk < 0 Then
                     digit.Reverse()
                 End If
-                Dim repasList As List(Of MyPoint3d) = BatchBuildCommand(digit, result_replace, dirVertex.gw.AllPoints)
+                Dim repasList As List(Of MyPoint3d) = BatchBuildCommand(digit, result_replace, dirVertex.CurParcel.AllPoints)
 
                 ' An empty list ends the command here. Sides handled earlier in this loop are
                 ' already written into AllPoints, but nothing reaches the drawing.
@@ -478,8 +478,8 @@ Module WindowLayout
                 End If
                 ' Copies the list entries and replaces only x and y, so each vertex keeps its
                 ' Objec, later used to find its label block.
-                redo0 = dirVertex.gw.AllPoints.Item(rsrList(1) - 1)
-                redo1 = dirVertex.gw.AllPoints.Item(rsrList(2) - 1)
+                redo0 = dirVertex.CurParcel.AllPoints.Item(rsrList(1) - 1)
+                redo1 = dirVertex.CurParcel.AllPoints.Item(rsrList(2) - 1)
 
                 If mk < 0 Then
                     redo0.x = repasList(1).x
@@ -495,8 +495,8 @@ Module WindowLayout
 
                 End If
 
-                dirVertex.gw.AllPoints.Item(rsrList(1) - 1) = redo0
-                dirVertex.gw.AllPoints.Item(rsrList(2) - 1) = redo1
+                dirVertex.CurParcel.AllPoints.Item(rsrList(1) - 1) = redo0
+                dirVertex.CurParcel.AllPoints.Item(rsrList(2) - 1) = redo1
 
                 ' Updates the padded copy too, so a following side that shares this vertex starts
                 ' from the moved position. Shares stay based on the original lengths.
@@ -512,7 +512,7 @@ Module WindowLayout
             Dim bd As Database = LabAreas.Database
             Dim edu As Editor = LabAreas.Editor
             ' From here the unpadded list is used, so index i is polyline vertex i for SetPointAt.
-            LengList = dirVertex.gw.AllPoints
+            LengList = dirVertex.CurParcel.AllPoints
 
             If idPosition Then
 
@@ -520,7 +520,7 @@ Module WindowLayout
                 Using acTrans As Transaction = bd.TransactionManager.StartTransaction()
                     ' Relies on AllPoints holding the polyline's vertices in the same order. Each
                     ' label block is moved in its own transaction inside this one.
-                    Dim spli As Polyline = CType(acTrans.GetObject(dirVertex.gw.Objec, OpenMode.ForWrite), Polyline)
+                    Dim spli As Polyline = CType(acTrans.GetObject(dirVertex.CurParcel.Objec, OpenMode.ForWrite), Polyline)
                     Dim i As Integer
                     For i = 0 To LengList.Count - 1
                         sp = LengList.Item(i)
@@ -538,7 +538,7 @@ Module WindowLayout
 
                 ' With False the polyline is left as it is; the points go to
                 ' MenuSettings.UncheckAspect and its ObjectId is returned.
-                Return MenuSettings.UncheckAspect(dirVertex.gw.AllPoints, "", 1, True)
+                Return MenuSettings.UncheckAspect(dirVertex.CurParcel.AllPoints, "", 1, True)
 
 
             End If
@@ -550,7 +550,7 @@ Module WindowLayout
         Else
 
 
-            Dim ReplaceSource9 As New List(Of MyPoint3d)(dirVertex.gw.AllPoints)
+            Dim ReplaceSource9 As New List(Of MyPoint3d)(dirVertex.CurParcel.AllPoints)
 
             Dim CreateMangerReplace As MyPoint3d
             Dim AreaToPointCount3 As MyPoint3d
@@ -562,7 +562,7 @@ Module WindowLayout
             ' A selected vertex at AllPoints index regn sits at regn+1 in the padded list, with
             ' neighbours at regn and regn+2. Its weight is the sum of its two adjacent sides. A
             ' vertex selected twice makes Dictionary.Add throw.
-            For Each regn As Integer In dirVertex.gz
+            For Each regn As Integer In dirVertex.selectedIndices
                 Dim bArray(1) As Object
                 Dim digit As New List(Of Integer)
                 digit.Add(regn)
@@ -582,9 +582,9 @@ Module WindowLayout
                 stripsep.Add(regn + 1, bArray)
             Next
 
-            Dim bigLength As Decimal = Convert.ToDecimal(NetworkToken.ChangeMethod(dirVertex.BatchBuildCommand.Text))
+            Dim bigLength As Decimal = Convert.ToDecimal(NetworkToken.ChangeMethod(dirVertex.txtXmlArea.Text))
 
-            Dim sp1 As Double = NetworkToken.cf.PolygonAreaForNumeration(dirVertex.gw.AllPoints)
+            Dim sp1 As Double = NetworkToken.cf.PolygonAreaForNumeration(dirVertex.CurParcel.AllPoints)
             Dim result_replace As Double
             Dim redo0 As New MyPoint3d
 
@@ -613,14 +613,14 @@ Module WindowLayout
 
                 End If
 
-                Dim repasList As List(Of MyPoint3d) = BatchBuildCommand(digit, result_replace, dirVertex.gw.AllPoints, dirVertex.gv, dirVertex.gu)
+                Dim repasList As List(Of MyPoint3d) = BatchBuildCommand(digit, result_replace, dirVertex.CurParcel.AllPoints, dirVertex.ApplyAngulo, dirVertex.Angulo)
 
 
                 If repasList.Count = 0 Then
                     Return DeleteMenuCommand
                 End If
 
-                redo0 = dirVertex.gw.AllPoints.Item(pair.Key - 1)
+                redo0 = dirVertex.CurParcel.AllPoints.Item(pair.Key - 1)
 
                 AreaToPointCount4 = repasList(0)
                 redo0.x = AreaToPointCount4.x
@@ -628,7 +628,7 @@ Module WindowLayout
                 redo0.y = AreaToPointCount4.y
 
 
-                dirVertex.gw.AllPoints.Item(pair.Key - 1) = redo0
+                dirVertex.CurParcel.AllPoints.Item(pair.Key - 1) = redo0
 
 
                 ' Vertex 1 also sits at the end of the padded list as the next neighbour of the
@@ -642,14 +642,14 @@ Module WindowLayout
             Dim LabAreas As Document = Application.DocumentManager.MdiActiveDocument
             Dim bd As Database = LabAreas.Database
             Dim edu As Editor = LabAreas.Editor
-            ReplaceSource9 = dirVertex.gw.AllPoints
+            ReplaceSource9 = dirVertex.CurParcel.AllPoints
 
             If idPosition Then
 
 
                 Using acTrans As Transaction = bd.TransactionManager.StartTransaction()
 
-                    Dim spli As Polyline = CType(acTrans.GetObject(dirVertex.gw.Objec, OpenMode.ForWrite), Polyline)
+                    Dim spli As Polyline = CType(acTrans.GetObject(dirVertex.CurParcel.Objec, OpenMode.ForWrite), Polyline)
                     Dim i As Integer
                     For i = 0 To ReplaceSource9.Count - 1
                         AreaToPointCount4 = ReplaceSource9.Item(i)
@@ -665,7 +665,7 @@ Module WindowLayout
             Else
 
 
-                Return MenuSettings.UncheckAspect(dirVertex.gw.AllPoints, "", 1, True)
+                Return MenuSettings.UncheckAspect(dirVertex.CurParcel.AllPoints, "", 1, True)
 
             End If
 
