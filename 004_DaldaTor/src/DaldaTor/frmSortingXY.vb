@@ -23,7 +23,7 @@ Public Class frmSortingXY
             Sorting = -100
         End If
 
-        If c.DirectoryList.userData.BatchBuildCommand() <> Nothing Then
+        If c.DirectoryList.userData.GetDigitObjectId() <> Nothing Then
             Me.ConnectPackage.Enabled = True
         End If
     End Sub
@@ -91,7 +91,7 @@ Public Class frmSortingXY
         'objectid
         ad = fileManager(0)
         'objectid
-        c.DirectoryList.userData.BatchBuildCommand(ad)
+        c.DirectoryList.userData.SetDigitObjectId(ad)
         Me.Close()
     End Sub
 
@@ -100,7 +100,7 @@ Public Class frmSortingXY
         'valor botón
         Sorting = 12
         'objectid
-        ad = c.DirectoryList.userData.BatchBuildCommand()
+        ad = c.DirectoryList.userData.GetDigitObjectId()
         Me.Close()
     End Sub
 
