@@ -118,18 +118,6 @@ Namespace CyroLia.c
         End Sub
     End Module
 
-    Partial Module ViewStack
-        Function xk(ByVal label As String) As Double
-            Return ParseNumber(label)
-        End Function
-        Function DoubleParseString(ByVal label As String) As Double
-            Return ParseNumber(label)
-        End Function
-        Function xi(ByVal points As List(Of MyPoint3d)) As Double
-            Return PolygonArea(points)
-        End Function
-    End Module
-
     Partial Module ConnectionDictionary
         ' Set when the user closed the progress window.
         ReadOnly Property UserExited As Object

@@ -39,7 +39,7 @@ Public Class frmCalcLB
         ' Any conversion error ends the handler and restores the last accepted text.
         On Error GoTo L0
         If txtZone42.Text <> "" Then
-            Dim zoneNumber As Integer = CInt(c.ViewStack.xk(txtZone42.Text))
+            Dim zoneNumber As Integer = CInt(c.ViewStack.ParseNumber(txtZone42.Text))
             If (zoneNumber <= 32 And zoneNumber >= 1) Then
                 ' Writing Text raises TextChanged again; the nested call sees the same valid
                 ' number, so it does not loop.

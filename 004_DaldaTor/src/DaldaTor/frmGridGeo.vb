@@ -42,7 +42,7 @@ Public Class frmGridGeo
         On Error GoTo met01
         If txtGridZone42.Text <> "" Then
             Dim i As Integer
-            i = CInt(ViewStack.DoubleParseString(txtGridZone42.Text))
+            i = CInt(ViewStack.ParseNumber(txtGridZone42.Text))
             If i <= 32 And i >= 1 Then
                 ' Writing the value back replaces the typed text with the integer, which also
                 ' raises this event again.

@@ -50,7 +50,7 @@ Public Class frmGridRect
     Private Sub txtGridCell_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGridCell.TextChanged
         On Error GoTo 1
         If Not Me.txtGridCell.Text = "" Then
-            Dim itCellSize As Integer = Math.Round(ViewStack.xk(Me.txtGridCell.Text))
+            Dim itCellSize As Integer = Math.Round(ViewStack.ParseNumber(Me.txtGridCell.Text))
             If itCellSize <= 1000000 And itCellSize >= 1 Then
                 Me.txtGridCell.Text = itCellSize
                 strCMDdef = Me.txtGridCell.Text

@@ -86,8 +86,8 @@ FormLoad_Description:
                     Next
                     ' AttrNumb is not reset between blocks. A block without the tag reuses the
                     ' previous value, which cannot raise the maximum.
-                    If c.ViewStack.xk(AttrNumb) > SortHigh Then
-                        SortHigh = CType(c.ViewStack.xk(AttrNumb), Long)
+                    If c.ViewStack.ParseNumber(AttrNumb) > SortHigh Then
+                        SortHigh = CType(c.ViewStack.ParseNumber(AttrNumb), Long)
                     End If
                 End If
             Next
@@ -213,7 +213,7 @@ FormLoad_Description:
     Private Sub txtZonePlkv_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtZonePlkv.TextChanged
         On Error GoTo Zone_Description
         If txtZonePlkv.Text <> "" Then
-            Dim uConvert As Integer = CType(c.ViewStack.xk(txtZonePlkv.Text), Integer)
+            Dim uConvert As Integer = CType(c.ViewStack.ParseNumber(txtZonePlkv.Text), Integer)
             ' Only zones 1 to 32 are accepted. Text that fails to parse jumps to the label, which
             ' restores the last accepted text.
             If uConvert <= 32 And uConvert >= 1 Then

@@ -1217,9 +1217,9 @@ L0:
 
                     ElseIf mtAttRef.Tag = SolutionStream.BatchBuildCommand(14359) Then
                         ' This tag is always written: one of two fixed values chosen by
-                        ' ViewStack.xk(pathCache). A non-empty syncObjectList then overrides that
+                        ' ViewStack.ParseNumber(pathCache). A non-empty syncObjectList then overrides that
                         ' choice.
-                        If ViewStack.xk(pathCache) = 0 Then
+                        If ViewStack.ParseNumber(pathCache) = 0 Then
                             mtAttRef.TextString = SolutionStream.BatchBuildCommand(5882)
                         Else
                             mtAttRef.TextString = SolutionStream.BatchBuildCommand(5885)

@@ -1386,7 +1386,7 @@ Module DiskScope
                     If myPointExisting.isModified Then
                         Continue For
                     End If
-                    If ViewStack.xk(myPointExisting.number) = 0 Then
+                    If ViewStack.ParseNumber(myPointExisting.number) = 0 Then
                         If ViewStack.BatchBuildCommand(listPoints, idIntro) Then
                             ShiftIntroNumbers(listPoints, CInt(idIntro), parcelType)
                         End If
@@ -1441,7 +1441,7 @@ Module DiskScope
             On Error Resume Next
             If listPoints.Count <> 0 Then
                 For i = 0 To listPoints.Count - 1
-                    Dim numDefLabel As Boolean = Not (ViewStack.xk(listPoints(i).number) = 0) And listPoints(i).Type = 0
+                    Dim numDefLabel As Boolean = Not (ViewStack.ParseNumber(listPoints(i).number) = 0) And listPoints(i).Type = 0
                     If numDefLabel Or listPoints(i).Type = 1 Then
                         listIndexIntro.Add(Convert.ToInt32(listPoints(i).number))
                     End If
@@ -1541,11 +1541,11 @@ Module DiskScope
                 End If
 
                 ' Types 0 and 1 count as one family: a point matches when its type equals
-                ' pointType, or when the two are 0 and 1 in either order. Only numbers whose xk is
+                ' pointType, or when the two are 0 and 1 in either order. Only numbers whose ParseNumber is
                 ' not 0 move.
                 If (parcelTemp.Type = pointType Or pointType = 0 And parcelTemp.Type = 1 Or pointType = 1 And parcelTemp.Type = 0) _
                 And NetworkToken.cf.GetNumberWithoutPref(parcelTemp.number) >= startNumber _
-                And Not (ViewStack.xk(parcelTemp.number) = 0) Then
+                And Not (ViewStack.ParseNumber(parcelTemp.number) = 0) Then
                     parcelTemp.number = (NetworkToken.cf.GetNumberWithoutPref(parcelTemp.number) + 1).ToString
                     parcelTemp.isRenamed = True
                     listPoints(i) = parcelTemp

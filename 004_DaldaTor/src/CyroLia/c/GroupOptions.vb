@@ -71,7 +71,7 @@ Namespace CyroLia.c
         ''' <summary>
         ''' Writes coordinates into block syncObjectSet. They come from another entry of type 0 or 1
         ''' with the same number, or from the block's own entry when it is the only match and
-        ''' ViewStack.xk of the number is nonzero. Every qualifying entry overwrites the same two
+        ''' ViewStack.ParseNumber of the number is nonzero. Every qualifying entry overwrites the same two
         ''' attributes, so the last one in list order wins. Returns 1 if anything was written,
         ''' otherwise 0, never a count of entries.
         ''' </summary>
@@ -126,7 +126,7 @@ Namespace CyroLia.c
                                     CType(acAttRef, DBText).TextString = oneMyPoint3d.y.ToString
                                 End If
                             Next
-                        ElseIf CType(oneMyPoint3d.Objec, ObjectId) = syncObjectSet And Not ViewStack.xk(converter.userData) = 0 And found.Count = 1 Then
+                        ElseIf CType(oneMyPoint3d.Objec, ObjectId) = syncObjectSet And Not ViewStack.ParseNumber(converter.userData) = 0 And found.Count = 1 Then
                             count = 1
                             For Each oneObj In acAtts
                                 acAttRef = acTs.GetObject(oneObj, OpenMode.ForWrite)
@@ -234,7 +234,7 @@ Namespace CyroLia.c
                                             If acAttRef.Tag = SolutionStream.BatchBuildCommand(13891) Then
                                                 acAttRef.TextString = builder_id
                                             ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(14359) Then
-                                                If ViewStack.xk(builder_id) = 0 Then
+                                                If ViewStack.ParseNumber(builder_id) = 0 Then
                                                     acAttRef.TextString = SolutionStream.BatchBuildCommand(5882)
                                                 Else
                                                     acAttRef.TextString = SolutionStream.BatchBuildCommand(5885)
@@ -1350,14 +1350,14 @@ ending:
                 values(3) = lotForm.ClearResource.Text
                 values(9) = lotForm.QuoteProject.Text
                 values(11) = lotForm.ConnectPackage.SelectedIndex
-                values(12) = Convert.ToDouble(ViewStack.xk(lotForm.CleanComponent.Text))
-                values(13) = Convert.ToDouble(ViewStack.xk(lotForm.ClonePage.Text))
-                values(14) = Convert.ToDouble(ViewStack.xk(lotForm.CleanView.Text))
-                values(15) = Convert.ToDouble(ViewStack.xk(lotForm.CleanSymbol.Text))
-                values(16) = Convert.ToDouble(ViewStack.xk(lotForm.PrintAspect.Text))
+                values(12) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.CleanComponent.Text))
+                values(13) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.ClonePage.Text))
+                values(14) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.CleanView.Text))
+                values(15) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.CleanSymbol.Text))
+                values(16) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.PrintAspect.Text))
                 values(17) = Convert.ToInt32(lotForm.PrintAssistant.Checked)
-                values(19) = Convert.ToDouble(ViewStack.xk(lotForm.NavigateDeployment.Text))
-                values(20) = Convert.ToDouble(ViewStack.xk(lotForm.BatchBuildStub.Text))
+                values(19) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.NavigateDeployment.Text))
+                values(20) = Convert.ToDouble(ViewStack.ParseNumber(lotForm.BatchBuildStub.Text))
                 values(21) = lotForm.FreeSymbol.Text
                 values(22) = lotForm.RegisterOutline.Text
                 values(23) = lotForm.FreeAspect.Text

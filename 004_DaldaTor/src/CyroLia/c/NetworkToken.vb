@@ -1842,8 +1842,8 @@ Namespace CyroLia.c
                                 If numberValue = 0 And existing.number <> SolutionStream.BatchBuildCommand(8726) Then
                                     candidate = ViewStack.BatchBuildCommand(existing.number)
                                 End If
-                            ElseIf ViewStack.xk(existing.number) > 0 And existing.Type = pointType Then
-                                candidate = CInt(ViewStack.xk(existing.number))
+                            ElseIf ViewStack.ParseNumber(existing.number) > 0 And existing.Type = pointType Then
+                                candidate = CInt(ViewStack.ParseNumber(existing.number))
                             End If
 
                             ' A negative startNumber means nothing has been found yet, so the
@@ -2082,11 +2082,11 @@ Namespace CyroLia.c
 
                         ' firstOld and firstNew keep the first old and first new numbers met in
                         ' the parcel. They stay -1 when no such number occurs.
-                        If firstOld = -1 And ViewStack.xk(foundPoint.number) <> 0 Then
+                        If firstOld = -1 And ViewStack.ParseNumber(foundPoint.number) <> 0 Then
                             firstOld = Convert.ToInt32(foundPoint.number)
                         End If
 
-                        If firstNew = -1 And ViewStack.xk(foundPoint.number) = 0 Then
+                        If firstNew = -1 And ViewStack.ParseNumber(foundPoint.number) = 0 Then
                             firstNew = cf.GetNumberWithoutPref(foundPoint.number)
                         End If
 
@@ -2097,7 +2097,7 @@ Namespace CyroLia.c
                                 Continue For
                             End If
 
-                            If ViewStack.xk(renamedPoint.number) = 0 Then
+                            If ViewStack.ParseNumber(renamedPoint.number) = 0 Then
                                 If cf.IsExistNewBlock(points, nextNewNumber) Then
                                     DiskScope.ShiftIntroNumbers(points, nextNewNumber, pointType)
                                 End If
@@ -2283,11 +2283,11 @@ Namespace CyroLia.c
 
                             firstFound = points(index)
 
-                            If firstOld = -1 And ViewStack.xk(firstFound.number) <> 0 Then
+                            If firstOld = -1 And ViewStack.ParseNumber(firstFound.number) <> 0 Then
                                 firstOld = Convert.ToInt32(firstFound.number)
                             End If
 
-                            If firstNew = -1 And ViewStack.xk(firstFound.number) = 0 Then
+                            If firstNew = -1 And ViewStack.ParseNumber(firstFound.number) = 0 Then
                                 firstNew = cf.GetNumberWithoutPref(firstFound.number)
                             End If
                         End If

@@ -266,9 +266,9 @@ Module ServerDictionary
                 Next
                 If x.w Then
                     x.AllPoints = RotatePoints(x.AllPoints, minimumPCounter, True)
-                    ' Rings start at their leftmost point. When xi is negative, the order is
+                    ' Rings start at their leftmost point. When PolygonArea is negative, the order is
                     ' flipped while the first point stays in place: [A,B,C,D] becomes [A,D,C,B].
-                    If ViewStack.xi(x.AllPoints) < 0 Then
+                    If ViewStack.PolygonArea(x.AllPoints) < 0 Then
                         x.AllPoints.Add(x.AllPoints(0))
                         x.AllPoints.Reverse()
                         x.AllPoints.RemoveAt(x.AllPoints.Count - 1)
@@ -691,7 +691,7 @@ Exit_For:
             Ps(0) = i
             Dim Partsot_30 As Double = NetworkToken.cf.PolygonArea(Ps)
             str_Get_Information += SolutionStream.BatchBuildCommand(30786) + do_F.ToString + SolutionStream.BatchBuildCommand(30801) + Partsot_30.ToString + MenuSettings.userData
-            str_Get_Information += SolutionStream.BatchBuildCommand(30834) + Math.Abs(ViewStack.xi(i.AllPoints)).ToString + MenuSettings.userData
+            str_Get_Information += SolutionStream.BatchBuildCommand(30834) + Math.Abs(ViewStack.PolygonArea(i.AllPoints)).ToString + MenuSettings.userData
             str_Get_Information += SolutionStream.BatchBuildCommand(30905) + i.IntroParcels.Count.ToString + MenuSettings.userData
             do_F += 1
             str_Get_Information += MenuSettings.userData
