@@ -150,27 +150,6 @@ Namespace CyroLia.c
         End Sub
     End Module
 
-    Partial Module NetworkLayout
-        Partial Friend Class PageLoader
-            Public Property hb As Double
-                Get
-                    Return Distance
-                End Get
-                Set(ByVal value As Double)
-                    Distance = value
-                End Set
-            End Property
-            Public Property hc As Integer
-                Get
-                    Return IndexN
-                End Get
-                Set(ByVal value As Integer)
-                    IndexN = value
-                End Set
-            End Property
-        End Class
-    End Module
-
     Partial Public Class ClassFuncExcel1
         Function SearchLine(ByVal lines As List(Of MyLine), ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As MyLine
             Return DeploymentAttribute.BatchBuildCommand(lines, x1, y1, x2, y2)

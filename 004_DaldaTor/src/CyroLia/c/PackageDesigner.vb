@@ -166,8 +166,8 @@ Namespace CyroLia.c
                     If WindowLayout.ChangeMethod(mPtid4, mPtid1, mPtid) = True Then 'расчитываем  init координаты
                         Dim KA9 As New PageLoader
                         KA9.userData = mPtid4
-                        KA9.hb = WindowLayout.ChangeMethod(mPtid, mPtid4)
-                        KA9.hc = i16
+                        KA9.Distance = WindowLayout.ChangeMethod(mPtid, mPtid4)
+                        KA9.IndexN = i16
                         L1.Add(KA9)
                     End If
                 Next
@@ -426,8 +426,8 @@ FindEnd:
                 Dim Angle = WindowLayout.BatchBuildCommand(mPt1, M5Pt1, ptPTP1)
 
                 Dim dl10 As New PageLoader
-                dl10.hc = conti
-                dl10.hb = Angle
+                dl10.IndexN = conti
+                dl10.Distance = Angle
                 filist.Add(dl10)
             Next
 
@@ -435,8 +435,8 @@ FindEnd:
 
             Dim conti_start, conti_end As Integer
 
-            conti_start = filist.Item(0).hc
-            conti_end = filist.Item(filist.Count - 1).hc
+            conti_start = filist.Item(0).IndexN
+            conti_end = filist.Item(filist.Count - 1).IndexN
 
             Dim k_start, k_end As Integer
 
@@ -573,7 +573,7 @@ FindEnd:
                                 Dim filiter As New PageLoader
                                 mPtx.ParentObject = c1s
                                 filiter.userData = mPtx
-                                filiter.hb = Math.Sqrt(Math.Pow(mPtAspect.x - mPtx.x, 2) + Math.Pow(mPtAspect.y - mPtx.y, 2))
+                                filiter.Distance = Math.Sqrt(Math.Pow(mPtAspect.x - mPtx.x, 2) + Math.Pow(mPtAspect.y - mPtx.y, 2))
                                 filist.Add(filiter)
                             End If
                         End If
@@ -631,8 +631,8 @@ FindEnd:
                     If WindowLayout.ChangeMethod(axo, ptLine, ptLineEnd) Then
                         Dim pl As New PageLoader
                         pl.userData = axo
-                        pl.hb = WindowLayout.ChangeMethod(ptLineEnd, axo)
-                        pl.hc = iz
+                        pl.Distance = WindowLayout.ChangeMethod(ptLineEnd, axo)
+                        pl.IndexN = iz
                         cross.Add(pl)
                     End If
                 Next
@@ -642,9 +642,9 @@ FindEnd:
                     For iz = 0 To cross.Count - 1
                         axo = cross(iz).userData
                         If Math.Abs(mpt3.x - axo.x) < zac And Math.Abs(mpt3.y - axo.y) < zac Then
-                            axo = mPtx15(cross(iz).hc)
+                            axo = mPtx15(cross(iz).IndexN)
                             axo.ParentObject = -1
-                            mPtx15(cross(iz).hc) = axo
+                            mPtx15(cross(iz).IndexN) = axo
                             cross.RemoveAt(iz)
                             Exit For
                         End If
@@ -897,8 +897,8 @@ FindEnd:
                             Dim filistPr2 As New PageLoader
                             St2.Type = -1
                             filistPr2.userData = St2
-                            filistPr2.hc = iP
-                            filistPr2.hb = Math.Sqrt(Math.Pow(St1.x - St2.x, 2) + Math.Pow(St1.y - St2.y, 2))
+                            filistPr2.IndexN = iP
+                            filistPr2.Distance = Math.Sqrt(Math.Pow(St1.x - St2.x, 2) + Math.Pow(St1.y - St2.y, 2))
                             filist.Add(filistPr2)
 
                         End If
@@ -927,15 +927,15 @@ FindEnd:
                         ' vertices between the two edges. Otherwise the run wraps past the end of
                         ' the ring, and the tail from the lower edge onward follows the second
                         ' crossing.
-                        If mPt_Up.hc > m1Pt_Dn.hc Then
-                            Obl3As1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.hc, mPt_Up.hc - m1Pt_Dn.hc))
+                        If mPt_Up.IndexN > m1Pt_Dn.IndexN Then
+                            Obl3As1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.IndexN, mPt_Up.IndexN - m1Pt_Dn.IndexN))
                             Obl3As1.Add(mPt_Up.userData)
                             Obl_En1.Add(m1Pt_Dn.userData)
                         Else
-                            Obl3As1.AddRange(List_L_Prov2.GetRange(0, mPt_Up.hc))
+                            Obl3As1.AddRange(List_L_Prov2.GetRange(0, mPt_Up.IndexN))
                             Obl3As1.Add(mPt_Up.userData)
                             Obl_En1.Add(m1Pt_Dn.userData)
-                            Obl_En1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.hc, List_L_Prov2.Count - m1Pt_Dn.hc))
+                            Obl_En1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.IndexN, List_L_Prov2.Count - m1Pt_Dn.IndexN))
                         End If
                         StrOblid2.AddRange(Obl3As1)
                         StrOblid2.AddRange(Obl_En1)
@@ -990,11 +990,11 @@ FindEnd:
                         End If
                     Next
                     'вставляем
-                    mPt_Up.hc = Napr2
-                    m1Pt_Dn.hc = Napr1
-                    If mPt_Up.hc > m1Pt_Dn.hc Or Napr2 = -1 Then
-                        userData.Insert(m1Pt_Dn.hc, Strx15.Item(0))
-                        userData.Insert(m1Pt_Dn.hc + 1, Str56.Item(Str56.Count - 1))
+                    mPt_Up.IndexN = Napr2
+                    m1Pt_Dn.IndexN = Napr1
+                    If mPt_Up.IndexN > m1Pt_Dn.IndexN Or Napr2 = -1 Then
+                        userData.Insert(m1Pt_Dn.IndexN, Strx15.Item(0))
+                        userData.Insert(m1Pt_Dn.IndexN + 1, Str56.Item(Str56.Count - 1))
 
                     Else
                         userData.Insert(0, Str56.Item(Str56.Count - 1))
@@ -1179,8 +1179,8 @@ FindEnd:
                             Dim filistPr2 As New PageLoader
                             St2.Type = -1
                             filistPr2.userData = St2
-                            filistPr2.hc = iP
-                            filistPr2.hb = Math.Sqrt(Math.Pow(St1.x - St2.x, 2) + Math.Pow(St1.y - St2.y, 2))
+                            filistPr2.IndexN = iP
+                            filistPr2.Distance = Math.Sqrt(Math.Pow(St1.x - St2.x, 2) + Math.Pow(St1.y - St2.y, 2))
                             filist.Add(filistPr2)
 
                         End If
@@ -1198,15 +1198,15 @@ FindEnd:
                         Dim StrOblid2 As New List(Of MyPoint3d)
                         mPt_Up = filist(2 * k7)
                         m1Pt_Dn = filist(2 * k7 + 1)
-                        If mPt_Up.hc > m1Pt_Dn.hc Then
-                            Obl3As1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.hc, mPt_Up.hc - m1Pt_Dn.hc))
+                        If mPt_Up.IndexN > m1Pt_Dn.IndexN Then
+                            Obl3As1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.IndexN, mPt_Up.IndexN - m1Pt_Dn.IndexN))
                             Obl3As1.Add(mPt_Up.userData)
                             Obl_En1.Add(m1Pt_Dn.userData)
                         Else
-                            Obl3As1.AddRange(List_L_Prov2.GetRange(0, mPt_Up.hc))
+                            Obl3As1.AddRange(List_L_Prov2.GetRange(0, mPt_Up.IndexN))
                             Obl3As1.Add(mPt_Up.userData)
                             Obl_En1.Add(m1Pt_Dn.userData)
-                            Obl_En1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.hc, List_L_Prov2.Count - m1Pt_Dn.hc))
+                            Obl_En1.AddRange(List_L_Prov2.GetRange(m1Pt_Dn.IndexN, List_L_Prov2.Count - m1Pt_Dn.IndexN))
                         End If
                         StrOblid2.AddRange(Obl3As1)
                         StrOblid2.AddRange(Obl_En1)
@@ -1256,11 +1256,11 @@ FindEnd:
                         End If
                     Next
                     'вставляем
-                    mPt_Up.hc = Napr2
-                    m1Pt_Dn.hc = Napr1
-                    If mPt_Up.hc > m1Pt_Dn.hc Or Napr2 = -1 Then
-                        userData.Insert(m1Pt_Dn.hc, Strx15.Item(0))
-                        userData.Insert(m1Pt_Dn.hc + 1, Str56.Item(Str56.Count - 1))
+                    mPt_Up.IndexN = Napr2
+                    m1Pt_Dn.IndexN = Napr1
+                    If mPt_Up.IndexN > m1Pt_Dn.IndexN Or Napr2 = -1 Then
+                        userData.Insert(m1Pt_Dn.IndexN, Strx15.Item(0))
+                        userData.Insert(m1Pt_Dn.IndexN + 1, Str56.Item(Str56.Count - 1))
 
                     Else
                         userData.Insert(0, Str56.Item(Str56.Count - 1))
@@ -1508,8 +1508,8 @@ FindEnd:
                     mPtid4 = syncObjectSet.Item(i16)
                     If WindowLayout.ChangeMethod(mPtid4, mPtid1, mPtid) = True Then 'расчитываем  init координаты
                         d54 = WindowLayout.ChangeMethod(mPtid, mPtid4)
-                        KA9.hb = d54
-                        KA9.hc = i16
+                        KA9.Distance = d54
+                        KA9.IndexN = i16
                         L1.Add(KA9)
                     End If
                 Next
@@ -1518,9 +1518,9 @@ FindEnd:
 
                 For i8 = 0 To L1.Count - 1
                     Dim p5 As MyPoint3d
-                    p5 = syncObjectSet.Item(L1.Item(i8).hc)
+                    p5 = syncObjectSet.Item(L1.Item(i8).IndexN)
                     p5.dictForUpdate = i8
-                    syncObjectSet.Item(L1.Item(i8).hc) = p5
+                    syncObjectSet.Item(L1.Item(i8).IndexN) = p5
                 Next
 
                 Dim i0 As Integer
@@ -1619,8 +1619,8 @@ FindEnd:
                                 Dim KA81 As New PageLoader
                                 Dim d541 As Double
                                 d541 = WindowLayout.ChangeMethod(mPtid, syncObjectSet.Item(i6))
-                                KA81.hb = d541
-                                KA81.hc = i6
+                                KA81.Distance = d541
+                                KA81.IndexN = i6
                                 L8.Add(KA81)
                             End If
                         Next
@@ -1635,9 +1635,9 @@ FindEnd:
                             Dim i14 As Integer
                             p9 = L8.Item(2 * i9)
                             p10 = L8.Item(2 * i9 + 1)
-                            i14 = p9.hc
+                            i14 = p9.IndexN
                             If syncObjectSet.Item(i14).ParentObject <> -2 Then
-                                i14 = p10.hc
+                                i14 = p10.IndexN
                             End If
 
                             StrP = BatchBuildCommand(syncObjectSet, i14, True)
@@ -1707,8 +1707,8 @@ FindEnd:
                     mPtid4 = syncObjectSet.Item(i)
                     If WindowLayout.ChangeMethod(mPtid4, mPtid1, mPtid) = True Then 'расчитываем  init координаты
                         d54 = WindowLayout.ChangeMethod(mPtid, mPtid4)
-                        KA9.hb = d54
-                        KA9.hc = i
+                        KA9.Distance = d54
+                        KA9.IndexN = i
                         L1.Add(KA9)
                     End If
                 Next
@@ -1717,9 +1717,9 @@ FindEnd:
 
                 For i = 0 To L1.Count - 1
                     Dim p5 As MyPoint3d
-                    p5 = syncObjectSet.Item(L1.Item(i).hc)
+                    p5 = syncObjectSet.Item(L1.Item(i).IndexN)
                     p5.dictForUpdate = i
-                    syncObjectSet.Item(L1.Item(i).hc) = p5
+                    syncObjectSet.Item(L1.Item(i).IndexN) = p5
                 Next
 
                 ' точка входа
@@ -1751,36 +1751,36 @@ FindEnd:
         ''' with equal keys may come out in any order, and a NaN key sorts first.
         ''' </summary>
         Private Function BatchBuildCommand(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function UncheckAspect(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function ChangeMethod(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
         Private Function ExitDialog(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
         Private Function BatchBuildForm(userData As PageLoader, pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
         Private Function DisableAspect(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function FreeSymbol(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function SelectPackage(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
         Private Function FindActivator(ByVal userData As PageLoader, ByVal pathDisposed As PageLoader) As Integer
-            Return userData.hb.CompareTo(pathDisposed.hb)
+            Return userData.Distance.CompareTo(pathDisposed.Distance)
         End Function
 
 #End Region

@@ -168,7 +168,7 @@ Module ServerDictionary
                                     Dim onePage_Single As New NetworkLayout.PageLoader
                                     newPoint.ParentObject = 1
                                     onePage_Single.userData = newPoint
-                                    onePage_Single.hb = Math.Sqrt((firstP.x - newPoint.x) ^ 2 + (firstP.y - newPoint.y) ^ 2)
+                                    onePage_Single.Distance = Math.Sqrt((firstP.x - newPoint.x) ^ 2 + (firstP.y - newPoint.y) ^ 2)
                                     akzarim_Single.Add(onePage_Single)
                                 End If
                             End If
@@ -176,7 +176,7 @@ Module ServerDictionary
                         ' Crossings on one segment are sorted by distance from its start, so split
                         ' points go in in travel order. Example: segment (0,0)-(10,0) crossed at
                         ' x=6 and x=2 gives distances 6 and 2, so (2,0) is inserted before (6,0).
-                        akzarim_Single.Sort(Function(first As NetworkLayout.PageLoader, second As NetworkLayout.PageLoader) first.hb.CompareTo(second.hb))
+                        akzarim_Single.Sort(Function(first As NetworkLayout.PageLoader, second As NetworkLayout.PageLoader) first.Distance.CompareTo(second.Distance))
                         zarimGommot.Add(firstP)
                         Dim lastHDip As Double = 0
                         For Each onePage As NetworkLayout.PageLoader In akzarim_Single
@@ -185,10 +185,10 @@ Module ServerDictionary
                             ' vertices and both of its adjoining segments report the hit. Because
                             ' lastHDip starts at 0, a crossing at the segment start is also
                             ' dropped; that case was already flagged on firstP.
-                            If Math.Abs(lastHDip - onePage.hb) > dd Then
+                            If Math.Abs(lastHDip - onePage.Distance) > dd Then
                                 zarimGommot.Add(onePage.userData)
                             End If
-                            lastHDip = onePage.hb
+                            lastHDip = onePage.Distance
                         Next
                     Next
                     Dim lastP As MyPoint3d = allP(allP.Count - 1)
