@@ -138,12 +138,6 @@ Namespace CyroLia.c
         End Function
     End Module
 
-    Partial Module DirectoryList
-        Function BatchBuildCommand(ByVal commandName As String) As String
-            Return GetBaseName(commandName)
-        End Function
-    End Module
-
     Partial Module MenuSettings
         Sub DisplayImage()
             yo()

@@ -597,7 +597,7 @@ Partial Public Class frmSaveXml
                     End If
 
                     parcelNode = New XElement(parcelTemplate)
-                    Dim kidFile As String = CyroLia.c.DirectoryList.BatchBuildCommand(symbolData.Item(2).ToString)
+                    Dim kidFile As String = CyroLia.c.DirectoryList.GetBaseName(symbolData.Item(2).ToString)
                     parcelNode.Attribute(CyroLia.c.SolutionStream.BatchBuildCommand(21775)).Value = kidFile
                     parcelNode.Element(CyroLia.c.SolutionStream.BatchBuildCommand(21796)).Value = CStr(symbolData.Item(1))
                     Dim consensus As XElement = parcelNode.XPathSelectElement(CyroLia.c.SolutionStream.BatchBuildCommand(57557))

@@ -1258,7 +1258,7 @@ ending:
                     Dim tmpValues0 As List(Of [Object]) = DirectoryList.userData.GetXData(userData(i))
                     If tmpValues0.Count = 0 Then
                         lotForm.ReplaceAssistant.Text = lotForm.ExitDialog.Text
-                        lotForm.UnregisterAspect.Text = DirectoryList.BatchBuildCommand(lotForm.FreeSymbol.Text)
+                        lotForm.UnregisterAspect.Text = DirectoryList.GetBaseName(lotForm.FreeSymbol.Text)
                         lotForm.AddBuilder.Text = lotForm.BatchBuildStub.Text
                         lotForm.OpenSymbol.Text = lotForm.ChangeMethod.Text
                         lotForm.FindStream.Text = lotForm.UncheckAspect.Text
@@ -1301,7 +1301,7 @@ ending:
                         ' with the same defaults used for an object with no second data block.
                         If Not Convert.ToBoolean(tmpValues0.Item(9)) Then
                             lotForm.ReplaceAssistant.Text = lotForm.ExitDialog.Text
-                            lotForm.UnregisterAspect.Text = DirectoryList.BatchBuildCommand(lotForm.FreeSymbol.Text)
+                            lotForm.UnregisterAspect.Text = DirectoryList.GetBaseName(lotForm.FreeSymbol.Text)
                             lotForm.AddBuilder.Text = lotForm.BatchBuildStub.Text
                             lotForm.OpenSymbol.Text = lotForm.ChangeMethod.Text
                             lotForm.FindStream.Text = lotForm.UncheckAspect.Text
