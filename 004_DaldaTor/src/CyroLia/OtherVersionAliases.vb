@@ -164,18 +164,6 @@ Namespace CyroLia.Common
         Function AcMapN4Drv(ByVal i As Integer) As Object
             Return CyroLia.c.NetworkToken.cq(i)
         End Function
-        Function AcMapScript(ByVal tableName As String, ByVal groupName As String) As List(Of Object)
-            Return CyroLia.c.DiskScope.GetTableNumbers(tableName, groupName)
-        End Function
-        Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
-            Return CyroLia.c.DiskScope.GetParcelNames(tableName, groupName, includeAll)
-        End Function
-        Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
-            Return CyroLia.c.DiskScope.GetParcelIdsByTable(tableName, groupName, tableNumber)
-        End Function
-        Function AcMapScript(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of Teigha.DatabaseServices.ObjectId)
-            Return CyroLia.c.DiskScope.GetParcelIdsByName(tableName, groupName, includeAll, parcelName)
-        End Function
     End Module
 
     Friend Module GroupSettings
@@ -198,21 +186,6 @@ Namespace CyroLia.Common
                 Return CyroLia.c.MenuSettings.userData
             End Get
         End Property
-    End Module
-
-    Friend Module GroupQuery
-        Function GetGroupList(ByVal tableName As String, ByVal groupName As String) As List(Of Object)
-            Return CyroLia.c.DiskScope.GetTableNumbers(tableName, groupName)
-        End Function
-        Function GetGroupList(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
-            Return CyroLia.c.DiskScope.GetParcelNames(tableName, groupName, includeAll)
-        End Function
-        Function GetGroupIds(ByVal tableName As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of Teigha.DatabaseServices.ObjectId)
-            Return CyroLia.c.DiskScope.GetParcelIdsByTable(tableName, groupName, tableNumber)
-        End Function
-        Function GetGroupIds(ByVal tableName As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of Teigha.DatabaseServices.ObjectId)
-            Return CyroLia.c.DiskScope.GetParcelIdsByName(tableName, groupName, includeAll, parcelName)
-        End Function
     End Module
 
     Friend Module SelectionHelper

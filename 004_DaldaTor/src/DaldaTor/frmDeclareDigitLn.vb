@@ -49,13 +49,13 @@ Public Class frmDeclareDigitLn
         Me.TypeParcel.Items.Add(AcMapEbrWR(36228))
         Me.TypeParcel.Items.Add(AcMapEbrWR(36281))
 
-        Me.TypeList = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(25).ToString)
-        Me.cblockList = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, False)
-        Me.ID = AcMapScript(AcMapEbrWR(8752), AcMapN4Drv(58).ToString)
-        Me.Count = AcMapScript(AcMapEbrWR(8777), AcMapN4Drv(57).ToString)
-        Me.LayerList = AcMapScript(AcMapEbrWR(8768), AcMapN4Drv(71).ToString)
-        Me.cLayerList = AcMapScript(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, False)
-        Me.variables = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(77).ToString, False)
+        Me.TypeList = GetTableNumbers(AcMapEbrWR(8761), AcMapN4Drv(25).ToString)
+        Me.cblockList = GetParcelNames(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, False)
+        Me.ID = GetTableNumbers(AcMapEbrWR(8752), AcMapN4Drv(58).ToString)
+        Me.Count = GetTableNumbers(AcMapEbrWR(8777), AcMapN4Drv(57).ToString)
+        Me.LayerList = GetTableNumbers(AcMapEbrWR(8768), AcMapN4Drv(71).ToString)
+        Me.cLayerList = GetParcelNames(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, False)
+        Me.variables = GetParcelNames(AcMapEbrWR(8761), AcMapN4Drv(77).ToString, False)
 
         ' Opens on the first category that has any groups, checking them in this order. Setting
         ' SelectedIndex raises TypeParcel_SelectedIndexChanged, which fills cboNumbers.
@@ -259,52 +259,52 @@ Public Class frmDeclareDigitLn
         isUCS = False
         If Me.TypeParcel.SelectedIndex = 0 Then
             If Me.cboNumbers.SelectedIndex = 0 Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, -1)
-                Me.Lns.AddRange(AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, False, ""))
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, -1)
+                Me.Lns.AddRange(GetParcelIdsByName(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, False, ""))
                 isUCS = True
             ElseIf Me.TypeList.Count >= Me.cboNumbers.SelectedIndex Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, CInt(Me.TypeList(Me.cboNumbers.SelectedIndex - 1)))
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, CInt(Me.TypeList(Me.cboNumbers.SelectedIndex - 1)))
             Else
-                Me.Lns = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, False, _
+                Me.Lns = GetParcelIdsByName(AcMapEbrWR(8761), AcMapN4Drv(25).ToString, False, _
                     Me.cblockList(Me.cboNumbers.SelectedIndex - 1 - Me.TypeList.Count))
             End If
             Me.SelectedLy = AcMapN4Drv(25)
         End If
         If Me.TypeParcel.SelectedIndex = 1 Then
             If Me.cboNumbers.SelectedIndex = 0 Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, -1)
-                Me.Lns.AddRange(AcMapScript(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, False, ""))
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, -1)
+                Me.Lns.AddRange(GetParcelIdsByName(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, False, ""))
                 isUCS = True
             ElseIf Me.LayerList.Count >= Me.cboNumbers.SelectedIndex Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, CInt(Me.LayerList(Me.cboNumbers.SelectedIndex - 1)))
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, CInt(Me.LayerList(Me.cboNumbers.SelectedIndex - 1)))
             Else
-                Me.Lns = AcMapScript(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, False, _
+                Me.Lns = GetParcelIdsByName(AcMapEbrWR(8768), AcMapN4Drv(71).ToString, False, _
                     Me.cLayerList(Me.cboNumbers.SelectedIndex - 1 - Me.LayerList.Count))
             End If
             Me.SelectedLy = AcMapN4Drv(71)
         End If
         If Me.TypeParcel.SelectedIndex = 2 Then
             If Me.cboNumbers.SelectedIndex = 0 Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8752), AcMapN4Drv(58).ToString, -1)
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8752), AcMapN4Drv(58).ToString, -1)
                 isUCS = True
             End If
             Me.SelectedLy = AcMapN4Drv(58)
         End If
         If Me.TypeParcel.SelectedIndex = 3 Then
             If Me.cboNumbers.SelectedIndex = 0 Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8777), AcMapN4Drv(57).ToString, -1)
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8777), AcMapN4Drv(57).ToString, -1)
                 isUCS = True
             Else
-                Me.Lns = AcMapScript(AcMapEbrWR(8777), AcMapN4Drv(57).ToString, CInt(Me.Count(Me.cboNumbers.SelectedIndex - 1)))
+                Me.Lns = GetParcelIdsByTable(AcMapEbrWR(8777), AcMapN4Drv(57).ToString, CInt(Me.Count(Me.cboNumbers.SelectedIndex - 1)))
             End If
             Me.SelectedLy = AcMapN4Drv(57)
         End If
         If Me.TypeParcel.SelectedIndex = 4 Then
             If Me.cboNumbers.SelectedIndex = 0 Then
-                Me.Lns = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(77).ToString, False, "")
+                Me.Lns = GetParcelIdsByName(AcMapEbrWR(8761), AcMapN4Drv(77).ToString, False, "")
                 isUCS = True
             Else
-                Me.Lns = AcMapScript(AcMapEbrWR(8761), AcMapN4Drv(77).ToString, False, Me.variables(Me.cboNumbers.SelectedIndex - 1))
+                Me.Lns = GetParcelIdsByName(AcMapEbrWR(8761), AcMapN4Drv(77).ToString, False, Me.variables(Me.cboNumbers.SelectedIndex - 1))
             End If
             Me.SelectedLy = AcMapN4Drv(77)
         End If

@@ -67,19 +67,19 @@ Public Class frmSelObjTable
 
         ' TA and BA lists for the same type come from the same call, with the BA list requested by
         ' the extra True argument.
-        all_pllnlist_TA = GroupQuery.GetGroupList(StringTable(8761), GroupSettings.GroupNames(25).ToString)
-        all_pllnlist_BA = GroupQuery.GetGroupList(StringTable(8761), GroupSettings.GroupNames(25).ToString, True)
+        all_pllnlist_TA = DiskScope.GetTableNumbers(StringTable(8761), GroupSettings.GroupNames(25).ToString)
+        all_pllnlist_BA = DiskScope.GetParcelNames(StringTable(8761), GroupSettings.GroupNames(25).ToString, True)
 
-        all_circlist_TA = GroupQuery.GetGroupList(StringTable(8752), GroupSettings.GroupNames(58).ToString)
-        all_circlist_BA = GroupQuery.GetGroupList(StringTable(8777), GroupSettings.GroupNames(57).ToString)
+        all_circlist_TA = DiskScope.GetTableNumbers(StringTable(8752), GroupSettings.GroupNames(58).ToString)
+        all_circlist_BA = DiskScope.GetTableNumbers(StringTable(8777), GroupSettings.GroupNames(57).ToString)
 
-        all_Pointlist_TA = GroupQuery.GetGroupList(StringTable(8768), GroupSettings.GroupNames(71).ToString)
-        all_PointList_BA = GroupQuery.GetGroupList(StringTable(8768), GroupSettings.GroupNames(71).ToString, True)
+        all_Pointlist_TA = DiskScope.GetTableNumbers(StringTable(8768), GroupSettings.GroupNames(71).ToString)
+        all_PointList_BA = DiskScope.GetParcelNames(StringTable(8768), GroupSettings.GroupNames(71).ToString, True)
 
-        all_idColumn_list = GroupQuery.GetGroupList(StringTable(58619), GroupSettings.GroupNames(52).ToString, True)
+        all_idColumn_list = DiskScope.GetParcelNames(StringTable(58619), GroupSettings.GroupNames(52).ToString, True)
 
-        all_Num_list = GroupQuery.GetGroupList(StringTable(8761), GroupSettings.GroupNames(76).ToString, True)
-        all_tableCategory_list = GroupQuery.GetGroupList(StringTable(8761), GroupSettings.GroupNames(77).ToString, True)
+        all_Num_list = DiskScope.GetParcelNames(StringTable(8761), GroupSettings.GroupNames(76).ToString, True)
+        all_tableCategory_list = DiskScope.GetParcelNames(StringTable(8761), GroupSettings.GroupNames(77).ToString, True)
 
         ' Picks the first type that has data. SelectedIndex starts at -1, so any assignment here
         ' raises SelectedIndexChanged, which fills cboNumbers.
@@ -286,9 +286,9 @@ Public Class frmSelObjTable
                 If all_pllnlist_TA.Count >= Me.cboNumbers.SelectedIndex Then
                     ' TA values pass through CInt, so each must convert to an integer. BA values
                     ' are passed as strings together with the True flag.
-                    sset = GroupQuery.GetGroupIds(StringTable(8761), GroupSettings.GroupNames(25).ToString, CInt(all_pllnlist_TA(Me.cboNumbers.SelectedIndex - 1)))
+                    sset = DiskScope.GetParcelIdsByTable(StringTable(8761), GroupSettings.GroupNames(25).ToString, CInt(all_pllnlist_TA(Me.cboNumbers.SelectedIndex - 1)))
                 Else
-                    sset = GroupQuery.GetGroupIds(StringTable(8761), GroupSettings.GroupNames(25).ToString, True, CStr(all_pllnlist_BA(Me.cboNumbers.SelectedIndex - 1 - all_pllnlist_TA.Count)))
+                    sset = DiskScope.GetParcelIdsByName(StringTable(8761), GroupSettings.GroupNames(25).ToString, True, CStr(all_pllnlist_BA(Me.cboNumbers.SelectedIndex - 1 - all_pllnlist_TA.Count)))
                 End If
 
             End If
@@ -300,9 +300,9 @@ Public Class frmSelObjTable
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(71).ToString)
             Else
                 If all_Pointlist_TA.Count >= Me.cboNumbers.SelectedIndex Then
-                    sset = GroupQuery.GetGroupIds(StringTable(8768), GroupSettings.GroupNames(71).ToString, CInt(all_Pointlist_TA(Me.cboNumbers.SelectedIndex - 1)))
+                    sset = DiskScope.GetParcelIdsByTable(StringTable(8768), GroupSettings.GroupNames(71).ToString, CInt(all_Pointlist_TA(Me.cboNumbers.SelectedIndex - 1)))
                 Else
-                    sset = GroupQuery.GetGroupIds(StringTable(8768), GroupSettings.GroupNames(71).ToString, True, CStr(all_PointList_BA(Me.cboNumbers.SelectedIndex - 1 - all_Pointlist_TA.Count)))
+                    sset = DiskScope.GetParcelIdsByName(StringTable(8768), GroupSettings.GroupNames(71).ToString, True, CStr(all_PointList_BA(Me.cboNumbers.SelectedIndex - 1 - all_Pointlist_TA.Count)))
                 End If
             End If
             ThisBgroupName = GroupSettings.GroupNames(71)
@@ -317,7 +317,7 @@ Public Class frmSelObjTable
             If Me.cboNumbers.SelectedIndex = 0 Then
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(57).ToString)
             Else
-                sset = GroupQuery.GetGroupIds(StringTable(8777), GroupSettings.GroupNames(57).ToString, CInt(all_circlist_BA(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByTable(StringTable(8777), GroupSettings.GroupNames(57).ToString, CInt(all_circlist_BA(Me.cboNumbers.SelectedIndex - 1)))
             End If
             ThisBgroupName = GroupSettings.GroupNames(57)
         End If
@@ -325,7 +325,7 @@ Public Class frmSelObjTable
             If Me.cboNumbers.SelectedIndex = 0 Then
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(52).ToString)
             Else
-                sset = GroupQuery.GetGroupIds(StringTable(58619), GroupSettings.GroupNames(52).ToString, True, CStr(all_idColumn_list(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(StringTable(58619), GroupSettings.GroupNames(52).ToString, True, CStr(all_idColumn_list(Me.cboNumbers.SelectedIndex - 1)))
             End If
             ThisBgroupName = GroupSettings.GroupNames(52)
         End If
@@ -333,7 +333,7 @@ Public Class frmSelObjTable
             If Me.cboNumbers.SelectedIndex = 0 Then
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(76).ToString)
             Else
-                sset = GroupQuery.GetGroupIds(StringTable(58619), GroupSettings.GroupNames(76).ToString, True, CStr(all_Num_list(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(StringTable(58619), GroupSettings.GroupNames(76).ToString, True, CStr(all_Num_list(Me.cboNumbers.SelectedIndex - 1)))
             End If
             ThisBgroupName = GroupSettings.GroupNames(76)
         End If
@@ -341,7 +341,7 @@ Public Class frmSelObjTable
             If Me.cboNumbers.SelectedIndex = 0 Then
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(77).ToString)
             Else
-                sset = GroupQuery.GetGroupIds(StringTable(58619), GroupSettings.GroupNames(77).ToString, True, CStr(all_tableCategory_list(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(StringTable(58619), GroupSettings.GroupNames(77).ToString, True, CStr(all_tableCategory_list(Me.cboNumbers.SelectedIndex - 1)))
             End If
             ThisBgroupName = GroupSettings.GroupNames(77)
         End If
