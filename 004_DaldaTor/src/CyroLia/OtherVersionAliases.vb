@@ -9,11 +9,6 @@ Namespace CyroLia.c
                 Return cf
             End Get
         End Property
-        Friend ReadOnly Property folderHandle As ClassMyFunc
-            Get
-                Return cf
-            End Get
-        End Property
         Friend ReadOnly Property coordTransform As ClassConvSK42
             Get
                 Return ch
@@ -83,11 +78,6 @@ Namespace CyroLia.c
                 cu = value
             End Set
         End Property
-        Friend ReadOnly Property acadObjectIdArray As List(Of Teigha.DatabaseServices.ObjectId)
-            Get
-                Return cu
-            End Get
-        End Property
         Friend Property CurrentGroupName As String
             Get
                 Return cr
@@ -95,11 +85,6 @@ Namespace CyroLia.c
             Set(ByVal value As String)
                 cr = value
             End Set
-        End Property
-        Friend ReadOnly Property reasonObj As String
-            Get
-                Return cr
-            End Get
         End Property
         Friend WriteOnly Property anchorAreaInitialized As Boolean
             Set(ByVal value As Boolean)
@@ -121,11 +106,6 @@ Namespace CyroLia.c
     Partial Module ConnectionDictionary
         ' Set when the user closed the progress window.
         ReadOnly Property UserExited As Object
-            Get
-                Return cx
-            End Get
-        End Property
-        ReadOnly Property cancelParam As Object
             Get
                 Return cx
             End Get

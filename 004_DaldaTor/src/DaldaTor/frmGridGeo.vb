@@ -132,7 +132,7 @@ met01:
 
                 Dim dwgTempLy As String = NetworkToken.settingsValues(34).ToString
                 Dim LayerStatus As Boolean = AssemblyQueue.BatchBuildCommand(dwgTempLy)
-                If ConnectionDictionary.cancelParam = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
                 ConnectionDictionary.BatchBuildCommand("Печать листов", 0, sheetCount)
                 Dim printedSheets As Long = 0
                 Do Until currentSheet >= countX * countY
@@ -151,7 +151,7 @@ met01:
                     ConnectionDictionary.BatchBuildCommand("Печать листов", 0, sheetCount, printedSheets)
                     ' An early exit skips Close, so the form stays open. Using still disposes the
                     ' interaction object.
-                    If ConnectionDictionary.cancelParam = True Then
+                    If ConnectionDictionary.UserExited = True Then
                         Exit Sub
                     End If
                 Loop

@@ -253,7 +253,7 @@ UncheckAspect.SelectedIndex = 3 Or UncheckAspect.SelectedIndex = 4 Then
             On Error Resume Next
 
             If TempUpp.Count = 0 Then
-                ExitDialog.Items.Add(c.SolutionStream.BatchBuildCommand(61125) + c.NetworkToken.acadObjectIdArray.Count.ToString & ")")
+                ExitDialog.Items.Add(c.SolutionStream.BatchBuildCommand(61125) + c.NetworkToken.SelectedSet.Count.ToString & ")")
                 aspectSearch = 1
             Else
                 ' For index 5 the last element of TempUpp is a total appended by BuildPage. The
@@ -329,7 +329,7 @@ UncheckAspect.SelectedIndex = 3 Or UncheckAspect.SelectedIndex = 4 Then
         TempUpp = BuildPage(c.SolutionStream.BatchBuildCommand(8752), c.NetworkToken.c4(58).ToString())
         TempBit = BuildPage(c.SolutionStream.BatchBuildCommand(8777), c.NetworkToken.c4(57).ToString())
         TempPos = BuildPage(c.SolutionStream.BatchBuildCommand(8768), c.NetworkToken.c4(71).ToString())
-        BatchBuildCommand.Text = BatchBuildCommand.Text & c.NetworkToken.acadObjectIdArray.Count.ToString _
+        BatchBuildCommand.Text = BatchBuildCommand.Text & c.NetworkToken.SelectedSet.Count.ToString _
         & c.SolutionStream.BatchBuildCommand(61693)
         typeobj = 0
 
@@ -340,7 +340,7 @@ UncheckAspect.SelectedIndex = 3 Or UncheckAspect.SelectedIndex = 4 Then
             Dim ent As Entity
 
 
-            For Each acadObjId In c.NetworkToken.acadObjectIdArray
+            For Each acadObjId In c.NetworkToken.SelectedSet
                 ent = obTrans.GetObject(acadObjId, OpenMode.ForRead)
                 ' A circle sets 2 whatever came before, while an open polyline only raises 0 to 1,
                 ' so one circle anywhere in the selection decides the result.
@@ -386,7 +386,7 @@ UncheckAspect.SelectedIndex = 3 Or UncheckAspect.SelectedIndex = 4 Then
             UncheckAspect.SelectedIndex = 5
         ElseIf typeobj = 1 Then
             UncheckAspect.SelectedIndex = 2
-            Select Case c.NetworkToken.reasonObj
+            Select Case c.NetworkToken.CurrentGroupName
                 Case c.NetworkToken.c4(58)
                     UncheckAspect.SelectedIndex = 5
                 Case c.NetworkToken.c4(52)
@@ -397,7 +397,7 @@ UncheckAspect.SelectedIndex = 3 Or UncheckAspect.SelectedIndex = 4 Then
 
         Else
             UncheckAspect.SelectedIndex = 0
-            Select Case c.NetworkToken.reasonObj
+            Select Case c.NetworkToken.CurrentGroupName
                 Case c.NetworkToken.c4(25)
                     UncheckAspect.SelectedIndex = 0
                 Case c.NetworkToken.c4(52)
@@ -482,7 +482,7 @@ Handles PrintAspect.CheckedChanged
                             ' Only entries whose text contains the marker count, and each yields
                             ' GetNumbTable minus one.
                             If InStr(DlgTypeSize, userData) > 0 Then
-                                Dim storagePath As Long = c.NetworkToken.folderHandle.GetNumbTable(DlgTypeSize, userData) - 1
+                                Dim storagePath As Long = c.NetworkToken.CommonFunc.GetNumbTable(DlgTypeSize, userData) - 1
                                 If Not Filtersss.Contains(storagePath) Then
                                     Filtersss.Add(storagePath)
                                 End If
@@ -496,7 +496,7 @@ Handles PrintAspect.CheckedChanged
                 Dim titleBinary() As Object = {}
                 Dim DlgItem() As Object
                 DlgItem = Filtersss.ToArray()
-                c.NetworkToken.folderHandle.SortOneArray(DlgItem, 0, Filtersss.Count - 1)
+                c.NetworkToken.CommonFunc.SortOneArray(DlgItem, 0, Filtersss.Count - 1)
                 Filtersss.Clear()
                 Filtersss.AddRange(DlgItem)
                 ' PrintAssistant relies on this extra element as its loop bound: it is one past
@@ -505,9 +505,9 @@ Handles PrintAspect.CheckedChanged
                 Filtersss.Add(Filtersss(DlgItem.Count - 1) + 1)
                 If userData = c.SolutionStream.BatchBuildCommand(8752) Then
                     Dim anchorCollection As Integer
-                    For anchorCollection = 0 To c.NetworkToken.acadObjectIdArray.Count - 1
+                    For anchorCollection = 0 To c.NetworkToken.SelectedSet.Count - 1
                         Dim image As Entity
-                        image = obTrans.GetObject(c.NetworkToken.acadObjectIdArray(anchorCollection) _
+                        image = obTrans.GetObject(c.NetworkToken.SelectedSet(anchorCollection) _
                                         , OpenMode.ForRead)
                         If titleBinary.Length = 0 Then
                             ReDim titleBinary(0)
