@@ -174,10 +174,4 @@ Namespace CyroLia.Common
         End Sub
     End Module
 
-    Friend Module HProfileIniHelper
-        Sub SortOneArray(ByRef keys As Object(), ByVal first As Long, ByVal last As Long)
-            CyroLia.c.NetworkToken.cf.SortOneArray(keys, first, last)
-        End Sub
-    End Module
-
 End Namespace

@@ -190,7 +190,7 @@ Public Class frmDeclareDigitLn
             If mList.Count Then
                 Dim auint() As Object = {}
                 Dim bbs() As Object = mList.ToArray
-                HProfileIniHelper.SortOneArray(bbs, 0, mList.Count - 1)
+                NetworkToken.CommonFunc.SortOneArray(bbs, 0, mList.Count - 1)
                 mList.Clear()
                 mList.AddRange(bbs)
             End If
