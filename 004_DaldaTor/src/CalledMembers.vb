@@ -1,4 +1,4 @@
-' Members that 004's code calls and no file declares, written from what their callers and the matching writers show.
+' Small members of MenuHelper, DomainLayout, ViewStack, frmDeclareDigitLn and frmMegPlanParameter: the start-vertex turn, lambdas kept out of On Error Resume Next routines, and two members that throw NotSupportedException naming themselves.
 Imports DaldaTor
 
 Namespace CyroLia.c

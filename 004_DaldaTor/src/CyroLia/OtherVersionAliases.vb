@@ -1,4 +1,4 @@
-' Names of another version of the program, joined to the members that hold the same state or do the same job in this one.
+' Members of this version under the other version's names: NetworkToken's helpers, settings slots and routines, and the CyroLia.Common modules.
 Imports DaldaTor
 
 Namespace CyroLia.c

@@ -1,4 +1,4 @@
-' Forms that 004's code opens but no file declares (frmLogin, frmInfoParcel, frmQuestTechn, SolutionList, frmLotData): the controls the callers use, in the plainest layout.
+' Forms built in code, without designer files: frmLogin, frmInfoParcel, frmQuestTechn, SolutionList and frmLotData.
 Namespace DaldaTor
 
     ''' <summary>Online registration: user name, company, and the choice the caller reads.</summary>

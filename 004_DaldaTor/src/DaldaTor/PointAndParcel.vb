@@ -1,4 +1,4 @@
-' Own types that no file of 004 declares: MyPoint3d and Parcel, ported from 002's AspectContext and SelectionSet shapes under 004's names.
+' MyPoint3d and Parcel, 004's point and parcel types; their twins in 002 are AspectContext and SelectionSet.
 Namespace DaldaTor
 
     ''' <summary>

@@ -1,4 +1,4 @@
-' The host's command names (the 29 that 002's AspectConverter registers for the same host), each handing on to 004's handler for that job.
+' The host's command names (the 29 that 002's AspectConverter registers for the same host), each calling 004's handler for that job.
 Imports Teigha.Runtime
 Imports CyroLia.c
 Imports HostMgd.ApplicationServices

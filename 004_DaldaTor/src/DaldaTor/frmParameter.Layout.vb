@@ -1,4 +1,4 @@
-' frmParameter's layout: no file of the part creates the controls that its two designer halves declare; this creates them, groups each container with the controls declared after it, and wires the load routine.
+' frmParameter's constructor and layout: creates the controls that its two designer halves declare, groups each container with the controls declared after it, and wires the load routine.
 Namespace DaldaTor
     Partial Public Class frmParameter
 

@@ -1,4 +1,4 @@
-' BitmapList: helpers of another version that 004's code calls under this name. Two have their job plain from every call site and are written here; for the other three no member of the part does the job, so they throw, naming themselves.
+' BitmapList, a helper module of the other version: a box widener and a character count; its other three members throw NotSupportedException naming themselves.
 Imports DaldaTor
 
 Namespace CyroLia.c

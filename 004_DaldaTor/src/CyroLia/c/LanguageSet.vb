@@ -1,4 +1,4 @@
-' LanguageSet: the other version's string resources, read the way DriveLoader reads its own, from an embedded resource named after the class that the build does not hold.
+' LanguageSet: the other version's string resources, read as DriveLoader reads its own, from an embedded resource named after the class that the build does not hold.
 Namespace CyroLia.c
 Friend Module LanguageSet
 

@@ -1,4 +1,4 @@
-' The six Class* helpers of NetworkToken (cf, cg, ch, ci, cj, ck): their members stand in the part's modules under other names; each member hands on to the one that does the job.
+' NetworkToken's six Class* helpers (cf, cg, ch, ci, cj, ck) under the other version's member names; each member calls the member of the part's modules that does the job.
 Imports DaldaTor
 
 Namespace CyroLia.c
