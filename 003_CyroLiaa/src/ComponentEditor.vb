@@ -126,33 +126,33 @@ Partial Public Class ComponentEditor
         ' AlphaExportType and AlphaExportTypeNUMERIC come from the same source and differ only in
         ' the extra flag. Together they form one continuous range of cboNumbers positions in
         ' CommandButton5.
-        Me.AlphaExportType = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
+        Me.AlphaExportType = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
         keyArgs = New Object(SolutionSite.ReduceProject(154460) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154464)) = SolutionSite.ReduceProject(154468)
-        Me.AlphaExportTypeNUMERIC = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154472) <> 0)
+        Me.AlphaExportTypeNUMERIC = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154472) <> 0)
         keyArgs = New Object(SolutionSite.ReduceProject(154476) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154480)) = SolutionSite.ReduceProject(154484)
-        Me.wrapperSet = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13386), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
+        Me.wrapperSet = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13386), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
         keyArgs = New Object(SolutionSite.ReduceProject(154488) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154492)) = SolutionSite.ReduceProject(154496)
-        Me.urlID = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
+        Me.urlID = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
         keyArgs = New Object(SolutionSite.ReduceProject(154500) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154504)) = SolutionSite.ReduceProject(154508)
         ' AlphaExportStructure and outputID pair up the same way, and CommandButton5 uses outputID
         ' as the overflow range after AlphaExportStructure.
-        Me.AlphaExportStructure = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
+        Me.AlphaExportStructure = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)))
         keyArgs = New Object(SolutionSite.ReduceProject(154512) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154516)) = SolutionSite.ReduceProject(154520)
-        Me.outputID = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154524) <> 0)
+        Me.outputID = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154524) <> 0)
         keyArgs = New Object(SolutionSite.ReduceProject(154528) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154532)) = SolutionSite.ReduceProject(154536)
-        Me.windowHeader = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154540) <> 0)
+        Me.windowHeader = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154540) <> 0)
         keyArgs = New Object(SolutionSite.ReduceProject(154544) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154548)) = SolutionSite.ReduceProject(154552)
-        Me.urlInstance = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154556) <> 0)
+        Me.urlInstance = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154556) <> 0)
         keyArgs = New Object(SolutionSite.ReduceProject(154560) - 1) {}
         keyArgs(SolutionSite.ReduceProject(154564)) = SolutionSite.ReduceProject(154568)
-        Me.optionsInstance = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154572) <> 0)
+        Me.optionsInstance = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing)), SolutionSite.ReduceProject(154572) <> 0)
         ' The first list in this order whose count passes its check decides the starting type. The
         ' two AlphaExportType lists share a single choice. If none passes, the last fallback index
         ' is used.

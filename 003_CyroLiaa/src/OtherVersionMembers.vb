@@ -77,14 +77,6 @@ Partial Friend Module OtherVersion
     End Function
 
     ' The parcel lists of the area dialog: TemplateProvider's lists under this version's names.
-    Friend Function GetParcelValues(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
-        Return TemplateProvider.ReduceProject(prefix, groupName)
-    End Function
-
-    Friend Function GetParcelValues(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
-        Return TemplateProvider.ReduceProject(prefix, groupName, includeAll)
-    End Function
-
     Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of ObjectId)
         Return TemplateProvider.ReduceProject(prefix, groupName, tableNumber)
     End Function
@@ -207,7 +199,7 @@ Partial Public Class PartitionEditor
     ''' same list of 004's numbering form ends.
     ''' </summary>
     Private Function NavigateLine(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
-        Dim numbers As List(Of Object) = TemplateProvider.ReduceProject(prefix, groupName)
+        Dim numbers As List(Of Object) = TemplateProvider.GetParcelValues(prefix, groupName)
         If numbers.Count <> 0 Then numbers.Add(CLng(numbers(numbers.Count - 1)) + 1)
         Return numbers
     End Function

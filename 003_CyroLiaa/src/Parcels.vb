@@ -40,7 +40,7 @@ Partial Module TemplateProvider
     ''' The table numbers of the members of groupName whose label holds prefix, each once, sorted.
     ''' The group is made first when it is missing. A member whose data can't be read is skipped.
     ''' </summary>
-    Friend Function ReduceProject(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
+    Friend Function GetParcelValues(ByVal prefix As String, ByVal groupName As String) As List(Of Object)
         Dim numbers As New List(Of Object)
         ConditionFactory.ReduceProject(groupName)
         For Each id As ObjectId In ConditionFactory.acv(groupName)
@@ -69,7 +69,7 @@ Partial Module TemplateProvider
     ''' The names of the members of groupName whose label does not hold prefix, each once, in
     ''' OrderBookmark (sort key) order. Without includeAll, members whose field 17 is 1 are left out.
     ''' </summary>
-    Friend Function ReduceProject(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
+    Friend Function GetParcelValues(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean) As List(Of Object)
         Dim names As New List(Of Object)
         ConditionFactory.ReduceProject(groupName)
         For Each id As ObjectId In ConditionFactory.acv(groupName)
@@ -292,11 +292,11 @@ Partial Module TemplateProvider
 
     ' The same four lists under the names the parcel dialog of another version calls them by.
     Friend Function GetValues(ByVal prefix As String, ByVal groupName As Object) As List(Of Object)
-        Return ReduceProject(prefix, CStr(groupName))
+        Return GetParcelValues(prefix, CStr(groupName))
     End Function
 
     Friend Function GetValues(ByVal prefix As String, ByVal groupName As Object, ByVal includeAll As Boolean) As List(Of Object)
-        Return ReduceProject(prefix, CStr(groupName), includeAll)
+        Return GetParcelValues(prefix, CStr(groupName), includeAll)
     End Function
 
     Friend Function SelectByValue(ByVal prefix As String, ByVal groupName As Object, ByVal tableNumber As Object) As List(Of ObjectId)

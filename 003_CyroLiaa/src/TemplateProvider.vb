@@ -363,13 +363,13 @@ Partial Module TemplateProvider
             prefix = VectorDesigner.ReduceProject(13395)
             indexArgs = New Object(SolutionSite.ReduceProject(123216) - 1) {}
             indexArgs(SolutionSite.ReduceProject(123220)) = SolutionSite.ReduceProject(123224)
-            items = ReduceProject(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
+            items = GetParcelValues(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
             ' Only the first kind can fall back to a second lookup and switch byText. Every
             ' other kind keeps the initial byText value.
             If AspectStack.ReduceProject(items) = SolutionSite.ReduceProject(123228) Then
                 indexArgs = New Object(SolutionSite.ReduceProject(123232) - 1) {}
                 indexArgs(SolutionSite.ReduceProject(123236)) = SolutionSite.ReduceProject(123240)
-                items = ReduceProject(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)), CBool(SolutionSite.ReduceProject(123244)))
+                items = GetParcelValues(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)), CBool(SolutionSite.ReduceProject(123244)))
                 byText = CBool(SolutionSite.ReduceProject(123248))
             End If
         Else
@@ -379,7 +379,7 @@ Partial Module TemplateProvider
                 prefix = VectorDesigner.ReduceProject(13386)
                 indexArgs = New Object(SolutionSite.ReduceProject(123268) - 1) {}
                 indexArgs(SolutionSite.ReduceProject(123272)) = SolutionSite.ReduceProject(123276)
-                items = ReduceProject(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
+                items = GetParcelValues(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
             Else
                 indexArgs = New Object(SolutionSite.ReduceProject(123280) - 1) {}
                 indexArgs(SolutionSite.ReduceProject(123284)) = SolutionSite.ReduceProject(123288)
@@ -387,7 +387,7 @@ Partial Module TemplateProvider
                     prefix = VectorDesigner.ReduceProject(13411)
                     indexArgs = New Object(SolutionSite.ReduceProject(123296) - 1) {}
                     indexArgs(SolutionSite.ReduceProject(123300)) = SolutionSite.ReduceProject(123304)
-                    items = ReduceProject(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
+                    items = GetParcelValues(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
                 Else
                     indexArgs = New Object(SolutionSite.ReduceProject(123308) - 1) {}
                     indexArgs(SolutionSite.ReduceProject(123312)) = SolutionSite.ReduceProject(123316)
@@ -395,7 +395,7 @@ Partial Module TemplateProvider
                         prefix = VectorDesigner.ReduceProject(13402)
                         indexArgs = New Object(SolutionSite.ReduceProject(123324) - 1) {}
                         indexArgs(SolutionSite.ReduceProject(123328)) = SolutionSite.ReduceProject(123332)
-                        items = ReduceProject(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
+                        items = GetParcelValues(prefix, NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)))
                     End If
                 End If
             End If

@@ -83,41 +83,41 @@ Public Class frmSelObjTable
         ' from one query carries over to the next.
         args = New Object(SolutionSite.ReduceProject(151808) - 1) {}
         args(SolutionSite.ReduceProject(151812)) = SolutionSite.ReduceProject(151816)
-        firstItems = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+        firstItems = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
 
         args = New Object(SolutionSite.ReduceProject(151820) - 1) {}
         args(SolutionSite.ReduceProject(151824)) = SolutionSite.ReduceProject(151828)
-        firstExtraItems = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151832) <> 0)
+        firstExtraItems = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151832) <> 0)
 
         args = New Object(SolutionSite.ReduceProject(151836) - 1) {}
         args(SolutionSite.ReduceProject(151840)) = SolutionSite.ReduceProject(151844)
-        wrapperSet = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13386), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+        wrapperSet = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13386), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
 
         args = New Object(SolutionSite.ReduceProject(151848) - 1) {}
         args(SolutionSite.ReduceProject(151852)) = SolutionSite.ReduceProject(151856)
-        urlID = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+        urlID = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
 
         args = New Object(SolutionSite.ReduceProject(151860) - 1) {}
         args(SolutionSite.ReduceProject(151864)) = SolutionSite.ReduceProject(151868)
-        secondItems = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+        secondItems = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
 
         args = New Object(SolutionSite.ReduceProject(151872) - 1) {}
         args(SolutionSite.ReduceProject(151876)) = SolutionSite.ReduceProject(151880)
         ' Unlike firstItems and secondItems, this query and the three that follow pass an extra
         ' Boolean. Keep it with its list when moving queries around.
-        outputID = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151884) <> 0)
+        outputID = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151884) <> 0)
 
         args = New Object(SolutionSite.ReduceProject(151888) - 1) {}
         args(SolutionSite.ReduceProject(151892)) = SolutionSite.ReduceProject(151896)
-        windowHeader = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151900) <> 0)
+        windowHeader = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151900) <> 0)
 
         args = New Object(SolutionSite.ReduceProject(151904) - 1) {}
         args(SolutionSite.ReduceProject(151908)) = SolutionSite.ReduceProject(151912)
-        urlInstance = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151916) <> 0)
+        urlInstance = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151916) <> 0)
 
         args = New Object(SolutionSite.ReduceProject(151920) - 1) {}
         args(SolutionSite.ReduceProject(151924)) = SolutionSite.ReduceProject(151928)
-        optionsInstance = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151932) <> 0)
+        optionsInstance = TemplateProvider.GetParcelValues(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(151932) <> 0)
 
         ' The starting category is the first list, in this order, whose count passes its
         ' threshold. firstItems and firstExtraItems both lead to the first category. Because this
