@@ -228,11 +228,11 @@ Partial Public Class ComponentEditor
             ElseIf AspectStack.ReduceProject(Me.AlphaExportType) >= CommandEventArgs.ReduceProject(cboNumbers) Then
                 lookupArgs = New Object(SolutionSite.ReduceProject(153436) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153440)) = SolutionSite.ReduceProject(153444)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.AlphaExportType, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153448))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.AlphaExportType, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153448))))
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153452) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153456)) = SolutionSite.ReduceProject(153460)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153464) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.AlphaExportTypeNUMERIC, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153468) - AspectStack.ReduceProject(Me.AlphaExportType))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153464) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.AlphaExportTypeNUMERIC, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153468) - AspectStack.ReduceProject(Me.AlphaExportType))))
             End If
         End If
         ' This branch follows the same layout: AlphaExportStructure first, then outputID for
@@ -245,13 +245,13 @@ Partial Public Class ComponentEditor
             ElseIf AspectStack.ReduceProject(Me.AlphaExportStructure) >= CommandEventArgs.ReduceProject(cboNumbers) Then
                 lookupArgs = New Object(SolutionSite.ReduceProject(153492) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153496)) = SolutionSite.ReduceProject(153500)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.AlphaExportStructure, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153504))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.AlphaExportStructure, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153504))))
             Else
                 ' The overflow indexes outputID after subtracting the offset and
                 ' AlphaExportStructure's count, mirroring the numeric split above.
                 lookupArgs = New Object(SolutionSite.ReduceProject(153508) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153512)) = SolutionSite.ReduceProject(153516)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153520) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.outputID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153524) - AspectStack.ReduceProject(Me.AlphaExportStructure))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153520) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.outputID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153524) - AspectStack.ReduceProject(Me.AlphaExportStructure))))
             End If
         End If
         ' For this type only the special position is handled. Any other position leaves
@@ -273,7 +273,7 @@ Partial Public Class ComponentEditor
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153568) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153572)) = SolutionSite.ReduceProject(153576)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.urlID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153580))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(Me.urlID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153580))))
             End If
         End If
         ' The three branches from here index different lists: windowHeader, urlInstance and
@@ -287,7 +287,7 @@ Partial Public Class ComponentEditor
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153604) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153608)) = SolutionSite.ReduceProject(153612)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153616) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.windowHeader, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153620))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153616) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.windowHeader, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153620))))
             End If
         End If
         If CommandEventArgs.ReduceProject(TypeParcel) = SolutionSite.ReduceProject(153624) Then
@@ -298,7 +298,7 @@ Partial Public Class ComponentEditor
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153644) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153648)) = SolutionSite.ReduceProject(153652)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153656) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153660))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153656) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153660))))
             End If
         End If
         If CommandEventArgs.ReduceProject(TypeParcel) = SolutionSite.ReduceProject(153664) Then
@@ -309,7 +309,7 @@ Partial Public Class ComponentEditor
             Else
                 lookupArgs = New Object(SolutionSite.ReduceProject(153684) - 1) {}
                 lookupArgs(SolutionSite.ReduceProject(153688)) = SolutionSite.ReduceProject(153692)
-                Me.addresseStructureCodes = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153696) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153700))))
+                Me.addresseStructureCodes = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, lookupArgs, Nothing)), SolutionSite.ReduceProject(153696) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(Me.optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153700))))
             End If
         End If
         ' The form is always handed on here, whether or not any branch above replaced

@@ -75,15 +75,6 @@ Partial Friend Module OtherVersion
     Friend Function AreaLayers(ByVal index As Integer) As Object
         Return Builder.fp(index)
     End Function
-
-    ' The parcel lists of the area dialog: TemplateProvider's lists under this version's names.
-    Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of ObjectId)
-        Return TemplateProvider.ReduceProject(prefix, groupName, tableNumber)
-    End Function
-
-    Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of ObjectId)
-        Return TemplateProvider.ReduceProject(prefix, groupName, includeAll, parcelName)
-    End Function
 End Module
 
 Partial Public Class frmSelObjProperty

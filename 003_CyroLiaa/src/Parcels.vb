@@ -94,7 +94,7 @@ Partial Module TemplateProvider
     ''' The members of groupName whose label holds prefix: all of them with tableNumber -1, else
     ''' those whose table number equals tableNumber.
     ''' </summary>
-    Friend Function ReduceProject(ByVal prefix As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of ObjectId)
+    Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal tableNumber As Integer) As List(Of ObjectId)
         Dim ids As New List(Of ObjectId)
         ConditionFactory.ReduceProject(groupName)
         For Each id As ObjectId In ConditionFactory.acv(groupName)
@@ -117,7 +117,7 @@ Partial Module TemplateProvider
     ''' when parcelName is "", else those whose name equals parcelName. Without includeAll, members
     ''' whose field 17 is 1 are left out.
     ''' </summary>
-    Friend Function ReduceProject(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of ObjectId)
+    Friend Function GetParcelBlockIds(ByVal prefix As String, ByVal groupName As String, ByVal includeAll As Boolean, ByVal parcelName As String) As List(Of ObjectId)
         Dim ids As New List(Of ObjectId)
         ConditionFactory.ReduceProject(groupName)
         Dim members As List(Of ObjectId) = ConditionFactory.acv(groupName)
@@ -300,11 +300,11 @@ Partial Module TemplateProvider
     End Function
 
     Friend Function SelectByValue(ByVal prefix As String, ByVal groupName As Object, ByVal tableNumber As Object) As List(Of ObjectId)
-        Return ReduceProject(prefix, CStr(groupName), CInt(tableNumber))
+        Return GetParcelBlockIds(prefix, CStr(groupName), CInt(tableNumber))
     End Function
 
     Friend Function SelectByValue(ByVal prefix As String, ByVal groupName As Object, ByVal includeAll As Boolean, ByVal parcelName As Object) As List(Of ObjectId)
-        Return ReduceProject(prefix, CStr(groupName), includeAll, CStr(parcelName))
+        Return GetParcelBlockIds(prefix, CStr(groupName), includeAll, CStr(parcelName))
     End Function
 
 End Module

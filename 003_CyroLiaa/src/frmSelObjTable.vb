@@ -185,11 +185,11 @@ Public Class frmSelObjTable
                 ' The element from firstItems is converted with AddinQueue, while the
                 ' firstExtraItems branch below converts with SelectionSerializer and passes an
                 ' extra Boolean. The two halves are not interchangeable.
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(firstItems, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152684))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(firstItems, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152684))))
             Else
                 args = New Object(SolutionSite.ReduceProject(152688) - 1) {}
                 args(SolutionSite.ReduceProject(152692)) = SolutionSite.ReduceProject(152696)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152700) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(firstExtraItems, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152704) - AspectStack.ReduceProject(firstItems))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152700) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(firstExtraItems, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152704) - AspectStack.ReduceProject(firstItems))))
             End If
             ' sourceInstance is read after the selection on every path of this block, including
             ' the special item number.
@@ -207,11 +207,11 @@ Public Class frmSelObjTable
             ElseIf AspectStack.ReduceProject(secondItems) >= CommandEventArgs.ReduceProject(cboNumbers) Then
                 args = New Object(SolutionSite.ReduceProject(152740) - 1) {}
                 args(SolutionSite.ReduceProject(152744)) = SolutionSite.ReduceProject(152748)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(secondItems, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152752))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(secondItems, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152752))))
             Else
                 args = New Object(SolutionSite.ReduceProject(152756) - 1) {}
                 args(SolutionSite.ReduceProject(152760)) = SolutionSite.ReduceProject(152764)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152768) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(outputID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152772) - AspectStack.ReduceProject(secondItems))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13402), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152768) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(outputID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152772) - AspectStack.ReduceProject(secondItems))))
             End If
             args = New Object(SolutionSite.ReduceProject(152776) - 1) {}
             args(SolutionSite.ReduceProject(152780)) = SolutionSite.ReduceProject(152784)
@@ -241,7 +241,7 @@ Public Class frmSelObjTable
             Else
                 args = New Object(SolutionSite.ReduceProject(152840) - 1) {}
                 args(SolutionSite.ReduceProject(152844)) = SolutionSite.ReduceProject(152848)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(urlID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152852))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13411), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), AddinQueue.ReduceProject(NodeHelper.ReduceProject(urlID, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152852))))
             End If
             args = New Object(SolutionSite.ReduceProject(152856) - 1) {}
             args(SolutionSite.ReduceProject(152860)) = SolutionSite.ReduceProject(152864)
@@ -256,7 +256,7 @@ Public Class frmSelObjTable
             Else
                 args = New Object(SolutionSite.ReduceProject(152888) - 1) {}
                 args(SolutionSite.ReduceProject(152892)) = SolutionSite.ReduceProject(152896)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152900) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(windowHeader, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152904))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(58515), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152900) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(windowHeader, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152904))))
             End If
             args = New Object(SolutionSite.ReduceProject(152908) - 1) {}
             args(SolutionSite.ReduceProject(152912)) = SolutionSite.ReduceProject(152916)
@@ -271,7 +271,7 @@ Public Class frmSelObjTable
             Else
                 args = New Object(SolutionSite.ReduceProject(152940) - 1) {}
                 args(SolutionSite.ReduceProject(152944)) = SolutionSite.ReduceProject(152948)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152952) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152956))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(152952) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(urlInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(152956))))
             End If
             args = New Object(SolutionSite.ReduceProject(152960) - 1) {}
             args(SolutionSite.ReduceProject(152964)) = SolutionSite.ReduceProject(152968)
@@ -286,7 +286,7 @@ Public Class frmSelObjTable
             Else
                 args = New Object(SolutionSite.ReduceProject(152992) - 1) {}
                 args(SolutionSite.ReduceProject(152996)) = SolutionSite.ReduceProject(153000)
-                selectedIds = TemplateProvider.ReduceProject(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(153004) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153008))))
+                selectedIds = TemplateProvider.GetParcelBlockIds(VectorDesigner.ReduceProject(13395), NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing)), SolutionSite.ReduceProject(153004) <> 0, SelectionSerializer.ReduceProject(NodeHelper.ReduceProject(optionsInstance, CommandEventArgs.ReduceProject(cboNumbers) - SolutionSite.ReduceProject(153008))))
             End If
             args = New Object(SolutionSite.ReduceProject(153012) - 1) {}
             args(SolutionSite.ReduceProject(153016)) = SolutionSite.ReduceProject(153020)
