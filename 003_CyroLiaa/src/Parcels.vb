@@ -290,23 +290,6 @@ Partial Module TemplateProvider
         Return -1
     End Function
 
-    ' The same four lists under the names the parcel dialog of another version calls them by.
-    Friend Function GetValues(ByVal prefix As String, ByVal groupName As Object) As List(Of Object)
-        Return GetParcelValues(prefix, CStr(groupName))
-    End Function
-
-    Friend Function GetValues(ByVal prefix As String, ByVal groupName As Object, ByVal includeAll As Boolean) As List(Of Object)
-        Return GetParcelValues(prefix, CStr(groupName), includeAll)
-    End Function
-
-    Friend Function SelectByValue(ByVal prefix As String, ByVal groupName As Object, ByVal tableNumber As Object) As List(Of ObjectId)
-        Return GetParcelBlockIds(prefix, CStr(groupName), CInt(tableNumber))
-    End Function
-
-    Friend Function SelectByValue(ByVal prefix As String, ByVal groupName As Object, ByVal includeAll As Boolean, ByVal parcelName As Object) As List(Of ObjectId)
-        Return GetParcelBlockIds(prefix, CStr(groupName), includeAll, CStr(parcelName))
-    End Function
-
 End Module
 
 Partial Module NodeInfo

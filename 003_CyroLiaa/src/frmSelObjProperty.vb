@@ -38,9 +38,9 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 selSet = ConditionFactory.SelectAll(Builder.fp(0))
             ElseIf Hunting.Count >= cboNumbers.SelectedIndex Then
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(0), Hunting(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(0), Hunting(cboNumbers.SelectedIndex - 1))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(0), True, Keys(cboNumbers.SelectedIndex - 1 - Hunting.Count))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(0), True, Keys(cboNumbers.SelectedIndex - 1 - Hunting.Count))
             End If
             ' Store2 = 1 tells the caller that a gathering ran. It is set only when the category
             ' index is 0 to 6.
@@ -51,9 +51,9 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 selSet = ConditionFactory.SelectAll(Builder.fp(1))
             ElseIf Monument.Count >= cboNumbers.SelectedIndex Then
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(1), Monument(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(1), Monument(cboNumbers.SelectedIndex - 1))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(1), True, Editionname(cboNumbers.SelectedIndex - 1 - Monument.Count))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(1), True, Editionname(cboNumbers.SelectedIndex - 1 - Monument.Count))
             End If
             Store2 = 1
         End If
@@ -69,7 +69,7 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 selSet = ConditionFactory.SelectAll(Builder.fp(3))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(3), sellerID(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(3), sellerID(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
@@ -78,7 +78,7 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 selSet = ConditionFactory.SelectAll(Builder.fp(4))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(4), True, windowHeader(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(4), True, windowHeader(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
@@ -87,7 +87,7 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 selSet = ConditionFactory.SelectAll(Builder.fp(5))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(5), True, logo(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(5), True, logo(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
@@ -96,7 +96,7 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 selSet = ConditionFactory.SelectAll(Builder.fp(6))
             Else
-                selSet = TemplateProvider.SelectByValue("", Builder.fp(6), True, profileObject(cboNumbers.SelectedIndex - 1))
+                selSet = TemplateProvider.GetParcelBlockIds("", Builder.fp(6), True, profileObject(cboNumbers.SelectedIndex - 1))
             End If
             Store2 = 1
         End If
@@ -145,15 +145,15 @@ Public Class frmSelObjProperty
         TypeParcel.Items.Add("")
         TypeParcel.Items.Add("")
 
-        Hunting = TemplateProvider.GetValues("", Builder.fp(0))
-        Keys = TemplateProvider.GetValues("", Builder.fp(0), True)
-        reasonSet = TemplateProvider.GetValues("", Builder.fp(2))
-        sellerID = TemplateProvider.GetValues("", Builder.fp(3))
-        Monument = TemplateProvider.GetValues("", Builder.fp(1))
-        Editionname = TemplateProvider.GetValues("", Builder.fp(1), True)
-        windowHeader = TemplateProvider.GetValues("", Builder.fp(4), True)
-        logo = TemplateProvider.GetValues("", Builder.fp(5), True)
-        profileObject = TemplateProvider.GetValues("", Builder.fp(6), True)
+        Hunting = TemplateProvider.GetParcelValues("", Builder.fp(0))
+        Keys = TemplateProvider.GetParcelValues("", Builder.fp(0), True)
+        reasonSet = TemplateProvider.GetParcelValues("", Builder.fp(2))
+        sellerID = TemplateProvider.GetParcelValues("", Builder.fp(3))
+        Monument = TemplateProvider.GetParcelValues("", Builder.fp(1))
+        Editionname = TemplateProvider.GetParcelValues("", Builder.fp(1), True)
+        windowHeader = TemplateProvider.GetParcelValues("", Builder.fp(4), True)
+        logo = TemplateProvider.GetParcelValues("", Builder.fp(5), True)
+        profileObject = TemplateProvider.GetParcelValues("", Builder.fp(6), True)
 
         ' The first category with values is preselected, and category 0 is the fallback. Setting
         ' SelectedIndex raises the handler added in New.
