@@ -79,7 +79,7 @@ Friend Class DockingPaneFactory
             ' In whole-drawing mode the caller receives a zero Rect, not a drawing extent.
             Me.dwgRect = Nothing
         ElseIf cmbRegion.SelectedIndex = 0 Then
-            Me.dwgRect = RegionAnalysis.GetDrawingRect()
+            Me.dwgRect = MenuItemList.GetDrawingRect()
         Else
             ' emptyRect is the default Rect, at the origin with zero size, which is also what
             ' Nothing gives dwgRect. Until btnRegion builds a rectangle, OK is refused and the

@@ -323,7 +323,7 @@ Module MenuItemList
     ''' Returns the visible area of the current view as a WPF Rect, built from the view centre,
     ''' width and height.
     ''' </summary>
-    Friend Function ReduceProject() As Rect
+    Friend Function GetDrawingRect() As Rect
         Dim acDoc As Document = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
 
         Dim viewTableRecord As ViewTableRecord = StubStack.ReduceProject(ReferenceResolver.ReduceProject(acDoc))

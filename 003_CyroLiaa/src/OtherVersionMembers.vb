@@ -22,11 +22,6 @@ Partial Class WindowService
 End Class
 
 Friend Module RegionAnalysis
-    ''' <summary>The drawing area in view (MenuItemList's view rectangle).</summary>
-    Friend Function GetDrawingRect() As System.Windows.Rect
-        Return MenuItemList.ReduceProject()
-    End Function
-
     ''' <summary>The user's selection of the objects that make the region.</summary>
     Friend Function UserSelectRegionDWG(ByVal editor As Editor) As PromptSelectionResult
         Return editor.GetSelection()

@@ -644,7 +644,7 @@ Public Class frmContourParcelCut
         ' polyId2 receives the preview parts; they are kept until the next preview, OK, Cancel or
         ' a new selection.
         polyId2 = PackageToken.ReduceProject(Me)
-        rect = MenuItemList.ReduceProject()
+        rect = MenuItemList.GetDrawingRect()
         textIds = New List(Of ObjectId)
         Using transaction As Transaction = db.TransactionManager.StartTransaction
             Try

@@ -657,7 +657,7 @@ Public Class frmContourParcelUpdate
         Dim erased As Object = ConditionFactory.ReduceProject(tempIds, noId)
         tempIds.Clear()
         tempIds = NodeDictionary.ReduceProject(Me)
-        bounds = MenuItemList.ReduceProject()
+        bounds = MenuItemList.GetDrawingRect()
         labelIds = New List(Of ObjectId)
         Using tr As Transaction = db.TransactionManager.StartTransaction()
             ' An exception stops labelling the remaining parts. Its message is shown and nothing
