@@ -453,7 +453,7 @@ Partial Module Builder
 			Dim groupMade As Boolean = ConditionFactory.ReduceProject(groupName)
 			points = PageToken.ReduceProject(CObj(groupName), SolutionSite.ReduceProject(64256) <> 0)
 			message = VectorDesigner.ReduceProject(13640)
-			SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64260), CLng(ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(64264)))
+			SymbolInvoker.Start(message, SolutionSite.ReduceProject(64260), CLng(ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(64264)))
 			TextFileDesigner.ReduceProject(ids, startNumber, points, lineList, message)
 			' Each id gets its own transaction, so a failure on one polyline leaves the earlier
 			' ones already finished.
@@ -526,10 +526,10 @@ Partial Module Builder
 			message = VectorDesigner.ReduceProject(13687)
 			' First cancel check; leaving here skips numbering, tags and the report.
 			If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64396) <> 0), SolutionSite.ReduceProject(64400) <> 0) Then
-				SymbolInvoker.ReduceProject()
+				SymbolInvoker.Finish()
 				Exit Sub
 			End If
-			SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64404), totalSteps)
+			SymbolInvoker.Start(message, SolutionSite.ReduceProject(64404), totalSteps)
 			' counter is passed as the ByRef stepIndex of the numbering routines, so progress
 			' continues across the whole pass.
 			counter = SolutionSite.ReduceProject(64408)
@@ -546,9 +546,9 @@ Partial Module Builder
 					For j = SolutionSite.ReduceProject(64420) To MenuItemTable.ReduceProject(points) - SolutionSite.ReduceProject(64424) Step SolutionSite.ReduceProject(64456)
 						acm()
 						pointItem = AssistantEventArgs.ReduceProject(points, j)
-						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64428), CLng(MenuItemTable.ReduceProject(points)), CLng(j))
+						SymbolInvoker.Update(message, SolutionSite.ReduceProject(64428), CLng(MenuItemTable.ReduceProject(points)), CLng(j))
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64432) <> 0), SolutionSite.ReduceProject(64436) <> 0) Then
-							SymbolInvoker.ReduceProject()
+							SymbolInvoker.Finish()
 							Exit Sub
 						End If
 						If pointItem.ay And (If(DomainManager.ReduceProject(pointItem.au, pointItem.av, SolutionSite.ReduceProject(64440) <> 0) = SolutionSite.ReduceProject(64444), 1, 0) = SolutionSite.ReduceProject(64448)) Then
@@ -591,7 +591,7 @@ Partial Module Builder
 					OrderBookmark(sites, prefix, resultCount, message, totalSteps, counter, points, settings)
 				End If
 			Catch ex As Exception
-				SymbolInvoker.ReduceProject()
+				SymbolInvoker.Finish()
 				System.Windows.Forms.MessageBox.Show(ex.Message)
 				Exit Sub
 			End Try
@@ -637,10 +637,10 @@ Partial Module Builder
 					Next
 					If CommandEventArgs.ReduceProject(settings.TypeParcel) <> SolutionSite.ReduceProject(64568) Then
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64572) <> 0), SolutionSite.ReduceProject(64576) <> 0) Then
-							SymbolInvoker.ReduceProject()
+							SymbolInvoker.Finish()
 							Exit Sub
 						End If
-						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64580), totalSteps)
+						SymbolInvoker.Start(message, SolutionSite.ReduceProject(64580), totalSteps)
 						' The three recursive site walks below differ only in the looked-up mode
 						' and starting depth they pass.
 						ReduceProject(sites, lineList, points, message, counter, totalSteps, CType(SolutionSite.ReduceProject(64584), DialogResult), SolutionSite.ReduceProject(64588), modeName, settings)
@@ -648,17 +648,17 @@ Partial Module Builder
 				ElseIf CommandEventArgs.ReduceProject(settings.TypeParcel) <> SolutionSite.ReduceProject(64592) Then
 					If LineEditor.ReduceProject(settings.CheckBox2) Or CommandEventArgs.ReduceProject(settings.TypeParcel) = SolutionSite.ReduceProject(64596) Then
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64600) <> 0), SolutionSite.ReduceProject(64604) <> 0) Then
-							SymbolInvoker.ReduceProject()
+							SymbolInvoker.Finish()
 							Exit Sub
 						End If
-						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64608), totalSteps)
+						SymbolInvoker.Start(message, SolutionSite.ReduceProject(64608), totalSteps)
 						ReduceProject(sites, lineList, points, message, counter, totalSteps, CType(SolutionSite.ReduceProject(64612), DialogResult), SolutionSite.ReduceProject(64616), modeName, settings)
 					Else
 						If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64620) <> 0), SolutionSite.ReduceProject(64624) <> 0) Then
-							SymbolInvoker.ReduceProject()
+							SymbolInvoker.Finish()
 							Exit Sub
 						End If
-						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64628), totalSteps)
+						SymbolInvoker.Start(message, SolutionSite.ReduceProject(64628), totalSteps)
 						ReduceProject(sites, lineList, points, message, counter, totalSteps, CType(SolutionSite.ReduceProject(64632), DialogResult), SolutionSite.ReduceProject(64636), modeName, settings)
 					End If
 				End If
@@ -669,10 +669,10 @@ Partial Module Builder
 					End If
 				End If
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(64656) <> 0), SolutionSite.ReduceProject(64660) <> 0) Then
-					SymbolInvoker.ReduceProject()
+					SymbolInvoker.Finish()
 					Exit Sub
 				End If
-				SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(64664), totalSteps)
+				SymbolInvoker.Start(message, SolutionSite.ReduceProject(64664), totalSteps)
 				ReduceProject(ids, SolutionSite.ReduceProject(64668), lineList, points, message, totalSteps, counter, modeName, settings)
 			End If
 			' MatchPoints writes group membership through ConditionFactory before
@@ -746,7 +746,7 @@ Partial Module Builder
 				Next
 				message = SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(message, MenuInfo.lockInitialized))
 			Next
-			SymbolInvoker.ReduceProject()
+			SymbolInvoker.Finish()
 			report = New FormContext()
 			FunctionInfo.ReduceProject(report.UncheckView(), message)
 			SelectionEventArgs.ReduceProject(report, VectorDesigner.ReduceProject(13914))
@@ -1095,7 +1095,7 @@ Partial Module Builder
 						End If
 						' stepIndex is ByVal here, so the progress position advanced in this loop
 						' is not passed back to the caller.
-						SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(65292), totalSteps, stepIndex)
+						SymbolInvoker.Update(message, SolutionSite.ReduceProject(65292), totalSteps, stepIndex)
 						' Cancelling leaves the Using block before
 						' ComponentHelper.ReduceProject(tr) is reached, and the draw-order and
 						' group updates below are skipped.
@@ -1746,7 +1746,7 @@ Partial Module Builder
 				acm()
 				vertex = site.GetPoint(j)
 				index = CInt(fe.OrderBookmark(points, vertex))
-				SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(67260), totalSteps, stepIndex)
+				SymbolInvoker.Update(message, SolutionSite.ReduceProject(67260), totalSteps, stepIndex)
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(67264) <> 0), SolutionSite.ReduceProject(67268) <> 0) Then
 					Exit Sub
 				End If
@@ -2030,7 +2030,7 @@ Partial Module Builder
 				acm()
 				vertex = site.GetPoint(j)
 				index = CInt(fe.OrderBookmark(points, vertex))
-				SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(67744), totalSteps, stepIndex)
+				SymbolInvoker.Update(message, SolutionSite.ReduceProject(67744), totalSteps, stepIndex)
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CObj(SolutionSite.ReduceProject(67748) <> 0), SolutionSite.ReduceProject(67752) <> 0) Then
 					Exit Sub
 				End If

@@ -47,7 +47,7 @@ End Class
 
 Partial Module SymbolInvoker
     ''' <summary>Closes the progress window, if one is open.</summary>
-    Public Sub ReduceProject()
+    Public Sub Finish()
         If currentContext IsNot Nothing Then
             ImageManager.ReduceProject(currentContext)
             currentContext = Nothing

@@ -524,7 +524,7 @@ Module PaneService
             If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(90328) <> 0, SolutionSite.ReduceProject(90332) <> 0) Then
                 Return Nothing
             End If
-            SymbolInvoker.ReduceProject(AddinHelper.ReduceProject(VectorDesigner.ReduceProject(20838), MethodOptions.ReduceProject(lineIndex + SolutionSite.ReduceProject(90336)), VectorDesigner.ReduceProject(17014), ActivityScope.ReduceProject(ConnectionEditor.ReduceProject(lines))), SolutionSite.ReduceProject(90340), CLng(ConnectionEditor.ReduceProject(lines)))
+            SymbolInvoker.Start(AddinHelper.ReduceProject(VectorDesigner.ReduceProject(20838), MethodOptions.ReduceProject(lineIndex + SolutionSite.ReduceProject(90336)), VectorDesigner.ReduceProject(17014), ActivityScope.ReduceProject(ConnectionEditor.ReduceProject(lines))), SolutionSite.ReduceProject(90340), CLng(ConnectionEditor.ReduceProject(lines)))
         End If
         Dim owner As ObjectId
         Dim vertices As List(Of FormSerializer)
@@ -536,9 +536,9 @@ Module PaneService
         Dim labels As String()
         For lineIndex = SolutionSite.ReduceProject(90344) To ConnectionEditor.ReduceProject(lines) - SolutionSite.ReduceProject(90348) Step SolutionSite.ReduceProject(90508)
             If ConnectionEditor.ReduceProject(lines) > SolutionSite.ReduceProject(90352) Then
-                SymbolInvoker.ReduceProject(AddinHelper.ReduceProject(VectorDesigner.ReduceProject(20838), MethodOptions.ReduceProject(lineIndex + SolutionSite.ReduceProject(90356)), VectorDesigner.ReduceProject(17014), ActivityScope.ReduceProject(ConnectionEditor.ReduceProject(lines))), SolutionSite.ReduceProject(90360), CLng(ConnectionEditor.ReduceProject(lines)), lineIndex)
+                SymbolInvoker.Update(AddinHelper.ReduceProject(VectorDesigner.ReduceProject(20838), MethodOptions.ReduceProject(lineIndex + SolutionSite.ReduceProject(90356)), VectorDesigner.ReduceProject(17014), ActivityScope.ReduceProject(ConnectionEditor.ReduceProject(lines))), SolutionSite.ReduceProject(90360), CLng(ConnectionEditor.ReduceProject(lines)), lineIndex)
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(90364) <> 0, SolutionSite.ReduceProject(90368) <> 0) Then
-                    SymbolInvoker.ReduceProject()
+                    SymbolInvoker.Finish()
                     Return Nothing
                 End If
             End If
@@ -603,7 +603,7 @@ Module PaneService
             ImageSettings.ReduceProject(records, record)
         Next lineIndex
         ' The cancel return inside the loop closes the progress display itself.
-        SymbolInvoker.ReduceProject()
+        SymbolInvoker.Finish()
         Return records
 
     End Function

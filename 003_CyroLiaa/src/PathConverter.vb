@@ -100,7 +100,7 @@ Module PathConverter
 
         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(78460)), SolutionSite.ReduceProject(78464)) Then Exit Sub
 
-        SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(18078), SolutionSite.ReduceProject(78468), ConnectionEditor.ReduceProject(ReturnClass) - SolutionSite.ReduceProject(78472))
+        SymbolInvoker.Start(VectorDesigner.ReduceProject(18078), SolutionSite.ReduceProject(78468), ConnectionEditor.ReduceProject(ReturnClass) - SolutionSite.ReduceProject(78472))
 
         keyArgs = New Object(SolutionSite.ReduceProject(78476) - 1) {}
         keyArgs(SolutionSite.ReduceProject(78480)) = SolutionSite.ReduceProject(78484)
@@ -241,18 +241,18 @@ Module PathConverter
             Catch e
                 acDoc.Editor.WriteMessage(Environment.NewLine & e.Message)
             End Try
-            SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(18078), SolutionSite.ReduceProject(78736), ConnectionEditor.ReduceProject(ReturnClass) - SolutionSite.ReduceProject(78740), bb)
-            If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(78744)), SolutionSite.ReduceProject(78748)) Then SymbolInvoker.ReduceProject() : Exit Sub
+            SymbolInvoker.Update(VectorDesigner.ReduceProject(18078), SolutionSite.ReduceProject(78736), ConnectionEditor.ReduceProject(ReturnClass) - SolutionSite.ReduceProject(78740), bb)
+            If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(78744)), SolutionSite.ReduceProject(78748)) Then SymbolInvoker.Finish() : Exit Sub
         Next
 
-        SymbolInvoker.ReduceProject()
+        SymbolInvoker.Finish()
         ' The summary uses bb. When the loop runs to the end, bb holds one step past the last
         ' index. A cancel leaves through Exit Sub before this point.
         bvff = SelectionSerializer.ReduceProject(ActionInfo.ReduceProject(ActionInfo.ReduceProject(ActionInfo.ReduceProject(NodeSerializer.ReduceProject(VectorDesigner.ReduceProject(15468), ActivityScope.ReduceProject(bb)), MenuInfo.lockInitialized), VectorDesigner.ReduceProject(17465)), sysa))
 
         Dim Finished As DialogResult = TreeNodeConverter.ReduceProject(bvff, VectorDesigner.ReduceProject(16484), SolutionSite.ReduceProject(78756), SolutionSite.ReduceProject(78760))
 
-        SymbolInvoker.ReduceProject()
+        SymbolInvoker.Finish()
     End Sub
 
     ''' <summary>

@@ -1006,11 +1006,11 @@ Partial Module ServerDictionary
         searchStr = VectorDesigner.ReduceProject(13640)
 
         ' A stop found in SymbolInvoker.fz before starting returns without opening a transaction
-        ' and without the closing SymbolInvoker.ReduceProject() call at 956.
+        ' and without the closing SymbolInvoker.Finish() call at 956.
         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(70200) <> 0, SolutionSite.ReduceProject(70204) <> 0) Then
             Return
         End If
-        SymbolInvoker.ReduceProject(searchStr, SolutionSite.ReduceProject(70208), ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(70212))
+        SymbolInvoker.Start(searchStr, SolutionSite.ReduceProject(70208), ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(70212))
         doc = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
         db = DeviceCollection.ReduceProject(doc)
 
@@ -1151,13 +1151,13 @@ Partial Module ServerDictionary
                 Next
 
                 ' Progress is reported after each entity, with its index j.
-                SymbolInvoker.ReduceProject(searchStr, SolutionSite.ReduceProject(70416), ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(70420), j)
+                SymbolInvoker.Update(searchStr, SolutionSite.ReduceProject(70416), ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(70420), j)
                 ' A stop requested through SymbolInvoker.fz closes the progress window and returns.
                 ' The Finally still runs PageTable.ReduceProject on trans, but
                 ' ComponentHelper.ReduceProject at 946 is skipped, and points keeps whatever was
                 ' added so far.
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(70424) <> 0, SolutionSite.ReduceProject(70428) <> 0) Then
-                    SymbolInvoker.ReduceProject()
+                    SymbolInvoker.Finish()
                     Return
                 End If
             Next
@@ -1171,7 +1171,7 @@ Partial Module ServerDictionary
 
         End Try
 
-        SymbolInvoker.ReduceProject()
+        SymbolInvoker.Finish()
     End Sub
 
 End Module

@@ -10,7 +10,7 @@ Partial Module SymbolInvoker
     ''' Releases any previous context before building a new one, so at most one context is held at a
     ''' time.
     ''' </summary>
-    Public Sub ReduceProject(ByVal name As String, ByVal value As Integer, ByVal size As Long)
+    Public Sub Start(ByVal name As String, ByVal value As Integer, ByVal size As Long)
 
         If currentContext IsNot Nothing Then
             ImageManager.ReduceProject(currentContext)
@@ -31,7 +31,7 @@ Partial Module SymbolInvoker
     ''' Needs a context created by the other overload. Without one, CloneMemory throws a
     ''' NullReferenceException.
     ''' </summary>
-    Public Sub ReduceProject(ByVal name As String, ByVal value As Integer, ByVal size As Long, ByVal limit As Long)
+    Public Sub Update(ByVal name As String, ByVal value As Integer, ByVal size As Long, ByVal limit As Long)
 
         SelectionEventArgs.ReduceProject(currentContext, name)
         TemplateDictionary.ReduceProject(currentContext.CloneMemory(), CInt(size))

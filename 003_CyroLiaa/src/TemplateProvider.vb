@@ -86,7 +86,7 @@ Partial Module TemplateProvider
             message = VectorDesigner.ReduceProject(13640)
             ' The progress maximum here is the id count less an offset. It is replaced by
             ' total once the vertex counts are known.
-            SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122644), CLng(ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(122648)))
+            SymbolInvoker.Start(message, SolutionSite.ReduceProject(122644), CLng(ConnectionEditor.ReduceProject(ids) - SolutionSite.ReduceProject(122648)))
             indexArgs = New Object(SolutionSite.ReduceProject(122652) - 1) {}
             indexArgs(SolutionSite.ReduceProject(122656)) = SolutionSite.ReduceProject(122660)
             path = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing))
@@ -143,7 +143,7 @@ Partial Module TemplateProvider
                 sites = ReduceProject(sites, CommandEventArgs.ReduceProject(func.TypeParcel))
             Catch ex As Exception
                 TreeNodeConverter.ReduceProject(AssemblyAttribute.ReduceProject(VectorDesigner.ReduceProject(36272), MethodEventArgs.ReduceProject(), VectorDesigner.ReduceProject(36339)), VectorDesigner.ReduceProject(36378), CType(SolutionSite.ReduceProject(122748), System.Windows.Forms.MessageBoxButtons), CType(SolutionSite.ReduceProject(122752), System.Windows.Forms.MessageBoxIcon))
-                SymbolInvoker.ReduceProject()
+                SymbolInvoker.Finish()
                 Exit Sub
             End Try
             indexArgs = New Object(SolutionSite.ReduceProject(122756) - 1) {}
@@ -161,10 +161,10 @@ Partial Module TemplateProvider
             ' loops. When it holds, the command returns at once and the report window is never
             ' built.
             If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122784)), CBool(SolutionSite.ReduceProject(122788))) Then
-                SymbolInvoker.ReduceProject()
+                SymbolInvoker.Finish()
                 Exit Sub
             End If
-            SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122792), total)
+            SymbolInvoker.Start(message, SolutionSite.ReduceProject(122792), total)
             ' counter is passed by reference into the numbering call and advanced there once
             ' per vertex, across all sites and children.
             counter = SolutionSite.ReduceProject(122796)
@@ -174,14 +174,14 @@ Partial Module TemplateProvider
             Try
                 ReduceProject(sites, startIndex, message, total, counter, points, func.isCancelled, If(LineEditor.ReduceProject(func.chkNotRename), 1, 0) = SolutionSite.ReduceProject(122800), SolutionSite.ReduceProject(122804), SolutionSite.ReduceProject(122808))
                 message = VectorDesigner.ReduceProject(13819)
-                SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122812), CLng(MenuItemTable.ReduceProject(points)))
+                SymbolInvoker.Start(message, SolutionSite.ReduceProject(122812), CLng(MenuItemTable.ReduceProject(points)))
                 blockIds = AssemblyDesigner.ReduceProject()
                 For index = SolutionSite.ReduceProject(122816) To MenuItemTable.ReduceProject(points) - SolutionSite.ReduceProject(122820) Step SolutionSite.ReduceProject(122852)
                     Builder.acm()
                     point = AssistantEventArgs.ReduceProject(points, index)
-                    SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122824), CLng(MenuItemTable.ReduceProject(points)), CLng(index))
+                    SymbolInvoker.Update(message, SolutionSite.ReduceProject(122824), CLng(MenuItemTable.ReduceProject(points)), CLng(index))
                     If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122828)), CBool(SolutionSite.ReduceProject(122832))) Then
-                        SymbolInvoker.ReduceProject()
+                        SymbolInvoker.Finish()
                         Exit Sub
                     End If
                     ' Both point.ay and the au/av comparison are evaluated (And, not AndAlso).
@@ -218,7 +218,7 @@ Partial Module TemplateProvider
                 indexArgs(SolutionSite.ReduceProject(122860)) = SolutionSite.ReduceProject(122864)
                 ConditionFactory.ReduceProject(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing)), blockIds, emptyId)
             Catch ex As Exception
-                SymbolInvoker.ReduceProject()
+                SymbolInvoker.Finish()
                 TreeNodeConverter.ReduceProject(ex.Message, VectorDesigner.ReduceProject(36378), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 Exit Sub
             End Try
@@ -227,7 +227,7 @@ Partial Module TemplateProvider
             indexArgs = New Object(SolutionSite.ReduceProject(122872) - 1) {}
             indexArgs(SolutionSite.ReduceProject(122876)) = SolutionSite.ReduceProject(122880)
             If AssistantAttribute.ReduceProject(layerName, ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing), CBool(SolutionSite.ReduceProject(122884))) Then
-                SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122888), total)
+                SymbolInvoker.Start(message, SolutionSite.ReduceProject(122888), total)
                 For Each site As WindowSite In sites
                     subSites = DriveDictionary.ReduceProject()
                     PartitionManager.ReduceProject(subSites, site)
@@ -243,19 +243,19 @@ Partial Module TemplateProvider
                     ' modes, each passed to the site walk as a DialogResult value.
                     If RegistryAttributeDatabaseLayout.ReduceProject(parts(SolutionSite.ReduceProject(122908))) Then
                         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122912)), CBool(SolutionSite.ReduceProject(122916))) Then
-                            SymbolInvoker.ReduceProject()
+                            SymbolInvoker.Finish()
                             Exit Sub
                         End If
                         ReduceProject(subSites, components, points, message, counter, total, CType(SolutionSite.ReduceProject(122920), System.Windows.Forms.DialogResult), SolutionSite.ReduceProject(122924), layerName)
                     ElseIf RegistryAttributeDatabaseLayout.ReduceProject(parts(SolutionSite.ReduceProject(122928))) Then
                         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122932)), CBool(SolutionSite.ReduceProject(122936))) Then
-                            SymbolInvoker.ReduceProject()
+                            SymbolInvoker.Finish()
                             Exit Sub
                         End If
                         ReduceProject(subSites, components, points, message, counter, total, CType(SolutionSite.ReduceProject(122940), System.Windows.Forms.DialogResult), SolutionSite.ReduceProject(122944), layerName)
                     Else
                         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122948)), CBool(SolutionSite.ReduceProject(122952))) Then
-                            SymbolInvoker.ReduceProject()
+                            SymbolInvoker.Finish()
                             Exit Sub
                         End If
                         ReduceProject(subSites, components, points, message, counter, total, CType(SolutionSite.ReduceProject(122956), System.Windows.Forms.DialogResult), SolutionSite.ReduceProject(122960), layerName)
@@ -263,10 +263,10 @@ Partial Module TemplateProvider
                 Next site
             Else
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(122964)), CBool(SolutionSite.ReduceProject(122968))) Then
-                    SymbolInvoker.ReduceProject()
+                    SymbolInvoker.Finish()
                     Exit Sub
                 End If
-                SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(122972), total)
+                SymbolInvoker.Start(message, SolutionSite.ReduceProject(122972), total)
                 ' Without a matching layerName, the selected ids are processed directly, with
                 ' no site tree and no start-vertex rules.
                 ReduceProject(ids, SolutionSite.ReduceProject(122976), components, points, message, total, counter, layerName)
@@ -328,7 +328,7 @@ Partial Module TemplateProvider
                 Next j
                 message = SelectionSerializer.ReduceProject(XmlFileQueue.ReduceProject(message, MenuInfo.lockInitialized))
             Next i
-            SymbolInvoker.ReduceProject()
+            SymbolInvoker.Finish()
             report = New FormContext()
             FunctionInfo.ReduceProject(report.UncheckView(), message)
             SelectionEventArgs.ReduceProject(report, VectorDesigner.ReduceProject(13914))
@@ -628,7 +628,7 @@ Partial Module TemplateProvider
                             BuilderTable.ReduceProject(lineIds, newId)
                         End If
                         If DomainManager.ReduceProject(message, "", CBool(SolutionSite.ReduceProject(123612))) <> SolutionSite.ReduceProject(123616) Then
-                            SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(123620), total, progress)
+                            SymbolInvoker.Update(message, SolutionSite.ReduceProject(123620), total, progress)
                             If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(123624)), CBool(SolutionSite.ReduceProject(123628))) Then
                                 ' Returning here leaves the Using block early. The transaction
                                 ' is disposed without the call that normally ends the block,
@@ -1013,7 +1013,7 @@ Partial Module TemplateProvider
             For j = SolutionSite.ReduceProject(125444) To MenuItemTable.ReduceProject(site.ReduceProject()) - SolutionSite.ReduceProject(125448) Step SolutionSite.ReduceProject(125656)
                 Builder.acm()
                 point = site.GetPoint(j)
-                SymbolInvoker.ReduceProject(message, SolutionSite.ReduceProject(125452), total, counter)
+                SymbolInvoker.Update(message, SolutionSite.ReduceProject(125452), total, counter)
                 If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(125456)), CBool(SolutionSite.ReduceProject(125460))) Then
                     Exit Sub
                 End If

@@ -390,7 +390,7 @@ Module TextFileDesigner
 
 				' Progress is reported as the count of items in OrderedObjectIDs, adjusted by
 				' a constant, together with i. i is advanced before the cancel check.
-				SymbolInvoker.ReduceProject(ObjField, SolutionSite.ReduceProject(73040), CLng(ConnectionEditor.ReduceProject(OrderedObjectIDs) - SolutionSite.ReduceProject(73044)), CLng(i))
+				SymbolInvoker.Update(ObjField, SolutionSite.ReduceProject(73040), CLng(ConnectionEditor.ReduceProject(OrderedObjectIDs) - SolutionSite.ReduceProject(73044)), CLng(i))
 				i = i + SolutionSite.ReduceProject(73048)
 				If AssistantAttribute.ReduceProject(SymbolInvoker.fz, SolutionSite.ReduceProject(73052) <> 0, SolutionSite.ReduceProject(73056) <> 0) Then Exit Sub
 				If TypeOf Objects Is Polyline Or TypeOf Objects Is Circle Then

@@ -54,7 +54,7 @@ Partial Public Class frmCalcLB
                 Exit Sub
             End If
 
-            Progress.Start("Создание аннотаций...", 0, ObjSet.Count)
+            SymbolInvoker.Start("Создание аннотаций...", 0, ObjSet.Count)
 
             Using tr As Transaction = db.TransactionManager.StartTransaction()
 
@@ -91,7 +91,7 @@ Partial Public Class frmCalcLB
                                 txtZone42.Focus()
                                 MessageBox.Show("Неверно указан номер зоны.", "Ошибка", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 Me.Activate()
-                                Progress.Finish()
+                                SymbolInvoker.Finish()
                                 Return
                             End If
 
@@ -119,11 +119,11 @@ Partial Public Class frmCalcLB
                             ' Only blocks whose attributes were processed are counted. The count
                             ' drives the progress bar and the final message.
                             hh = hh + 1
-                            Progress.Update("Создание аннотаций...", 0, ObjSet.Count, hh)
+                            SymbolInvoker.Update("Создание аннотаций...", 0, ObjSet.Count, hh)
                             ' Cancelling returns without Commit, so disposing the transaction
                             ' discards every attribute already changed in this run.
                             If Progress.Cancel = True Then
-                                Progress.Finish()
+                                SymbolInvoker.Finish()
                                 Return
                             End If
 
@@ -137,7 +137,7 @@ Partial Public Class frmCalcLB
         End Using
 
         MessageBox.Show("Создание аннотаций завершенно." & Common.NL & "Создано надписей: " & hh & ".", "Информация", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Progress.Finish()
+        SymbolInvoker.Finish()
         Me.Close()
         Return
 

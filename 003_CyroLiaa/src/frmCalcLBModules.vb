@@ -10,18 +10,6 @@ Friend Module Progress
             Return SymbolInvoker.IsCancelled()
         End Get
     End Property
-
-    Friend Sub Start(ByVal text As String, ByVal minimum As Integer, ByVal maximum As Long)
-        SymbolInvoker.ReduceProject(text, minimum, maximum)
-    End Sub
-
-    Friend Sub Update(ByVal text As String, ByVal minimum As Integer, ByVal maximum As Long, ByVal value As Long)
-        SymbolInvoker.ReduceProject(text, minimum, maximum, value)
-    End Sub
-
-    Friend Sub Finish()
-        SymbolInvoker.ReduceProject()
-    End Sub
 End Module
 
 Partial Module SymbolInvoker

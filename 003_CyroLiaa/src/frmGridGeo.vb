@@ -115,7 +115,7 @@ Partial Public Class frmGridGeo
                     Exit Sub
                 End If
 
-                SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(38222), SolutionSite.ReduceProject(129284), totalCells)
+                SymbolInvoker.Start(VectorDesigner.ReduceProject(38222), SolutionSite.ReduceProject(129284), totalCells)
 
                 ' The loop bound is cols * rows, not totalCells, which may hold the clamped value
                 ' from the line above the confirmation message.
@@ -138,16 +138,16 @@ Partial Public Class frmGridGeo
                     cellY = maxY - row * stepY
                     DrawCell(cellX, cellY, scaleFactor, blockName, layerName)
                     drawnCount = drawnCount + SolutionSite.ReduceProject(129304)
-                    SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(38222), SolutionSite.ReduceProject(129308), totalCells, drawnCount)
+                    SymbolInvoker.Update(VectorDesigner.ReduceProject(38222), SolutionSite.ReduceProject(129308), totalCells, drawnCount)
                     ' Exit Sub here still disposes interaction through Using and closes the progress,
                     ' but skips the call at 457 that BtnGridClose also makes.
                     If SymbolInvoker.fz = (SolutionSite.ReduceProject(129312) <> 0) Then
-                        SymbolInvoker.ReduceProject()
+                        SymbolInvoker.Finish()
                         Exit Sub
                     End If
                 End While
 
-                SymbolInvoker.ReduceProject()
+                SymbolInvoker.Finish()
             Else
                 Exit Sub
             End If

@@ -146,7 +146,7 @@ Public Class frmGridRect
                 Dim layerReady As Boolean = AssistantCollection.ReduceProject(LayerName)
                 If SymbolInvoker.fz = (SolutionSite.ReduceProject(130996) <> 0) Then Exit Sub
 
-                SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(18451), SolutionSite.ReduceProject(131004), BlockCount)
+                SymbolInvoker.Start(VectorDesigner.ReduceProject(18451), SolutionSite.ReduceProject(131004), BlockCount)
 
                 Do While BlockIndex < CountX * CountY
                     'increment block count
@@ -169,12 +169,12 @@ Public Class frmGridRect
                     DoneCount = DoneCount + SolutionSite.ReduceProject(131024)
 
                     'UPDATE STATUS BAR
-                    SymbolInvoker.ReduceProject(VectorDesigner.ReduceProject(18451), SolutionSite.ReduceProject(131028), BlockCount, DoneCount)
+                    SymbolInvoker.Update(VectorDesigner.ReduceProject(18451), SolutionSite.ReduceProject(131028), BlockCount, DoneCount)
 
                     ' Exit Sub inside Using still disposes ui. The progress is closed first, but Exit
                     ' Sub returns before Me.Close below, so the form stays open after a cancel.
                     If SymbolInvoker.fz = (SolutionSite.ReduceProject(131032) <> 0) Then
-                        SymbolInvoker.ReduceProject()
+                        SymbolInvoker.Finish()
                         Exit Sub
                     End If
                 Loop
@@ -184,7 +184,7 @@ Public Class frmGridRect
 
             ' Reached only when the loop has run through all CountX * CountY blocks; each decline
             ' or cancel returns before this.
-            SymbolInvoker.ReduceProject()
+            SymbolInvoker.Finish()
             Me.Close()
         End Using
     End Sub
