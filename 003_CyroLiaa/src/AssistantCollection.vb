@@ -8,7 +8,7 @@ Module AssistantCollection
     ''' a constant and is reassigned only when the layer already exists; creating a new layer leaves
     ''' it at the starting value.
     ''' </summary>
-    Public Function ReduceProject(ByVal layerName As String) As Boolean
+    Public Function CreateLayer(ByVal layerName As String) As Boolean
         Dim capa As Database
         Dim doc As Document
         Dim result As Boolean = SolutionSite.ReduceProject(95268) <> 0

@@ -159,10 +159,10 @@ Partial Module Builder
 					' other compares the entity's current layer with layerName. Entities that fail
 					' the combined test are not touched.
 					If (If(DomainManager.ReduceProject(layerName, "", SolutionSite.ReduceProject(63832) <> 0) = SolutionSite.ReduceProject(63836), 1, 0) = SolutionSite.ReduceProject(63840)) And (If(DomainManager.ReduceProject(DockingPaneOptions.ReduceProject(ent), layerName, SolutionSite.ReduceProject(63844) <> 0) = SolutionSite.ReduceProject(63848), 1, 0) = SolutionSite.ReduceProject(63852)) Then
-						' The layer goes through AssistantCollection.ReduceProject before
+						' The layer goes through AssistantCollection.CreateLayer before
 						' PackageEditor.ReduceProject assigns it. This repeats for every entity
 						' that moves, and the returned flag is not used.
-						Dim layerMade As Boolean = AssistantCollection.ReduceProject(layerName)
+						Dim layerMade As Boolean = AssistantCollection.CreateLayer(layerName)
 						PackageEditor.ReduceProject(ent, layerName)
 					End If
 				Next
@@ -512,13 +512,13 @@ Partial Module Builder
 			args = New Object(SolutionSite.ReduceProject(64368) - 1) {}
 			args(SolutionSite.ReduceProject(64372)) = SolutionSite.ReduceProject(64376)
 			layerA = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-			Dim layerAMade As Boolean = AssistantCollection.ReduceProject(layerA)
+			Dim layerAMade As Boolean = AssistantCollection.CreateLayer(layerA)
 			args = New Object(SolutionSite.ReduceProject(64380) - 1) {}
 			args(SolutionSite.ReduceProject(64384)) = SolutionSite.ReduceProject(64388)
-			' layerB goes through both AssistantCollection.ReduceProject and
+			' layerB goes through both AssistantCollection.CreateLayer and
 			' AssistantCollection.acy; layerA goes only through the first.
 			layerB = NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(fp, args, Nothing))
-			Dim layerBMade As Boolean = AssistantCollection.ReduceProject(layerB)
+			Dim layerBMade As Boolean = AssistantCollection.CreateLayer(layerB)
 			AssistantCollection.acy(layerB)
 			' resultCount comes back through the ByRef pointCount of whichever numbering routine
 			' runs. It is the last figure in the report text.
@@ -1694,7 +1694,7 @@ Partial Module Builder
 		args = New Object(SolutionSite.ReduceProject(67152) - 1) {}
 		args(SolutionSite.ReduceProject(67156)) = SolutionSite.ReduceProject(67160)
 		layer = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-		Dim layerMade As Boolean = AssistantCollection.ReduceProject(layer)
+		Dim layerMade As Boolean = AssistantCollection.CreateLayer(layer)
 		Dim regenDone As Boolean = PageToken.ReduceProject(SolutionSite.ReduceProject(67164) <> 0)
 		startNumber = SolutionSite.ReduceProject(67168)
 		' If txtNumbers' text cannot be converted, the exception is dropped and startNumber
@@ -2012,7 +2012,7 @@ Partial Module Builder
 		args = New Object(SolutionSite.ReduceProject(67696) - 1) {}
 		args(SolutionSite.ReduceProject(67700)) = SolutionSite.ReduceProject(67704)
 		layer = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(fp, args, Nothing))
-		Dim layerMade As Boolean = AssistantCollection.ReduceProject(layer)
+		Dim layerMade As Boolean = AssistantCollection.CreateLayer(layer)
 		Dim regenDone As Boolean = PageToken.ReduceProject(SolutionSite.ReduceProject(67708) <> 0)
 		startNumber = SolutionSite.ReduceProject(67712)
 		Try

@@ -104,7 +104,7 @@ Module DockingPaneService
 
         Dim groupDisable As Boolean = LineEditor.ReduceProject(DockingPaneFactory.chkCraeteBlock)
         Dim displayZone As String = NetworkLoader.OrderBookmark(Builder.fp(SolutionSite.ReduceProject(71136)))
-        Dim validZoom As Boolean = AssistantCollection.ReduceProject(displayZone)
+        Dim validZoom As Boolean = AssistantCollection.CreateLayer(displayZone)
         Dim disableGroups As Boolean = SolutionSite.ReduceProject(71140) <> 0
         Dim availableStatus As Integer = SolutionSite.ReduceProject(71144)
         Dim zoneResult As Boolean = SolutionSite.ReduceProject(71148) <> 0

@@ -1421,7 +1421,7 @@ Module PackageToken
         Loop While keepGoing And If(remaining = SolutionSite.ReduceProject(116768), 1, 0) = SolutionSite.ReduceProject(116772)
         End If
 
-        Dim registered As Boolean = AssistantCollection.ReduceProject(VectorDesigner.ReduceProject(30960))
+        Dim registered As Boolean = AssistantCollection.CreateLayer(VectorDesigner.ReduceProject(30960))
         For k As Integer = SolutionSite.ReduceProject(116776) To PluginInvoker.ReduceProject(outlines) - SolutionSite.ReduceProject(116780) Step SolutionSite.ReduceProject(116800)
             Dim outline As WindowSite = LineStream.ReduceProject(outlines, k)
             ' Only outlines whose cm passes the test are drawn again under the name from

@@ -65,7 +65,7 @@ Friend Module PageToken
                 args = New Object(SolutionSite.ReduceProject(92388) - 1) {}
                 args(SolutionSite.ReduceProject(92392)) = SolutionSite.ReduceProject(92396)
                 layerName = NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing))
-                AssistantCollection.ReduceProject(layerName)
+                AssistantCollection.CreateLayer(layerName)
                 ' Captured before the current layer is switched so it can be put back after
                 ' the transaction. Only this branch assigns it.
                 savedLayerId = ConfigFactory.ReduceProject(db)
@@ -97,7 +97,7 @@ Friend Module PageToken
                 DeviceOptions.ReduceProject(centerPoint, SolutionSite.aaa(92428), SolutionSite.aaa(92436), SolutionSite.aaa(92444))
                 args = New Object(SolutionSite.ReduceProject(92452) - 1) {}
                 args(SolutionSite.ReduceProject(92456)) = SolutionSite.ReduceProject(92460)
-                AssistantCollection.ReduceProject(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
+                AssistantCollection.CreateLayer(SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, args, Nothing)))
                 ' The circle sits at centerPoint with the configured radius. Its layer comes
                 ' from another setting, and its colour index comes from a SolutionSite
                 ' constant, not from the colorIndex setting read afterwards.
@@ -119,7 +119,7 @@ Friend Module PageToken
                 args = New Object(SolutionSite.ReduceProject(92496) - 1) {}
                 args(SolutionSite.ReduceProject(92500)) = SolutionSite.ReduceProject(92504)
                 textLayerName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, args, Nothing))
-                AssistantCollection.ReduceProject(textLayerName)
+                AssistantCollection.CreateLayer(textLayerName)
                 layerRec = DirectCast(MethodHelper.ReduceProject(trans, ImageSite.ReduceProject(layers, textLayerName), CType(SolutionSite.ReduceProject(92508), OpenMode)), LayerTableRecord)
                 ClientToken.ReduceProject(layerRec, ImageOptions.ReduceProject(CType(SolutionSite.ReduceProject(92512), ColorMethod), CShort(SolutionSite.ReduceProject(92516))))
                 DialogDesigner.ReduceProject(db, ImageSite.ReduceProject(layers, textLayerName))
@@ -592,7 +592,7 @@ Friend Module PageToken
                     Dim args As Object() = New Object(SolutionSite.ReduceProject(93708) - 1) {}
                     args(SolutionSite.ReduceProject(93712)) = SolutionSite.ReduceProject(93716)
                     layerName = NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, args, Nothing))
-                    AssistantCollection.ReduceProject(layerName)
+                    AssistantCollection.CreateLayer(layerName)
                     savedLayerId = ConfigFactory.ReduceProject(db)
                     layers = DirectCast(MethodHelper.ReduceProject(trans, StoreInvoker.ReduceProject(db), CType(SolutionSite.ReduceProject(93720), OpenMode)), LayerTable)
                     DialogDesigner.ReduceProject(db, ImageSite.ReduceProject(layers, layerName))

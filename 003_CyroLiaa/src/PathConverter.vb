@@ -96,7 +96,7 @@ Module PathConverter
         keyArgs(SolutionSite.ReduceProject(78452)) = SolutionSite.ReduceProject(78456)
         MeNum = NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, keyArgs, Nothing))
 
-        Dim CanAdd As Boolean = AssistantCollection.ReduceProject(MeNum)
+        Dim CanAdd As Boolean = AssistantCollection.CreateLayer(MeNum)
 
         If AssistantAttribute.ReduceProject(SymbolInvoker.fz, CBool(SolutionSite.ReduceProject(78460)), SolutionSite.ReduceProject(78464)) Then Exit Sub
 

@@ -718,7 +718,7 @@ Module StoreSettings
             pointNumber = typeIndex
         End If
         ConditionFactory.ReduceProject(blockKey)
-        AssistantCollection.ReduceProject(layerName)
+        AssistantCollection.CreateLayer(layerName)
         Dim nameIndex As Integer = SolutionSite.ReduceProject(100900)
         Dim nameFlag As Boolean = SolutionSite.ReduceProject(100904) <> 0
         ' Rows are looked up under several names, and each later name is tried only while the
@@ -929,7 +929,7 @@ Module StoreSettings
             pointNumber = typeIndex
         End If
         ConditionFactory.ReduceProject(blockKey)
-        AssistantCollection.ReduceProject(layerName)
+        AssistantCollection.CreateLayer(layerName)
         kindA = (GetElementKind(element) = SolutionSite.ReduceProject(101236)) And (If(LineEditor.ReduceProject(target.chkCreateKD), 1, 0) = SolutionSite.ReduceProject(101240))
         kindB = (GetElementKind(element) = SolutionSite.ReduceProject(101244)) And (If(LineEditor.ReduceProject(target.chkCreateParcel), 1, 0) = SolutionSite.ReduceProject(101248))
         kindC = (GetElementKind(element) = SolutionSite.ReduceProject(101252)) And (If(LineEditor.ReduceProject(target.chkCreateOks), 1, 0) = SolutionSite.ReduceProject(101256))

@@ -149,11 +149,11 @@ Partial Module TemplateProvider
             indexArgs = New Object(SolutionSite.ReduceProject(122756) - 1) {}
             indexArgs(SolutionSite.ReduceProject(122760)) = SolutionSite.ReduceProject(122764)
             settingName = SelectionSerializer.ReduceProject(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing))
-            AssistantCollection.ReduceProject(settingName)
+            AssistantCollection.CreateLayer(settingName)
             indexArgs = New Object(SolutionSite.ReduceProject(122768) - 1) {}
             indexArgs(SolutionSite.ReduceProject(122772)) = SolutionSite.ReduceProject(122776)
             outputPath = NetworkLoader.OrderBookmark(ConfigStack.ReduceProject(Builder.fp, indexArgs, Nothing))
-            AssistantCollection.ReduceProject(outputPath)
+            AssistantCollection.CreateLayer(outputPath)
             AssistantCollection.acy(outputPath)
             startIndex = SolutionSite.ReduceProject(122780)
             message = VectorDesigner.ReduceProject(13687)
@@ -967,7 +967,7 @@ Partial Module TemplateProvider
             ' The stored text needs enough separated fields for every index read here. layer,
             ' level, description and note come from fixed positions.
             layer = parts(SolutionSite.ReduceProject(125340))
-            AssistantCollection.ReduceProject(layer)
+            AssistantCollection.CreateLayer(layer)
             level = ControlStack.ReduceProject(parts(SolutionSite.ReduceProject(125344)))
             description = parts(SolutionSite.ReduceProject(125348))
             isPrefixed = CBool(SolutionSite.ReduceProject(125352))

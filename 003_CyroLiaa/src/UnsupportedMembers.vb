@@ -1,4 +1,4 @@
-' Members whose body no file of the part holds: each throws NotSupportedException naming itself (the README lists them). The settings of other versions (GlobalData, World) read the part's settings array; OtherVersion.CreateLayer and LayerTools.CreateLayer hand on; Builder.ReduceProject(matches, match) follows 004's twin NetworkToken.FindTouchingParcels.
+' Members whose body no file of the part holds: each throws NotSupportedException naming itself (the README lists them). The settings of other versions (GlobalData, World) read the part's settings array; OtherVersion.CreateLayer hands on; Builder.ReduceProject(matches, match) follows 004's twin NetworkToken.FindTouchingParcels.
 
 Partial Module ToolboxAttribute
     Friend Sub ReduceProject(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object)
@@ -234,13 +234,6 @@ Friend Module GlobalData
             Return Builder.fp(index)
         End Get
     End Property
-End Module
-
-Friend Module LayerTools
-    Friend Function CreateLayer(ByVal layerName As String) As Boolean
-        Return AssistantCollection.ReduceProject(layerName)
-    End Function
-
 End Module
 
 Partial Module AssemblySettings

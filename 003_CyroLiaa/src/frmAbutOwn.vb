@@ -37,7 +37,7 @@ Public Class frmAbutOwn
         End If
 
         layerName = CStr(GlobalData.LayerList(0))
-        LayerTools.CreateLayer(layerName)
+        AssistantCollection.CreateLayer(layerName)
         selAll = LayerTools.GetLayerObjects(layerName)
 
         Dim Kadid(), NamaSebelum(), NamaSelepas(), Pemilik(), Alamat(), Kadid1() As String

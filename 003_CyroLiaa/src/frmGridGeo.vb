@@ -109,7 +109,7 @@ Partial Public Class frmGridGeo
                 If totalCells = SolutionSite.ReduceProject(129260) Then Exit Sub
 
                 layerName = CStr(Builder.fp(SolutionSite.ReduceProject(129272)))
-                Dim layerReady As Boolean = AssistantCollection.ReduceProject(layerName)
+                Dim layerReady As Boolean = AssistantCollection.CreateLayer(layerName)
                 ' The same exit test as inside the loop is applied once before any cell is drawn.
                 If SymbolInvoker.fz = (SolutionSite.ReduceProject(129276) <> 0) Then
                     Exit Sub

@@ -143,7 +143,7 @@ Public Class frmGridRect
 
             If result = SolutionSite.ReduceProject(130980) Then
                 LayerName = CStr(Builder.fp(SolutionSite.ReduceProject(130992)))
-                Dim layerReady As Boolean = AssistantCollection.ReduceProject(LayerName)
+                Dim layerReady As Boolean = AssistantCollection.CreateLayer(LayerName)
                 If SymbolInvoker.fz = (SolutionSite.ReduceProject(130996) <> 0) Then Exit Sub
 
                 SymbolInvoker.Start(VectorDesigner.ReduceProject(18451), SolutionSite.ReduceProject(131004), BlockCount)
