@@ -253,7 +253,7 @@ Module MenuItemList
     ''' Lets the user pick objects through a two-entry filter with a custom prompt. After a failed
     ''' prompt it asks the user whether to try again. Picked ids are added to the caller's list.
     ''' </summary>
-    Friend Sub OrderBookmark(ByRef ids As List(Of ObjectId))
+    Friend Sub SelectObjects(ByRef ids As List(Of ObjectId))
 
         Dim acDoc As Document = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
         Dim acCurDb As Database = DeviceCollection.ReduceProject(acDoc)
@@ -350,7 +350,7 @@ Module MenuItemList
     End Function
 
     ''' <summary>
-    ''' Same retry pattern as OrderBookmark, but with a single-entry filter and a different prompt
+    ''' Same retry pattern as SelectObjects, but with a single-entry filter and a different prompt
     ''' text. The failure message is the same.
     ''' </summary>
     Friend Sub UnregisterProject(ByRef ids As List(Of ObjectId))
@@ -386,7 +386,7 @@ Module MenuItemList
                             BuilderTable.ReduceProject(ids, StoreTable.ReduceProject(_SelectedObject))
                         Next
 
-                        ' As in OrderBookmark, leaving here skips the ComponentHelper call after
+                        ' As in SelectObjects, leaving here skips the ComponentHelper call after
                         ' the loop, while Using still disposes acTrans.
                         Exit Sub
                     End If

@@ -189,11 +189,6 @@ Partial Public Class PartitionEditor
         If numbers.Count <> 0 Then numbers.Add(CLng(numbers(numbers.Count - 1)) + 1)
         Return numbers
     End Function
-
-    ''' <summary>The user's pick of objects (MenuItemList's picker, which 004's same button calls).</summary>
-    Private Sub SelectObjects(ByRef ids As List(Of ObjectId))
-        MenuItemList.OrderBookmark(ids)
-    End Sub
 End Class
 
 Partial Public Class frmDeclareDigitLn

@@ -51,7 +51,7 @@ Public Class frmContourParcelCut
             Button4.Enabled = False
             CommandButton5.Enabled = False
             Button2.Enabled = False
-            MenuItemList.OrderBookmark(polyId1)
+            MenuItemList.SelectObjects(polyId1)
             ' With nothing selected, the buttons stay disabled and the vertex data is reset.
             If polyId1.Count = 0 Then
                 placeForm = New WindowSite

@@ -76,7 +76,7 @@ Public Class frmContourParcelUpdate
             Button3.Enabled = False
             CommandButton5.Enabled = False
             Button2.Enabled = False
-            MenuItemList.OrderBookmark(selectedIds)
+            MenuItemList.SelectObjects(selectedIds)
             If selectedIds.Count = 0 Then
                 ' With nothing selected, site is reset and the buttons stay disabled.
                 site = New WindowSite

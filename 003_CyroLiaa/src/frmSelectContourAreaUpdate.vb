@@ -57,7 +57,7 @@ Public Class frmSelectContourAreaUpdate
             Me.LineCollection.Clear()
             Me.isCancelWindowMoved = False
 
-            MenuItemList.OrderBookmark(Me.subWindowList)
+            MenuItemList.SelectObjects(Me.subWindowList)
 
             ' Returns before the classification below, so Label2, Label5 and CommandButton5 keep
             ' their earlier state.
