@@ -9,11 +9,6 @@ Namespace CyroLia.c
                 Return cf
             End Get
         End Property
-        Friend ReadOnly Property coordTransform As ClassConvSK42
-            Get
-                Return ch
-            End Get
-        End Property
         Friend ReadOnly Property latitude As ClassOtherRumbFunc
             Get
                 Return ci

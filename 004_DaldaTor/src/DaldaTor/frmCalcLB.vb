@@ -125,8 +125,8 @@ L0:
                             End If
                             ' Coordinates are passed as (Position(1), Position(0)); X later
                             ' receives the _lng result and Y the _lat result.
-                            z42 = c.NetworkToken.ch.SK42toPlkovo_lat(posEnd, posBegin, CInt(strZone))
-                            y42 = c.NetworkToken.ch.SK42toPlkovo_lng(posEnd, posBegin, CInt(strZone))
+                            z42 = c.NetworkToken.coordTransform.SK42toPlkovo_lat(posEnd, posBegin, CInt(strZone))
+                            y42 = c.NetworkToken.coordTransform.SK42toPlkovo_lng(posEnd, posBegin, CInt(strZone))
                             Dim SKZONE As String = "№ зони: " & strZone
                             Dim attCol As AttributeCollection = oBlkRec.AttributeCollection
                             For Each attId As ObjectId In attCol

@@ -364,8 +364,8 @@ DrawPoint_Description:
                 End If
                 nPositions = CType(txtZonePlkv.Text, Integer)
 
-                point_t.x = c.NetworkToken.ch.PlkovoToSK42_E(Dx, Dy, nPositions)
-                point_t.y = c.NetworkToken.ch.PlkovoToSK42_N(Dx, Dy, nPositions)
+                point_t.x = c.NetworkToken.coordTransform.PlkovoToSK42_E(Dx, Dy, nPositions)
+                point_t.y = c.NetworkToken.coordTransform.PlkovoToSK42_N(Dx, Dy, nPositions)
                 point_t.Z = 0
                 SymbolCodeLine = c.SolutionStream.BatchBuildCommand(33388) & CType(nPositions, String)
             Case c.SolutionStream.BatchBuildCommand(38863)

@@ -20,7 +20,7 @@ Namespace CyroLia.c
         Public Const variableSet As Integer = 5
         Public cf As New ClassMyFunc
         Public cg As New ClassFuncOpen
-        Public ch As New ClassConvSK42
+        Public coordTransform As New ClassConvSK42
         Public ci As New ClassOtherRumbFunc
         Public cj As New ClassFuncExcel
         Public ck As New ClassFuncExcel1

@@ -1,4 +1,4 @@
-' NetworkToken's six Class* helpers (cf, cg, ch, ci, cj, ck) under the other version's member names; each member calls the member of the part's modules that does the job.
+' NetworkToken's six Class* helpers (cf, cg, coordTransform, ci, cj, ck) under the other version's member names; each member calls the member of the part's modules that does the job.
 Imports DaldaTor
 
 Namespace CyroLia.c
