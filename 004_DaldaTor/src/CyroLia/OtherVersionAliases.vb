@@ -65,14 +65,6 @@ Namespace CyroLia.c
             End Get
         End Property
 
-        Friend Property SelectedSet As List(Of Teigha.DatabaseServices.ObjectId)
-            Get
-                Return cu
-            End Get
-            Set(ByVal value As List(Of Teigha.DatabaseServices.ObjectId))
-                cu = value
-            End Set
-        End Property
         Friend Property CurrentGroupName As String
             Get
                 Return cr

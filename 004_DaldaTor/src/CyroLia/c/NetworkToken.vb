@@ -37,7 +37,7 @@ Namespace CyroLia.c
         Public fontCount As Integer
         Friend cs As ObjectId
         Public ct As Boolean
-        Public cu As List(Of ObjectId)
+        Public SelectedSet As List(Of ObjectId)
         Public Const syncObjectList As Integer = -100
 
         Private Declare Function GetUserDefaultLCID Lib "kernel32" Alias "GetUserDefaultLCID" () As Long
