@@ -65,14 +65,6 @@ Namespace CyroLia.c
             End Get
         End Property
 
-        Friend Property CurrentGroupName As String
-            Get
-                Return cr
-            End Get
-            Set(ByVal value As String)
-                cr = value
-            End Set
-        End Property
         Friend WriteOnly Property anchorAreaInitialized As Boolean
             Set(ByVal value As Boolean)
                 ct = value

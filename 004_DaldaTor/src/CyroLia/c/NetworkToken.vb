@@ -33,7 +33,7 @@ Namespace CyroLia.c
         Public cp As Boolean
         Public cq As Object = New Object(100) {}
         Public reasonSet As Integer
-        Public cr As String
+        Public CurrentGroupName As String
         Public fontCount As Integer
         Friend cs As ObjectId
         Public ct As Boolean

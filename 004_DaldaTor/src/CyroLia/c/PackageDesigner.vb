@@ -1337,7 +1337,7 @@ FindEnd:
             fmselobject.IsCircle = True
 
             Dim l1 As System.Windows.Forms.DialogResult = HostMgd.ApplicationServices.Application.ShowModalDialog(fmselobject)
-            NetworkToken.cr = fmselobject.ThisBgroupName
+            NetworkToken.CurrentGroupName = fmselobject.ThisBgroupName
 
             Dim sset = New List(Of ObjectId)
             sset = fmselobject.sset
