@@ -91,12 +91,6 @@ Namespace CyroLia.c
         End Property
     End Module
 
-    Partial Module AssemblyQueue
-        Function GetLayerId(ByVal layerName As String) As Teigha.DatabaseServices.ObjectId
-            Return ym(layerName)
-        End Function
-    End Module
-
     Partial Module MenuSettings
         Sub DisplayImage()
             yo()

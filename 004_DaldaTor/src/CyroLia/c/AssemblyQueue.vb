@@ -39,7 +39,7 @@ Module AssemblyQueue
     ''' <summary>
     ''' 尋找圖層
     ''' </summary>
-    Public Function ym(ByVal userData As String) As Teigha.DatabaseServices.ObjectId
+    Public Function GetLayerId(ByVal userData As String) As Teigha.DatabaseServices.ObjectId
         Dim du As HostMgd.ApplicationServices.Document, db As Teigha.DatabaseServices.Database
         du = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         db = du.Database

@@ -160,7 +160,7 @@ Module FileHelper
 
                 ' Получение слоя
                 AssemblyQueue.BatchBuildCommand(param)
-                Dim objId As ObjectId = AssemblyQueue.ym(param)
+                Dim objId As ObjectId = AssemblyQueue.GetLayerId(param)
 
 
                 ' Если слой найден, то открыть его для записи и выключить
@@ -279,7 +279,7 @@ Module FileHelper
 
                 ' Получение слоя
                 AssemblyQueue.BatchBuildCommand(param)
-                Dim objId As ObjectId = AssemblyQueue.ym(param)
+                Dim objId As ObjectId = AssemblyQueue.GetLayerId(param)
 
 
                 ' Если слой найден, то открыть его для записи и выключить
