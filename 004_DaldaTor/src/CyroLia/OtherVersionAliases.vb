@@ -82,15 +82,6 @@ Namespace CyroLia.c
         End Sub
     End Module
 
-    Partial Module ConnectionDictionary
-        ' Set when the user closed the progress window.
-        ReadOnly Property UserExited As Object
-            Get
-                Return cx
-            End Get
-        End Property
-    End Module
-
     Partial Module MenuSettings
         Sub DisplayImage()
             yo()

@@ -77,7 +77,7 @@ L0:
         Using oUserInteraction As EditorUserInteraction = c.DeviceEditor.BatchBuildCommand(Me)
             Dim isCanceled As Boolean
             '--------------------------------------------------------------------
-            If c.ConnectionDictionary.cx = True Then Exit Sub
+            If c.ConnectionDictionary.UserExited = True Then Exit Sub
             Call c.ConnectionDictionary.BatchBuildCommand(c.SolutionStream.BatchBuildCommand(33173), 0, IDSet.Count)
             Using oDbTrans As Transaction = oDB.TransactionManager.StartTransaction()
                 ' Only "LB" block references are processed and counted, so numPoints can be lower
@@ -144,7 +144,7 @@ L0:
                             Next
                             numPoints += 1
                             Call c.ConnectionDictionary.BatchBuildCommand(c.SolutionStream.BatchBuildCommand(33173), 0, IDSet.Count, numPoints)
-                            If c.ConnectionDictionary.cx = True Then Call c.ConnectionDictionary.BatchBuildCommand() : Exit Sub
+                            If c.ConnectionDictionary.UserExited = True Then Call c.ConnectionDictionary.BatchBuildCommand() : Exit Sub
                         End If
                     End If
                 Next

@@ -190,7 +190,7 @@ Public Class frmGridRect
                     strLayer1 = NetworkToken.m_NameList(31).ToString
                     Dim blnLayer1 As Boolean = AssemblyQueue.BatchBuildCommand(strLayer1)
 
-                    If ConnectionDictionary.cx = True Then Exit Sub
+                    If ConnectionDictionary.UserExited = True Then Exit Sub
                     Call ConnectionDictionary.BatchBuildCommand(LanguageSet.c_createline, 0, MegenGitter)
 
                     ' Maps i to column and row, e.g. with vt = 4: i = 4 gives KlIx 4, KlIy 0; i =
@@ -211,7 +211,7 @@ Public Class frmGridRect
                         lngCount = lngCount + 1
                         Call ConnectionDictionary.BatchBuildCommand(LanguageSet.c_createline, 0, MegenGitter, lngCount)
                         ' Exit Sub here still disposes the Using interaction.
-                        If ConnectionDictionary.cx = True Then Exit Sub
+                        If ConnectionDictionary.UserExited = True Then Exit Sub
 
                     Loop
                 Case Else

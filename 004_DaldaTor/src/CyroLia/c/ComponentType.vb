@@ -23,13 +23,13 @@ Module ComponentType
         userData(0).CadNumb = segm2Dict.Objec(1)
         ' Checked before the scan and again for each point so the scan can stop early. Records
         ' appended before the stop remain in the list.
-        If ConnectionDictionary.cx = True Then Exit Sub
+        If ConnectionDictionary.UserExited = True Then Exit Sub
         For intValue = 0 To segm2Dict.AllPoints.Count - 1
             coord1Dict = segm2Dict.AllPoints(intValue)
             ' Reset per point so the neighbourless record below is written only when no parcel
             ' matched this point.
             segm1Dict = False
-            If ConnectionDictionary.cx = True Then Exit Sub
+            If ConnectionDictionary.UserExited = True Then Exit Sub
             Dim Geometry3D As Parcel1
             For mReg = 0 To syncObjectSet.Count - 1
                 Geometry3D = syncObjectSet(mReg)

@@ -8,7 +8,7 @@ Module ConditionSite
     ''' modally and returns False whatever the dialog result is.
     ''' </summary>
     Public Function BatchBuildCommand() As Boolean
-        ConnectionDictionary.cx = False
+        ConnectionDictionary.UserExited = False
         Dim wd As Boolean = True
         MenuSettings.cy = False
 

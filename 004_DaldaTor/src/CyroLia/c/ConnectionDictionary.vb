@@ -2,7 +2,8 @@ Namespace CyroLia.c
 Module ConnectionDictionary
     Private progressWindow As DaldaTor.frmProgress
     Private userData As Long = 0
-    Public cx As Object = False
+    ' Set when the user closed the progress window.
+    Public UserExited As Object = False
     Public Sub BatchBuildCommand(ByVal userData As String, ByVal pathDisposed As Integer, ByVal syncObjectSet As Long)
         If progressWindow IsNot Nothing Then
             progressWindow.Close()
@@ -10,7 +11,7 @@ Module ConnectionDictionary
         progressWindow = New DaldaTor.frmProgress
         progressWindow.Text = userData
         progressWindow.isClosed = False
-        cx = False
+        UserExited = False
         progressWindow.ProgressBar1.Value = 0
         progressWindow.ProgressBar1.Minimum = pathDisposed
         progressWindow.ProgressBar1.Maximum = CInt(syncObjectSet)
@@ -41,7 +42,7 @@ Module ConnectionDictionary
             End If
         End Try
         If progressWindow.isClosed Then
-            cx = True
+            UserExited = True
         End If
         NetworkToken.yh()
     End Sub

@@ -143,7 +143,7 @@ Module DiskScope
             countMaxP = 0
 
             idonnexionDictGroup = SolutionStream.BatchBuildCommand(9053)
-            If ConnectionDictionary.cx = True Then
+            If ConnectionDictionary.UserExited = True Then
                 Exit Sub
             End If
             ' The second ConnectionDictionary stage runs from 0 to idVertex.
@@ -169,7 +169,7 @@ Module DiskScope
                     Dim myPoint As MyPoint3d = listPointForConnection(nPoint)
                     ConnectionDictionary.BatchBuildCommand(idonnexionDictGroup, 0, listPointForConnection.Count, nPoint)
                     ' Leaving here also skips adding the blocks created so far to the cq(0) group.
-                    If ConnectionDictionary.cx = True Then
+                    If ConnectionDictionary.UserExited = True Then
                         Exit Sub
                     End If
                     If myPoint.isRenamed And Not (myPoint.number = myPoint.oldNumber) Then
@@ -218,26 +218,26 @@ Module DiskScope
                     StreamSet.UncheckAspect(CType(k.Objec, ObjectId), listIndice, tmpList)
                     Dim distSplit() As String = tmpList(24).ToString.Split(New String() {SolutionStream.BatchBuildCommand(1142)}, StringSplitOptions.None)
                     If Convert.ToBoolean(distSplit(1)) Then
-                        If ConnectionDictionary.cx = True Then
+                        If ConnectionDictionary.UserExited = True Then
                             Exit Sub
                         End If
                         DrawParcelBorders(listPcl, myLines, listPointForConnection, idonnexionDictGroup, progressCount, idVertex, System.Windows.Forms.DialogResult.No, 0, groupName)
 
                     ElseIf Convert.ToBoolean(distSplit(2)) Then
-                        If ConnectionDictionary.cx = True Then
+                        If ConnectionDictionary.UserExited = True Then
                             Exit Sub
                         End If
                         DrawParcelBorders(listPcl, myLines, listPointForConnection, idonnexionDictGroup, progressCount, idVertex, System.Windows.Forms.DialogResult.No, 0, groupName)
 
                     Else
-                        If ConnectionDictionary.cx = True Then
+                        If ConnectionDictionary.UserExited = True Then
                             Exit Sub
                         End If
                         DrawParcelBorders(listPcl, myLines, listPointForConnection, idonnexionDictGroup, progressCount, idVertex, System.Windows.Forms.DialogResult.Yes, 0, groupName)
                     End If
                 Next
             Else
-                If ConnectionDictionary.cx = True Then
+                If ConnectionDictionary.UserExited = True Then
                     Exit Sub
                 End If
                 ConnectionDictionary.BatchBuildCommand(idonnexionDictGroup, 0, idVertex)
@@ -563,7 +563,7 @@ Module DiskScope
                             ' Leaving here skips the Commit, so the transaction is aborted when
                             ' disposed. Changes made in this call are undone, including the nested
                             ' transactions of AddBorderLine, and nothing is added to the group.
-                            If ConnectionDictionary.cx = True Then
+                            If ConnectionDictionary.UserExited = True Then
                                 Exit Sub
                             End If
                             progressValue += 1
@@ -1248,7 +1248,7 @@ Module DiskScope
                 NetworkToken.yh()
                 myPoint = parcelItem.Point(nPoint)
                 ConnectionDictionary.BatchBuildCommand(progressText, 0, progressMax, progressValue)
-                If ConnectionDictionary.cx = True Then
+                If ConnectionDictionary.UserExited = True Then
                     ' This leaves only the current level of recursion. A calling level goes on
                     ' with its next parcel and tests again at its next vertex.
                     Exit Sub

@@ -358,7 +358,7 @@ ending:
             vector = SolutionStream.BatchBuildCommand(14523)
             DatabaseQueue.BatchBuildCommand(True)
             ImageService.BatchBuildCommand(lei, getSets, totalCount)
-            If ConnectionDictionary.cx = True Then
+            If ConnectionDictionary.UserExited = True Then
                 Exit Sub
             End If
             ConnectionDictionary.BatchBuildCommand(vector, 0, totalCount)
@@ -380,7 +380,7 @@ ending:
                 ' Exit Sub here skips the ConnectionDictionary.BatchBuildCommand() call under
                 ' ending and the summary. Blocks already updated stay updated, because each update
                 ' commits its own transaction.
-                If ConnectionDictionary.cx = True Then
+                If ConnectionDictionary.UserExited = True Then
                     Exit Sub
                 End If
 
@@ -462,7 +462,7 @@ ending:
                     Exit Sub
                 End If
                 Using acTrans As Transaction = acCurDb.TransactionManager.StartTransaction()
-                    If ConnectionDictionary.cx = True Then
+                    If ConnectionDictionary.UserExited = True Then
                         Exit Sub
                     End If
                     ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(14662), 0, selectedIds.Count - 1)
@@ -521,7 +521,7 @@ ending:
                             changedCount = changedCount + 1
                         End If
                         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(14662), 0, selectedIds.Count - 1, i)
-                        If ConnectionDictionary.cx = True Then
+                        If ConnectionDictionary.UserExited = True Then
                             ' Exit Sub inside the Using disposes the transaction uncommitted, so
                             ' every attribute edit made in this run is rolled back. The commit
                             ' below runs only after all objects are done.
@@ -741,7 +741,7 @@ ending:
             types(7) = 1000
             types(8) = 1000
             If abutForm.isClosed = False Then
-                If ConnectionDictionary.cx = True Then
+                If ConnectionDictionary.UserExited = True Then
                     Exit Sub
                 End If
                 ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(15581), 0, selectedLines.Count - 1)
@@ -777,7 +777,7 @@ ending:
                     values(8) = If(abutForm.Prohogd.Text = "", values(8), abutForm.Prohogd.Text)
                     StreamSet.BatchBuildCommand(selectedLines(k), types.ToList, values.ToList)
                     ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(15581), 0, selectedLines.Count - 1, k)
-                    If ConnectionDictionary.cx = True Then
+                    If ConnectionDictionary.UserExited = True Then
                         Exit Sub
                     End If
                 Next

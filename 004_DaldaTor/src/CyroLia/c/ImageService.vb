@@ -696,9 +696,9 @@ Module ImageService
 		Dim boolean2 As Boolean
 		Dim Zstr1 As String
 		Zstr1 = SolutionStream.BatchBuildCommand(9006)
-		' Returns at once if ConnectionDictionary.cx is already set, so no progress display is
+		' Returns at once if ConnectionDictionary.UserExited is already set, so no progress display is
 		' opened.
-		If ConnectionDictionary.cx = True Then Exit Sub
+		If ConnectionDictionary.UserExited = True Then Exit Sub
 
 		Call ConnectionDictionary.BatchBuildCommand(Zstr1, 0, userData.Count - 1)
 		instance2 = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
@@ -794,7 +794,7 @@ Module ImageService
 				' Progress is updated after each shape. If it reports cancellation, the method
 				' returns before Commit, so the transaction is disposed without committing.
 				Call ConnectionDictionary.BatchBuildCommand(Zstr1, 0, userData.Count - 1, index)
-				If (ConnectionDictionary.cx = True) Then
+				If (ConnectionDictionary.UserExited = True) Then
 					Exit Sub
 				End If
 			Next

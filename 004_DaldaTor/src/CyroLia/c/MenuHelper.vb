@@ -247,7 +247,7 @@ Partial Module MenuHelper
 
         circleCount = 0
         codeCount = 0
-        If ConnectionDictionary.cx = True Then Exit Sub
+        If ConnectionDictionary.UserExited = True Then Exit Sub
         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(12310) & (idx + 1).ToString() & SolutionStream.BatchBuildCommand(12393) & pickSset.Count.ToString(), 0, vertexMax)
         newIds = New List(Of ObjectId)
         groupNames = New List(Of String)
@@ -698,7 +698,7 @@ Partial Module MenuHelper
                 ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(12310) & CStr(idx + 1) & SolutionStream.BatchBuildCommand(12393) & CStr(pickSset.Count), 0, vertexMax + 1, k)
                 ' Each vertex commits its own transactions. Cancelling here keeps what is already
                 ' drawn, but skips adding the new ids to the group.
-                If ConnectionDictionary.cx = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
             Next
         Next
         ' groupName is the annotation group read at the start. Adding the new ids to it lets later
@@ -940,7 +940,7 @@ Catchexit:
         db = doc.Database
         layerName = NetworkToken.cq(64).ToString()
         AssemblyQueue.BatchBuildCommand(layerName)
-        If ConnectionDictionary.cx = True Then Exit Sub
+        If ConnectionDictionary.UserExited = True Then Exit Sub
         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(13457), 0, pickSset.Count - 1)
         groupName = NetworkToken.cq(53)
         FuncForGroup.IsGroup(groupName)
@@ -1014,7 +1014,7 @@ Catchexit:
             Catch ex As Teigha.Runtime.Exception
             End Try
             ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(13457), 0, pickSset.Count - 1, idx)
-            If ConnectionDictionary.cx = True Then Exit Sub
+            If ConnectionDictionary.UserExited = True Then Exit Sub
         Next
         ConnectionDictionary.BatchBuildCommand()
         Out_msg = SolutionStream.BatchBuildCommand(10847) & CStr(idx) & MenuSettings.userData & SolutionStream.BatchBuildCommand(12844) & msgGroupName
@@ -1369,7 +1369,7 @@ Catchexit:
         FuncForGroup.IsGroup(groupName)
         layerName = NetworkToken.cq(37).ToString()
         AssemblyQueue.BatchBuildCommand(layerName)
-        If ConnectionDictionary.cx = True Then Exit Sub
+        If ConnectionDictionary.UserExited = True Then Exit Sub
         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(13773), 0, 100)
         newIds = New List(Of ObjectId)
         Using trans As Transaction = db.TransactionManager.StartTransaction()
@@ -1438,7 +1438,7 @@ Catchexit:
                 progress = progress + 2
                 ' Leaving here disposes the transaction without committing, which discards every
                 ' cell drawn so far.
-                If ConnectionDictionary.cx = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
                 ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(13830), 0, 100, progress)
             End While
             trans.Commit()

@@ -201,7 +201,7 @@ Namespace CyroLia.c
         ''' Main numbering run for the selected objects. It picks the target group from the selected
         ''' mode and moves the selection into it. It then builds parcels, erases old point blocks on
         ''' request, orders and numbers the vertices, draws boundary lines, groups the results and
-        ''' shows a summary window. Several steps return early when ConnectionDictionary.cx is True.
+        ''' shows a summary window. Several steps return early when ConnectionDictionary.UserExited is True.
         ''' </summary>
         Public Sub BatchBuildCommand(ByVal objectIds As List(Of ObjectId), ByVal tabForm As frmTabOrder)
             Dim nullId As ObjectId
@@ -408,7 +408,7 @@ Namespace CyroLia.c
                 pointCounter = 0
                 message = SolutionStream.BatchBuildCommand(9053)
 
-                If ConnectionDictionary.cx = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
 
                 ConnectionDictionary.BatchBuildCommand(message, 0, countCur)
 
@@ -426,7 +426,7 @@ Namespace CyroLia.c
 
                             ConnectionDictionary.BatchBuildCommand(message, 0, points.Count, m)
 
-                            If ConnectionDictionary.cx = True Then Exit Sub
+                            If ConnectionDictionary.UserExited = True Then Exit Sub
 
                             ' Only points whose number actually changed during this run are
                             ' written back to the drawing.
@@ -510,7 +510,7 @@ Namespace CyroLia.c
                         ' Mode 5 never builds boundary lines here.
                         If tabForm.UncheckAspect.SelectedIndex <> 5 Then
 
-                            If ConnectionDictionary.cx = True Then Exit Sub
+                            If ConnectionDictionary.UserExited = True Then Exit Sub
                             ConnectionDictionary.BatchBuildCommand(message, 0, countCur)
 
                             areaCount = 0
@@ -521,13 +521,13 @@ Namespace CyroLia.c
                     ElseIf tabForm.UncheckAspect.SelectedIndex <> 5 Then
                         If tabForm.ToggleEmulator.Checked = True Or tabForm.UncheckAspect.SelectedIndex = 6 Then
 
-                            If ConnectionDictionary.cx = True Then Exit Sub
+                            If ConnectionDictionary.UserExited = True Then Exit Sub
                             ConnectionDictionary.BatchBuildCommand(message, 0, countCur)
 
                             areaCount = 0
                             BatchBuildCommand(parcels, lines, points, message, progress, countCur, DialogResult.No, areaCount, parcelGroup, tabForm)
                         Else
-                            If ConnectionDictionary.cx = True Then Exit Sub
+                            If ConnectionDictionary.UserExited = True Then Exit Sub
                             ConnectionDictionary.BatchBuildCommand(message, 0, countCur)
                             areaCount = 0
                             BatchBuildCommand(parcels, lines, points, message, progress, countCur, DialogResult.Yes, areaCount, parcelGroup, tabForm)
@@ -540,7 +540,7 @@ Namespace CyroLia.c
                         End If
                     End If
 
-                    If ConnectionDictionary.cx = True Then Exit Sub
+                    If ConnectionDictionary.UserExited = True Then Exit Sub
                     ConnectionDictionary.BatchBuildCommand(message, 0, countCur)
 
                     ' Non-parcel groups draw lines for the whole selection in one call, with each
@@ -995,7 +995,7 @@ Namespace CyroLia.c
                             ConnectionDictionary.BatchBuildCommand(progressText, 0, progressTotal, progressValue)
                             ' Leaving here disposes the open transaction without Commit, which
                             ' aborts it.
-                            If ConnectionDictionary.cx = True Then Exit Sub
+                            If ConnectionDictionary.UserExited = True Then Exit Sub
 
                             progressValue = progressValue + 1
                         Next
@@ -1982,7 +1982,7 @@ Namespace CyroLia.c
                     index = CInt(cf.IndexPointWithParent(points, vertex))
 
                     ConnectionDictionary.BatchBuildCommand(progressText, 0, progressTotal, progressValue)
-                    If ConnectionDictionary.cx = True Then Exit Sub
+                    If ConnectionDictionary.UserExited = True Then Exit Sub
                     progressValue = progressValue + 1
 
                     ' When ct is True, every point on parcels touching this vertex is renumbered
@@ -2270,7 +2270,7 @@ Namespace CyroLia.c
                     vertex = curParcel.Point(vertexIndex)
                     index = CInt(cf.IndexPointWithParent(points, vertex))
                     ConnectionDictionary.BatchBuildCommand(progressText, 0, progressTotal, progressValue)
-                    If ConnectionDictionary.cx = True Then Exit Sub
+                    If ConnectionDictionary.UserExited = True Then Exit Sub
 
                     progressValue = progressValue + 1
 

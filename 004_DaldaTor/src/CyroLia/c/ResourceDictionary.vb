@@ -383,7 +383,7 @@ Module ResourceDictionary
                 End If
 
                 ' Cancelling the progress window ends the command with no output.
-                If ConnectionDictionary.cx = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
 
                 ptCount = 0
                 For iPnt = 0 To allPoints.Count - 1
@@ -435,7 +435,7 @@ Module ResourceDictionary
 
                     ptCount += 1
                     ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(15855) & iPodl + 1 & SolutionStream.BatchBuildCommand(12393) & listID.Count, 0, progressCount, iPnt)
-                    If ConnectionDictionary.cx = True Then Exit Sub
+                    If ConnectionDictionary.UserExited = True Then Exit Sub
                 Next
 
                 ' MyPoly grows by one entry per parcel, so MyPoly.Length - 1 equals parcelsCount
@@ -516,7 +516,7 @@ Module ResourceDictionary
                     End If
                 End If
 
-                If ConnectionDictionary.cx = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
 
                 ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(15855) & iPodl + 1 & SolutionStream.BatchBuildCommand(12393) & listID.Count, 0, progressCount, iPnt)
                 ptCount = 0
@@ -558,7 +558,7 @@ Module ResourceDictionary
 
                     ptCount += 1
                     ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(15855) & iPodl + 1 & SolutionStream.BatchBuildCommand(12393) & listID.Count, 0, progressCount, iPnt)
-                    If ConnectionDictionary.cx = True Then Exit Sub
+                    If ConnectionDictionary.UserExited = True Then Exit Sub
                 Next
 
                 ReDim Preserve MyPoly(parcelsCount)
@@ -1215,7 +1215,7 @@ L0:
                     ' segments into tSegm1 and flushes the run.
                     For iSg As Integer = 0 To UBound(tParc(0).MySegments) Step 1
                         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16245) & iDl1 + 1 & SolutionStream.BatchBuildCommand(12393) & ListID1.Count, 0, UBound(tParc(0).MySegments), iSg)
-                        If ConnectionDictionary.cx = True Then Exit Sub
+                        If ConnectionDictionary.UserExited = True Then Exit Sub
 
                         Dim bfNext As Boolean
                         Dim iNext As Boolean = False
@@ -1592,14 +1592,14 @@ L0:
 
         ' Progress is shown only for groups of more than 5 objects.
         If listID.Count > 5 Then
-            If ConnectionDictionary.cx = True Then Return Nothing
+            If ConnectionDictionary.UserExited = True Then Return Nothing
             ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16245) & iPodl + 1 & SolutionStream.BatchBuildCommand(12393) & listID.Count, 0, listID.Count)
         End If
 
         For iPodl = 0 To listID.Count - 1
             If listID.Count > 5 Then
                 ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16245) & iPodl + 1 & SolutionStream.BatchBuildCommand(12393) & listID.Count, 0, listID.Count, iPodl)
-                If ConnectionDictionary.cx = True Then Return Nothing
+                If ConnectionDictionary.UserExited = True Then Return Nothing
             End If
 
             Dim mrParcSg0 As New Parcel1
@@ -1737,7 +1737,7 @@ L0:
 
         Dim q As Integer = 0
 
-        If ConnectionDictionary.cx = True Then Exit Sub
+        If ConnectionDictionary.UserExited = True Then Exit Sub
 
         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16369), 0, ssout.Count - 1)
         Dim isCsv As Boolean = Convert.ToInt32(NetworkToken.cq(42)) = 0
@@ -1768,7 +1768,7 @@ L0:
             inpolyss(wpp2.Count, iDl) = inpolyss(9, iDl)
 
             ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16369), 0, ssout.Count - 1, iDl)
-            If ConnectionDictionary.cx = True Then Exit Sub
+            If ConnectionDictionary.UserExited = True Then Exit Sub
 
         Next iDl
         ConnectionDictionary.BatchBuildCommand()
@@ -1848,7 +1848,7 @@ L0:
 
         Dim g As Integer = 0
 
-        If ConnectionDictionary.cx = True Then Exit Sub
+        If ConnectionDictionary.UserExited = True Then Exit Sub
 
         ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16369), 0, ssout.Count - 1)
 
@@ -1876,7 +1876,7 @@ L0:
 
             inpolyss(wpp2.Count, iDl) = inpolyss(9, iDl)
             ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(16369), 0, ssout.Count - 1, iDl)
-            If ConnectionDictionary.cx = True Then Exit Sub
+            If ConnectionDictionary.UserExited = True Then Exit Sub
         Next iDl
 
         ConnectionDictionary.BatchBuildCommand()

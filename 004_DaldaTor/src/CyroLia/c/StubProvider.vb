@@ -83,7 +83,7 @@ Module StubProvider
                     Exit Sub
                 End If
 
-                If ConnectionDictionary.cx = True Then Exit Sub
+                If ConnectionDictionary.UserExited = True Then Exit Sub
                 ConnectionDictionary.BatchBuildCommand(SolutionStream.BatchBuildCommand(10547), 0, pathDisposed)
                 ' idPosition is never reset, so it sums the markers drawn over all files for the
                 ' closing message. The arrays are passed ByVal but written in place. The caller's
