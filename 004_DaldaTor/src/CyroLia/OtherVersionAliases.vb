@@ -77,9 +77,6 @@ Namespace CyroLia.c
         Friend Sub ClearUserCmd()
             yf()
         End Sub
-        Friend Sub ProcessPending()
-            yh()
-        End Sub
     End Module
 
     Partial Module MenuSettings

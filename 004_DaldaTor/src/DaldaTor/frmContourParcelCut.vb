@@ -89,7 +89,7 @@ Partial Public Class frmContourParcelCut
 
             Dim IsGroup As Boolean = FuncForGroup.IsGroup(speccode)
 
-            NetworkToken.yh()
+            NetworkToken.ProcessPending()
 
             Dim points1 As List(Of MyPoint3d) = MenuSettings.BatchBuildCommand(ZZZZ2.Item(0), "", False, 0)
 

@@ -78,7 +78,7 @@ Public Class frmContourParcelUpdate
 
             Dim currentLayer As String = c.NetworkToken.cq(0)
             Dim is_groupLayer As Boolean = FuncForGroup.IsGroup(currentLayer)
-            c.NetworkToken.yh()
+            c.NetworkToken.ProcessPending()
 
             ' Only the first picked id is used for the outline, its stored info and its area.
             Dim tmp_points As List(Of MyPoint3d) = c.MenuSettings.BatchBuildCommand(parcels_Ids.Item(0), "", False, 0)

@@ -75,7 +75,7 @@ Partial Public Class frmSaveXml
             End Try
         End If
         ' Checked again after the settings dialog, and the form closes if it still fails.
-        CyroLia.c.NetworkToken.yh()
+        CyroLia.c.NetworkToken.ProcessPending()
         If Not CyroLia.c.MenuSettings.BatchBuildCommand() Then
             Me.Close()
         End If
@@ -118,7 +118,7 @@ Partial Public Class frmSaveXml
         End If
 
         Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(56345)
-        CyroLia.c.NetworkToken.yh()
+        CyroLia.c.NetworkToken.ProcessPending()
         Me.listSymbols = Me.GetOwnSymbols(CyroLia.c.SolutionStream.BatchBuildCommand(8761), CyroLia.c.NetworkToken.cq(25).ToString)
         Me.progressBar1.Visible = True
         Me.progressBar1.Minimum = 0
@@ -130,7 +130,7 @@ Partial Public Class frmSaveXml
 
         For Each item As SymbolItem In Me.listSymbols
             Me.progressBar1.Value += 1
-            CyroLia.c.NetworkToken.yh()
+            CyroLia.c.NetworkToken.ProcessPending()
             Dim rowInd As Integer = dataGridView1.Rows.Add()
             ' The count shown in the grid is taken after this call, so it reflects the returned
             ' list.
@@ -150,7 +150,7 @@ Partial Public Class frmSaveXml
         Next
 
         Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(56449)
-        CyroLia.c.NetworkToken.yh()
+        CyroLia.c.NetworkToken.ProcessPending()
         Me.listSymbolProcessed = Me.GetForeignSymbols(CyroLia.c.SolutionStream.BatchBuildCommand(8761), CyroLia.c.NetworkToken.cq(25).ToString)
         Me.progressBar1.Minimum = 0
         Me.progressBar1.Maximum = Me.listSymbolProcessed.Count
@@ -159,7 +159,7 @@ Partial Public Class frmSaveXml
         For Each item As SymbolItem In Me.listSymbolProcessed
             dataGridView1.Rows.Add()
             Me.progressBar1.Value += 1
-            CyroLia.c.NetworkToken.yh()
+            CyroLia.c.NetworkToken.ProcessPending()
             item.SetNameTable = CyroLia.c.ResourceDictionary.BatchBuildCommand(item.SetNameTable)
             row = dataGridView1.Rows(dataGridView1.Rows.Count - 1)
             cell = CType(row.Cells(0), DataGridViewCheckBoxCell)
@@ -523,7 +523,7 @@ Partial Public Class frmSaveXml
             Me.SaveFileDialog1.FileName = CyroLia.c.SolutionStream.BatchBuildCommand(57019) + newFolder
             If Me.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(57048)
-                CyroLia.c.NetworkToken.yh()
+                CyroLia.c.NetworkToken.ProcessPending()
                 Dim galrivanNewFolder As String = CyroLia.c.DirectoryList.userData.XmlGalrivanParameter(CyroLia.c.SolutionStream.BatchBuildCommand(10113))
                 ' The template is filled with the same six parameters that CheckParameters
                 ' requires to be non-blank.
@@ -570,7 +570,7 @@ Partial Public Class frmSaveXml
                 Dim rawSets As String = CStr(CyroLia.c.NetworkToken.cq(0))
                 Dim groupActive As Boolean = FuncForGroup.IsGroup(rawSets)
                 Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(55968)
-                CyroLia.c.NetworkToken.yh()
+                CyroLia.c.NetworkToken.ProcessPending()
                 ' Computed once and shared by every parcel below.
                 Dim definitionDock As List(Of MyPoint3d) = CyroLia.c.DatabaseQueue.BatchBuildCommand(rawSets, False)
                 Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(57466)
@@ -581,7 +581,7 @@ Partial Public Class frmSaveXml
                 Me.progressBar1.Value = 0
                 For Each symbol As SymbolItem In listToConvert
                     Me.progressBar1.Value += 1
-                    CyroLia.c.NetworkToken.yh()
+                    CyroLia.c.NetworkToken.ProcessPending()
                     Dim symbolData As List(Of Object)
                     ' Data is taken from the first entity of the item whose XData passes
                     ' CheckXData. An item with no such entity stops the export after a message.
@@ -646,7 +646,7 @@ Partial Public Class frmSaveXml
                         Dim contourTemplate As XElement = contoursRoot.XPathSelectElement(CyroLia.c.SolutionStream.BatchBuildCommand(57788))
                         Dim contourNode As XElement
                         For rotate As Integer = 0 To parcels.Count - 1
-                            CyroLia.c.NetworkToken.yh()
+                            CyroLia.c.NetworkToken.ProcessPending()
                             Dim part As Parcel = parcels.Item(rotate)
                             Dim partData As List(Of Object) = CyroLia.c.StreamSet.BatchBuildCommand(CyroLia.c.SolutionStream.BatchBuildCommand(5611), CType(part.Objec, ObjectId), Nothing, Nothing)
                             contourNode = New XElement(contourTemplate)
@@ -679,7 +679,7 @@ Partial Public Class frmSaveXml
                 Dim zipPath As String = System.IO.Path.GetDirectoryName(Me.SaveFileDialog1.FileName)
 
                 Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(57807)
-                CyroLia.c.NetworkToken.yh()
+                CyroLia.c.NetworkToken.ProcessPending()
                 ' Entry names in the archive are encoded with code page 866.
                 Using zic As ZipFile = New ZipFile(System.Text.Encoding.GetEncoding(866))
                     ' ToString on the document writes no XML declaration, and GetBytes adds no
@@ -709,14 +709,14 @@ Partial Public Class frmSaveXml
                         ' signed bytes are the same array.
                         If publishFlag Then
                             Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(57863)
-                            CyroLia.c.NetworkToken.yh()
+                            CyroLia.c.NetworkToken.ProcessPending()
 
                             Dim fileData As Byte() = System.IO.File.ReadAllBytes(CyroLia.c.DirectoryList.userData.XmlFiles.Item(fileInd))
                             Dim fileEntry As ZipEntry = zic.AddEntry(entryName, fileData)
                             Dim fileSign As ZipEntry = zic.AddEntry(entryName + CyroLia.c.SolutionStream.BatchBuildCommand(37505), SignData(fileData, curentCerty))
                         Else
                             Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(57958)
-                            CyroLia.c.NetworkToken.yh()
+                            CyroLia.c.NetworkToken.ProcessPending()
 
                             ' Unsigned files are added from disk and renamed to entryName, so they
                             ' land in the same folder as signed ones.
@@ -728,7 +728,7 @@ Partial Public Class frmSaveXml
                     Next
                     newXmlConfig = Nothing
                     Me.lblProgress.Text = CyroLia.c.SolutionStream.BatchBuildCommand(58051)
-                    CyroLia.c.NetworkToken.yh()
+                    CyroLia.c.NetworkToken.ProcessPending()
 
                     zic.Save(Me.SaveFileDialog1.FileName)
                 End Using

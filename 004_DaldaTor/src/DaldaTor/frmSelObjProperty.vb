@@ -137,7 +137,7 @@ Public Class frmSelObjProperty
                 Exit Sub
             End If
         End If
-		NetworkToken.yh()
+		NetworkToken.ProcessPending()
         ' The check runs again after the parameter dialog, so the form fills only if the settings
         ' now pass.
         If MenuSettings.BatchBuildCommand() = False Then Exit Sub

@@ -96,7 +96,7 @@ Public Class frmSelectContourAreaUpdate
             Button1.Enabled = True
             Dim LayerNew As String = CStr(NetworkToken.cq(0))
             Dim OnNetwork As Boolean = FuncForGroup.IsGroup(LayerNew)
-            NetworkToken.yh()
+            NetworkToken.ProcessPending()
             Dim ReturnValue As List(Of MyPoint3d) = DatabaseQueue.BatchBuildCommand(LayerNew, False)
             Dim RealArea As List(Of MyPoint3d) = MenuSettings.BatchBuildCommand(parItems(0), "", False, 0)
             Dim currentFilter As List(Of MyPoint3d) = New List(Of MyPoint3d)

@@ -44,7 +44,7 @@ Module ConnectionDictionary
         If progressWindow.isClosed Then
             UserExited = True
         End If
-        NetworkToken.yh()
+        NetworkToken.ProcessPending()
     End Sub
 
 End Module

@@ -165,7 +165,7 @@ Module DiskScope
                 ' whose Objec is ObjectId.Null gets a block created from its dictForUpdate, and
                 ' the new id is collected for the cq(0) group.
                 For nPoint As Integer = 0 To listPointForConnection.Count - 1
-                    NetworkToken.yh()
+                    NetworkToken.ProcessPending()
                     Dim myPoint As MyPoint3d = listPointForConnection(nPoint)
                     ConnectionDictionary.BatchBuildCommand(idonnexionDictGroup, 0, listPointForConnection.Count, nPoint)
                     ' Leaving here also skips adding the blocks created so far to the cq(0) group.
@@ -1245,7 +1245,7 @@ Module DiskScope
             End If
 
             For nPoint = 0 To parcelItem.AllPoints.Count - 1
-                NetworkToken.yh()
+                NetworkToken.ProcessPending()
                 myPoint = parcelItem.Point(nPoint)
                 ConnectionDictionary.BatchBuildCommand(progressText, 0, progressMax, progressValue)
                 If ConnectionDictionary.UserExited = True Then

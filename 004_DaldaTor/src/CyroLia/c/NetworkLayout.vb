@@ -36,7 +36,7 @@ Namespace CyroLia.c
             End If
             ' The flag is tested again after the prompt, so the split form opens only if it is now
             ' True.
-            NetworkToken.yh()
+            NetworkToken.ProcessPending()
             If MenuSettings.BatchBuildCommand Then
                 Dim FrmLine As New frmContourParcelUpdate
                 If Application.ShowModalDialog(FrmLine) = DialogResult.OK Then

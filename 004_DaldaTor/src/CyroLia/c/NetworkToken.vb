@@ -108,7 +108,7 @@ Namespace CyroLia.c
         ''' Lets the Windows message loop run during long loops so the host window and the progress
         ''' display stay responsive.
         ''' </summary>
-        Sub yh()
+        Sub ProcessPending()
             System.Windows.Forms.Application.DoEvents()
         End Sub
 
@@ -421,7 +421,7 @@ Namespace CyroLia.c
                         BatchBuildCommand(parcels, styleName, pointCounter, message, countCur, progress, points, tabForm)
                         newPointIds = New List(Of ObjectId)
                         For m = 0 To points.Count - 1
-                            yh()
+                            ProcessPending()
                             vertex = points(m)
 
                             ConnectionDictionary.BatchBuildCommand(message, 0, points.Count, m)
@@ -1709,7 +1709,7 @@ Namespace CyroLia.c
             Dim vertex As MyPoint3d
 
             For k = 0 To curParcel.AllPoints.Count - 1
-                yh()
+                ProcessPending()
                 vertex = curParcel.Point(k)
                 BatchBuildCommand(vertex, points, checkNumber)
             Next
@@ -1976,7 +1976,7 @@ Namespace CyroLia.c
                 firstOld = -1
                 firstNew = -1
                 For vertexIndex = 0 To curParcel.AllPoints.Count - 1
-                    yh()
+                    ProcessPending()
 
                     vertex = curParcel.Point(vertexIndex)
                     index = CInt(cf.IndexPointWithParent(points, vertex))
@@ -2195,7 +2195,7 @@ Namespace CyroLia.c
 
                 curParcel.XdataParcelPointString = curParcel.XdataParcelPointString + SolutionStream.BatchBuildCommand(1142) + (tabForm.FormatSelection.Checked = True And tabForm.FormatSelection.Enabled = True).ToString
 
-                yh()
+                ProcessPending()
 
                 If curParcel.IntroParcels.Count > 0 Then
                     BatchBuildCommand(curParcel.IntroParcels, styleName, pointCounter, progressText, progressTotal, progressValue, points, tabForm, nextOldNumber, nextNewNumber)
@@ -2266,7 +2266,7 @@ Namespace CyroLia.c
                 firstOld = -1
                 firstNew = -1
                 For vertexIndex = 0 To curParcel.AllPoints.Count - 1
-                    yh()
+                    ProcessPending()
                     vertex = curParcel.Point(vertexIndex)
                     index = CInt(cf.IndexPointWithParent(points, vertex))
                     ConnectionDictionary.BatchBuildCommand(progressText, 0, progressTotal, progressValue)
@@ -2374,7 +2374,7 @@ Namespace CyroLia.c
 
                 curParcel.XdataParcelPointString = curParcel.XdataParcelPointString + SolutionStream.BatchBuildCommand(1142) + (tabForm.FormatSelection.Checked = True And tabForm.FormatSelection.Enabled = True).ToString
 
-                yh()
+                ProcessPending()
 
                 FuncForGroup.AddObjsToGrp(groupName, newIds, nullId)
 

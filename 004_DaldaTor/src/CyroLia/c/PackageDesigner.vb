@@ -25,7 +25,7 @@ Namespace CyroLia.c
                     Catch ex As Exception
                     End Try
                 End If
-                NetworkToken.yh()
+                NetworkToken.ProcessPending()
                 ' The check runs again after the settings dialog, so answering Yes without meeting
                 ' the condition still ends the command here.
                 If MenuSettings.BatchBuildCommand() = False Then

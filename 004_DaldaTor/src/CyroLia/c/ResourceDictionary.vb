@@ -169,7 +169,7 @@ Module ResourceDictionary
         Dim iPnt, fontCount As Integer
         Dim x0, y0 As Double
 
-        ' The settings are checked twice. The first check offers the settings dialog; after yh()
+        ' The settings are checked twice. The first check offers the settings dialog; after ProcessPending()
         ' the check repeats, and the command stops if settings are still missing.
         If MenuSettings.BatchBuildCommand() = False Then
 
@@ -181,7 +181,7 @@ Module ResourceDictionary
 
         End If
 
-        NetworkToken.yh()
+        NetworkToken.ProcessPending()
 
         If MenuSettings.BatchBuildCommand() = False Then Exit Sub
 

@@ -25,7 +25,7 @@ Module ServerDictionary
             Catch
             End Try
         End If
-        NetworkToken.yh()
+        NetworkToken.ProcessPending()
         ' The setting is checked again after frmParameter, so closing that dialog without enabling
         ' the setting ends the command.
         If Not MenuSettings.BatchBuildCommand Then Exit Sub

@@ -363,7 +363,7 @@ Module WindowLayout
 
         End If
 
-        NetworkToken.yh()
+        NetworkToken.ProcessPending()
 
         ' Checked again because the parameter form may close without the settings being fixed.
         If Not MenuSettings.BatchBuildCommand() Then Exit Sub
