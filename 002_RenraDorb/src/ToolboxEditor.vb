@@ -1223,20 +1223,20 @@ Partial Module ToolboxEditor
 
                                 distance = OptionsCollection.NavigateCondition(AspectProvider.NavigateCondition(segmentStart.pathHeader - crossing.pathHeader, ConditionFactory.zw(53268)) + AspectProvider.NavigateCondition(segmentStart.messageEnabled - crossing.messageEnabled, ConditionFactory.zw(53276)))
                                 ' keep the smallest distance to a crossing
-                                If candidate.ax = ConditionFactory.zw(53284) Or candidate.ax > distance Then
-                                    candidate.ax = distance
+                                If candidate.dVal = ConditionFactory.zw(53284) Or candidate.dVal > distance Then
+                                    candidate.dVal = distance
                                 End If
                             End If
 
                         Next k
-                        If candidate.ax <> ConditionFactory.zw(53296) Then
+                        If candidate.dVal <> ConditionFactory.zw(53296) Then
                             DeviceContext.NavigateCondition(crossed, candidate)
                         End If
 
                     Next j
                     ' OrderBy is stable, so polygons with equal distance keep their order from
                     ' polygons.
-                    crossed = crossed.OrderBy(Function(p) p.ax).ToList()
+                    crossed = crossed.OrderBy(Function(p) p.dVal).ToList()
 
                     Try
                         items = AddinConverter.NavigateCondition(crossed)
