@@ -25,35 +25,35 @@ Partial Public Class WindowLayout
         InitializeComponent()
         _Answer = ""
         Dim a As String
-        ' Empty slots are skipped, so ComboBox1 positions need not match Config.Values indices.
+        ' Empty slots are skipped, so ComboBox1 positions need not match AssemblySet.layerNames indices.
         ' Slot 6 is never offered.
-        If Config.Values(0) <> "" Then
-            a = CStr(Config.Values(0))
+        If AssemblySet.layerNames(0) <> "" Then
+            a = CStr(AssemblySet.layerNames(0))
             LayerTools.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
-        If Config.Values(1) <> "" Then
-            a = CStr(Config.Values(1))
+        If AssemblySet.layerNames(1) <> "" Then
+            a = CStr(AssemblySet.layerNames(1))
             LayerTools.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
-        If Config.Values(2) <> "" Then
-            a = CStr(Config.Values(2))
+        If AssemblySet.layerNames(2) <> "" Then
+            a = CStr(AssemblySet.layerNames(2))
             LayerTools.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
-        If Config.Values(3) <> "" Then
-            a = CStr(Config.Values(3))
+        If AssemblySet.layerNames(3) <> "" Then
+            a = CStr(AssemblySet.layerNames(3))
             LayerTools.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
-        If Config.Values(4) <> "" Then
-            a = CStr(Config.Values(4))
+        If AssemblySet.layerNames(4) <> "" Then
+            a = CStr(AssemblySet.layerNames(4))
             LayerTools.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
-        If Config.Values(5) <> "" Then
-            a = CStr(Config.Values(5))
+        If AssemblySet.layerNames(5) <> "" Then
+            a = CStr(AssemblySet.layerNames(5))
             LayerTools.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
@@ -62,7 +62,7 @@ Partial Public Class WindowLayout
             ComboBox1.SelectedIndex = 0
         End If
         ' Seven entries, one for each index 0 to 6 tested in CommandButton5_Click against
-        ' Config.Values(0) to (6).
+        ' AssemblySet.layerNames(0) to (6).
         TypeParcel.Items.Add("")
         TypeParcel.Items.Add("")
         TypeParcel.Items.Add("")
@@ -71,15 +71,15 @@ Partial Public Class WindowLayout
         TypeParcel.Items.Add("")
         TypeParcel.Items.Add("")
         ' These lists are read once here; later drawing changes are not reflected.
-        Me.prefixes_parcels_list = EntityTools.Collect("", CStr(Config.Values(0)))
-        Me.layers_list = EntityTools.Collect("", CStr(Config.Values(0)), True)
-        Me.layers_list2 = EntityTools.Collect("", CStr(Config.Values(2)))
-        Me.points_list = EntityTools.Collect("", CStr(Config.Values(3)))
-        Me.centroids_list = EntityTools.Collect("", CStr(Config.Values(1)))
-        Me.lines_list = EntityTools.Collect("", CStr(Config.Values(1)), True)
-        Me.blocks_list = EntityTools.Collect("", CStr(Config.Values(4)), True)
-        Me.raster_ros_list = EntityTools.Collect("", CStr(Config.Values(5)), True)
-        Me.parcels_list = EntityTools.Collect("", CStr(Config.Values(6)), True)
+        Me.prefixes_parcels_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(0)))
+        Me.layers_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(0)), True)
+        Me.layers_list2 = EntityTools.Collect("", CStr(AssemblySet.layerNames(2)))
+        Me.points_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(3)))
+        Me.centroids_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(1)))
+        Me.lines_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(1)), True)
+        Me.blocks_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(4)), True)
+        Me.raster_ros_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(5)), True)
+        Me.parcels_list = EntityTools.Collect("", CStr(AssemblySet.layerNames(6)), True)
         ' Preselects the first category with any collected objects, in this order. Centroids and
         ' lines share index 1, and it falls back to 0 when everything is empty.
         If prefixes_parcels_list.Count > 0 Or layers_list.Count > 0 Then
@@ -133,59 +133,59 @@ Partial Public Class WindowLayout
         End If
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(0)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(0)))
             ElseIf prefixes_parcels_list.Count >= cboNumbers.SelectedIndex Then
                 ' Index 0 of cboNumbers is the whole layer, so indices 1 to
                 ' prefixes_parcels_list.Count map onto that list and higher ones continue into
                 ' layers_list. With 3 prefixes, index 5 reads layers_list(5 - 1 - 3) =
                 ' layers_list(1).
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(0)), CStr(prefixes_parcels_list(cboNumbers.SelectedIndex - 1)))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(0)), CStr(prefixes_parcels_list(cboNumbers.SelectedIndex - 1)))
             Else
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(0)), True, layers_list(cboNumbers.SelectedIndex - 1 - prefixes_parcels_list.Count))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(0)), True, layers_list(cboNumbers.SelectedIndex - 1 - prefixes_parcels_list.Count))
             End If
         End If
         If TypeParcel.SelectedIndex = 1 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(1)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(1)))
             ElseIf centroids_list.Count >= cboNumbers.SelectedIndex Then
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(1)), CStr(centroids_list(cboNumbers.SelectedIndex - 1)))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(1)), CStr(centroids_list(cboNumbers.SelectedIndex - 1)))
             Else
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(1)), True, lines_list(cboNumbers.SelectedIndex - 1 - centroids_list.Count))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(1)), True, lines_list(cboNumbers.SelectedIndex - 1 - centroids_list.Count))
             End If
         End If
         ' This category only handles index 0; any other number leaves ObjectsCreated unchanged and
         ' the dialog still closes.
         If TypeParcel.SelectedIndex = 2 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(2)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(2)))
             End If
         End If
         If TypeParcel.SelectedIndex = 3 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(3)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(3)))
             Else
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(3)), CStr(points_list(cboNumbers.SelectedIndex - 1)))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(3)), CStr(points_list(cboNumbers.SelectedIndex - 1)))
             End If
         End If
         If TypeParcel.SelectedIndex = 4 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(4)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(4)))
             Else
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(4)), True, blocks_list(cboNumbers.SelectedIndex - 1))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(4)), True, blocks_list(cboNumbers.SelectedIndex - 1))
             End If
         End If
         If TypeParcel.SelectedIndex = 5 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(5)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(5)))
             Else
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(5)), True, raster_ros_list(cboNumbers.SelectedIndex - 1))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(5)), True, raster_ros_list(cboNumbers.SelectedIndex - 1))
             End If
         End If
         If TypeParcel.SelectedIndex = 6 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(Config.Values(6)))
+                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(6)))
             Else
-                Me.ObjectsCreated = EntityTools.Collect("", CStr(Config.Values(6)), True, parcels_list(cboNumbers.SelectedIndex - 1))
+                Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(6)), True, parcels_list(cboNumbers.SelectedIndex - 1))
             End If
         End If
         Me.Close()

@@ -1,16 +1,7 @@
 ' WindowLayout is a third copy of the selection dialog (PartitionType, frmSelObjProperty), with its helpers on named
-' classes. They join what frmSelObjProperty calls at the same places: the layer names are the global module's
-' layerNames, EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids),
+' classes. They join what frmSelObjProperty calls at the same places: EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids),
 ' LayerTools' layer check and selection are BitmapTable's (which throw). The
 ' category handler is declared nowhere; it throws.
-
-Partial Friend Class Config
-    Friend Shared ReadOnly Property Values As String()
-        Get
-            Return AssemblySet.layerNames
-        End Get
-    End Property
-End Class
 
 Friend Class EntityTools
     Friend Shared Function Collect(ByVal layerName As String, ByVal color As String, Optional ByVal flag As Boolean = False) As List(Of Object)
