@@ -29,32 +29,32 @@ Partial Public Class WindowLayout
         ' Slot 6 is never offered.
         If AssemblySet.layerNames(0) <> "" Then
             a = CStr(AssemblySet.layerNames(0))
-            LayerTools.CheckLayer(a)
+            BitmapTable.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
         If AssemblySet.layerNames(1) <> "" Then
             a = CStr(AssemblySet.layerNames(1))
-            LayerTools.CheckLayer(a)
+            BitmapTable.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
         If AssemblySet.layerNames(2) <> "" Then
             a = CStr(AssemblySet.layerNames(2))
-            LayerTools.CheckLayer(a)
+            BitmapTable.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
         If AssemblySet.layerNames(3) <> "" Then
             a = CStr(AssemblySet.layerNames(3))
-            LayerTools.CheckLayer(a)
+            BitmapTable.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
         If AssemblySet.layerNames(4) <> "" Then
             a = CStr(AssemblySet.layerNames(4))
-            LayerTools.CheckLayer(a)
+            BitmapTable.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
         If AssemblySet.layerNames(5) <> "" Then
             a = CStr(AssemblySet.layerNames(5))
-            LayerTools.CheckLayer(a)
+            BitmapTable.CheckLayer(a)
             ComboBox1.Items.Add(a)
         End If
         ' Setting index 0 on an empty list would throw.
@@ -133,7 +133,7 @@ Partial Public Class WindowLayout
         End If
         If TypeParcel.SelectedIndex = 0 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(0)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(0)))
             ElseIf prefixes_parcels_list.Count >= cboNumbers.SelectedIndex Then
                 ' Index 0 of cboNumbers is the whole layer, so indices 1 to
                 ' prefixes_parcels_list.Count map onto that list and higher ones continue into
@@ -146,7 +146,7 @@ Partial Public Class WindowLayout
         End If
         If TypeParcel.SelectedIndex = 1 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(1)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(1)))
             ElseIf centroids_list.Count >= cboNumbers.SelectedIndex Then
                 Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(1)), CStr(centroids_list(cboNumbers.SelectedIndex - 1)))
             Else
@@ -157,33 +157,33 @@ Partial Public Class WindowLayout
         ' the dialog still closes.
         If TypeParcel.SelectedIndex = 2 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(2)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(2)))
             End If
         End If
         If TypeParcel.SelectedIndex = 3 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(3)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(3)))
             Else
                 Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(3)), CStr(points_list(cboNumbers.SelectedIndex - 1)))
             End If
         End If
         If TypeParcel.SelectedIndex = 4 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(4)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(4)))
             Else
                 Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(4)), True, blocks_list(cboNumbers.SelectedIndex - 1))
             End If
         End If
         If TypeParcel.SelectedIndex = 5 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(5)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(5)))
             Else
                 Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(5)), True, raster_ros_list(cboNumbers.SelectedIndex - 1))
             End If
         End If
         If TypeParcel.SelectedIndex = 6 Then
             If cboNumbers.SelectedIndex = 0 Then
-                Me.ObjectsCreated = LayerTools.SelectOnLayer(CStr(AssemblySet.layerNames(6)))
+                Me.ObjectsCreated = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(6)))
             Else
                 Me.ObjectsCreated = EntityTools.Collect("", CStr(AssemblySet.layerNames(6)), True, parcels_list(cboNumbers.SelectedIndex - 1))
             End If

@@ -1,6 +1,5 @@
 ' WindowLayout is a third copy of the selection dialog (PartitionType, frmSelObjProperty), with its helpers on named
-' classes. They join what frmSelObjProperty calls at the same places: EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids),
-' LayerTools' layer check and selection are BitmapTable's (which throw). The
+' classes. They join what frmSelObjProperty calls at the same places: EntityTools.Collect is RegistryContext's QueryDataTable (lists) or SelectPolyline (ids). The
 ' category handler is declared nowhere; it throws.
 
 Friend Class EntityTools
@@ -14,16 +13,6 @@ Friend Class EntityTools
 
     Friend Shared Function Collect(ByVal layerName As String, ByVal color As String, ByVal flag As Boolean, ByVal item As Object) As List(Of Teigha.DatabaseServices.ObjectId)
         Return RegistryContext.SelectPolyline(layerName, color, flag, CStr(item))
-    End Function
-End Class
-
-Friend Class LayerTools
-    Friend Shared Function CheckLayer(ByVal layerName As String) As Boolean
-        Return BitmapTable.CheckLayer(layerName)
-    End Function
-
-    Friend Shared Function SelectOnLayer(ByVal layerName As String) As List(Of Teigha.DatabaseServices.ObjectId)
-        Return BitmapTable.SelectOnLayer(layerName)
     End Function
 End Class
 
