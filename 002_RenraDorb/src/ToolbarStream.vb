@@ -396,7 +396,7 @@ Partial Public Class ToolbarStream
                     Dim drawingPath As String = ControlAttribute.NavigateReference(ActivityFactory.pathPosition.pathPosition, DeviceSite.NavigateReference(10113))
                     ' Each list section below clones a template child once per value and then
                     ' drops the template, so a section with no values keeps only its container.
-                    Dim document As XDocument = WindowQueue.NavigateReference(PluginInfo.NavigateReference())
+                    Dim document As XDocument = WindowQueue.NavigateReference(StreamConverter.XmlCreate)
 
                     Dim headerElement As XElement = XmlFileScope.NavigateReference(StreamOptions.NavigateReference(document), DeviceSite.NavigateReference(57166))
                     StubManager.NavigateReference(DialogStream.NavigateReference(headerElement, ToolbarTable.NavigateReference(DeviceSite.NavigateReference(57189))), stamp)
