@@ -73,7 +73,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
         db = doc.Database
         Dim labelText As String
         Dim coord1, coord2 As Double
-        Using ui As EditorUserInteraction = DriveLayout.NavigateReference(Me)
+        Using ui As EditorUserInteraction = DriveLayout.StartUserInteraction(Me)
             If DiskFactory.ez = True Then
                 Return
             End If

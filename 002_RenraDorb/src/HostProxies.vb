@@ -739,7 +739,7 @@ Partial Class DriveLayout
     Friend Shared Function NavigateCondition(ByVal point As Point3d) As Double
         Return point.X
     End Function
-    Friend Shared Function NavigateReference(ByVal form As System.Windows.Forms.Form) As EditorUserInteraction
+    Friend Shared Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As EditorUserInteraction
         Return HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Editor.StartUserInteraction(CType(form, System.Windows.Forms.Control))
     End Function
 End Class

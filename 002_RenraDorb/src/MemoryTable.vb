@@ -77,7 +77,7 @@ Public Class MemoryTable
         Dim ids As List(Of ObjectId) = StoreTable.NavigateReference()
         ' The pick runs inside an EditorUserInteraction scope, so the modal form steps aside
         ' while objects are picked in the drawing.
-        Using interaction As EditorUserInteraction = DriveLayout.NavigateReference(Me)
+        Using interaction As EditorUserInteraction = DriveLayout.StartUserInteraction(Me)
             MethodLoader.PublishBuilder(ids)
         End Using
         ' On this outcome no choice code is set, and this handler does not close the form.

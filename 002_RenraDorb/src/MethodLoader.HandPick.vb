@@ -15,7 +15,7 @@ Partial Module MethodLoader
         typeNames += DeviceSite.NavigateReference(26722)
         Dim layerName As String = AddinManager.ep(28).ToString()
         On Error Resume Next
-        Using ui As EditorUserInteraction = DriveLayout.NavigateReference(dialog)
+        Using ui As EditorUserInteraction = DriveLayout.StartUserInteraction(dialog)
             ids.Clear()
             Dim doc As HostMgd.ApplicationServices.Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
             Dim db As Teigha.DatabaseServices.Database = doc.Database

@@ -1,14 +1,9 @@
 ' What TextFileConverter (a lat/long grid form of another version) calls and no file of any part holds: the
 ' exporter check, the interval check and bound helper overloads of DisableProject, the layer and text-style
-' helpers, the titles, the projection and angle formatting, the cell creation and the GridPoint record. The editor
-' interaction and the progress meter (mdlProgress) join what the part's other forms call for them (DriveLayout,
-' DiskFactory); the rest throws NotSupportedException naming itself.
+' helpers, the titles, the projection and angle formatting, the cell creation and the GridPoint record. The
+' progress meter (mdlProgress) joins what the part's other forms call for it (DiskFactory); the rest throws NotSupportedException naming itself.
 
 Partial Public Class TextFileConverter
-    Private Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
-        Return DriveLayout.NavigateReference(form)
-    End Function
-
     Private Function IsBitmapExporterInstalled() As Boolean
         Throw New NotSupportedException("TextFileConverter.IsBitmapExporterInstalled")
     End Function

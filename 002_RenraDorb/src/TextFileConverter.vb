@@ -86,7 +86,7 @@ Partial Public Class TextFileConverter
 
         ' Point picking happens inside this scope, so the interaction is disposed on every exit
         ' path, including each early Exit Sub.
-        Using ui As EditorUserInteraction = StartUserInteraction(Me)
+        Using ui As EditorUserInteraction = DriveLayout.StartUserInteraction(Me)
 
             'check if the bitmap handler is installed
             If Not (IsBitmapExporterInstalled()) Then

@@ -66,7 +66,7 @@ Partial Public Class ToolbarDesigner
         Dim numrScale As String
         Dim minY, maxY As Double
 
-        Using edBox As EditorUserInteraction = FunctionContext.StartUserInteraction(Me)
+        Using edBox As EditorUserInteraction = DriveLayout.StartUserInteraction(Me)
             If DeviceInvoker.CancelRequested = True Then
                 Exit Sub
             End If

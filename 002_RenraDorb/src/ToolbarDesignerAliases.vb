@@ -1,14 +1,9 @@
 ' ToolbarDesigner is the French-commented twin of DockingPaneTable (the same grid-height form). Its named helpers
-' join what DockingPaneTable calls at the same places: the editor
-' interaction (DriveLayout), the host version test (DriveLayout.gc/gd), the progress meter and its cancel flag
+' join what DockingPaneTable calls at the same places: the host version test (DriveLayout.gc/gd), the progress meter and its cancel flag
 ' (DiskFactory), and the coordinate converter (the global module's eg). The message text, the zone check and its
 ' text handler are declared nowhere (DockingPaneTable lacks the same two); they throw.
 
 Friend Class FunctionContext
-    Friend Shared Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
-        Return DriveLayout.NavigateReference(form)
-    End Function
-
     Friend Shared ReadOnly Property VersionMajor As Double
         Get
             Return DriveLayout.gc

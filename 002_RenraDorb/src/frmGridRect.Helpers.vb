@@ -1,13 +1,9 @@
 ' What frmGridRect (a grid-block form of another version) calls and no file of any part holds: its host
 ' helpers (product name, caption, grid settings, block loading, block insertion), the
-' open-drawing dialog and the BlockPoint record. The editor interaction and the progress meter join what the
-' part's other forms call for them (DriveLayout, DiskFactory), the layer helper ActionTable's; the rest throws NotSupportedException naming itself.
+' open-drawing dialog and the BlockPoint record. The progress meter joins what the
+' part's other forms call for it (DiskFactory), the layer helper ActionTable's; the rest throws NotSupportedException naming itself.
 
 Partial Public Class frmGridRect
-    Private Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As HostMgd.EditorInput.EditorUserInteraction
-        Return DriveLayout.NavigateReference(form)
-    End Function
-
     Private ReadOnly Property ProgressCancelled As Boolean
         Get
             Return CBool(DiskFactory.ez)

@@ -88,7 +88,7 @@ Partial Public Class frmGridRect
         Dim BlkName, sLayerName, sModel As String
         ' This interaction is disposed in the Finally, so it also ends on every early Return and
         ' on exceptions.
-        Dim usr As EditorUserInteraction = StartUserInteraction(Me)
+        Dim usr As EditorUserInteraction = DriveLayout.StartUserInteraction(Me)
         Try
             Dim ed As HostMgd.ApplicationServices.Document
             Dim prins As Teigha.DatabaseServices.Database
