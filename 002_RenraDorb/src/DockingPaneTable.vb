@@ -90,7 +90,7 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
                         Dim attrs As AttributeCollection
                         Dim attRef As AttributeReference
                         Dim attId As ObjectId
-                        If DriveLayout.gc = DirectorySet.zv(119136) And DriveLayout.gd = DirectorySet.zv(119144) Then
+                        If DriveLayout.VersionMajor = DirectorySet.zv(119136) And DriveLayout.VersionMinor = DirectorySet.zv(119144) Then
                             blockName = ""
                             ' Any failure here is swallowed and leaves blockName as set above, so
                             ' the block falls through the name test below.

@@ -1,7 +1,7 @@
-' DriveLayout's two values that RegistryContext reads: no file sets them, so they read 0.
+' DriveLayout's host version (major, minor) that the files test: no file sets them, so they read 0.
 
 Partial Friend Class DriveLayout
-    Friend Shared gc As Double
-    Friend Shared gd As Double
+    Friend Shared VersionMajor As Double
+    Friend Shared VersionMinor As Double
 
 End Class

@@ -206,7 +206,7 @@ Partial Module FormContext
                         ' When both settings equal these values, the area comes from combining
                         ' two late-bound calls. Otherwise it comes from a single property
                         ' read.
-                        If DriveLayout.gc = DirectorySet.zv(64048) And DriveLayout.gd = DirectorySet.zv(64056) Then
+                        If DriveLayout.VersionMajor = DirectorySet.zv(64048) And DriveLayout.VersionMinor = DirectorySet.zv(64056) Then
                             Dim firstTarget As Object = entityObject
                             Dim firstName As String = DeviceSite.NavigateReference(9847)
                             Dim firstArgs As Object() = New Object(DirectorySet.NavigateReference(64064) - 1) {}
@@ -705,7 +705,7 @@ Partial Module FormContext
                     circleObject = currentEntity
                     ' For circles in this branch, the running total is added to the first
                     ' result before it is combined with the second.
-                    If DriveLayout.gc = DirectorySet.zv(65628) And DriveLayout.gd = DirectorySet.zv(65636) Then
+                    If DriveLayout.VersionMajor = DirectorySet.zv(65628) And DriveLayout.VersionMinor = DirectorySet.zv(65636) Then
                         Dim previousTotal As Object = total
                         Dim firstTarget As Object = circleObject
                         Dim firstName As String = DeviceSite.NavigateReference(9847)
@@ -742,7 +742,7 @@ Partial Module FormContext
                     End If
                 ElseIf TypeOf currentEntity Is Polyline Then
                     polylineObject = currentEntity
-                    If DriveLayout.gc = DirectorySet.zv(65744) And DriveLayout.gd = DirectorySet.zv(65752) Then
+                    If DriveLayout.VersionMajor = DirectorySet.zv(65744) And DriveLayout.VersionMinor = DirectorySet.zv(65752) Then
                         Dim firstTarget As Object = polylineObject
                         Dim firstName As String = DeviceSite.NavigateReference(9847)
                         Dim firstArgs As Object() = New Object(DirectorySet.NavigateReference(65760) - 1) {}

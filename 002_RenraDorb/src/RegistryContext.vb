@@ -1289,8 +1289,8 @@ Partial Module RegistryContext
                         Dim arc_Element As Object = browsePeople
                         counter_get_2 = ContextHelper.NavigateReference(ImageSet.NavigateReference(arc_Element, Nothing, DeviceSite.NavigateReference(9838), New Object() {}, Nothing, Nothing, Nothing))
                         ' Which value is used for a circle depends on the values held in
-                        ' DriveLayout.gc and DriveLayout.gd at this point.
-                        If DriveLayout.gc = DirectorySet.zv(126712) And DriveLayout.gd = DirectorySet.zv(126720) Then
+                        ' DriveLayout.VersionMajor and DriveLayout.VersionMinor at this point.
+                        If DriveLayout.VersionMajor = DirectorySet.zv(126712) And DriveLayout.VersionMinor = DirectorySet.zv(126720) Then
                             Dim sn_veh_Args As Object() = New Object() {ImageSet.NavigateReference(arc_Element, Nothing, DeviceSite.NavigateReference(9892), New Object() {}, Nothing, Nothing, Nothing)}
                             ' The CopyBack flag reports whether the call changed its argument.
                             ' When it did, the changed value is written back through the same

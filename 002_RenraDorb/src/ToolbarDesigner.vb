@@ -96,7 +96,7 @@ Partial Public Class ToolbarDesigner
                         Dim idAttbtRef As AttributeReference
                         Dim idAtt As ObjectId
 
-                        If FunctionContext.VersionMajor = 3 And FunctionContext.VersionMinor = 5 Then
+                        If DriveLayout.VersionMajor = 3 And DriveLayout.VersionMinor = 5 Then
                             objNamebt = ""
                             ' If the block table record cannot be read, the exception is swallowed
                             ' and objNamebt stays empty, so the entity fails the name test and is

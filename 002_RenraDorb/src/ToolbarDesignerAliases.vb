@@ -1,21 +1,7 @@
 ' ToolbarDesigner is the French-commented twin of DockingPaneTable (the same grid-height form). Its named helpers
-' join what DockingPaneTable calls at the same places: the host version test (DriveLayout.gc/gd), the progress meter and its cancel flag
+' join what DockingPaneTable calls at the same places: the progress meter and its cancel flag
 ' (DiskFactory), and the coordinate converter (the global module's eg). The message text, the zone check and its
 ' text handler are declared nowhere (DockingPaneTable lacks the same two); they throw.
-
-Friend Class FunctionContext
-    Friend Shared ReadOnly Property VersionMajor As Double
-        Get
-            Return DriveLayout.gc
-        End Get
-    End Property
-
-    Friend Shared ReadOnly Property VersionMinor As Double
-        Get
-            Return DriveLayout.gd
-        End Get
-    End Property
-End Class
 
 Friend Class DeviceInvoker
     Friend Shared ReadOnly Property CancelRequested As Boolean
