@@ -82,15 +82,11 @@ Partial Class frmSelectContourAreaUpdate
     Private Function HandleClassType(ByVal id As Teigha.DatabaseServices.ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of ConfigStream)
         Return DatabaseStack.NavigateReference(id, layerName, flag, mode)
     End Function
-
-    Private Sub ZoomWindow(ByVal right As Double, ByVal left As Double, ByVal top As Double, ByVal bottom As Double)
-        DriveLayout.NavigateReference(right, left, top, bottom)
-    End Sub
 End Class
 
 Partial Friend Class DriveLayout
     ''' <summary>Zooms the current view to the window from (left, bottom) to (right, top).</summary>
-    Friend Shared Sub NavigateReference(ByVal right As Double, ByVal left As Double, ByVal top As Double, ByVal bottom As Double)
+    Friend Shared Sub ZoomWindow(ByVal right As Double, ByVal left As Double, ByVal top As Double, ByVal bottom As Double)
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
         Using view As ViewTableRecord = ed.GetCurrentView()
             view.CenterPoint = New Point2d((right + left) / 2, (top + bottom) / 2)
@@ -103,7 +99,7 @@ End Class
 
 Partial Friend Class DriveCollection
     Friend Shared Sub NavigateCondition(ByVal right As Double, ByVal left As Double, ByVal top As Double, ByVal bottom As Double)
-        DriveLayout.NavigateReference(right, left, top, bottom)
+        DriveLayout.ZoomWindow(right, left, top, bottom)
     End Sub
 End Class
 

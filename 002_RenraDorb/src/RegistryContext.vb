@@ -800,7 +800,7 @@ Partial Module RegistryContext
                                 Dim centerlineLPT As Double = PathOptions.NavigateReference(p2(DirectorySet.NavigateReference(124856)) - p1(DirectorySet.NavigateReference(124860))) / DirectorySet.zv(124864)
                                 Dim addportThick As Double = PathOptions.NavigateReference(p2(DirectorySet.NavigateReference(124872)) - p1(DirectorySet.NavigateReference(124876))) / DirectorySet.zv(124880)
 
-                                Call DriveLayout.NavigateReference(p2(DirectorySet.NavigateReference(124888)) + centerlineLPT, p1(DirectorySet.NavigateReference(124892)) - centerlineLPT, p2(DirectorySet.NavigateReference(124896)) + addportThick, p1(DirectorySet.NavigateReference(124900)) - addportThick)
+                                Call DriveLayout.ZoomWindow(p2(DirectorySet.NavigateReference(124888)) + centerlineLPT, p1(DirectorySet.NavigateReference(124892)) - centerlineLPT, p2(DirectorySet.NavigateReference(124896)) + addportThick, p1(DirectorySet.NavigateReference(124900)) - addportThick)
 
                                 Dim ref_retVal As DialogResult = PluginEventArgs.NavigateReference(DeviceSite.NavigateReference(9582), DeviceSite.NavigateReference(9653), CType(DirectorySet.NavigateReference(124904), MessageBoxButtons), CType(DirectorySet.NavigateReference(124908), MessageBoxIcon))
                                 Dim promptPointResult As PromptPointResult = DirectCast(ImageSet.NavigateReference(ed, Nothing, DeviceSite.NavigateReference(9680), New Object() {RegistryEventArgs.NavigateReference(DeviceSite.NavigateReference(9582), DatabaseStack.pathPosition)}, Nothing, Nothing, Nothing), PromptPointResult)

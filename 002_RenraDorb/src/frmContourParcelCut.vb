@@ -245,7 +245,7 @@ Partial Public Class frmContourParcelCut
             Dim hy As Double = Math.Abs(maxV(0) - minV(0)) / 10
             Dim hz As Double = Math.Abs(maxV(1) - minV(1)) / 10
 
-            DriveLayout.NavigateReference(maxV(0) + hy, minV(0) - hy, maxV(1) + hz, minV(1) - hz)
+            DriveLayout.ZoomWindow(maxV(0) + hy, minV(0) - hy, maxV(1) + hz, minV(1) - hz)
 
             Dim rs As Double = 0.0#
             Dim kx As Double = maxV(0) - minV(0)
@@ -419,7 +419,7 @@ Partial Public Class frmContourParcelCut
             Dim hy As Double = Math.Abs(maxV(0) - minV(0)) / 10
             Dim hz As Double = Math.Abs(maxV(1) - minV(1)) / 10
 
-            DriveLayout.NavigateReference(maxV(0) + hy, minV(0) - hy, maxV(1) + hz, minV(1) - hz)
+            DriveLayout.ZoomWindow(maxV(0) + hy, minV(0) - hy, maxV(1) + hz, minV(1) - hz)
 
             Dim result As DialogResult
             result = MessageBox.Show("Pick the points of the slope in order.", "Slope", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)

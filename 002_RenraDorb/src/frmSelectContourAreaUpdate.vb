@@ -253,7 +253,7 @@ Partial Public Class frmSelectContourAreaUpdate
             minPt(1) = minPt(1) - py
             Dim Dx As Double = Math.Abs(maxPt(0) - minPt(0)) / 2
             Dim Dy As Double = Math.Abs(maxPt(1) - minPt(1)) / 2
-            ZoomWindow(maxPt(0) + Dx, minPt(0) - Dx, maxPt(1) + Dy, minPt(1) - Dy)
+            DriveLayout.ZoomWindow(maxPt(0) + Dx, minPt(0) - Dx, maxPt(1) + Dy, minPt(1) - Dy)
             ' Distance To get to the Extension of the outline
             Dim dMultipler As Double = 0.88
             Dim dx3 As Double = maxPt(0) - minPt(0)
@@ -439,7 +439,7 @@ Partial Public Class frmSelectContourAreaUpdate
                 minPt(1) = minPt(1) - py
                 Dim Dx As Double = Math.Abs(maxPt(0) - minPt(0)) / 2
                 Dim Dy As Double = Math.Abs(maxPt(1) - minPt(1)) / 2
-                ZoomWindow(maxPt(0) + Dx, minPt(0) - Dx, maxPt(1) + Dy, minPt(1) - Dy)
+                DriveLayout.ZoomWindow(maxPt(0) + Dx, minPt(0) - Dx, maxPt(1) + Dy, minPt(1) - Dy)
                 ' Only these modes offer Cancel, which returns -1. Button2 relies on that to end
                 ' its picking loop.
                 If checkAdjacent Or askFirst Then
