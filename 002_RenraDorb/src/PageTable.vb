@@ -115,9 +115,9 @@ Partial Friend Module PageTable
             ' With no area set, every point counts as inside. Otherwise a point outside keeps
             ' inArea false and gets no block, yet it still joins the run and can still become
             ' a vertex.
-            If Not PcitureDesigner.NavigateCondition(context.yi, emptyRect) Then
+            If Not PcitureDesigner.NavigateCondition(context.range, emptyRect) Then
                 TreeNode.NavigateCondition(testPoint, pointItem.pathHeader, pointItem.messageEnabled)
-                If Not ActionFactory.NavigateCondition(context.yi, testPoint) Then
+                If Not ActionFactory.NavigateCondition(context.range, testPoint) Then
                     inArea = ConditionFactory.NavigateCondition(66844) <> 0
                 Else
                     ' One point inside the area is enough to make the whole run eligible for a
@@ -191,7 +191,7 @@ Partial Friend Module PageTable
                 End If
                 ' Only when no area is set are run vertices passed to Config.SearchServer
                 ' together with xValues and yValues.
-                If PcitureDesigner.NavigateCondition(context.yi, emptyRect) Then
+                If PcitureDesigner.NavigateCondition(context.range, emptyRect) Then
                     Try
                         itemEnumerator = ActivityInfo.NavigateCondition(pointSet.Points)
                         While EditorInfo.NavigateCondition(itemEnumerator)
