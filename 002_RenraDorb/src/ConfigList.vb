@@ -854,7 +854,7 @@ Partial Module ConfigList
                 If anyInside Then
                     ' minPoint and maxPoint grow only when the frame equals an empty Rect, and
                     ' they take all recorded points of the group, not only the placed views.
-                    If AddinFactory.NavigateReference(viewFrame.qt, emptyRect) Then
+                    If AddinFactory.NavigateReference(viewFrame.previewRegion, emptyRect) Then
                         Try
                             pointEnumerator = SymbolScope.NavigateReference(visitedPoints)
                             While FormList.NavigateReference(pointEnumerator)
@@ -1148,7 +1148,7 @@ Partial Module ConfigList
                 End Try
                 ' Sheets with no view inside the frame create no layouts.
                 If anyInside Then
-                    If AddinFactory.NavigateReference(viewFrame.qt, emptyRect) Then
+                    If AddinFactory.NavigateReference(viewFrame.previewRegion, emptyRect) Then
                         Try
                             pointEnumerator = SymbolScope.NavigateReference(visitedPoints)
                             While FormList.NavigateReference(pointEnumerator)
@@ -1449,11 +1449,11 @@ Partial Module ConfigList
             canPlace = DirectorySet.NavigateReference(97368) <> 0
             ' An empty frame skips the containment test, and every view is placed if the other
             ' tests pass.
-            If Not AddinFactory.NavigateReference(viewFrame.qt, emptyRect) Then
+            If Not AddinFactory.NavigateReference(viewFrame.previewRegion, emptyRect) Then
                 ' Builds the test point from X and Y for the containment test.
                 ActivityToken.NavigateReference(testPoint, xValue, yValue)
                 ' A view outside the frame is not placed.
-                If Not Selection.NavigateReference(viewFrame.qt, testPoint) Then
+                If Not Selection.NavigateReference(viewFrame.previewRegion, testPoint) Then
                     canPlace = DirectorySet.NavigateReference(97372) <> 0
                 Else
                     ' Only a view inside the frame marks the group as having views inside.
