@@ -185,9 +185,9 @@ Module ClientOptions
             ' The point test runs only when this area check is false. Otherwise the record counts
             ' as in the area without being tested, and pointInside keeps the value it was given
             ' above.
-            If Not AddinFactory.NavigateReference(options.yh, emptyArea) Then
+            If Not AddinFactory.NavigateReference(options.myRegion, emptyArea) Then
                 ActivityToken.NavigateReference(location, item.pathPosition, item.uriCache)
-                If Not Selection.NavigateReference(options.yh, location) Then
+                If Not Selection.NavigateReference(options.myRegion, location) Then
                     pointInside = DirectorySet.NavigateReference(66844) <> 0
                 Else
                     ' inArea is reset only when a group closes. So a value set here by any record
@@ -271,7 +271,7 @@ Module ClientOptions
                 End If
                 ' This repeats the area check from the top of the loop. Only in that case are the
                 ' group's points passed on together with xValues and yValues.
-                If AddinFactory.NavigateReference(options.yh, emptyArea) Then
+                If AddinFactory.NavigateReference(options.myRegion, emptyArea) Then
                     For Each current As ConfigStream In pending.NavigateReference()
                         ConfigList.CloseToolbox(xValues, yValues, current.pathPosition, current.uriCache)
                     Next
