@@ -518,16 +518,16 @@ Partial Module AssemblySet
         args = New Object(ConditionFactory.NavigateCondition(59816) - 1) {}
         args(ConditionFactory.NavigateCondition(59820)) = ConditionFactory.NavigateCondition(59824)
         ' Every branch of this chain assigns colorIndex, so it always has a value before the
-        ' colouring loop. opts.zi is changed for the first two outcomes, which decides whether the
+        ' colouring loop. opts.valBuildTPlin is changed for the first two outcomes, which decides whether the
         ' second point pass runs later.
         If VectorConverter.NavigateCondition(modeName, ReferenceOptions.NavigateCondition(propSyncSet, args, Nothing), ConditionFactory.NavigateCondition(59828) <> 0) Then
             colorIndex = ConditionFactory.NavigateCondition(59832)
-            opts.zi = ConditionFactory.NavigateCondition(59836) <> 0
+            opts.valBuildTPlin = ConditionFactory.NavigateCondition(59836) <> 0
         Else
             args = New Object(ConditionFactory.NavigateCondition(59840) - 1) {}
             args(ConditionFactory.NavigateCondition(59844)) = ConditionFactory.NavigateCondition(59848)
             If VectorConverter.NavigateCondition(modeName, ReferenceOptions.NavigateCondition(propSyncSet, args, Nothing), ConditionFactory.NavigateCondition(59852) <> 0) Then
-                opts.zi = ConditionFactory.NavigateCondition(59856) <> 0
+                opts.valBuildTPlin = ConditionFactory.NavigateCondition(59856) <> 0
                 colorIndex = ConditionFactory.NavigateCondition(59860)
             Else
                 args = New Object(ConditionFactory.NavigateCondition(59864) - 1) {}
@@ -609,12 +609,12 @@ Partial Module AssemblySet
             args(ConditionFactory.NavigateCondition(59996)) = ConditionFactory.NavigateCondition(60000)
             layerKey = Emulator.NavigateCondition(ReferenceOptions.NavigateCondition(propSyncSet, args, Nothing))
             refLines = NavigateCondition(layerKey)
-            ' Both passes can run in the same call, zj first. opts.zi may have been set by the
+            ' Both passes can run in the same call, valInfoTPlin first. opts.valBuildTPlin may have been set by the
             ' mode test earlier in this run.
-            If opts.zj Then
+            If opts.valInfoTPlin Then
                 NavigateCondition(points, ConditionFactory.NavigateCondition(60004) <> 0)
             End If
-            If opts.zi Then
+            If opts.valBuildTPlin Then
                 NavigateCondition(points, ConditionFactory.NavigateCondition(60008) <> 0)
             End If
 
@@ -800,7 +800,7 @@ Partial Module AssemblySet
             ' Tidy-up. The first call hands ids from matching sets on another layer to
             ' BitmapTable, and its returned list is not used here. The second call runs the
             ' keep-or-drop pass over points.
-            If MethodInfo.NavigateCondition(opts.PrintDatabase()) And If(opts.zj, 1, 0) = ConditionFactory.NavigateCondition(60352) Then
+            If MethodInfo.NavigateCondition(opts.PrintDatabase()) And If(opts.valInfoTPlin, 1, 0) = ConditionFactory.NavigateCondition(60352) Then
                 Dim groups As List(Of FunctionSet) = NavigateCondition(points, ids)
                 NavigateCondition(points)
             End If
@@ -1822,7 +1822,7 @@ Partial Module AssemblySet
 
     ''' <summary>
     ''' Forwards to the SearchServer overload with the same arguments. The main routine reaches it
-    ''' when opts.zj or opts.zi is set.
+    ''' when opts.valInfoTPlin or opts.valBuildTPlin is set.
     ''' </summary>
     Public Sub NavigateCondition(ByRef points As List(Of AspectContext), ByVal flag As Boolean)
         SearchServer(points, flag)

@@ -1,37 +1,9 @@
-' LineInfo's members under the names its callers read them by.
-
-Partial Class LineInfo
-    Public ReadOnly Property zg As Boolean
-        Get
-            Return execution
-        End Get
-    End Property
-End Class
-
 ' The numbering options the global module's main run reads (it took them from a form type declared nowhere): LineInfo
 ' is 004's frmTabOrder, which NetworkToken reads at the same places, so each is the control the twin designer names
 ' (TypeParcel, chkNumeration, chkAllWithoutN, txtNumbers, chkNumberChange, chkRename, rbtNoDelXdata, rbtExistXdata,
-' CheckBox2, chkDelOtherBlocks), zi and zj the two flags its CheckBox1 and CheckBox3 set (the twin's DeleteBlockFromContour and
-' DeleteOldBlockFromContour).
+' CheckBox2, chkDelOtherBlocks). The run reads the two flags its CheckBox1 and CheckBox3 set as valBuildTPlin and valInfoTPlin
+' (the twin's DeleteBlockFromContour and DeleteOldBlockFromContour).
 Partial Class LineInfo
-    Public Property zi As Boolean
-        Get
-            Return valBuildTPlin
-        End Get
-        Set(ByVal value As Boolean)
-            valBuildTPlin = value
-        End Set
-    End Property
-
-    Public Property zj As Boolean
-        Get
-            Return valInfoTPlin
-        End Get
-        Set(ByVal value As Boolean)
-            valInfoTPlin = value
-        End Set
-    End Property
-
     Public Function HideTreeNode() As System.Windows.Forms.ComboBox
         Return TypeParcel
     End Function

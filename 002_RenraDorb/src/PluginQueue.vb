@@ -193,8 +193,8 @@ Module PluginQueue
 
         Dim oAdd As New LineInfo()
         DomainResolver.NavigateReference(oAdd)
-        ' Only a confirmed dialog (zg) is applied to the list.
-        If oAdd.zg Then
+        ' Only a confirmed dialog (execution) is applied to the list.
+        If oAdd.execution Then
             AddinManager.NavigateReference(oList, oAdd)
         Else
             AssemblyProvider.NavigateReference(oAdd)
