@@ -16,7 +16,7 @@ Public Class DockingPaneToken
     ''' </summary>
     Public Sub GridFrom(ByRef conf As List(Of MenuItemDictionary), ByRef request As List(Of MenuItemDictionary), ByVal doc As Xml.XmlDocument)
 
-        IconSerializer.GridFrom(conf, request, doc)
+        IconSerializer.Build_XML_Icon_Database(conf, request, doc)
 
     End Sub
 
@@ -24,15 +24,15 @@ Public Class DockingPaneToken
     ''' This overload takes a file path; the overload below takes an already loaded XML node.
     ''' </summary>
     Public Function MenuPoints(ByVal path As String, ByVal name As String) As String
-        Return IconSerializer.MenuPoints(path, name)
+        Return IconSerializer.Get_CustomCommand(path, name)
     End Function
 
     Public Function RootItem(ByVal path2file As String) As String
-        Return IconSerializer.RootItem(path2file)
+        Return IconSerializer.Get_CustomCommand(path2file)
     End Function
 
     Public Function MenuPoints(ByVal Node As Xml.XmlNode, ByVal name As String) As String
-        Return IconSerializer.MenuPoints(Node, name)
+        Return IconSerializer.Get_ImageIDValue(Node, name)
     End Function
 
     Public Function PluginRoot(ByVal itmName As Xml.XmlNode) As String
@@ -74,7 +74,7 @@ Public Class DockingPaneToken
     ''' messages is ByRef, so the caller receives whatever list IconSerializer leaves in it.
     ''' </summary>
     Public Function ListStep(ByVal DocLat As Double, ByVal DocLon As Double, ByRef messages As List(Of ConfigStream)) As Boolean
-        Return IconSerializer.ListStep(DocLat, DocLon, messages)
+        Return IconSerializer.Is_Near_Position(DocLat, DocLon, messages)
     End Function
 
 End Class
