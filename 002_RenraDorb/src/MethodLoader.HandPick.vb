@@ -1,4 +1,4 @@
-' MethodLoader's hand pick for WindowSet (and PartitionType's spelling of it), written from 004's FileHelper, to which frmSelObjTable hands its ids at the same place.
+' MethodLoader's hand pick for WindowSet and PartitionType, written from 004's FileHelper, to which frmSelObjTable hands its ids at the same place.
 Imports Teigha.DatabaseServices
 Imports HostMgd.EditorInput
 
@@ -37,10 +37,5 @@ Partial Module MethodLoader
                 tr.Commit()
             End Using
         End Using
-    End Sub
-
-    ' PartitionType's spelling of the same hand-over of a dialog and its picked ids.
-    Friend Sub NavigateReference(ByVal form As System.Windows.Forms.Form, ByVal ids As List(Of Teigha.DatabaseServices.ObjectId))
-        PickEntities(form, ids)
     End Sub
 End Module

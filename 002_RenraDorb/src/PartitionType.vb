@@ -144,7 +144,7 @@ Public Class PartitionType
 
         ' Passes whatever objectIds holds at this point. Without an earlier confirmed selection,
         ' that is the initial empty list.
-        MethodLoader.NavigateReference(Me, objectIds)
+        MethodLoader.PickEntities(Me, objectIds)
         Me.Close()
 
     End Sub
