@@ -20,14 +20,14 @@ Partial Module ActionCollection
                 stub = stubs(index)
                 codes = New List(Of Integer)
                 values = New List(Of Object)
-                DomainSerializer.ReduceProject(CType(stub.lockInitialized, ObjectId), codes, values)
+                DomainSerializer.ReduceProject(CType(stub.BoundaryId, ObjectId), codes, values)
                 If values.Count > 2 Then
                     values(7) = ""
                     values(12) = 0
                     values(21) = ""
                     values(24) = ""
                 End If
-                DomainSerializer.OrderBookmark(CType(stub.lockInitialized, ObjectId), codes, values)
+                DomainSerializer.OrderBookmark(CType(stub.BoundaryId, ObjectId), codes, values)
                 If stub.Children.Count > 0 Then OrderBookmark(stub.Children, token)
             Next
         End If

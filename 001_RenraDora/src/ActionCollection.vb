@@ -110,7 +110,7 @@ Partial Module ActionCollection
             ' The object's existing data is read before anything is built, so later steps can
             ' keep stored fields instead of overwriting them. A record that fails the size
             ' check below is treated as absent, and a fresh record is written instead.
-            Call DomainSerializer.ReduceProject(currentStub.lockInitialized, oldCodes, oldValues)
+            Call DomainSerializer.ReduceProject(currentStub.BoundaryId, oldCodes, oldValues)
             ' Both figures are reset for every object. Otherwise an entity that is neither a
             ' circle nor a polyline, or a polyline failing the MenuItemLayout test, would
             ' inherit the previous object's figures.
@@ -184,7 +184,7 @@ Partial Module ActionCollection
             Using tr
                 If level = DriveQueue.ReduceProject(68340) Then
                     stubArray(DriveQueue.ReduceProject(68344)) = ConfigScope.ReduceProject(stubs, CInt(index))
-                    ent = LineInfo.ReduceProject(tr, stubArray(DriveQueue.ReduceProject(68348)).lockInitialized, DriveQueue.ReduceProject(68352))
+                    ent = LineInfo.ReduceProject(tr, stubArray(DriveQueue.ReduceProject(68348)).BoundaryId, DriveQueue.ReduceProject(68352))
                     If TypeOf ent Is Circle Then
                         circleObj = ent
                         itemLength = WindowSerializer.ReduceProject(Activity.ReduceProject(circleObj, Nothing, OutlineProvider.ReduceProject(14450), New Object(DriveQueue.ReduceProject(68356) - 1) {}, Nothing, Nothing, Nothing))
@@ -286,10 +286,10 @@ Partial Module ActionCollection
             If level = DriveQueue.ReduceProject(68628) Then
                 ' At this level the separate data list from ProcessStack is updated too, but
                 ' only when it already has entries; an empty list is left alone.
-                dataList = ProcessStack.lockInitialized.EntityStack(currentStub.lockInitialized)
+                dataList = ProcessStack.lockInitialized.EntityStack(currentStub.BoundaryId)
                 If SymbolResolver.ReduceProject(dataList) > DriveQueue.ReduceProject(68632) Then
                     Call DirectoryConverter.ReduceProject(dataList, DriveQueue.ReduceProject(68636), BitmapProvider.ReduceProject(totalLength))
-                    Call ProcessStack.lockInitialized.ReduceProject(currentStub.lockInitialized, dataList)
+                    Call ProcessStack.lockInitialized.ReduceProject(currentStub.BoundaryId, dataList)
                 End If
             End If
             ' With the token's ChangeReference flag set, an existing record is updated in
@@ -310,7 +310,7 @@ Partial Module ActionCollection
                         Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68684), totalArea)
                         Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68688), totalLength)
                     End If
-                    Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, oldCodes, oldValues)
+                    Call DomainSerializer.OrderBookmark(currentStub.BoundaryId, oldCodes, oldValues)
                 Else
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68692), TreeNodeList.ReduceProject(baseText, currentText))
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68696), TreeNodeList.ReduceProject(baseText, currentText))
@@ -321,7 +321,7 @@ Partial Module ActionCollection
                         Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68716), totalArea)
                         Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68720), totalLength)
                     End If
-                    Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, newCodes, newValues)
+                    Call DomainSerializer.OrderBookmark(currentStub.BoundaryId, newCodes, newValues)
                 End If
             ElseIf SymbolResolver.ReduceProject(oldValues) > DriveQueue.ReduceProject(68724) Then
                 If DockingPaneLayout.ReduceProject(ReferenceDesigner.ReduceProject(oldValues, DriveQueue.ReduceProject(68728)), "", CBool(DriveQueue.ReduceProject(68732))) Then
@@ -336,7 +336,7 @@ Partial Module ActionCollection
                     Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68792), totalArea)
                     Call DirectoryConverter.ReduceProject(oldValues, DriveQueue.ReduceProject(68796), totalLength)
                 End If
-                Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, oldCodes, oldValues)
+                Call DomainSerializer.OrderBookmark(currentStub.BoundaryId, oldCodes, oldValues)
             Else
                 Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68800), TreeNodeList.ReduceProject(baseText, currentText))
                 Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68804), TreeNodeList.ReduceProject(baseText, currentText))
@@ -347,7 +347,7 @@ Partial Module ActionCollection
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68824), totalArea)
                     Call DirectoryConverter.ReduceProject(newValues, DriveQueue.ReduceProject(68828), totalLength)
                 End If
-                Call DomainSerializer.OrderBookmark(currentStub.lockInitialized, newCodes, newValues)
+                Call DomainSerializer.OrderBookmark(currentStub.BoundaryId, newCodes, newValues)
             End If
             ' Recursion depth follows tree depth. Children get the next level and this
             ' object's label as their prefix, so their labels build on it.
@@ -375,7 +375,7 @@ Partial Module ActionCollection
         For index = DriveQueue.ReduceProject(68856) To AssemblyCollection.ReduceProject(stubs) - DriveQueue.ReduceProject(68860) Step DriveQueue.ReduceProject(68900)
             ' The same two lists are reused for every stub, so the read must refill them.
             ' Read, the two writes and the store back happen per stub in that order.
-            Call DomainSerializer.ReduceProject(ConfigScope.ReduceProject(stubs, index).lockInitialized, codes, values)
+            Call DomainSerializer.ReduceProject(ConfigScope.ReduceProject(stubs, index).BoundaryId, codes, values)
             Dim parts As String() = New String(DriveQueue.ReduceProject(68868) - 1) {}
             parts(DriveQueue.ReduceProject(68872)) = PluginSerializer.ReduceProject(ContextDictionary.timerPosition)
             parts(DriveQueue.ReduceProject(68876)) = OutlineProvider.ReduceProject(5794)
@@ -386,7 +386,7 @@ Partial Module ActionCollection
             parts(DriveQueue.ReduceProject(68888)) = DriveManager.ReduceProject(selectionFlag)
             Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(68864), ComponentScope.ReduceProject(parts))
             Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(68892), ConfigScope.ReduceProject(stubs, index).cg)
-            Call DomainSerializer.OrderBookmark(ConfigScope.ReduceProject(stubs, index).lockInitialized, codes, values)
+            Call DomainSerializer.OrderBookmark(ConfigScope.ReduceProject(stubs, index).BoundaryId, codes, values)
             ' Children are handled only after this stub's record has been stored.
             If AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(stubs, index).ReduceProject()) > DriveQueue.ReduceProject(68896) Then
                 Call ReduceProject(ConfigScope.ReduceProject(stubs, index).Children, token)
@@ -418,7 +418,7 @@ Partial Module ActionCollection
             foundFirst = CBool(DriveQueue.ReduceProject(68912))
             foundSecond = CBool(DriveQueue.ReduceProject(68916))
             current = ConfigScope.ReduceProject(stubs, CInt(index))
-            Call DomainSerializer.ReduceProject(current.lockInitialized, codes, values)
+            Call DomainSerializer.ReduceProject(current.BoundaryId, codes, values)
             ' The scan runs from the end towards the start, so the last occurrence of the
             ' marker wins, and the marker itself is kept at the front of firstPart. When the
             ' marker is absent, firstPart holds everything scanned and foundFirst keeps its
@@ -462,7 +462,7 @@ Partial Module ActionCollection
             Else
                 Call DirectoryConverter.ReduceProject(values, DriveQueue.ReduceProject(69080), firstPart)
             End If
-            Call DomainSerializer.OrderBookmark(current.lockInitialized, codes, values)
+            Call DomainSerializer.OrderBookmark(current.BoundaryId, codes, values)
             If AssemblyCollection.ReduceProject(current.Children) > DriveQueue.ReduceProject(69084) Then
                 counter += DriveQueue.ReduceProject(69088)
                 Dim children As List(Of StubTable) = current.Children
@@ -631,7 +631,7 @@ Partial Module ActionCollection
         Using tr
             For index = DriveQueue.ReduceProject(69888) To AssemblyCollection.ReduceProject(stubs) - DriveQueue.ReduceProject(69892) Step DriveQueue.ReduceProject(69908)
                 stubArray(DriveQueue.ReduceProject(69896)) = ConfigScope.ReduceProject(stubs, CInt(index))
-                ent = LineInfo.ReduceProject(tr, stubArray(DriveQueue.ReduceProject(69900)).lockInitialized, DriveQueue.ReduceProject(69904))
+                ent = LineInfo.ReduceProject(tr, stubArray(DriveQueue.ReduceProject(69900)).BoundaryId, DriveQueue.ReduceProject(69904))
                 If TypeOf ent Is Circle Then
                     circleEnt = DirectCast(ent, Circle)
                     total += ProcessStream.ReduceProject(circleEnt)
@@ -666,7 +666,7 @@ Partial Module ActionCollection
         Using tr
             For index = DriveQueue.ReduceProject(69920) To AssemblyCollection.ReduceProject(stubs) - DriveQueue.ReduceProject(69924) Step DriveQueue.ReduceProject(70184)
                 stubArray(DriveQueue.ReduceProject(69928)) = ConfigScope.ReduceProject(stubs, CInt(index))
-                ent = LineInfo.ReduceProject(tr, stubArray(DriveQueue.ReduceProject(69932)).lockInitialized, DriveQueue.ReduceProject(69936))
+                ent = LineInfo.ReduceProject(tr, stubArray(DriveQueue.ReduceProject(69932)).BoundaryId, DriveQueue.ReduceProject(69936))
                 If TypeOf ent Is Circle Then
                     circleObj = ent
                     If VectorSettings.ai = DriveQueue.aaa(69940) And VectorSettings.aj = DriveQueue.aaa(69948) Then

@@ -499,7 +499,7 @@ Module ContextDictionary
                     ent = DirectCast(LineInfo.ReduceProject(tr, BitmapLoader.ReduceProject(ids, i), CType(DriveQueue.ReduceProject(64268), OpenMode)), Entity)
                     StreamDesigner.ReduceProject(ent, ProjectManager.ReduceProject(colorValue))
                     StubToken.ReduceProject(tables, New StubTable())
-                    ConfigScope.ReduceProject(tables, i).lockInitialized = BitmapLoader.ReduceProject(ids, i)
+                    ConfigScope.ReduceProject(tables, i).BoundaryId = BitmapLoader.ReduceProject(ids, i)
                     vertices = SelectionDictionary.ReduceProject()
                     ImageAttribute.ReduceProject(layerName)
                     ' The vertex list is read with layerName and stored on the table just
@@ -731,7 +731,7 @@ Module ContextDictionary
             ' Report loop. For every table the data stored on its outline is read first, then
             ' the data of each child table, and the separator is added after the children.
             For i = DriveQueue.ReduceProject(64700) To AssemblyCollection.ReduceProject(tables) - DriveQueue.ReduceProject(64704) Step DriveQueue.ReduceProject(64888)
-                DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(tables, i).lockInitialized, ObjectId), dataCodes, data)
+                DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(tables, i).BoundaryId, ObjectId), dataCodes, data)
                 ' These branches add text to the end of message, so such entries appear in
                 ' table order.
                 If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64708)), "", DriveQueue.ReduceProject(64712) <> 0) Then
@@ -753,7 +753,7 @@ Module ContextDictionary
                     message = ResourceOptions.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(TreeNodeList.ReduceProject(label, BitmapProvider.ReduceProject(number)), OutlineProvider.ReduceProject(13876)), OutlineProvider.ReduceProject(13889)), OutlineProvider.ReduceProject(13881)), OutlineProvider.ReduceProject(13884)), TemplateScope.lockInitialized), message))
                 End If
                 For k = DriveQueue.ReduceProject(64792) To AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(tables, i).ReduceProject()) - DriveQueue.ReduceProject(64796) Step DriveQueue.ReduceProject(64884)
-                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(tables, i).Children, CInt(k)).lockInitialized, ObjectId), dataCodes, data)
+                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(tables, i).Children, CInt(k)).BoundaryId, ObjectId), dataCodes, data)
                     If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64800)), "", DriveQueue.ReduceProject(64804) <> 0) Then
                         If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64808)), CObj(DriveQueue.ReduceProject(64812)), DriveQueue.ReduceProject(64816) <> 0) Then
                             message = ResourceOptions.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(DialogQueue.ReduceProject(message, ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64820))), OutlineProvider.ReduceProject(10522)), ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(data, DriveQueue.ReduceProject(64824)))), OutlineProvider.ReduceProject(13876)), CObj(ChrW(DriveQueue.ReduceProject(64828)))), OutlineProvider.ReduceProject(13881)), OutlineProvider.ReduceProject(13884)))
@@ -801,9 +801,9 @@ Module ContextDictionary
         For Each table As StubTable In tables
             result = FileSite.ReduceProject()
             If AssemblyCollection.ReduceProject(table.ReduceProject()) > DriveQueue.ReduceProject(64892) Then
-                ToolbarSerializer.ReduceProject(result, CType(table.lockInitialized, ObjectId))
+                ToolbarSerializer.ReduceProject(result, CType(table.BoundaryId, ObjectId))
                 For Each child As StubTable In table.Children
-                    ToolbarSerializer.ReduceProject(result, CType(child.lockInitialized, ObjectId))
+                    ToolbarSerializer.ReduceProject(result, CType(child.BoundaryId, ObjectId))
                 Next
                 ImageAttribute.OrderBookmark(result)
                 ImageAttribute.ReduceProject(result)
@@ -972,7 +972,7 @@ Module ContextDictionary
         Dim nullId As ObjectId
         For i = DriveQueue.ReduceProject(65064) To AssemblyCollection.ReduceProject(tables) - DriveQueue.ReduceProject(65068) Step DriveQueue.ReduceProject(65180)
             table = ConfigScope.ReduceProject(tables, CInt(i))
-            ToolbarSerializer.ReduceProject(tableIds, CType(table.lockInitialized, ObjectId))
+            ToolbarSerializer.ReduceProject(tableIds, CType(table.BoundaryId, ObjectId))
             If CInt(result) = DriveQueue.ReduceProject(65072) Then
                 ReduceProject(tableIds, DriveQueue.ReduceProject(65076), lineItems, points, message, total, stage, layerName, token)
             Else
@@ -1385,7 +1385,7 @@ Module ContextDictionary
             ed = BitmapService.ReduceProject(doc)
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 table = ConfigScope.ReduceProject(sorted, i)
-                ent = DirectCast(LineInfo.ReduceProject(tr, CType(table.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(66352), OpenMode)), Entity)
+                ent = DirectCast(LineInfo.ReduceProject(tr, CType(table.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(66352), OpenMode)), Entity)
                 If TypeOf ent Is Polyline Then
                     pline = DirectCast(ent, Polyline)
                     If MenuItemLayout.ReduceProject(pline) Then

@@ -148,7 +148,7 @@ Public Class Form
 
             ' existingstring.lockInitialized must hold the selected line's ObjectId, because
             ' PickFirstRow and PickStubIndex cast it back to open the line.
-            existingstring.lockInitialized = BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108272))
+            existingstring.BoundaryId = BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108272))
         End Using
 
         ' Duplicates are removed before FileSet and before the pair test below, so the count shown
@@ -301,7 +301,7 @@ Public Class Form
             ' The line is touched in a short transaction before the prompts and again after them,
             ' so no transaction is open while the user picks points or drags the jig.
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-                Dim ent As Entity = LineInfo.ReduceProject(t, CType(existingstring.lockInitialized, ObjectId), DriveQueue.ReduceProject(108676))
+                Dim ent As Entity = LineInfo.ReduceProject(t, CType(existingstring.BoundaryId, ObjectId), DriveQueue.ReduceProject(108676))
                 ProcessManager.ReduceProject(ent)
                 RegistryAttribute.ReduceProject(t)
             End Using
@@ -403,7 +403,7 @@ Public Class Form
             End If
 
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-                Dim ent As Entity = LineInfo.ReduceProject(t, CType(existingstring.lockInitialized, ObjectId), DriveQueue.ReduceProject(108800))
+                Dim ent As Entity = LineInfo.ReduceProject(t, CType(existingstring.BoundaryId, ObjectId), DriveQueue.ReduceProject(108800))
                 GroupResolver.ReduceProject(ent)
                 RegistryAttribute.ReduceProject(t)
             End Using
@@ -430,7 +430,7 @@ Public Class Form
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 Dim ptRes As PromptPointResult
                 Dim x, y As Double
-                Dim ent As Entity = LineInfo.ReduceProject(t, CType(existingstring.lockInitialized, ObjectId), DriveQueue.ReduceProject(108808))
+                Dim ent As Entity = LineInfo.ReduceProject(t, CType(existingstring.BoundaryId, ObjectId), DriveQueue.ReduceProject(108808))
                 ' ProcessManager on the line is paired with GroupResolver on every exit: after the
                 ' refused opening question, after a declined retry, and at the normal end. A new
                 ' return path needs the same call.

@@ -687,7 +687,7 @@ Partial Friend Module FormInvoker
             If parity = DriveQueue.ReduceProject(56008) Then
                 For index = DriveQueue.ReduceProject(56016) To AssemblyCollection.ReduceProject(outlines) - DriveQueue.ReduceProject(56020) Step DriveQueue.ReduceProject(56032)
                     evenOutline.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject())
-                    evenOutline.lockInitialized = XmlFileCollection.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).lockInitialized)
+                    evenOutline.BoundaryId = XmlFileCollection.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).BoundaryId)
                     If AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject()) > DriveQueue.ReduceProject(56024) Then
                         evenOutline.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject())
                         ' The recursive call into the next level returns that level's
@@ -705,7 +705,7 @@ Partial Friend Module FormInvoker
             Else
                 For index = DriveQueue.ReduceProject(56036) To AssemblyCollection.ReduceProject(outlines) - DriveQueue.ReduceProject(56040) Step DriveQueue.ReduceProject(56052)
                     oddOutline.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject())
-                    oddOutline.lockInitialized = XmlFileCollection.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).lockInitialized)
+                    oddOutline.BoundaryId = XmlFileCollection.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).BoundaryId)
                     If AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject()) > DriveQueue.ReduceProject(56044) Then
                         oddOutline.ReduceProject(ConfigScope.ReduceProject(outlines, CInt(index)).ReduceProject())
                         ' The result of this call is not kept, because it adds its outlines to

@@ -60,7 +60,7 @@ Module GroupLayout
 
             bufferLayer.ReduceProject(Addd)
             bufferLayer.cg = ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(DATA, DriveQueue.ReduceProject(150080)))
-            bufferLayer.lockInitialized = BitmapLoader.ReduceProject(o, CInt(uix))
+            bufferLayer.BoundaryId = BitmapLoader.ReduceProject(o, CInt(uix))
             StubToken.ReduceProject(pic, bufferLayer)
         Next
 

@@ -481,7 +481,7 @@ Module Line
             points = inputForm.existingstring.ReduceProject()
             If commit Then
                 Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-                    polyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.existingstring.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(117648), OpenMode)), Polyline)
+                    polyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.existingstring.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(117648), OpenMode)), Polyline)
                     For vertex As Integer = DriveQueue.ReduceProject(117652) To MenuItemResolver.ReduceProject(points) - DriveQueue.ReduceProject(117656) Step DriveQueue.ReduceProject(117660)
                         blockId = CType(ImageService.ReduceProject(points, vertex).ar, ObjectId)
                         ' MoveBlockToPoint starts its own transaction while tr is still open.
@@ -584,7 +584,7 @@ Module Line
         cornerPoints = inputForm.existingstring.ReduceProject()
         If commit Then
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(cornerDb))
-                cornerPolyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.existingstring.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(117824), OpenMode)), Polyline)
+                cornerPolyline = CType(LineInfo.ReduceProject(tr, CType(inputForm.existingstring.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(117824), OpenMode)), Polyline)
                 For vertex As Integer = DriveQueue.ReduceProject(117828) To MenuItemResolver.ReduceProject(cornerPoints) - DriveQueue.ReduceProject(117832) Step DriveQueue.ReduceProject(117836)
                     cornerBlockId = CType(ImageService.ReduceProject(cornerPoints, vertex).ar, ObjectId)
                     MoveBlockToPoint(cornerBlockId, ImageService.ReduceProject(cornerPoints, vertex))

@@ -99,10 +99,10 @@ Partial Public Class StubTable
     End Sub
     Friend Property uriDisposed As Object
         Get
-            Return lockInitialized
+            Return BoundaryId
         End Get
         Set(ByVal value As Object)
-            lockInitialized = value
+            BoundaryId = value
         End Set
     End Property
 End Class

@@ -110,7 +110,7 @@ Partial Module RegistryFactory
                     ' list_Obj entry j.
                     StubToken.ReduceProject(allRooms, New StubTable())
                     '将外图信息存储在房间信息中
-                    ConfigScope.ReduceProject(allRooms, j).lockInitialized = BitmapLoader.ReduceProject(list_Obj, j)
+                    ConfigScope.ReduceProject(allRooms, j).BoundaryId = BitmapLoader.ReduceProject(list_Obj, j)
                     lineSegs = SelectionDictionary.ReduceProject()
                     ImageAttribute.ReduceProject(modeText)
                     lineSegs = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(list_Obj, j), modeText, DriveQueue.ReduceProject(122672) <> 0, DriveQueue.ReduceProject(122676))
@@ -255,7 +255,7 @@ Partial Module RegistryFactory
                 For Each item As StubTable In allRooms
                     roomList = PaneSite.ReduceProject()
                     StubToken.ReduceProject(roomList, item)
-                    DomainSerializer.ReduceProject(CType(item.lockInitialized, ObjectId), keys, values)
+                    DomainSerializer.ReduceProject(CType(item.BoundaryId, ObjectId), keys, values)
                     Dim cvempty As String = ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(values, DriveQueue.ReduceProject(122884)))
                     separators = New String(DriveQueue.ReduceProject(122888) - 1) {}
                     separators(DriveQueue.ReduceProject(122892)) = OutlineProvider.ReduceProject(5794)
@@ -310,7 +310,7 @@ Partial Module RegistryFactory
             ' The summary text is built room by room, each room followed by its child entries.
             ' caption is reset to empty first because it was used for the progress text.
             For GFACount1_q As Integer = DriveQueue.ReduceProject(122988) To AssemblyCollection.ReduceProject(allRooms) - DriveQueue.ReduceProject(122992) Step DriveQueue.ReduceProject(123184)
-                DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(allRooms, GFACount1_q).lockInitialized, ObjectId), attrKeys, attrValues)
+                DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(allRooms, GFACount1_q).BoundaryId, ObjectId), attrKeys, attrValues)
 
                 If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(attrValues, DriveQueue.ReduceProject(122996)), "", DriveQueue.ReduceProject(123000) <> 0) Then
                     If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(attrValues, DriveQueue.ReduceProject(123004)), DriveQueue.ReduceProject(123008), DriveQueue.ReduceProject(123012) <> 0) Then
@@ -339,7 +339,7 @@ Partial Module RegistryFactory
                 End If
 
                 For KuohaoCount As Integer = DriveQueue.ReduceProject(123084) To AssemblyCollection.ReduceProject(ConfigScope.ReduceProject(allRooms, GFACount1_q).ReduceProject()) - DriveQueue.ReduceProject(123088) Step DriveQueue.ReduceProject(123180)
-                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(allRooms, GFACount1_q).Children, KuohaoCount).lockInitialized, ObjectId), attrKeys, attrValues)
+                    DomainSerializer.ReduceProject(CType(ConfigScope.ReduceProject(ConfigScope.ReduceProject(allRooms, GFACount1_q).Children, KuohaoCount).BoundaryId, ObjectId), attrKeys, attrValues)
 
                     If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(attrValues, DriveQueue.ReduceProject(123092)), "", DriveQueue.ReduceProject(123096) <> 0) Then
                         If MethodResolver.ReduceProject(ReferenceDesigner.ReduceProject(attrValues, DriveQueue.ReduceProject(123100)), DriveQueue.ReduceProject(123104), DriveQueue.ReduceProject(123108) <> 0) Then
@@ -497,7 +497,7 @@ Partial Module RegistryFactory
         PluginStack.ReduceProject(borderIds, ImageAttribute.acv(ResourceOptions.ReduceProject(BuilderToken.ReduceProject(ContextDictionary.fp, args, Nothing))))
         For roomIndex = DriveQueue.ReduceProject(123396) To AssemblyCollection.ReduceProject(rooms) - DriveQueue.ReduceProject(123400) Step DriveQueue.ReduceProject(123500)
             room = ConfigScope.ReduceProject(rooms, CInt(roomIndex))
-            ToolbarSerializer.ReduceProject(ids, CType(room.lockInitialized, ObjectId))
+            ToolbarSerializer.ReduceProject(ids, CType(room.BoundaryId, ObjectId))
             If CInt(drawMode) = DriveQueue.ReduceProject(123404) Then
                 ReduceProject(ids, DriveQueue.ReduceProject(123408), methods, segments, caption, progressMax, progressPos, modeText)
             Else
@@ -707,7 +707,7 @@ Partial Module RegistryFactory
             ed = BitmapService.ReduceProject(doc)
             Using trans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 room = ConfigScope.ReduceProject(rooms, roomIndex)
-                ent = CType(LineInfo.ReduceProject(trans, CType(room.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(124512), OpenMode)), Entity)
+                ent = CType(LineInfo.ReduceProject(trans, CType(room.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(124512), OpenMode)), Entity)
                 If TypeOf ent Is Polyline Then
                     polyView1 = CType(ent, Polyline)
                     If MenuItemLayout.ReduceProject(polyView1) Then
@@ -719,7 +719,7 @@ Partial Module RegistryFactory
                             DirectoryScope.ReduceProject(room.ReduceProject())
                         End If
                         lastIndex = MenuItemResolver.ReduceProject(room.ReduceProject()) - DriveQueue.ReduceProject(124524)
-                        DomainSerializer.ReduceProject(CType(room.lockInitialized, ObjectId), keys, values)
+                        DomainSerializer.ReduceProject(CType(room.BoundaryId, ObjectId), keys, values)
                         Dim cvempty As String = ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(values, DriveQueue.ReduceProject(124528)))
                         separators = New String(DriveQueue.ReduceProject(124532) - 1) {}
                         separators(DriveQueue.ReduceProject(124536)) = OutlineProvider.ReduceProject(5794)
@@ -984,7 +984,7 @@ Partial Module RegistryFactory
             room = ConfigScope.ReduceProject(rooms, roomIndex)
             values = MemoryAttribute.ReduceProject()
             keys = DeploymentTable.ReduceProject()
-            DomainSerializer.ReduceProject(CType(room.lockInitialized, ObjectId), keys, values)
+            DomainSerializer.ReduceProject(CType(room.BoundaryId, ObjectId), keys, values)
             Dim cvempty As String = ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(values, DriveQueue.ReduceProject(125316)))
             separators = New String(DriveQueue.ReduceProject(125320) - 1) {}
             separators(DriveQueue.ReduceProject(125324)) = OutlineProvider.ReduceProject(5794)
@@ -1301,7 +1301,7 @@ Partial Module RegistryFactory
             keys = DeploymentTable.ReduceProject()
             values = MemoryAttribute.ReduceProject()
             room = ConfigScope.ReduceProject(rooms, roomIndex)
-            DomainSerializer.ReduceProject(CType(room.lockInitialized, ObjectId), keys, values)
+            DomainSerializer.ReduceProject(CType(room.BoundaryId, ObjectId), keys, values)
             areaValue = DriveQueue.aaa(126656)
             lengthValue = DriveQueue.aaa(126664)
             doc = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
@@ -1311,7 +1311,7 @@ Partial Module RegistryFactory
                 ' room left, and are zero for the first room.
                 If mode = DriveQueue.ReduceProject(126672) Then
                     current(DriveQueue.ReduceProject(126676)) = ConfigScope.ReduceProject(rooms, roomIndex)
-                    ent = CType(LineInfo.ReduceProject(trans, CType(current(DriveQueue.ReduceProject(126680)).lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(126684), OpenMode)), Entity)
+                    ent = CType(LineInfo.ReduceProject(trans, CType(current(DriveQueue.ReduceProject(126680)).BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(126684), OpenMode)), Entity)
                     If TypeOf ent Is Circle Then
                         ' shape is typed Object, so these member calls are resolved at run
                         ' time. The copy-back flags report whether an argument was changed by
@@ -1377,10 +1377,10 @@ Partial Module RegistryFactory
             If mode = DriveQueue.ReduceProject(126820) Then
                 ' This branch writes firstValue into the attribute list held by ProcessStack,
                 ' but only when that list has enough entries.
-                attrs = ProcessStack.lockInitialized.EntityStack(CType(room.lockInitialized, ObjectId))
+                attrs = ProcessStack.lockInitialized.EntityStack(CType(room.BoundaryId, ObjectId))
                 If SymbolResolver.ReduceProject(attrs) > DriveQueue.ReduceProject(126824) Then
                     DirectoryConverter.ReduceProject(attrs, DriveQueue.ReduceProject(126828), BitmapProvider.ReduceProject(firstValue))
-                    ProcessStack.lockInitialized.ReduceProject(CType(room.lockInitialized, ObjectId), attrs)
+                    ProcessStack.lockInitialized.ReduceProject(CType(room.BoundaryId, ObjectId), attrs)
                 End If
             End If
             If mode = DriveQueue.ReduceProject(126832) Then
@@ -1392,7 +1392,7 @@ Partial Module RegistryFactory
             End If
             ' values is written back in every mode. When neither mode branch changed it, the
             ' stored data is rewritten as it was read.
-            DomainSerializer.OrderBookmark(CType(room.lockInitialized, ObjectId), keys, values)
+            DomainSerializer.OrderBookmark(CType(room.BoundaryId, ObjectId), keys, values)
         Next
     End Sub
 

@@ -16,15 +16,3 @@ Partial Public Class StubTable
     End Sub
 
 End Class
-
-Partial Public Class StubTable
-    ''' <summary>The outline's entity, as another version of AssistantManager names it.</summary>
-    Friend Property BoundaryId As Object
-        Get
-            Return lockInitialized
-        End Get
-        Set(ByVal value As Object)
-            lockInitialized = value
-        End Set
-    End Property
-End Class

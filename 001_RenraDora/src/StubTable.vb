@@ -2,7 +2,7 @@
 ''' A tree node that holds child nodes and a list of points.
 ''' </summary>
 Public Class StubTable
-    Public lockInitialized As Object
+    Public BoundaryId As Object
 #Region "Private Declarations"
     Private m_points As New List(Of AssemblyScope)
     Private m_children As New List(Of StubTable)
@@ -32,7 +32,7 @@ Public Class StubTable
 #End Region
 
     Public Sub New()
-        lockInitialized = DriveQueue.ReduceProject(4880)
+        BoundaryId = DriveQueue.ReduceProject(4880)
     End Sub
 #Region "Class Methods"
 
@@ -54,7 +54,7 @@ Public Class StubTable
 
         ' Copy the values over
         duplicate.Points = Me.Points
-        duplicate.lockInitialized = XmlFileCollection.ReduceProject(lockInitialized)
+        duplicate.BoundaryId = XmlFileCollection.ReduceProject(BoundaryId)
 
         Return duplicate
     End Function
@@ -64,7 +64,7 @@ Public Class StubTable
 
         ' Copy the values over
         duplicate.Points = Me.Points
-        duplicate.lockInitialized = XmlFileCollection.ReduceProject(lockInitialized)
+        duplicate.BoundaryId = XmlFileCollection.ReduceProject(BoundaryId)
 
         ' Now copy all child items to the duplicate
         If AssemblyCollection.ReduceProject(Me.Children) > DriveQueue.ReduceProject(4868) Then

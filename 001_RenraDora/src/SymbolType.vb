@@ -1343,7 +1343,7 @@ Module SymbolType
         Dim o As Integer
         For o = DriveQueue.ReduceProject(116628) To StreamAttribute.ReduceProject(model) - DriveQueue.ReduceProject(116632) Step DriveQueue.ReduceProject(116644)
             Dim tab As New StubTable
-            tab.lockInitialized = BitmapLoader.ReduceProject(model, o)
+            tab.BoundaryId = BitmapLoader.ReduceProject(model, o)
             tab.ReduceProject(TemplateScope.ReduceProject(BitmapLoader.ReduceProject(model, o), "", DriveQueue.ReduceProject(116636) <> 0, DriveQueue.ReduceProject(116640)))
 
             StubToken.ReduceProject(tabs, tab)
@@ -1396,7 +1396,7 @@ Module SymbolType
             For n As Integer = DriveQueue.ReduceProject(116708) To AssemblyCollection.ReduceProject(tabs) - DriveQueue.ReduceProject(116712) Step DriveQueue.ReduceProject(116744)
                 Dim tab As StubTable = ConfigScope.ReduceProject(tabs, n)
                 If FormInvoker.ReduceProject(OptionsHelper.ReduceProject(tab.ReduceProject()), index.lockInitialized, index.windowCollection) Then
-                    DomainSerializer.ReduceProject(CType(tab.lockInitialized, ObjectId), parts, values)
+                    DomainSerializer.ReduceProject(CType(tab.BoundaryId, ObjectId), parts, values)
                     matched = (DriveQueue.ReduceProject(116716) And &HFF) <> 0
                     If values Is Nothing Then
                         Continue For
@@ -1412,7 +1412,7 @@ Module SymbolType
                             DirectoryConverter.ReduceProject(values, valueIndex, DialogQueue.ReduceProject(ReferenceDesigner.ReduceProject(values, valueIndex), TreeNodeList.ReduceProject(OutlineProvider.ReduceProject(20478), incID)))
                         End If
                         tab.cg = OutlineProvider.ReduceProject(223)
-                        DomainSerializer.OrderBookmark(CType(tab.lockInitialized, ObjectId), parts, values)
+                        DomainSerializer.OrderBookmark(CType(tab.BoundaryId, ObjectId), parts, values)
                         ' A text is written into at most one outline.
                         Exit For
                     End If

@@ -12,7 +12,7 @@ Partial Public Class frmContourParcelCut
 
     ''' <summary>
     ''' This holds the entities from the pick in CommandButton2_Click. Items from it give the
-    ''' length source, the boundary polyline and the id kept in pointTable.lockInitialized.
+    ''' length source, the boundary polyline and the id kept in pointTable.BoundaryId.
     ''' </summary>
     Private selectedIds As New List(Of ObjectId)
     ''' <summary>
@@ -21,7 +21,7 @@ Partial Public Class frmContourParcelCut
     ''' </summary>
     Private labelIds As New List(Of ObjectId)
     ''' <summary>
-    ''' lockInitialized holds the boundary's ObjectId. ReduceProject() gives the ordered points,
+    ''' BoundaryId holds the boundary's ObjectId. ReduceProject() gives the ordered points,
     ''' each with x in lockInitialized, y in windowCollection and its position in aq.
     ''' </summary>
     Friend pointTable As New StubTable
@@ -140,7 +140,7 @@ Partial Public Class frmContourParcelCut
             ' This must come after pointTable is replaced above, or the value would be lost
             ' with the old table. UnhighlightBoundary, SelectRegions and Button2_Click all
             ' open the boundary through this value.
-            pointTable.lockInitialized = BitmapLoader.ReduceProject(selectedIds, DriveQueue.ReduceProject(106156))
+            pointTable.BoundaryId = BitmapLoader.ReduceProject(selectedIds, DriveQueue.ReduceProject(106156))
         End Using
         FileSerializer.ReduceProject(Me)
     End Sub
@@ -187,7 +187,7 @@ Partial Public Class frmContourParcelCut
     End Sub
 
     ''' <summary>
-    ''' This opens the boundary recorded in pointTable.lockInitialized and commits at once. It
+    ''' This opens the boundary recorded in pointTable.BoundaryId and commits at once. It
     ''' is meant to follow the ProcessManager step at the start of the region pickers.
     ''' </summary>
     Private Sub UnhighlightBoundary()
@@ -196,7 +196,7 @@ Partial Public Class frmContourParcelCut
         db = SelectionEditor.ReduceProject(doc)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-            Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(106192), OpenMode)), Entity)
+            Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(106192), OpenMode)), Entity)
             GroupResolver.ReduceProject(boundary)
             RegistryAttribute.ReduceProject(tr)
         End Using
@@ -293,7 +293,7 @@ Partial Public Class frmContourParcelCut
             ' UnhighlightBoundary after the loop is the matching step; every Exit Do reaches
             ' it, but an exception does not.
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-                Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(106508), OpenMode)), Entity)
+                Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(106508), OpenMode)), Entity)
                 ProcessManager.ReduceProject(boundary)
                 RegistryAttribute.ReduceProject(tr)
             End Using
@@ -465,7 +465,7 @@ Partial Public Class frmContourParcelCut
                 Dim btr As BlockTableRecord = CType(LineInfo.ReduceProject(tr, StoreDictionary.ReduceProject(bt, BlockTableRecord.ModelSpace), CType(DriveQueue.ReduceProject(106908), OpenMode)), BlockTableRecord)
                 Dim pathId As ObjectId = DriveInfo.ReduceProject(btr, pathLine)
                 DiskSettings.ReduceProject(tr, pathLine, DriveQueue.ReduceProject(106912) <> 0)
-                Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(106916), OpenMode)), Entity)
+                Dim boundary As Entity = CType(LineInfo.ReduceProject(tr, CType(pointTable.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(106916), OpenMode)), Entity)
                 ProcessManager.ReduceProject(boundary)
                 RegistryAttribute.ReduceProject(tr)
             End Using
@@ -677,7 +677,7 @@ Partial Public Class frmContourParcelCut
             Try
                 ' The boundary's height is measured once. Every label below takes the same
                 ' text height, scaled from that height by a fixed divisor.
-                boundary = CType(LineInfo.ReduceProject(tr, CType(pointTable.lockInitialized, ObjectId), CType(DriveQueue.ReduceProject(107204), OpenMode)), Polyline)
+                boundary = CType(LineInfo.ReduceProject(tr, CType(pointTable.BoundaryId, ObjectId), CType(DriveQueue.ReduceProject(107204), OpenMode)), Polyline)
                 Dim upperExtents As Extents3d = QueueInfo.ReduceProject(boundary)
                 Dim maxPoint As Point3d = DeviceScope.ReduceProject(upperExtents)
                 Dim top As Double = MethodDictionary.ReduceProject(maxPoint)
