@@ -488,21 +488,21 @@ Partial Public Class ActivatorDictionary
                     Loop
                     If jigStatus = PromptStatus.OK Then
                         ' A jig count of 0 selects nothing and goes back to picking a start point.
-                        If jig.j = 0 Then
+                        If jig.SelectedIndex = 0 Then
                             Continue Do
                         End If
                         ' Covering every vertex stores indices 0 to Count-1 in their original
                         ' order, whatever the direction or start point.
-                        If jig.j = SymbolSet.FreeView().Count Then
+                        If jig.SelectedIndex = SymbolSet.FreeView().Count Then
                             For idx As Integer = 0 To SymbolSet.FreeView().Count - 1
                                 SymbolIDs.Add(idx)
                             Next
                             Exit Do
                         End If
-                        ' This stores j+1 entries, from the start vertex along the chosen
+                        ' This stores SelectedIndex+1 entries, from the start vertex along the chosen
                         ' direction. It maps them back through aq, which was set when the boundary
                         ' was loaded.
-                        For idx As Integer = 0 To jig.j
+                        For idx As Integer = 0 To jig.SelectedIndex
                             SymbolIDs.Add(orderList(idx).aq)
                         Next
                         Exit Do

@@ -353,7 +353,7 @@ Friend Class BitmapSite
     ''' Set in WorldDraw to the index picked for the cursor position. Callers read it after the
     ''' drag ends.
     ''' </summary>
-    Public j As Integer = DriveQueue.ReduceProject(1096)
+    Public SelectedIndex As Integer = DriveQueue.ReduceProject(1096)
 
     Sub New(ByVal basePolyline As Polyline, ByVal points As List(Of AssemblyScope), ByVal lineWidth As Double)
         framePolyline = New Polyline
@@ -397,7 +397,7 @@ Friend Class BitmapSite
                 SelectionScope.ReduceProject(framePolyline, FrameRowName, vertex)
                 FrameRowName = FrameRowName - DriveQueue.ReduceProject(1060)
             Next
-            j = SserializerRowName
+            SelectedIndex = SserializerRowName
         End If
         Dim drawn As Boolean = MenuService.ReduceProject(FormDictionary.ReduceProject(workingplace), framePolyline)
         ' The return value is a constant, whatever the draw call reported.
@@ -425,9 +425,9 @@ Friend Class BitmapSite
 
     ''' <summary>
     ''' Runs the drag on the active document's editor and returns only the prompt status. The
-    ''' chosen index is left in j.
+    ''' chosen index is left in SelectedIndex.
     ''' </summary>
-    Public Function UnregisterProject() As PromptStatus
+    Public Function Run() As PromptStatus
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         db = SelectionEditor.ReduceProject(doc)

@@ -364,7 +364,7 @@ Public Class Form
                     Do
                         DirectoryScope.ReduceProject(rows)
                         jig = New BitmapSite(pline, rows, textHeight)
-                        jigStatus = jig.UnregisterProject()
+                        jigStatus = jig.Run()
                         If jigStatus <> DriveQueue.ReduceProject(108768) Then
                             Exit Do
                         End If
@@ -373,12 +373,12 @@ Public Class Form
                     If jigStatus = DriveQueue.ReduceProject(108772) Then
                         ' A jig result at the tested position starts a fresh prompt for the first
                         ' row instead of storing columns.
-                        If jig.j = DriveQueue.ReduceProject(108776) Then
+                        If jig.SelectedIndex = DriveQueue.ReduceProject(108776) Then
                             Continue Do
                         End If
                         ' A jig result equal to the entry count stores every index in the loop
                         ' range and ends picking.
-                        If jig.j = MenuItemResolver.ReduceProject(existingstring.ReduceProject()) Then
+                        If jig.SelectedIndex = MenuItemResolver.ReduceProject(existingstring.ReduceProject()) Then
                             For i As Integer = DriveQueue.ReduceProject(108780) To MenuItemResolver.ReduceProject(existingstring.ReduceProject()) - DriveQueue.ReduceProject(108784) Step DriveQueue.ReduceProject(108788)
                                 FormOptions.ReduceProject(rButtonsIdxs, i)
                             Next
@@ -387,7 +387,7 @@ Public Class Form
                         ' Jig positions are positions in the rotated rows list, so each one is
                         ' mapped back through aq before it is stored. rButtonsIdxs therefore
                         ' always holds positions in existingstring order.
-                        For i As Integer = DriveQueue.ReduceProject(108792) To jig.j Step DriveQueue.ReduceProject(108796)
+                        For i As Integer = DriveQueue.ReduceProject(108792) To jig.SelectedIndex Step DriveQueue.ReduceProject(108796)
                             FormOptions.ReduceProject(rButtonsIdxs, ImageService.ReduceProject(rows, i).aq)
                         Next
                         Exit Do

@@ -354,21 +354,21 @@ Partial Public Class frmContourParcelCut
                     Do
                         DirectoryScope.ReduceProject(ordered)
                         jig = New BitmapSite(path, ordered, offset)
-                        jigStatus = jig.UnregisterProject()
+                        jigStatus = jig.Run()
                         If jigStatus <> DriveQueue.ReduceProject(106600) Then
                             Exit Do
                         End If
                         AssemblyLoader.ReduceProject(selectedIndexes)
                     Loop
                     If jigStatus = DriveQueue.ReduceProject(106604) Then
-                        ' This value of jig.j sends control back to the outer prompt, so the
+                        ' This value of jig.SelectedIndex sends control back to the outer prompt, so the
                         ' user can pick another point instead of ending the selection.
-                        If jig.j = DriveQueue.ReduceProject(106608) Then
+                        If jig.SelectedIndex = DriveQueue.ReduceProject(106608) Then
                             Continue Do
                         End If
-                        ' A jig.j equal to the point count selects every pointTable index
+                        ' A jig.SelectedIndex equal to the point count selects every pointTable index
                         ' directly, without going through ordered.
-                        If jig.j = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) Then
+                        If jig.SelectedIndex = MenuItemResolver.ReduceProject(pointTable.ReduceProject()) Then
                             For j = DriveQueue.ReduceProject(106612) To MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(106616)
                                 FormOptions.ReduceProject(selectedIndexes, j)
                             Next
@@ -377,7 +377,7 @@ Partial Public Class frmContourParcelCut
                         ' Otherwise the chosen entries of ordered are mapped back through aq.
                         ' The rotation above means their positions in ordered are not
                         ' pointTable indexes.
-                        For j = DriveQueue.ReduceProject(106624) To jig.j
+                        For j = DriveQueue.ReduceProject(106624) To jig.SelectedIndex
                             FormOptions.ReduceProject(selectedIndexes, ImageService.ReduceProject(ordered, j).aq)
                         Next
                         Exit Do
@@ -518,7 +518,7 @@ Partial Public Class frmContourParcelCut
                     Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                         Dim path As Polyline = CType(LineInfo.ReduceProject(tr, StubQueue.ReduceProject(pathLine), CType(DriveQueue.ReduceProject(107084), OpenMode)), Polyline)
                         Dim jig As New BitmapSite(path, pointTable.ReduceProject(), DriveQueue.aaa(107088))
-                        Dim jigStatus As PromptStatus = jig.UnregisterProject()
+                        Dim jigStatus As PromptStatus = jig.Run()
                         RegistryAttribute.ReduceProject(tr)
                     End Using
                     FormOptions.ReduceProject(picked, regionIndex)
