@@ -779,7 +779,7 @@ Partial Module ActionCollection
         Dim newPoint As AssemblyScope
         Using tr
             For index = DriveQueue.ReduceProject(70208) To StreamAttribute.ReduceProject(ids) - DriveQueue.ReduceProject(70212) Step DriveQueue.ReduceProject(70424)
-                vertices = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(ids, index), "", CBool(DriveQueue.ReduceProject(70216)), DriveQueue.ReduceProject(70220))
+                vertices = TemplateScope.GetVertices(BitmapLoader.ReduceProject(ids, index), "", CBool(DriveQueue.ReduceProject(70216)), DriveQueue.ReduceProject(70220))
 
                 ent = LineInfo.ReduceProject(tr, BitmapLoader.ReduceProject(ids, index), DriveQueue.ReduceProject(70224))
                 extentsValues(DriveQueue.ReduceProject(70228)) = QueueSet.ReduceProject(ActivityLoader.ReduceProject(QueueInfo.ReduceProject(ent)))

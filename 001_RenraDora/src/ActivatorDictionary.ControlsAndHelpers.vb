@@ -59,7 +59,7 @@ Partial Public Class ActivatorDictionary
     End Sub
 
     Private Function GetPolylineVertices(ByVal polylineId As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of AssemblyScope)
-        Return TemplateScope.ReduceProject(polylineId, layerName, flag, mode)
+        Return TemplateScope.GetVertices(polylineId, layerName, flag, mode)
     End Function
 
     Private Function ReadXData(ByVal applicationName As String, ByVal id As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)

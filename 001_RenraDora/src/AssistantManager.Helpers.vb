@@ -45,10 +45,6 @@ Partial Public Class AssistantManager
         Return DriveContext.ReduceProject()
     End Function
 
-    Private Function GetVertices(ByVal polylineId As ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of AssemblyScope)
-        Return TemplateScope.ReduceProject(polylineId, layerName, flag, mode)
-    End Function
-
     Private Function ReadXData(ByVal applicationName As String, ByVal id As ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
         Return DomainSerializer.ReduceProject(applicationName, id, codes, values)
     End Function

@@ -8,9 +8,9 @@ Partial Module ComponentInvoker
         Return TemplateScope.ReduceProject()
     End Function
 
-    ''' <summary>The vertex reader: TemplateScope.ReduceProject(polylineId, layerName, flag, mode).</summary>
+    ''' <summary>The vertex reader: TemplateScope.GetVertices(polylineId, layerName, flag, mode).</summary>
     Function FreeView(ByVal polylineId As ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of AssemblyScope)
-        Return TemplateScope.ReduceProject(polylineId, layerName, flag, mode)
+        Return TemplateScope.GetVertices(polylineId, layerName, flag, mode)
     End Function
 
 End Module

@@ -504,7 +504,7 @@ Module ContextDictionary
                     ImageAttribute.ReduceProject(layerName)
                     ' The vertex list is read with layerName and stored on the table just
                     ' added.
-                    vertices = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(ids, i), layerName, DriveQueue.ReduceProject(64272) <> 0, DriveQueue.ReduceProject(64276))
+                    vertices = TemplateScope.GetVertices(BitmapLoader.ReduceProject(ids, i), layerName, DriveQueue.ReduceProject(64272) <> 0, DriveQueue.ReduceProject(64276))
                     ConfigScope.ReduceProject(tables, i).ReduceProject(vertices)
                     ' total grows by each outline's vertex count less the DriveQueue value. It
                     ' is later the progress total passed to LineLoader.
@@ -985,7 +985,7 @@ Module ContextDictionary
                 ' Each group polyline is added at most once, because the segment scan leaves
                 ' on the first hit.
                 For j = DriveQueue.ReduceProject(65084) To StreamAttribute.ReduceProject(groupIds) - DriveQueue.ReduceProject(65088) Step DriveQueue.ReduceProject(65152)
-                    vertices = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(groupIds, CInt(j)), "", DriveQueue.ReduceProject(65092) <> 0, DriveQueue.ReduceProject(65096))
+                    vertices = TemplateScope.GetVertices(BitmapLoader.ReduceProject(groupIds, CInt(j)), "", DriveQueue.ReduceProject(65092) <> 0, DriveQueue.ReduceProject(65096))
                     ent = DirectCast(LineInfo.ReduceProject(tr, BitmapLoader.ReduceProject(groupIds, CInt(j)), CType(DriveQueue.ReduceProject(65100), OpenMode)), Entity)
                     If TypeOf ent Is Polyline Then
                         pline = DirectCast(ent, Polyline)
@@ -1073,7 +1073,7 @@ Module ContextDictionary
                     StreamDesigner.ReduceProject(ent, DriveQueue.ReduceProject(65208))
                 Else
                     pline = DirectCast(ent, Polyline)
-                    vertices = TemplateScope.ReduceProject(StubQueue.ReduceProject(pline), "", DriveQueue.ReduceProject(65212) <> 0, DriveQueue.ReduceProject(65216))
+                    vertices = TemplateScope.GetVertices(StubQueue.ReduceProject(pline), "", DriveQueue.ReduceProject(65212) <> 0, DriveQueue.ReduceProject(65216))
                     If MenuItemLayout.ReduceProject(pline) Then
                         lastIndex = MenuItemResolver.ReduceProject(vertices)
                     End If
@@ -1250,7 +1250,7 @@ Module ContextDictionary
         For i = DriveQueue.ReduceProject(65584) To StreamAttribute.ReduceProject(lineIds) - DriveQueue.ReduceProject(65588) Step DriveQueue.ReduceProject(65616)
             id = BitmapLoader.ReduceProject(lineIds, i)
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-                vertices = TemplateScope.ReduceProject(id, "", DriveQueue.ReduceProject(65592) <> 0, DriveQueue.ReduceProject(65596))
+                vertices = TemplateScope.GetVertices(id, "", DriveQueue.ReduceProject(65592) <> 0, DriveQueue.ReduceProject(65596))
                 For j = DriveQueue.ReduceProject(65600) To MenuItemResolver.ReduceProject(vertices) - DriveQueue.ReduceProject(65604) Step DriveQueue.ReduceProject(65612)
                     index = CInt(fe.OrderBookmark(points, ImageService.ReduceProject(vertices, j)))
                     If index <> DriveQueue.ReduceProject(65608) Then
@@ -1268,7 +1268,7 @@ Module ContextDictionary
                 id = BitmapLoader.ReduceProject(allIds, m)
                 ' Members of the line group are never erased by this pass.
                 If Not ReferenceProvider.ReduceProject(lineIds, id) Then
-                    vertices = TemplateScope.ReduceProject(id, "", DriveQueue.ReduceProject(65628) <> 0, DriveQueue.ReduceProject(65632))
+                    vertices = TemplateScope.GetVertices(id, "", DriveQueue.ReduceProject(65628) <> 0, DriveQueue.ReduceProject(65632))
                     For n = DriveQueue.ReduceProject(65636) To MenuItemResolver.ReduceProject(vertices) - DriveQueue.ReduceProject(65640) Step DriveQueue.ReduceProject(65656)
                         index = CInt(fe.OrderBookmark(points, ImageService.ReduceProject(vertices, n)))
                         If index <> DriveQueue.ReduceProject(65644) Then
@@ -1487,7 +1487,7 @@ Module ContextDictionary
                                 maxBound(DriveQueue.ReduceProject(66484)) = DriveQueue.aaa(66488)
                                 maxBound(DriveQueue.ReduceProject(66496)) = DriveQueue.aaa(66500)
                                 maxBound(DriveQueue.ReduceProject(66508)) = DriveQueue.aaa(66512)
-                                vertices = TemplateScope.ReduceProject(StubQueue.ReduceProject(pline), "", DriveQueue.ReduceProject(66520) <> 0, DriveQueue.ReduceProject(66524))
+                                vertices = TemplateScope.GetVertices(StubQueue.ReduceProject(pline), "", DriveQueue.ReduceProject(66520) <> 0, DriveQueue.ReduceProject(66524))
                                 lastIndex = MenuItemResolver.ReduceProject(vertices) - DriveQueue.ReduceProject(66528)
                                 For k = DriveQueue.ReduceProject(66532) To lastIndex Step DriveQueue.ReduceProject(66588)
                                     item = ImageService.ReduceProject(vertices, k)

@@ -211,7 +211,7 @@ Friend Module DeploymentSerializer
         Dim firstSerializer As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
         workingSerializer = XmlFileInvoker.ReduceProject()
         actualSerializer = XmlFileInvoker.ReduceProject()
-        firstSerializer = TemplateScope.ReduceProject(id, String.Empty, DriveQueue.ReduceProject(78756) <> 0, DriveQueue.ReduceProject(78760))
+        firstSerializer = TemplateScope.GetVertices(id, String.Empty, DriveQueue.ReduceProject(78756) <> 0, DriveQueue.ReduceProject(78760))
         Dim hasCollision As Boolean
 
         Dim result As AssemblyScope = OrderBookmark(id, returnSerializer)
@@ -424,7 +424,7 @@ Friend Module DeploymentSerializer
         Dim acadEnt As Entity
         Try
             acadEnt = LineInfo.ReduceProject(acadT, id1, CType(DriveQueue.ReduceProject(78968), OpenMode))
-            firstSerializer = TemplateScope.ReduceProject(id1, String.Empty, DriveQueue.ReduceProject(78972) <> 0, DriveQueue.ReduceProject(78976))
+            firstSerializer = TemplateScope.GetVertices(id1, String.Empty, DriveQueue.ReduceProject(78972) <> 0, DriveQueue.ReduceProject(78976))
 
             paramCount = MenuItemResolver.ReduceProject(firstSerializer)
             ' CInt throws an OverflowException when this product does not fit in an Integer.

@@ -289,7 +289,7 @@ Module EmulatorProvider
         Dim n As Integer
         Dim adjointCounter As Integer
         Dim innerList As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
-        innerList = TemplateScope.ReduceProject(o, "", DriveQueue.ReduceProject(87960) <> 0, DriveQueue.ReduceProject(87964))
+        innerList = TemplateScope.GetVertices(o, "", DriveQueue.ReduceProject(87960) <> 0, DriveQueue.ReduceProject(87964))
         outer = DriveQueue.ReduceProject(87968)
         ' item stores the vertices as interleaved pairs, with the first coordinate and then the
         ' second for each vertex.
@@ -446,7 +446,7 @@ Module EmulatorProvider
                     layoutGraphic = WindowEditor.ReduceProject()
                 End If
 
-                targetDescdescriptor = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(x, i1), "", DriveQueue.ReduceProject(90100) <> 0, DriveQueue.ReduceProject(90104))
+                targetDescdescriptor = TemplateScope.GetVertices(BitmapLoader.ReduceProject(x, i1), "", DriveQueue.ReduceProject(90100) <> 0, DriveQueue.ReduceProject(90104))
                 indexLayout = MenuItemResolver.ReduceProject(targetDescdescriptor) - DriveQueue.ReduceProject(90108)
                 ClientSite.ReduceProject(projectionDescriptor)
 
@@ -544,7 +544,7 @@ Module EmulatorProvider
                 action = WindowEditor.ReduceProject()
             End If
 
-            targetDescdescriptor = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(o, CInt(i)), "", DriveQueue.ReduceProject(90232) <> 0, DriveQueue.ReduceProject(90236))
+            targetDescdescriptor = TemplateScope.GetVertices(BitmapLoader.ReduceProject(o, CInt(i)), "", DriveQueue.ReduceProject(90232) <> 0, DriveQueue.ReduceProject(90236))
             updates = MenuItemResolver.ReduceProject(targetDescdescriptor) - DriveQueue.ReduceProject(90240)
 
             ClientSite.ReduceProject(projectionDescriptor)
@@ -684,7 +684,7 @@ Module EmulatorProvider
             ' Entities already listed in y still get a record, but with empty fields and no vertex
             ' list. There is still one record per entity that was not skipped.
             If Not ReferenceProvider.ReduceProject(y, BitmapLoader.ReduceProject(fileSet1, CInt(layoutId1))) Then
-                targetDescdescriptor = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(fileSet1, CInt(layoutId1)), "", DriveQueue.ReduceProject(90388) <> 0, DriveQueue.ReduceProject(90392))
+                targetDescdescriptor = TemplateScope.GetVertices(BitmapLoader.ReduceProject(fileSet1, CInt(layoutId1)), "", DriveQueue.ReduceProject(90388) <> 0, DriveQueue.ReduceProject(90392))
                 indexLayout = MenuItemResolver.ReduceProject(targetDescdescriptor) - DriveQueue.ReduceProject(90396)
 
                 ClientSite.ReduceProject(projectionDescriptor)

@@ -66,7 +66,7 @@ Public Class Form
             ContextDictionary.acm()
 
             Dim savedStubs As List(Of AssemblyScope) = PcitureCollection.ReduceProject(fp, DriveQueue.ReduceProject(108156) <> 0)
-            Dim objectIdList1 As List(Of AssemblyScope) = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108160)), "", DriveQueue.ReduceProject(108164) <> 0, DriveQueue.ReduceProject(108168))
+            Dim objectIdList1 As List(Of AssemblyScope) = TemplateScope.GetVertices(BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108160)), "", DriveQueue.ReduceProject(108164) <> 0, DriveQueue.ReduceProject(108168))
             Dim objsInFileIdCollection As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
             ClientSite.ReduceProject(objsInFileIdCollection)
             ' existingstring is replaced before the loops so entries from an earlier selection

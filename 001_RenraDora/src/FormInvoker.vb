@@ -1094,7 +1094,7 @@ Partial Friend Module FormInvoker
                 ' The path comes from TemplateScope.ReduceProject with ContextDictionary.fr.
                 ' Each pair of successive path points forms one segment, and outlines are
                 ' taken in the order the segments cross them.
-                path = TemplateScope.ReduceProject(ContextDictionary.fr, "", CBool(DriveQueue.ReduceProject(57512)), DriveQueue.ReduceProject(57516))
+                path = TemplateScope.GetVertices(ContextDictionary.fr, "", CBool(DriveQueue.ReduceProject(57512)), DriveQueue.ReduceProject(57516))
                 For outerIndex = DriveQueue.ReduceProject(57520) To MenuItemResolver.ReduceProject(path) - DriveQueue.ReduceProject(57524) Step DriveQueue.ReduceProject(57620)
                     pathStart = ImageService.ReduceProject(path, outerIndex - DriveQueue.ReduceProject(57528))
                     pathEnd = ImageService.ReduceProject(path, outerIndex)

@@ -21,7 +21,7 @@ Module GroupLayout
             Dim i As List(Of Integer) = DeploymentTable.ReduceProject()
             Dim dNValue As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(uix)), i, DATA)
 
-            abc = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(o, CInt(uix)), "", DriveQueue.ReduceProject(150044) <> 0, DriveQueue.ReduceProject(150048))
+            abc = TemplateScope.GetVertices(BitmapLoader.ReduceProject(o, CInt(uix)), "", DriveQueue.ReduceProject(150044) <> 0, DriveQueue.ReduceProject(150048))
 
             Dim upperHase As Long = MenuItemResolver.ReduceProject(abc) - DriveQueue.ReduceProject(150052)
             ClientSite.ReduceProject(Addd)

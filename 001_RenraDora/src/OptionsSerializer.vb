@@ -167,7 +167,7 @@ Module OptionsSerializer
                     If TypeOf en Is Polyline Then
                         ' A polyline rebuilds mscl from its own points. A circle instead makes
                         ' mscl one entry, built from three of its values.
-                        mscl = TemplateScope.ReduceProject(id, "", DriveQueue.ReduceProject(72880) <> 0, noip)
+                        mscl = TemplateScope.GetVertices(id, "", DriveQueue.ReduceProject(72880) <> 0, noip)
                     Else
                         Dim enc As Circle = en
                         ' TemplateHelper.ReduceProject runs on the circle before AddinScope
@@ -345,7 +345,7 @@ Module OptionsSerializer
                     Dim tmpspl As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), id, fz, labz)
                     Dim mscl2 As AssemblyScope
                     If TypeOf en Is Polyline Then
-                        mscl = TemplateScope.ReduceProject(id, "", DriveQueue.ReduceProject(73052) <> 0, noip)
+                        mscl = TemplateScope.GetVertices(id, "", DriveQueue.ReduceProject(73052) <> 0, noip)
                     Else
                         Dim enc As Circle = en
                         TemplateHelper.ReduceProject(enc)
@@ -554,7 +554,7 @@ Module OptionsSerializer
                 End If
 
                 Dim splLayer As Entity = LineInfo.ReduceProject(tx, BitmapLoader.ReduceProject(listbul, j), DriveQueue.ReduceProject(73632))
-                mscl = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(listbul, j), "", DriveQueue.ReduceProject(73636) <> 0, DriveQueue.ReduceProject(73640))
+                mscl = TemplateScope.GetVertices(BitmapLoader.ReduceProject(listbul, j), "", DriveQueue.ReduceProject(73636) <> 0, DriveQueue.ReduceProject(73640))
 
 
                 splScale = ProcessAttribute.ReduceProject(mscl)
@@ -694,7 +694,7 @@ Module OptionsSerializer
                 ' same length for DomainSerializer.
                 FormOptions.ReduceProject(akt, DriveQueue.ReduceProject(74284))
                 ToolbarProvider.ReduceProject(opls, OutlineProvider.ReduceProject(16053))
-                Dim msc2 As List(Of AssemblyScope) = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(lopoin, j1), "", DriveQueue.ReduceProject(74288) <> 0, DriveQueue.ReduceProject(74292))
+                Dim msc2 As List(Of AssemblyScope) = TemplateScope.GetVertices(BitmapLoader.ReduceProject(lopoin, j1), "", DriveQueue.ReduceProject(74288) <> 0, DriveQueue.ReduceProject(74292))
                 For i1 As Integer = DriveQueue.ReduceProject(74296) To MenuItemResolver.ReduceProject(msc2) - DriveQueue.ReduceProject(74300) Step DriveQueue.ReduceProject(74328)
                     Dim line_ As AssemblyScope = ImageService.ReduceProject(msc2, i1)
                     ' fe.OrderBookmark returns an index into mscl, or the value tested below when

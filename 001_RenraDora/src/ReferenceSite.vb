@@ -24,7 +24,7 @@ Friend Module ReferenceSite
 				currentId = WindowEditor.ReduceProject()
 			End If
 			Dim counter As Long
-			itemList = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(o, CInt(i)), "", DriveQueue.ReduceProject(91104) <> 0, DriveQueue.ReduceProject(91108))
+			itemList = TemplateScope.GetVertices(BitmapLoader.ReduceProject(o, CInt(i)), "", DriveQueue.ReduceProject(91104) <> 0, DriveQueue.ReduceProject(91108))
 			Dim lastIndex As Long = MenuItemResolver.ReduceProject(itemList) - DriveQueue.ReduceProject(91112)
 			ClientSite.ReduceProject(instanceList)
 			Dim j As Long = DriveQueue.ReduceProject(91116)

@@ -113,7 +113,7 @@ Partial Module RegistryFactory
                     ConfigScope.ReduceProject(allRooms, j).BoundaryId = BitmapLoader.ReduceProject(list_Obj, j)
                     lineSegs = SelectionDictionary.ReduceProject()
                     ImageAttribute.ReduceProject(modeText)
-                    lineSegs = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(list_Obj, j), modeText, DriveQueue.ReduceProject(122672) <> 0, DriveQueue.ReduceProject(122676))
+                    lineSegs = TemplateScope.GetVertices(BitmapLoader.ReduceProject(list_Obj, j), modeText, DriveQueue.ReduceProject(122672) <> 0, DriveQueue.ReduceProject(122676))
                     ' The count test guards the index reads below. When the entry at the end
                     ' matches the first one on both lockInitialized and windowCollection, it
                     ' is removed so the outline does not carry a repeat of its start.
@@ -508,7 +508,7 @@ Partial Module RegistryFactory
             db = SelectionEditor.ReduceProject(doc)
             Using trans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 For lineIndex = DriveQueue.ReduceProject(123416) To StreamAttribute.ReduceProject(borderIds) - DriveQueue.ReduceProject(123420) Step DriveQueue.ReduceProject(123484)
-                    lineSegs = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(borderIds, CInt(lineIndex)), "", DriveQueue.ReduceProject(123424) <> 0, DriveQueue.ReduceProject(123428))
+                    lineSegs = TemplateScope.GetVertices(BitmapLoader.ReduceProject(borderIds, CInt(lineIndex)), "", DriveQueue.ReduceProject(123424) <> 0, DriveQueue.ReduceProject(123428))
                     ent = CType(LineInfo.ReduceProject(trans, BitmapLoader.ReduceProject(borderIds, CInt(lineIndex)), CType(DriveQueue.ReduceProject(123432), OpenMode)), Entity)
                     If TypeOf ent Is Polyline Then
                         polyView1 = CType(ent, Polyline)
@@ -594,7 +594,7 @@ Partial Module RegistryFactory
                     StreamDesigner.ReduceProject(ent, DriveQueue.ReduceProject(123528))
                 Else
                     polyView1 = CType(ent, Polyline)
-                    lineSegs = TemplateScope.ReduceProject(StubQueue.ReduceProject(polyView1), "", DriveQueue.ReduceProject(123532) <> 0, DriveQueue.ReduceProject(123536))
+                    lineSegs = TemplateScope.GetVertices(StubQueue.ReduceProject(polyView1), "", DriveQueue.ReduceProject(123532) <> 0, DriveQueue.ReduceProject(123536))
                     If MenuItemLayout.ReduceProject(polyView1) Then
                         segCount = MenuItemResolver.ReduceProject(lineSegs)
                     End If
@@ -806,7 +806,7 @@ Partial Module RegistryFactory
                                 maxs(DriveQueue.ReduceProject(124664)) = DriveQueue.aaa(124668)
                                 maxs(DriveQueue.ReduceProject(124676)) = DriveQueue.aaa(124680)
                                 maxs(DriveQueue.ReduceProject(124688)) = DriveQueue.aaa(124692)
-                                lineSegs = TemplateScope.ReduceProject(StubQueue.ReduceProject(polyView1), "", DriveQueue.ReduceProject(124700) <> 0, DriveQueue.ReduceProject(124704))
+                                lineSegs = TemplateScope.GetVertices(StubQueue.ReduceProject(polyView1), "", DriveQueue.ReduceProject(124700) <> 0, DriveQueue.ReduceProject(124704))
                                 segMax = MenuItemResolver.ReduceProject(lineSegs) - DriveQueue.ReduceProject(124708)
                                 For i = DriveQueue.ReduceProject(124712) To segMax Step DriveQueue.ReduceProject(124768)
                                     pointX = ImageService.ReduceProject(lineSegs, i).lockInitialized
@@ -928,7 +928,7 @@ Partial Module RegistryFactory
         For index = DriveQueue.ReduceProject(124960) To StreamAttribute.ReduceProject(ids) - DriveQueue.ReduceProject(124964) Step DriveQueue.ReduceProject(124976)
             item = Nothing
             lineSegs = SelectionDictionary.ReduceProject()
-            lineSegs = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(ids, CInt(index)), "", DriveQueue.ReduceProject(124968) <> 0, DriveQueue.ReduceProject(124972))
+            lineSegs = TemplateScope.GetVertices(BitmapLoader.ReduceProject(ids, CInt(index)), "", DriveQueue.ReduceProject(124968) <> 0, DriveQueue.ReduceProject(124972))
             DeploymentSerializer.ReduceProject(lineSegs, BitmapLoader.ReduceProject(ids, CInt(index)))
             item.lockInitialized = lineSegs
             item.bo = BitmapLoader.ReduceProject(ids, CInt(index))

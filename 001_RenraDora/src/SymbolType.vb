@@ -1344,7 +1344,7 @@ Module SymbolType
         For o = DriveQueue.ReduceProject(116628) To StreamAttribute.ReduceProject(model) - DriveQueue.ReduceProject(116632) Step DriveQueue.ReduceProject(116644)
             Dim tab As New StubTable
             tab.BoundaryId = BitmapLoader.ReduceProject(model, o)
-            tab.ReduceProject(TemplateScope.ReduceProject(BitmapLoader.ReduceProject(model, o), "", DriveQueue.ReduceProject(116636) <> 0, DriveQueue.ReduceProject(116640)))
+            tab.ReduceProject(TemplateScope.GetVertices(BitmapLoader.ReduceProject(model, o), "", DriveQueue.ReduceProject(116636) <> 0, DriveQueue.ReduceProject(116640)))
 
             StubToken.ReduceProject(tabs, tab)
         Next

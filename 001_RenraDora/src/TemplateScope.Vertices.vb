@@ -13,7 +13,7 @@ Partial Module TemplateScope
     ''' rounded to mode decimals; the points keep the values from before rounding. The entity id is
     ''' kept in ar only when layerName is the setting in slot 58.
     ''' </summary>
-    Function ReduceProject(ByVal polylineId As ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of AssemblyScope)
+    Function GetVertices(ByVal polylineId As ObjectId, ByVal layerName As String, ByVal flag As Boolean, ByVal mode As Integer) As List(Of AssemblyScope)
         Dim points As New List(Of AssemblyScope)
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
         Using tr As Transaction = db.TransactionManager.StartTransaction()

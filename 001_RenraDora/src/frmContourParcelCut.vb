@@ -83,7 +83,7 @@ Partial Public Class frmContourParcelCut
             handleText = ResourceOptions.ReduceProject(BuilderToken.ReduceProject(lookup, args, Nothing))
             Dim handleFound As Boolean = ImageAttribute.ReduceProject(handleText)
             ContextDictionary.acm()
-            points = TemplateScope.ReduceProject(BitmapLoader.ReduceProject(selectedIds, DriveQueue.ReduceProject(106072)), "", DriveQueue.ReduceProject(106076) <> 0, DriveQueue.ReduceProject(106080))
+            points = TemplateScope.GetVertices(BitmapLoader.ReduceProject(selectedIds, DriveQueue.ReduceProject(106072)), "", DriveQueue.ReduceProject(106076) <> 0, DriveQueue.ReduceProject(106080))
             ' aq holds each point's position in this list. SelectRegions later reads aq from a
             ' rotated copy to map jig results back to pointTable indexes, so the number has to
             ' be fixed here, before the table is built. The item is stored back so the change
