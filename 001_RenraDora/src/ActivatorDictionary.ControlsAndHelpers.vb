@@ -63,7 +63,7 @@ Partial Public Class ActivatorDictionary
     End Function
 
     Private Function ReadXData(ByVal applicationName As String, ByVal id As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
-        Return DomainSerializer.ReduceProject(applicationName, id, codes, values)
+        Return DomainSerializer.ReadXData(applicationName, id, codes, values)
     End Function
 
     ''' <summary>The partition run over this form's settings (frmContourParcelCut calls RegistryOptions with itself).</summary>

@@ -45,10 +45,6 @@ Partial Public Class AssistantManager
         Return DriveContext.ReduceProject()
     End Function
 
-    Private Function ReadXData(ByVal applicationName As String, ByVal id As ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
-        Return DomainSerializer.ReduceProject(applicationName, id, codes, values)
-    End Function
-
     Private Sub EraseObjects(ByVal ids As List(Of ObjectId), ByVal id As ObjectId)
         ImageAttribute.ReduceProject(ids, id)
     End Sub

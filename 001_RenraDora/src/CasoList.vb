@@ -164,7 +164,7 @@ Module CasoList
         Dim index As Integer
         Dim entityId As ObjectId
         For Each entityId In CType(selection, IEnumerable)
-            Dim lineObject As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), entityId, tempLines, entList)
+            Dim lineObject As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), entityId, tempLines, entList)
 
             ' pt is rewritten with the same fixed values for every entity, so only the final
             ' contents reach the caller.

@@ -89,7 +89,7 @@ Friend Module DeploymentSerializer
         For maxPt = DriveQueue.ReduceProject(78480) To StreamAttribute.ReduceProject(polyIDTable) - DriveQueue.ReduceProject(78484) Step DriveQueue.ReduceProject(78744)
             Try
                 Dim curTableRec As AssemblyScope = ReduceProject(BitmapLoader.ReduceProject(polyIDTable, maxPt), srotje)
-                Dim ptTable As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(polyIDTable, maxPt), columnTable, controlLineTable)
+                Dim ptTable As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(polyIDTable, maxPt), columnTable, controlLineTable)
                 ' columnObjectTable has a fixed size. More columns than its length raise an
                 ' exception that the per-polyline Catch handles, and that polyline is skipped.
                 For i = DriveQueue.ReduceProject(78488) To PcitureLoader.ReduceProject(columnTable) - DriveQueue.ReduceProject(78492) Step DriveQueue.ReduceProject(78496)

@@ -178,7 +178,7 @@ Public Class DirectoryProvider
         Dim id As ObjectId = entityId
         Dim types As List(Of Integer) = Nothing
         Dim values As List(Of Object) = Nothing
-        Return DomainSerializer.ReduceProject(code, id, types, values)
+        Return DomainSerializer.ReadXData(code, id, types, values)
     End Function
 
     Public Sub ReduceProject(ByVal entityId As ObjectId, ByVal values As List(Of Object))

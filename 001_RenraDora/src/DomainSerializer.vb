@@ -19,7 +19,7 @@ Module DomainSerializer
     ''' block. A missing buffer therefore yields two empty lists, while an exception leaves both
     ''' untouched. The returned list is the same instance placed in [as].
     ''' </summary>
-    Public Function ReduceProject(o As String, ByVal x As ObjectId, Optional ByRef y As Collections.Generic.List(Of Integer) = Nothing, Optional ByRef [as] As List(Of Object) = Nothing) As Collections.Generic.List(Of Object)
+    Public Function ReadXData(o As String, ByVal x As ObjectId, Optional ByRef y As Collections.Generic.List(Of Integer) = Nothing, Optional ByRef [as] As List(Of Object) = Nothing) As Collections.Generic.List(Of Object)
         Dim list As List(Of System.Object) = MemoryAttribute.ReduceProject()
         Dim acIntList As List(Of Integer) = DeploymentTable.ReduceProject()
 

@@ -179,7 +179,7 @@ Friend Module DriveContext
         ' Every object in the list is inspected, including ids from earlier calls. One match
         ' is enough to set sortByAxisX.
         For soloSeriesIndex As Integer = DriveQueue.ReduceProject(812) To StreamAttribute.ReduceProject(selectObjectArr) - DriveQueue.ReduceProject(816) Step DriveQueue.ReduceProject(860)
-            Dim entityData As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(195), BitmapLoader.ReduceProject(selectObjectArr, soloSeriesIndex), selectListOptions, virtualListOptions)
+            Dim entityData As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(195), BitmapLoader.ReduceProject(selectObjectArr, soloSeriesIndex), selectListOptions, virtualListOptions)
             If ConfigLoader.ReduceProject(MenuLoader.ReduceProject(EditorSet.ReduceProject(ReferenceDesigner.ReduceProject(virtualListOptions, DriveQueue.ReduceProject(820)), DriveQueue.ReduceProject(824), CBool(DriveQueue.ReduceProject(828))), EditorSet.ReduceProject(ReferenceDesigner.ReduceProject(virtualListOptions, DriveQueue.ReduceProject(832)), DriveQueue.ReduceProject(836), CBool(DriveQueue.ReduceProject(840))))) Then
                 If DockingPaneLayout.ReduceProject(ReferenceDesigner.ReduceProject(virtualListOptions, DriveQueue.ReduceProject(844)), DriveQueue.ReduceProject(848), CBool(DriveQueue.ReduceProject(852))) Then
                     sortByAxisX = CBool(DriveQueue.ReduceProject(856))

@@ -16,7 +16,7 @@ Module EmulatorProvider
         entityXData = MemoryAttribute.ReduceProject()
         ' Both lists are passed in new and read afterwards, so this call must stay ahead of the
         ' Select Case. Its own return value is not used.
-        Dim resultbuffers As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), o, typeList, entityXData)
+        Dim resultbuffers As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), o, typeList, entityXData)
         Dim n As Integer
         ' The number of type codes read decides whether the entry list can be indexed for every
         ' column below.
@@ -75,7 +75,7 @@ Module EmulatorProvider
         ' For each entity, the key text and its id are added in the same pass. This keeps
         ' ConfigTableBuilder and listStyleOption index-aligned for the paired sort.
         For n = DriveQueue.ReduceProject(87536) To StreamAttribute.ReduceProject(o) - DriveQueue.ReduceProject(87540) Step DriveQueue.ReduceProject(87608)
-            Dim resultbuffers As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, n), typeList, listType)
+            Dim resultbuffers As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, n), typeList, listType)
             ' The layer text is split on the same separator that later joins name and number into
             ' the sort key.
             Dim layerText As String = ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(listType, DriveQueue.ReduceProject(87544)))
@@ -168,7 +168,7 @@ Module EmulatorProvider
 
         For n = DriveQueue.ReduceProject(87624) To StreamAttribute.ReduceProject(o) - DriveQueue.ReduceProject(87628) Step DriveQueue.ReduceProject(87748)
 
-            Dim resultbuffers As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(n)), typeList, listType)
+            Dim resultbuffers As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(n)), typeList, listType)
 
             ' The four alignment texts are tried in order and the first match wins. Reordering
             ' these branches changes which alignment an entity gets.
@@ -384,7 +384,7 @@ Module EmulatorProvider
         Dim j As Long
 
         If [as] Then
-            Dim draw1 As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(x, y), resultbuffers1, import)
+            Dim draw1 As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(x, y), resultbuffers1, import)
 
             If SymbolResolver.ReduceProject(import) > DriveQueue.ReduceProject(90000) Then
                 ' The format check runs before comparing, so malformed text never removes records.
@@ -427,7 +427,7 @@ Module EmulatorProvider
                 projectionDescriptor = SelectionDictionary.ReduceProject()
                 targetDescdescriptor = SelectionDictionary.ReduceProject()
 
-                Dim draw1 As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(x, i1), resultbuffers1, import)
+                Dim draw1 As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(x, i1), resultbuffers1, import)
 
                 If SymbolResolver.ReduceProject(import) > DriveQueue.ReduceProject(90068) Then
                     ' And, not AndAlso, is used, so both comparisons run every time.
@@ -532,7 +532,7 @@ Module EmulatorProvider
             argUnit = DeploymentTable.ReduceProject()
             ReDim strArray(DriveQueue.ReduceProject(90220) - 1)
 
-            Dim item As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(i)), argUnit, import)
+            Dim item As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(i)), argUnit, import)
 
             If SymbolResolver.ReduceProject(import) > DriveQueue.ReduceProject(90224) Then
                 If StoreStream.ReduceProject(ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(import, DriveQueue.ReduceProject(90228))), OutlineProvider.ReduceProject(5295)) Then
@@ -661,7 +661,7 @@ Module EmulatorProvider
             projectionDescriptor = SelectionDictionary.ReduceProject()
             targetDescdescriptor = SelectionDictionary.ReduceProject()
 
-            Dim item As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(fileSet1, CInt(layoutId1)), argUnit, import)
+            Dim item As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(fileSet1, CInt(layoutId1)), argUnit, import)
 
             If SymbolResolver.ReduceProject(import) > DriveQueue.ReduceProject(90364) Then
                 ' Entities whose entry matches are skipped entirely. They add no record and do not

@@ -113,7 +113,7 @@ Public Class Form
             Dim firstId As ObjectId = BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108212))
             Dim colIdxs As List(Of Integer) = Nothing
             Dim colValues As List(Of Object) = Nothing
-            Dim objectIdList As List(Of Object) = DomainSerializer.ReduceProject(sht_ent, firstId, colIdxs, colValues)
+            Dim objectIdList As List(Of Object) = DomainSerializer.ReadXData(sht_ent, firstId, colIdxs, colValues)
 
             ' Stored column values fill the two text boxes only when the query returns more than
             ' the tested count. Otherwise both boxes get the same default text, which the radio

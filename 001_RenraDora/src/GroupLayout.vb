@@ -19,7 +19,7 @@ Module GroupLayout
             Dim Addd As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
             Dim abc As List(Of AssemblyScope) = SelectionDictionary.ReduceProject()
             Dim i As List(Of Integer) = DeploymentTable.ReduceProject()
-            Dim dNValue As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(uix)), i, DATA)
+            Dim dNValue As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(uix)), i, DATA)
 
             abc = TemplateScope.GetVertices(BitmapLoader.ReduceProject(o, CInt(uix)), "", DriveQueue.ReduceProject(150044) <> 0, DriveQueue.ReduceProject(150048))
 

@@ -494,7 +494,7 @@ Partial Public Class NodeResolver
                             Dim TemplateType As StubTable = ConfigScope.ReduceProject(result, i)
                             Dim TemplateTable As List(Of Integer) = Nothing
                             Dim TemplateLayout As List(Of Object) = Nothing
-                            Dim TemplateProjectType As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), TemplateType.BoundaryId, TemplateTable, TemplateLayout)
+                            Dim TemplateProjectType As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), TemplateType.BoundaryId, TemplateTable, TemplateLayout)
                             Dim fOptionsCorrection As XElement = MethodAttribute.ReduceProject(StOptionsCorr)
 
                             ' The name joins ShortName, a separator, i plus a fixed offset, and a

@@ -162,7 +162,7 @@ Module OptionsSerializer
                 ' the single RegistryAttribute call at the end together.
                 Dim en As Entity = LineInfo.ReduceProject(tx, id, DriveQueue.ReduceProject(72876))
                 If TypeOf en Is Polyline Or TypeOf en Is Circle Then
-                    Dim tmpspl As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), id, fz, labz)
+                    Dim tmpspl As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), id, fz, labz)
                     Dim mscl2 As AssemblyScope
                     If TypeOf en Is Polyline Then
                         ' A polyline rebuilds mscl from its own points. A circle instead makes
@@ -342,7 +342,7 @@ Module OptionsSerializer
                     Exit Sub
                 End If
                 If TypeOf en Is Polyline Or TypeOf en Is Circle Then
-                    Dim tmpspl As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), id, fz, labz)
+                    Dim tmpspl As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), id, fz, labz)
                     Dim mscl2 As AssemblyScope
                     If TypeOf en Is Polyline Then
                         mscl = TemplateScope.GetVertices(id, "", DriveQueue.ReduceProject(73052) <> 0, noip)
@@ -544,7 +544,7 @@ Module OptionsSerializer
                 opls = MemoryAttribute.ReduceProject()
                 akt = DeploymentTable.ReduceProject()
 
-                Dim tmpspl As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(listbul, j), akt, opls)
+                Dim tmpspl As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(listbul, j), akt, opls)
 
                 If SymbolResolver.ReduceProject(opls) > DriveQueue.ReduceProject(73616) Then
                     ' Objects whose first label passes this check are skipped entirely.

@@ -28,7 +28,7 @@ Partial Class DeploymentAttribute
         DomainSerializer.ReduceProject(id, codes, values)
     End Sub
     Friend Shared Function FreeView(ByVal name As String, ByVal id As ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
-        Return DomainSerializer.ReduceProject(name, id, codes, values)
+        Return DomainSerializer.ReadXData(name, id, codes, values)
     End Function
 End Class
 

@@ -10,7 +10,7 @@ Friend Module ReferenceSite
 			Dim instanceList As List(Of AssemblyScope) = SelectionDictionary.ReduceProject
 			Dim itemList As List(Of AssemblyScope) = SelectionDictionary.ReduceProject
 			Dim indexList As List(Of Integer) = DeploymentTable.ReduceProject
-			Dim result As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(i)), indexList, itemData)
+			Dim result As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), BitmapLoader.ReduceProject(o, CInt(i)), indexList, itemData)
 			Dim currentId As ObjectId
 			' Items take this object's own id only when itemData passes both checks; otherwise
 			' they take the id from WindowEditor.ReduceProject.

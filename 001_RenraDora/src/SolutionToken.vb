@@ -275,7 +275,7 @@ Partial Public Class SolutionToken
                 ' below.
                 Exit Sub
             End If
-            aryList = DomainSerializer.ReduceProject("S", idList(0), Nothing, Nothing)
+            aryList = DomainSerializer.ReadXData("S", idList(0), Nothing, Nothing)
             ' Only the first value returned for the first picked object is used.
             Me.TextBox2.Text = CStr(aryList(0))
         Finally

@@ -120,7 +120,7 @@ Module TemplateScope
                 If TypeOf ent Is Autodesk.AutoCAD.DatabaseServices.Line Then
 
                     Dim tx As New MethodProvider, acLine As Autodesk.AutoCAD.DatabaseServices.Line = ent
-                    DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), StubQueue.ReduceProject(acLine), intValues, dataValues)
+                    DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), StubQueue.ReduceProject(acLine), intValues, dataValues)
                     ' With linked data the value comes from the linked data read above; without
                     ' it, it comes from the line's own ObjectId.
                     tx.extraValue = XmlFileCollection.ReduceProject(If(useLinkedData, ReferenceDesigner.ReduceProject(dataValues, DriveQueue.ReduceProject(96136)), CObj(StubQueue.ReduceProject(acLine))))

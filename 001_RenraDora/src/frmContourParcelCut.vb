@@ -107,7 +107,7 @@ Partial Public Class frmContourParcelCut
             Dim firstId As ObjectId = BitmapLoader.ReduceProject(selectedIds, DriveQueue.ReduceProject(106104))
             Dim indexes As List(Of Integer) = Nothing
             Dim values As List(Of Object) = Nothing
-            lengths = DomainSerializer.ReduceProject(commandName, firstId, indexes, values)
+            lengths = DomainSerializer.ReadXData(commandName, firstId, indexes, values)
             If SymbolResolver.ReduceProject(lengths) > DriveQueue.ReduceProject(106108) Then
                 ActionQueue.ReduceProject(txtCurArea1, ConfigTable.OrderBookmark(ReferenceDesigner.ReduceProject(lengths, DriveQueue.ReduceProject(106112))))
             Else
