@@ -29,10 +29,6 @@ Partial Public Class AssistantManager
         VectorSettings.ReduceProject(maxX, minX, maxY, minY)
     End Sub
 
-    Private Sub UpdateBounds(ByRef minPt As Double(), ByRef maxPt As Double(), ByVal x As Double, ByVal y As Double)
-        EditorHelper.OrderBookmark(minPt, maxPt, x, y)
-    End Sub
-
     Private Function AreaValue(ByVal text As String) As Double
         Return FormInvoker.abh(text)
     End Function

@@ -206,7 +206,7 @@ Public Class AssistantManager
             For i = 0 To nodeTable.Points.Count - 1
                 x = nodeTable.Points(i).X
                 y = nodeTable.Points(i).Y
-                UpdateBounds(minPt, maxPt, x, y)
+                EditorHelper.UpdateBounds(minPt, maxPt, x, y)
                 If i = 0 Then
                     minPt(0) = x
                     maxPt(0) = x
@@ -355,7 +355,7 @@ Public Class AssistantManager
             For i = 0 To nodeTable.Points.Count - 1
                 x = nodeTable.Points(i).X
                 y = nodeTable.Points(i).Y
-                UpdateBounds(minPt, maxPt, x, y)
+                EditorHelper.UpdateBounds(minPt, maxPt, x, y)
                 If i = 0 Then
                     minPt(0) = x
                     maxPt(0) = x

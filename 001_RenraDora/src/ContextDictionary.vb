@@ -1494,7 +1494,7 @@ Module ContextDictionary
                                     dx = item.lockInitialized
                                     item = ImageService.ReduceProject(vertices, k)
                                     dy = item.windowCollection
-                                    EditorHelper.OrderBookmark(minBound, maxBound, dx, dy)
+                                    EditorHelper.UpdateBounds(minBound, maxBound, dx, dy)
                                     If k = DriveQueue.ReduceProject(66536) Then
                                         minBound(DriveQueue.ReduceProject(66540)) = dx
                                         maxBound(DriveQueue.ReduceProject(66544)) = dx

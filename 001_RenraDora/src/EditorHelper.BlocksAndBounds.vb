@@ -8,7 +8,7 @@ Partial Module EditorHelper
     ''' twins (part 004, frmContourParcelUpdate and StubProvider) call it with the min and max
     ''' arrays whose bounds they then zoom to.
     ''' </summary>
-    Public Sub OrderBookmark(ByRef minBound As Double(), ByRef maxBound As Double(), ByVal x As Double, ByVal y As Double)
+    Public Sub UpdateBounds(ByRef minBound As Double(), ByRef maxBound As Double(), ByVal x As Double, ByVal y As Double)
         If x < minBound(0) Then minBound(0) = x
         If y < minBound(1) Then minBound(1) = y
         If x > maxBound(0) Then maxBound(0) = x

@@ -563,7 +563,7 @@ Partial Module EditorHelper
                 ' Rect. This is the same test that turns the area check off in DrawPoint.
                 If FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then
                     For Each corner As AssemblyScope In contour
-                        OrderBookmark(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
+                        UpdateBounds(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
                     Next
                 End If
                 pointNodes = Nothing
@@ -732,11 +732,11 @@ Partial Module EditorHelper
             If hasPoints Then
                 If FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then
                     For Each corner As AssemblyScope In contour
-                        OrderBookmark(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
+                        UpdateBounds(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
                     Next
                     If withInner Then
                         For Each corner As AssemblyScope In innerContour
-                            OrderBookmark(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
+                            UpdateBounds(minPoint, maxPoint, corner.lockInitialized, corner.windowCollection)
                         Next
                     End If
                 End If

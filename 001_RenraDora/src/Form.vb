@@ -259,7 +259,7 @@ Public Class Form
                 x = stub.lockInitialized
                 stub = ImageService.ReduceProject(existingstring.ReduceProject(), i)
                 y = stub.windowCollection
-                EditorHelper.OrderBookmark(minPt, maxPt, x, y)
+                EditorHelper.UpdateBounds(minPt, maxPt, x, y)
                 If i = DriveQueue.ReduceProject(108460) Then
                     minPt(DriveQueue.ReduceProject(108464)) = x
                     maxPt(DriveQueue.ReduceProject(108468)) = x
@@ -447,7 +447,7 @@ Public Class Form
                 For i As Integer = DriveQueue.ReduceProject(108892) To MenuItemResolver.ReduceProject(existingstring.ReduceProject()) - DriveQueue.ReduceProject(108896) Step DriveQueue.ReduceProject(108952)
                     x = ImageService.ReduceProject(existingstring.ReduceProject(), i).lockInitialized
                     y = ImageService.ReduceProject(existingstring.ReduceProject(), i).windowCollection
-                    EditorHelper.OrderBookmark(minPt, maxPt, x, y)
+                    EditorHelper.UpdateBounds(minPt, maxPt, x, y)
                     If i = DriveQueue.ReduceProject(108900) Then
                         minPt(DriveQueue.ReduceProject(108904)) = x
                         maxPt(DriveQueue.ReduceProject(108908)) = x

@@ -426,7 +426,7 @@ End Class
 
 Partial Class ConnectionTable
     Friend Shared Sub DetachTreeNode(ByRef minBound As Double(), ByRef maxBound As Double(), x As Double, y As Double)
-        EditorHelper.OrderBookmark(minBound, maxBound, x, y)
+        EditorHelper.UpdateBounds(minBound, maxBound, x, y)
     End Sub
 End Class
 

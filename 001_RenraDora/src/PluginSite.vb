@@ -213,7 +213,7 @@ Friend Module PluginSite
                 ' skipped the per-point test above.
                 If FileScope.ReduceProject(service.yg, emptyRect) Then
                     For Each item As AssemblyScope In group.ReduceProject()
-                        EditorHelper.OrderBookmark(xList, yList, item.lockInitialized, item.windowCollection)
+                        EditorHelper.UpdateBounds(xList, yList, item.lockInitialized, item.windowCollection)
                     Next
                 End If
                 ' An outline is drawn only when at least one of its points set hasInside.

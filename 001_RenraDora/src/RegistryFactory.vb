@@ -811,7 +811,7 @@ Partial Module RegistryFactory
                                 For i = DriveQueue.ReduceProject(124712) To segMax Step DriveQueue.ReduceProject(124768)
                                     pointX = ImageService.ReduceProject(lineSegs, i).lockInitialized
                                     pointY = ImageService.ReduceProject(lineSegs, i).windowCollection
-                                    EditorHelper.OrderBookmark(mins, maxs, pointX, pointY)
+                                    EditorHelper.UpdateBounds(mins, maxs, pointX, pointY)
                                     ' The first entry sets both bounds, so the box never
                                     ' includes an outside starting value. For entries (0,0)
                                     ' and (10,4), the box runs from (0,0) to (10,4).

@@ -247,7 +247,7 @@ Partial Public Class frmContourParcelCut
                 x = item.lockInitialized
                 item = ImageService.ReduceProject(pointTable.ReduceProject(), i)
                 y = item.windowCollection
-                EditorHelper.OrderBookmark(minValues, maxValues, x, y)
+                EditorHelper.UpdateBounds(minValues, maxValues, x, y)
                 ' One iteration seeds both the minimum and the maximum from its own point, and
                 ' later points only widen the box.
                 If i = DriveQueue.ReduceProject(106292) Then
@@ -425,7 +425,7 @@ Partial Public Class frmContourParcelCut
             For i = DriveQueue.ReduceProject(106716) To MenuItemResolver.ReduceProject(pointTable.ReduceProject()) - DriveQueue.ReduceProject(106720)
                 x = ImageService.ReduceProject(pointTable.ReduceProject(), i).lockInitialized
                 y = ImageService.ReduceProject(pointTable.ReduceProject(), i).windowCollection
-                EditorHelper.OrderBookmark(minValues, maxValues, x, y)
+                EditorHelper.UpdateBounds(minValues, maxValues, x, y)
                 If i = DriveQueue.ReduceProject(106724) Then
                     minValues(DriveQueue.ReduceProject(106728)) = x
                     maxValues(DriveQueue.ReduceProject(106732)) = x
