@@ -86,14 +86,14 @@ Partial Public Class XmlFileLayout
         Else
           ' Any other entity is reduced to a list of points, and the box is the range those points
           ' cover.
-          AllBrushes = TemplateScope.ReduceProject(qd, "", DriveQueue.ReduceProject(138036) <> 0, DriveQueue.ReduceProject(138040))
+          AllBrushes = TemplateScope.GetVertices(qd, "", DriveQueue.ReduceProject(138036) <> 0, DriveQueue.ReduceProject(138040))
           br = MenuItemResolver.ReduceProject(AllBrushes) - DriveQueue.ReduceProject(138044)
 
           For i = DriveQueue.ReduceProject(138048) To br Step DriveQueue.ReduceProject(138104)
             minBx = ImageService.ReduceProject(AllBrushes, CInt(i)).lockInitialized
             minBy = ImageService.ReduceProject(AllBrushes, CInt(i)).windowCollection
 
-            EditorHelper.OrderBookmark(minx, maxx, minBx, minBy)
+            EditorHelper.UpdateBounds(minx, maxx, minBx, minBy)
 
             ' The first point overwrites both the minimum and the maximum of each axis, so the
             ' preset values above never take part in the comparison. If the loop runs zero times,
@@ -152,7 +152,7 @@ Partial Public Class XmlFileLayout
     Dim dbInfo As List(Of Object)
     Dim layers As List(Of Integer) = DeploymentTable.ReduceProject()
     dbInfo = MemoryAttribute.ReduceProject()
-    Dim layerInfo As List(Of Object) = DomainSerializer.ReduceProject(OutlineProvider.ReduceProject(10239), o, layers, dbInfo)
+    Dim layerInfo As List(Of Object) = DomainSerializer.ReadXData(OutlineProvider.ReduceProject(10239), o, layers, dbInfo)
 
     Dim i As Integer
     Dim count As Integer = PcitureLoader.ReduceProject(layers) - DriveQueue.ReduceProject(138188)
