@@ -72,7 +72,7 @@ Partial Public Class ActivatorDictionary
     End Function
 
     Private Sub Display(ByVal maxX As Double, ByVal minX As Double, ByVal maxY As Double, ByVal minY As Double)
-        VectorSettings.ReduceProject(maxX, minX, maxY, minY)
+        VectorSettings.ZoomWindow(maxX, minX, maxY, minY)
     End Sub
 
     Private Function GetTurnDirection(ByVal x1 As Double, ByVal y1 As Double, ByVal centreX As Double, ByVal centreY As Double, ByVal x2 As Double, ByVal y2 As Double) As Double

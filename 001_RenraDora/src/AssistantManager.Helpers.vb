@@ -25,10 +25,6 @@ Partial Public Class AssistantManager
         Return VectorSettings.ReduceProject(form)
     End Function
 
-    Private Sub ZoomWindow(ByVal maxX As Double, ByVal minX As Double, ByVal maxY As Double, ByVal minY As Double)
-        VectorSettings.ReduceProject(maxX, minX, maxY, minY)
-    End Sub
-
     Private Function AreaValue(ByVal text As String) As Double
         Return FormInvoker.abh(text)
     End Function

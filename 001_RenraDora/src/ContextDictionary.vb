@@ -1526,7 +1526,7 @@ Module ContextDictionary
                                 minBound(DriveQueue.ReduceProject(66648)) = minBound(DriveQueue.ReduceProject(66652)) - dy
                                 marginX = ClientDesigner.ReduceProject(maxBound(DriveQueue.ReduceProject(66656)) - minBound(DriveQueue.ReduceProject(66660))) / DriveQueue.aaa(66664)
                                 marginY = ClientDesigner.ReduceProject(maxBound(DriveQueue.ReduceProject(66672)) - minBound(DriveQueue.ReduceProject(66676))) / DriveQueue.aaa(66680)
-                                VectorSettings.ReduceProject(maxBound(DriveQueue.ReduceProject(66688)) + marginX, minBound(DriveQueue.ReduceProject(66692)) - marginX, maxBound(DriveQueue.ReduceProject(66696)) + marginY, minBound(DriveQueue.ReduceProject(66700)) - marginY)
+                                VectorSettings.ZoomWindow(maxBound(DriveQueue.ReduceProject(66688)) + marginX, minBound(DriveQueue.ReduceProject(66692)) - marginX, maxBound(DriveQueue.ReduceProject(66696)) + marginY, minBound(DriveQueue.ReduceProject(66700)) - marginY)
                                 PartitionSettings.ReduceProject(OutlineProvider.ReduceProject(14207), OutlineProvider.ReduceProject(14278), CType(DriveQueue.ReduceProject(66704), System.Windows.Forms.MessageBoxButtons), CType(DriveQueue.ReduceProject(66708), System.Windows.Forms.MessageBoxIcon))
                                 promptArgs = New Object(DriveQueue.ReduceProject(66712) - 1) {}
                                 promptArgs(DriveQueue.ReduceProject(66716)) = DialogQueue.ReduceProject(OutlineProvider.ReduceProject(14207), TemplateScope.lockInitialized)

@@ -290,7 +290,7 @@ Public Class Form
             minPt(DriveQueue.ReduceProject(108572)) = minPt(DriveQueue.ReduceProject(108576)) - y
             marginX = ClientDesigner.ReduceProject(maxPt(DriveQueue.ReduceProject(108580)) - minPt(DriveQueue.ReduceProject(108584))) / DriveQueue.aaa(108588)
             marginY = ClientDesigner.ReduceProject(maxPt(DriveQueue.ReduceProject(108596)) - minPt(DriveQueue.ReduceProject(108600))) / DriveQueue.aaa(108604)
-            VectorSettings.ReduceProject(maxPt(DriveQueue.ReduceProject(108612)) + marginX, minPt(DriveQueue.ReduceProject(108616)) - marginX, maxPt(DriveQueue.ReduceProject(108620)) + marginY, minPt(DriveQueue.ReduceProject(108624)) - marginY)
+            VectorSettings.ZoomWindow(maxPt(DriveQueue.ReduceProject(108612)) + marginX, minPt(DriveQueue.ReduceProject(108616)) - marginX, maxPt(DriveQueue.ReduceProject(108620)) + marginY, minPt(DriveQueue.ReduceProject(108624)) - marginY)
             textHeight = DriveQueue.aaa(108628)
             ' Text height is a fixed base plus a term proportional to the box height. Doubling the
             ' height doubles that term.
@@ -476,7 +476,7 @@ Public Class Form
                 minPt(DriveQueue.ReduceProject(109012)) = minPt(DriveQueue.ReduceProject(109016)) - y
                 marginX = ClientDesigner.ReduceProject(maxPt(DriveQueue.ReduceProject(109020)) - minPt(DriveQueue.ReduceProject(109024))) / DriveQueue.aaa(109028)
                 marginY = ClientDesigner.ReduceProject(maxPt(DriveQueue.ReduceProject(109036)) - minPt(DriveQueue.ReduceProject(109040))) / DriveQueue.aaa(109044)
-                VectorSettings.ReduceProject(maxPt(DriveQueue.ReduceProject(109052)) + marginX, minPt(DriveQueue.ReduceProject(109056)) - marginX, maxPt(DriveQueue.ReduceProject(109060)) + marginY, minPt(DriveQueue.ReduceProject(109064)) - marginY)
+                VectorSettings.ZoomWindow(maxPt(DriveQueue.ReduceProject(109052)) + marginX, minPt(DriveQueue.ReduceProject(109056)) - marginX, maxPt(DriveQueue.ReduceProject(109060)) + marginY, minPt(DriveQueue.ReduceProject(109064)) - marginY)
                 If checkNeighbours Or askFirst Then
                     Dim answer As DialogResult = PartitionSettings.ReduceProject(message, OutlineProvider.ReduceProject(14278), DriveQueue.ReduceProject(109068), DriveQueue.ReduceProject(109072))
                     If answer <> DriveQueue.ReduceProject(109076) Then

@@ -159,7 +159,7 @@ Partial Class OutlineStream
         End Get
     End Property
     Friend Shared Sub FreeView(maxX As Double, minX As Double, maxY As Double, minY As Double)
-        VectorSettings.ReduceProject(maxX, minX, maxY, minY)
+        VectorSettings.ZoomWindow(maxX, minX, maxY, minY)
     End Sub
 End Class
 

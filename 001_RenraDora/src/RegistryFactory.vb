@@ -848,7 +848,7 @@ Partial Module RegistryFactory
                                 ' ClientDesigner and another divisor before the view is set.
                                 marginX = ClientDesigner.ReduceProject(maxs(DriveQueue.ReduceProject(124836)) - mins(DriveQueue.ReduceProject(124840))) / DriveQueue.aaa(124844)
                                 marginY = ClientDesigner.ReduceProject(maxs(DriveQueue.ReduceProject(124852)) - mins(DriveQueue.ReduceProject(124856))) / DriveQueue.aaa(124860)
-                                VectorSettings.ReduceProject(maxs(DriveQueue.ReduceProject(124868)) + marginX, mins(DriveQueue.ReduceProject(124872)) - marginX, maxs(DriveQueue.ReduceProject(124876)) + marginY, mins(DriveQueue.ReduceProject(124880)) - marginY)
+                                VectorSettings.ZoomWindow(maxs(DriveQueue.ReduceProject(124868)) + marginX, mins(DriveQueue.ReduceProject(124872)) - marginX, maxs(DriveQueue.ReduceProject(124876)) + marginY, mins(DriveQueue.ReduceProject(124880)) - marginY)
                                 PartitionSettings.ReduceProject(OutlineProvider.ReduceProject(14207), OutlineProvider.ReduceProject(14278), CType(DriveQueue.ReduceProject(124884), System.Windows.Forms.MessageBoxButtons), CType(DriveQueue.ReduceProject(124888), System.Windows.Forms.MessageBoxIcon))
                                 args = New Object(DriveQueue.ReduceProject(124892) - 1) {}
                                 args(DriveQueue.ReduceProject(124896)) = DialogQueue.ReduceProject(OutlineProvider.ReduceProject(14207), TemplateScope.lockInitialized)

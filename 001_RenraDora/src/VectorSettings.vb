@@ -5,7 +5,7 @@ Friend Module VectorSettings
     Public ai As Double = DriveQueue.aaa(2988)
     Public aj As Double = DriveQueue.aaa(2996)
 
-    Public Sub ReduceProject(ByVal maxX As Double, ByVal minX As Double, ByVal maxY As Double, ByVal minY As Double)
+    Public Sub ZoomWindow(ByVal maxX As Double, ByVal minX As Double, ByVal maxY As Double, ByVal minY As Double)
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
         Dim tr As Autodesk.AutoCAD.DatabaseServices.Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))

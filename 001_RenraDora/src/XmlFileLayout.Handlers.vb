@@ -128,7 +128,7 @@ Partial Public Class XmlFileLayout
         maxx(DriveQueue.ReduceProject(138148)) = maxx(DriveQueue.ReduceProject(138152)) + minBy
         minx(DriveQueue.ReduceProject(138156)) = minx(DriveQueue.ReduceProject(138160)) - minBx
         minx(DriveQueue.ReduceProject(138164)) = minx(DriveQueue.ReduceProject(138168)) - minBy
-        VectorSettings.ReduceProject(maxx(DriveQueue.ReduceProject(138172)), minx(DriveQueue.ReduceProject(138176)), maxx(DriveQueue.ReduceProject(138180)), minx(DriveQueue.ReduceProject(138184)))
+        VectorSettings.ZoomWindow(maxx(DriveQueue.ReduceProject(138172)), minx(DriveQueue.ReduceProject(138176)), maxx(DriveQueue.ReduceProject(138180)), minx(DriveQueue.ReduceProject(138184)))
 
         pointResult = AssistantDictionary.ReduceProject(BitmapService.ReduceProject(acadDoc), OutlineProvider.ReduceProject(45791))
         GroupResolver.ReduceProject(acadobj)

@@ -281,7 +281,7 @@ Partial Public Class frmContourParcelCut
             minValues(DriveQueue.ReduceProject(106404)) = minValues(DriveQueue.ReduceProject(106408)) - y
             marginX = ClientDesigner.ReduceProject(maxValues(DriveQueue.ReduceProject(106412)) - minValues(DriveQueue.ReduceProject(106416))) / DriveQueue.aaa(106420)
             marginY = ClientDesigner.ReduceProject(maxValues(DriveQueue.ReduceProject(106428)) - minValues(DriveQueue.ReduceProject(106432))) / DriveQueue.aaa(106436)
-            VectorSettings.ReduceProject(maxValues(DriveQueue.ReduceProject(106444)) + marginX, minValues(DriveQueue.ReduceProject(106448)) - marginX, maxValues(DriveQueue.ReduceProject(106452)) + marginY, minValues(DriveQueue.ReduceProject(106456)) - marginY)
+            VectorSettings.ZoomWindow(maxValues(DriveQueue.ReduceProject(106444)) + marginX, minValues(DriveQueue.ReduceProject(106448)) - marginX, maxValues(DriveQueue.ReduceProject(106452)) + marginY, minValues(DriveQueue.ReduceProject(106456)) - marginY)
             offset = DriveQueue.aaa(106460)
             Dim span As Double = maxValues(DriveQueue.ReduceProject(106468)) - minValues(DriveQueue.ReduceProject(106472))
             Dim ratio As Double = span / DriveQueue.aaa(106476)
@@ -454,7 +454,7 @@ Partial Public Class frmContourParcelCut
             minValues(DriveQueue.ReduceProject(106836)) = minValues(DriveQueue.ReduceProject(106840)) - y
             marginX = ClientDesigner.ReduceProject(maxValues(DriveQueue.ReduceProject(106844)) - minValues(DriveQueue.ReduceProject(106848))) / DriveQueue.aaa(106852)
             marginY = ClientDesigner.ReduceProject(maxValues(DriveQueue.ReduceProject(106860)) - minValues(DriveQueue.ReduceProject(106864))) / DriveQueue.aaa(106868)
-            VectorSettings.ReduceProject(maxValues(DriveQueue.ReduceProject(106876)) + marginX, minValues(DriveQueue.ReduceProject(106880)) - marginX, maxValues(DriveQueue.ReduceProject(106884)) + marginY, minValues(DriveQueue.ReduceProject(106888)) - marginY)
+            VectorSettings.ZoomWindow(maxValues(DriveQueue.ReduceProject(106876)) + marginX, minValues(DriveQueue.ReduceProject(106880)) - marginX, maxValues(DriveQueue.ReduceProject(106884)) + marginY, minValues(DriveQueue.ReduceProject(106888)) - marginY)
             pathLine = IconSet.ReduceProject()
             ' The path polyline lives in model space only while this method runs. EraseEntity
             ' at the end removes it by id, so it must stay in the database until then.
