@@ -140,7 +140,7 @@ Public Class ControlStack
 
             If rc = Windows.Forms.DialogResult.OK Then
                 Dim dataFolder As String = CStr(ContextDictionary.fp(56))
-                Dim folderCheck As Boolean = SelectionToken.FreeView(dataFolder)
+                Dim folderCheck As Boolean = SelectionToken.CreateLayer(dataFolder)
                 ' The cancel flag is read before any cell is placed and again after each cell.
                 ' Leaving early keeps the cells already placed, closes the progress once it has
                 ' started, and skips Close.

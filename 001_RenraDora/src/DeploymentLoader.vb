@@ -164,11 +164,11 @@ Module DeploymentLoader
             indexArgs = New Object(PackageScope.FreeView(122772) - 1) {}
             indexArgs(PackageScope.FreeView(122776)) = PackageScope.FreeView(122780)
             folderText = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
-            SelectionToken.FreeView(folderText)
+            SelectionToken.CreateLayer(folderText)
             indexArgs = New Object(PackageScope.FreeView(122784) - 1) {}
             indexArgs(PackageScope.FreeView(122788)) = PackageScope.FreeView(122792)
             prefixText = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, indexArgs, Nothing))
-            SelectionToken.FreeView(prefixText)
+            SelectionToken.CreateLayer(prefixText)
             SelectionToken.acy(prefixText)
             numberCount = PackageScope.FreeView(122796)
             message = NodeEventArgs.FreeView(13758)
@@ -998,7 +998,7 @@ Module DeploymentLoader
             separators(PackageScope.FreeView(125348)) = NodeEventArgs.FreeView(5874)
             fields = DockingPaneSet.FreeView(PathLoader.DetachTreeNode(ClientEditor.FreeView(values, PackageScope.FreeView(125340))), separators, PackageScope.FreeView(125352))
             groupName = fields(PackageScope.FreeView(125356))
-            SelectionToken.FreeView(groupName)
+            SelectionToken.CreateLayer(groupName)
             groupType = SelectionCollection.FreeView(fields(PackageScope.FreeView(125360)))
             groupCode = fields(PackageScope.FreeView(125364))
             numbered = PackageScope.FreeView(125368) <> 0

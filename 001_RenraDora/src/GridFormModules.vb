@@ -21,9 +21,6 @@ Friend Module BlockModule
     Friend Function LoadBlock(ByVal blockName As String, ByVal doCreate As Boolean) As Boolean
         Return ReferenceSerializer.DetachTreeNode(blockName, doCreate)
     End Function
-    Friend Function CreateLayer(ByVal layerName As String) As Boolean
-        Return SelectionToken.FreeView(layerName)
-    End Function
     Friend Function InsertBlock(ByVal blockName As String, ByVal position As GridPoint, ByVal layerName As String, ByVal colorIndex As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal scale As Double) As ObjectId
         Return ReferenceSerializer.FreeView(blockName, New AssemblyScope With {.X = position.X, .Y = position.Y}, layerName, colorIndex, text1, text2, text3, scale)
     End Function

@@ -51,9 +51,9 @@ Module ReferenceSerializer
                 Args = New Object(PackageScope.FreeView(92404) - 1) {}
                 Args(PackageScope.FreeView(92408)) = PackageScope.FreeView(92412)
                 Dim LayerName As String = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
-                ' SelectionToken.FreeView is given every layer name before that name is looked up
+                ' SelectionToken.CreateLayer is given every layer name before that name is looked up
                 ' in the layer table below. Keep the call ahead of the lookup.
-                SelectionToken.FreeView(LayerName)
+                SelectionToken.CreateLayer(LayerName)
 
                 ' RimFunI is read before DriveInvoker is called with the new layer's id. It is
                 ' handed back to DriveInvoker after the transaction has ended.
@@ -96,7 +96,7 @@ Module ReferenceSerializer
                 FunctionDesigner.FreeView(StartRim, PackageScope.aaa(92444), PackageScope.aaa(92452), PackageScope.aaa(92460))
                 Args = New Object(PackageScope.FreeView(92468) - 1) {}
                 Args(PackageScope.FreeView(92472)) = PackageScope.FreeView(92476)
-                SelectionToken.FreeView(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing)))
+                SelectionToken.CreateLayer(DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing)))
 
                 'Circle
                 Dim acCirc As Circle
@@ -130,7 +130,7 @@ Module ReferenceSerializer
                 Dim AttLayerName As String = DomainSettings.FreeView(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
                 ' AttLayerName goes through the same SelectionToken-then-lookup order as
                 ' LayerName.
-                SelectionToken.FreeView(AttLayerName)
+                SelectionToken.CreateLayer(AttLayerName)
 
                 'SW
                 acLyrTblRec = ControlQueue.FreeView(t, PluginManager.FreeView(acLyrTbl, AttLayerName), CType(PackageScope.FreeView(92524), OpenMode))
@@ -608,14 +608,14 @@ Module ReferenceSerializer
                     Dim Args As Object() = New Object(PackageScope.FreeView(93724) - 1) {}
                     Args(PackageScope.FreeView(93728)) = PackageScope.FreeView(93732)
                     Dim ksname As String = PathLoader.DetachTreeNode(PaneStack.FreeView(ContextDictionary.fp, Args, Nothing))
-                    SelectionToken.FreeView(ksname)
+                    SelectionToken.CreateLayer(ksname)
 
                     RimFunI = ActivityDesigner.FreeView(db)
 
                     Dim acLyrTbl As LayerTable
                     acLyrTbl = ControlQueue.FreeView(t, DiskSerializer.FreeView(db), CType(PackageScope.FreeView(93736), OpenMode))
 
-                    ' ksname is looked up here only after SelectionToken.FreeView has been given
+                    ' ksname is looked up here only after SelectionToken.CreateLayer has been given
                     ' it.
                     DriveInvoker.FreeView(db, PluginManager.FreeView(acLyrTbl, ksname))
 

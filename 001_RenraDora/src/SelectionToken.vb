@@ -17,7 +17,7 @@ Module SelectionToken
     ''' Returns one flag when layer o already exists and the initial value of bx when a new layer is
     ''' created.
     ''' </summary>
-    Function FreeView(ByVal o As String) As Boolean
+    Function CreateLayer(ByVal o As String) As Boolean
         Dim bx As Boolean = PackageScope.FreeView(95284) <> 0
 
         Dim docCur As Document = DriveStream.FreeView(AssistantEventArgs.FreeView())

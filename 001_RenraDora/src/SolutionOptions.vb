@@ -151,7 +151,7 @@ Public Class SolutionOptions
 
             If result = DialogResult.Yes Then
                 layerName = CStr(ConfigModule.Values(1))
-                Dim layerCreated As Boolean = BlockModule.CreateLayer(layerName)
+                Dim layerCreated As Boolean = SelectionToken.CreateLayer(layerName)
                 ' A stop requested earlier ends the command before any marker is drawn.
                 If ProgressModule.Stopped = True Then
                     Exit Sub

@@ -57,7 +57,7 @@ Partial Public Class TemplateDictionary
 
     Private NotInheritable Class LayerUtility
         Friend Shared Function CreateLayer(ByVal layerName As String) As Boolean
-            Return SelectionToken.FreeView(layerName)
+            Return SelectionToken.CreateLayer(layerName)
         End Function
     End Class
 
