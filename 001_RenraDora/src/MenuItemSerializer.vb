@@ -11,13 +11,4 @@ Partial Public Structure MenuItemSerializer
         End Set
     End Property
 
-    Friend Property bp As String
-        Get
-            Return Text
-        End Get
-        Set(ByVal value As String)
-            Text = value
-        End Set
-    End Property
-
 End Structure

@@ -67,7 +67,7 @@ Module PageDictionary
             ProjectPath = ActivatorInvoker.FreeView(ProjectPath)
             ServerProvider.FreeView(ProjectPath, PartitionAttribute.FreeView(SelView, CInt(x)))
             Block.uriDisposed = ProjectPath
-            Block.bp = DomainSettings.FreeView(ClientEditor.FreeView(Source, PackageScope.FreeView(91164)))
+            Block.Text = DomainSettings.FreeView(ClientEditor.FreeView(Source, PackageScope.FreeView(91164)))
             Block.bo = PartitionAttribute.FreeView(SelView, CInt(x))
 
             DeploymentSite.FreeView(View, Block)

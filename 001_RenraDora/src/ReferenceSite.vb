@@ -57,7 +57,7 @@ Friend Module ReferenceSite
 			Dim algoList As List(Of AssemblyScope) = ProcessAttribute.ReduceProject(instanceList)
 			DeploymentSerializer.ReduceProject(algoList, BitmapLoader.ReduceProject(o, CInt(i)))
 			menuItem.lockInitialized = algoList
-			menuItem.bp = ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(itemData, DriveQueue.ReduceProject(91140)))
+			menuItem.Text = ResourceOptions.ReduceProject(ReferenceDesigner.ReduceProject(itemData, DriveQueue.ReduceProject(91140)))
 			' bo holds the source object's id; acr compares entries by this field alone.
 			menuItem.bo = BitmapLoader.ReduceProject(o, CInt(i))
 			FormToken.ReduceProject(menuList, menuItem)
