@@ -135,7 +135,7 @@ Friend Module PluginSite
             ' records is indexed with CInt, so i always stays within Integer range because it is
             ' bounded by records.Length.
             Dim record As OptionsOptions = records(CInt(i))
-            Dim scope As AssemblyScope = New AssemblyScope With {.lockInitialized = record.bc, .windowCollection = record.bd}
+            Dim scope As AssemblyScope = New AssemblyScope With {.lockInitialized = record.firstNumber, .windowCollection = record.secondNumber}
             Dim inside As Boolean = DriveQueue.ReduceProject(71152) <> 0
             ' inside only governs whether this record gets a block inserted. hasInside records,
             ' for the whole group, whether the outline should be drawn.
@@ -156,7 +156,7 @@ Friend Module PluginSite
                 ' A record at the marker position with an empty logSet is skipped without
                 ' counting, so groupCount stays unchanged and the next record starts the outline
                 ' instead.
-                If record.bc = DriveQueue.aaa(71176) And record.bd = DriveQueue.aaa(71184) And DeviceLoader.ReduceProject(record.logSet, "", DriveQueue.ReduceProject(71192) <> 0) = DriveQueue.ReduceProject(71196) Then
+                If record.firstNumber = DriveQueue.aaa(71176) And record.secondNumber = DriveQueue.aaa(71184) And DeviceLoader.ReduceProject(record.logSet, "", DriveQueue.ReduceProject(71192) <> 0) = DriveQueue.ReduceProject(71196) Then
                     Continue For
                 End If
                 If DeviceLoader.ReduceProject(record.optionsInstance, OutlineProvider.ReduceProject(5816), DriveQueue.ReduceProject(71200) <> 0) = DriveQueue.ReduceProject(71204) Then useAlt = DriveQueue.ReduceProject(71208) <> 0
@@ -165,17 +165,17 @@ Friend Module PluginSite
                 If inside And enabled Then
                     ' A block is inserted only when the point passed the area test and the service
                     ' allows it. The record is added to the group either way.
-                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.chkRenameBlock))
+                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.firstNumber, record.secondNumber, record.labelText, scopes, record.firstText, count, text, ResourceOptions.ReduceProject(record.firstItem), ResourceOptions.ReduceProject(record.secondItem), RegistryDictionary.ReduceProject(service.chkRenameBlock))
                     ToolbarSerializer.ReduceProject(insertedIds, insertedId)
                 End If
 
                 groupCount += DriveQueue.ReduceProject(71212)
-            ElseIf If(record.bc = group.ReduceProject(DriveQueue.ReduceProject(71216)).lockInitialized And record.bd = group.ReduceProject(DriveQueue.ReduceProject(71220)).windowCollection, 1, 0) = DriveQueue.ReduceProject(71224) And If(record.bc = DriveQueue.aaa(71228) And record.bd = DriveQueue.aaa(71236) And DeviceLoader.ReduceProject(record.logSet, "", DriveQueue.ReduceProject(71244) <> 0) = DriveQueue.ReduceProject(71248), 1, 0) = DriveQueue.ReduceProject(71252) And If(i = records.Length - DriveQueue.ReduceProject(71256), 1, 0) = DriveQueue.ReduceProject(71260) Then
+            ElseIf If(record.firstNumber = group.ReduceProject(DriveQueue.ReduceProject(71216)).lockInitialized And record.secondNumber = group.ReduceProject(DriveQueue.ReduceProject(71220)).windowCollection, 1, 0) = DriveQueue.ReduceProject(71224) And If(record.firstNumber = DriveQueue.aaa(71228) And record.secondNumber = DriveQueue.aaa(71236) And DeviceLoader.ReduceProject(record.logSet, "", DriveQueue.ReduceProject(71244) <> 0) = DriveQueue.ReduceProject(71248), 1, 0) = DriveQueue.ReduceProject(71252) And If(i = records.Length - DriveQueue.ReduceProject(71256), 1, 0) = DriveQueue.ReduceProject(71260) Then
                 If DeviceLoader.ReduceProject(record.optionsInstance, OutlineProvider.ReduceProject(5816), DriveQueue.ReduceProject(71264) <> 0) = DriveQueue.ReduceProject(71268) Then useAlt = DriveQueue.ReduceProject(71272) <> 0
                 DatabaseManager.ReduceProject(group.ReduceProject(), scope)
 
                 If inside And enabled Then
-                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.chkRenameBlock))
+                    Dim insertedId As ObjectId = InsertRecord(record.logSet, record.firstNumber, record.secondNumber, record.labelText, scopes, record.firstText, count, text, ResourceOptions.ReduceProject(record.firstItem), ResourceOptions.ReduceProject(record.secondItem), RegistryDictionary.ReduceProject(service.chkRenameBlock))
                     ToolbarSerializer.ReduceProject(insertedIds, insertedId)
                 End If
                 groupCount += DriveQueue.ReduceProject(71276)
@@ -183,11 +183,11 @@ Friend Module PluginSite
                 ' The last record still joins the outline when it differs from the stored group
                 ' point, so the final outline does not lose its last vertex. A record that repeats
                 ' that point is not added again.
-                If i = records.Length - DriveQueue.ReduceProject(71280) And If(record.bc = group.ReduceProject(DriveQueue.ReduceProject(71284)).lockInitialized, 1, 0) = DriveQueue.ReduceProject(71288) And If(record.bd = group.ReduceProject(DriveQueue.ReduceProject(71292)).windowCollection, 1, 0) = DriveQueue.ReduceProject(71296) Then
+                If i = records.Length - DriveQueue.ReduceProject(71280) And If(record.firstNumber = group.ReduceProject(DriveQueue.ReduceProject(71284)).lockInitialized, 1, 0) = DriveQueue.ReduceProject(71288) And If(record.secondNumber = group.ReduceProject(DriveQueue.ReduceProject(71292)).windowCollection, 1, 0) = DriveQueue.ReduceProject(71296) Then
                     DatabaseManager.ReduceProject(group.ReduceProject(), scope)
 
                     If inside And enabled Then
-                        Dim insertedId As ObjectId = InsertRecord(record.logSet, record.bc, record.bd, record.bg, scopes, record.bi, count, text, ResourceOptions.ReduceProject(record.be), ResourceOptions.ReduceProject(record.bf), RegistryDictionary.ReduceProject(service.chkRenameBlock))
+                        Dim insertedId As ObjectId = InsertRecord(record.logSet, record.firstNumber, record.secondNumber, record.labelText, scopes, record.firstText, count, text, ResourceOptions.ReduceProject(record.firstItem), ResourceOptions.ReduceProject(record.secondItem), RegistryDictionary.ReduceProject(service.chkRenameBlock))
                         ToolbarSerializer.ReduceProject(insertedIds, insertedId)
                     End If
                 End If
@@ -197,7 +197,7 @@ Friend Module PluginSite
                 ' A record that returns to the stored group point makes the outline closed, and
                 ' one that ends it for another reason leaves it open. The setting tested below can
                 ' still override this choice.
-                If record.bc = group.ReduceProject(DriveQueue.ReduceProject(71304)).lockInitialized And record.bd = group.ReduceProject(DriveQueue.ReduceProject(71308)).windowCollection Then
+                If record.firstNumber = group.ReduceProject(DriveQueue.ReduceProject(71304)).lockInitialized And record.secondNumber = group.ReduceProject(DriveQueue.ReduceProject(71308)).windowCollection Then
                     closed = DriveQueue.ReduceProject(71312) <> 0
                 Else
                     closed = DriveQueue.ReduceProject(71316) <> 0
