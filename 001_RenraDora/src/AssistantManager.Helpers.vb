@@ -22,7 +22,7 @@ Partial Public Class AssistantManager
     End Property
 
     Private Function StartInteraction(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
-        Return VectorSettings.ReduceProject(form)
+        Return VectorSettings.StartUserInteraction(form)
     End Function
 
     Private Function AreaValue(ByVal text As String) As Double

@@ -40,7 +40,7 @@ Public Class Form
 
     Private Sub CommandButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommandButton2.Click
         Dim tr As Object = ImageAttribute.ReduceProject(Nothing, lyrId)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             GroupService.ReduceProject(selectedObjects)
             AssemblyLoader.ReduceProject(rButtonsIdxs)
             flg_chg_const_col_try = DriveQueue.ReduceProject(108112) <> 0
@@ -238,7 +238,7 @@ Public Class Form
         db = SelectionEditor.ReduceProject(doc)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         idx = DriveQueue.ReduceProject(108368)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             Dim ptRes As PromptPointResult
             Dim x, y, textHeight As Double
             Dim ptOpts As PromptPointOptions
@@ -424,7 +424,7 @@ Public Class Form
         db = SelectionEditor.ReduceProject(doc)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         idx = DriveQueue.ReduceProject(108804)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             ' This transaction stays open across all prompts in this method, whereas PickFirstRow
             ' opens short ones before and after prompting.
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
@@ -709,7 +709,7 @@ Public Class Form
         db = SelectionEditor.ReduceProject(dwg)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(dwg)
         res = DriveQueue.ReduceProject(109348)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             Using t As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 Dim pRes As PromptDoubleResult
                 Dim pts As PromptAngleOptions = MemoryConverter.ReduceProject(ResourceOptions.ReduceProject(DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(28000))))
@@ -758,7 +758,7 @@ Public Class Form
         lyrId = Line.ApplyFormPoints(Me, DriveQueue.ReduceProject(109416) <> 0)
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             Dim pPointRes As PromptPointResult
             Dim pPointOpts As PromptPointOptions = TreeNodeInvoker.ReduceProject(ResourceOptions.ReduceProject(DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(28597))))
             OutlineSerializer.ReduceProject(pPointOpts, DriveQueue.ReduceProject(109420) <> 0)

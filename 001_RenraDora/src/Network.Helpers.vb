@@ -30,7 +30,7 @@ Partial Public Class Network
     End Function
 
     Private Function GetUserInteraction(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
-        Return VectorSettings.ReduceProject(form)
+        Return VectorSettings.StartUserInteraction(form)
     End Function
 
     Private Function ImportBlock(ByVal blockName As String, ByVal doCreate As Boolean) As Boolean

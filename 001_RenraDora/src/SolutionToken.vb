@@ -265,7 +265,7 @@ Partial Public Class SolutionToken
         Dim doc As Acap.Document = Acap.Application.DocumentManager.MdiActiveDocument
         db = doc.Database
         Dim ed As Aced.Editor = doc.Editor
-        Dim eui As Aced.EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Dim eui As Aced.EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
         Try
             Dim aryList As List(Of Object)
             Dim idList As List(Of Acdb.ObjectId) = FileSite.ReduceProject()

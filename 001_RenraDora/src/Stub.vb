@@ -65,7 +65,7 @@ Partial Public Class Stub
 
         Dim doc As Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = SelectionEditor.ReduceProject(doc)
-        Using ed As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ed As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
 
             ' This check can leave before the transaction opens, so nothing in the drawing has
             ' been touched yet.

@@ -10,7 +10,7 @@ Partial Public Class TemplateDictionary
 
     Private NotInheritable Class EditorHelper
         Friend Shared Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
-            Return VectorSettings.ReduceProject(form)
+            Return VectorSettings.StartUserInteraction(form)
         End Function
     End Class
 

@@ -29,7 +29,7 @@ Friend Module VectorSettings
 
 
 
-    Public Function ReduceProject(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
+    Public Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
 
         Dim BitViewerHelper As Autodesk.AutoCAD.ApplicationServices.Document = DeploymentStack.ReduceProject(ConditionDesigner.ReduceProject())
         Return AssemblyProvider.ReduceProject(BitmapService.ReduceProject(BitViewerHelper), form)

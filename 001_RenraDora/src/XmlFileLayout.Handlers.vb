@@ -63,7 +63,7 @@ Partial Public Class XmlFileLayout
     db = SelectionEditor.ReduceProject(acadDoc)
 
     'Will get the editor object just to triger the close business so the Object ID get valid
-    Using ed As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+    Using ed As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
       Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
         Dim pointResult As PromptPointResult
         Dim acadobj As Entity = CType(LineInfo.ReduceProject(tr, qd, CType(DriveQueue.ReduceProject(137928), OpenMode)), Entity)

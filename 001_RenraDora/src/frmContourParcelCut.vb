@@ -58,7 +58,7 @@ Partial Public Class frmContourParcelCut
         Dim emptyId As ObjectId
         Dim removed As Object = ImageAttribute.ReduceProject(labelIds, emptyId)
         GroupService.ReduceProject(labelIds)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             GroupService.ReduceProject(selectedIds)
             AssemblyLoader.ReduceProject(selectedIndexes)
             StubSet.ReduceProject(Button1, DriveQueue.ReduceProject(106024) <> 0)
@@ -152,7 +152,7 @@ Partial Public Class frmContourParcelCut
         db = SelectionEditor.ReduceProject(doc)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         status = DriveQueue.ReduceProject(106160)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             Using tr As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
                 Dim angleResult As PromptDoubleResult
                 Dim angleOptions As PromptAngleOptions = MemoryConverter.ReduceProject(ResourceOptions.ReduceProject(DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(28000))))
@@ -225,7 +225,7 @@ Partial Public Class frmContourParcelCut
         db = SelectionEditor.ReduceProject(doc)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         regionIndex = DriveQueue.ReduceProject(106200)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             Dim pointResult As PromptPointResult
             Dim x As Double, y As Double, offset As Double
             Dim pointOptions As PromptPointOptions
@@ -405,7 +405,7 @@ Partial Public Class frmContourParcelCut
         db = SelectionEditor.ReduceProject(doc)
         Dim ed As Autodesk.AutoCAD.EditorInput.Editor = BitmapService.ReduceProject(doc)
         regionIndex = DriveQueue.ReduceProject(106632)
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             Dim pointResult As PromptPointResult
             Dim picked As List(Of Integer)
             Dim x As Double, y As Double
@@ -715,7 +715,7 @@ Partial Public Class frmContourParcelCut
                 MessageBox.Show(ex.Message)
             End Try
         End Using
-        Using ui As EditorUserInteraction = VectorSettings.ReduceProject(Me)
+        Using ui As EditorUserInteraction = VectorSettings.StartUserInteraction(Me)
             pointOptions = TreeNodeInvoker.ReduceProject(ResourceOptions.ReduceProject(DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(28597))))
             OutlineSerializer.ReduceProject(pointOptions, DriveQueue.ReduceProject(107276) <> 0)
             GroupHelper.ReduceProject(pointOptions, DriveQueue.ReduceProject(107280) <> 0)

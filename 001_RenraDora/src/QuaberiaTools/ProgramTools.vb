@@ -11,7 +11,7 @@ Namespace QuaberiaTools
         Friend LastSelectedObject As ObjectId
 
         Friend Function StartUserInteraction(ByVal form As System.Windows.Forms.Form) As Autodesk.AutoCAD.EditorInput.EditorUserInteraction
-            Return VectorSettings.ReduceProject(form)
+            Return VectorSettings.StartUserInteraction(form)
         End Function
 
         Friend Function IsCommandAvailable() As Boolean
