@@ -292,7 +292,7 @@ Partial Module ActionCollection
                     Call ProcessStack.lockInitialized.ReduceProject(currentStub.BoundaryId, dataList)
                 End If
             End If
-            ' With the token's ChangeReference flag set, an existing record is updated in
+            ' With the token's rbtNewXdata flag set, an existing record is updated in
             ' place and written back with its own codes, which keeps the fields this routine
             ' does not touch. Without an existing record, a fresh one is built from the new
             ' codes.

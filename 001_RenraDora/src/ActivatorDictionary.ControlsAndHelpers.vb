@@ -20,27 +20,27 @@ Partial Public Class ActivatorDictionary
         End Set
     End Property
 
-    ''' <summary>frmContourParcelCut.ViewXmlFile.</summary>
+    ''' <summary>ComboBox1, as in frmContourParcelCut.</summary>
     Friend Function Quote() As System.Windows.Forms.ComboBox
         Return ComboBox1
     End Function
 
-    ''' <summary>frmContourParcelCut.RebuildGroup.</summary>
+    ''' <summary>CheckBox1, as in frmContourParcelCut.</summary>
     Friend Function BuildPlugin() As System.Windows.Forms.CheckBox
         Return CheckBox1
     End Function
 
-    ''' <summary>frmContourParcelCut.AttachComponent.</summary>
+    ''' <summary>TextBox1, as in frmContourParcelCut.</summary>
     Friend Function PrintNetwork() As System.Windows.Forms.TextBox
         Return TextBox1
     End Function
 
-    ''' <summary>frmContourParcelCut.DisableServer.</summary>
+    ''' <summary>txtAngle, as in frmContourParcelCut.</summary>
     Friend Function ExitConnection() As System.Windows.Forms.TextBox
         Return txtAngle
     End Function
 
-    ''' <summary>frmContourParcelCut.FormatActivator.</summary>
+    ''' <summary>txtXmlArea, as in frmContourParcelCut.</summary>
     Friend Function CopyDisk() As System.Windows.Forms.TextBox
         Return txtXmlArea
     End Function

@@ -132,7 +132,7 @@ Module ComponentInvoker
                     Dim polyline1 As New MethodProvider
                     Dim acLn As Autodesk.AutoCAD.DatabaseServices.Line = DirectCast(acEnt, Autodesk.AutoCAD.DatabaseServices.Line)
                     Dim by1 As List(Of Object) = DeploymentAttribute.FreeView(NodeEventArgs.FreeView(10319), TextFileToken.FreeView(acLn), as1, by)
-                    ' When x is True, bb comes from the by list filled on the line above.
+                    ' When x is True, extraValue comes from the by list filled on the line above.
                     ' Otherwise it comes from the line's own id.
                     polyline1.extraValue = IconConverter.FreeView(If(x, ClientEditor.FreeView(by, PackageScope.FreeView(96160)), CObj(TextFileToken.FreeView(acLn))))
                     ' One end point of the line goes into lockInitialized and the other into logSet (the

@@ -397,11 +397,11 @@ Module ContextDictionary
         ' fs is module state read by the numbering routines. It must be set here on every run,
         ' before they are called, or the value left by the previous run would be used.
         fs = DriveQueue.ReduceProject(64000) <> 0
-        ' Or does not short-circuit, so token.UnregisterProject() is called for all four
+        ' Or does not short-circuit, so token.TypeParcel is read for all four
         ' comparisons every time. The same holds for every Or and And test on token below.
         If LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64004) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64008) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64012) Or LineEventArgs.ReduceProject(token.TypeParcel) = DriveQueue.ReduceProject(64016) Then
             fs = DriveQueue.ReduceProject(64020) <> 0
-            ' And does not short-circuit, so token.ResolveConfig() is called twice here.
+            ' And does not short-circuit, so token.chkAllWithoutN is read twice here.
             If RegistryDictionary.ReduceProject(token.chkAllWithoutN) And EditorConverter.ReduceProject(token.chkAllWithoutN) Then
                 fs = DriveQueue.ReduceProject(64024) <> 0
             End If
@@ -566,7 +566,7 @@ Module ContextDictionary
             ' Any exception raised while numbering is caught here. Its message is shown and the
             ' run stops before the line building, cleanup and report below.
             Try
-                ' token.OrderStream() chooses between two paths. One renumbers through the
+                ' token.chkRename chooses between two paths. One renumbers through the
                 ' ten-argument overload and then walks points again; the other is
                 ' OrderBookmark, which creates a mark for each new vertex.
                 If RegistryDictionary.ReduceProject(token.chkRename) Then
@@ -1573,7 +1573,7 @@ Module ContextDictionary
                         End If
                         SymbolEditor.ReduceProject(sorted, i, table)
                     End If
-                    ' Both token.OrderMethod() calls run. For closed outlines the list is
+                    ' Both reads of token.chkNumeration run. For closed outlines the list is
                     ' changed in three steps around DirectoryScope.ReduceProject, and the
                     ' entry removed in the third step is chosen by its position after the
                     ' second step.
@@ -1747,7 +1747,7 @@ Module ContextDictionary
         DeploymentCollection.ReduceProject(layerName)
         PcitureCollection.ReduceProject(DriveQueue.ReduceProject(67156) <> 0)
         startNumber = DriveQueue.ReduceProject(67160)
-        ' If token.InsertTextFile() cannot be converted, startNumber keeps the value set just
+        ' If token.txtNumbers cannot be converted, startNumber keeps the value set just
         ' above.
         Try
             startNumber = MenuItemSettings.ReduceProject(ReferenceHelper.ReduceProject(token.txtNumbers))
@@ -2127,7 +2127,7 @@ Module ContextDictionary
                         counter = counter + DriveQueue.ReduceProject(67844)
                     Else
                         If EditorConverter.ReduceProject(token.txtNumbers) And (If(DeviceLoader.ReduceProject(ReferenceHelper.ReduceProject(token.txtNumbers), "", DriveQueue.ReduceProject(67848) <> 0) = DriveQueue.ReduceProject(67852), 1, 0) = DriveQueue.ReduceProject(67856)) Then
-                            ' When token.InsertTextFile() holds a start value, the number
+                            ' When token.txtNumbers holds a start value, the number
                             ' comes from fe.ReduceProject with startNumber, which then
                             ' advances by the DriveQueue step for the next vertex.
                             number = PaneDictionary.ReduceProject(fe.ReduceProject(points, level, flag, startNumber, RegistryDictionary.ReduceProject(token.chkNumberChange)))

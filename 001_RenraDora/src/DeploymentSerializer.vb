@@ -53,7 +53,7 @@ Friend Module DeploymentSerializer
         ATT.idx = (DriveQueue.ReduceProject(78408) <> 0)
         ATT.idxa = (DriveQueue.ReduceProject(78412) <> 0)
         Dim openForm As DialogResult = AspectProvider.ReduceProject(ATT)
-        ' The picked IDs come from the form's wl list and replace the list made earlier. They are
+        ' The picked IDs come from the form's myIntsNumbers list and replace the list made earlier. They are
         ' read before the form is passed to DeviceAttribute.ReduceProject.
         polyIDTable = ATT.myIntsNumbers
         DeviceAttribute.ReduceProject(ATT)

@@ -559,7 +559,7 @@ Partial Module EditorHelper
             ' hasPoints is set by DrawPoint only for points inside the area, or for all points
             ' when no area is set.
             If hasPoints Then
-                ' Bounds are widened from the contour only when settings.qs equals an empty
+                ' Bounds are widened from the contour only when settings.BorderText equals an empty
                 ' Rect. This is the same test that turns the area check off in DrawPoint.
                 If FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then
                     For Each corner As AssemblyScope In contour
@@ -923,7 +923,7 @@ Partial Module EditorHelper
             If xNode IsNot Nothing Then pointX = FormManager.ReduceProject(ContextDictionary.UnregisterProject(MenuLayout.ReduceProject(xNode)))
             If fieldNode IsNot Nothing Then pointY = FormManager.ReduceProject(ContextDictionary.UnregisterProject(MenuLayout.ReduceProject(fieldNode)))
             inRange = DriveQueue.ReduceProject(101680) <> 0
-            ' An empty settings.qs disables the area filter, and every point counts as inside.
+            ' An empty settings.BorderText disables the area filter, and every point counts as inside.
             ' Otherwise only a point whose location lies in the area sets inside, and the
             ' caller draws an outline only when inside has been set for at least one point.
             If Not FileScope.ReduceProject(settings.BorderText, New System.Windows.Rect()) Then

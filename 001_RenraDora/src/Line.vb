@@ -349,8 +349,8 @@ Module Line
     End Sub
 
     ''' <summary>
-    ''' There are two modes, chosen by inputForm.jc. In the first, parts are cut between
-    ''' consecutive entries of inputForm.jb. In the second, each entry of jb names a single
+    ''' There are two modes, chosen by inputForm.flg_chg_const_col_try. In the first, parts are cut between
+    ''' consecutive entries of inputForm.rButtonsIdxs. In the second, each entry of rButtonsIdxs names a single
     ''' corner to move. With commit, the blocks and polyline vertices in the drawing are
     ''' updated; otherwise the outline goes to TemplateScope.OrderBookmark.
     ''' </summary>
@@ -381,7 +381,7 @@ Module Line
             Dim polyline As Polyline
             Dim blockId As ObjectId
 
-            ' This test reads the count of inputForm.jb and its first and last entries. The
+            ' This test reads the count of inputForm.rButtonsIdxs and its first and last entries. The
             ' call below changes jb before the loop at 332 reads it.
             If AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, DriveQueue.ReduceProject(117388)) = DriveQueue.ReduceProject(117392) And AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) - DriveQueue.ReduceProject(117396)) = MenuItemResolver.ReduceProject(inputForm.existingstring.ReduceProject()) - DriveQueue.ReduceProject(117400) And PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) > DriveQueue.ReduceProject(117404) Then
                 FormOptions.ReduceProject(inputForm.rButtonsIdxs, DriveQueue.ReduceProject(117408))
@@ -527,7 +527,7 @@ Module Line
         DatabaseManager.ReduceProject(cornerPoints, ImageService.ReduceProject(cornerPoints, DriveQueue.ReduceProject(117680)))
         cornerSegments = ProjectSet.ReduceProject()
         cornerLength = 0
-        ' Each entry of inputForm.jb gives one corner. Its part is made of that index and the
+        ' Each entry of inputForm.rButtonsIdxs gives one corner. Its part is made of that index and the
         ' two indices after it in cornerPoints.
         For Each vertexIndex As Integer In inputForm.rButtonsIdxs
             cornerData = New Object(DriveQueue.ReduceProject(117684) - 1) {}
@@ -560,7 +560,7 @@ Module Line
             If cornerOrientation < DriveQueue.aaa(117784) Then
                 DirectoryScope.ReduceProject(cornerPartPoints)
             End If
-            ' Only the new position of the corner comes back. inputForm.ix and inputForm.iw
+            ' Only the new position of the corner comes back. inputForm.option_line_width and inputForm.option_text_size
             ' choose between a computed angle and a fixed one.
             cornerNewPoints = CutAreaCorner(cornerPartPoints, cornerPartArea, inputForm.existingstring.ReduceProject(), inputForm.option_line_width, inputForm.option_text_size)
             If MenuItemResolver.ReduceProject(cornerNewPoints) = DriveQueue.ReduceProject(117792) Then

@@ -13,7 +13,7 @@ Module OptionsSerializer
 
     ''' <summary>
     ''' Command that checks the add-in may run, captures id, and shows the SymbolService form.
-    ''' RegistryFactory does the work only when the form reports kn.
+    ''' RegistryFactory does the work only when the form reports bolDoDuplicate.
     ''' </summary>
     Public Sub ReduceProject()
         ' Every command starts with this check. When it fails, the message from fe.aan() is shown
@@ -112,7 +112,7 @@ Module OptionsSerializer
         parsmod.idx = DriveQueue.ReduceProject(71532)
         parsmod.idxa = DriveQueue.ReduceProject(71536)
         AspectProvider.ReduceProject(parsmod)
-        ' wp and wl must be read before DeviceAttribute releases parsmod.
+        ' myString and myIntsNumbers must be read before DeviceAttribute releases parsmod.
         ContextDictionary.fq = parsmod.myString
         Dim lopoin As List(Of ObjectId) = parsmod.myIntsNumbers
         DeviceAttribute.ReduceProject(parsmod)

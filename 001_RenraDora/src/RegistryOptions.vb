@@ -71,7 +71,7 @@ Friend Module RegistryOptions
         Dim outline As List(Of AssemblyScope)
         Dim parts As Integer
         Dim result As List(Of ObjectId) = FileSite.ReduceProject()
-        ' indexes holds positions into points for the corners picked in config.hz. It drives
+        ' indexes holds positions into points for the corners picked in config.selectedIndexes. It drives
         ' the wrap test, the corner trimming and the start of the outline.
         indexes = ServerProvider.ReduceProject(config.selectedIndexes)
         Dim targetArea As Double

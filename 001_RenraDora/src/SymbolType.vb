@@ -136,8 +136,8 @@ Module SymbolType
                     ToolbarService.ReduceProject(toolBarBitmaps, qo)
                 End If
             Next
-            ' This comparison returns a negative value when lhs.jd is smaller, zero when equal and
-            ' a positive value otherwise, so entries are sorted by increasing jd. The same
+            ' This comparison returns a negative value when lhs.distance is smaller, zero when equal and
+            ' a positive value otherwise, so entries are sorted by increasing distance. The same
             ' comparison is used at 334, 434, 745, 1013, 1323, 1434 and 1514.
             BitmapEventArgs.ReduceProject(toolBarBitmaps, New Comparison(Of RegistryOptions.QueueOptions)(Function(lhs, rhs) lhs.distance.CompareTo(rhs.distance)))
             If PartitionInfo.ReduceProject(toolBarBitmaps) <> DriveQueue.ReduceProject(114760) Then
@@ -522,8 +522,8 @@ Module SymbolType
                         ' find crossings of a guide by this tag.
                         hit.aw = j
                         qo.lockInitialized = hit
-                        ' jd is built from the differences between segStart and the hit. After the
-                        ' sort at 434, hits go into crossings by increasing jd, right after
+                        ' distance is built from the differences between segStart and the hit. After the
+                        ' sort at 434, hits go into crossings by increasing distance, right after
                         ' segStart.
                         qo.distance = BuilderContext.ReduceProject(VectorLoader.ReduceProject(segStart.lockInitialized - hit.lockInitialized, DriveQueue.aaa(115276)) + VectorLoader.ReduceProject(segStart.windowCollection - hit.windowCollection, DriveQueue.aaa(115284)))
                         ToolbarService.ReduceProject(distances, qo)
@@ -900,7 +900,7 @@ Module SymbolType
                     insert = DeploymentEditor.ReduceProject(hits, DriveQueue.ReduceProject(115944) * p + DriveQueue.ReduceProject(115948))
 
                     ' When lin's segment index comes after insert's, the piece is the outline
-                    ' points from insert.je up to lin.je, then lin's point, with insert's point as
+                    ' points from insert.Index up to lin.Index, then lin's point, with insert's point as
                     ' tail. Otherwise the piece wraps past the end of affected: head takes the
                     ' points before lin and tail takes the points from insert to the end.
                     If lin.Index > insert.Index Then

@@ -2086,7 +2086,7 @@ Partial Module ConfigList
 
     'Read the position of a placed view back from its block attributes
     Public Function NavigateReference(ByRef view As ConfigStream, ByVal blockName As String, ByVal label As String) As Boolean
-        ' Blocks are looked up by blockName through WindowFactory.acm. The list from StoreTable is
+        ' Blocks are looked up by blockName through WindowFactory.GetGroupMembers. The list from StoreTable is
         ' replaced at once.
         Dim idEnumerator As System.Collections.Generic.List(Of Teigha.DatabaseServices.ObjectId).Enumerator = Nothing
         Dim attributeEnumerator As IEnumerator = Nothing
