@@ -93,9 +93,9 @@ Partial Public Class XmlFileLayout
 
             ' Each value is stored on lockInitialized before it is checked, so a later Return
             ' still leaves the earlier values stored.
-            ProcessStack.lockInitialized.fu = UncheckBookmark()
+            ProcessStack.lockInitialized.textLog = UncheckBookmark()
             ' Len treats Nothing as length 0, so a Nothing result also counts as missing.
-            If Len(ProcessStack.lockInitialized.fu) = 0 And viewNoUpdate Then playSet = MessageBox.Show(PaneCollection.yw) : Return
+            If Len(ProcessStack.lockInitialized.textLog) = 0 And viewNoUpdate Then playSet = MessageBox.Show(PaneCollection.yw) : Return
             ProcessStack.lockInitialized.logSet = adl()
             If Len(ProcessStack.lockInitialized.logSet) = 0 And viewNoUpdate Then playSet = MessageBox.Show(PaneCollection.a) : Return
             ProcessStack.lockInitialized.ReduceProject(OrderPage().Text)

@@ -81,10 +81,10 @@ Partial Public Class ActivatorStream
         Dim lookupArgs As Object() = New Object(DirectorySet.NavigateReference(138628) - 1) {}
         lookupArgs(DirectorySet.NavigateReference(138632)) = DirectorySet.NavigateReference(138636)
         curLayoutName = NodeConverter.NavigateReference(AddinContext.NavigateReference(layoutSource, lookupArgs, Nothing))
-        WindowFactory.NavigateReference(curLayoutName)
+        WindowFactory.AddGroup(curLayoutName)
         ' The list created at its declaration is replaced here, so only records of the named
         ' layout are walked.
-        AllXrecs = WindowFactory.acm(curLayoutName)
+        AllXrecs = WindowFactory.GetGroupMembers(curLayoutName)
 
         ' Each of these arrays holds the values already collected for one record field. It grows
         ' one slot at a time as values are appended.
