@@ -7,7 +7,7 @@ Partial Public Structure MenuItemSerializer
             Return Value
         End Get
         Set(ByVal value As Object)
-            Value = value
+            Me.Value = value
         End Set
     End Property
 
