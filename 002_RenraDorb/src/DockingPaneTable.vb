@@ -122,8 +122,8 @@ Partial Public Class DockingPaneTable : Inherits System.Windows.Forms.Form
                             ' CDbl parses with the current culture and throws if the text is not
                             ' numeric. The second coordinate is passed first in both calls, so
                             ' keep this argument order.
-                            value1 = AddinManager.eg.CalculateGridHeight(coord2, coord1, CDbl(inputText))
-                            value2 = AddinManager.eg.CalculateBottom(coord2, coord1, CDbl(inputText))
+                            value1 = AddinManager.eg.PublishBuilder(coord2, coord1, CDbl(inputText))
+                            value2 = AddinManager.eg.EnableControl(coord2, coord1, CDbl(inputText))
                             labelText = DeviceSite.NavigateReference(33468) & inputText
                             attrs = CType(CallByName(blockRef, DeviceSite.NavigateReference(33489), CallType.Get), AttributeCollection)
                             ' Each attribute is opened for write, but only the three tags below

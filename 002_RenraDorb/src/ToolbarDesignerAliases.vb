@@ -31,6 +31,17 @@ Partial Friend Class SolutionDictionary
     End Property
 End Class
 
+Partial Public Class ControlService
+    ' ToolbarDesigner's names for the two conversions DockingPaneTable calls PublishBuilder and EnableControl.
+    Public Function CalculateGridHeight(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Return PublishBuilder(first, second, zone)
+    End Function
+
+    Public Function CalculateBottom(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Return EnableControl(first, second, zone)
+    End Function
+End Class
+
 Partial Module CommandEventArgs
     Public ReadOnly Property Result As String
         Get

@@ -118,12 +118,12 @@ End Class
 
 Partial Public Class ControlService
     ' Declared nowhere in the part: the global module's coordinate converter (AssemblySet.eg); its work is held by no file.
-    Public Function CalculateGridHeight(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
-        Throw New NotSupportedException("ControlService.CalculateGridHeight")
+    Public Function PublishBuilder(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Throw New NotSupportedException("ControlService.PublishBuilder")
     End Function
 
-    Public Function CalculateBottom(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
-        Throw New NotSupportedException("ControlService.CalculateBottom")
+    Public Function EnableControl(ByVal first As Double, ByVal second As Double, ByVal zone As Double) As Double
+        Throw New NotSupportedException("ControlService.EnableControl")
     End Function
 End Class
 
