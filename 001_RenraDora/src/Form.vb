@@ -146,7 +146,7 @@ Public Class Form
                 rbtCurArea2.Checked = DriveQueue.ReduceProject(108268) <> 0
             End If
 
-            ' existingstring.lockInitialized must hold the selected line's ObjectId, because
+            ' existingstring.BoundaryId must hold the selected line's ObjectId, because
             ' PickFirstRow and PickStubIndex cast it back to open the line.
             existingstring.BoundaryId = BitmapLoader.ReduceProject(selectedObjects, DriveQueue.ReduceProject(108272))
         End Using

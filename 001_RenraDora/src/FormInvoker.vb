@@ -1091,7 +1091,7 @@ Partial Friend Module FormInvoker
             distances = WindowStack.ReduceProject()
             lastOutline = AssemblyCollection.ReduceProject(outlines) - DriveQueue.ReduceProject(57504)
             If mode = DriveQueue.ReduceProject(57508) Then
-                ' The path comes from TemplateScope.ReduceProject with ContextDictionary.fr.
+                ' The path comes from TemplateScope.GetVertices with ContextDictionary.fr.
                 ' Each pair of successive path points forms one segment, and outlines are
                 ' taken in the order the segments cross them.
                 path = TemplateScope.GetVertices(ContextDictionary.fr, "", CBool(DriveQueue.ReduceProject(57512)), DriveQueue.ReduceProject(57516))

@@ -382,7 +382,7 @@ Module Line
             Dim blockId As ObjectId
 
             ' This test reads the count of inputForm.rButtonsIdxs and its first and last entries. The
-            ' call below changes jb before the loop at 332 reads it.
+            ' call below changes inputForm.rButtonsIdxs before the loop at 332 reads it.
             If AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, DriveQueue.ReduceProject(117388)) = DriveQueue.ReduceProject(117392) And AssemblyInvoker.ReduceProject(inputForm.rButtonsIdxs, PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) - DriveQueue.ReduceProject(117396)) = MenuItemResolver.ReduceProject(inputForm.existingstring.ReduceProject()) - DriveQueue.ReduceProject(117400) And PcitureLoader.ReduceProject(inputForm.rButtonsIdxs) > DriveQueue.ReduceProject(117404) Then
                 FormOptions.ReduceProject(inputForm.rButtonsIdxs, DriveQueue.ReduceProject(117408))
             End If

@@ -28,7 +28,7 @@ Partial Module SymbolInvoker
     End Sub
 
     ''' <summary>
-    ''' Needs a context created by the other overload. Without one, CloneMemory throws a
+    ''' Needs a context created by Start. Without one, CloneMemory throws a
     ''' NullReferenceException.
     ''' </summary>
     Public Sub Update(ByVal name As String, ByVal value As Integer, ByVal size As Long, ByVal limit As Long)
