@@ -3,10 +3,6 @@ Imports Autodesk.AutoCAD.DatabaseServices
 
 Partial Module RegistryFactory
 
-End Module
-
-Partial Module RegistryFactory
-
     Friend Function ReduceProject(ByVal name As String, ByVal setting As Object, Optional ByVal flag As Object = Nothing, Optional ByVal value As Object = Nothing) As Object
         Throw New NotSupportedException("RegistryFactory.ReduceProject(name, setting, ...): its body is in no file of this part")
     End Function
@@ -22,10 +18,5 @@ Partial Module RegistryFactory
     Friend Function ReduceProject(ByVal segment As AssemblyScope, ByVal nextSegment As AssemblyScope, ByVal drawMode As Integer, ByVal values As List(Of Object), ByVal methods As List(Of MethodProvider), ByVal modeText As String) As ObjectId
         Throw New NotSupportedException("RegistryFactory.ReduceProject(segment, nextSegment, ...): its body is in no file of this part")
     End Function
-
-End Module
-
-Partial Module RegistryFactory
-
 
 End Module

@@ -41,6 +41,3 @@ End Structure
 Public Structure AssistantSettings
     Public lockInitialized As Double
 End Structure
-
-Partial Public Class ControlConverter
-End Class

@@ -159,10 +159,6 @@ Partial Module PageDesigner
 
 End Module
 
-Partial Module ServerDictionary
-
-End Module
-
 Partial Module OtherVersion
     Friend Function stringList(ByVal a1 As Object) As Object
         Throw New NotSupportedException("OtherVersion.stringList")
@@ -178,17 +174,10 @@ Partial Module OtherVersion
     End Function
 End Module
 
-Partial Public Class ControlConverter
-End Class
-
 Partial Public Class ComponentEditor
     Private Sub DetachDirectory(ByVal sender As Object, ByVal e As EventArgs)
         Throw New NotSupportedException("ComponentEditor.DetachDirectory")
     End Sub
-End Class
-
-
-Partial Public Class frmDeclareDigitLn
 End Class
 
 
