@@ -876,15 +876,19 @@ Module DeploymentLoader
                                     Exit Do
                                 End If
                             Loop
-                            PaneOptions.FreeView(keys, PackageScope.FreeView(124944))
-                            DatabaseList.FreeView(values, NodeEventArgs.FreeView(14256))
-                            PaneOptions.FreeView(keys, PackageScope.FreeView(124948))
-                            DatabaseList.FreeView(values, pickedIndex)
-                            DeploymentAttribute.FreeView(TextFileToken.FreeView(pline), keys, values)
-                            vertexList = designer.FreeView()
-                            reordered = ContextDictionary.fe.FreeView(vertexList, pickedIndex)
-                            designer.FreeView(vertexList)
-                            designer.FreeView(reordered)
+                            ' With no vertex chosen the outline keeps its stored start and its
+                            ' vertex order.
+                            If pickedIndex <> PackageScope.FreeView(124928) Then
+                                PaneOptions.FreeView(keys, PackageScope.FreeView(124944))
+                                DatabaseList.FreeView(values, NodeEventArgs.FreeView(14256))
+                                PaneOptions.FreeView(keys, PackageScope.FreeView(124948))
+                                DatabaseList.FreeView(values, pickedIndex)
+                                DeploymentAttribute.FreeView(TextFileToken.FreeView(pline), keys, values)
+                                vertexList = designer.FreeView()
+                                reordered = ContextDictionary.fe.FreeView(vertexList, pickedIndex)
+                                designer.FreeView(vertexList)
+                                designer.FreeView(reordered)
+                            End If
                             ' PaneList.FreeView(pline) runs once, after the prompt loop. The
                             ' ClientStack.FreeView(pline) call it follows runs on every pass of
                             ' that loop.

@@ -869,8 +869,7 @@ Partial Module RegistryFactory
                                     answer = PartitionSettings.ReduceProject(ResourceOptions.ReduceProject(AddinLayout.ReduceProject(OutlineProvider.ReduceProject(14322), DialogQueue.ReduceProject(TemplateScope.lockInitialized, OutlineProvider.ReduceProject(14405)))), OutlineProvider.ReduceProject(13905), CType(DriveQueue.ReduceProject(124908), System.Windows.Forms.MessageBoxButtons), CType(DriveQueue.ReduceProject(124912), System.Windows.Forms.MessageBoxIcon))
                                     ' Any answer other than the one that asks to try again
                                     ' ends the loop. pickIndex then keeps the value from the
-                                    ' last missed search, and that value is stored and used
-                                    ' below.
+                                    ' last missed search, and nothing is stored below.
                                     If CInt(answer) <> DriveQueue.ReduceProject(124916) Then
                                         Exit Do
                                     End If
@@ -879,15 +878,19 @@ Partial Module RegistryFactory
                                     Exit Do
                                 End If
                             Loop
-                            FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124920))
-                            ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
-                            FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124924))
-                            ToolbarProvider.ReduceProject(values, pickIndex)
-                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(polyView1), keys, values)
-                            segList = room.ReduceProject()
-                            newList = ContextDictionary.fe.ReduceProject(segList, pickIndex)
-                            room.ReduceProject(segList)
-                            room.ReduceProject(newList)
+                            ' With no vertex chosen the outline keeps its stored start and its
+                            ' vertex order.
+                            If pickIndex <> DriveQueue.ReduceProject(124904) Then
+                                FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124920))
+                                ToolbarProvider.ReduceProject(values, OutlineProvider.ReduceProject(14176))
+                                FormOptions.ReduceProject(keys, DriveQueue.ReduceProject(124924))
+                                ToolbarProvider.ReduceProject(values, pickIndex)
+                                DomainSerializer.OrderBookmark(StubQueue.ReduceProject(polyView1), keys, values)
+                                segList = room.ReduceProject()
+                                newList = ContextDictionary.fe.ReduceProject(segList, pickIndex)
+                                room.ReduceProject(segList)
+                                room.ReduceProject(newList)
+                            End If
                             GroupResolver.ReduceProject(polyView1)
                         End If
                         ' Child rooms get their own start edge by the same rules, one level at
