@@ -142,7 +142,7 @@ Partial Class RegistryCollection
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.Panel1)
         Me.GroupBox1.Controls.Add(Me.CheckBox1)
         Me.GroupBox1.Location = New System.Drawing.Point(151, 27)
         Me.GroupBox1.Name = "GroupBox1"
