@@ -65,13 +65,13 @@ Friend Class ContextInvoker
         If ComboBox1.Items.Count <> 0 Then ComboBox1.SelectedIndex = 0
     End Sub
 
-    Private Sub CommandButton4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CommandButton4.Click
+    Private Sub CommandButton5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CommandButton5.Click
         ' This closes the form without setting DialogResult.OK and leaves path empty.
         path = ""
         Me.Dispose()
     End Sub
 
-    Private Sub CommandButton5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CommandButton5.Click
+    Private Sub CommandButton4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CommandButton4.Click
         path = ComboBox1.Text
         Dim s As Document = HostMgd.ApplicationServices.Application.DocumentManager.MdiActiveDocument
         ' A zero Rect is what range holds until a pick succeeds, so matching it means nothing was
