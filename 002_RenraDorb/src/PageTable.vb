@@ -282,6 +282,7 @@ Partial Friend Module PageTable
                 ' and gets no block, except on the last element.
                 isInside = (ConditionFactory.NavigateCondition(67108) And &HFF) <> 0
                 SolutionFactory.NavigateCondition(pointSet.Points)
+                SolutionFactory.NavigateCondition(blockIds)
                 pointCounter = ConditionFactory.NavigateCondition(67112)
                 startNew = (ConditionFactory.NavigateCondition(67116) And &HFF) <> 0
             End If
