@@ -149,7 +149,7 @@ Partial Public Class WindowSet
 
                 Me.dueSet = WindowFactory.SelectAll(SolutionScope.GetColor(AddinManager.ColorKeys(DirectorySet.GetInt32(150608))))
             Else
-                Me.dueSet = RegistryContext.SelectPolyline(DeviceSite.GetString(58684), SolutionScope.GetColor(AddinManager.ColorKeys(DirectorySet.GetInt32(150620))), DirectorySet.GetInt32(150624) <> 0, CStr(CommandAttribute.rstn(syncObjectHeader, DeployMemory.SelectedIndex - DirectorySet.GetInt32(150628))))
+                Me.dueSet = RegistryContext.SelectPolyline(DeviceSite.GetString(8761), SolutionScope.GetColor(AddinManager.ColorKeys(DirectorySet.GetInt32(150620))), DirectorySet.GetInt32(150624) <> 0, CStr(CommandAttribute.rstn(syncObjectHeader, DeployMemory.SelectedIndex - DirectorySet.GetInt32(150628))))
             End If
             Me.einvalue = DirectorySet.GetInt32(150632)
         End If
@@ -160,7 +160,7 @@ Partial Public Class WindowSet
 
                 Me.dueSet = WindowFactory.SelectAll(SolutionScope.GetColor(AddinManager.ColorKeys(DirectorySet.GetInt32(150652))))
             Else
-                Me.dueSet = RegistryContext.SelectPolyline(DeviceSite.GetString(58684), SolutionScope.GetColor(AddinManager.ColorKeys(DirectorySet.GetInt32(150664))), DirectorySet.GetInt32(150668) <> 0, CStr(CommandAttribute.rstn(cancelToken, DeployMemory.SelectedIndex - DirectorySet.GetInt32(150672))))
+                Me.dueSet = RegistryContext.SelectPolyline(DeviceSite.GetString(8761), SolutionScope.GetColor(AddinManager.ColorKeys(DirectorySet.GetInt32(150664))), DirectorySet.GetInt32(150668) <> 0, CStr(CommandAttribute.rstn(cancelToken, DeployMemory.SelectedIndex - DirectorySet.GetInt32(150672))))
             End If
             Me.einvalue = DirectorySet.GetInt32(150676)
         End If
