@@ -827,17 +827,21 @@ Partial Module RegistryContext
                                 End If
                             End While
 
-                            Call NetworkSettings.NavigateReference(cur_orientation, DirectorySet.NavigateReference(124940))
-                            Call SymbolStack.NavigateReference(cur_network, DeviceSite.NavigateReference(9551))
-                            Call NetworkSettings.NavigateReference(cur_orientation, DirectorySet.NavigateReference(124944))
-                            Call SymbolStack.NavigateReference(cur_network, CObj(rowNumber))
+                            ' With no vertex chosen the element keeps its stored start and its
+                            ' vertex order.
+                            If rowNumber <> DirectorySet.NavigateReference(124924) Then
+                                Call NetworkSettings.NavigateReference(cur_orientation, DirectorySet.NavigateReference(124940))
+                                Call SymbolStack.NavigateReference(cur_network, DeviceSite.NavigateReference(9551))
+                                Call NetworkSettings.NavigateReference(cur_orientation, DirectorySet.NavigateReference(124944))
+                                Call SymbolStack.NavigateReference(cur_network, CObj(rowNumber))
 
-                            Call FunctionLayout.SetTableLayout(PackageProvider.NavigateReference(polyLine), cur_orientation, cur_network)
+                                Call FunctionLayout.SetTableLayout(PackageProvider.NavigateReference(polyLine), cur_orientation, cur_network)
 
-                            points = snap_object.NavigateReference()
-                            Dim reordered As List(Of ConfigStream) = AddinManager.ee.NavigateReference(points, rowNumber)
-                            snap_object.NavigateReference = points
-                            snap_object.NavigateReference = reordered
+                                points = snap_object.NavigateReference()
+                                Dim reordered As List(Of ConfigStream) = AddinManager.ee.NavigateReference(points, rowNumber)
+                                snap_object.NavigateReference = points
+                                snap_object.NavigateReference = reordered
+                            End If
 
                             ' AssemblySerializer is called on the polyline on each prompt pass.
                             ' ActionInvoker is called once, after the loop.
