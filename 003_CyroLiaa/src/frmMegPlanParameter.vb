@@ -73,16 +73,16 @@ Public Class frmMegPlanParameter
     End Sub
 
     Private Sub cmbRegion_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbRegion.SelectedIndexChanged
-        If cmbRegion.SelectedIndex = 0 Or cmbRegion.SelectedIndex = 3 Then
+        If cmbRegion.SelectedIndex = 1 Or cmbRegion.SelectedIndex = 2 Then
 
 
             btnRegion.Visible = True
-            If cmbRegion.SelectedIndex = 0 Then
+            If cmbRegion.SelectedIndex = 2 Then
 
 
                 btnRegion.Text = ""
             End If
-            If cmbRegion.SelectedIndex = 3 Then
+            If cmbRegion.SelectedIndex = 1 Then
 
 
                 btnRegion.Text = "1:5000"

@@ -1,4 +1,5 @@
-' Rules of 003_CyroLiaa's code that needs no table: the constant readers without their resource, and the unpacker.
+' Rules of 003_CyroLiaa's code that needs no table: the constant readers without their resource, the unpacker, and the
+' plan parameter dialog's area choice.
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Reflection
@@ -42,6 +43,24 @@ Namespace Part003
                 deflate.Write(payload, 0, payload.Length)
             End Using
             Assert.Equal(payload, Unpack(packed.ToArray()))
+        End Sub
+
+        Private Shared Function PlanControl(Of T)(dialog As CyroLia.a.frmMegPlanParameter, name As String) As T
+            Return CType(GetType(CyroLia.a.frmMegPlanParameter).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(dialog), T)
+        End Function
+
+        <Fact>
+        Public Sub PlanDialogShowsThePickButtonForTheAreasToPick()
+            Using dialog As New CyroLia.a.frmMegPlanParameter()
+                dialog.Show()
+                Dim combo = PlanControl(Of System.Windows.Forms.ComboBox)(dialog, "cmbRegion")
+                Dim pick = PlanControl(Of System.Windows.Forms.Button)(dialog, "btnRegion")
+                Assert.False(pick.Visible)
+                combo.SelectedIndex = 1
+                Assert.True(pick.Visible)
+                combo.SelectedIndex = 2
+                Assert.True(pick.Visible)
+            End Using
         End Sub
     End Class
 End Namespace
