@@ -94,7 +94,7 @@ Public Class frmMegPlanParameter
     End Sub
 
     Private Sub chkRegionAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRegionAll.CheckedChanged
-        If chkRegionAll.Checked Then
+        If Not chkRegionAll.Checked Then
 
             btnRegion.Enabled = True
             cmbRegion.Enabled = True

@@ -62,5 +62,17 @@ Namespace Part003
                 Assert.True(pick.Visible)
             End Using
         End Sub
+
+        <Fact>
+        Public Sub PlanDialogLetsTheAreaBeChosenOnceAllIsUnticked()
+            Using dialog As New CyroLia.a.frmMegPlanParameter()
+                dialog.Show()
+                Dim all = PlanControl(Of System.Windows.Forms.CheckBox)(dialog, "chkRegionAll")
+                all.Checked = True
+                all.Checked = False
+                Assert.True(PlanControl(Of System.Windows.Forms.ComboBox)(dialog, "cmbRegion").Enabled)
+                Assert.True(PlanControl(Of System.Windows.Forms.Button)(dialog, "btnRegion").Enabled)
+            End Using
+        End Sub
     End Class
 End Namespace
