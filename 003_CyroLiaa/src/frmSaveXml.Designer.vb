@@ -119,12 +119,12 @@ Partial Class frmSaveXml
         Me.ListSertificates.FormattingEnabled = True
         Me.ListSertificates.Location = New System.Drawing.Point(12, 42)
         Me.ListSertificates.Name = "ListSertificates"
-        Me.ListSertificates.Size = New System.Drawing.Size(333, 500)
+        Me.ListSertificates.Size = New System.Drawing.Size(333, 170)
         Me.ListSertificates.TabIndex = 9
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(1, 548)
+        Me.Button2.Location = New System.Drawing.Point(1, 215)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(345, 43)
         Me.Button2.TabIndex = 10
@@ -156,9 +156,9 @@ Partial Class frmSaveXml
         Me.Panel1.Controls.Add(Me.Button2)
         Me.Panel1.Controls.Add(Me.ListSertificates)
         Me.Panel1.Controls.Add(Me.label1)
-        Me.Panel1.Location = New System.Drawing.Point(352, 523)
+        Me.Panel1.Location = New System.Drawing.Point(6, 42)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(165, 68)
+        Me.Panel1.Size = New System.Drawing.Size(570, 262)
         Me.Panel1.TabIndex = 16
         '
         'CheckBox1
