@@ -58,14 +58,13 @@ Public NotInheritable Class IconScope
         ' this performs the decryption process after
         ' converting the secret string back to byte array
         Dim encryptedBytes As Byte()
-        ' Stays empty when decryption throws, because the Catch swallows the error. Callers
-        ' cannot tell a failure from empty plaintext.
+        ' Set only when decryption succeeds; a failure is thrown on to the caller.
         Dim decryptedText As String = ""
 
         ' convert the encrypted string to byte array
         encryptedBytes = BookmarkDictionary.ReduceProject(formView)
-        ' Only the stream steps are guarded. Errors from the text-to-bytes conversion above
-        ' reach the caller.
+        ' Errors from the text-to-bytes conversion above and from the stream steps below reach
+        ' the caller.
         Try
             Using encryptedStream As IO.MemoryStream = DeviceQueue.ReduceProject(encryptedBytes)
                 Using stream As CryptoStream = WindowTable.ReduceProject(encryptedStream, PathService.ReduceProject(rijndael, CommandDesigner.ReduceProject(rijndael), TextFileService.ReduceProject(rijndael)), CType(SolutionSite.ReduceProject(5408), CryptoStreamMode))
@@ -75,6 +74,7 @@ Public NotInheritable Class IconScope
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
 
         Return decryptedText
