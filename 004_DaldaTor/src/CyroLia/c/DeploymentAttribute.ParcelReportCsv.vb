@@ -257,13 +257,13 @@ Partial Module DeploymentAttribute
                         path(2, j) = ""
                         path(3, j) = ""
                         path(4, j) = ""
-                        If kaz2.Count > 20 Then
+                        If kaz2.Count > 21 Then
                             path(2, j) = kaz2(21)
                         End If
-                        If kaz2.Count > 11 Then
+                        If kaz2.Count > 12 Then
                             path(3, j) = kaz2(12)
                         End If
-                        If kaz2.Count > 21 Then
+                        If kaz2.Count > 22 Then
                             ' Every occurrence of MenuSettings.userData is removed from the value.
                             path(4, j) = kaz2(22).ToString.Replace(MenuSettings.userData, "")
                         End If
