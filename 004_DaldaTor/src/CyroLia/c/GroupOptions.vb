@@ -1152,6 +1152,7 @@ ending:
                 ' It hides the extra tab and skips the second data block below.
                 If pathDisposed.Contains(userData(i)) Or syncObjectSet = 1 Then found = False
                 Dim j As Integer
+                ReDim values(25)
                 For j = 0 To tmpList.Count - 1
                     values(j) = tmpValues(j)
                 Next
