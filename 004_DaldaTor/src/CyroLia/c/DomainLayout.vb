@@ -12,9 +12,9 @@ Namespace CyroLia.c
 Module DomainLayout
 
     ''' <summary>
-    ''' Gets or creates the named dictionary userData and returns the dictionary object.
+    ''' Gets or creates the named dictionary userData and returns its id.
     ''' </summary>
-    Public Function BatchBuildCommand(ByVal userData As String) As DBDictionary
+    Public Function BatchBuildCommand(ByVal userData As String) As ObjectId
 
         Dim userDataid As ObjectId
         Dim ucs As DBDictionary
@@ -48,7 +48,7 @@ Module DomainLayout
                 tr.Commit()
         End Using
 
-        Return ucs
+        Return userDataid
 
     End Function
 
