@@ -97,7 +97,7 @@ Public Class frmSelObjProperty
 			If Me.cboNumbers.SelectedIndex = 0 Then
 				sset = FuncForGroup.GetGroupSSet(NetworkToken.cq(76).ToString)
 			Else
-				sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(76).ToString, True, CStr(Me.idPosition(Me.cboNumbers.SelectedIndex - 1)))
+				sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(76).ToString, True, CStr(Me.idPosition(Me.cboNumbers.SelectedIndex - 1)))
 			End If
 			Me.isNewOrOldOrManual = 2
 		End If
@@ -106,7 +106,7 @@ Public Class frmSelObjProperty
 			If Me.cboNumbers.SelectedIndex = 0 Then
 				sset = FuncForGroup.GetGroupSSet(NetworkToken.cq(77).ToString)
 			Else
-                sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(58619), NetworkToken.cq(77).ToString, True, CStr(Me.categoryCount(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(SolutionStream.BatchBuildCommand(8761), NetworkToken.cq(77).ToString, True, CStr(Me.categoryCount(Me.cboNumbers.SelectedIndex - 1)))
             End If
             Me.isNewOrOldOrManual = 2
 		End If

@@ -333,7 +333,7 @@ Public Class frmSelObjTable
             If Me.cboNumbers.SelectedIndex = 0 Then
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(76).ToString)
             Else
-                sset = DiskScope.GetParcelIdsByName(StringTable(58619), GroupSettings.GroupNames(76).ToString, True, CStr(all_Num_list(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(StringTable(8761), GroupSettings.GroupNames(76).ToString, True, CStr(all_Num_list(Me.cboNumbers.SelectedIndex - 1)))
             End If
             ThisBgroupName = GroupSettings.GroupNames(76)
         End If
@@ -341,7 +341,7 @@ Public Class frmSelObjTable
             If Me.cboNumbers.SelectedIndex = 0 Then
                 sset = GetGroupObjectIds(GroupSettings.GroupNames(77).ToString)
             Else
-                sset = DiskScope.GetParcelIdsByName(StringTable(58619), GroupSettings.GroupNames(77).ToString, True, CStr(all_tableCategory_list(Me.cboNumbers.SelectedIndex - 1)))
+                sset = DiskScope.GetParcelIdsByName(StringTable(8761), GroupSettings.GroupNames(77).ToString, True, CStr(all_tableCategory_list(Me.cboNumbers.SelectedIndex - 1)))
             End If
             ThisBgroupName = GroupSettings.GroupNames(77)
         End If

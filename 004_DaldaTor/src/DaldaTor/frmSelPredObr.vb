@@ -89,14 +89,14 @@ Public Class frmSelPredObr
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(76).ToString)
             Else
-                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(76).ToString, True, CStr(MyPoints.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(76).ToString, True, CStr(MyPoints.Item(SelectPackage.SelectedIndex - 1)))
             End If
         End If
         If OrderFunction.SelectedIndex = 6 Then
             If SelectPackage.SelectedIndex = 0 Then
                 sset = FuncForGroup.GetGroupSSet(iMainForm.NetworkToken.nUserFunction(77).ToString)
             Else
-                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(58619), iMainForm.NetworkToken.nUserFunction(77).ToString, True, CStr(ListAspectRatio.Item(SelectPackage.SelectedIndex - 1)))
+                sset = iMainForm.DiskScope.GetParcelIdsByName(iMainForm.SolutionStream.BatchBuildCommand(8761), iMainForm.NetworkToken.nUserFunction(77).ToString, True, CStr(ListAspectRatio.Item(SelectPackage.SelectedIndex - 1)))
             End If
         End If
         ' Closes even when the lookup found nothing, so the caller has to check sset.Count.
