@@ -118,7 +118,7 @@ Public Class DeviceInvoker
             If cboNumbers.SelectedIndex = 0 Then
                 myIntsNumbers = SelectAllEntities(EntityFilters(5))
             Else
-                myIntsNumbers = SelectEntities("Line", EntityFilters(5), True, CStr(myListCountPoint(cboNumbers.SelectedIndex - 1)))
+                myIntsNumbers = SelectEntities("Poline", EntityFilters(5), True, CStr(myListCountPoint(cboNumbers.SelectedIndex - 1)))
             End If
             myint = 5
         End If
@@ -129,7 +129,7 @@ Public Class DeviceInvoker
             If cboNumbers.SelectedIndex = 0 Then
                 myIntsNumbers = SelectAllEntities(EntityFilters(6))
             Else
-                myIntsNumbers = SelectEntities("Line", EntityFilters(6), True, CStr(myListScopeMesure(cboNumbers.SelectedIndex - 1)))
+                myIntsNumbers = SelectEntities("Poline", EntityFilters(6), True, CStr(myListScopeMesure(cboNumbers.SelectedIndex - 1)))
             End If
             myint = 6
         End If

@@ -180,7 +180,7 @@ Public Class ConnectionDesigner
             If cboNumbers.SelectedIndex = 0 Then
                 ObjID = select_by_layer(CStr(layer_table(12)))
             Else
-                ObjID = select_blocks("BLOCK_E", CStr(layer_table(12)), True, list_type6(cboNumbers.SelectedIndex - 1))
+                ObjID = select_blocks("BLOCK_A", CStr(layer_table(12)), True, list_type6(cboNumbers.SelectedIndex - 1))
             End If
         End If
 
@@ -188,7 +188,7 @@ Public Class ConnectionDesigner
             If cboNumbers.SelectedIndex = 0 Then
                 ObjID = select_by_layer(CStr(layer_table(13)))
             Else
-                ObjID = select_blocks("BLOCK_E", CStr(layer_table(13)), True, list_type7(cboNumbers.SelectedIndex - 1))
+                ObjID = select_blocks("BLOCK_A", CStr(layer_table(13)), True, list_type7(cboNumbers.SelectedIndex - 1))
             End If
         End If
 
