@@ -230,7 +230,7 @@ Public Class PartitionType
             If cboNumbers.SelectedIndex = DirectorySet.NavigateReference(152936) Then ' all
                 objectIds = Me.ExitCommand(AddinManager.ep(DirectorySet.NavigateReference(152948)))
             Else
-                objectIds = RegistryContext.NavigateReference(DeviceSite.NavigateReference(58684), AddinManager.ep(DirectorySet.NavigateReference(152960)), DirectorySet.NavigateReference(152964) <> 0, Me.package6Activities(cboNumbers.SelectedIndex - DirectorySet.NavigateReference(152968)))
+                objectIds = RegistryContext.NavigateReference(DeviceSite.NavigateReference(8761), AddinManager.ep(DirectorySet.NavigateReference(152960)), DirectorySet.NavigateReference(152964) <> 0, Me.package6Activities(cboNumbers.SelectedIndex - DirectorySet.NavigateReference(152968)))
             End If
             output = AddinManager.ep(DirectorySet.NavigateReference(152980))
 
@@ -240,7 +240,7 @@ Public Class PartitionType
             If cboNumbers.SelectedIndex = DirectorySet.NavigateReference(152988) Then ' all
                 objectIds = Me.ExitCommand(AddinManager.ep(DirectorySet.NavigateReference(153000)))
             Else
-                objectIds = RegistryContext.NavigateReference(DeviceSite.NavigateReference(58684), AddinManager.ep(DirectorySet.NavigateReference(153012)), DirectorySet.NavigateReference(153016) <> 0, Me.package7Activities(cboNumbers.SelectedIndex - DirectorySet.NavigateReference(153020)))
+                objectIds = RegistryContext.NavigateReference(DeviceSite.NavigateReference(8761), AddinManager.ep(DirectorySet.NavigateReference(153012)), DirectorySet.NavigateReference(153016) <> 0, Me.package7Activities(cboNumbers.SelectedIndex - DirectorySet.NavigateReference(153020)))
             End If
             output = AddinManager.ep(DirectorySet.NavigateReference(153032))
 

@@ -76,7 +76,7 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 MyClass.matchList = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(5)))
             Else
-                MyClass.matchList = OpenStyle("Parcel Trace", CStr(AssemblySet.layerNames(5)), True, lockSet(cboNumbers.SelectedIndex - 1))
+                MyClass.matchList = OpenStyle("Building Shape", CStr(AssemblySet.layerNames(5)), True, lockSet(cboNumbers.SelectedIndex - 1))
             End If
             MyClass.runIsolate = 6
         End If
@@ -84,7 +84,7 @@ Public Class frmSelObjProperty
             If cboNumbers.SelectedIndex = 0 Then
                 MyClass.matchList = BitmapTable.SelectOnLayer(CStr(AssemblySet.layerNames(6)))
             Else
-                MyClass.matchList = OpenStyle("Parcel Trace", CStr(AssemblySet.layerNames(6)), True, urlID(cboNumbers.SelectedIndex - 1))
+                MyClass.matchList = OpenStyle("Building Shape", CStr(AssemblySet.layerNames(6)), True, urlID(cboNumbers.SelectedIndex - 1))
             End If
             MyClass.runIsolate = 7
         End If
