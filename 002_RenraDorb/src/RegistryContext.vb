@@ -1088,7 +1088,7 @@ Partial Module RegistryContext
                         ' moves the existing entries up, so the new point can take that number
                         ' without a duplicate.
                         If DatabaseDictionary.NavigateReference(cur_orientation_32, neverwinter_newnetwork) Then
-                            Call NavigateReference(cur_orientation_32, CInt(neverwinter_newnetwork), key_asset)
+                            Call NavigateReference(cur_orientation_32, key_asset, neverwinter_newnetwork)
                         End If
                         ' The number is assigned first and the counter increased after. Each point
                         ' gets the current value, and the next point gets one more.
@@ -1140,7 +1140,7 @@ Partial Module RegistryContext
                     ' points.
                     If DatabaseDictionary.aay(pickedPts1.j) = DirectorySet.zv(125616) Then
                         If DatabaseDictionary.NavigateReference(cur_orientation_32, neverwinter_newnetwork) Then
-                            Call NavigateReference(cur_orientation_32, CInt(neverwinter_newnetwork), key_asset)
+                            Call NavigateReference(cur_orientation_32, key_asset, neverwinter_newnetwork)
                         End If
                         pickedPts1.j = MenuType.NavigateReference(DeviceSite.NavigateReference(3104), ActivatorHelper.NavigateReference(neverwinter_newnetwork))
                         neverwinter_newnetwork = neverwinter_newnetwork + DirectorySet.NavigateReference(125624)
