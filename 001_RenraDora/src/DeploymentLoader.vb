@@ -1279,9 +1279,9 @@ Module DeploymentLoader
             Dim blockRef As BlockReference
             Dim attributes As AttributeCollection
             Dim attRef As AttributeReference
-            blockRef = CType(OutlineSite.FreeView(tr, CType(item.ar, ObjectId), PackageScope.FreeView(126204), PackageScope.FreeView(126208) <> 0), BlockReference)
-            ' A null block reference skips the attribute write, but the flag below is still
-            ' updated.
+            blockRef = TryCast(OutlineSite.FreeView(tr, CType(item.ar, ObjectId), PackageScope.FreeView(126204), PackageScope.FreeView(126208) <> 0), BlockReference)
+            ' An id that does not open as a block reference skips the attribute write, but the
+            ' flag below is still updated.
             If blockRef IsNot Nothing Then
                 If Not TreeNode.FreeView(blockRef) Then
                     attributes = SelectionScope.FreeView(blockRef)

@@ -1232,7 +1232,7 @@ Partial Module RegistryContext
         Dim house As Teigha.DatabaseServices.Database = ToolboxQueue.NavigateReference(doc)
 
         Using alfa = AspectSet.NavigateReference(Component.NavigateReference(house))
-            Dim blkRef As BlockReference = DirectCast(TreeNodeScope.NavigateReference(alfa, CType(pickedPts1.h, ObjectId), CType(DirectorySet.NavigateReference(126200), OpenMode), DirectorySet.NavigateReference(126204) <> 0), BlockReference)
+            Dim blkRef As BlockReference = TryCast(TreeNodeScope.NavigateReference(alfa, CType(pickedPts1.h, ObjectId), CType(DirectorySet.NavigateReference(126200), OpenMode), DirectorySet.NavigateReference(126204) <> 0), BlockReference)
             If blkRef IsNot Nothing Then
                 If Not MethodInvoker.NavigateReference(blkRef) Then
                     Dim attCol As AttributeCollection = ToolbarInfo.NavigateReference(blkRef)

@@ -1219,8 +1219,8 @@ Partial Module TemplateProvider
 
     ''' <summary>
     ''' Writes point.au into the block attribute whose tag matches the configured tag. If the
-    ''' block cannot be opened or EditorService's check holds, no attribute changes, yet
-    ''' point.ay is still set.
+    ''' id does not open as a block reference or EditorService's check holds, no attribute
+    ''' changes, yet point.ay is still set.
     ''' </summary>
     Friend Sub ReduceProject(ByRef point As FormSerializer)
 
@@ -1228,7 +1228,7 @@ Partial Module TemplateProvider
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = EmulatorAttribute.ReduceProject(AspectType.ReduceProject())
         db = DeviceCollection.ReduceProject(doc)
         Using trans As Transaction = StubContext.ReduceProject(IconManager.ReduceProject(db))
-            Dim block As BlockReference = CType(ReferenceSerializer.ReduceProject(trans, CType(point.ar, ObjectId), CType(SolutionSite.ReduceProject(126188), OpenMode), CBool(SolutionSite.ReduceProject(126192))), BlockReference)
+            Dim block As BlockReference = TryCast(ReferenceSerializer.ReduceProject(trans, CType(point.ar, ObjectId), CType(SolutionSite.ReduceProject(126188), OpenMode), CBool(SolutionSite.ReduceProject(126192))), BlockReference)
             If block IsNot Nothing Then
                 If Not EditorService.ReduceProject(block) Then
                     Dim attributes As AttributeCollection = ViewScope.ReduceProject(block)
