@@ -640,10 +640,10 @@ Module SymbolType
             Dim created As List(Of ObjectId) = FileSite.ReduceProject()
             ordered = ConfigScope.ReduceProject(groups, i).ReduceProject()
             Dim length As Decimal = CDec(ClientDesigner.ReduceProject(Line.GetArea(ordered)))
-            If mode = DriveQueue.ReduceProject(115484) Then
+            If mode = DriveQueue.ReduceProject(115484) AndAlso StubOptions.ReduceProject(targetLength) <> 0 Then
                 ' factor is the whole number of target lengths in the group's length after the
                 ' conversions on each side: 95 and 20 give 4. A targetLength that rounds to zero
-                ' makes this division throw DivideByZeroException.
+                ' is kept as it is, as with a factor of zero.
                 Dim factor As Integer = CInt(BuilderStream.ReduceProject(length) \ CLng(StubOptions.ReduceProject(targetLength)))
                 If factor > 0 Then targetLength = ActivityAttribute.ReduceProject(FormDesigner.ReduceProject(length, CDec(factor)))
             End If

@@ -305,10 +305,11 @@ Friend Module AssistantManager
     End If
 
     total = New Decimal(PathOptions.NavigateReference(PathSerializer.CloseToolbox(shrinkImage)))
-    If mode = DirectorySet.NavigateReference(112448) Then
+    If mode = DirectorySet.NavigateReference(112448) AndAlso ActionInfo.NavigateReference(dLength) <> 0 Then
       ' Splits the outline into whole pieces of equal length. The integer quotient gives the
       ' piece count and the target is spread evenly over it. For example, a total of 1000 with a
-      ' target of 300 gives n = 3 and a new target of about 333.33.
+      ' target of 300 gives n = 3 and a new target of about 333.33. A target that rounds to 0 is
+      ' kept as it is.
       Dim n As Integer = CInt(DeviceProvider.NavigateReference(total) \ CLng(ActionInfo.NavigateReference(dLength)))
       If n > 0 Then
         dLength = LineSerializer.NavigateReference(ComponentSet.NavigateReference(total, New Decimal(n)))

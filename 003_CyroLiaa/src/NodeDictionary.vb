@@ -285,8 +285,8 @@ Module NodeDictionary
         ' Long division \ drops any remainder. If both conversions return whole values, total
         ' 1050 and tolerance 100 give parts = 10, and tolerance is then recomputed from total
         ' and parts. A total below tolerance gives parts = 0. A tolerance that converts to 0
-        ' makes the Long division throw DivideByZeroException.
-        If mode = SolutionSite.ReduceProject(112436) Then
+        ' is kept as it is.
+        If mode = SolutionSite.ReduceProject(112436) AndAlso NodeList.ReduceProject(tolerance) <> 0 Then
             Dim parts As Integer = CInt(Partition.ReduceProject(total) \ CLng(NodeList.ReduceProject(tolerance)))
             If parts <> 0 Then
                 tolerance = ConditionDictionaryDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(total, CDec(parts)))

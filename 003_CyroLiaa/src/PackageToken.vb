@@ -645,10 +645,10 @@ Module PackageToken
             Dim created As List(Of ObjectId) = AssemblyDesigner.ReduceProject()
             workPoints = LineStream.ReduceProject(groups, g).ReduceProject()
             Dim length As Decimal = New Decimal(EditorSerializer.ReduceProject(AssemblyType.OrderBookmark(workPoints)))
-            If extendMode = SolutionSite.ReduceProject(115492) Then
+            If extendMode = SolutionSite.ReduceProject(115492) AndAlso NodeList.ReduceProject(minLength) <> 0 Then
                 ' parts is length \ minLength with integer division. For 1000 and 300 it is 3.
                 ' When parts is above zero, minLength is then replaced by TextFileProvider of
-                ' length and parts.
+                ' length and parts. A minLength that rounds to 0 is kept as it is.
                 Dim parts As Integer = CInt(Partition.ReduceProject(length) \ CLng(NodeList.ReduceProject(minLength)))
                 If parts > 0 Then minLength = ConditionDictionaryDatabaseLayout.ReduceProject(TextFileProvider.ReduceProject(length, New Decimal(parts)))
             End If

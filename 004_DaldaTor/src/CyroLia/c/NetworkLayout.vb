@@ -251,8 +251,8 @@ Namespace CyroLia.c
             ' Mode 2 gives equal lots. The lot count is the whole number of rounded targets that
             ' fit, and the target becomes an exact share: area 1050 with target 200 gives 5 lots
             ' of 210. An area below the rounded target makes FvalN 0; the target then stays as it
-            ' is, and nothing is drawn.
-            If _Qi = 2 Then
+            ' is, and nothing is drawn. A target that rounds to 0 also stays as it is.
+            If _Qi = 2 And Math.Round(FvalP) <> 0 Then
                 FvalN = Area \ Math.Round(FvalP)
                 If FvalN > 0 Then FvalP = Area / FvalN
             End If
