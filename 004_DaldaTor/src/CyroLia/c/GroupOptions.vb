@@ -188,10 +188,8 @@ Namespace CyroLia.c
                                     If acAttRef.Tag = SolutionStream.BatchBuildCommand(13891) Then
                                         builder_id = CType(acAttRef, DBText).TextString
                                     ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13919) Then
-                                        ' startStations and bulidFlow live outside the loop. A
-                                        ' text source sets only builder_id, so the coordinates
-                                        ' keep what an earlier block source left, or "" on the
-                                        ' first pass.
+                                        ' A text source sets only builder_id, and the target's
+                                        ' coordinates are then left as they are.
                                         startStations = CType(acAttRef, DBText).TextString
                                     ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13924) Then
                                         bulidFlow = CType(acAttRef, DBText).TextString
@@ -239,9 +237,9 @@ Namespace CyroLia.c
                                                 Else
                                                     acAttRef.TextString = SolutionStream.BatchBuildCommand(5885)
                                                 End If
-                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13919) Then
+                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13919) And TypeOf acTransBlockRef Is BlockReference Then
                                                 acAttRef.TextString = startStations
-                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13924) Then
+                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13924) And TypeOf acTransBlockRef Is BlockReference Then
                                                 acAttRef.TextString = bulidFlow
 
                                             End If
