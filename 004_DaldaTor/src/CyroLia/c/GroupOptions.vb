@@ -1055,8 +1055,8 @@ ending:
 
         ''' <summary>
         ''' Fills commonValues with the first object's nine xdata items, then clears every slot
-        ''' where a later object differs. Example: colour fields "1", "1", "2" give "". Each record
-        ''' needs at least nine items.
+        ''' where a later object differs. Example: colour fields "1", "1", "2" give "". A record of
+        ''' other than nine items counts as the default record, whose fields are "".
         ''' </summary>
         Private Sub GetCommonXData(objectIds As Object, ByRef typeCodes() As Integer, ByRef commonValues() As Object)
             Dim xTypes As List(Of Integer) = New List(Of Integer)
@@ -1082,12 +1082,12 @@ ending:
 
                 If isFirst Then
                     For i = 0 To 8
-                        commonValues(i) = values(i)
+                        commonValues(i) = If(values.Count = 9, values(i), "")
                     Next
                     isFirst = False
                 Else
                     For i = 0 To 8
-                        commonValues(i) = If(commonValues(i) = values(i), values(i), "")
+                        commonValues(i) = If(values.Count = 9 AndAlso commonValues(i) = values(i), values(i), "")
                     Next
 
                 End If
