@@ -50,7 +50,7 @@ Partial Public Class frmCalcLB
         Dim PosX, PosY As Double
 
         Using UI As EditorUserInteraction = AcadInfo.StartInteraction(Me)
-            If Progress.Cancel = True Then
+            If SymbolInvoker.IsCancelled() Then
                 Exit Sub
             End If
 
@@ -122,7 +122,7 @@ Partial Public Class frmCalcLB
                             SymbolInvoker.Update("Создание аннотаций...", 0, ObjSet.Count, hh)
                             ' Cancelling returns without Commit, so disposing the transaction
                             ' discards every attribute already changed in this run.
-                            If Progress.Cancel = True Then
+                            If SymbolInvoker.IsCancelled() Then
                                 SymbolInvoker.Finish()
                                 Return
                             End If

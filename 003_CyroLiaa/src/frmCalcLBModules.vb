@@ -3,16 +3,8 @@ Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput
 
-Friend Module Progress
-    ''' <summary>Whether the progress window's Cancel button was pressed.</summary>
-    Friend ReadOnly Property Cancel As Boolean
-        Get
-            Return SymbolInvoker.IsCancelled()
-        End Get
-    End Property
-End Module
-
 Partial Module SymbolInvoker
+    ''' <summary>Whether the progress window's Cancel button was pressed.</summary>
     Friend Function IsCancelled() As Boolean
         Return currentContext IsNot Nothing AndAlso currentContext.ve
     End Function
