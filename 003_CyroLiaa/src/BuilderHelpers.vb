@@ -1,4 +1,4 @@
-' Builder's helper objects fe..fj: each member hands on to the module of this version that has its shape; members with no counterpart throw NotSupportedException naming themselves.
+' Builder's helper objects fh and ff, which hand on to the modules of this version that have their shape, and the members that other files call and none declares (SymbolInvoker.Finish, DialogList.aad, frmInsertPoint's handlers); those with no counterpart throw NotSupportedException naming themselves.
 
 ''' <summary>Builder.fh: the angle and list helpers of GroupStack.</summary>
 Public Class Bitmap
