@@ -275,11 +275,11 @@ Friend Module PartitionDesigner
         ' totalArea is taken from primdsk as trimmed above, so the even share and the early return
         ' both work on the part between the two cut lines.
         Dim totalArea As Decimal = CDec(TextFileType.FreeView(WindowHelper.DetachTreeNode(primdsk)))
-        If intNumEntity = PackageScope.FreeView(112452) Then
+        If intNumEntity = PackageScope.FreeView(112452) AndAlso PaneSettings.FreeView(maxArea) <> 0 Then
             ' In the even-share mode the limit becomes totalArea divided by the whole number of
             ' limits that fit in it. A total of 1000 against a limit of 300 gives 3 pieces, and
             ' maxArea becomes about 333.3. The pieces then come out equal instead of three at 300
-            ' plus a remainder of 100.
+            ' plus a remainder of 100. A limit that rounds to 0 is kept as it is.
             Dim pieceCount As Integer = CInt(Domain.FreeView(totalArea) \ PaneSettings.FreeView(maxArea))
             If pieceCount > 0 Then maxArea = ProjectSerializer.FreeView(BuilderLoader.FreeView(totalArea, CDec(pieceCount)))
         End If

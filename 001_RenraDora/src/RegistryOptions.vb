@@ -276,8 +276,9 @@ Friend Module RegistryOptions
         area = CDec(ClientDesigner.ReduceProject(Line.GetArea(outline)))
         ' In this mode the requested area only sets the number of pieces, and targetArea
         ' becomes the exact share. Example: an area of 1000 with 300 requested gives 1000 \
-        ' 300 = 3 pieces, so each parcel gets 333.33.
-        If mode = DriveQueue.ReduceProject(112428) Then
+        ' 300 = 3 pieces, so each parcel gets 333.33. A requested area that rounds to 0 is kept as
+        ' it is.
+        If mode = DriveQueue.ReduceProject(112428) AndAlso StubOptions.ReduceProject(targetArea) <> 0 Then
             Dim pieces As Integer = CInt(BuilderStream.ReduceProject(area) \ StubOptions.ReduceProject(targetArea))
             If pieces > 0 Then
                 targetArea = ActivityAttribute.ReduceProject(FormDesigner.ReduceProject(area, CDec(pieces)))
