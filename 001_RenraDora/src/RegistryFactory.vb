@@ -1254,7 +1254,7 @@ Partial Module RegistryFactory
         Dim attributes As AttributeCollection
         Dim attRef As AttributeReference
         Using trans As Transaction = DiskSet.ReduceProject(PartitionFactory.ReduceProject(db))
-            blockRef = CType(ToolbarCollection.ReduceProject(trans, CType(seg.ar, ObjectId), CType(DriveQueue.ReduceProject(126180), OpenMode), DriveQueue.ReduceProject(126184) <> 0), BlockReference)
+            blockRef = TryCast(ToolbarCollection.ReduceProject(trans, CType(seg.ar, ObjectId), CType(DriveQueue.ReduceProject(126180), OpenMode), DriveQueue.ReduceProject(126184) <> 0), BlockReference)
             If blockRef IsNot Nothing Then
                 If Not FormEventArgs.ReduceProject(blockRef) Then
                     attributes = AddinEditor.ReduceProject(blockRef)
