@@ -1552,17 +1552,21 @@ Module ContextDictionary
                                     Exit Do
                                 End If
                             Loop
-                            FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66740))
-                            ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
-                            FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66744))
-                            ToolbarProvider.ReduceProject(data, CObj(startIndex))
-                            DomainSerializer.OrderBookmark(StubQueue.ReduceProject(pline), codes, data)
-                            child = table
-                            childPoints = child.ReduceProject()
-                            reordered = fe.ReduceProject(childPoints, startIndex)
-                            child.ReduceProject(childPoints)
-                            table.ReduceProject(reordered)
-                            ' GroupResolver.ReduceProject runs on the outline after its start
+                            ' With no vertex chosen the outline keeps its stored start and its
+                            ' vertex order.
+                            If startIndex <> DriveQueue.ReduceProject(66724) Then
+                                FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66740))
+                                ToolbarProvider.ReduceProject(data, OutlineProvider.ReduceProject(14176))
+                                FormOptions.ReduceProject(codes, DriveQueue.ReduceProject(66744))
+                                ToolbarProvider.ReduceProject(data, CObj(startIndex))
+                                DomainSerializer.OrderBookmark(StubQueue.ReduceProject(pline), codes, data)
+                                child = table
+                                childPoints = child.ReduceProject()
+                                reordered = fe.ReduceProject(childPoints, startIndex)
+                                child.ReduceProject(childPoints)
+                                table.ReduceProject(reordered)
+                            End If
+                            ' GroupResolver.ReduceProject runs on the outline after any start
                             ' index has been stored and the list reordered.
                             GroupResolver.ReduceProject(pline)
                         End If
