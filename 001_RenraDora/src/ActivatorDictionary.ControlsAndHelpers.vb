@@ -62,10 +62,6 @@ Partial Public Class ActivatorDictionary
         Return TemplateScope.GetVertices(polylineId, layerName, flag, mode)
     End Function
 
-    Private Function ReadXData(ByVal applicationName As String, ByVal id As Autodesk.AutoCAD.DatabaseServices.ObjectId, ByRef codes As List(Of Integer), ByRef values As List(Of Object)) As List(Of Object)
-        Return DomainSerializer.ReadXData(applicationName, id, codes, values)
-    End Function
-
     ''' <summary>The partition run over this form's settings (frmContourParcelCut calls RegistryOptions with itself).</summary>
     Private Function CreatePartitions(ByVal settings As ActivatorDictionary) As List(Of Autodesk.AutoCAD.DatabaseServices.ObjectId)
         Return PartitionDesigner.FreeView(settings)

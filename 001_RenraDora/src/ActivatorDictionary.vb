@@ -94,7 +94,7 @@ Partial Public Class ActivatorDictionary
 
             Dim typeList As List(Of Integer) = Nothing
             Dim valueList As List(Of Object) = Nothing
-            Dim xdata As List(Of Object) = ReadXData("AREA_SPLIT", x(0), typeList, valueList)
+            Dim xdata As List(Of Object) = DomainSerializer.ReadXData("AREA_SPLIT", x(0), typeList, valueList)
             ' An area stored in AREA_SPLIT xdata is shown when present, otherwise "0". A nonzero
             ' stored area selects that radio button, and zero selects the geometric area.
             If xdata.Count > 0 Then
@@ -480,7 +480,7 @@ Partial Public Class ActivatorDictionary
                     Do
                         orderList.Reverse()
                         jig = New BitmapSite(jigLine, orderList, lineWidth)
-                        jigStatus = jig.HideDatabase()
+                        jigStatus = jig.Run()
                         If jigStatus <> PromptStatus.Keyword Then
                             Exit Do
                         End If
@@ -649,7 +649,7 @@ Partial Public Class ActivatorDictionary
                     Using tr3 As Transaction = db.TransactionManager.StartTransaction()
                         pl = CType(tr3.GetObject(pline.ObjectId, OpenMode.ForRead), Polyline)
                         jig = New BitmapSite(pl, SymbolSet.FreeView(), 0)
-                        jigStatus = jig.HideDatabase()
+                        jigStatus = jig.Run()
                         tr3.Commit()
                     End Using
                     picked.Add(pointIndex)
