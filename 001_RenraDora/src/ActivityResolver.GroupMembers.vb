@@ -1,4 +1,4 @@
-' ActivityResolver members whose body no file of the part holds: each throws NotSupportedException naming itself.
+' ActivityResolver's group-member lookup (after frmSelObjProperty.GetGroupSSet in 004), and its TypeParcel handler, whose body no file of the part holds: it throws NotSupportedException naming itself.
 
 Partial Class ActivityResolver
 
