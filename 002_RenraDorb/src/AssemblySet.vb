@@ -591,7 +591,7 @@ Partial Module AssemblySet
                     ' with v vertices adds v - c. total later sizes the progress display for
                     ' numbering.
                     total = total + (Assistant.NavigateCondition(vertices) - ConditionFactory.NavigateCondition(59968))
-                    DomainStream.NavigateCondition(TextFileInvoker.NavigateCondition(ids, i), codes, values)
+                    FunctionLayout.GetTableLayout(TextFileInvoker.NavigateCondition(ids, i), codes, values)
                     DomainStream.NavigateCondition(TextFileInvoker.NavigateCondition(ids, i), codes, values)
                     DriveSerializer.NavigateCondition(tr)
                 Finally
@@ -830,7 +830,7 @@ Partial Module AssemblySet
             ' walks the children of set i and does not descend further, so deeper levels of the
             ' hierarchy are not listed.
             For i = ConditionFactory.NavigateCondition(60388) To MemoryOptions.NavigateCondition(sets) - ConditionFactory.NavigateCondition(60392) Step ConditionFactory.NavigateCondition(60576)
-                DomainStream.NavigateCondition(CType(ClientHelper.NavigateCondition(sets, i).pathHeader, ObjectId), dataCodes, dataValues)
+                FunctionLayout.GetTableLayout(CType(ClientHelper.NavigateCondition(sets, i).pathHeader, ObjectId), dataCodes, dataValues)
                 If BuilderHelper.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60396)), "", ConditionFactory.NavigateCondition(60400) <> 0) Then
                     If BuilderHelper.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60404)), CObj(ConditionFactory.NavigateCondition(60408)), ConditionFactory.NavigateCondition(60412) <> 0) Then
                         text = Emulator.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(text, MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60416))), TreeNodeSerializer.NavigateCondition(5897)), DiskCollection.SearchServer(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60420)))), TreeNodeSerializer.NavigateCondition(9251)), CObj(ChrW(ConditionFactory.NavigateCondition(60424)))), TreeNodeSerializer.NavigateCondition(9256)), TreeNodeSerializer.NavigateCondition(9259)))
@@ -849,7 +849,7 @@ Partial Module AssemblySet
                 End If
 
                 For j = ConditionFactory.NavigateCondition(60480) To MemoryOptions.NavigateCondition(ClientHelper.NavigateCondition(sets, i).ChildShapes) - ConditionFactory.NavigateCondition(60484) Step ConditionFactory.NavigateCondition(60572)
-                    DomainStream.NavigateCondition(CType(ClientHelper.NavigateCondition(ClientHelper.NavigateCondition(sets, i).ChildShapes, CInt(j)).pathHeader, ObjectId), dataCodes, dataValues)
+                    FunctionLayout.GetTableLayout(CType(ClientHelper.NavigateCondition(ClientHelper.NavigateCondition(sets, i).ChildShapes, CInt(j)).pathHeader, ObjectId), dataCodes, dataValues)
                     If BuilderHelper.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60488)), "", ConditionFactory.NavigateCondition(60492) <> 0) Then
                         If BuilderHelper.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60496)), CObj(ConditionFactory.NavigateCondition(60500)), ConditionFactory.NavigateCondition(60504) <> 0) Then
                             text = Emulator.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(DomainConverter.NavigateCondition(text, MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60508))), TreeNodeSerializer.NavigateCondition(5897)), Emulator.NavigateCondition(MenuItemHelper.NavigateCondition(dataValues, ConditionFactory.NavigateCondition(60512)))), TreeNodeSerializer.NavigateCondition(9251)), CObj(ChrW(ConditionFactory.NavigateCondition(60516)))), TreeNodeSerializer.NavigateCondition(9256)), TreeNodeSerializer.NavigateCondition(9259)))
@@ -940,7 +940,7 @@ Partial Module AssemblySet
         marker = TreeNodeSerializer.NavigateCondition(8752)
 
         For Each id In ids
-            DomainStream.NavigateCondition(id, codes, values)
+            FunctionLayout.GetTableLayout(id, codes, values)
             ' Both sides are masked with &HFFFFFFFFL, which widens them to Long and keeps the low
             ' 32 bits as an unsigned value. A negative Integer therefore turns into a large
             ' positive number; for example -1 becomes 4294967295. Keep the mask on both sides, or
@@ -1223,7 +1223,7 @@ Partial Module AssemblySet
                     If Not ToolbarLoader.NavigateCondition(pl) Then
                         last = Assistant.NavigateCondition(verts) - ConditionFactory.NavigateCondition(60908)
                     End If
-                    DomainStream.NavigateCondition(PathDesigner.NavigateCondition(pl), codes, values)
+                    FunctionLayout.GetTableLayout(PathDesigner.NavigateCondition(pl), codes, values)
                     ' For one mode value, a stored value at a fixed index is blanked before any
                     ' segment is made, provided BuilderInfo reports more entries than a fixed
                     ' count.

@@ -290,7 +290,7 @@ Module ClientOptions
                         WindowFactory.MoveToGroup(currentName, CType(Nothing, List(Of ObjectId)), outlineId)
                     End If
 
-                    FunctionLayout.SetTableLayout(outlineId, numbers, objects)
+                    FunctionLayout.GetTableLayout(outlineId, numbers, objects)
                     FunctionLayout.SetTableLayout(outlineId, numbers, objects)
 
                     ' Each block placed in this group gets the outline's id written into its first

@@ -120,7 +120,7 @@ Partial Module FormContext
             ' The entity's existing record is read into codes and values before anything is
             ' written. Whether values has entries decides later whether that record is updated
             ' or a fresh one is written.
-            FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
+            FunctionLayout.GetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
             ' Reset per item. An entity that is neither a circle nor a polyline, or an item at
             ' another level, then gets these values instead of the previous item's
             ' measurements.
@@ -403,7 +403,7 @@ Partial Module FormContext
         Dim codes As List(Of Integer) = ComponentFactory.NavigateReference()
         Dim startIndex As Integer = DirectorySet.NavigateReference(64544)
         For index As Integer = startIndex To ActivityQueue.NavigateReference(items) - DirectorySet.NavigateReference(64548) Step DirectorySet.NavigateReference(64588)
-            FunctionLayout.SetTableLayout(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
+            FunctionLayout.GetTableLayout(CType(ConnectionLoader.NavigateReference(items, index).pathPosition, ObjectId), codes, values)
             ' Five pieces are joined: the value, a separator, a flag, the same separator, and
             ' a second flag.
             Dim parts As String() = New String(DirectorySet.NavigateReference(64556) - 1) {}
@@ -448,7 +448,7 @@ Partial Module FormContext
             hasMarker = DirectorySet.NavigateReference(64600) <> 0
             hasSeparator = DirectorySet.NavigateReference(64604) <> 0
             current = ConnectionLoader.NavigateReference(items, CInt(index))
-            FunctionLayout.SetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
+            FunctionLayout.GetTableLayout(CType(current.pathPosition, ObjectId), codes, values)
             ' Scans from the text's length minus an offset and puts each character in front of
             ' the text gathered so far. The marker character is added to tailText before the
             ' loop is left.
@@ -558,7 +558,7 @@ Partial Module FormContext
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
             For index = DirectorySet.NavigateReference(65004) To Server.NavigateReference(ids) - DirectorySet.NavigateReference(65008) Step DirectorySet.NavigateReference(65032)
                 currentEntity = CType(TreeNodeResolver.NavigateReference(tr, BookmarkEventArgs.NavigateReference(ids, index), DirectorySet.NavigateReference(65012)), Entity)
-                FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
+                FunctionLayout.GetTableLayout(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
                 ' Entities without attached codes are skipped.
                 If ActivityProvider.NavigateReference(codes) > DirectorySet.NavigateReference(65016) Then
                     entryName = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(values, DirectorySet.NavigateReference(65020)))
@@ -632,7 +632,7 @@ Partial Module FormContext
         Using tr As Transaction = AspectSet.NavigateReference(Component.NavigateReference(db))
             For index = DirectorySet.NavigateReference(65140) To Server.NavigateReference(ids) - DirectorySet.NavigateReference(65144) Step DirectorySet.NavigateReference(65168)
                 currentEntity = CType(TreeNodeResolver.NavigateReference(tr, BookmarkEventArgs.NavigateReference(ids, index), DirectorySet.NavigateReference(65148)), Entity)
-                FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
+                FunctionLayout.GetTableLayout(BookmarkEventArgs.NavigateReference(ids, index), codes, values)
                 If ActivityProvider.NavigateReference(codes) > DirectorySet.NavigateReference(65152) Then
                     entryName = NodeConverter.NavigateReference(CommandAttribute.NavigateReference(values, DirectorySet.NavigateReference(65156)))
                     If DiskHelper.NavigateReference(entryName, name) Then

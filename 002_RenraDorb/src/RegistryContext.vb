@@ -118,7 +118,7 @@ Partial Module RegistryContext
                     ConnectionLoader.NavigateReference(illegibleCount, counter_main).NavigateReference = polyPoints
                     startup_value = startup_value + (PluginProvider.NavigateReference(polyPoints) - DirectorySet.NavigateReference(122724))
 
-                    Call FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(localAttributes, counter_main), cur_orientation, cur_network)
+                    Call FunctionLayout.GetTableLayout(BookmarkEventArgs.NavigateReference(localAttributes, counter_main), cur_orientation, cur_network)
                     Call FunctionLayout.SetTableLayout(BookmarkEventArgs.NavigateReference(localAttributes, counter_main), cur_orientation, cur_network)
 
                     ' ResourceEventArgs is called on alfa as the last step inside every Using
@@ -237,7 +237,7 @@ Partial Module RegistryContext
                 For Each snap_object As OutlineSettings In illegibleCount
                     Dim singleList As List(Of OutlineSettings) = ReferenceEditor.NavigateReference()
                     Call MenuQueue.NavigateReference(singleList, snap_object)
-                    Call FunctionLayout.SetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network)
+                    Call FunctionLayout.GetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network)
                     Dim name_component As String = SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(cur_network, DirectorySet.NavigateReference(122904)))
                     ' The component name must split into enough parts for the index below. This
                     ' loop has no handler around it.
@@ -288,7 +288,7 @@ Partial Module RegistryContext
             ' Builds the summary text: one block per element from its stored data, followed by one
             ' line per child element.
             For counter_main = DirectorySet.NavigateReference(123008) To ActivityQueue.NavigateReference(illegibleCount) - DirectorySet.NavigateReference(123012) Step DirectorySet.NavigateReference(123204)
-                Call FunctionLayout.SetTableLayout(CType(ConnectionLoader.NavigateReference(illegibleCount, counter_main).pathPosition, ObjectId), cur_orientation_1, cur_network_1)
+                Call FunctionLayout.GetTableLayout(CType(ConnectionLoader.NavigateReference(illegibleCount, counter_main).pathPosition, ObjectId), cur_orientation_1, cur_network_1)
                 If ProjectScope.NavigateReference(CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123016)), "", DirectorySet.NavigateReference(123020) <> 0) Then
                     If ProjectScope.NavigateReference(CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123024)), CObj(DirectorySet.NavigateReference(123028)), DirectorySet.NavigateReference(123032) <> 0) Then
                         str = NodeConverter.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(str, CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123036))), DeviceSite.NavigateReference(5897)), SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123040)))), DeviceSite.NavigateReference(9251)), CObj(ChrW(DirectorySet.NavigateReference(123044)))), DeviceSite.NavigateReference(9256)), DeviceSite.NavigateReference(9259)))
@@ -311,7 +311,7 @@ Partial Module RegistryContext
                 ' The child lines use the same tests as the parent lines above. A change to one
                 ' set of tests must also be made in the other to keep the summary consistent.
                 For counter_sc = DirectorySet.NavigateReference(123104) To ActivityQueue.NavigateReference(ConnectionLoader.NavigateReference(illegibleCount, counter_main).NavigateReference()) - DirectorySet.NavigateReference(123108) Step DirectorySet.NavigateReference(123200)
-                    Call FunctionLayout.SetTableLayout(CType(ConnectionLoader.NavigateReference(ConnectionLoader.NavigateReference(illegibleCount, counter_main).NavigateReference(), counter_sc).pathPosition, ObjectId), cur_orientation_1, cur_network_1)
+                    Call FunctionLayout.GetTableLayout(CType(ConnectionLoader.NavigateReference(ConnectionLoader.NavigateReference(illegibleCount, counter_main).NavigateReference(), counter_sc).pathPosition, ObjectId), cur_orientation_1, cur_network_1)
                     If ProjectScope.NavigateReference(CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123112)), "", DirectorySet.NavigateReference(123116) <> 0) Then
                         If ProjectScope.NavigateReference(CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123120)), CObj(DirectorySet.NavigateReference(123124)), DirectorySet.NavigateReference(123128) <> 0) Then
                             str = NodeConverter.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(RegistryEventArgs.NavigateReference(str, CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123132))), DeviceSite.NavigateReference(5897)), NodeConverter.NavigateReference(CommandAttribute.NavigateReference(cur_network_1, DirectorySet.NavigateReference(123136)))), DeviceSite.NavigateReference(9251)), CObj(ChrW(DirectorySet.NavigateReference(123140)))), DeviceSite.NavigateReference(9256)), DeviceSite.NavigateReference(9259)))
@@ -551,7 +551,7 @@ Partial Module RegistryContext
                         buffer_newNetwork = PluginProvider.NavigateReference(pickedPts1) - DirectorySet.NavigateReference(123560)
                     End If
 
-                    Call FunctionLayout.SetTableLayout(PackageProvider.NavigateReference(polyLine), cur_orientation, cur_network)
+                    Call FunctionLayout.GetTableLayout(PackageProvider.NavigateReference(polyLine), cur_orientation, cur_network)
                     ' In this mode a stored value is cleared before segments are written, but only
                     ' when the list is long enough to hold it.
                     If o = DirectorySet.NavigateReference(123564) Then
@@ -654,7 +654,7 @@ Partial Module RegistryContext
                         End If
                         maxlimit_location = PluginProvider.NavigateReference(snap_object.NavigateReference()) - DirectorySet.NavigateReference(124544)
 
-                        Call FunctionLayout.SetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network)
+                        Call FunctionLayout.GetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network)
 
                         Dim name_component_toolbox As String = SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(cur_network, DirectorySet.NavigateReference(124548)))
                         Dim splitter() As String = DiskInvoker.NavigateReference(name_component_toolbox, New String() {DeviceSite.NavigateReference(1142)}, CType(DirectorySet.NavigateReference(124560), StringSplitOptions))
@@ -942,7 +942,7 @@ Partial Module RegistryContext
             Dim cur_network As List(Of Object) = MemoryCollection.NavigateReference()
             Dim cur_orientation As List(Of Integer) = ComponentFactory.NavigateReference()
 
-            Call FunctionLayout.SetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network)
+            Call FunctionLayout.GetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network)
 
             Dim retval_temp As String = SolutionScope.CloseToolbox(CommandAttribute.NavigateReference(cur_network, DirectorySet.NavigateReference(125336)))
             ' The component name is split on DeviceSite 1142. Name, asset key, area and row are
@@ -1275,7 +1275,7 @@ Partial Module RegistryContext
             Dim cur_orientation As List(Of Integer) = ComponentFactory.NavigateReference()
             Dim cur_network_35 As List(Of Object) = MemoryCollection.NavigateReference()
             Dim snap_object As OutlineSettings = ConnectionLoader.NavigateReference(snap_objects_coll, counter)
-            Call FunctionLayout.SetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network_35)
+            Call FunctionLayout.GetTableLayout(CType(snap_object.pathPosition, ObjectId), cur_orientation, cur_network_35)
             ' Reset for each element. Elements that are neither circles nor polylines, or that
             ' fail the start_edit test, keep these values.
             counter_get_2 = DirectorySet.zv(126676)
