@@ -1,6 +1,6 @@
 ' frmSelObjProperty is PartitionType's named twin (the same selection dialog with readable helper names). Its helpers
 ' join where the part already holds them under those names: the lookups are RegistryContext's QueryDataTable and
-' SelectPolyline, the hand-over is MethodLoader's PickEntities (PartitionType's NavigateReference(Me, ids)),
+' SelectPolyline, the hand-over is MethodLoader's PickEntities (as in PartitionType),
 ' closing is the form's Close (PartitionType closes at the same places), and the licence test is the gate's check.
 ' Its category handler, the layer selection and the licence reload are declared nowhere; they throw.
 
