@@ -363,7 +363,7 @@ Module ClientOptions
         ' The collected outlines are handed on only when the count is above the threshold, and the
         ' call is made once.
         If Server.NavigateReference(groupIds) > DirectorySet.NavigateReference(67124) Then
-            WindowFactory.NavigateReference(groupIds)
+            BitmapTable.NavigateCondition(groupIds)
         End If
 
     End Sub

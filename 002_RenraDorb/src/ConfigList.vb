@@ -602,7 +602,7 @@ Partial Module ConfigList
                 ' WindowFactory is called only when the list of created ids is longer than the
                 ' threshold.
                 If Server.NavigateReference(created) > DirectorySet.NavigateReference(96420) Then
-                    WindowFactory.NavigateReference(created)
+                    BitmapTable.NavigateCondition(created)
                 End If
             End While
         Finally
@@ -636,7 +636,7 @@ Partial Module ConfigList
                         created = PublishBuilder(DeviceSite.NavigateReference(8761), loaders, name)
                     End If
                     If Server.NavigateReference(created) > DirectorySet.NavigateReference(96444) Then
-                        WindowFactory.NavigateReference(created)
+                        BitmapTable.NavigateCondition(created)
                     End If
                 End If
             End While
