@@ -156,8 +156,6 @@ Namespace CyroLia.c
             End If
             Dim MsgBoxRe As Integer
             Dim builder_id As String = ""
-            Dim startStations As String = ""
-            Dim bulidFlow As String = ""
             ' Any exception jumps to ending and ends the command with no message. The Using
             ' disposes the open transaction uncommitted, so only the current pass is lost.
             On Error GoTo ending
@@ -165,6 +163,10 @@ Namespace CyroLia.c
             MsgBoxRe = MessageBox.Show(SolutionStream.BatchBuildCommand(13929) & MenuSettings.userData & SolutionStream.BatchBuildCommand(14006), SolutionStream.BatchBuildCommand(14077), MessageBoxButtons.YesNo, MessageBoxIcon.Information)
             If MsgBoxRe = vbYes Then
                 Do
+                    ' Each pass starts with no coordinates, so only a source that carries them
+                    ' has them written into the target.
+                    Dim startStations As String = Nothing
+                    Dim bulidFlow As String = Nothing
                     Dim acCurDoc As Document
                     Dim acCurDb As Database
                     acCurDoc = Application.DocumentManager.MdiActiveDocument
@@ -188,8 +190,6 @@ Namespace CyroLia.c
                                     If acAttRef.Tag = SolutionStream.BatchBuildCommand(13891) Then
                                         builder_id = CType(acAttRef, DBText).TextString
                                     ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13919) Then
-                                        ' A text source sets only builder_id, and the target's
-                                        ' coordinates are then left as they are.
                                         startStations = CType(acAttRef, DBText).TextString
                                     ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13924) Then
                                         bulidFlow = CType(acAttRef, DBText).TextString
@@ -237,9 +237,9 @@ Namespace CyroLia.c
                                                 Else
                                                     acAttRef.TextString = SolutionStream.BatchBuildCommand(5885)
                                                 End If
-                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13919) And TypeOf acTransBlockRef Is BlockReference Then
+                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13919) And startStations IsNot Nothing Then
                                                 acAttRef.TextString = startStations
-                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13924) And TypeOf acTransBlockRef Is BlockReference Then
+                                            ElseIf acAttRef.Tag = SolutionStream.BatchBuildCommand(13924) And bulidFlow IsNot Nothing Then
                                                 acAttRef.TextString = bulidFlow
 
                                             End If
