@@ -152,7 +152,7 @@ Module DiskScope
 
             '*****************NUMERAZIONE***************************************
             Try
-                ' keepNumbers is the negation of the FreeSymbol check box. countMaxP comes back
+                ' keepNumbers is the negation of the chkNotRename check box. countMaxP comes back
                 ' through pointCounter and is printed in the summary. Any exception from here to
                 ' the end of the loop below closes the progress window, is shown in a message box
                 ' and ends the command.

@@ -792,7 +792,7 @@ ending:
                             values(j) = xValues(j)
                         Next
                         ' Objec is built as separator plus field for each of indexes 2 to 8, with
-                        ' slot 5 replaced by UncheckAspect.SelectedIndex. Example: fields a, b, c,
+                        ' slot 5 replaced by cboLandCategory.SelectedIndex. Example: fields a, b, c,
                         ' index 3, d, e, f give sep a sep b sep c sep 3 sep d sep e sep f, which
                         ' splits into "", a, b, c, 3, d, e, f. A field that contains the separator
                         ' shifts every later item.

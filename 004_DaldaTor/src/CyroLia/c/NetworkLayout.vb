@@ -55,7 +55,7 @@ Namespace CyroLia.c
             ' sweeps (left, right, bottom, top) and draws what is left. Returns the ids of every
             ' drawn polygon.
             Dim Ids As New List(Of ObjectId)
-            ' ga must hold at least two indices, because aa(0) and aa(1) are read below.
+            ' indexes must hold at least two indices, because aa(0) and aa(1) are read below.
             Dim aa As New List(Of Integer)(userData.indexes)
             Dim fParcelData As Parcel = userData.tmp_mpolygon
             Dim _Qi As Integer = userData.ComboBox1.SelectedIndex
@@ -68,7 +68,7 @@ Namespace CyroLia.c
             Dim ir As New List(Of MyPoint3d)(fParcelData.AllPoints)
             Dim ij As New List(Of MyPoint3d)
             ' jj caps the number of lots, and -1 means no cap. It takes a positive number from
-            ' ExtractBookmark only when SaveNetwork is checked and ViewStack accepts the text.
+            ' TextBox1 only when CheckBox1 is checked and ViewStack accepts the text.
             Dim jj As Integer = -1
             If userData.CheckBox1.Checked Then
                 If ViewStack.BatchBuildCommand(userData.TextBox1.Text) Then

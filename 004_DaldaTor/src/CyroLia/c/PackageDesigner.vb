@@ -299,8 +299,8 @@ FindEnd:
             Dim fc As New List(Of ObjectId)
 
 
-            ' gd is a copy, so trimming it below leaves fm.fe unchanged. It holds contour indices
-            ' into scl.
+            ' gd is a copy, so trimming it below leaves fm.ContourPoints unchanged. It holds contour
+            ' indices into scl.
             gd = New List(Of Integer)(fm.ContourPoints)
 
 

@@ -401,8 +401,8 @@ Module WindowLayout
             ' −1 at 415.
             LengList.Insert(0, LengList(LengList.Count - 1))
             LengList.Add(LengList(1))
-            ' Each pair of consecutive gz entries is one side. Pairs that are not neighbouring
-            ' vertices are skipped, so a side moves only when both its ends are selected.
+            ' Each pair of consecutive selectedIndices entries is one side. Pairs that are not
+            ' neighbouring vertices are skipped, so a side moves only when both its ends are selected.
             For cad As Integer = 1 To dirVertex.selectedIndices.Count - 1
                 Dim bArray(2) As Object
                 Dim rsdRes As New List(Of Integer)
