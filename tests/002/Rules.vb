@@ -88,10 +88,6 @@ Namespace Part002
     Public Class SigningForm
         Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-        Private Shared Function Control(Of T)(form As Form, name As String) As T
-            Return CType(form.GetType().GetProperty(name, Any).GetValue(form), T)
-        End Function
-
         Private Shared Sub Handler(form As Form, name As String)
             Dim m = form.GetType().GetMethod(name, Any)
             If m.GetParameters().Length = 0 Then

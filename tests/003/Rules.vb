@@ -45,16 +45,12 @@ Namespace Part003
             Assert.Equal(payload, Unpack(packed.ToArray()))
         End Sub
 
-        Private Shared Function PlanControl(Of T)(dialog As CyroLia.a.frmMegPlanParameter, name As String) As T
-            Return CType(GetType(CyroLia.a.frmMegPlanParameter).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(dialog), T)
-        End Function
-
         <Fact>
         Public Sub PlanDialogShowsThePickButtonForTheAreasToPick()
             Using dialog As New CyroLia.a.frmMegPlanParameter()
                 dialog.Show()
-                Dim combo = PlanControl(Of System.Windows.Forms.ComboBox)(dialog, "cmbRegion")
-                Dim pick = PlanControl(Of System.Windows.Forms.Button)(dialog, "btnRegion")
+                Dim combo = Control(Of System.Windows.Forms.ComboBox)(dialog, "cmbRegion")
+                Dim pick = Control(Of System.Windows.Forms.Button)(dialog, "btnRegion")
                 Assert.False(pick.Visible)
                 combo.SelectedIndex = 1
                 Assert.True(pick.Visible)
@@ -67,11 +63,11 @@ Namespace Part003
         Public Sub PlanDialogLetsTheAreaBeChosenOnceAllIsUnticked()
             Using dialog As New CyroLia.a.frmMegPlanParameter()
                 dialog.Show()
-                Dim all = PlanControl(Of System.Windows.Forms.CheckBox)(dialog, "chkRegionAll")
+                Dim all = Control(Of System.Windows.Forms.CheckBox)(dialog, "chkRegionAll")
                 all.Checked = True
                 all.Checked = False
-                Assert.True(PlanControl(Of System.Windows.Forms.ComboBox)(dialog, "cmbRegion").Enabled)
-                Assert.True(PlanControl(Of System.Windows.Forms.Button)(dialog, "btnRegion").Enabled)
+                Assert.True(Control(Of System.Windows.Forms.ComboBox)(dialog, "cmbRegion").Enabled)
+                Assert.True(Control(Of System.Windows.Forms.Button)(dialog, "btnRegion").Enabled)
             End Using
         End Sub
     End Class
